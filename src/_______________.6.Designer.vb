@@ -1,0 +1,56 @@
+Partial Class Кабель_основная
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextBox26 As System.Windows.Forms.TextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox31 As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents TextBox28P22 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox28P21 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox28L22 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox28L21 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox28P12 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox28L12 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox28P11 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox28L11 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox28P2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox28L2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox28P1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox28L1 As System.Windows.Forms.TextBox
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBox8G As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox7G As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox6G As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox5G As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox4G As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBox3G As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox1G As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox2G As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+    Friend WithEvents TextBox3G As System.Windows.Forms.TextBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents TextBox2G As System.Windows.Forms.TextBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents TextBox1G As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox11 As System.Windows.Forms.GroupBox
+    Friend WithEvents DataGridView4 As System.Windows.Forms.DataGridView
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents TextBox37 As System.Windows.Forms.TextBox
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents TextBox36 As System.Windows.Forms.TextBox
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox16 As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStrip4 As System.Windows.Forms.ToolStrip
+End Class

@@ -1,0 +1,55 @@
+Partial Class Кабель_основная
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripButton7 As ToolStripButton
+    Friend WithEvents ToolStripButton16 As ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents Button13 As Button
+    Friend WithEvents Button14 As Button
+    Friend WithEvents TextBox16G As TextBox
+    Friend WithEvents Label14G As Label
+    Friend WithEvents TextBox15G As TextBox
+    Friend WithEvents Label13G As Label
+    Friend WithEvents TextBox14G As TextBox
+    Friend WithEvents Label12G As Label
+    Friend WithEvents TextBox13G As TextBox
+    Friend WithEvents Label11G As Label
+    Friend WithEvents TextBox12G As TextBox
+    Friend WithEvents Label10G As Label
+    Friend WithEvents TextBox10G As TextBox
+    Friend WithEvents Label9G As Label
+    Friend WithEvents TextBox44 As TextBox
+    Friend WithEvents Label55 As Label
+    Friend WithEvents Button15 As Button
+    Friend WithEvents Button16 As Button
+    Friend WithEvents GroupBox12 As GroupBox
+    Friend WithEvents Label49 As Label
+    Friend WithEvents Label50 As Label
+    Friend WithEvents Label51 As Label
+    Friend WithEvents Label52 As Label
+    Friend WithEvents Label53 As Label
+    Friend WithEvents Label54 As Label
+    Friend WithEvents TextBox8GS As TextBox
+    Friend WithEvents TextBox7GS As TextBox
+    Friend WithEvents TextBox6GS As TextBox
+    Friend WithEvents TextBox5GS As TextBox
+    Friend WithEvents TextBox4GS As TextBox
+    Friend WithEvents CheckBox3GS As CheckBox
+    Friend WithEvents CheckBox1GS As CheckBox
+    Friend WithEvents CheckBox2GS As CheckBox
+    Friend WithEvents PictureBox6 As PictureBox
+    Friend WithEvents TextBox28 As TextBox
+    Friend WithEvents TabPage12 As TabPage
+    Friend WithEvents GroupBox13 As GroupBox
+    Friend WithEvents DataGridView100 As DataGridView
+    Friend WithEvents Button17 As Button
+    Friend WithEvents Button18 As Button
+    Friend WithEvents DataGridView1 As DataGridView
+    Friend WithEvents DataGridView3 As DataGridView
+    Friend WithEvents ToolStrip5 As ToolStrip
+    Friend WithEvents ToolStripButton17 As ToolStripButton
+    Friend WithEvents ToolStripButton18 As ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents TextBox1T As TextBox
+    Friend WithEvents Label44 As Label
+End Class

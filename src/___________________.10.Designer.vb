@@ -1,0 +1,56 @@
+Partial Class Корректировка_новая
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button8V As Button
+    Friend WithEvents ButtonHV2 As Button
+    Friend WithEvents Label32 As Label
+    Friend WithEvents TableLayoutPanel55 As TableLayoutPanel
+    Friend WithEvents ComboBox10V As ComboBox
+    Friend WithEvents Label34 As Label
+    Friend WithEvents ToolStrip4 As ToolStrip
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents TabControl3 As TabControl
+    Friend WithEvents TabPage9 As TabPage
+    Friend WithEvents TabPage10 As TabPage
+    Friend WithEvents DataGridView4 As DataGridView
+    Friend WithEvents TableLayoutPanel59 As TableLayoutPanel
+    Friend WithEvents Label40 As Label
+    Friend WithEvents Label41V As Label
+    Friend WithEvents TextBox18V As TextBox
+    Friend WithEvents TextBox19V As TextBox
+    Friend WithEvents TableLayoutPanel58 As TableLayoutPanel
+    Friend WithEvents Label39 As Label
+    Friend WithEvents ComboBox17V As ComboBox
+    Friend WithEvents TableLayoutPanel57 As TableLayoutPanel
+    Friend WithEvents PictureBox7V As PictureBox
+    Friend WithEvents Label38 As Label
+    Friend WithEvents ComboBox16V As ComboBox
+    Friend WithEvents PictureBox8V As PictureBox
+    Friend WithEvents SplitContainer2 As SplitContainer
+    Friend WithEvents DataGridView3 As DataGridView
+    Friend WithEvents DataGridViewComboBoxColumn5 As DataGridViewComboBoxColumn
+    Friend WithEvents DataGridViewComboBoxColumn6 As DataGridViewComboBoxColumn
+    Friend WithEvents DataGridViewImageColumn2 As DataGridViewImageColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As DataGridViewTextBoxColumn
+    Friend WithEvents TableLayoutPanel54 As TableLayoutPanel
+    Friend WithEvents ComboBox18V As ComboBox
+    Friend WithEvents Label31 As Label
+    Friend WithEvents ToolStripButton3 As ToolStripButton
+    Friend WithEvents ToolStripButton2 As ToolStripButton
+    Friend WithEvents ToolStripButton24 As ToolStripButton
+    Friend WithEvents ToolStripButton25 As ToolStripButton
+    Friend WithEvents DataGridView1 As DataGridView
+    Friend WithEvents DataGridViewComboBoxColumn1 As DataGridViewComboBoxColumn
+    Friend WithEvents DataGridViewComboBoxColumn2 As DataGridViewComboBoxColumn
+    Friend WithEvents DataGridViewImageColumn1 As DataGridViewImageColumn
+    Friend WithEvents DataGridViewTextBoxColumn1 As DataGridViewTextBoxColumn
+    Friend WithEvents ContextMenuStripV1 As ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem9 As ToolStripMenuItem
+    Friend WithEvents ToolStripTextBoxV1 As ToolStripTextBox
+    Friend WithEvents ContextMenuStripV2 As ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem10 As ToolStripMenuItem
+    Friend WithEvents ToolStripTextBoxV2 As ToolStripTextBox
+End Class
