@@ -10,8 +10,6 @@ Imports Microsoft.Office.Core
 Imports System.Data.SQLite
 Imports Microsoft.Office.Interop.Excel
 Imports DocumentFormat.OpenXml.Drawing
-Imports DocumentFormat.OpenXml.Drawing.Charts
-Imports DocumentFormat.OpenXml.Wordprocessing
 Imports iTextSharp.text.pdf.qrcode
 
 Partial Public Class Form1

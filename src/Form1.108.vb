@@ -10,7 +10,6 @@ Imports System.Drawing.Drawing2D
 Partial Public Class Form1
    Inherits System.Windows.Forms.Form
 
-    Private Const TopMostMsg As Integer = &H1000&
 
    Private Sub ToolStripButton26_Click(sender As Object, e As EventArgs) Handles ToolStripButton26.Click
        Try

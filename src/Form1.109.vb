@@ -7,7 +7,6 @@ Imports Newtonsoft.Json
 Partial Public Class Form1
     Inherits Form
 
-    Const TopMostMsg As Integer = &H1000&
 
     Private Sub ToolStripMenuItem27_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem27.Click
         Try

@@ -3,7 +3,6 @@ Imports System.Text.RegularExpressions
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Const TopMostMsg As Int32 = &H1000
 
     ''' <summary>
     ''' Selects every pole block on the layer named in TextBox6 whose first attribute equals that of

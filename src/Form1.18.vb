@@ -1,5 +1,4 @@
 Imports System.Data.SqlServerCe
-Imports DocumentFormat.OpenXml.Spreadsheet
 Imports System.Security.Cryptography
 Imports Newtonsoft.Json
 Imports System.Net.Mail

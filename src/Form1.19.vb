@@ -8,8 +8,8 @@ Partial Public Class Form1
     ''' parameters only VIHD is ever assigned, and only when the turning angle is over the limit, so
     ''' a failure is reported through VIHD alone.
     ''' </summary>
-    Public Sub POVOROT2023(Activdoc, ByRef Gold, ByRef param1 As Double, ByRef param2 As Double,
-                           ByRef vardynamicblockpropertiesBl, ByRef z As Integer, ByRef VIHD As String, ByRef T2() As Double, ByRef lold As Double)
+    Public Sub POVOROT2023(Activdoc As Object, ByRef Gold As Object, ByRef param1 As Double, ByRef param2 As Double,
+                           ByRef vardynamicblockpropertiesBl As Object, ByRef z As Integer, ByRef VIHD As String, ByRef T2() As Double, ByRef lold As Double)
         ' Any exception from here on ends the method silently. Properties already written stay
         ' written, later blocks are skipped and VIHD is not set. A non-numeric MassivOpor(z, 5) or
         ' MassivOpor(z, 3) ends up here.

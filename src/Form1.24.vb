@@ -180,7 +180,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Gives the form focus as the pointer enters the button. Failures are ignored.
     ''' </summary>
-    Private Sub ToolStripButton4_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton4_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton4.MouseEnter
         Try
             Me.Focus()
             Me.Select()

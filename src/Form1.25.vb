@@ -20,7 +20,7 @@ Partial Public Class Form1
     ''' Hovering takes focus so the form is active before the click. Errors are ignored. The
     ''' handlers below do the same.
     ''' </summary>
-    Private Sub ToolStripButton2_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton2_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.MouseEnter
         Try
 
             Me.Focus()
@@ -29,7 +29,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub ToolStripButton5_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton5_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton5.MouseEnter
         Try
 
             Me.Focus()
@@ -38,7 +38,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub ToolStripButton13_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton13_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton13.MouseEnter
         Try
 
             Me.Focus()
@@ -56,7 +56,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub ToolStripButton1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.MouseEnter
         Try
 
             Me.Focus()
@@ -65,7 +65,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub ToolStripButton8_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton8_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton8.MouseEnter
         Try
 
             Me.Focus()
@@ -74,7 +74,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub ToolStripButton10_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton10_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton10.MouseEnter
         Try
 
             Me.Focus()
@@ -83,7 +83,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub ToolStripButton11_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton11_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton11.MouseEnter
         Try
 
             Me.Focus()
@@ -92,7 +92,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub ToolStripButton16_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton16_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton16.MouseEnter
         Try
 
             Me.Focus()
@@ -101,7 +101,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub ToolStripButton12_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton12_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton12.MouseEnter
         Try
 
             Me.Focus()
@@ -110,7 +110,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub Button4_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button4_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button4.MouseEnter
         Try
 
             Me.Focus()
@@ -119,7 +119,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub Button2_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button2_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.MouseEnter
         Try
 
             Me.Focus()
@@ -128,7 +128,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub Button3_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button3_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button3.MouseEnter
         Try
 
             Me.Focus()
@@ -137,7 +137,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub Button5_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button5_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button5.MouseEnter
         Try
 
             Me.Focus()
@@ -146,7 +146,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub ToolStripButton17_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton17_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton17.MouseEnter
         Try
 
             Me.Focus()
@@ -155,7 +155,7 @@ Partial Public Class Form1
 
         End Try
     End Sub
-    Private Sub ToolStripButton18_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton18_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton18.MouseEnter
         Try
 
             Me.Focus()
@@ -195,7 +195,7 @@ Partial Public Class Form1
     ''' Rebuilds the context menu from the active drawing on each click. Any error ends the handler
     ''' quietly, leaving the menu empty or only partly filled.
     ''' </summary>
-    Private Sub TextBox1_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox1_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox1.MouseDown
         Try
 
 

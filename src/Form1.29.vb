@@ -17,9 +17,8 @@ Partial Public Class Form1
     ''' <summary>
     ''' Added to MsgBox styles as SystemModal, so 16 + &amp;H1000 shows a topmost critical box.
     ''' </summary>
-    Private Const TopMostMsg As Integer = &H1000
 
-    Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         Dim oshibka As Integer = 0
 
         Try

@@ -7,7 +7,7 @@ Partial Public Class Form1
     ''' with the routine for the running CAD host in progIDstr. Every exit passes through metka1
     ''' except the one at none.
     ''' </summary>
-    Private Sub ToolStripButton15_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton15_Click(sender As Object, e As EventArgs) Handles ToolStripButton15.Click
 
         Try 'Форма не отвечает
             Dim poz1 As Integer
@@ -702,7 +702,7 @@ Partial Public Class Form1
 
                             ' Gets the start coordinate index of the section: 0 for the first
                             ' section, and the index of the next vertex for each later one.
-                            PROVANKER(DLINAPOLNAAAaa, poz234cc, Point0A, 0, DLINAPOLNAAA, NomOporBlock)
+                            PROVANKER1(DLINAPOLNAAAaa, poz234cc, Point0A, 0, DLINAPOLNAAA, NomOporBlock)
                         End If
 
                         poz245 = 0
@@ -1185,7 +1185,7 @@ Partial Public Class Form1
                                             DLINAPOLNAAAaa = DLINAPOLNAAA / (poz234cc)
 
 
-                                            PROVANKER(DLINAPOLNAAAaa, poz234cc, Point0A, poz + 2, DLINAPOLNAAA, NomOporBlock)
+                                            PROVANKER1(DLINAPOLNAAAaa, poz234cc, Point0A, poz + 2, DLINAPOLNAAA, NomOporBlock)
 
 
                                         End If
@@ -1217,7 +1217,7 @@ Partial Public Class Form1
 
                                         DLINAPOLNAAAaa = DLINAPOLNAAA / (poz234cc)
 
-                                        PROVANKER(DLINAPOLNAAAaa, poz234cc, Point0A, poz + 2, DLINAPOLNAAA, NomOporBlock)
+                                        PROVANKER1(DLINAPOLNAAAaa, poz234cc, Point0A, poz + 2, DLINAPOLNAAA, NomOporBlock)
 
                                         DLINAPOLNAA1 = 0
                                     End If

@@ -18,9 +18,8 @@ Imports DocumentFormat.OpenXml.Spreadsheet
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Const TopMostMsg As Integer = 4096
 
-    Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
         ' This placeholder is set below while the line list is rebuilt, so seeing it here means an
         ' earlier refresh has not finished.
         If ComboBox6.Text = "Идет обработка файла...!" Then
@@ -229,7 +228,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ToolStripButton11_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton11_Click(sender As Object, e As EventArgs) Handles ToolStripButton11.Click
         Try
             ' The first tab is shown before the database window opens maximized and this form is
             ' minimized.

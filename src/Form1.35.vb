@@ -5,7 +5,6 @@ Imports Newtonsoft.Json
 Imports System.Security.Cryptography
 Imports DocumentFormat.OpenXml
 Imports DocumentFormat.OpenXml.Packaging
-Imports DocumentFormat.OpenXml.Wordprocessing
 Imports iTextSharp.text
 Imports iTextSharp.text.pdf
 Imports iTextSharp.text.xml

@@ -169,7 +169,7 @@ nezamena:
                                         index = 0
 
                                         For regexIndex = 0 To regex.Length - 1
-                                            For tt = 0 To Первоначальная_База.DataGridView2.Rows.Count - 1
+                                            For tt As Integer = 0 To Первоначальная_База.DataGridView2.Rows.Count - 1
                                                 If Первоначальная_База.DataGridView2.Item(1, tt).Value + " " + Первоначальная_База.DataGridView2.Item(DISTANCE, tt).Value = regex(regexIndex) Then
                                                     Dim razdel = Первоначальная_База.DataGridView2.Item(8, tt).Value.ToString.Split("^")
                                                     Dim znah = Первоначальная_База.DataGridView2.Item(9, tt).Value.ToString.Split("^")
@@ -504,7 +504,7 @@ nesechenie:
 
 
                                         For regexIndex = 0 To regex.Length - 1
-                                            For tt = 0 To Первоначальная_База.DataGridView2.Rows.Count - 1
+                                            For tt As Integer = 0 To Первоначальная_База.DataGridView2.Rows.Count - 1
                                                 If Первоначальная_База.DataGridView2.Item(1, tt).Value + " " + Первоначальная_База.DataGridView2.Item(DISTANCE, tt).Value = regex(regexIndex) Then
                                                     Dim razdel = Первоначальная_База.DataGridView2.Item(8, tt).Value.ToString.Split("^")
                                                     Dim znah = Первоначальная_База.DataGridView2.Item(9, tt).Value.ToString.Split("^")
@@ -752,7 +752,7 @@ nesechenie:
                                 ' sostav is rebuilt only after both loops finish, so if the merge
                                 ' throws, the unmerged string is used.
                                 sostav = ""
-                                For tt = 0 To list.Length - 1
+                                For tt As Integer = 0 To list.Length - 1
                                     If list(tt) = "-0" Then
 
                                     Else

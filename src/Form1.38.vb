@@ -3,7 +3,7 @@ Partial Public Class Form1
 
 #Region "Количество цепей"
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
         Try
             If TabControl1.SelectedIndex = 0 Then 'меняем кол-во цепей только для одной опоры
                 If DataGridView2.Columns(1).Visible = False Then
@@ -190,7 +190,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
         Try
             If TabControl1.SelectedIndex = 0 Then 'меняем кол-во цепей только для одной опоры
                 If DataGridView2.Columns(1).Visible = False Then

@@ -182,7 +182,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub DataGridView1_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs)
+    Private Sub DataGridView1_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles DataGridView1.CurrentCellDirtyStateChanged
         Try
             ' stolbec2 is the column remembered on mouse down. A change in that same column is
             ' committed at once by dropping the current cell.
@@ -198,7 +198,7 @@ Partial Public Class Form1
         End Try
 
     End Sub
-    Private Sub DataGridView1_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs)
+    Private Sub DataGridView1_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseDown
         Try
             If e.ColumnIndex = 0 Or e.ColumnIndex = 1 Then
                 DataGridView1.ClearSelection()
@@ -212,7 +212,7 @@ Partial Public Class Form1
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         Try
             ' Column 2 opens catalog data only for a real wire. Empty, "*РАЗНЫЕ*" and red-marked
             ' cells are excluded. An unset cell (Nothing) compares equal to "" here.
@@ -248,7 +248,7 @@ Partial Public Class Form1
         End Try
 
     End Sub
-    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
 
         Try
             ' Timer3 runs only while tab 2 is shown.
@@ -311,7 +311,7 @@ Partial Public Class Form1
         Catch
         End Try
     End Sub
-    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton1_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged
         If RadioButton1.Checked = True Then
             Label15.Visible = False
             TextBox7.Visible = False
@@ -320,7 +320,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton2_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton2.CheckedChanged
         If RadioButton2.Checked = True Then
             TextBox8.Visible = True
             Label16.Visible = True
@@ -329,7 +329,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub RadioButton4_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub RadioButton4_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton4.CheckedChanged
         If RadioButton4.Checked = True Then
             Label15.Visible = False
             TextBox7.Visible = False
@@ -338,7 +338,7 @@ Partial Public Class Form1
             OKOF = 0
         End If
     End Sub
-    Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs) Handles ToolStripButton8.Click
         Try
             TabControl1.SelectedIndex = 0
             ToolStripComboBox1.SelectedIndex = 0
@@ -380,7 +380,7 @@ Partial Public Class Form1
             Form2.Show()
         End Try
     End Sub
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
         Try
             If TextBox1.Text.Contains(Chr(34)) Or TextBox1.Text.Contains("]") Or TextBox1.Text.Contains("[") Or TextBox1.Text.Contains("@") Or TextBox1.Text.Contains("%") Or TextBox1.Text.Contains("&") Or TextBox1.Text.Contains("$") Or _
                 TextBox1.Text.Contains("^") Or TextBox1.Text.Contains("{") Or TextBox1.Text.Contains("}") Or TextBox1.Text.Contains(",") _
@@ -404,14 +404,14 @@ Partial Public Class Form1
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub TextBox1_Leave(sender As Object, e As EventArgs)
+    Private Sub TextBox1_Leave(sender As Object, e As EventArgs) Handles TextBox1.Leave
         Try
             ' An empty field becomes "0", so later reads never see an empty string.
             If TextBox1.Text = "" Then TextBox1.Text = "0"
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub CheckBox6_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox6_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox6.CheckedChanged
         Try
             If CheckBox6.Checked = True Then
                 CheckBox2.Visible = True
@@ -442,7 +442,7 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Try
             ' A minimized editor is restored and this form is minimized. A hidden editor is shown
             ' with both tab selectors reset to 0. A visible, non-minimized editor leaves

@@ -16,7 +16,7 @@ Partial Public Class Form1
     ''' dynamic properties. Several objects are merged, and fields that differ show "*РАЗНЫЕ*". An
     ''' empty selection hides and clears the panel.
     ''' </summary>
-    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
 
         If ZAPROtm = 0 Then
 

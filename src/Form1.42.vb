@@ -11,7 +11,7 @@ Imports iTextSharp.text.xml
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles TextBox2.TextChanged
 
         ' Skipped while koff = 1, so programmatic fills do not write back to the drawing.
         If koff = 0 Then
@@ -125,7 +125,7 @@ Partial Public Class Form1
 
         End If
     End Sub
-    Private Sub TextBox2_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub TextBox2_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox2.KeyDown
         If e.KeyCode = Keys.Enter Then
             If koff = 0 Then
 
@@ -240,7 +240,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub TextBox3_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TextBox3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox3.KeyPress
         ' Only digits, comma, dot, minus and Backspace reach the box.
         If Not Char.IsDigit(e.KeyChar) Then
             If e.KeyChar <> "," Then
@@ -256,7 +256,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs) Handles TextBox3.TextChanged
         Try
             CSIFRA(TextBox3)
             If koff = 0 Then

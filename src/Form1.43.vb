@@ -6,7 +6,7 @@ Partial Public Class Form1
     ''' current block when kolBLOK is 1, or on every handle in Obhandle when KOR100 is 1. Nothing
     ''' happens while koff is nonzero.
     ''' </summary>
-    Private Sub TextBox5_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox5_TextChanged(sender As Object, e As EventArgs) Handles TextBox5.TextChanged
         If koff = 0 Then
             Try
                 If kolBLOK = 1 Then

@@ -149,7 +149,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub DataGridView1_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
+    Private Sub DataGridView1_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView1.EditingControlShowing
 
 
         If DataGridView1.CurrentCell.ColumnIndex = 0 Then

@@ -12,7 +12,7 @@ Partial Public Class Form1
     ''' Button9 drives attribute 5, and dynamic property 23 holds the support type. kolBLOK = 1
     ''' edits the current block. Any other count walks the handles in Obhandle.
     ''' </summary>
-    Private Sub Button7_Click(sender As Object, e As EventArgs)
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         Try
             If kolBLOK = 1 Then
 

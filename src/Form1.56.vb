@@ -216,7 +216,7 @@ Partial Public Class Form1
             ProgressBar1.Value = 0
         End Try
     End Sub
-    Private Sub TextBox6_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox6_TextChanged(sender As Object, e As EventArgs) Handles TextBox6.TextChanged
         Try
         Catch ex As Exception
 

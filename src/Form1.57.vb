@@ -24,7 +24,7 @@ Partial Public Class Form1
     ''' Applies the chosen variant, either to the single block already held or to every block listed
     ''' in Obhandle. It sets attribute 19, the colour and the specification attributes 7 and 17.
     ''' </summary>
-    Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox5.SelectedIndexChanged
         Try
 
 
@@ -413,7 +413,7 @@ Partial Public Class Form1
     ''' Writes TextBox6 to attribute 4 and moves the block onto a layer with that name, creating the
     ''' layer first.
     ''' </summary>
-    Private Sub TextBox6_Validated(sender As Object, e As EventArgs)
+    Private Sub TextBox6_Validated(sender As Object, e As EventArgs) Handles TextBox6.Validated
         Try
 
             If koff = 0 Then

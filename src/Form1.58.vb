@@ -6,7 +6,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub TextBox6_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TextBox6_MouseDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox6.MouseDown
         Try
             ContextMenuStrip101.Items.Clear()
 

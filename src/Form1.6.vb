@@ -2,8 +2,6 @@ Imports System.Security.Permissions
 Imports System.Net.Mail
 Imports Newtonsoft.Json
 Imports DocumentFormat.OpenXml.Packaging
-Imports DocumentFormat.OpenXml
-Imports DocumentFormat.OpenXml.Wordprocessing
 Imports System.Data.SqlServerCe
 Imports System.Data.SQLite
 Imports System.Threading.Thread

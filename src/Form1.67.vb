@@ -1,10 +1,8 @@
 Imports System.Text.RegularExpressions
 Imports System.Windows.Forms
 Imports System.Drawing.Printing
-Imports DocumentFormat.OpenXml.Spreadsheet
 Imports System.Linq
 Imports System.Xml.Linq
-Imports DocumentFormat.OpenXml
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 

@@ -32,7 +32,7 @@ Partial Public Class Form1
                     ' Collects the digit runs in the label. One run is used as it stands,
                     ' otherwise the second run is used: "Оп.1.5" gives "5". With no digits the
                     ' index fails and the number is left unchanged.
-                    Dim matchNumbers = From Match_r In Text.RegularExpressions.Regex.Matches(se6, "[0-9]+(\[0-9]+)?").Cast(Of Object)()
+                    Dim matchNumbers = From Match_r In System.Text.RegularExpressions.Regex.Matches(se6, "[0-9]+(\[0-9]+)?").Cast(Of Object)()
                     Dim results = (From regExpMatch In matchNumbers
                                   Let firstTwoCharacters = (CType(regExpMatch, System.Text.RegularExpressions.Match).Value)
                     Select firstTwoCharacters).ToArray

@@ -9,7 +9,7 @@ Imports System.String
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripButton3_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton3_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton3.Click
         Dim s As Integer
         If progIDstr = "AutoCAD.Application" Then
             ' GetActiveObject only attaches to an instance that is already running. It throws

@@ -19,7 +19,7 @@ Imports System.Data.SQLite
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
 
         If progIDstr = "AutoCAD.Application" Then
             Try

@@ -13,7 +13,7 @@ Partial Public Class Form1
     ''' confirmation, optionally lets the user pick poles, then updates labels per grid row, adds
     ''' angle dimensions on main-line spans and zooms to the result.
     ''' </summary>
-    Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
 
 
 #Region "Проверки"

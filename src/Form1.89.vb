@@ -7,7 +7,7 @@ Imports System.Data.OleDb
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripMenuItem8_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripMenuItem8_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem8.Click
 
 
         ' When Первоначальная.MOZHNO99 is 1, nothing is done except restoring the toolbar at L44.

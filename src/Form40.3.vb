@@ -3,11 +3,10 @@ Partial Public Class Form40
 
     ''' <summary>
     ''' Selects every row: unlocks and whitens all cells, marks rows flagged "Обновить", relocks
-    ''' fields stored as "-----", and highlights values that differ from massiv. These handlers have
-    ''' no Handles clause, so they run only when attached with AddHandler. The outer Try swallows
+    ''' fields stored as "-----", and highlights values that differ from massiv. The outer Try swallows
     ''' errors, so a failure partway leaves later rows unchanged.
     ''' </summary>
-    Private Sub ToolStripMenuItem27_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem27_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem27.Click
         Try
             ' Clearing the current cell ends any edit in progress, so the loop compares committed
             ' values.
@@ -127,7 +126,7 @@ Partial Public Class Form40
     ''' Deselects every row: grays and locks every cell, blanks the print settings and clears CHECK.
     ''' As with selecting, a failure partway leaves later rows unchanged.
     ''' </summary>
-    Private Sub ToolStripMenuItem28_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem28_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem28.Click
         Try
             DataGridView1.CurrentCell = Nothing
             For Each row As DataGridViewRow In DataGridView1.Rows
@@ -178,7 +177,7 @@ Partial Public Class Form40
     ''' earlier selection of other rows is not kept. A row whose Вид is empty or any other text
     ''' counts as not a document.
     ''' </summary>
-    Private Sub ToolStripMenuItem29_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem29_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem29.Click
         Try
             DataGridView1.CurrentCell = Nothing
             For Each row As DataGridViewRow In DataGridView1.Rows
@@ -321,7 +320,7 @@ Partial Public Class Form40
     ''' Selects only rows whose Вид is "Чертеж". All other rows, documents included, are deselected,
     ''' fully grayed and locked, and lose their print settings.
     ''' </summary>
-    Private Sub ToolStripMenuItem100_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem100_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem100.Click
         Try
             DataGridView1.CurrentCell = Nothing
             For Each row As DataGridViewRow In DataGridView1.Rows

@@ -9,7 +9,7 @@ Imports System.Runtime.InteropServices
 Partial Public Class Form40
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripMenuItem101_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem101_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem101.Click
 
 
         ' An exception anywhere outside the inner Try, such as massiv being shorter than the grid,
@@ -172,7 +172,7 @@ Partial Public Class Form40
         End Try
     End Sub
 
-    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
         Try
 
             ' The button's caption is the only on/off state. Changing these caption strings
@@ -201,7 +201,7 @@ Partial Public Class Form40
         End Try
     End Sub
 
-    Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         Try
 
             ' The caption works as the state here, as in the numbering toggle.
@@ -228,7 +228,7 @@ Partial Public Class Form40
 
     End Sub
 
-    Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
         Try
             ' The caption works as the state here too. This group covers five columns, one more
             ' than the other two groups.
@@ -261,8 +261,8 @@ Partial Public Class Form40
     ''' Show opens the editor without blocking, so this screen stays usable while the editor is
     ''' open.
     ''' </summary>
-    Private Sub ToolStripMenuItem23_Click(sender As Object, e As EventArgs)
-        Редактор_штампа.Show()
+    Private Sub ToolStripMenuItem23_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem23.Click
+        Редактирование_штампа.Show()
     End Sub
 
 End Class

@@ -5,7 +5,7 @@ Partial Public Class Form40
 
     End Sub
 
-    Private Sub DWGToPDFToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub DWGToPDFToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles DWGToPDFToolStripMenuItem2.Click
         Try
             ' Clearing CurrentCell ends any edit in progress, so a checkbox clicked just
             ' before this reads its new value.
@@ -25,7 +25,7 @@ Partial Public Class Form40
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem4.Click
         Try
             DataGridView1.CurrentCell = Nothing
             For Each row As DataGridViewRow In DataGridView1.Rows
@@ -38,7 +38,7 @@ Partial Public Class Form40
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
         Try
             DataGridView1.CurrentCell = Nothing
             For Each row As DataGridViewRow In DataGridView1.Rows
@@ -51,7 +51,7 @@ Partial Public Class Form40
         End Try
     End Sub
 
-    Private Sub ПУСТОToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ПУСТОToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ПУСТОToolStripMenuItem.Click
         Try
             DataGridView1.CurrentCell = Nothing
             For Each row As DataGridViewRow In DataGridView1.Rows
@@ -292,7 +292,7 @@ Partial Public Class Form40
                                     Dim profile As String = "4"
                                     Dim setupNorm As String = "5"
 
-                                    Form10.MergePdfFiles(file_Mass_Sborki, output, set_page, index_page_new, analiz_size_A4_A3, profile, setupNorm)
+                                    Исполнительная_печать.MergePdfFiles(file_Mass_Sborki, output, set_page, index_page_new, analiz_size_A4_A3, profile, setupNorm)
 
                                 Catch ex As Exception
 
@@ -396,5 +396,133 @@ Partial Public Class Form40
                 MsgBox(text1, MsgBoxStyle.SystemModal Or MsgBoxStyle.ApplicationModal Or MsgBoxStyle.Critical, tcapt)
             End Try
         End Try
+    End Sub
+    Private Sub Form40_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ZAPOLNIT()
+    End Sub
+
+    Private Sub ToolStripButton12_Click(sender As Object, e As EventArgs) Handles ToolStripButton12.Click
+        ZAPOLNIT()
+    End Sub
+
+    ''' <summary>
+    ''' Закрытие прячет окно, так что список листов и massiv остаются до следующего показа.
+    ''' </summary>
+    Private Sub Form40_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Строит список листов по папке проекта Form10.put: строка на лист, massiv(i, 0..9) хранит
+    ''' исходные Лист, НазваниеЛиста, Вид, НомерЛиста, НомерСтраницы, Приложение, Шифр, Титул, Том,
+    ''' Стадия (столбцы таблицы 1 и 3..10), massiv(i, 11) - файл листа.
+    ''' </summary>
+    Public Sub ZAPOLNIT()
+        DataGridView1.Rows.Clear()
+        ReDim massiv(1000, 20)
+        kolvo = 0
+        If Form10.put = "" Or Form10.put = Nothing Then Exit Sub
+        Dim DataArray(,) As Object = Nothing
+        Dim DataArray1(200, 3, 1) As Object
+        Dim sh As String = ""
+        Form10.Zapolnenie(Form10.put, DataArray, DataArray1, sh, ToolStripProgressBar2, kolvo)
+        ToolStripLabel2.Text = Form10.put
+        For i = 0 To kolvo - 1
+            massiv(i, 0) = IO.Path.GetFileName(DataArray(i, 6))
+            massiv(i, 1) = DataArray(i, 2)
+            If DataArray(i, 5) <> "" Then
+                massiv(i, 2) = "Приложение"
+            ElseIf DataArray(i, 4) = 1 Then
+                massiv(i, 2) = "Чертеж"
+            Else
+                massiv(i, 2) = "Документ"
+            End If
+            massiv(i, 3) = DataArray(i, 0).ToString.Replace("л.", "")
+            massiv(i, 4) = DataArray(i, 10)
+            massiv(i, 5) = DataArray(i, 5)
+            massiv(i, 6) = DataArray(i, 3)
+            massiv(i, 7) = DataArray(i, 7)
+            massiv(i, 8) = DataArray(i, 8)
+            massiv(i, 9) = DataArray(i, 9)
+            massiv(i, 11) = DataArray(i, 6)
+            DataGridView1.Rows.Add(False, massiv(i, 0), massiv(i, 2), massiv(i, 1), massiv(i, 3), massiv(i, 4), massiv(i, 5), massiv(i, 6), massiv(i, 7), massiv(i, 8), massiv(i, 9))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Выводит в PDF листы string_list ("1#3": порядковые номера листов файла) файла file в папку
+    ''' путь_сохранения (при первом вызове - новая папка !PDF_время в put) и дописывает готовые файлы в
+    ''' file_Mass_Sborki. PDF дает свои страницы, документ Word - весь документ, чертеж - окна рамок через
+    ''' CAD ("DWG To PDF"; слой подписей выключен при только_лаер1 = 0, Monohrom = 1 - монохромно).
+    ''' </summary>
+    Private Sub PDF(put As String, file As String, ByRef путь_сохранения As String, только_лаер1 As Integer, num_str_yh0 As Object, up_last As Object, file_Mass_Sborki() As String, string_list As String, ByRef num_str_Sborki As Integer, Monohrom As Integer)
+        If путь_сохранения = "" Then
+            путь_сохранения = put + "\!PDF_" + My.Computer.Clock.LocalTime.ToString().Replace(":", "-")
+            My.Computer.FileSystem.CreateDirectory(путь_сохранения)
+        End If
+        Dim name As String = IO.Path.GetFileNameWithoutExtension(file)
+        Dim pages() As String = string_list.Split("#")
+        Dim target As String = путь_сохранения + "\" + name + ".pdf"
+        Select Case IO.Path.GetExtension(file).ToLower()
+            Case ".pdf"
+                Dim reader As New iTextSharp.text.pdf.PdfReader(file)
+                reader.SelectPages(String.Join(",", pages))
+                Using fs As New IO.FileStream(target, IO.FileMode.Create)
+                    Dim stamper As New iTextSharp.text.pdf.PdfStamper(reader, fs)
+                    stamper.Close()
+                End Using
+                reader.Close()
+            Case ".doc", ".docx"
+                Dim wrd As Object = CreateObject("Word.Application")
+                Dim oDoc As Object = wrd.Documents.Open(file, , True)
+                Try
+                    oDoc.ExportAsFixedFormat(target, 17)
+                Finally
+                    oDoc.Close(0)
+                    wrd.Quit()
+                End Try
+            Case ".dwg"
+                Dim doc As Object = CreateObject(progIDstr).Documents.Open(file, True)
+                Try
+                    For i = 0 To doc.Layers.Count - 1
+                        If doc.Layers.Item(i).Name = "ОКЛ_Подписи" Then doc.Layers.Item(i).LayerOn = (только_лаер1 = 1)
+                    Next
+                    Dim n As Integer = 0
+                    For i = 1 To doc.Layouts.Count - 1
+                        Dim lay As Object = doc.Layouts.Item(i)
+                        For v = 0 To lay.Block.Count - 1
+                            Dim it As Object = lay.Block.Item(v)
+                            If it.ObjectName = "AcDbBlockReference" Then
+                                If it.EffectiveName = "Рамка" Then
+                                    n = n + 1
+                                    If Array.IndexOf(pages, n.ToString) >= 0 Then
+                                        Dim d As Object = it.getdynamicblockproperties
+                                        Dim ins As Object = it.InsertionPoint
+                                        Dim p1() As Double = {ins(0) - d(0).value, ins(1)}
+                                        Dim p2() As Double = {ins(0), ins(1) + d(2).value}
+                                        doc.ActiveLayout = lay
+                                        lay.ConfigName = "DWG To PDF"
+                                        If Monohrom = 1 Then lay.StyleSheet = "monochrome.ctb"
+                                        lay.SetWindowToPlot(p1, p2)
+                                        lay.PlotType = 4
+                                        target = путь_сохранения + "\" + name + "_л." + n.ToString + ".pdf"
+                                        doc.Plot.PlotToFile(target, "DWG To PDF")
+                                        file_Mass_Sborki(num_str_Sborki) = target
+                                        num_str_Sborki = num_str_Sborki + 1
+                                    End If
+                                End If
+                            End If
+                        Next
+                    Next
+                Finally
+                    doc.Close(False)
+                End Try
+                Exit Sub
+        End Select
+        file_Mass_Sborki(num_str_Sborki) = target
+        num_str_Sborki = num_str_Sborki + 1
     End Sub
 End Class

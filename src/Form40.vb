@@ -116,7 +116,6 @@ Partial Public Class Form40
     ''' </summary>
     Friend WithEvents СтолбецПечать As System.Windows.Forms.DataGridViewButtonColumn
 
-    Private Const TopMostMsg As Integer = 4096
     ''' <summary>
     ''' This is a COM ProgID resolved through the registry. A lookup by this name works only where
     ''' the CAD application is registered.

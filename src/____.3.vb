@@ -11,7 +11,7 @@ Partial Public Class Инфо
 	Public stroka31 As Integer
 
 
-	Dim Tt As ToolTip
+	Dim Tt As New ToolTip
 	Dim pam1 As Integer
 	Dim pam2 As Integer
 	Dim pam3 As Integer

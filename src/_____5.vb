@@ -1,4 +1,4 @@
-Imports System.Windows.Forms
+﻿Imports System.Windows.Forms
 Imports System.Runtime.InteropServices
 Imports System.Math
 
@@ -162,15 +162,27 @@ Public Class Электрика_нагрузка
         End Try
     End Sub
     ''' <summary>
-    ''' Removes the load of the circuit chosen in ComboBox1. The load becomes stroka, which is
-    ''' always empty here, and TextBox2 is cleared for cos φ. The change goes to the pole table, to
+    ''' Saves the load typed in TextBox1 (kind from ComboBox2, cos φ in TextBox2) of the circuit
+    ''' chosen in ComboBox1 as "P (3ф.);n", the same as Электрика_добавить writes.
+    ''' </summary>
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If TextBox1.Text = "" Or ComboBox2.SelectedIndex < 0 Or ComboBox1.SelectedIndex < 0 Then
+            MsgBox("Заполните параметры!!!", vbCritical + vbSystemModal, "Ошибка")
+            Exit Sub
+        End If
+        Button1_Click(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Removes the load of the circuit chosen in ComboBox1 (Button2 saves it the same way). The
+    ''' load becomes stroka, empty here, and TextBox2 is cleared for cos φ. The change goes to the pole table, to
     ''' DataGridView100 and to the drawing block, then the network is recalculated. An exception
     ''' that escapes the inner Try blocks skips the recalculation and the Close.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
             Dim stroka As String = ""
-            TextBox2.Text = ""
+            If sender Is Button2 Then stroka = TextBox1.Text + {" (3ф.)", " (1ф.№1)", " (1ф.№2)", " (1ф.№3)"}(ComboBox2.SelectedIndex) + ";" + CStr(ComboBox1.SelectedIndex + 1) Else TextBox2.Text = ""
 
             ' Tab 0 edits DataGridView1 and any other tab edits DataGridView11. The two branches
             ' are copies of each other, so a change to one must be made in the other.
@@ -216,8 +228,8 @@ Public Class Электрика_нагрузка
                                     NAGRIZMENN = stroka
                                     KOSIZMENN = TextBox2.Text
                                 Else
-                                    NAGRIZMENN = NAGRIZMENN & "^"
-                                    KOSIZMENN = KOSIZMENN & "^"
+                                    NAGRIZMENN = NAGRIZMENN & "^" & stroka
+                                    KOSIZMENN = KOSIZMENN & "^" & TextBox2.Text
                                 End If
                             Else
                                 If i1 <> 0 Then
@@ -247,13 +259,14 @@ Public Class Электрика_нагрузка
                 End Try
 
                 ' Rows with Tag 1 show the "--/--" placeholder. Because that text is not empty,
-                ' they also get the theme colour below; every other row goes blank and white.
+                ' they also get the theme colour below; every other row shows the load, or goes
+                ' blank and white when it was removed.
                 If Электрика.DataGridView1.Rows(IND).Cells(8).Tag = 1 Then
                     Электрика.DataGridView1.Rows(IND).Cells(1).Value = "--/--"
                     Электрика.DataGridView1.Rows(IND).Cells(2).Value = "--/--"
                 Else
-                    Электрика.DataGridView1.Rows(IND).Cells(1).Value = ""
-                    Электрика.DataGridView1.Rows(IND).Cells(2).Value = ""
+                    Электрика.DataGridView1.Rows(IND).Cells(1).Value = stroka.Split(";"c)(0)
+                    Электрика.DataGridView1.Rows(IND).Cells(2).Value = TextBox2.Text
                 End If
 
                 Try
@@ -636,8 +649,8 @@ Public Class Электрика_нагрузка
                                     NAGRIZMENN = stroka
                                     KOSIZMENN = TextBox2.Text
                                 Else
-                                    NAGRIZMENN = NAGRIZMENN & "^"
-                                    KOSIZMENN = KOSIZMENN & "^"
+                                    NAGRIZMENN = NAGRIZMENN & "^" & stroka
+                                    KOSIZMENN = KOSIZMENN & "^" & TextBox2.Text
                                 End If
                             Else
                                 If i1 <> 0 Then
@@ -667,8 +680,8 @@ Public Class Электрика_нагрузка
                     Электрика.DataGridView11.Rows(IND).Cells(1).Value = "--/--"
                     Электрика.DataGridView11.Rows(IND).Cells(2).Value = "--/--"
                 Else
-                    Электрика.DataGridView11.Rows(IND).Cells(1).Value = ""
-                    Электрика.DataGridView11.Rows(IND).Cells(2).Value = ""
+                    Электрика.DataGridView11.Rows(IND).Cells(1).Value = stroka.Split(";"c)(0)
+                    Электрика.DataGridView11.Rows(IND).Cells(2).Value = TextBox2.Text
                 End If
 
                 Try

@@ -88,7 +88,7 @@ Partial Public Class Печать
         Next
     End Sub
 
-    Private Sub HP5200ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub HP5200ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HP5200ToolStripMenuItem.Click
         DataGridView2.CurrentCell = Nothing
         DataGridView2.Update()
         DataGridView2.Refresh()
@@ -103,7 +103,7 @@ Partial Public Class Печать
     ''' This group mirrors the type-2 printer handlers above but changes only ticked rows whose
     ''' sheet type is 1.
     ''' </summary>
-    Private Sub DWGToPDFToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub DWGToPDFToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles DWGToPDFToolStripMenuItem1.Click
         DataGridView2.CurrentCell = Nothing
         DataGridView2.Update()
         DataGridView2.Refresh()
@@ -114,7 +114,7 @@ Partial Public Class Печать
         Next
     End Sub
 
-    Private Sub Ineo2804etToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub Ineo2804etToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles Ineo2804etToolStripMenuItem1.Click
         DataGridView2.CurrentCell = Nothing
         DataGridView2.Update()
         DataGridView2.Refresh()
@@ -125,7 +125,7 @@ Partial Public Class Печать
         Next
     End Sub
 
-    Private Sub KM16504etToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub KM16504etToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles KM16504etToolStripMenuItem1.Click
         DataGridView2.CurrentCell = Nothing
         DataGridView2.Update()
         DataGridView2.Refresh()
@@ -136,7 +136,7 @@ Partial Public Class Печать
         Next
     End Sub
 
-    Private Sub HP5200ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub HP5200ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles HP5200ToolStripMenuItem1.Click
         DataGridView2.CurrentCell = Nothing
         DataGridView2.Update()
         DataGridView2.Refresh()
@@ -147,7 +147,7 @@ Partial Public Class Печать
         Next
     End Sub
 
-    Private Sub HPT610ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub HPT610ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles HPT610ToolStripMenuItem1.Click
         DataGridView2.CurrentCell = Nothing
         DataGridView2.Update()
         DataGridView2.Refresh()
@@ -158,7 +158,7 @@ Partial Public Class Печать
         Next
     End Sub
 
-    Private Sub HPT6102ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub HPT6102ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles HPT6102ToolStripMenuItem1.Click
         DataGridView2.CurrentCell = Nothing
         DataGridView2.Update()
         DataGridView2.Refresh()
@@ -169,7 +169,7 @@ Partial Public Class Печать
         Next
     End Sub
 
-    Private Sub DWGToPDFToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub DWGToPDFToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles DWGToPDFToolStripMenuItem2.Click
         DataGridView2.CurrentCell = Nothing
         DataGridView2.Update()
         DataGridView2.Refresh()
@@ -180,7 +180,7 @@ Partial Public Class Печать
         Next
     End Sub
 
-    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click
         DataGridView2.CurrentCell = Nothing
         DataGridView2.Update()
         DataGridView2.Refresh()
@@ -190,7 +190,7 @@ Partial Public Class Печать
         Next
     End Sub
 
-    Private Sub ToolStripMenuItem9_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem9_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem9.Click
         DataGridView2.CurrentCell = Nothing
         DataGridView2.Update()
         DataGridView2.Refresh()
@@ -199,7 +199,7 @@ Partial Public Class Печать
         Next
     End Sub
 
-    Private Sub ToolStripMenuItem10_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem10_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem10.Click
         DataGridView2.CurrentCell = Nothing
         DataGridView2.Update()
         DataGridView2.Refresh()
@@ -208,7 +208,7 @@ Partial Public Class Печать
         Next
     End Sub
 
-    Private Sub ToolStripMenuItem11_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem11_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem11.Click
         DataGridView2.CurrentCell = Nothing
         DataGridView2.Update()
         DataGridView2.Refresh()
@@ -217,7 +217,7 @@ Partial Public Class Печать
         Next
     End Sub
 
-    Private Sub ToolStripMenuItem12_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem12_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem12.Click
         DataGridView2.CurrentCell = Nothing
         DataGridView2.Update()
         DataGridView2.Refresh()

@@ -4,7 +4,7 @@ Partial Public Class Печать
     Dim DataArray(,) As Object
     Dim kolvo As Integer
 
-    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
         If Form10.put = "" Or Form10.put = Nothing Then
             Ошибка.Show()
             Ошибка.RichTextBox1.Text = "НЕ открыт проект!!!"

@@ -9,7 +9,7 @@ Partial Public Class Печать
     Friend WithEvents Подпись As DataGridViewComboBoxColumn
     Friend WithEvents Кол As DataGridViewTextBoxColumn
 
-    Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
 
         ' Clearing the current cell ends any open edit, so a just-clicked tick is committed before
         ' being read.

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class Печать
     Inherits System.Windows.Forms.Form
 
@@ -409,4 +410,25 @@ Partial Class Печать
     Friend WithEvents DWGToPDFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Ineo2804etToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents KM16504etToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents HP5200ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DWGToPDFToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Ineo2804etToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KM16504etToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HP5200ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HPT610ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HPT6102ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DWGToPDFToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip4 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Column2 As System.Windows.Forms.DataGridViewButtonColumn
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
 End Class

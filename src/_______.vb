@@ -188,12 +188,6 @@ Partial Public Class Каталог
                             If PROIZVOD <> "!Производитель отсутствует" And PROIZVOD <> "!Все" And PROIZVOD <> "" Then
                                 If Первоначальная_База.DataGridView2.Item(10, i).Value = PROIZVOD And (Первоначальная_База.DataGridView2.Item(1, i).Value.ToLower.Contains(ToolStripTextBox1.Text.ToLower) = True Or Первоначальная_База.DataGridView2.Item(2, i).Value.ToLower.Contains(ToolStripTextBox1.Text.ToLower) = True Or ToolStripTextBox1.Text = "") Then
                                     If ToolStripComboBox1.Text = "" Then
-                                        DataGridView3.Rows.Add()
-                                        DataGridView3.Item(0, DataGridView3.RowCount - 1).Value = Первоначальная_База.DataGridView2.Item(1, i).Value
-                                        DataGridView3.Item(1, DataGridView3.RowCount - 1).Value = Первоначальная_База.DataGridView2.Item(2, i).Value
-                                        ' In this tab, result column 2 takes the supplier from
-                                        ' source column 10 rather than column 4.
-                                        DataGridView3.Item(2, DataGridView3.RowCount - 1).Value = Первоначальная_База.DataGridView2.Item(10, i).Value
                                         FILTRIZM(i)
                                     Else
                                         If Первоначальная_База.DataGridView2.Item(15, i).Value.Contains("-") = True Then
@@ -201,19 +195,11 @@ Partial Public Class Каталог
                                             templist = Первоначальная_База.DataGridView2.Item(15, i).Value.Split("-")
                                             If templist.Length = 2 Then
                                                 If CDbl(templist(0)) <= CDbl(ToolStripComboBox1.Text) And CDbl(templist(1)) >= CDbl(ToolStripComboBox1.Text) Then
-                                                    DataGridView3.Rows.Add()
-                                                    DataGridView3.Item(0, DataGridView3.RowCount - 1).Value = Первоначальная_База.DataGridView2.Item(1, i).Value
-                                                    DataGridView3.Item(1, DataGridView3.RowCount - 1).Value = Первоначальная_База.DataGridView2.Item(2, i).Value
-                                                    DataGridView3.Item(2, DataGridView3.RowCount - 1).Value = Первоначальная_База.DataGridView2.Item(10, i).Value
                                                     FILTRIZM(i)
                                                 End If
                                             End If
                                         Else
                                             If Первоначальная_База.DataGridView2.Item(15, i).Value = ToolStripComboBox1.Text Then
-                                                DataGridView3.Rows.Add()
-                                                DataGridView3.Item(0, DataGridView3.RowCount - 1).Value = Первоначальная_База.DataGridView2.Item(1, i).Value
-                                                DataGridView3.Item(1, DataGridView3.RowCount - 1).Value = Первоначальная_База.DataGridView2.Item(2, i).Value
-                                                DataGridView3.Item(2, DataGridView3.RowCount - 1).Value = Первоначальная_База.DataGridView2.Item(10, i).Value
                                                 FILTRIZM(i)
                                             End If
                                         End If

@@ -28,7 +28,7 @@ Partial Public Class Добавить
     ''' Refills the manufacturer list for the chosen category and resets everything that depended on
     ''' the old category.
     ''' </summary>
-    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         Try
             If dobavit = 2 Or dobavit = 20 Or dobavit = 130 Or dobavit = 500 Then
                 ' Models and their autocomplete entries belong to the previous selection, so they

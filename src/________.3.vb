@@ -8,7 +8,7 @@ Partial Public Class Добавить
     ''' DataGridView5 for cable products), the values listed further down read DataGridView2 only,
     ''' and 3 reads DataGridView4 only.
     ''' </summary>
-    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
         ' Every exception in the handler is caught and dropped, so a failure leaves the list
         ' partly filled with no message.
         Try

@@ -5,14 +5,13 @@ Imports System.Data.SqlServerCe
 Partial Public Class Добавить
     Inherits System.Windows.Forms.Form
 
-    Const DISTANCE% = 10
 
     ''' <summary>
     ''' This fills the name, quantity, unit and picture from the first table row whose built key
     ''' equals the chosen entry. An exception inside a search is swallowed, leaving the fields as
     ''' they stood at that point.
     ''' </summary>
-    Private Sub ComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox3.SelectedIndexChanged
         Try
             Dim C3 As Integer = 0
             ' These modes pick the tables by the category in ComboBox1. All other modes use the

@@ -1,8 +1,6 @@
 Partial Public Class Редактор_БАЗЫ
     Inherits System.Windows.Forms.Form
 
-    ' Declare the TopMost constant
-    Private Const TopMostMsg As Integer = &H1000
 
 
     ''' <summary>
@@ -36,60 +34,60 @@ Partial Public Class Редактор_БАЗЫ
                     ' value in column 0. DataGridView1 uses the reverse order and puts the match
                     ' icon in column 2. Grid column 10 is never shown.
                     .DataGridView2.Item(1, 0).Value = "Марка стойки"
-                    .DataGridView2.Item(0, 0).Value = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(2, e.RowIndex).Value
+                    .DataGridView2.Item(0, 0).Value = Me.DataGridView40.Item(2, e.RowIndex).Value
                     .DataGridView2.Item(1, 1).Value = "Описание стойки"
-                    .DataGridView2.Item(0, 1).Value = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(3, e.RowIndex).Value
+                    .DataGridView2.Item(0, 1).Value = Me.DataGridView40.Item(3, e.RowIndex).Value
                     .DataGridView2.Item(1, 2).Value = "Длина стойки, мм"
-                    .DataGridView2.Item(0, 2).Value = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(4, e.RowIndex).Value
+                    .DataGridView2.Item(0, 2).Value = Me.DataGridView40.Item(4, e.RowIndex).Value
                     .DataGridView2.Item(1, 3).Value = "Объём стойки, м³"
-                    .DataGridView2.Item(0, 3).Value = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(5, e.RowIndex).Value
+                    .DataGridView2.Item(0, 3).Value = Me.DataGridView40.Item(5, e.RowIndex).Value
                     .DataGridView2.Item(1, 4).Value = "Масса стойки, т"
-                    .DataGridView2.Item(0, 4).Value = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(6, e.RowIndex).Value
+                    .DataGridView2.Item(0, 4).Value = Me.DataGridView40.Item(6, e.RowIndex).Value
                     .DataGridView2.Item(1, 5).Value = "Изгибающий момент, тс·м"
-                    .DataGridView2.Item(0, 5).Value = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(7, e.RowIndex).Value
+                    .DataGridView2.Item(0, 5).Value = Me.DataGridView40.Item(7, e.RowIndex).Value
                     .DataGridView2.Item(1, 6).Value = "Морозостойкость"
-                    .DataGridView2.Item(0, 6).Value = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(8, e.RowIndex).Value
+                    .DataGridView2.Item(0, 6).Value = Me.DataGridView40.Item(8, e.RowIndex).Value
                     .DataGridView2.Item(1, 7).Value = "Водонепроницаемость"
-                    .DataGridView2.Item(0, 7).Value = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(9, e.RowIndex).Value
+                    .DataGridView2.Item(0, 7).Value = Me.DataGridView40.Item(9, e.RowIndex).Value
                     .DataGridView2.Item(1, 8).Value = "Тип стойки"
-                    .DataGridView2.Item(0, 8).Value = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(11, e.RowIndex).Value
+                    .DataGridView2.Item(0, 8).Value = Me.DataGridView40.Item(11, e.RowIndex).Value
                     .DataGridView2.Item(1, 9).Value = "Завод-изготовитель"
-                    .DataGridView2.Item(0, 9).Value = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(12, e.RowIndex).Value
+                    .DataGridView2.Item(0, 9).Value = Me.DataGridView40.Item(12, e.RowIndex).Value
                     .DataGridView2.Item(1, 10).Value = "ГОСТ"
-                    .DataGridView2.Item(0, 10).Value = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(13, e.RowIndex).Value
+                    .DataGridView2.Item(0, 10).Value = Me.DataGridView40.Item(13, e.RowIndex).Value
 
 
-                    If TELREVAN.Редактор_БАЗЫ.DataGridView40.RowCount <> 0 Then
-                        For j As Integer = 0 To TELREVAN.Редактор_БАЗЫ.DataGridView4.RowCount - 1
+                    If Me.DataGridView40.RowCount <> 0 Then
+                        For j As Integer = 0 To Me.DataGridView4.RowCount - 1
 
                             ' Stands match when column 2 plus column 12 (brand and manufacturer)
                             ' give the same result. For string values + concatenates, so "A" + "B"
                             ' compares as "AB". The first stored row that matches wins.
-                            If TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(2, e.RowIndex).Value +
-                        TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(12, e.RowIndex).Value = TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(2, j).Value +
-                                TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(12, j).Value Then
+                            If Me.DataGridView40.Item(2, e.RowIndex).Value +
+                        Me.DataGridView40.Item(12, e.RowIndex).Value = Me.DataGridView4.Item(2, j).Value +
+                                Me.DataGridView4.Item(12, j).Value Then
                                 .DataGridView1.Item(0, 0).Value = "Марка стойки"
-                                .DataGridView1.Item(1, 0).Value = TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(2, j).Value
+                                .DataGridView1.Item(1, 0).Value = Me.DataGridView4.Item(2, j).Value
                                 .DataGridView1.Item(0, 1).Value = "Описание стойки"
-                                .DataGridView1.Item(1, 1).Value = TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(3, j).Value
+                                .DataGridView1.Item(1, 1).Value = Me.DataGridView4.Item(3, j).Value
                                 .DataGridView1.Item(0, 2).Value = "Длина стойки, мм"
-                                .DataGridView1.Item(1, 2).Value = TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(4, j).Value
+                                .DataGridView1.Item(1, 2).Value = Me.DataGridView4.Item(4, j).Value
                                 .DataGridView1.Item(0, 3).Value = "Объём стойки, м³"
-                                .DataGridView1.Item(1, 3).Value = TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(5, j).Value
+                                .DataGridView1.Item(1, 3).Value = Me.DataGridView4.Item(5, j).Value
                                 .DataGridView1.Item(0, 4).Value = "Масса стойки, т"
-                                .DataGridView1.Item(1, 4).Value = TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(6, j).Value
+                                .DataGridView1.Item(1, 4).Value = Me.DataGridView4.Item(6, j).Value
                                 .DataGridView1.Item(0, 5).Value = "Изгибающий момент, тс·м"
-                                .DataGridView1.Item(1, 5).Value = TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(7, j).Value
+                                .DataGridView1.Item(1, 5).Value = Me.DataGridView4.Item(7, j).Value
                                 .DataGridView1.Item(0, 6).Value = "Морозостойкость"
-                                .DataGridView1.Item(1, 6).Value = TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(8, j).Value
+                                .DataGridView1.Item(1, 6).Value = Me.DataGridView4.Item(8, j).Value
                                 .DataGridView1.Item(0, 7).Value = "Водонепроницаемость"
-                                .DataGridView1.Item(1, 7).Value = TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(9, j).Value
+                                .DataGridView1.Item(1, 7).Value = Me.DataGridView4.Item(9, j).Value
                                 .DataGridView1.Item(0, 8).Value = "Тип стойки"
-                                .DataGridView1.Item(1, 8).Value = TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(11, j).Value
+                                .DataGridView1.Item(1, 8).Value = Me.DataGridView4.Item(11, j).Value
                                 .DataGridView1.Item(0, 9).Value = "Завод-изготовитель"
-                                .DataGridView1.Item(1, 9).Value = TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(12, j).Value
+                                .DataGridView1.Item(1, 9).Value = Me.DataGridView4.Item(12, j).Value
                                 .DataGridView1.Item(0, 10).Value = "ГОСТ"
-                                .DataGridView1.Item(1, 10).Value = TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(13, j).Value
+                                .DataGridView1.Item(1, 10).Value = Me.DataGridView4.Item(13, j).Value
 
                                 ' Each of the 11 fields is compared by position. An exception here
                                 ' stops the loop, and the remaining rows keep no icon.
@@ -143,7 +141,7 @@ Partial Public Class Редактор_БАЗЫ
                vTitle As String,
                vButtons As MsgBoxStyle
 
-                    vPrompt = "Вы уверены, что хотите добавить стойку " + vbCr + TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(2, e.RowIndex).Value + " ???"
+                    vPrompt = "Вы уверены, что хотите добавить стойку " + vbCr + Me.DataGridView40.Item(2, e.RowIndex).Value + " ???"
 
                     vButtons = vbYesNoCancel
                     vTitle = "Сообщение"
@@ -154,10 +152,10 @@ Partial Public Class Редактор_БАЗЫ
                     ' Any answer other than Yes goes straight to en, which restores the toolbar.
                     If ret = vbNo Or ret = vbCancel Or ret = vbAbort Or ret = vbIgnore Then GoTo en
 
-                    TELREVAN.Редактор_БАЗЫ.ToolStripTextBox1.Visible = True
-                    TELREVAN.Редактор_БАЗЫ.ToolStripLabel1.Visible = False
-                    TELREVAN.Редактор_БАЗЫ.ToolStripButton14.Visible = False
-                    TELREVAN.Редактор_БАЗЫ.ToolStripSplitButton1.Visible = False
+                    Me.ToolStripTextBox1.Visible = True
+                    Me.ToolStripLabel1.Visible = False
+                    Me.ToolStripButton14.Visible = False
+                    Me.ToolStripSplitButton1.Visible = False
                     ' The rest runs on the UI thread without pumping messages. Update repaints the
                     ' toolbar swap now rather than after the work is done.
                     Me.Update()
@@ -222,30 +220,30 @@ Partial Public Class Редактор_БАЗЫ
                         NewRow = Me.Database1DataSet1._Стойка_ж_б.NewRow()
                         With NewRow
                             .Item(0) = i
-                            .Item(1) = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(2, nomer).Value
-                            .Item(2) = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(3, nomer).Value
-                            .Item(3) = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(4, nomer).Value
-                            .Item(4) = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(5, nomer).Value
-                            .Item(5) = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(6, nomer).Value
-                            .Item(6) = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(7, nomer).Value
-                            .Item(7) = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(8, nomer).Value
-                            .Item(8) = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(9, nomer).Value
-                            .Item(10) = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(11, nomer).Value
-                            .Item(11) = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(12, nomer).Value
-                            .Item(12) = TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(13, nomer).Value
+                            .Item(1) = Me.DataGridView40.Item(2, nomer).Value
+                            .Item(2) = Me.DataGridView40.Item(3, nomer).Value
+                            .Item(3) = Me.DataGridView40.Item(4, nomer).Value
+                            .Item(4) = Me.DataGridView40.Item(5, nomer).Value
+                            .Item(5) = Me.DataGridView40.Item(6, nomer).Value
+                            .Item(6) = Me.DataGridView40.Item(7, nomer).Value
+                            .Item(7) = Me.DataGridView40.Item(8, nomer).Value
+                            .Item(8) = Me.DataGridView40.Item(9, nomer).Value
+                            .Item(10) = Me.DataGridView40.Item(11, nomer).Value
+                            .Item(11) = Me.DataGridView40.Item(12, nomer).Value
+                            .Item(12) = Me.DataGridView40.Item(13, nomer).Value
                         End With
                         ' Once the row is added, the imported row is marked as matching. Tag
                         ' becomes "1", the icon changes, the add-button cell 16 is cleared and the
                         ' text turns black.
                         Me.Database1DataSet1._Стойка_ж_б.Rows.Add(NewRow)
 
-                        TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(14, nomer).Tag = "1"
-                        TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(14, nomer).Value = My.Resources.равно
-                        TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(14, nomer).ToolTipText = "Стойки СООТВЕТСТВУЮТ!!!"
-                        TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(16, nomer).Value = DBNull.Value
-                        TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(2, nomer).Style.ForeColor = Color.Black
-                        TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(0, nomer).Style.ForeColor = Color.Black
-                        TELREVAN.Редактор_БАЗЫ.DataGridView40.Item(12, nomer).Style.ForeColor = Color.Black
+                        Me.DataGridView40.Item(14, nomer).Tag = "1"
+                        Me.DataGridView40.Item(14, nomer).Value = My.Resources.равно
+                        Me.DataGridView40.Item(14, nomer).ToolTipText = "Стойки СООТВЕТСТВУЮТ!!!"
+                        Me.DataGridView40.Item(16, nomer).Value = DBNull.Value
+                        Me.DataGridView40.Item(2, nomer).Style.ForeColor = Color.Black
+                        Me.DataGridView40.Item(0, nomer).Style.ForeColor = Color.Black
+                        Me.DataGridView40.Item(12, nomer).Style.ForeColor = Color.Black
 
                     Catch ex As Exception
 
@@ -255,8 +253,8 @@ Partial Public Class Редактор_БАЗЫ
                     ' Writes the added row to the database through the table adapter, then marks
                     ' every row in the table unchanged.
                     If aa = 1 Then
-                        TELREVAN.Редактор_БАЗЫ.DataGridView4.Update()
-                        TELREVAN.Редактор_БАЗЫ.Стойка_ж_бTableAdapter.Update(Me.Database1DataSet1._Стойка_ж_б)
+                        Me.DataGridView4.Update()
+                        Me.Стойка_ж_бTableAdapter.Update(Me.Database1DataSet1._Стойка_ж_б)
 
                         Me.Database1DataSet1._Стойка_ж_б.AcceptChanges()
 
@@ -264,39 +262,39 @@ Partial Public Class Редактор_БАЗЫ
 
                             ' Column 0 is renumbered as a 1-based position. Markers are restored
                             ' from the snapshot using the first row whose column 1 value matches.
-                            For j = 0 To TELREVAN.Редактор_БАЗЫ.DataGridView4.RowCount - 1
-                                TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(0, j).Value = CStr(j + 1)
+                            For j = 0 To Me.DataGridView4.RowCount - 1
+                                Me.DataGridView4.Item(0, j).Value = CStr(j + 1)
 
 
                                 For h = 0 To ab
-                                    If TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(1, j).Value =
+                                    If Me.DataGridView4.Item(1, j).Value =
                                 val0(h, 0) Then
-                                        TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(14, j).Tag = val0(h, 1)
+                                        Me.DataGridView4.Item(14, j).Tag = val0(h, 1)
 
                                         ' "0" shows the unequal icon in red, "1" shows the equal
                                         ' icon in black, and "2" shows the plus icon in red.
                                         If val0(h, 1) = "0" Then
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(14, j).Value = My.Resources.Неравно
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(14, j).ToolTipText = "Стойки НЕ соответствуют!!!"
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(2, j).Style.ForeColor = Color.Red
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(0, j).Style.ForeColor = Color.Red
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(12, j).Style.ForeColor = Color.Red
+                                            Me.DataGridView4.Item(14, j).Value = My.Resources.Неравно
+                                            Me.DataGridView4.Item(14, j).ToolTipText = "Стойки НЕ соответствуют!!!"
+                                            Me.DataGridView4.Item(2, j).Style.ForeColor = Color.Red
+                                            Me.DataGridView4.Item(0, j).Style.ForeColor = Color.Red
+                                            Me.DataGridView4.Item(12, j).Style.ForeColor = Color.Red
                                         End If
 
                                         If val0(h, 1) = "1" Then
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(14, j).Value = My.Resources.равно
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(14, j).ToolTipText = "Стойки СООТВЕТСТВУЮТ!!!"
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(2, j).Style.ForeColor = Color.Black
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(0, j).Style.ForeColor = Color.Black
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(12, j).Style.ForeColor = Color.Black
+                                            Me.DataGridView4.Item(14, j).Value = My.Resources.равно
+                                            Me.DataGridView4.Item(14, j).ToolTipText = "Стойки СООТВЕТСТВУЮТ!!!"
+                                            Me.DataGridView4.Item(2, j).Style.ForeColor = Color.Black
+                                            Me.DataGridView4.Item(0, j).Style.ForeColor = Color.Black
+                                            Me.DataGridView4.Item(12, j).Style.ForeColor = Color.Black
                                         End If
 
                                         If val0(h, 1) = "2" Then
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(14, j).ToolTipText = "Новая стойка!!!"
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(2, j).Style.ForeColor = Color.Red
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(0, j).Style.ForeColor = Color.Red
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(12, j).Style.ForeColor = Color.Red
-                                            TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(14, j).Value = My.Resources.Плюс
+                                            Me.DataGridView4.Item(14, j).ToolTipText = "Новая стойка!!!"
+                                            Me.DataGridView4.Item(2, j).Style.ForeColor = Color.Red
+                                            Me.DataGridView4.Item(0, j).Style.ForeColor = Color.Red
+                                            Me.DataGridView4.Item(12, j).Style.ForeColor = Color.Red
+                                            Me.DataGridView4.Item(14, j).Value = My.Resources.Плюс
                                         End If
 
                                         Exit For
@@ -307,16 +305,16 @@ Partial Public Class Редактор_БАЗЫ
 
                             ' A row without a Tag was not in the snapshot, which is the stand just
                             ' added. It is marked as matching.
-                            For jj = 0 To TELREVAN.Редактор_БАЗЫ.DataGridView4.RowCount - 1
-                                If (TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(14, jj).Tag = "" Or
-                                TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(14, jj).Tag = Nothing) Then
+                            For jj = 0 To Me.DataGridView4.RowCount - 1
+                                If (Me.DataGridView4.Item(14, jj).Tag = "" Or
+                                Me.DataGridView4.Item(14, jj).Tag = Nothing) Then
 
-                                    TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(14, jj).Tag = "1"
-                                    TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(14, jj).Value = My.Resources.равно
-                                    TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(14, jj).ToolTipText = "Стойки СООТВЕТСТВУЮТ!!!"
-                                    TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(2, jj).Style.ForeColor = Color.Black
-                                    TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(0, jj).Style.ForeColor = Color.Black
-                                    TELREVAN.Редактор_БАЗЫ.DataGridView4.Item(12, jj).Style.ForeColor = Color.Black
+                                    Me.DataGridView4.Item(14, jj).Tag = "1"
+                                    Me.DataGridView4.Item(14, jj).Value = My.Resources.равно
+                                    Me.DataGridView4.Item(14, jj).ToolTipText = "Стойки СООТВЕТСТВУЮТ!!!"
+                                    Me.DataGridView4.Item(2, jj).Style.ForeColor = Color.Black
+                                    Me.DataGridView4.Item(0, jj).Style.ForeColor = Color.Black
+                                    Me.DataGridView4.Item(12, jj).Style.ForeColor = Color.Black
 
                                 End If
                             Next
@@ -347,10 +345,10 @@ Partial Public Class Редактор_БАЗЫ
 ' Reached on every path: cancel, success, or a swallowed exception. It always brings back the
 ' normal toolbar.
 en:
-        TELREVAN.Редактор_БАЗЫ.ToolStripTextBox1.Visible = False
-        TELREVAN.Редактор_БАЗЫ.ToolStripLabel1.Visible = True
-        TELREVAN.Редактор_БАЗЫ.ToolStripButton14.Visible = True
-        TELREVAN.Редактор_БАЗЫ.ToolStripSplitButton1.Visible = True
+        Me.ToolStripTextBox1.Visible = False
+        Me.ToolStripLabel1.Visible = True
+        Me.ToolStripButton14.Visible = True
+        Me.ToolStripSplitButton1.Visible = True
     End Sub
 
 End Class

@@ -6,10 +6,6 @@ Imports DocumentFormat.OpenXml
 Partial Public Class Редактор_БАЗЫ
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Same bit as MsgBoxStyle.SystemModal, which keeps the question box above other windows.
-    ''' </summary>
-    Const TopMostMsg As Integer = &H1000
 
     Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
         Try

@@ -4,6 +4,7 @@ Imports DocumentFormat.OpenXml
 Imports iTextSharp
 Imports DocumentFormat.OpenXml.Packaging
 Imports DocumentFormat.OpenXml.Spreadsheet
+Imports Color = System.Drawing.Color
 Imports Microsoft.VisualBasic.FileIO
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports Word = Microsoft.Office.Interop.Word

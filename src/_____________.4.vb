@@ -118,7 +118,6 @@ Partial Class Редактор_БАЗЫ
     Friend WithEvents DataGridViewImageColumn4 As System.Windows.Forms.DataGridViewImageColumn
     Friend WithEvents DataGridViewImageColumn5 As System.Windows.Forms.DataGridViewImageColumn
 
-    Private Const TopMostMsg As Int32 = &H1000
     ''' <summary>
     ''' A class-level Dim is a Private field. It is Nothing until assigned.
     ''' </summary>

@@ -34,7 +34,7 @@ Partial Public Class Редактор_БАЗЫ
     ''' Runs before the form is gone, so the start screen appears while this window is still on
     ''' screen.
     ''' </summary>
-    Private Sub Form1_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Form1_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' Brings the start screen back when this form closes. Any error from showing it is
         ' discarded. e.Cancel is never set, so the close always goes ahead.

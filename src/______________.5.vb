@@ -267,4 +267,22 @@ Partial Public Class Исполнительная
         Catch ex As Exception
         End Try
     End Sub
+    ''' <summary>
+    ''' Marks the equipment of the row just added to DataGridView10 (columns 30 to 37): attribute 9
+    ''' lists it as parts split on "^", and a part holding "N]" ticks column 29+N.
+    ''' </summary>
+    Public Sub PROVOD1(ByVal varAttributesBl As Object, ByVal dynprops As Object)
+        Dim r As Integer = DataGridView10.RowCount - 1
+        For k As Integer = 30 To 37
+            DataGridView10.Item(k, r).Value = False
+        Next
+        Try
+            For Each s As String In varAttributesBl(9).TextString.ToString.Split("^")
+                For n As Integer = 1 To 8
+                    If s.Contains(n & "]") Then DataGridView10.Item(29 + n, r).Value = True
+                Next
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
 End Class

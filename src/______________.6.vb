@@ -123,4 +123,34 @@ Partial Public Class Исполнительная
         ToolStripProgressBar1.Visible = False
     End Sub
 
+    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
+        Исполнительная_печать.ShowDialog(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Выделить всё / Снять выделение в таблице, где открыто меню: первый столбец-флажок.
+    ''' </summary>
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click, ToolStripMenuItem15.Click
+        Dim g As DataGridView = TryCast(ContextMenuStrip4.SourceControl, DataGridView)
+        If g Is Nothing Then Exit Sub
+        g.CurrentCell = Nothing
+        For Each c As DataGridViewColumn In g.Columns
+            If TypeOf c Is DataGridViewCheckBoxColumn Then
+                For Each r As DataGridViewRow In g.Rows
+                    r.Cells(c.Index).Value = (sender Is ToolStripMenuItem1)
+                Next
+                Exit For
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Отметка файлов проекта (CHECK): все, ни одного или только исполнительная документация ("ИД").
+    ''' </summary>
+    Private Sub ToolStripMenuItem20_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem20.Click, ToolStripMenuItem21.Click, ToolStripMenuItem22.Click
+        DataGridView1.CurrentCell = Nothing
+        For Each r As DataGridViewRow In DataGridView1.Rows
+            r.Cells(0).Value = (sender Is ToolStripMenuItem20) Or (sender Is ToolStripMenuItem22 And r.Cells(2).Value = "ИД")
+        Next
+    End Sub
 End Class

@@ -10,7 +10,7 @@ Partial Public Class Исполнительная
     Const TopMostMsg = 4096
 
 
-    Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
 
         ' The label text doubles as the "update running" flag. It must match the text set further
         ' down exactly, or this guard never fires.
@@ -247,7 +247,7 @@ Partial Public Class Исполнительная
         End Try
     End Sub
 
-    Private Sub TabControl3_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub TabControl3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl3.SelectedIndexChanged
         Try
             ' Every tab change is forced back to the tab chosen by VIBORdoc, which counts from 1:
             ' VIBORdoc = 2 selects index 1. Setting the index raises this event again, but the

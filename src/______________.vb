@@ -246,7 +246,6 @@ Partial Public Class Исполнительная
     ''' </summary>
     Public Sshablon As String
     Public Sshablon99 As String
-    Private Const TopMostMsg As Integer = &H1000
     ''' <summary>
     ''' This field is Nothing until a Random is created for it. On .NET Framework, Random instances
     ''' created in quick succession share a time-based seed and return the same sequence, so keep

@@ -1,4 +1,4 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+﻿<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class Механика_нагрузки
     Inherits System.Windows.Forms.Form
 
@@ -46,6 +46,5 @@ Partial Public Class Механика_нагрузки
     Friend WithEvents PictureBox60 As System.Windows.Forms.PictureBox
     Friend WithEvents LabelP13 As System.Windows.Forms.Label
     Friend WithEvents Label54 As System.Windows.Forms.Label
-    Public ISXODN As Integer
 
 End Class

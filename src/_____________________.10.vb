@@ -1,7 +1,7 @@
 Partial Public Class Редактирование_штампа
     Inherits System.Windows.Forms.Form
 
-    Private Sub Редактирование_штампа_Load(sender As Object, e As EventArgs)
+    Private Sub Редактирование_штампа_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             ' A setting of "0" picks the default folder beside the program without checking the
             ' disk.

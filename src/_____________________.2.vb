@@ -30,7 +30,6 @@ Partial Public Class Исполнительная_список
     ''' Framework share a time-based seed and give the same sequence.
     ''' </summary>
     Dim rng As New Random()
-    Private Const TopMostMsg As Integer = &H1000
 
     ''' <summary>
     ''' InitializeComponent must run first. Until it does, every WithEvents field below is Nothing,

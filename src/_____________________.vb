@@ -183,7 +183,7 @@ Public Class Исполнительная_печать
         Dim pdfPageRotation As Integer = 0
         Dim headerFont As iTextSharp.text.Font = _
                                     iTextSharp.text.FontFactory.GetFont("Helvetica" _
-                                    , 12, iTextSharp.text.Font.BOLD, iTextSharp.text.Color.BLUE)
+                                    , 12, iTextSharp.text.Font.BOLD, iTextSharp.text.BaseColor.Blue)
         Try
 
             pdfFilesCount = pdfFiles.Length

@@ -1,4 +1,4 @@
-Imports System.Windows.Forms
+﻿Imports System.Windows.Forms
 Imports System.Text.RegularExpressions
 Imports iTextSharp
 Imports iTextSharp.text
@@ -375,6 +375,48 @@ Partial Public Class Механика_Редактор_опоры
             End If
 
         Catch ex As System.Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Writes the pole back to column Механика.stolbec of Механика.DataGridView1P: type, mark,
+    ''' anchor mark, height, ground mark, fixing, the wires of both sides ("type*H*S*n" records,
+    ''' sides joined by "^") and the crossings (records of "*"-joined fields, joined by "^"),
+    ''' in the layouts that SelectedIndexChanged_Click reads.
+    ''' </summary>
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Try
+            Dim i As Integer = Механика.stolbec
+            Механика.DataGridView1P.Item(i, 2).Value = ComboBox1.Text
+            Механика.DataGridView1P.Item(i, 3).Value = ComboBox2.Text
+            Механика.DataGridView1P.Item(i, 4).Value = If(ComboBox3.Text = "Анкерная", "А", "")
+            Механика.DataGridView1P.Item(i, 6).Value = TextBox1.Text
+            Механика.DataGridView1P.Item(i, 12).Value = TextBox2.Text
+            Механика.DataGridView1P.Item(i, 14).Value = ComboBox4.Text
+            Dim sides(1) As String
+            For Each grid As DataGridView In {DataGridView50, DataGridView51}
+                Dim combo As Integer = If(grid Is DataGridView50, 3, 0)
+                Dim first As Integer = If(grid Is DataGridView50, 0, 1)
+                Dim side As String = ""
+                For r As Integer = 0 To grid.RowCount - 1
+                    Dim items = CType(grid.Item(combo, 0), DataGridViewComboBoxCell).Items
+                    Dim n As Integer = items.IndexOf(grid.Item(combo, r).Value) + 1
+                    side = side & If(r = 0, "", "*") & grid.Item(first, r).Value & "*" & grid.Item(first + 1, r).Value & "*" & grid.Item(first + 2, r).Value & "*" & If(n > 0, CStr(n), "")
+                Next
+                sides(If(grid Is DataGridView50, 0, 1)) = side
+            Next
+            Механика.DataGridView1P.Item(i, 5).Tag = If(sides(0) = "" And sides(1) = "", "", sides(0) & "^" & sides(1))
+            Dim crossings As String = ""
+            For r As Integer = 0 To DataGridView51R.RowCount - 1
+                Dim rec As String = TextBox45.Text
+                For Each c As Integer In {0, 1, 2, 3, 4, 5, 6, 7, 9, 8}
+                    rec = rec & "*" & DataGridView51R.Item(c, r).Value
+                Next
+                crossings = crossings & If(r = 0, "", "^") & rec
+            Next
+            Механика.DataGridView1P.Item(i, 13).Tag = If(crossings = "", "0", crossings)
+            Me.Close()
+        Catch ex As Exception
         End Try
     End Sub
 

@@ -8,12 +8,6 @@ Imports System.Data.SQLite
 Partial Public Class Первоначальная_настройки
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' This is the same value as MsgBoxStyle.SystemModal. Adding it to the style keeps the prompt
-    ''' above other windows.
-    ''' </summary>
-    Private Const TopMostMsg As Integer = 4096
-
     Public IAZIK As Integer
 
     Friend WithEvents ToolStripProgressBar1 As System.Windows.Forms.ToolStripProgressBar

@@ -8,8 +8,11 @@ Partial Public Class Первоначальная_настройки
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
 
     Const TopMostMsg As Integer = &H1000& '#Расположение_окна_поверх_всех
-    Dim rng As System.Random '#Появление_плавающих_сообщений
+    Dim rng As New System.Random '#Появление_плавающих_сообщений
     Dim STILLEPRPO As Integer
+    Const DISTANCE As Integer = 10
+    Dim IMAPOS As String
+    Declare Auto Function SendMessage Lib "user32.dll" Alias "SendMessage" (ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Int32
 #Region "Обновление"
     ''' <summary>
     ''' Imports an older user database into the current one. First it backs up the current

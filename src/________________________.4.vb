@@ -1,12 +1,6 @@
 Partial Public Class Первоначальная_настройки
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' &amp;H1000 is the value of MsgBoxStyle.SystemModal, so adding it makes the question box
-    ''' system-modal and keeps it above other windows.
-    ''' </summary>
-    Private Const TopMostMsg As Integer = &H1000
-
     Friend WithEvents ToolStripSplitButton1 As System.Windows.Forms.ToolStripSplitButton
     Friend WithEvents ToolStripSplitButton2 As System.Windows.Forms.ToolStripSplitButton
 

@@ -1,7 +1,7 @@
 Partial Public Class Редактирование_штампа
     Inherits System.Windows.Forms.Form
 
-    Private Sub Редактирование_штампа_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub Редактирование_штампа_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Dim cancel As Boolean = True
         Me.Hide()
         e.Cancel = True

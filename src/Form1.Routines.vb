@@ -1,0 +1,498 @@
+' Routines of the main window that its pieces and the other forms call and that no piece held:
+' written from their callers. Where the same routine stands in another form, it is called there.
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+#Region "Общие"
+    ''' <summary>
+    ''' Shows or hides a tab page; a hidden page stays in its field and can be inserted again.
+    ''' </summary>
+    Sub TabShow(TabControlName As TabControl, TabPageName As Control, ShowHide_True_False As Boolean, Optional Index As Integer = 0)
+        If ShowHide_True_False Then
+            If Not TabControlName.Contains(TabPageName) Then TabControlName.TabPages.Insert(Math.Min(Index, TabControlName.TabPages.Count), TabPageName)
+        ElseIf TabControlName.Contains(TabPageName) Then
+            TabControlName.TabPages.Remove(TabPageName)
+        End If
+    End Sub
+
+    ''' <summary>The status window shown while a long command runs; blocks until it closes.</summary>
+    Private Sub StartForm()
+        Try
+            Dim sf As New fStatus
+            sf.ShowDialog()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Runs Form5 (the progress window) on the calling thread; the caller waits for F2.</summary>
+    Sub Task_A()
+        Try
+            F2 = Form5
+            System.Windows.Forms.Application.Run(F2)
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>Digits only, with one comma as the decimal separator (the rule of Охранная_зона).</summary>
+    Public Sub CSIFRA(ByRef TEXTBOXX)
+        Охранная_зона.CSIFRA(TEXTBOXX)
+    End Sub
+
+    Public Sub SPECotv(ByRef specif As Object, ByVal prov As String, ByVal otvet As String)
+        Корректировка_новая.SPECotv(specif, prov, otvet)
+    End Sub
+
+    ''' <summary>Stores row Z of masBLOCK2023 in the block's extension dictionary.</summary>
+    Public Sub SOHRAN2023(ByRef Block As Object, ByVal Z As Integer)
+        Dim k = Корректировка_новая
+        For i As Integer = 0 To 50
+            k.masBLOCK2023(Z, i) = masBLOCK2023(Z, i)
+        Next
+        k.SOHRAN2023(Block, Z)
+    End Sub
+
+    ''' <summary>Reads the block's stored properties back into row Z of masBLOCK2023.</summary>
+    Public Sub InfoBLOCK2023(ByRef Block As Object, ByVal Z As Integer)
+        Dim k = Корректировка_новая
+        k.InfoBLOCK2023(Block, Z)
+        For i As Integer = 0 To 50
+            masBLOCK2023(Z, i) = k.masBLOCK2023(Z, i)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Writes an object as the XML that InfoBLOCK2023 reads: an Instance root with its plain
+    ''' values as attributes, and one Property element a parameter under Dimensions.
+    ''' </summary>
+    Public Function GetXmlStringToObject(ByVal instance As Object) As String
+        Dim root As New XElement("Instance")
+        Dim dims As New XElement("Dimensions")
+        For Each p In instance.GetType().GetProperties()
+            Dim v = p.GetValue(instance, Nothing)
+            If p.Name = "Parametres" Then
+                For Each par In CType(v, IEnumerable)
+                    Dim el As New XElement("Property")
+                    For Each pp In par.GetType().GetProperties()
+                        el.SetAttributeValue(pp.Name, If(pp.GetValue(par, Nothing), "").ToString)
+                    Next
+                    dims.Add(el)
+                Next
+            ElseIf TypeOf v Is Array Then
+                root.Add(New XElement(p.Name))
+            Else
+                root.SetAttributeValue(p.Name, If(v, "").ToString)
+            End If
+        Next
+        root.Add(dims)
+        Return root.ToString
+    End Function
+#End Region
+
+#Region "Подключение к CAD"
+    ''' <summary>Attaches to the running CAD and its active drawing; ITOG = 1 when either is missing.</summary>
+    Sub FunCAD(ByRef ITOG As Int32, ByRef AcadApp As Object, ByRef Activdoc As Object)
+        FunCADminus(ITOG, AcadApp)
+        If ITOG = 1 Then Exit Sub
+        Try
+            Activdoc = AcadApp.ActiveDocument
+        Catch ex As Exception
+            MsgBox("Нет открытого файла!!!", vbCritical + vbSystemModal, "Ошибка")
+            ITOG = 1
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reads the drawing scale and coefficient stored in the drawing, or stores the current ones
+    ''' when the drawing has none yet.
+    ''' </summary>
+    Sub FunMASHTAB(ByVal Activdoc As Object)
+        MASHMOZHNO = 1
+        Try
+            Dim MASHT As String = ""
+            Activdoc.SummaryInfo.GetCustomByKey("Масштаб_ЛЭП_ПРО", MASHT)
+            ComboBox14.Text = MASHT
+        Catch ep As Exception
+            Try
+                Activdoc.SummaryInfo.AddCustomInfo("Масштаб_ЛЭП_ПРО", ComboBox14.Text)
+            Catch ex As Exception
+            End Try
+        End Try
+        MASHTAB = MASHTABpoSpisku(MASHTAB)
+        Try
+            Dim KOEF As String = ""
+            Activdoc.SummaryInfo.GetCustomByKey("Коэффициент_ЛЭП_ПРО", KOEF)
+            TextBox16.Text = KOEF.Replace(".", ",")
+        Catch ep As Exception
+            Try
+                Activdoc.SummaryInfo.AddCustomInfo("Коэффициент_ЛЭП_ПРО", TextBox16.Text.Replace(",", "."))
+            Catch ex As Exception
+            End Try
+        End Try
+        MASHMOZHNO = 0
+    End Sub
+
+    ''' <summary>The scale of the chosen ComboBox14 item; with none chosen the old one stays.</summary>
+    Private Function MASHTABpoSpisku(ByVal staryi As Double) As Double
+        Dim znach() As Double = {10, 5, 2, 1, 0.5, 0.2}
+        If ComboBox14.SelectedIndex >= 0 And ComboBox14.SelectedIndex < znach.Length Then Return znach(ComboBox14.SelectedIndex)
+        Return staryi
+    End Function
+
+    Private Sub ComboBox14_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox14.SelectedIndexChanged
+        MASHTAB = MASHTABpoSpisku(MASHTAB)
+        If MASHMOZHNO = 1 Then Exit Sub
+        Try
+            Activdoc.SummaryInfo.AddCustomInfo("Масштаб_ЛЭП_ПРО", ComboBox14.Text)
+        Catch ex As Exception
+            Try
+                Activdoc.SummaryInfo.SetCustomByKey("Масштаб_ЛЭП_ПРО", ComboBox14.Text)
+            Catch ex1 As Exception
+            End Try
+        End Try
+    End Sub
+#End Region
+
+#Region "Рисование ВЛ"
+    ''' <summary>
+    ''' Draws the line span by span from T2 until the point prompt is cancelled, then puts the end
+    ''' pole at the last point. T2, Gold and starBlock come back as the last point, angle and block.
+    ''' </summary>
+    Public Sub RISOVANIE2023(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
+        Dim kolOPORI As Integer = 0
+        Konc = 0
+        Do
+            Dim T1() As Double
+            Try
+                T1 = CType(Activdoc.Utility.GetPoint(T2, "Укажите следующую точку ВЛ!"), Double())
+                T1(2) = 0
+            Catch ex As Exception
+                Exit Do
+            End Try
+            RISOVANIEpol2023(Activdoc, T2, Gold, opora, starBlock, T1, Nothing, kolOPORI)
+            kolOPORI += 1
+        Loop
+        If kolOPORI > 0 Then
+            Konc = 1
+            Dim Tk() As Double = {T2(0), T2(1), T2(2)}
+            RISOVANIEpol2023(Activdoc, T2, Gold, opora, starBlock, Tk, Nothing, kolOPORI)
+            Konc = 0
+        End If
+    End Sub
+
+    ' The older pole blocks are drawn by the same routine on every CAD program.
+    Public Sub RISOVANIE(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
+        RISOVANIE2023(Activdoc, T2, Gold, opora, starBlock)
+    End Sub
+
+    Public Sub RISOVANIEN(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
+        RISOVANIE2023(Activdoc, T2, Gold, opora, starBlock)
+    End Sub
+
+    Public Sub RISOVANIEB(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
+        RISOVANIE2023(Activdoc, T2, Gold, opora, starBlock)
+    End Sub
+
+    Public Sub RISOVANIEZ(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
+        RISOVANIE2023(Activdoc, T2, Gold, opora, starBlock)
+    End Sub
+
+    ''' <summary>One pole at T2 for the span from T2 to T1 (a line laid out from a list of points).</summary>
+    Public Sub RISOVANIE10(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String,
+                           ByRef starBlock As Object, ByRef T1() As Double, ByRef OPORI As Object, ByRef kolOPORI As Integer)
+        RISOVANIEpol2023(Activdoc, T2, Gold, opora, starBlock, T1, OPORI, kolOPORI)
+    End Sub
+
+    Public Sub RISOVANIE10N(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String,
+                            ByRef starBlock As Object, ByRef T1() As Double, ByRef OPORI As Object, ByRef kolOPORI As Integer)
+        RISOVANIEpol2023(Activdoc, T2, Gold, opora, starBlock, T1, OPORI, kolOPORI)
+    End Sub
+
+    Public Sub RISOVANIE10B(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String,
+                            ByRef starBlock As Object, ByRef T1() As Double, ByRef OPORI As Object, ByRef kolOPORI As Integer)
+        RISOVANIEpol2023(Activdoc, T2, Gold, opora, starBlock, T1, OPORI, kolOPORI)
+    End Sub
+
+    ''' <summary>
+    ''' A stretch of the polyline that needs no pole: the wire is drawn from T2 to the point on the
+    ''' line's layer, its handle and ends kept in MassivStar1 row star, and T2 moves to the point.
+    ''' </summary>
+    Public Sub RISOVANIE1(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String,
+                          ByRef starBlock As Object, ByRef Point() As Double, ByRef MassivStar1 As Object(,), ByRef star As Integer)
+        Dim liniya = RISOVANIE1B(Activdoc, T2, Gold, opora, starBlock, Point)
+        If liniya Is Nothing Then Exit Sub
+        Try
+            MassivStar1(star, 0) = liniya.Handle
+            MassivStar1(star, 1) = liniya.StartPoint
+            MassivStar1(star, 2) = liniya.EndPoint
+            star += 1
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Sub RISOVANIE1N(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String,
+                           ByRef starBlock As Object, ByRef Point() As Double, ByRef MassivStar1 As Object(,), ByRef star As Integer)
+        RISOVANIE1(Activdoc, T2, Gold, opora, starBlock, Point, MassivStar1, star)
+    End Sub
+
+    Public Function RISOVANIE1B(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String,
+                                ByRef starBlock As Object, ByRef Point() As Double) As Object
+        Try
+            Dim liniya = Activdoc.ModelSpace.AddLine(T2, Point)
+            Try
+                liniya.Layer = TextBox1.Text
+            Catch ex As Exception
+            End Try
+            Gold = Math.Atan2(Point(1) - T2(1), Point(0) - T2(0))
+            If Gold < 0 Then Gold += 2 * Math.PI
+            T2 = New Double() {Point(0), Point(1), 0}
+            Return liniya
+        Catch ex As Exception
+            Return Nothing
+        End Try
+    End Function
+#End Region
+
+#Region "Вид опоры"
+    ''' <summary>
+    ''' Splits a pole-book shape code "вид^размер^размер" (also with "*" or ";"): the first part
+    ''' names the shape (a circle when it holds "Круг"), the sizes follow in metres.
+    ''' </summary>
+    Private Sub RazborVida(ByVal kod As Object, ByRef vid As String, ByRef razm1 As Double, ByRef razm2 As Double)
+        Dim chasti() As String = CStr(kod).Split(New Char() {"^"c, "*"c, ";"c})
+        vid = If(chasti(0).Contains("Круг"), "Круг", "Прямоугольник")
+        razm1 = CDbl(chasti(1).Replace(".", ","))
+        razm2 = If(chasti.Length > 2 AndAlso chasti(2) <> "", CDbl(chasti(2).Replace(".", ",")), razm1)
+    End Sub
+
+    ''' <summary>Sets the pole outline of an older block: 31/33/35 for a rectangle, 44/46/48 for a circle.</summary>
+    Public Sub VIDOPORI(ByVal kod As Object, ByRef Props As Object)
+        Try
+            Dim vid As String = "", r1 As Double, r2 As Double
+            RazborVida(kod, vid, r1, r2)
+            Dim pr = If(vid = "Круг", New Integer() {44, 46, 48}, New Integer() {31, 33, 35})
+            Dim nol = If(vid = "Круг", New Integer() {31, 33, 35}, New Integer() {44, 46, 48})
+            For i As Integer = 0 To 2
+                Props(pr(i)).value = r1 / 2
+                Props(nol(i)).value = 0.0001
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Sub VIDOPORI2023(ByVal kod As Object, ByRef TipOcnServ2023 As String, ByRef TipOcnVer2023 As String, ByRef Hso As Double, ByRef Hso1 As Double)
+        Try
+            Dim vid As String = ""
+            RazborVida(kod, vid, Hso, Hso1)
+            TipOcnServ2023 = vid
+            TipOcnVer2023 = vid
+        Catch ex As Exception
+        End Try
+    End Sub
+#End Region
+
+#Region "Провода"
+    ''' <summary>
+    ''' Fills the wire grid from a ";"-separated list of wire names; marka comes back as the list of
+    ''' names that the catalogue (Первоначальная_База.DataGridView2, name and maker) does not know.
+    ''' </summary>
+    Public Sub OSNOPORI(ByRef spisok As String, ByRef marka As String)
+        Try
+            Dim spisokProvodov() As String = spisok.Split(";"c)
+            DataGridView2.RowCount = Math.Max(spisokProvodov.Length, 1)
+            For i As Integer = 0 To spisokProvodov.Length - 1
+                DataGridView2.Item(0, i).Value = spisokProvodov(i)
+            Next
+            OSNOPORIProvod(spisok, marka)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Sub OSNOPORIProvod(ByRef spisok As String, ByRef marka As String)
+        marka = ""
+        Try
+            For Each imyaProvoda In spisok.Split(";"c)
+                Dim est As Boolean = False
+                For r As Integer = 0 To Первоначальная_База.DataGridView2.Rows.Count - 1
+                    If Первоначальная_База.DataGridView2.Item(1, r).Value & " " & Первоначальная_База.DataGridView2.Item(DISTANCE, r).Value = imyaProvoda Then est = True : Exit For
+                Next
+                For r As Integer = 0 To DataGridView2.RowCount - 1
+                    If DataGridView2.Item(0, r).Value = imyaProvoda Then DataGridView2.Item(1, r).Style.BackColor = If(est, Color.White, Color.Red)
+                Next
+                If Not est Then marka &= imyaProvoda & ";"
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>The wire label of a leader: the grid's wires joined by "+" into attribute 0.</summary>
+    Public Sub VINOSKAOB(ByVal grid As DataGridView, ByRef varAttributes As Object, ByVal combo As Object)
+        Try
+            Dim tekst As String = ""
+            For r As Integer = 0 To grid.RowCount - 1
+                If grid.Item(0, r).Value <> "" Then tekst &= If(tekst = "", "", "+") & grid.Item(0, r).Value
+            Next
+            varAttributes(0).TextString = tekst
+            varAttributes(2).TextString = combo.Text
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>The first wire name with the line's name in front unless it is there already.</summary>
+    Public Sub VINOSKAOB1(ByVal pervyi As String, ByRef itog As String, ByVal imya As String)
+        itog = pervyi
+        If imya <> "" AndAlso Not pervyi.StartsWith(imya) Then itog = imya & " " & pervyi
+    End Sub
+
+    ''' <summary>
+    ''' Shows the wires of the chosen poles in the wire grid, one row a wire; a wire that differs
+    ''' between the poles reads "*РАЗНЫЕ*".
+    ''' </summary>
+    Public Sub PROVOD(ByVal Markiprovodov As String, ByVal KolichestvoProvodov As Integer, ByVal ArrediteiProvodov() As String)
+        Try
+            DataGridView1.RowCount = Math.Max(KolichestvoProvodov, 1)
+            For i As Integer = 0 To KolichestvoProvodov - 1
+                Dim yacheika = TryCast(DataGridView1.Item(0, i), DataGridViewComboBoxCell)
+                If yacheika IsNot Nothing AndAlso Not yacheika.Items.Contains(ArrediteiProvodov(i)) Then yacheika.Items.Add(ArrediteiProvodov(i))
+                DataGridView1.Item(0, i).Value = ArrediteiProvodov(i)
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+#End Region
+
+#Region "Выноски и знаки"
+    ''' <summary>Pole number leader: attribute 6 repeats the number, properties 36/37 fit its length.</summary>
+    Public Sub VINOSKAOP(ByRef varAttributes As Object, ByRef varProps As Object)
+        Try
+            Dim tekst As String = varAttributes(1).TextString
+            varAttributes(6).TextString = tekst
+            varProps(36).value = Math.Max(tekst.Length, 1) * 2.5 * MASHTAB
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Turns the span leader of a 2023 block along the span from T2 to T1.</summary>
+    Public Sub VINOSKA2023(ByVal T1() As Double, ByVal T2() As Double, ByRef varProps As Object)
+        Try
+            Dim ugol = Math.Atan2(T1(1) - T2(1), T1(0) - T2(0))
+            If ugol > Math.PI / 2 Or ugol <= -Math.PI / 2 Then ugol += Math.PI
+            varProps(34).value = ugol
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Length caption of an older block: same leader rule as the 2023 block.</summary>
+    Sub FunDLINA(ByRef vardynamicblockpropertiesBlPAM As Object, ByRef varAttributesBlPAM As Object)
+        FunDLINA2023(vardynamicblockpropertiesBlPAM, varAttributesBlPAM)
+    End Sub
+
+    ''' <summary>
+    ''' Draws the guy (оттяжка) of pole row vA: a line of 2 m at the drawing scale from T2 in the
+    ''' direction ugolOtt, on the line's layer, when the pole row asks for one (column 7 = "1").
+    ''' </summary>
+    Public Sub OTTAYZHKA(ByVal T2() As Double, ByVal uA As Double, ByVal vA As Integer, ByVal Activdoc As Object, ByVal ugolOtt As Double)
+        Try
+            If MassivOpor(vA, 7) <> "1" Then Exit Sub
+            Dim konec() As Double = {T2(0) + 2 * MASHTAB * Math.Cos(ugolOtt), T2(1) + 2 * MASHTAB * Math.Sin(ugolOtt), 0}
+            Dim ott = Activdoc.ModelSpace.AddLine(T2, konec)
+            ott.Layer = TextBox1.Text
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Puts the sign blocks of pole row vA (column 8: block names separated by ";") at T2.
+    ''' </summary>
+    Public Sub ZNACHKI(ByVal vA As Integer, ByVal T2() As Double, ByVal Activdoc As Object)
+        Try
+            If MassivOpor(vA, 8) = "" Then Exit Sub
+            For Each imya In MassivOpor(vA, 8).Split(";"c)
+                If imya <> "" Then
+                    Try
+                        Activdoc.ModelSpace.InsertBlock(T2, imya, MASHTAB, MASHTAB, MASHTAB, 0)
+                    Catch ex As Exception
+                    End Try
+                End If
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>The middle of the segment from T1 to T2.</summary>
+    Public Function SEREDINA(ByVal T1() As Double, ByVal T2() As Double) As Double()
+        Return New Double() {(T1(0) + T2(0)) / 2, (T1(1) + T2(1)) / 2, 0}
+    End Function
+#End Region
+
+#Region "Выбор"
+    ''' <summary>Chooses the line by name: its layer goes to TextBox6 and its name to ComboBox6.</summary>
+    Public Sub LINVIBOR(ByVal imya As String)
+        Try
+            TextBox6.Text = imya
+            If ComboBox6.Items.Contains(imya) Then ComboBox6.Text = imya
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Compares the shown pole with its block: when the block's number or mark was changed in the
+    ''' drawing, the boxes show the drawing's values.
+    ''' </summary>
+    Sub PROVIZM()
+        Try
+            Dim blok = Activdoc.HandleToObject(Obhandle)
+            Dim atr = blok.GetAttributes
+            If НомОпоры.Text <> atr(1).TextString Then НомОпоры.Text = atr(1).TextString
+            If МаркаОпоры.Text <> atr(2).TextString Then МаркаОпоры.Text = atr(2).TextString
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>The template folder chosen in the settings, else the program's Файлы folder.</summary>
+    Public Sub VIBORshablon(ByRef put As String, ByVal imya As String)
+        Try
+            Dim SETT As String() = My.Settings.Общиенастройки.Split("^"c)
+            put = SETT(15)
+        Catch ex As Exception
+            put = ""
+        End Try
+        If put = "" OrElse Not IO.Directory.Exists(put) Then put = Application.StartupPath & "\Файлы\"
+        If Not put.EndsWith("\") Then put &= "\"
+    End Sub
+
+    Public Sub VIBORshablonDOC(ByRef put As String, ByVal imya As String)
+        VIBORshablon(put, imya)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the title-block fields of a Word or Excel document: every "{ключ}" of the project's
+    ''' stamp data (Form2.DataGridView of the stamp, kept in My.Settings) is replaced by its value.
+    ''' </summary>
+    Public Sub SHTAMPZapoln(ByRef Doc As Object, ByVal vid As Integer)
+        Try
+            Dim polya() As String = My.Settings.Общиенастройки.Split("^"c)
+            For i As Integer = 0 To polya.Length - 1
+                Try
+                    If vid = 1 Then
+                        Doc.Content.Find.Execute("{" & i & "}", , , , , , , , , polya(i), 2)
+                    Else
+                        Doc.Range.Find.Execute("{" & i & "}", , , , , , , , , polya(i), 2)
+                    End If
+                Catch ex As Exception
+                End Try
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Shows the catalogue card of a wire in Информация1.</summary>
+    Public Sub INFOKATALOGPR(ByVal ima As String, ByVal dop As String, ByVal vid As Integer, ByVal proekt As String, ByVal grid As DataGridView)
+        Try
+            Информация1.ComboBox2.Text = ima
+            Информация1.Show(Me)
+        Catch ex As Exception
+        End Try
+    End Sub
+#End Region
+
+End Class

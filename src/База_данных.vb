@@ -1,0 +1,32 @@
+' The catalogue window: the items of the catalogue (Первоначальная_База.DataGridView2), of one maker
+' when ZAVOD is set; put is the folder of the item pictures.
+Public Class База_данных
+    Inherits System.Windows.Forms.Form
+
+    Private Const DISTANCE As Integer = 10
+    Public put As String = Application.StartupPath & "\База\Фото\"
+    Public ZAVOD As String = ""
+    ''' <summary>0 while the window only shows the catalogue; the callers check it before a choice.</summary>
+    Public ZAC As Integer = 0
+    ''' <summary>1 while a chosen item replaces the one of the calling form.</summary>
+    Public MENIAEM As Integer = 0
+    Friend DataGridView4 As New DataGridView With {.Name = "DataGridView4", .Dock = DockStyle.Fill, .AllowUserToAddRows = False, .ReadOnly = True}
+
+    Public Sub New()
+        For Each z In {"Марка", "Наименование", "Производитель"}
+            DataGridView4.Columns.Add(z, z)
+        Next
+        Controls.Add(DataGridView4)
+        Name = "База_данных"
+        Text = "База данных"
+        ClientSize = New Size(800, 500)
+    End Sub
+
+    Private Sub База_данных_Shown(sender As Object, e As EventArgs) Handles Me.Shown, Me.Activated
+        DataGridView4.Rows.Clear()
+        Dim kat = Первоначальная_База.DataGridView2
+        For r As Integer = 0 To kat.Rows.Count - 1
+            If ZAVOD = "" OrElse CStr(If(kat(DISTANCE, r).Value, "")) = ZAVOD Then DataGridView4.Rows.Add(kat(1, r).Value, kat(2, r).Value, kat(DISTANCE, r).Value)
+        Next
+    End Sub
+End Class

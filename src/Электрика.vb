@@ -1,0 +1,322 @@
+''' <summary>
+''' Electrical calculation of a line: its route segments (DataGridView1 on tab 0 for 0,4 kV,
+''' DataGridView11 on tab 1 for 6-10 kV), the lines (circuits) of the route (DataGridView10 and
+''' DataGridView101) and every segment of every line in the hidden DataGridView100. Each route
+''' row keeps its DataGridView100 row in Cells(0).Tag. ELRASCHET computes currents, voltage drop
+''' and short-circuit currents into the route grid.
+''' </summary>
+Public Class Электрика
+    Public AcadApp As Object
+    Public Activdoc As Object
+    Public progIDstr As String = ""
+    ''' <summary>Line (circuit) of the route on tab 0 and on tab 1.</summary>
+    Public LINIA As Integer = 0
+    Public LINIA1 As Integer = 0
+    ''' <summary>Ko tables (N, Ko) for lines below 1000 V and from 1000 V.</summary>
+    Public MASKO(100, 1) As String
+    Public MASKO10(100, 1) As String
+    ''' <summary>Nominal voltages of the lines, joined by "^".</summary>
+    Public NAPRAIZH As String = ""
+    ''' <summary>0 lets the Ko table recalculate at once.</summary>
+    Public koff As Integer = 0
+    Public DELAY As Integer = 0
+    ''' <summary>Correction of the allowed current for the air temperature.</summary>
+    Public poprkof As Object = New String(,) {{"-5 и ниже", "1,21"}, {"0", "1,18"}, {"5", "1,14"}, {"10", "1,11"}, {"15", "1,07"}, {"20", "1,04"}, {"25", "1,00"}, {"30", "0,96"}, {"35", "0,92"}, {"40", "0,88"}, {"45", "0,83"}, {"50", "0,78"}}
+    ''' <summary>Allowed voltage drop, % and the economic current density, A/mm2.</summary>
+    Const DUNORM As Double = 5
+    Const JEK As Double = 1.1
+
+    Public Sub New()
+        InitializeComponent()
+        For p As Integer = 0 To poprkof.GetUpperBound(0)
+            ComboBox5.Items.Add(poprkof(p, 0))
+        Next
+        ComboBox5.Text = "25"
+        DataGridView1.Visible = False
+    End Sub
+
+    ''' <summary>The route grid of the active tab.</summary>
+    Public Function ТРАССА() As DataGridView
+        If TabControl1.SelectedIndex = 0 Then Return DataGridView1
+        Return DataGridView11
+    End Function
+
+    Private Shared Function ЧИСЛО(ByVal v As Object) As Double
+        Try
+            Dim s As String = CStr(v).Trim.Replace(",", ".")
+            Dim m = System.Text.RegularExpressions.Regex.Match(s, "^-?[0-9]+(\.[0-9]+)?")
+            If m.Success Then Return Double.Parse(m.Value, Globalization.CultureInfo.InvariantCulture)
+        Catch ex As Exception
+        End Try
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' Load of a route row for the current line: P in kW, its phase (0 for three-phase, else 1-3)
+    ''' and cos φ. DataGridView100 columns 18 and 20 hold "P (3ф.);n" and cos φ per line, "^"-joined.
+    ''' </summary>
+    Public Function НАГРУЗКА(ByVal row As Integer, ByRef faza As Integer, ByRef cosf As Double) As Double
+        Dim grid = ТРАССА()
+        Dim nomer As Integer = If(TabControl1.SelectedIndex = 0, LINIA, LINIA1) + 1
+        Dim text As String = "" & grid.Item(1, row).Value
+        Dim cosText As String = "" & grid.Item(2, row).Value
+        Try
+            Dim ii As Integer = grid.Item(0, row).Tag
+            Dim loads() As String = ("" & DataGridView100.Item(18, ii).Value).Split("^"c)
+            Dim coss() As String = ("" & DataGridView100.Item(20, ii).Value).Split("^"c)
+            For k As Integer = 0 To loads.Length - 1
+                If loads(k).EndsWith(";" & nomer) Or (loads.Length = 1 And loads(k) <> "") Then
+                    text = loads(k)
+                    If k < coss.Length Then cosText = coss(k)
+                    Exit For
+                End If
+            Next
+        Catch ex As Exception
+        End Try
+        faza = 0
+        If text.Contains("1ф.№1") Then faza = 1
+        If text.Contains("1ф.№2") Then faza = 2
+        If text.Contains("1ф.№3") Then faza = 3
+        cosf = ЧИСЛО(cosText)
+        If cosf <= 0 Or cosf > 1 Then cosf = 1
+        Return ЧИСЛО(text)
+    End Function
+
+    ''' <summary>Ko for N loads: the row of the table with the largest N not above it; 1 if none.</summary>
+    Public Function КО(ByVal n As Integer, ByVal un As Double) As Double
+        Dim ko As Double = 1
+        Dim best As Double = -1
+        For i As Integer = 0 To 100
+            Dim nn As String = If(un < 1000, MASKO(i, 0), MASKO10(i, 0))
+            Dim kk As String = If(un < 1000, MASKO(i, 1), MASKO10(i, 1))
+            If nn = "" Or kk = "" Then Exit For
+            If ЧИСЛО(nn) <= n And ЧИСЛО(nn) > best Then
+                best = ЧИСЛО(nn)
+                ko = ЧИСЛО(kk)
+            End If
+        Next
+        Return ko
+    End Function
+
+    ''' <summary>
+    ''' Calculates the route of the active tab, source first. Going from the far end, the loads
+    ''' downstream of each segment give its phase currents (Ko applied by the number of loads); the
+    ''' drop √3·I·L·(Ro·cos φ + Xo·sin φ) adds up from the source; the one-phase short-circuit
+    ''' current at the segment's end is Uф over the loop impedance of the line to it.
+    ''' Results: 11 Iрасч, 12 Iкз, 13 Sэк, 14 dU %, 16 cos φ, 17 phase currents, 19 U at the end.
+    ''' </summary>
+    Public Sub ELRASCHET()
+        Try
+            Dim grid = ТРАССА()
+            Dim n As Integer = grid.RowCount
+            If n = 0 Then Exit Sub
+            Dim un As Double = If(TabControl1.SelectedIndex = 0, 380, 10000)
+            Try
+                Dim mas() As String = NAPRAIZH.Split("^"c)
+                Dim lin As Integer = If(TabControl1.SelectedIndex = 0, LINIA, LINIA1)
+                If lin < mas.Length AndAlso ЧИСЛО(mas(lin)) > 0 Then un = ЧИСЛО(mas(lin))
+            Catch ex As Exception
+            End Try
+            Dim uf As Double = un / Math.Sqrt(3)
+
+            Dim I(n - 1, 2) As Double
+            Dim cosr(n - 1) As Double
+            Dim p1, p2, p3, pc, ps As Double
+            Dim count As Integer = 0
+            For r As Integer = n - 1 To 0 Step -1
+                Dim faza As Integer
+                Dim cosf As Double
+                Dim p As Double = НАГРУЗКА(r, faza, cosf)
+                If p > 0 Then
+                    count += 1
+                    pc += p * cosf
+                    ps += p
+                    If faza = 0 Then
+                        p1 += p / 3 : p2 += p / 3 : p3 += p / 3
+                    ElseIf faza = 1 Then
+                        p1 += p
+                    ElseIf faza = 2 Then
+                        p2 += p
+                    Else
+                        p3 += p
+                    End If
+                End If
+                Dim c As Double = If(ps > 0, pc / ps, 1)
+                Dim ko As Double = КО(count, un)
+                cosr(r) = c
+                I(r, 0) = p1 * ko * 1000 / (uf * c)
+                I(r, 1) = p2 * ko * 1000 / (uf * c)
+                I(r, 2) = p3 * ko * 1000 / (uf * c)
+            Next
+
+            Dim du As Double = 0
+            Dim zr As Double = 0
+            Dim zx As Double = 0
+            For r As Integer = 0 To n - 1
+                Dim l As Double = ЧИСЛО(grid.Item(3, r).Value) / 1000
+                Dim ro As Double = ЧИСЛО(grid.Item(5, r).Value)
+                Dim xo As Double = ЧИСЛО(grid.Item(6, r).Value)
+                Dim ro0 As Double = ЧИСЛО(grid.Item(9, r).Value)
+                Dim xo0 As Double = ЧИСЛО(grid.Item(10, r).Value)
+                If ro0 = 0 Then ro0 = ro
+                If xo0 = 0 Then xo0 = xo
+                Dim ip As Double = Math.Max(I(r, 0), Math.Max(I(r, 1), I(r, 2)))
+                Dim c As Double = cosr(r)
+                du += Math.Sqrt(3) * ip * l * (ro * c + xo * Math.Sqrt(1 - c * c))
+                zr += l * (ro + ro0)
+                zx += l * (xo + xo0)
+                Dim zp As Double = Math.Sqrt(zr * zr + zx * zx)
+                Dim duP As Double = du / un * 100
+
+                grid.Item(11, r).Value = Format(ip, "0.00")
+                grid.Item(12, r).Value = If(zp > 0, Format(uf / zp / 1000, "0.000"), "")
+                grid.Item(13, r).Value = Format(ip / JEK, "0.00")
+                grid.Item(14, r).Value = Format(duP, "0.00")
+                grid.Item(16, r).Value = Format(c, "0.00")
+                grid.Item(17, r).Value = Format(I(r, 0), "0.00") & "^" & Format(I(r, 1), "0.00") & "^" & Format(I(r, 2), "0.00")
+                grid.Item(19, r).Value = Format(un - du, "0.0")
+                Dim idop As Double = ЧИСЛО(grid.Item(7, r).Value)
+                grid.Item(11, r).Style.BackColor = If(idop > 0 And ip > idop, Color.Red, grid.Item(10, r).Style.BackColor)
+                grid.Item(11, r).ToolTipText = "Iдоп должно быть > Iрасч"
+                grid.Item(14, r).Style.BackColor = If(duP > DUNORM, Color.Red, grid.Item(10, r).Style.BackColor)
+                grid.Item(14, r).ToolTipText = "ΔU должно быть < " & DUNORM & " %"
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Lists the route rows, wires and lines in the add-segment dialog and shows it.</summary>
+    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
+        Try
+            Dim grid = ТРАССА()
+            Dim f As New Электрика_добавить
+            For r As Integer = 0 To grid.RowCount - 1
+                f.ComboBox1.Items.Add(grid.Item(0, r).Value)
+            Next
+            If f.ComboBox1.Items.Count > 0 Then f.ComboBox1.SelectedIndex = f.ComboBox1.Items.Count - 1
+            f.ComboBox2.SelectedIndex = 1
+            For w As Integer = 0 To Первоначальная_База.DataGridView5.RowCount - 1
+                f.ComboBox3.Items.Add(Первоначальная_База.DataGridView5.Item(1, w).Value + " " + Первоначальная_База.DataGridView5.Item(2, w).Value)
+            Next
+            Dim lines = If(TabControl1.SelectedIndex = 0, DataGridView10, DataGridView101)
+            For l As Integer = 0 To Math.Max(lines.RowCount, 1) - 1
+                f.DataGridView4.Rows.Add()
+                f.DataGridView4.Item(0, l).Value = CStr(l + 1)
+            Next
+            f.ShowDialog(Me)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Opens the load distribution dialog for the rows of the route.</summary>
+    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
+        Try
+            Dim grid = ТРАССА()
+            If grid.RowCount = 0 Then Exit Sub
+            Dim f As New Электрика_нагрузки
+            f.ShowDialog(Me)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Lists the lines with their voltages in the voltage dialog.</summary>
+    Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
+        Try
+            Dim f As New Электрика_напряжение
+            Dim mas() As String = NAPRAIZH.Split("^"c)
+            Dim lines = If(TabControl1.SelectedIndex = 0, DataGridView10, DataGridView101)
+            For l As Integer = 0 To Math.Max(lines.RowCount, 1) - 1
+                f.DataGridView4.Rows.Add()
+                f.DataGridView4.Item(0, l).Value = CStr(l + 1)
+                f.DataGridView4.Item(1, l).Value = If(l < lines.RowCount, lines.Item(1, l).Value, If(TabControl1.SelectedIndex = 0, ComboBox1.Text, ComboBox11.Text))
+                f.DataGridView4.Item(2, l).Value = If(l < mas.Length AndAlso mas(l) <> "", mas(l), If(TabControl1.SelectedIndex = 0, "380", "10000"))
+            Next
+            f.ShowDialog(Me)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Shows the Ko table of the active tab's voltage.</summary>
+    Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
+        Try
+            Dim f As New Электрика_Ко
+            f.VID = 1
+            f.Napr = If(TabControl1.SelectedIndex = 0, 380, 10000)
+            For i As Integer = 0 To 100
+                Dim nn As String = If(f.Napr < 1000, MASKO(i, 0), MASKO10(i, 0))
+                If nn = "" Then Exit For
+                f.DataGridView1.Rows.Add()
+                f.DataGridView1.Item(0, i).Value = nn
+                f.DataGridView1.Item(1, i).Value = If(f.Napr < 1000, MASKO(i, 1), MASKO10(i, 1))
+            Next
+            f.ShowDialog(Me)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
+        ELRASCHET()
+    End Sub
+
+    ''' <summary>Hands the results of the route, one row a segment, to the results window.</summary>
+    Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
+        Try
+            Dim grid = ТРАССА()
+            Dim f As New Электрика_Результаты
+            For r As Integer = 0 To grid.RowCount - 1
+                f.DataGridView1.Rows.Add()
+                f.DataGridView1.Item(0, r).Value = False
+                f.DataGridView1.Item(1, r).Value = grid.Item(0, r).Value
+                Try
+                    f.DataGridView1.Item(2, r).Value = DataGridView100.Item(0, grid.Item(0, r).Tag).Value
+                Catch ex As Exception
+                End Try
+                f.DataGridView1.Item(3, r).Value = grid.Item(0, r).Value
+                f.DataGridView1.Item(4, r).Value = grid.Item(11, r).Value
+                f.DataGridView1.Item(5, r).Value = grid.Item(14, r).Value
+                f.DataGridView1.Item(6, r).Value = grid.Item(12, r).Value
+                f.DataGridView1.Item(7, r).Value = grid.Item(19, r).Value
+            Next
+            f.Show(Me)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A click on the load of a segment opens its load dialog; a click on column 20 deletes the
+    ''' segment with its DataGridView100 row and recalculates.
+    ''' </summary>
+    Private Sub DataGridView_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick, DataGridView11.CellClick
+        Try
+            Dim grid As DataGridView = sender
+            If e.RowIndex < 0 Then Exit Sub
+            If e.ColumnIndex = 20 Then
+                If MsgBox("Удалить участок?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.SystemModal, "Сообщение") <> MsgBoxResult.Yes Then Exit Sub
+                Dim ii As Integer = grid.Item(0, e.RowIndex).Tag
+                grid.Rows.RemoveAt(e.RowIndex)
+                DataGridView100.Rows.RemoveAt(ii)
+                For r As Integer = 0 To grid.RowCount - 1
+                    If grid.Item(0, r).Tag > ii Then grid.Item(0, r).Tag = grid.Item(0, r).Tag - 1
+                    grid.Item(0, r).Value = "Участок №" & (r + 1)
+                Next
+                ELRASCHET()
+            ElseIf e.ColumnIndex = 1 Or e.ColumnIndex = 2 Then
+                Dim f As New Электрика_нагрузка
+                f.IND = e.RowIndex
+                f.NAGR = "" & DataGridView100.Item(18, grid.Item(0, e.RowIndex).Tag).Value
+                f.KOS = "" & DataGridView100.Item(20, grid.Item(0, e.RowIndex).Tag).Value
+                Dim lines = If(grid Is DataGridView1, DataGridView10, DataGridView101)
+                For l As Integer = 0 To Math.Max(lines.RowCount, 1) - 1
+                    f.ComboBox1.Items.Add(CStr(l + 1))
+                Next
+                f.ComboBox1.SelectedIndex = If(grid Is DataGridView1, LINIA, LINIA1)
+                f.ShowDialog(Me)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox5.SelectedIndexChanged
+        ELRASCHET()
+    End Sub
+End Class

@@ -1,0 +1,182 @@
+' Stand-in for the CAD host (AutoCAD, NanoCAD, BricsCAD, ZWCAD): a plain in-memory drawing that
+' lets the program's late-bound calls run. Not a CAD system. One class a ProgId the program names;
+' each holds its documents, and a drawing is saved as a plain text listing (CadDocument.SaveAs).
+Imports System.Runtime.InteropServices
+
+Namespace TELREVAN.CadStub
+
+    ''' <summary>The application object: documents, the active one, window and state.</summary>
+    Public Class CadApplication
+        Private ReadOnly _documents As CadDocuments
+        Private _preferences As CadPreferences
+
+        Public Sub New()
+            _documents = New CadDocuments(Me)
+            _documents.Add()
+        End Sub
+
+        Public ReadOnly Property Application As Object
+            Get
+                Return Me
+            End Get
+        End Property
+
+        Public ReadOnly Property Documents As CadDocuments
+            Get
+                Return _documents
+            End Get
+        End Property
+
+        Public Property ActiveDocument As CadDocument
+            Get
+                If _documents.Count = 0 Then Throw New COMException("Нет открытого чертежа.")
+                Return _documents.Active
+            End Get
+            Set(value As CadDocument)
+                _documents.Active = value
+            End Set
+        End Property
+
+        Public Property Visible As Boolean = True
+        Public Property WindowState As Integer
+        Public Property WindowLeft As Integer
+        Public Property WindowTop As Integer
+        Public Property Width As Integer = 1024
+        Public Property Height As Integer = 768
+
+        ''' <summary>True once Quit has closed this application.</summary>
+        Public Property HasQuit As Boolean
+
+        Public ReadOnly Property Preferences As CadPreferences
+            Get
+                If _preferences Is Nothing Then _preferences = New CadPreferences
+                Return _preferences
+            End Get
+        End Property
+
+        Public Function GetAcadState() As CadState
+            Return New CadState
+        End Function
+
+        Public Function GetState() As CadState
+            Return New CadState
+        End Function
+
+        Public Sub ZoomWindow(lowerLeft As Object, upperRight As Object)
+            ActiveDocument.View = New Double() {lowerLeft(0), lowerLeft(1), upperRight(0), upperRight(1)}
+        End Sub
+
+        Public Sub Update()
+        End Sub
+
+        Public Sub Quit()
+            Do While _documents.Count > 0
+                _documents.Item(0).Close(False)
+            Loop
+            HasQuit = True
+        End Sub
+    End Class
+
+    <ProgId("AutoCAD.Application")>
+    Public Class AutoCadApplication
+        Inherits CadApplication
+    End Class
+
+    <ProgId("NanoCAD.Application")>
+    Public Class NanoCadApplication
+        Inherits CadApplication
+    End Class
+
+    <ProgId("BricscadApp.AcadApplication")>
+    Public Class BricscadApplication
+        Inherits CadApplication
+    End Class
+
+    <ProgId("ZWCAD.Application")>
+    Public Class ZwcadApplication
+        Inherits CadApplication
+    End Class
+
+    ''' <summary>The stand-in never runs a command of its own, so it is always idle.</summary>
+    Public Class CadState
+        Public ReadOnly Property IsQuiescent As Boolean
+            Get
+                Return True
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>Preferences.Files.SupportPath: the stand-in looks for drawings in Файлы beside the program.</summary>
+    Public Class CadPreferences
+        Public ReadOnly Property Files As CadPreferences
+            Get
+                Return Me
+            End Get
+        End Property
+
+        Public ReadOnly Property SupportPath As String
+            Get
+                Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Файлы")
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The open documents; Open reads a drawing file of the stand-in.</summary>
+    Public Class CadDocuments
+        Implements IEnumerable
+
+        Private ReadOnly _app As CadApplication
+        Private ReadOnly _list As New List(Of CadDocument)
+        Private _new As Integer
+        Friend Active As CadDocument
+
+        Friend Sub New(app As CadApplication)
+            _app = app
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return _list.Count
+            End Get
+        End Property
+
+        Default Public ReadOnly Property Item(index As Object) As CadDocument
+            Get
+                If TypeOf index Is String Then
+                    Return _list.First(Function(d) String.Equals(d.Name, index, StringComparison.OrdinalIgnoreCase))
+                End If
+                Return _list(CInt(index))
+            End Get
+        End Property
+
+        Public Function Add(Optional template As Object = Nothing) As CadDocument
+            _new += 1
+            Dim doc As New CadDocument(_app, "Drawing" & _new & ".dwg")
+            If template IsNot Nothing AndAlso CStr(template) <> "" Then doc.Load(CStr(template))
+            Return Opened(doc)
+        End Function
+
+        Public Function Open(fileName As String, Optional openReadOnly As Object = Nothing, Optional password As Object = Nothing) As CadDocument
+            Dim doc As New CadDocument(_app, IO.Path.GetFileName(fileName))
+            doc.Load(fileName)
+            doc.FullName = IO.Path.GetFullPath(fileName)
+            Return Opened(doc)
+        End Function
+
+        Private Function Opened(doc As CadDocument) As CadDocument
+            _list.Add(doc)
+            Active = doc
+            Return doc
+        End Function
+
+        Friend Sub Closed(doc As CadDocument)
+            _list.Remove(doc)
+            If Active Is doc Then Active = _list.LastOrDefault
+        End Sub
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return _list.ToList.GetEnumerator
+        End Function
+    End Class
+
+End Namespace
