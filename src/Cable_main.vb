@@ -4,8 +4,6 @@ Imports System.Threading
 Partial Public Class Кабель_основная
     Inherits System.Windows.Forms.Form
 
-    Public Obhandle2 As String
-
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
 

@@ -228,7 +228,7 @@ Partial Public Class Экспресс_панель
                                     DataGridView10(11, DataGridView10.RowCount - 1).Value = point
                                     DataGridView10(12, DataGridView10.RowCount - 1).Value = point2
                                     DataGridView10(13, DataGridView10.RowCount - 1).Value = elements2.ElementAt(24).Attribute("Value").Value
-                                    Dim dlina As Double = Math.Sqrt(((point2(0) - point(0)) * (point2(0) - point(0))) + ((point2(1) - point(1)) * (point2(1) - point(1))))
+                                    Dim dlina As Double = System.Math.Sqrt(((point2(0) - point(0)) * (point2(0) - point(0))) + ((point2(1) - point(1)) * (point2(1) - point(1))))
                                     DataGridView10(16, DataGridView10.RowCount - 1).Value = Format(dlina, "0.0")
 
                                     DataGridView10(17, DataGridView10.RowCount - 1).Value = Property2

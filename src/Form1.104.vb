@@ -25,7 +25,7 @@ Partial Public Class Form1
             Try
                 ' Attaches to an already running instance. If none is running, this throws and the
                 ' command stops.
-                AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
                 Activdoc = AcadApp.ActiveDocument
                 AcadApp.Visible = True
             Catch
@@ -45,7 +45,7 @@ Partial Public Class Form1
 
         If progIDstr = "NanoCAD.Application" Then
             Try
-                AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
                 Activdoc = AcadApp.ActiveDocument
                 AcadApp.Visible = True
             Catch
@@ -64,7 +64,7 @@ Partial Public Class Form1
 
         If progIDstr = "BricscadApp.AcadApplication" Then
             Try
-                AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
                 Activdoc = AcadApp.ActiveDocument
                 AcadApp.Visible = True
             Catch

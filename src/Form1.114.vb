@@ -12,7 +12,7 @@ Imports System.Threading
 Partial Public Class Редактор
     Inherits System.Windows.Forms.Form
 
-    Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub DataGridView1_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView1.KeyDown
         Try
             If e.KeyCode = Keys.Delete Then
                 For K As Integer = 0 To DataGridView1.SelectedCells.Count - 1
@@ -45,7 +45,7 @@ Partial Public Class Редактор
     ''' Opening the drop-down on hover lets the menu show without a click. The same pattern is used
     ''' for the other split buttons.
     ''' </summary>
-    Private Sub ToolStripSplitButton1_MouseHover(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripSplitButton1_MouseHover(sender As System.Object, e As System.EventArgs) Handles ToolStripSplitButton1.MouseHover
         Try
             ToolStripSplitButton1.ShowDropDown()
         Catch ex As Exception
@@ -69,7 +69,7 @@ Partial Public Class Редактор
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ToolStripButton12_MouseHover(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton12_MouseHover(sender As System.Object, e As System.EventArgs) Handles ToolStripButton12.MouseHover
         Try
             ToolStripButton12.ShowDropDown()
         Catch ex As Exception
@@ -270,7 +270,7 @@ Partial Public Class Редактор
         End Try
 
     End Sub
-    Private Sub ToolStripButton9_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton9_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton9.Click
         ' koff stays 1 while the row moves and returns to 0 after a 100 ms pause.
         koff = 1
         Try
@@ -316,7 +316,7 @@ Partial Public Class Редактор
         koff = 0
     End Sub
 
-    Private Sub ToolStripButton10_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton10_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton10.Click
         koff = 1
         Try
             If DataGridView1.Rows.Count = 0 Then
@@ -361,7 +361,7 @@ Partial Public Class Редактор
         koff = 0
     End Sub
 
-    Private Sub ToolStripButton11_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton11_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton11.Click
         Try
             If DataGridView1.Rows.Count = 0 Then
                 MsgBox("Файл НЕ ЗАГРУЖЕН!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")

@@ -27,7 +27,7 @@ Imports System.Xml.Linq
 Partial Public Class Редактор
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripButton13_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton13_Click(sender As Object, e As EventArgs) Handles ToolStripButton13.Click
 
 
         ' koff stays 1 for the whole run and is reset only at Next1.
@@ -347,7 +347,7 @@ Partial Public Class Редактор
 
                                 Dim ValVIN As String = ""
                                 Try
-                                    OBRVIN(aa.ElementAt(4).Attribute("Value").Value, aa.ElementAt(3).Attribute("Value").Value, ValVIN)
+                                    Form1.OBRVINnov(aa.ElementAt(4).Attribute("Value").Value, aa.ElementAt(3).Attribute("Value").Value, ValVIN)
                                 Catch ex As Exception
                                 End Try
                                 DataGridView1.Item(9, NomStr).Value = ValVIN
@@ -538,7 +538,7 @@ Partial Public Class Редактор
 
                                 Dim ValVIN As String = ""
                                 Try
-                                    OBRVIN(Атрибуты(0).TextString, Атрибуты(2).TextString, ValVIN)
+                                    Form1.OBRVINnov(Атрибуты(0).TextString, Атрибуты(2).TextString, ValVIN)
                                 Catch ex As Exception
                                 End Try
                                 DataGridView1.Item(9, NomStr).Value = ValVIN

@@ -20,7 +20,7 @@ Partial Public Class Form1
                 Try
                     ' GetActiveObject throws when no instance is running. The handler then exits
                     ' silently with the controls already reset.
-                    AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
                     AcadApp.Visible = True
                 Catch
@@ -37,7 +37,7 @@ Partial Public Class Form1
 
             If progIDstr = "NanoCAD.Application" Then
                 Try
-                    AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
                 Catch
                     Exit Sub
@@ -50,7 +50,7 @@ Partial Public Class Form1
 
             If progIDstr = "BricscadApp.AcadApplication" Then
                 Try
-                    AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
                 Catch
                     Exit Sub

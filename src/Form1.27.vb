@@ -32,7 +32,7 @@ Partial Public Class Form1
                 Try
                     ' GetActiveObject throws when no instance is registered, so the message is
                     ' shown and the command ends.
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     'обьект открытый чертеж
                     Activdoc = AcadApp.ActiveDocument
                     AcadApp.Visible = True
@@ -59,7 +59,7 @@ Partial Public Class Form1
             If progIDstr = "NanoCAD.Application" Then
                 'создаем обьект чертежа
                 Try
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     'обьект открытый чертеж
                     Activdoc = AcadApp.ActiveDocument
                     AcadApp.Visible = True
@@ -86,7 +86,7 @@ Partial Public Class Form1
             If progIDstr = "BricscadApp.AcadApplication" Then
                 'создаем обьект чертежа
                 Try
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     'обьект открытый чертеж
                     Activdoc = AcadApp.ActiveDocument
                     AcadApp.Visible = True

@@ -14,7 +14,7 @@ Partial Public Class Form1
         If Первоначальная.MOZHNO99 = 1 Then GoTo L44
         If progIDstr = "AutoCAD.Application" Then
             Try
-                AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
                 Activdoc = AcadApp.ActiveDocument
                 AcadApp.Visible = True
             Catch
@@ -35,7 +35,7 @@ Partial Public Class Form1
         End If
         If progIDstr = "NanoCAD.Application" Then
             Try
-                AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
                 Activdoc = AcadApp.ActiveDocument
                 AcadApp.Visible = True
             Catch
@@ -52,7 +52,7 @@ Partial Public Class Form1
         End If
         If progIDstr = "BricscadApp.AcadApplication" Then
             Try
-                AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
                 Activdoc = AcadApp.ActiveDocument
                 AcadApp.Visible = True
             Catch

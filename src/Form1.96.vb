@@ -23,7 +23,7 @@ Partial Public Class Form1
             Try
                 ' GetActiveObject attaches to an instance that is already running and throws
                 ' when there is none.
-                AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
                 Activdoc = AcadApp.ActiveDocument
                 AcadApp.Visible = True
             Catch
@@ -42,7 +42,7 @@ Partial Public Class Form1
         End If
         If progIDstr = "NanoCAD.Application" Then
             Try
-                AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
                 Activdoc = AcadApp.ActiveDocument
                 AcadApp.Visible = True
             Catch
@@ -60,7 +60,7 @@ Partial Public Class Form1
         End If
         If progIDstr = "BricscadApp.AcadApplication" Then
             Try
-                AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
                 Activdoc = AcadApp.ActiveDocument
                 AcadApp.Visible = True
             Catch

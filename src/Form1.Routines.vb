@@ -9,7 +9,7 @@ Partial Public Class Form1
     ''' </summary>
     Sub TabShow(TabControlName As TabControl, TabPageName As Control, ShowHide_True_False As Boolean, Optional Index As Integer = 0)
         If ShowHide_True_False Then
-            If Not TabControlName.Contains(TabPageName) Then TabControlName.TabPages.Insert(Math.Min(Index, TabControlName.TabPages.Count), TabPageName)
+            If Not TabControlName.Contains(TabPageName) Then TabControlName.TabPages.Insert(Index, TabPageName)
         ElseIf TabControlName.Contains(TabPageName) Then
             TabControlName.TabPages.Remove(TabPageName)
         End If
@@ -254,20 +254,21 @@ Partial Public Class Form1
 
 #Region "Вид опоры"
     ''' <summary>
-    ''' Splits a pole-book shape code "вид^размер^размер" (also with "*" or ";"): the first part
-    ''' names the shape (a circle when it holds "Круг"), the sizes follow in metres.
+    ''' Reads a pole-book shape code (catalogue column 19): a number 0, 1 or 2 for a rectangle, a
+    ''' circle or a triangle, optionally followed by "^" or "*" and the two sizes in metres; sizes
+    ''' not given keep their values.
     ''' </summary>
     Private Sub RazborVida(ByVal kod As Object, ByRef vid As String, ByRef razm1 As Double, ByRef razm2 As Double)
         Dim chasti() As String = CStr(kod).Split(New Char() {"^"c, "*"c, ";"c})
-        vid = If(chasti(0).Contains("Круг"), "Круг", "Прямоугольник")
-        razm1 = CDbl(chasti(1).Replace(".", ","))
+        vid = {"Прямоугольник", "Круг", "Треугольник"}(CInt(chasti(0)))
+        If chasti.Length > 1 AndAlso chasti(1) <> "" Then razm1 = CDbl(chasti(1).Replace(".", ","))
         razm2 = If(chasti.Length > 2 AndAlso chasti(2) <> "", CDbl(chasti(2).Replace(".", ",")), razm1)
     End Sub
 
     ''' <summary>Sets the pole outline of an older block: 31/33/35 for a rectangle, 44/46/48 for a circle.</summary>
     Public Sub VIDOPORI(ByVal kod As Object, ByRef Props As Object)
         Try
-            Dim vid As String = "", r1 As Double, r2 As Double
+            Dim vid As String = "", r1 As Double = 1, r2 As Double = 1
             RazborVida(kod, vid, r1, r2)
             Dim pr = If(vid = "Круг", New Integer() {44, 46, 48}, New Integer() {31, 33, 35})
             Dim nol = If(vid = "Круг", New Integer() {31, 33, 35}, New Integer() {44, 46, 48})
@@ -292,36 +293,62 @@ Partial Public Class Form1
 
 #Region "Провода"
     ''' <summary>
-    ''' Fills the wire grid from a ";"-separated list of wire names; marka comes back as the list of
-    ''' names that the catalogue (Первоначальная_База.DataGridView2, name and maker) does not know.
+    ''' Loads the poles of the project in ComboBox1 whose circuit count (catalogue column 3, before a
+    ''' "+") equals the number of wires in the ";"-separated list: their marks into МаркаОпоры and
+    ''' their data into MassivOpor, rows 0 to 3 by purpose (ОП, ОУП, ОУА, ОА), other purposes from row
+    ''' 4 on, by the columns the saved-line loading uses. marka returns the marks joined by ";".
     ''' </summary>
     Public Sub OSNOPORI(ByRef spisok As String, ByRef marka As String)
-        Try
-            Dim spisokProvodov() As String = spisok.Split(";"c)
-            DataGridView2.RowCount = Math.Max(spisokProvodov.Length, 1)
-            For i As Integer = 0 To spisokProvodov.Length - 1
-                DataGridView2.Item(0, i).Value = spisokProvodov(i)
-            Next
-            OSNOPORIProvod(spisok, marka)
-        Catch ex As Exception
-        End Try
+        ZagruzkaOpor(spisok, marka, False)
     End Sub
 
+    ''' <summary>The same, keeping only poles made for the line's wire (catalogue column 17).</summary>
     Public Sub OSNOPORIProvod(ByRef spisok As String, ByRef marka As String)
+        ZagruzkaOpor(spisok, marka, True)
+    End Sub
+
+    Private Sub ZagruzkaOpor(ByVal spisok As String, ByRef marka As String, ByVal poProvodu As Boolean)
         marka = ""
-        Try
-            For Each imyaProvoda In spisok.Split(";"c)
-                Dim est As Boolean = False
-                For r As Integer = 0 To Первоначальная_База.DataGridView2.Rows.Count - 1
-                    If Первоначальная_База.DataGridView2.Item(1, r).Value & " " & Первоначальная_База.DataGridView2.Item(DISTANCE, r).Value = imyaProvoda Then est = True : Exit For
-                Next
-                For r As Integer = 0 To DataGridView2.RowCount - 1
-                    If DataGridView2.Item(0, r).Value = imyaProvoda Then DataGridView2.Item(1, r).Style.BackColor = If(est, Color.White, Color.Red)
-                Next
-                If Not est Then marka &= imyaProvoda & ";"
+        Dim provoda() As String = spisok.Split(";"c)
+        МаркаОпоры.Items.Clear()
+        For r As Integer = 0 To 200
+            For c As Integer = 0 To 27
+                MassivOpor(r, c) = ""
             Next
-        Catch ex As Exception
-        End Try
+        Next
+        Dim N As Integer = 4
+        With Первоначальная_База.DataGridView3
+            For ss As Integer = 0 To .Rows.Count - 1
+                Try
+                    If CStr(.Item(11, ss).Value) <> ComboBox1.Text Then Continue For
+                    If CStr(.Item(3, ss).Value).Split("+"c)(0) <> CStr(provoda.Length) Then Continue For
+                    Dim provodOpory As String = CStr(If(.Item(17, ss).Value, "")).Trim
+                    If poProvodu AndAlso provodOpory <> "" AndAlso Not provoda.Any(Function(p) p.StartsWith(provodOpory)) Then Continue For
+                    Dim sss As Integer = Array.IndexOf({"ОП", "ОУП", "ОУА", "ОА"}, CStr(.Item(14, ss).Value))
+                    If sss < 0 Then sss = N : N += 1
+                    МаркаОпоры.Items.Add(.Item(1, ss).Value)
+                    marka &= If(marka = "", "", ";") & CStr(.Item(1, ss).Value)
+                    For Each pair In {({0, 1}), ({1, 2}), ({2, 3}), ({3, 5}), ({4, 8}), ({7, 15}), ({11, 18}), ({12, 19}), ({18, 11})}
+                        MassivOpor(sss, pair(0)) = CStr(If(.Item(pair(1), ss).Value, ""))
+                    Next
+                    MassivOpor(sss, 8) = CStr(If(.Item(16, ss).Value, "")) & CStr(If(.Item(24, ss).Value, ""))
+                    MassivOpor(sss, 14) = "0"
+                    Dim normy() As String = CStr(If(.Item(12, ss).Value, "")).Split("^"c)
+                    Dim marki() As String = CStr(If(.Item(4, ss).Value, "")).Split("^"c)
+                    Dim kolich() As String = CStr(If(.Item(5, ss).Value, "")).Split("^"c)
+                    MassivOpor(sss, 6) = marki(0) & "*" & kolich(0) & "*" & "шт." & "*" & normy(0)
+                    MassivOpor(sss, 17) = MassivOpor(sss, 6)
+                    MassivOpor(sss, 24) = MassivOpor(sss, 6)
+                    MassivOpor(sss, 25) = MassivOpor(sss, 6)
+                    MassivOpor(sss, 26) = MassivOpor(sss, 6)
+                    Dim tip As String = CStr(If(.Item(2, ss).Value, "")).ToLower
+                    MassivOpor(sss, 22) = If(tip.Contains("концев"), "2", If(tip.Contains("анкер"), "1", "0"))
+                    If CStr(If(.Item(23, ss).Value, "")) <> "" Then MassivOpor(sss, 22) = CStr(.Item(23, ss).Value)
+                    If CStr(If(.Item(22, ss).Value, "")) <> "" Then MassivOpor(sss, 27) = CStr(.Item(22, ss).Value)
+                Catch ex As Exception
+                End Try
+            Next
+        End With
     End Sub
 
     ''' <summary>The wire label of a leader: the grid's wires joined by "+" into attribute 0.</summary>
@@ -361,22 +388,25 @@ Partial Public Class Form1
 #End Region
 
 #Region "Выноски и знаки"
-    ''' <summary>Pole number leader: attribute 6 repeats the number, properties 36/37 fit its length.</summary>
+    ''' <summary>The pole leader (attribute 6) repeats the pole's number (attribute 1).</summary>
     Public Sub VINOSKAOP(ByRef varAttributes As Object, ByRef varProps As Object)
         Try
-            Dim tekst As String = varAttributes(1).TextString
-            varAttributes(6).TextString = tekst
-            varProps(36).value = Math.Max(tekst.Length, 1) * 2.5 * MASHTAB
+            varAttributes(6).TextString = varAttributes(1).TextString
         Catch ex As Exception
         End Try
     End Sub
 
-    ''' <summary>Turns the span leader of a 2023 block along the span from T2 to T1.</summary>
+    ''' <summary>
+    ''' Puts the span leader of a 2023 block at the middle of the span from T2 to T1 (properties
+    ''' 34/35) with its text 15 units aside (32/33), by the rule the block's first placing uses.
+    ''' </summary>
     Public Sub VINOSKA2023(ByVal T1() As Double, ByVal T2() As Double, ByRef varProps As Object)
         Try
-            Dim ugol = Math.Atan2(T1(1) - T2(1), T1(0) - T2(0))
-            If ugol > Math.PI / 2 Or ugol <= -Math.PI / 2 Then ugol += Math.PI
-            varProps(34).value = ugol
+            varProps(34).value = (T1(0) - T2(0)) / 2
+            varProps(35).value = (T1(1) - T2(1)) / 2
+            varProps(32).value = (T1(0) - T2(0)) / 2 + 15
+            Dim vverh As Boolean = If(T2(0) < T1(0), T2(1) > T1(1), T2(1) < T1(1))
+            varProps(33).value = (T1(1) - T2(1)) / 2 + If(vverh, 15, -15)
         Catch ex As Exception
         End Try
     End Sub
@@ -388,11 +418,12 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Draws the guy (оттяжка) of pole row vA: a line of 2 m at the drawing scale from T2 in the
-    ''' direction ugolOtt, on the line's layer, when the pole row asks for one (column 7 = "1").
+    ''' direction ugolOtt, on the line's layer, when the pole book gives the pole a guy (MassivOpor
+    ''' column 7, the catalogue's Оттяжка, not "0").
     ''' </summary>
     Public Sub OTTAYZHKA(ByVal T2() As Double, ByVal uA As Double, ByVal vA As Integer, ByVal Activdoc As Object, ByVal ugolOtt As Double)
         Try
-            If MassivOpor(vA, 7) <> "1" Then Exit Sub
+            If Val(MassivOpor(vA, 7)) = 0 Then Exit Sub
             Dim konec() As Double = {T2(0) + 2 * MASHTAB * Math.Cos(ugolOtt), T2(1) + 2 * MASHTAB * Math.Sin(ugolOtt), 0}
             Dim ott = Activdoc.ModelSpace.AddLine(T2, konec)
             ott.Layer = TextBox1.Text
@@ -401,7 +432,8 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Puts the sign blocks of pole row vA (column 8: block names separated by ";") at T2.
+    ''' Puts the sign blocks of pole row vA at T2: MassivOpor column 8, the catalogue's Дополнение,
+    ''' names them, separated by ";".
     ''' </summary>
     Public Sub ZNACHKI(ByVal vA As Integer, ByVal T2() As Double, ByVal Activdoc As Object)
         Try

@@ -16,7 +16,8 @@ Public Class Form10
     ''' <summary>
     ''' Опрашивает файлы папки path по порядку имен. Строка DataArray на лист: 0 "л.N", 1 примечание,
     ''' 2 наименование, 3 шифр, 4 вид (1 чертеж, 2 документ), 5 приложение, 6 путь, 7 титул, 8 книга,
-    ''' 9 стадия, 10 страница. Документ Word без ключевого слова шаблона и чертеж без рамки попадают в
+    ''' 9 стадия, 10 страница (документ Word: наименование - Comments, шифр - Category). Документ Word
+    ''' без ключевого слова шаблона (Keywords) и чертеж без рамки попадают в
     ''' ne_word. kolvo - число строк.
     ''' </summary>
     Public Sub Zapolnenie(ByVal path As String, ByRef DataArray(,) As Object, ByRef DataArray1 As Object, ByRef ne_word As String, ByVal progress As ToolStripProgressBar, ByRef kolvo As Integer)
@@ -43,8 +44,8 @@ Public Class Form10
                     Else
                         DataArray(kolvo, 0) = ""
                         DataArray(kolvo, 1) = ""
-                        DataArray(kolvo, 2) = oDoc.BuiltInDocumentProperties("Title").Value
-                        DataArray(kolvo, 3) = oDoc.BuiltInDocumentProperties("Subject").Value
+                        DataArray(kolvo, 2) = oDoc.BuiltInDocumentProperties("Comments").Value
+                        DataArray(kolvo, 3) = oDoc.BuiltInDocumentProperties("Category").Value
                         DataArray(kolvo, 4) = 2
                         DataArray(kolvo, 5) = ""
                         DataArray(kolvo, 6) = f

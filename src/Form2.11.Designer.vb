@@ -867,7 +867,7 @@ Partial Class Form2
         Me.PictureBox31.Image = CType(resources.GetObject("PictureBox31.Image"), System.Drawing.Image)
         Me.PictureBox31.Location = New System.Drawing.Point(7, 272)
         Me.PictureBox31.Name = "PictureBox31"
-        Me.PictureBox31.Size = New System.Drawing.Size(160, ALink_INTEGER)
+        Me.PictureBox31.Size = New System.Drawing.Size(160, Form1.ALink_INTEGER)
         Me.PictureBox31.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.PictureBox31.TabIndex = 103
         Me.PictureBox31.TabStop = False
@@ -938,7 +938,7 @@ Partial Class Form2
         Me.PictureBox29.Image = CType(resources.GetObject("PictureBox29.Image"), System.Drawing.Image)
         Me.PictureBox29.Location = New System.Drawing.Point(7, 122)
         Me.PictureBox29.Name = "PictureBox29"
-        Me.PictureBox29.Size = New System.Drawing.Size(187, ALink_INTEGER)
+        Me.PictureBox29.Size = New System.Drawing.Size(187, Form1.ALink_INTEGER)
         Me.PictureBox29.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.PictureBox29.TabIndex = 96
         Me.PictureBox29.TabStop = False
@@ -980,7 +980,7 @@ Partial Class Form2
         Me.PictureBox28.Image = CType(resources.GetObject("PictureBox28.Image"), System.Drawing.Image)
         Me.PictureBox28.Location = New System.Drawing.Point(7, 25)
         Me.PictureBox28.Name = "PictureBox28"
-        Me.PictureBox28.Size = New System.Drawing.Size(269, ALink_INTEGER)
+        Me.PictureBox28.Size = New System.Drawing.Size(269, Form1.ALink_INTEGER)
         Me.PictureBox28.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.PictureBox28.TabIndex = 92
         Me.PictureBox28.TabStop = False
@@ -1165,7 +1165,7 @@ Partial Class Form2
         Me.PictureBox35.Image = CType(resources.GetObject("PictureBox35.Image"), System.Drawing.Image)
         Me.PictureBox35.Location = New System.Drawing.Point(7, 292)
         Me.PictureBox35.Name = "PictureBox35"
-        Me.PictureBox35.Size = New System.Drawing.Size(304, ALink_INTEGER)
+        Me.PictureBox35.Size = New System.Drawing.Size(304, Form1.ALink_INTEGER)
         Me.PictureBox35.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.PictureBox35.TabIndex = 120
         Me.PictureBox35.TabStop = False

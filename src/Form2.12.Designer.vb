@@ -498,7 +498,7 @@ Partial Class Form2
         PictureBox46.Image = CType(resources.GetObject("PictureBox46.Image"), System.Drawing.Image)
         PictureBox46.Location = New System.Drawing.Point(7, 272)
         PictureBox46.Name = "PictureBox46"
-        PictureBox46.Size = New System.Drawing.Size(160, ALink_INTEGER)
+        PictureBox46.Size = New System.Drawing.Size(160, Form1.ALink_INTEGER)
         PictureBox46.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         PictureBox46.TabIndex = 128
         PictureBox46.TabStop = False
@@ -569,7 +569,7 @@ Partial Class Form2
         PictureBox48.Image = CType(resources.GetObject("PictureBox48.Image"), System.Drawing.Image)
         PictureBox48.Location = New System.Drawing.Point(7, 122)
         PictureBox48.Name = "PictureBox48"
-        PictureBox48.Size = New System.Drawing.Size(187, ALink_INTEGER)
+        PictureBox48.Size = New System.Drawing.Size(187, Form1.ALink_INTEGER)
         PictureBox48.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         PictureBox48.TabIndex = 121
         PictureBox48.TabStop = False
@@ -611,7 +611,7 @@ Partial Class Form2
         PictureBox49.Image = CType(resources.GetObject("PictureBox49.Image"), System.Drawing.Image)
         PictureBox49.Location = New System.Drawing.Point(7, 25)
         PictureBox49.Name = "PictureBox49"
-        PictureBox49.Size = New System.Drawing.Size(269, ALink_INTEGER)
+        PictureBox49.Size = New System.Drawing.Size(269, Form1.ALink_INTEGER)
         PictureBox49.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         PictureBox49.TabIndex = 117
         PictureBox49.TabStop = False
@@ -805,7 +805,7 @@ Partial Class Form2
         PictureBox54.Image = CType(resources.GetObject("PictureBox54.Image"), System.Drawing.Image)
         PictureBox54.Location = New System.Drawing.Point(7, 292)
         PictureBox54.Name = "PictureBox54"
-        PictureBox54.Size = New System.Drawing.Size(304, ALink_INTEGER)
+        PictureBox54.Size = New System.Drawing.Size(304, Form1.ALink_INTEGER)
         PictureBox54.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         PictureBox54.TabIndex = 144
         PictureBox54.TabStop = False
@@ -1218,7 +1218,7 @@ Partial Class Form2
         Me.Column6.Name = "Column6"
         Me.Column6.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.Column6.Visible = False
-        Me.Column6.Width = ALink_INTEGER
+        Me.Column6.Width = Form1.ALink_INTEGER
         '
         'Column7
         '

@@ -6,7 +6,7 @@ Partial Public Class Form2
     ''' their specifications. Finally it clears the specification and work-volume results. pred is 1
     ''' while it runs and 0 after every exit.
     ''' </summary>
-    Private Sub Button26_Click(sender As Object, e As EventArgs)
+    Private Sub Button26_Click(sender As Object, e As EventArgs) Handles Button26.Click
         'добавление провода
         pred = 1
         ' Every exception inside is swallowed, and pred is still reset to 0 at the end.

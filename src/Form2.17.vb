@@ -20,7 +20,6 @@ Partial Public Class Form2
     ''' This equals MsgBoxStyle.SystemModal, so the confirmation stays above other windows like the
     ''' other message boxes do.
     ''' </summary>
-    Private Const TopMostMsg As Integer = &H1000
     Public rr1, colum1 As Integer
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click

@@ -50,7 +50,7 @@ Partial Public Class Form2
     ''' the keyboard focus is pulled to the form itself, before any click. A change to this
     ''' behaviour has to be repeated in each copy.
     ''' </summary>
-    Private Sub Button6_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button6_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button6.MouseEnter
         ' Any exception from either call is caught and dropped, so a focus failure never
         ' interrupts the hover.
         Try
@@ -273,7 +273,7 @@ Partial Public Class Form2
         End Try
     End Sub
 
-    Private Sub ToolStripButton8_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton8_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton8.MouseEnter
         Try
             Me.Focus()
             Me.Select()

@@ -19,16 +19,16 @@ Partial Public Class Form2
                 ' empty Catch leaves TextBox104 and TextBox105 unchanged. Math.Round rounds halves
                 ' to even: 2500 m gives 2 km, so Простая gives 4 and 2, while 3500 m gives 4 km,
                 ' so 8 and 4.
-                TextBox104.Text = 2 * Math.Round(TextBox101.Text / 1000)  'пересчет из метров в километры
-                TextBox105.Text = Math.Round(TextBox101.Text / 1000)
+                TextBox104.Text = 2 * System.Math.Round(TextBox101.Text / 1000)  'пересчет из метров в километры
+                TextBox105.Text = System.Math.Round(TextBox101.Text / 1000)
             End If
             If ComboBox103.Text = "Средняя" Then
-                TextBox104.Text = 3 * Math.Round(TextBox101.Text / 1000)    'Средняя сложность
-                TextBox105.Text = Math.Round(TextBox101.Text / 1000)
+                TextBox104.Text = 3 * System.Math.Round(TextBox101.Text / 1000)    'Средняя сложность
+                TextBox105.Text = System.Math.Round(TextBox101.Text / 1000)
             End If
             If ComboBox103.Text = "Сложная" Then
-                TextBox104.Text = 5 * Math.Round(TextBox101.Text / 1000)   'Сложная
-                TextBox105.Text = 2 * Math.Round(TextBox101.Text / 1000)
+                TextBox104.Text = 5 * System.Math.Round(TextBox101.Text / 1000)   'Сложная
+                TextBox105.Text = 2 * System.Math.Round(TextBox101.Text / 1000)
             End If
         Catch ex As Exception
         End Try

@@ -86,7 +86,7 @@ Partial Class Form2
         Me.DataGridViewTextBoxColumn99.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.DataGridViewTextBoxColumn99.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DataGridViewTextBoxColumn99.ToolTipText = "Единицы измерения"
-        Me.DataGridViewTextBoxColumn99.Width = ALink_INTEGER
+        Me.DataGridViewTextBoxColumn99.Width = Form1.ALink_INTEGER
         Me.Column68.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         DataGridViewCellStyle327.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle327.BackColor = System.Drawing.Color.White
@@ -327,7 +327,7 @@ Partial Class Form2
         Me.DataGridViewTextBoxColumn8.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.DataGridViewTextBoxColumn8.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DataGridViewTextBoxColumn8.ToolTipText = "Единица измерения"
-        Me.DataGridViewTextBoxColumn8.Width = ALink_INTEGER
+        Me.DataGridViewTextBoxColumn8.Width = Form1.ALink_INTEGER
         Me.DataGridViewTextBoxColumn100.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         DataGridViewCellStyle337.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle337.BackColor = System.Drawing.Color.White
@@ -545,7 +545,7 @@ Partial Class Form2
         Me.DataGridViewTextBoxColumn15.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.DataGridViewTextBoxColumn15.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DataGridViewTextBoxColumn15.ToolTipText = "Единицы измерения"
-        Me.DataGridViewTextBoxColumn15.Width = ALink_INTEGER
+        Me.DataGridViewTextBoxColumn15.Width = Form1.ALink_INTEGER
         Me.DataGridViewImageColumn6.HeaderText = ""
         Me.DataGridViewImageColumn6.Image = CType(resources.GetObject("DataGridViewImageColumn6.Image"), System.Drawing.Image)
         Me.DataGridViewImageColumn6.ImageLayout = System.Windows.Forms.DataGridViewImageCellLayout.Zoom

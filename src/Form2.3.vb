@@ -23,6 +23,7 @@ Partial Public Class Form2
     ''' </summary>
     Private ReadOnly HWND_TOPMOST As New IntPtr(-1)
     Private ReadOnly HWND_NOTOPMOST As New IntPtr(-2)
+    Const SWP_NOSIZE As Short = 1S, SWP_NOMOVE As Short = 2S
     ''' <summary>
     ''' Each row holds a city name and two digit strings, looked up by the name in column 0.
     ''' </summary>
@@ -99,6 +100,9 @@ Partial Public Class Form2
     Public SORTV1 As String = "1"
     Public SORTV2 As String = "0"
     Public Qm As Double = 0
+    Public Vm As Double = 0
+    Public fmax As Double = 0
+    Public proect As Integer = 0
     Public MASREZ(100) As String
     Public REZKOF As Integer = 0
     Public MASPROVOD(100) As String

@@ -8,7 +8,6 @@ Partial Public Class Form2
     ''' <summary>
     ''' Same value as MsgBoxStyle.SystemModal, added to the question boxes to keep them on top.
     ''' </summary>
-    Const TopMostMsg As Integer = 4096
 
     ''' <summary>
     ''' Handles CellClick. Column 13 deletes, column 8 opens catalogue info and column 11 splits an

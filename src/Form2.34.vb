@@ -7,7 +7,6 @@ Partial Public Class Form2
     ''' <summary>
     ''' 4096 is the value of MsgBoxStyle.SystemModal, so the question box stays above other windows.
     ''' </summary>
-    Private Const TopMostMsg As Integer = 4096
     Public PVidSPEC As Integer
     Dim thread1 As System.Threading.Thread
     Private Sub ToolStripButton44_Click(sender As Object, e As EventArgs) Handles ToolStripButton44.Click

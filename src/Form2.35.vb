@@ -7,7 +7,6 @@ Partial Public Class Form2
     ''' <summary>
     ''' 4096 is the system-modal MsgBox style, added so the question box stays on top.
     ''' </summary>
-    Private Const TopMostMsg As Integer = 4096
 
     Private Sub ToolStripButton17_Click(sender As Object, e As EventArgs) Handles ToolStripButton17.Click
         Try

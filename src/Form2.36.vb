@@ -56,10 +56,10 @@ Partial Public Class Form2
                                 ' Order: attach to a running instance by the configured ProgID,
                                 ' then by the versioned ProgID, and only then start a new
                                 ' instance.
-                                objApp = Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                                objApp = Marshal.GetActiveObject(Form1.progIDstr)
                             Catch ex As Exception
                                 Try
-                                    objApp = Runtime.InteropServices.Marshal.GetActiveObject("AutoCAD.Application.18.1")
+                                    objApp = Marshal.GetActiveObject("AutoCAD.Application.18.1")
                                 Catch
                                     Try
                                         Dim acadt = Type.GetTypeFromProgID("AutoCAD.Application")
@@ -78,7 +78,7 @@ Partial Public Class Form2
                         'Запускаем NANOCAD
                         If Form1.progIDstr = "NanoCAD.Application" Then
                             Try
-                                objApp = Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                                objApp = Marshal.GetActiveObject(Form1.progIDstr)
                             Catch ex As Exception
                                 Try
                                     Dim acadt = Type.GetTypeFromProgID("NanoCAD.Application")
@@ -92,7 +92,7 @@ Partial Public Class Form2
                         'Запускаем BricsCAD
                         If Form1.progIDstr = "BricscadApp.AcadApplication" Then
                             Try
-                                objApp = Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                                objApp = Marshal.GetActiveObject(Form1.progIDstr)
                             Catch ex As Exception
                                 Try
                                     Dim acadt = Type.GetTypeFromProgID("BricscadApp.AcadApplication")
@@ -242,10 +242,10 @@ Partial Public Class Form2
                         'Запускаем AutoCAD
                         If Form1.progIDstr = "AutoCAD.Application" Then
                             Try
-                                objApp = Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                                objApp = Marshal.GetActiveObject(Form1.progIDstr)
                             Catch ex As Exception
                                 Try
-                                    objApp = Runtime.InteropServices.Marshal.GetActiveObject("AutoCAD.Application.18.1")
+                                    objApp = Marshal.GetActiveObject("AutoCAD.Application.18.1")
                                 Catch
                                     Try
                                         Dim acadt = Type.GetTypeFromProgID("AutoCAD.Application")
@@ -262,7 +262,7 @@ Partial Public Class Form2
                         'Запускаем NANOCAD
                         If Form1.progIDstr = "NanoCAD.Application" Then
                             Try
-                                objApp = Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                                objApp = Marshal.GetActiveObject(Form1.progIDstr)
                             Catch ex As Exception
                                 Try
                                     Dim acadt = Type.GetTypeFromProgID("NanoCAD.Application")
@@ -276,7 +276,7 @@ Partial Public Class Form2
                         'Запускаем BricsCAD
                         If Form1.progIDstr = "BricscadApp.AcadApplication" Then
                             Try
-                                objApp = Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                                objApp = Marshal.GetActiveObject(Form1.progIDstr)
                             Catch ex As Exception
                                 Try
                                     Dim acadt = Type.GetTypeFromProgID("BricscadApp.AcadApplication")

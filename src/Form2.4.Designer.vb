@@ -46,7 +46,7 @@ Partial Class Form2
         Dim DataGridViewCellStyle1260 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Me.DataGridViewTextBoxColumn119.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DataGridViewTextBoxColumn119.ToolTipText = "Количество через определенный участок"
-        Me.DataGridViewTextBoxColumn119.Width = ALink_INTEGER
+        Me.DataGridViewTextBoxColumn119.Width = Form1.ALink_INTEGER
         Me.DataGridViewTextBoxColumn120.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         Me.DataGridViewTextBoxColumn120.ContextMenuStrip = Me.ContextMenuStrip300
         DataGridViewCellStyle408.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
@@ -245,7 +245,7 @@ Partial Class Form2
         Me.DataGridViewTextBoxColumn125.Resizable = System.Windows.Forms.DataGridViewTriState.[True]
         Me.DataGridViewTextBoxColumn125.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DataGridViewTextBoxColumn125.ToolTipText = "Единица измерения (для спецификации)"
-        Me.DataGridViewTextBoxColumn125.Width = ALink_INTEGER
+        Me.DataGridViewTextBoxColumn125.Width = Form1.ALink_INTEGER
         '
         'DataGridViewTextBoxColumn126
         '
@@ -303,7 +303,7 @@ Partial Class Form2
         Me.DataGridViewTextBoxColumn128.ReadOnly = True
         Me.DataGridViewTextBoxColumn128.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DataGridViewTextBoxColumn128.ToolTipText = "Единица измерения (для объемов работ)"
-        Me.DataGridViewTextBoxColumn128.Width = ALink_INTEGER
+        Me.DataGridViewTextBoxColumn128.Width = Form1.ALink_INTEGER
         '
         'ContextMenuStrip15
         '
@@ -569,7 +569,7 @@ Partial Class Form2
         Me.ContextMenuStrip90.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.Table
         Me.ContextMenuStrip90.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip90.ShowImageMargin = False
-        Me.ContextMenuStrip90.Size = New System.Drawing.Size(193, ALink_INTEGER)
+        Me.ContextMenuStrip90.Size = New System.Drawing.Size(193, Form1.ALink_INTEGER)
         '
         'ToolStripMenuItem53
         '
@@ -671,7 +671,7 @@ Partial Class Form2
         Me.DataGridViewTextBoxColumn144.Name = "DataGridViewTextBoxColumn144"
         Me.DataGridViewTextBoxColumn144.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DataGridViewTextBoxColumn144.ToolTipText = "Количество"
-        Me.DataGridViewTextBoxColumn144.Width = ALink_INTEGER
+        Me.DataGridViewTextBoxColumn144.Width = Form1.ALink_INTEGER
         '
         'DataGridViewTextBoxColumn145
         '
@@ -805,7 +805,7 @@ Partial Class Form2
         Me.ContextMenuStrip19.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.Table
         Me.ContextMenuStrip19.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip19.ShowImageMargin = False
-        Me.ContextMenuStrip19.Size = New System.Drawing.Size(193, ALink_INTEGER)
+        Me.ContextMenuStrip19.Size = New System.Drawing.Size(193, Form1.ALink_INTEGER)
         '
         'ToolStripMenuItem48
         '

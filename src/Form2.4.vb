@@ -48,7 +48,7 @@ Partial Public Class Form2
 
                 ' The message goes to the handle of the inner ProgressBar control, because the
                 ' ToolStrip item has no window of its own.
-                SendMessage(ToolStripProgressBar1.ProgressBar.Handle, &H410, 3, 0)
+                Form1.SendMessage(ToolStripProgressBar1.ProgressBar.Handle, &H410, 3, 0)
 
                 GroupBox7.BackColor = Color.FromArgb(64, 64, 64)
                 GroupBox10.BackColor = Color.FromArgb(64, 64, 64)
@@ -567,7 +567,7 @@ Partial Public Class Form2
                 Me.BringToFront()
                 ' NOMOVE and NOSIZE keep the position and size just set and change only the
                 ' z-order, so the window stays above non-topmost windows such as the CAD program.
-                SetWindowPos(Me.Handle, HWND_TOPMOST, 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
+                Кабель_редактор.SetWindowPos(Me.Handle, HWND_TOPMOST, 0, 0, 0, 0, SWP_NOMOVE Or SWP_NOSIZE)
                 Me.Update()
 
             Catch ex As Exception

@@ -43,7 +43,7 @@ Partial Public Class Form2
             Try
                 Dim obT4 As String = ""
                 Try
-                    OBRVIN(varAttributesBl, varAttributesBl(2).TextString, obT4)
+                    Form1.OBRVIN(varAttributesBl, varAttributesBl(2).TextString, obT4)
                 Catch ex As Exception
                 End Try
                 Dim obT3() As String = obT4.Split(";")

@@ -11,7 +11,7 @@ Partial Public Class Form2
     ''' calculation exists and that the user confirms. Each exported support gets an XML description
     ''' stored on its own block.
     ''' </summary>
-    Private Sub ToolStripButton73_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton73_Click(sender As Object, e As EventArgs) Handles ToolStripButton73.Click
         Try
             If Form1.progIDstr = "AutoCAD.Application" Then
                 Try
@@ -112,7 +112,7 @@ Partial Public Class Form2
                     Xrec.Delete()
                 Next
             End If
-            Xrec = xMainDict.AddXRecord(XRName)
+            Xrec = xMainDict.AddXRecord(Form1.XRName)
             Dim p As Integer
             ' Counts the rows that will be exported. The filter must stay identical to the one in
             ' the main loop: yellow rows are excluded, and only rows with the checkbox in column 0
@@ -125,7 +125,7 @@ Partial Public Class Form2
             ' The arrays hold count + 1 elements, and element 0 carries the count itself.
             Dim A1(0 To MainIntHex) As Short
             Dim V1(0 To MainIntHex) As Object
-            A1(0) = ALink_INTEGER
+            A1(0) = Form1.ALink_INTEGER
             V1(0) = MainIntHex
             Dim N As Integer = 1
             ToolStripProgressBar1.Visible = True
@@ -606,7 +606,7 @@ Partial Public Class Form2
                                                New With {.Name = "Наименование стойки", .Value = poor(7), .MUnit = ""}, _
                                                New With {.Name = "Наличие грозозащитного троса", .Value = poor(8), .MUnit = "шт."}, _
                                                New With {.Name = "Наличие оттяжки", .Value = poor(9), .MUnit = "шт."}}}
-                            Dim strResult As String = GetXmlStringToObject(_TestStruct)
+                            Dim strResult As String = Form1.GetXmlStringToObject(_TestStruct)
 
                             '''''''''''''''''''''''''''''''''''''''''''''''''''
 
@@ -617,7 +617,7 @@ Partial Public Class Form2
                                 ' The XML is stored on the block's own extension dictionary under
                                 ' MyPropertyKey as a single text value with group code 1. A
                                 ' failure here is swallowed and the support is left without data.
-                                Dim oXRec As Object = oDic.AddXRecord(MyPropertyKey)
+                                Dim oXRec As Object = oDic.AddXRecord(Form1.MyPropertyKey)
                                 oXRec.SetXRecordData(New Short() {1}, New Object() {strResult})
                             Catch ex As Exception
                             End Try

@@ -712,7 +712,7 @@ Partial Class Form2
         Me.ComboBox37.Name = "ComboBox37"
         Me.ComboBox37.Size = New System.Drawing.Size(77, 27)
         Me.ComboBox37.Sorted = True
-        Me.ComboBox37.TabIndex = ALink_INTEGER
+        Me.ComboBox37.TabIndex = Form1.ALink_INTEGER
         Me.ToolTip1.SetToolTip(Me.ComboBox37, "Изменение проводов для ВЛН")
         Me.ComboBox37.Visible = False
         '

@@ -13,7 +13,7 @@ Partial Public Class Form2
     Friend WithEvents TabPage4 As TabPage
     Friend WithEvents TabPage1 As TabPage
 
-    Private Sub ToolStripMenuItem56_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem56_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem56.Click
         ' A failing call skips every page after it, because the empty Catch swallows the
         ' exception.
         Try

@@ -7,7 +7,6 @@ Partial Public Class Form2
     ''' Same value as MsgBoxStyle.SystemModal (4096), so the question below stays above other
     ''' windows.
     ''' </summary>
-    Const TopMostMsg As Integer = 4096
 
 
     Private Sub Button21_Click(sender As Object, e As EventArgs) Handles Button21.Click

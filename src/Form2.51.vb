@@ -4,7 +4,7 @@ Imports System.Drawing.Printing
 Partial Public Class Form2
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button6_Click(sender As Object, e As EventArgs)
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         ' When this flag is 1, selection and calculation are skipped and only the form state is
         ' restored.
         If Первоначальная.MOZHNO99 = 1 Then GoTo ShowForm
@@ -373,7 +373,7 @@ ShowForm:
 
         End Try
     End Sub
-    Private Sub Button31_Click(sender As Object, e As EventArgs)
+    Private Sub Button31_Click(sender As Object, e As EventArgs) Handles Button31.Click
         Try
             If Button31.Text = "Скрыть панель" Then
                 Button31.Text = "Показать панель"
@@ -439,7 +439,7 @@ ShowForm:
             ' The catalogue is looked up only for a checked row whose column 3 cell is not marked
             ' red or yellow.
             If DataGridView101.CurrentCell.ColumnIndex = 3 And DataGridView101.Rows(DataGridView101.CurrentRow.Index).Cells(0).Value = True And DataGridView101(3, DataGridView101.CurrentRow.Index).Style.BackColor <> Color.Red And DataGridView101(3, DataGridView101.CurrentRow.Index).Style.BackColor <> Color.Yellow Then
-                INFOKATALOGPR(DataGridView101.Rows(DataGridView101.CurrentRow.Index).Cells(1).Value + " " + DataGridView101.Rows(DataGridView101.CurrentRow.Index).Cells(4).Value)
+                Form1.INFOKATALOGPR(DataGridView101.Rows(DataGridView101.CurrentRow.Index).Cells(1).Value + " " + DataGridView101.Rows(DataGridView101.CurrentRow.Index).Cells(4).Value, "", 2, "", DataGridView101)
 
             End If
 

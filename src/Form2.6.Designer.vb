@@ -324,7 +324,7 @@ Partial Class Form2
         Me.ContextMenuStrip9.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.Table
         Me.ContextMenuStrip9.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip9.ShowImageMargin = False
-        Me.ContextMenuStrip9.Size = New System.Drawing.Size(193, ALink_INTEGER)
+        Me.ContextMenuStrip9.Size = New System.Drawing.Size(193, Form1.ALink_INTEGER)
         '
         'ToolStripMenuItem21
         '
@@ -409,7 +409,7 @@ Partial Class Form2
         Me.DataGridViewTextBoxColumn30.Name = "DataGridViewTextBoxColumn30"
         Me.DataGridViewTextBoxColumn30.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DataGridViewTextBoxColumn30.ToolTipText = "Единица измерения"
-        Me.DataGridViewTextBoxColumn30.Width = ALink_INTEGER
+        Me.DataGridViewTextBoxColumn30.Width = Form1.ALink_INTEGER
         '
         'DataGridViewTextBoxColumn31
         '
@@ -914,7 +914,7 @@ Partial Class Form2
         Me.DataGridViewTextBoxColumn73.Name = "DataGridViewTextBoxColumn73"
         Me.DataGridViewTextBoxColumn73.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
         Me.DataGridViewTextBoxColumn73.ToolTipText = "Количество"
-        Me.DataGridViewTextBoxColumn73.Width = ALink_INTEGER
+        Me.DataGridViewTextBoxColumn73.Width = Form1.ALink_INTEGER
         '
         'DataGridViewTextBoxColumn74
         '

@@ -330,7 +330,7 @@ Partial Public Class Form2
                     If DataGridView1.CurrentCell.Value IsNot Nothing Then
                         Try
 
-                            For io = 0 To Первоначальная_База.DataGridView5.Rows.Count - 1
+                            For io As Integer = 0 To Первоначальная_База.DataGridView5.Rows.Count - 1
                                 ' The catalogue name is columns 1 and 2 joined by one space, and
                                 ' it must equal the cell text exactly. The first matching
                                 ' catalogue row is used.

@@ -352,7 +352,7 @@ Partial Public Class Form2
                                             Catch ex As Exception
                                                 DataGridView13.CurrentCell = DataGridView13(0, 0)
                                             End Try
-                                            For tt = DataGridView13.CurrentCell.RowIndex To DataGridView13.RowCount - 1
+                                            For tt As Integer = DataGridView13.CurrentCell.RowIndex To DataGridView13.RowCount - 1
                                                 Try
                                                     Dim SAdd As String = Первоначальная_База.DataGridView2(1, i).Value
                                                     Dim Izd As String = Первоначальная_База.DataGridView2(10, i).Value

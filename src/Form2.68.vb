@@ -56,10 +56,10 @@ Partial Public Class Form2
                                             ' Attaches to a running instance first. For AutoCAD it
                                             ' then tries the version-specific ProgID, and only
                                             ' after that does it start a new instance.
-                                            Spec = System.Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                                            Spec = Marshal.GetActiveObject(Form1.progIDstr)
                                         Catch ex11 As Exception
                                             Try
-                                                Spec = System.Runtime.InteropServices.Marshal.GetActiveObject("AutoCAD.Application.18.1")
+                                                Spec = Marshal.GetActiveObject("AutoCAD.Application.18.1")
                                             Catch ex14 As Exception
                                                 Try
                                                     Dim AutoCADType As Type = Type.GetTypeFromProgID("AutoCAD.Application")
@@ -80,7 +80,7 @@ Partial Public Class Form2
 
                                     If Form1.progIDstr = "NanoCAD.Application" Then
                                         Try
-                                            Spec = System.Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                                            Spec = Marshal.GetActiveObject(Form1.progIDstr)
                                         Catch ex20 As Exception
                                             Try
                                                 Dim AutoCADType As Type = Type.GetTypeFromProgID("NanoCAD.Application")
@@ -94,7 +94,7 @@ Partial Public Class Form2
 
                                     If Form1.progIDstr = "BricscadApp.AcadApplication" Then
                                         Try
-                                            Spec = System.Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                                            Spec = Marshal.GetActiveObject(Form1.progIDstr)
                                         Catch ex32 As Exception
                                             Try
                                                 Dim AutoCADType As Type = Type.GetTypeFromProgID("BricscadApp.AcadApplication")
@@ -308,10 +308,10 @@ Partial Public Class Form2
 
                                     If Form1.progIDstr = "AutoCAD.Application" Then
                                         Try
-                                            Spec = System.Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                                            Spec = Marshal.GetActiveObject(Form1.progIDstr)
                                         Catch ex11 As Exception
                                             Try
-                                                Spec = System.Runtime.InteropServices.Marshal.GetActiveObject("AutoCAD.Application.18.1")
+                                                Spec = Marshal.GetActiveObject("AutoCAD.Application.18.1")
                                             Catch ex14 As Exception
                                                 Try
                                                     Dim AutoCADType As Type = Type.GetTypeFromProgID("AutoCAD.Application")
@@ -328,7 +328,7 @@ Partial Public Class Form2
 
                                     If Form1.progIDstr = "NanoCAD.Application" Then
                                         Try
-                                            Spec = System.Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                                            Spec = Marshal.GetActiveObject(Form1.progIDstr)
                                         Catch ex20 As Exception
                                             Try
                                                 Dim AutoCADType As Type = Type.GetTypeFromProgID("NanoCAD.Application")
@@ -342,7 +342,7 @@ Partial Public Class Form2
 
                                     If Form1.progIDstr = "BricscadApp.AcadApplication" Then
                                         Try
-                                            Spec = System.Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                                            Spec = Marshal.GetActiveObject(Form1.progIDstr)
                                         Catch ex32 As Exception
                                             Try
                                                 Dim AutoCADType As Type = Type.GetTypeFromProgID("BricscadApp.AcadApplication")

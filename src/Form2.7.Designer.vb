@@ -714,7 +714,7 @@ Partial Class Form2
         CheckBox4.Name = "CheckBox4"
         CheckBox4.Padding = New System.Windows.Forms.Padding(0, 5, 0, 2)
         CheckBox4.Size = New System.Drawing.Size(204, 28)
-        CheckBox4.TabIndex = ALink_INTEGER
+        CheckBox4.TabIndex = Form1.ALink_INTEGER
         CheckBox4.Text = "Проверка по типовому..."
         CheckBox4.UseVisualStyleBackColor = True
         TableLayoutPanel2.ColumnCount = 3

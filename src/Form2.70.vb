@@ -39,7 +39,7 @@ Partial Public Class Form2
         End Try
     End Sub
 
-    Private Sub ToolStripButton47_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton47_Click(sender As Object, e As EventArgs) Handles ToolStripButton47.Click
         Try
             If VidSPEC = 1 Then
                 Dim MSG As String = "ОТСОРТИРОВАТЬ таблицу по алфавиту???"

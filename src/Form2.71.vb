@@ -1,7 +1,7 @@
 Partial Public Class Form2
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripButton51_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton51_Click(sender As Object, e As EventArgs) Handles ToolStripButton51.Click
         Try
             ' j numbers the top-level items across all lists. The cable block is always item 1, so
             ' its lines are 1.1, 1.2 and so on, and later lists continue from 2.

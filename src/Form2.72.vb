@@ -4,10 +4,9 @@ Partial Public Class Form2
     ''' <summary>
     ''' Added to the style of the delete confirmation prompts.
     ''' </summary>
-    Const TopMostMsg As Integer = &H1000&
 
 #Region "Колонка Стоимость в таблице доп.работ"
-    Private Sub ToolStripButton48_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton48_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton48.Click
         Try
             ' Clearing first is required because both branches write rows by index from 0 and
             ' number them from RowCount, which assumes an empty grid.
@@ -145,7 +144,7 @@ Partial Public Class Form2
     ''' header rows and pink (255,192,192) marks section header rows throughout this region, so
     ''' those cells are never repainted.
     ''' </summary>
-    Private Sub DataGridView33_CellMouseLeave(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView33_CellMouseLeave(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView33.CellMouseLeave
         Try
             ' An index of -1 is the grid's own header row or column, which has no cells to paint.
             If e.ColumnIndex <> -1 And e.RowIndex <> -1 Then
@@ -163,7 +162,7 @@ Partial Public Class Form2
     ''' Hover highlight for the whole row. The colour follows Первоначальная.STILLEPRPO: only 0, 1
     ''' and 2 change the back colour, while the text turns white for any value.
     ''' </summary>
-    Private Sub DataGridView33_CellMouseMove(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub DataGridView33_CellMouseMove(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView33.CellMouseMove
         Try
             If e.ColumnIndex <> -1 And e.RowIndex <> -1 Then
                 For i = 0 To DataGridView33.ColumnCount - 1
@@ -189,7 +188,7 @@ Partial Public Class Form2
     ''' Column 5 deletes rows on click, so both Delete and Ctrl+V skip it. Paste puts the whole
     ''' clipboard text into every selected cell, without splitting it into rows or columns.
     ''' </summary>
-    Private Sub DataGridView33_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub DataGridView33_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles DataGridView33.KeyDown
         Try
             If e.KeyCode = Keys.Delete Then
                 For i = 0 To DataGridView33.SelectedCells.Count - 1
@@ -212,7 +211,7 @@ Partial Public Class Form2
     ''' Moves the current ordinary row one place down within its block. It never crosses a yellow or
     ''' pink header and does nothing on the last row.
     ''' </summary>
-    Private Sub ToolStripButton54_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton54_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton54.Click
         Try
             Dim gg As Integer = DataGridView33.CurrentRow.Index
             Dim delimetr As String() = {"."}
@@ -253,7 +252,7 @@ Partial Public Class Form2
     ''' <summary>
     ''' Mirror of the move-down handler. It stops at the first row or directly under a header.
     ''' </summary>
-    Private Sub ToolStripButton55_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton55_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton55.Click
         Try
             Dim gg As Integer = DataGridView33.CurrentRow.Index
             Dim delimetr As String() = {"."}
@@ -288,7 +287,7 @@ Partial Public Class Form2
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ToolStripButton56_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton56_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton56.Click
         Try
             ' Inserts an empty, unnumbered row below the current cell. With no current cell, the
             ' Catch appends the row at the end instead.
@@ -302,7 +301,7 @@ Partial Public Class Form2
     ''' are renumbered. A category or section header takes its whole block after confirmation, with
     ''' no renumbering.
     ''' </summary>
-    Private Sub ToolStripButton57_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton57_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton57.Click
         Try
             If DataGridView33.Item(1, DataGridView33.CurrentRow.Index).Style.BackColor <> Color.Yellow And DataGridView33.Item(1, DataGridView33.CurrentRow.Index).Style.BackColor <> Color.FromArgb(255, 192, 192) Then
                 Dim gg As Integer = DataGridView33.CurrentRow.Index
@@ -393,7 +392,7 @@ Partial Public Class Form2
     ''' A click in column 5 deletes exactly as ToolStripButton57_Click does, so the two copies must
     ''' change together. It acts on CurrentRow, not e.RowIndex.
     ''' </summary>
-    Private Sub DataGridView33_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView33_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView33.CellContentClick
         Try
             If e.ColumnIndex = 5 Then
                 If DataGridView33.Item(1, DataGridView33.CurrentRow.Index).Style.BackColor <> Color.Yellow And DataGridView33.Item(1, DataGridView33.CurrentRow.Index).Style.BackColor <> Color.FromArgb(255, 192, 192) Then

@@ -5,7 +5,7 @@ Imports Newtonsoft.Json
 Partial Public Class Form2
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripButton58_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton58_Click(sender As Object, e As EventArgs) Handles ToolStripButton58.Click
         Try
             Dim a As String = "Отсортировать таблицу по алфавиту???"
             Dim title As String
@@ -67,7 +67,7 @@ Partial Public Class Form2
     ''' Plain numbering runs on across sections without restarting, and blanks header rows, found by
     ''' column 0 colour. Example: header, a, b, header, c gives "", 1, 2, "", 3.
     ''' </summary>
-    Private Sub ToolStripMenuItem46_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem46_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem46.Click
         Try
             Dim ProdID As Integer = 1
             Dim ind As Integer = 1
@@ -97,7 +97,7 @@ Partial Public Class Form2
     ''' column 1. ProdID holds the next header number, so the current header is ProdID - 1. Example:
     ''' header 1, subsection 1.1, items 1.1.1 and 1.1.2, next subsection 1.2.
     ''' </summary>
-    Private Sub ToolStripMenuItem47_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem47_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem47.Click
         Try
             Dim ProdID As Integer = 1
             Dim ind As Integer = 1

@@ -8,7 +8,7 @@ Partial Public Class Form2
     ''' Exports the work-volume grid into the first table of a Word template, saves it under a
     ''' chosen name and leaves it open.
     ''' </summary>
-    Private Sub ToolStripButton49_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton49_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton49.Click
         Try
             Dim app_Word, doc, t As Object
             app_Word = New Object()

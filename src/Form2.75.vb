@@ -10,10 +10,9 @@ Partial Public Class Form2
     ''' Passed as a MsgBoxStyle flag; 4096 is the SystemModal value, so the prompt stays above other
     ''' windows.
     ''' </summary>
-    Private Const TopMostMsg As Integer = 4096
 
 
-    Private Sub ToolStripButton50_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton50_Click(sender As Object, e As EventArgs) Handles ToolStripButton50.Click
         Try
             Dim app As Object = New Object
             Dim doc As Object = New Object

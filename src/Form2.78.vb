@@ -31,17 +31,17 @@ Partial Public Class Form2
         ' or NaN, so these Try blocks do not catch either case. A NaN span means that critical
         ' span does not exist.
         Try
-            x013 = 2 * Qср / V1 * Math.Sqrt(6 * ((Qср - Q_) / Eупр + a * (tср - tmin)) / (1 - (Qср / Q_) ^ 2))
+            x013 = 2 * Qср / V1 * System.Math.Sqrt(6 * ((Qср - Q_) / Eупр + a * (tср - tmin)) / (1 - (Qср / Q_) ^ 2))
         Catch ex As Exception
 
         End Try
         Try
-            x014 = 4.9 * Q_ / V1 * Math.Sqrt(a * (tras - tmin) / ((V100 / V1) ^ 2 - 1))
+            x014 = 4.9 * Q_ / V1 * System.Math.Sqrt(a * (tras - tmin) / ((V100 / V1) ^ 2 - 1))
         Catch ex As Exception
 
         End Try
         Try
-            x015 = 4.9 * Q_ / V1 * Math.Sqrt(((Q_ - Qср) / Eупр + a * (tras - tср)) / ((V100 / V1) ^ 2 - (Q_ / Qср) ^ 2))
+            x015 = 4.9 * Q_ / V1 * System.Math.Sqrt(((Q_ - Qср) / Eупр + a * (tras - tср)) / ((V100 / V1) ^ 2 - (Q_ / Qср) ^ 2))
         Catch ex As Exception
 
         End Try

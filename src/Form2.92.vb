@@ -12,7 +12,7 @@ Partial Public Class Form2
         ' swallowed, and the first GetPoint then falls into the Catch that reopens Построение.
         If Form1.progIDstr = "AutoCAD.Application" Then
             Try
-                AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                AcadApp = Marshal.GetActiveObject(Form1.progIDstr)
                 oDoc = AcadApp.ActiveDocument 'выбор активного доумента в приложении
                 AcadApp.Visible = True
             Catch
@@ -31,7 +31,7 @@ Partial Public Class Form2
         End If
         If Form1.progIDstr = "NanoCAD.Application" Then
             Try
-                AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                AcadApp = Marshal.GetActiveObject(Form1.progIDstr)
                 oDoc = AcadApp.ActiveDocument 'выбор активного доумента в приложении
             Catch
                 MsgBox("Не запущен NanoCAD!!!", vbOKOnly + vbCritical + vbSystemModal, "Ошибка")
@@ -47,7 +47,7 @@ Partial Public Class Form2
         End If
         If Form1.progIDstr = "BricscadApp.AcadApplication" Then
             Try
-                AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                AcadApp = Marshal.GetActiveObject(Form1.progIDstr)
                 oDoc = AcadApp.ActiveDocument 'выбор активного доумента в приложении
             Catch
                 MsgBox("Не запущен BricsCAD!!!", vbOKOnly + vbCritical + vbSystemModal, "Ошибка")

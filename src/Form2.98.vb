@@ -185,9 +185,9 @@ Partial Public Class Form2
 
     Private Sub ToolStrip1_ItemClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStrip1.SizeChanged
         Try
-            ' This runs when the strip is resized, and keeps the progress bar ALink_INTEGER
+            ' This runs when the strip is resized, and keeps the progress bar Form1.ALink_INTEGER
             ' narrower than the strip.
-            ToolStripProgressBar1.Width = ToolStrip1.Width - ALink_INTEGER
+            ToolStripProgressBar1.Width = ToolStrip1.Width - Form1.ALink_INTEGER
         Catch ex As Exception
 
         End Try

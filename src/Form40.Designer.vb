@@ -4,9 +4,6 @@ Partial Public Class Form40
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Me.ToolStrip1.SuspendLayout()
-        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.SuspendLayout()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.ToolStripProgressBar2 = New System.Windows.Forms.ToolStripProgressBar()
         Me.DataGridView1 = New System.Windows.Forms.DataGridView()
@@ -90,6 +87,9 @@ Partial Public Class Form40
         Me.Кол = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Монохром = New System.Windows.Forms.DataGridViewComboBoxColumn()
         Me.СтолбецПечать = New System.Windows.Forms.DataGridViewButtonColumn()
+        Me.ToolStrip1.SuspendLayout()
+        CType(Me.DataGridView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
         '
         'ToolStrip1
         '

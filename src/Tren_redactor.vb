@@ -189,7 +189,7 @@ Partial Public Class Редактор_траншеи
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ComboBox6T_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox6T_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox6T.SelectedIndexChanged
         Try
             For i As Integer = 0 To Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows.Count - 1 Step +1
                 ' Only catalog rows whose column 3 is "Плита" can set PlitaT.
@@ -211,7 +211,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub ComboBox7T_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox7T_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox7T.SelectedIndexChanged
         Try
             ' An empty PlitaT hides the size label and clears the area box.
             If PlitaT <> "" Then
@@ -246,7 +246,7 @@ Partial Public Class Редактор_траншеи
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub Button9T_Click(sender As Object, e As EventArgs)
+    Private Sub Button9T_Click(sender As Object, e As EventArgs) Handles Button9T.Click
         Try
             If ComboBox1T.Text = "" Then
                 MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
@@ -350,7 +350,7 @@ Partial Public Class Редактор_траншеи
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub TextBox6T_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub TextBox6T_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox6T.KeyDown
         Try
             If e.KeyCode = Keys.Enter Then
                 Button9T.PerformClick()
@@ -359,7 +359,7 @@ Partial Public Class Редактор_траншеи
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub Button14T_Click(sender As Object, e As EventArgs)
+    Private Sub Button14T_Click(sender As Object, e As EventArgs) Handles Button14T.Click
         Try
             If ComboBox1T.Text = "" Then
                 MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")

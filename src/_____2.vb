@@ -12,7 +12,7 @@ Partial Public Class Кабель_редактор
     Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
 
-    Private Sub CheckBox5_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox5_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox5.CheckedChanged
         ' Any nonzero koff skips the whole refilter and leaves row visibility as it is.
         If koff = 0 Then
             Try

@@ -26,7 +26,7 @@ Partial Public Class Редактор
         If progIDstr = "AutoCAD.Application" Then
             Try
                 ' GetActiveObject throws when no running instance is registered under this ProgID.
-                AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
                 AcadApp.Visible = True
             Catch
                 MsgBox("Не запущен AutoCAD!!!", vbCritical + vbSystemModal, "Ошибка")
@@ -50,7 +50,7 @@ Partial Public Class Редактор
 
         If progIDstr = "NanoCAD.Application" Then
             Try
-                AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
             Catch
                 MsgBox("Не запущен NanoCAD!!!", vbCritical + vbSystemModal, "Ошибка")
                 GoTo KONEC
@@ -72,7 +72,7 @@ Partial Public Class Редактор
 
         If progIDstr = "BricscadApp.AcadApplication" Then
             Try
-                AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
             Catch
                 MsgBox("Не запущен BricsCAD!!!", vbCritical + vbSystemModal, "Ошибка")
                 GoTo KONEC

@@ -4,7 +4,7 @@ Imports System.Runtime.InteropServices
 Partial Public Class Редактор
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         'ЗАГРУЗКА ВСЕХ СЛОЕВ В ТАБЛИЦУ И ПОИСК БЛОКОВ В ОБЩЕЙ МАССЕ И НА СЛОЯХ
         If Первоначальная.MOZHNO99 = 1 Then
             ' This jumps straight to the end block, which hides the progress bar and clears koff

@@ -2,7 +2,6 @@ Partial Public Class Редактор
     Inherits System.Windows.Forms.Form
 
     Public stroka, stroka1 As Integer
-    Private Const WM_SETREDRAW As Int32 = 11
 
     Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
@@ -22,7 +21,7 @@ Partial Public Class Редактор
     Friend WithEvents ToolStripComboBox7 As System.Windows.Forms.ToolStripComboBox
     Friend WithEvents ContextMenuStrip13 As System.Windows.Forms.ContextMenuStrip
 
-    Private Sub DataGridView1_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataGridView1_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView1.CurrentCellDirtyStateChanged
         Try
             If DataGridView1.CurrentCell.ColumnIndex >= 30 And DataGridView1.CurrentCell.ColumnIndex <= 39 Then
                 ' Ending the edit as soon as a checkbox in columns 30 to 39 turns dirty commits
@@ -35,7 +34,7 @@ Partial Public Class Редактор
         End Try
     End Sub
 
-    Private Sub DataGridView1_CellMouseDown(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub DataGridView1_CellMouseDown(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseDown
         Try
             ' A click in column 1 keeps the existing selection and records the clicked row and
             ' column, which is unlike the handling of columns above 1.
@@ -192,7 +191,7 @@ Partial Public Class Редактор
         End Try
     End Sub
 
-    Private Sub DataGridView1_CellMouseLeave(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellMouseLeave(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellMouseLeave
         Try
             If Not e.ColumnIndex = -1 And Not e.RowIndex = -1 Then
                 For i = 0 To DataGridView1.ColumnCount - 1
@@ -206,7 +205,7 @@ Partial Public Class Редактор
         End Try
     End Sub
 
-    Private Sub DataGridView1_CellMouseMove(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub DataGridView1_CellMouseMove(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseMove
         Try
             If Not e.ColumnIndex = -1 And Not e.RowIndex = -1 Then
                 For i = 0 To DataGridView1.ColumnCount - 1
@@ -225,7 +224,7 @@ Partial Public Class Редактор
         End Try
     End Sub
 
-    Private Sub DataGridView1_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         Try
             If Not e.RowIndex < 0 Then
                 If DataGridView1.Item(1, e.RowIndex).Value = True Then

@@ -7,7 +7,7 @@ Imports System.ComponentModel
 Partial Public Class Редактор
     Inherits System.Windows.Forms.Form
 
-    Private Sub DataGridView1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
         ' Header clicks (row -1) and columns 30 and above are ignored. Each column action has its
         ' own Try, so a failure in one still lets the later checks run.
         If e.RowIndex >= 0 And e.ColumnIndex < 30 Then

@@ -15,7 +15,7 @@ Partial Public Class Редактор
     Friend WithEvents ToolStripComboBox1 As System.Windows.Forms.ToolStripComboBox
     Friend WithEvents ToolStripSplitButton5 As System.Windows.Forms.ToolStripSplitButton
 
-    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         ' Block the other filter handlers while their boxes are set back to "!Все" below.
         ' Otherwise each assignment would trigger a full refilter.
         koff = 1
@@ -138,7 +138,7 @@ Partial Public Class Редактор
     ''' ComboBox2–5 share this body, so a change to one must be copied to all four. Filters combine:
     ''' a row stays visible only if it passes every active one.
     ''' </summary>
-    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
         If koff = 0 Then
             Try
                 Dim i, k As Integer
@@ -210,7 +210,7 @@ Partial Public Class Редактор
             End Try
         End If
     End Sub
-    Private Sub ComboBox4_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox4_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox4.SelectedIndexChanged
         If koff = 0 Then
             Try
                 Dim i, k As Integer
@@ -243,7 +243,7 @@ Partial Public Class Редактор
             End Try
         End If
     End Sub
-    Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox5.SelectedIndexChanged
         If koff = 0 Then
             Try
                 Dim i, k As Integer

@@ -337,7 +337,7 @@ Partial Public Class Редактор
     ''' Marks every visible row as being worked on. Hidden rows keep their flag, colour and
     ''' read-only state.
     ''' </summary>
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
         koff = 1
         Try
             Dim a As Integer
@@ -388,7 +388,7 @@ Partial Public Class Редактор
     ''' <summary>
     ''' Unmarks every visible row. It makes the row read-only and colours it by theme.
     ''' </summary>
-    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
         koff = 1
         Try
             Dim a As Integer
@@ -539,7 +539,7 @@ Partial Public Class Редактор
     ''' Marks only the row at index stroka and unmarks every other visible row, so at most one
     ''' visible row stays marked.
     ''' </summary>
-    Private Sub ToolStripMenuItem12_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem12_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem12.Click
         koff = 1
         Try
             Dim a As Integer

@@ -1,7 +1,6 @@
 Partial Public Class Редактор
     Inherits System.Windows.Forms.Form
 
-    Private Const WM_SETREDRAW As Integer = &HB
     Private Sub ToolStripMenuItem38_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem38.Click
         Try
             Try
@@ -88,7 +87,7 @@ Partial Public Class Редактор
                     DataGridView1.Item(37, i).Value = False
                     Try
 
-                        If SPE = 1 Then OBORUD1(38, "8]", i)
+                        If SPE = 1 Then OBORUD1(37, "8]", i)
 
                     Catch ex As Exception
 

@@ -67,11 +67,11 @@ Partial Public Class Редактор
     ''' </summary>
     Dim masBLOCK2023(501, 55) As String
 
-    Public Shared Sub SetDoubleBuffered(ByVal control As Control)
+    Public Shared Sub SetDoubleBuffered(ByVal control As System.Windows.Forms.Control)
         ' DoubleBuffered is protected on Control, so it is set through reflection with NonPublic
         ' instance binding. Painting then goes through an off-screen buffer, which cuts flicker on
         ' large grids. Passing Nothing makes the call throw.
-        GetType(Control).InvokeMember("DoubleBuffered", Reflection.BindingFlags.SetProperty Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, control, New Object() {True})
+        GetType(System.Windows.Forms.Control).InvokeMember("DoubleBuffered", Reflection.BindingFlags.SetProperty Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, control, New Object() {True})
     End Sub
     Public progIDstr As String = ""
     Public Obhandle As String = ""
@@ -96,7 +96,7 @@ Partial Public Class Редактор
     ''' same time-based seed and return the same values.
     ''' </summary>
     Private rng As New Random()
-    Dim POSLKOF As Integer = 1
+    Public POSLKOF As Integer = 1
     Dim NOVIYBlock As Integer = 0
 
     ''' <summary>
@@ -109,7 +109,7 @@ Partial Public Class Редактор
     ''' swallowed, so hovering never raises an error. The MouseEnter handlers below repeat this for
     ''' the other toolbar buttons.
     ''' </summary>
-    Private Sub ToolStripButton1_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton1_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton1.MouseEnter
         Try
             Me.Focus()
             Me.Select()
@@ -118,7 +118,7 @@ Partial Public Class Редактор
         End Try
     End Sub
 
-    Private Sub ToolStripButton2_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton2_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton2.MouseEnter
         Try
             Me.Focus()
             Me.Select()
@@ -127,7 +127,7 @@ Partial Public Class Редактор
         End Try
     End Sub
 
-    Private Sub ToolStripButton3_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton3_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton3.MouseEnter
         Try
             Me.Focus()
             Me.Select()
@@ -136,7 +136,7 @@ Partial Public Class Редактор
         End Try
     End Sub
 
-    Private Sub ToolStripButton4_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton4_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton4.MouseEnter
         Try
             Me.Focus()
             Me.Select()
@@ -145,7 +145,7 @@ Partial Public Class Редактор
         End Try
     End Sub
 
-    Private Sub ToolStripButton5_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton5_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton5.MouseEnter
         Try
             Me.Focus()
             Me.Select()
@@ -154,7 +154,7 @@ Partial Public Class Редактор
         End Try
     End Sub
 
-    Private Sub ToolStripButton6_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton6_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton6.MouseEnter
         Try
             Me.Focus()
             Me.Select()
@@ -163,7 +163,7 @@ Partial Public Class Редактор
         End Try
     End Sub
 
-    Private Sub ToolStripButton7_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton7_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton7.MouseEnter
         Try
             Me.Focus()
             Me.Select()
@@ -172,7 +172,7 @@ Partial Public Class Редактор
         End Try
     End Sub
 
-    Private Sub ToolStripButton8_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton8_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton8.MouseEnter
         Try
             Me.Focus()
             Me.Select()
@@ -181,7 +181,7 @@ Partial Public Class Редактор
         End Try
     End Sub
 
-    Private Sub ToolStripButton9_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton9_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton9.MouseEnter
         Try
             Me.Focus()
             Me.Select()
@@ -190,7 +190,7 @@ Partial Public Class Редактор
         End Try
     End Sub
 
-    Private Sub ToolStripButton10_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton10_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton10.MouseEnter
         Try
             Me.Focus()
             Me.Select()
@@ -199,43 +199,7 @@ Partial Public Class Редактор
         End Try
     End Sub
 
-    Private Sub ToolStripButton11_MouseEnter(sender As Object, e As EventArgs)
-        Try
-            Me.Focus()
-            Me.Select()
-        Catch ex As Exception
-
-        End Try
-    End Sub
-
-
-    Private Sub ToolStripButton13_MouseEnter(sender As Object, e As EventArgs)
-        Try
-            Me.Focus()
-            Me.Select()
-        Catch ex As Exception
-
-        End Try
-    End Sub
-
-    Private Sub ToolStripButton14_MouseEnter(sender As Object, e As EventArgs)
-        Try
-            Me.Focus()
-            Me.Select()
-        Catch ex As Exception
-
-        End Try
-    End Sub
-    Private Sub ToolStripButton15_MouseEnter(sender As Object, e As EventArgs)
-        Try
-            Me.Focus()
-            Me.Select()
-        Catch ex As Exception
-
-        End Try
-    End Sub
-
-    Private Sub ToolStripButton16_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton11_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton11.MouseEnter
         Try
             Me.Focus()
             Me.Select()
@@ -245,13 +209,49 @@ Partial Public Class Редактор
     End Sub
 
 
-    Dim DELAY As Integer = 0
+    Private Sub ToolStripButton13_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton13.MouseEnter
+        Try
+            Me.Focus()
+            Me.Select()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub ToolStripButton14_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton14.MouseEnter
+        Try
+            Me.Focus()
+            Me.Select()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub ToolStripButton15_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton15.MouseEnter
+        Try
+            Me.Focus()
+            Me.Select()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub ToolStripButton16_MouseEnter(sender As Object, e As EventArgs) Handles ToolStripButton16.MouseEnter
+        Try
+            Me.Focus()
+            Me.Select()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+
+    Public DELAY As Integer = 0
     Dim OTM As Integer = 0
     Dim IZMEN As Integer = 0
     Dim MASOBORUD As String = ""
     Dim min100 As Double = 0
     Dim max100 As Double = 0
-    Dim REDSPEC As Integer = 0
+    Public REDSPEC As Integer = 0
     Dim pam1 As String = ""
     Dim pam2 As String = ""
     Dim pam3 As String = ""
@@ -264,7 +264,7 @@ Partial Public Class Редактор
     Dim pam10 As String = ""
     Dim SPE As Integer = 1
     Dim ZNA As Integer = 0
-    Dim ZNA1 As Integer = 0
+    Public ZNA1 As Integer = 0
     ''' <summary>
     ''' These are the Win32 SetWindowPos insert-after handles. -1 keeps the window above all
     ''' non-topmost windows, and -2 returns it to the normal z-order.

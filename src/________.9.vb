@@ -283,7 +283,7 @@ Partial Public Class Редактор
                         DataGridView1(8, j).ToolTipText = "На трассе: " & DataGridView1(8, j).Value
                         Dim kluch2 As String = ""
                         Try
-                            OBRVIN(атрибуты(4).Attribute("Value").Value, атрибуты(3).Attribute("Value").Value, kluch2)
+                            Form1.OBRVINnov(атрибуты(4).Attribute("Value").Value, атрибуты(3).Attribute("Value").Value, kluch2)
                         Catch ex As Exception
                         End Try
                         DataGridView1(9, j).Value = kluch2
@@ -449,7 +449,7 @@ Partial Public Class Редактор
                         Try
                             ' An exception in OBRVIN is ignored, and column 9 is still written
                             ' from kluch2.
-                            OBRVIN(varAttribute(0).TextString, varAttribute(2).TextString, kluch2)
+                            Form1.OBRVINnov(varAttribute(0).TextString, varAttribute(2).TextString, kluch2)
                         Catch ex As Exception
                         End Try
                         DataGridView1(9, j).Value = kluch2

@@ -38,7 +38,7 @@ Partial Public Class Кабель_ГНБ
             Try
                 ' This attaches to a running instance. If none is running, the call throws and the
                 ' message below ends the click.
-                oAcadApplication2 = System.Runtime.InteropServices.Marshal.GetActiveObject(Кабель_основная.progIDstr)
+                oAcadApplication2 = Marshal.GetActiveObject(Кабель_основная.progIDstr)
                 oAcadApplication2.Visible = True
             Catch
                 ' The flags 0 + 16 + 4096 mean an OK button, a critical icon and a system-modal

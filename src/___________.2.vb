@@ -12,7 +12,7 @@ Partial Public Class Добавить_КЛ
     ''' ComboBox1 and the manufacturer in ComboBox2. Any exception is swallowed. The list then keeps
     ''' whatever was added before the failure, and the dependent fields below are not cleared.
     ''' </summary>
-    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
         Try
             ' A Varint of 80 reads from Form1's dataset. Any other value reads the same tables
             ' from Кабель_основная's dataset, and the branching below is repeated unchanged.

@@ -2,13 +2,14 @@ Partial Public Class Добавить_КЛ
     Inherits System.Windows.Forms.Form
 
     Dim NomPoz As Integer
+    Dim rng As New Random()
 
     ''' <summary>
     ''' Fills price, quantity and unit choices for the product named in ComboBox3. The four branches
     ''' follow one pattern and differ only in which dataset and table they read, so a change to one
     ''' branch usually belongs in all four.
     ''' </summary>
-    Private Sub ComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox3.SelectedIndexChanged
         ' Any exception in the lookup is swallowed here, so fields assigned before the failure
         ' keep their new values.
         Try

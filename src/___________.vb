@@ -18,7 +18,7 @@ Partial Public Class Добавить_КЛ
     ''' Refills ComboBox2 with "!Все" followed by each distinct type value, in table order. For
     ''' example, column 9 values "A", "B", "A" give "!Все", "A", "B".
     ''' </summary>
-    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         Try
             If Varint = 80 Then
                 If (ComboBox1.SelectedItem = "!Все") Then

@@ -1,11 +1,6 @@
 Partial Public Class Кабель_каталог
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' 4096 is the value of MsgBoxStyle.SystemModal. Adding it to the style keeps the confirmation
-    ''' box above other windows.
-    ''' </summary>
-    Private Const TopMostMsg As Integer = 4096 '<---this idea is good to use for MsgBox
 
     Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, _
                                                ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick

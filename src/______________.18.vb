@@ -7,7 +7,7 @@ Partial Class Редактор_опоры
     ''' Exit Sub. Row 500 of masBLOCK2023 holds the pole block being edited and row 200 holds one
     ''' attached segment at a time. Any exception ends the whole handler silently.
     ''' </summary>
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         Try
             If koff = 0 Then
                 For ik = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1
@@ -504,7 +504,7 @@ Partial Class Редактор_опоры
                                 If Form1.svoistva(15) <> "0" And Form1.svoistva(15) <> "" Then
                                     Dim spnachs = "" ' Начало части доп
                                     Dim tpodspms = Form1.svoistva(15).ToString.Split("^")
-                                    For tt = 0 To tpodspms.Length - 1
+                                    For tt As Integer = 0 To tpodspms.Length - 1
                                         Dim tpodspm = tpodspms(tt).Split("*")
                                         Dim tpodspmz = tpodspm(0).Split(";")
                                         ' Columns 16 and 24 are joined with no separator. The last

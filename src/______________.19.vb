@@ -1,7 +1,7 @@
 Partial Public Class Редактор_опоры
     Inherits System.Windows.Forms.Form
 
-    Private Sub TrackBar1_Scroll(sender As Object, e As EventArgs)
+    Private Sub TrackBar1_Scroll(sender As Object, e As EventArgs) Handles TrackBar1.Scroll
         Try
             If koff = 0 Then
                 ' Only positions strictly between the two ends update the boxes.
@@ -23,7 +23,7 @@ Partial Public Class Редактор_опоры
 
     End Sub
 
-    Private Sub TextBoxLL_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TextBoxLL_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxLL.KeyPress
         ' Lets through digits, comma, dot, minus and backspace; every other key is dropped.
         If Not (Char.IsDigit(e.KeyChar)) Then
             If Not e.KeyChar = "," Then
@@ -38,7 +38,7 @@ Partial Public Class Редактор_опоры
         End If
     End Sub
 
-    Private Sub TextBoxLR_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TextBoxLR_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBoxLR.KeyPress
         If Not (Char.IsDigit(e.KeyChar)) Then
             If Not e.KeyChar = "," Then
                 If Not e.KeyChar = "." Then
@@ -52,7 +52,7 @@ Partial Public Class Редактор_опоры
         End If
     End Sub
 
-    Private Sub TextBoxLR_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBoxLR_TextChanged(sender As Object, e As EventArgs) Handles TextBoxLR.TextChanged
         Try
             Form1.CSIFRA(TextBoxLR)
             If koff = 0 Then

@@ -7,7 +7,7 @@ Imports Newtonsoft.Json.Linq
 Partial Public Class Редактор_опоры
     Inherits System.Windows.Forms.Form
 
-    Private Sub DataGridView5_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DataGridView5_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DataGridView5.CurrentCellDirtyStateChanged
         Try
             ' Columns 0, 1 and 11 stay uneditable: dropping the current cell abandons the pending
             ' edit.

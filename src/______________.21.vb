@@ -9,7 +9,7 @@ Partial Public Class Редактор_опоры
     ''' chained-pole editor, 13 the leader editor and 16 deletes the branch. Column 2 holds the
     ''' block handle and column 3 the branch number. Every failure is swallowed by the outer Catch.
     ''' </summary>
-    Private Sub DataGridView5_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridView5_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView5.CellClick
         Try
 
             ' The test uses the current cell's column, and that cell is then moved to the clicked

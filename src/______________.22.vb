@@ -4,7 +4,7 @@ Imports System.Windows
 Partial Public Class Редактор_опоры
     Inherits System.Windows.Forms.Form
 
-    Private Sub DataGridView5_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub DataGridView5_KeyDown(sender As Object, e As KeyEventArgs) Handles DataGridView5.KeyDown
         Try
             If e.KeyCode = Keys.Delete Or e.KeyCode = Keys.Back Then
                 For I As Integer = 0 To DataGridView5.SelectedCells.Count - 1
@@ -19,7 +19,7 @@ Partial Public Class Редактор_опоры
         End Try
     End Sub
 
-    Public Sub editStart11(sender As Object, e As DataGridViewEditingControlShowingEventArgs)
+    Public Sub editStart11(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView5.EditingControlShowing
         Try
             If (DataGridView5.CurrentCell.ColumnIndex = 6 Or DataGridView5.CurrentCell.ColumnIndex = 7 Or DataGridView5.CurrentCell.ColumnIndex = DISTANCE) Then
                 AddHandler DataGridView5.EditingControl.TextChanged, AddressOf CellEditing11

@@ -16,7 +16,7 @@ Partial Public Class Редактор_опоры
     ''' mode: index 0 means the user picks each point, index 1 means directions are found
     ''' automatically.
     ''' </summary>
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Try
             ' When FunCADprov leaves 1 in t, the command ends before any prompt.
             Dim t = 0

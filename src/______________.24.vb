@@ -8,7 +8,7 @@ Partial Public Class Редактор_опоры
     ''' the route table. Each step has its own Try whose errors are ignored, so a failed step leaves
     ''' the drawing as far as it got and later steps still run.
     ''' </summary>
-    Private Sub Button4_Click(sender As Object, e As EventArgs)
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim VyhTolshina As Double
         Try
             Dim vremprov As Integer = 0

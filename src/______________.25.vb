@@ -152,7 +152,7 @@ Partial Public Class Редактор_опоры
                                         End Try
                                         ' Each match is a run of digits. The label is changed only
                                         ' when there are exactly two runs, the piket and the plus.
-                                        Dim matches0 = From M As Match In Text.RegularExpressions.Regex.Matches(aa0, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value
+                                        Dim matches0 = From M As Match In System.Text.RegularExpressions.Regex.Matches(aa0, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value
                                         Dim partz0() As String = matches0.ToArray
                                         If partz0.Length = 2 Then
 
@@ -309,7 +309,7 @@ Partial Public Class Редактор_опоры
                                                 End While
                                             Catch ex As Exception
                                             End Try
-                                            Dim matches = From M As Match In Text.RegularExpressions.Regex.Matches(aa, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value
+                                            Dim matches = From M As Match In System.Text.RegularExpressions.Regex.Matches(aa, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value
                                             Dim partz() As String = matches.ToArray
                                             If partz.Length = 2 Then
                                                 Dim starstr As String = aa.Substring(0, aa.IndexOf(partz(0)))
@@ -443,7 +443,7 @@ Partial Public Class Редактор_опоры
                                             End While
                                         Catch ex As Exception
                                         End Try
-                                        Dim matches0 = From M As Match In Text.RegularExpressions.Regex.Matches(aa0, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value
+                                        Dim matches0 = From M As Match In System.Text.RegularExpressions.Regex.Matches(aa0, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value
                                         Dim partz0() As String = matches0.ToArray
                                         If partz0.Length = 2 Then
 
@@ -571,7 +571,7 @@ Partial Public Class Редактор_опоры
                                                 End While
                                             Catch ex As Exception
                                             End Try
-                                            Dim matches = From M As Match In Text.RegularExpressions.Regex.Matches(aa, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value
+                                            Dim matches = From M As Match In System.Text.RegularExpressions.Regex.Matches(aa, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value
                                             Dim partz() As String = matches.ToArray
                                             If partz.Length = 2 Then
                                                 Dim starstr As String = aa.Substring(0, aa.IndexOf(partz(0)))

@@ -12,7 +12,7 @@ Partial Public Class Кабель_основная
                 Try
                     ' GetActiveObject attaches only to an instance that is already running and
                     ' throws when there is none, which leads to the message below.
-                    AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(ProgId:=progIDstr)
+                    AcadApp = Marshal.GetActiveObject(ProgId:=progIDstr)
                     Activdoc = AcadApp.ActiveDocument
                     AcadApp.Visible = True
                 Catch
@@ -226,7 +226,7 @@ Partial Public Class Кабель_основная
                                         ' Next(2000, 2000) always returns 2000 and Next(100, 100)
                                         ' always returns 100, so the toast time and height are
                                         ' fixed.
-                                        Dim toast = New ToastForm(RND.Next(2000, 2000), "ОТМЕНЕНО!!!") With {.Height = RND.Next(100, 100)}
+                                        Dim toast = New ToastForm(rng.Next(2000, 2000), "ОТМЕНЕНО!!!") With {.Height = rng.Next(100, 100)}
                                         toast.Show()
                                     Catch ex As Exception
 
@@ -307,7 +307,7 @@ Partial Public Class Кабель_основная
                         Try
                             If F2.Visible = False Then
                                 Try
-                                    Dim toast = New ToastForm(RND.Next(2000, 2000), "ОТМЕНЕНО!!!") With {.Height = RND.Next(100, 100)}
+                                    Dim toast = New ToastForm(rng.Next(2000, 2000), "ОТМЕНЕНО!!!") With {.Height = rng.Next(100, 100)}
                                     toast.Show()
                                 Catch ex As Exception
 
@@ -392,7 +392,7 @@ Partial Public Class Кабель_основная
                 MsgBox("Команда выполнена УСПЕШНО!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Information, "Сообщение")
             Else
                 Try
-                    Dim toast = New ToastForm(RND.Next(2000, 2000), "Выберите полилинию!!!") With {.Height = RND.Next(100, 100)}
+                    Dim toast = New ToastForm(rng.Next(2000, 2000), "Выберите полилинию!!!") With {.Height = rng.Next(100, 100)}
                     toast.Show()
                 Catch ex As Exception
 
@@ -402,7 +402,7 @@ Partial Public Class Кабель_основная
             End If
         Catch ex As Exception
             Try
-                Dim toast = New ToastForm(RND.Next(2000, 2000), "Выберите полилинию!!!") With {.Height = RND.Next(100, 100)}
+                Dim toast = New ToastForm(rng.Next(2000, 2000), "Выберите полилинию!!!") With {.Height = rng.Next(100, 100)}
                 toast.Show()
             Catch
 

@@ -3,13 +3,10 @@ Imports System.Runtime.InteropServices
 Partial Public Class Кабель_основная
     Inherits System.Windows.Forms.Form
 
-    <DllImport("user32.dll")>
-    Private Shared Function SetForegroundWindow(ByVal hWnd As IntPtr) As Boolean
-    End Function
     Private Sub ToolStripButton13_Click(sender As Object, e As EventArgs) Handles ToolStripButton13.Click
         If progIDstr = "AutoCAD.Application" Then
             Try
-                AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
                 Activdoc = AcadApp.ActiveDocument
                 AcadApp.Visible = True
             Catch

@@ -21,7 +21,7 @@ Partial Public Class Кабель_основная
             Try
                 ' GetActiveObject throws when no AutoCAD instance is running, so the routine stops
                 ' with a message instead.
-                AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
                 Activdoc = AcadApp.ActiveDocument
                 AcadApp.Visible = True
             Catch

@@ -10,7 +10,7 @@ Partial Public Class Кабель_основная
         ' Activdoc as it is on entry.
         If progIDstr = "AutoCAD.Application" Then
             Try
-                AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                AcadApp = Marshal.GetActiveObject(progIDstr)
                 Activdoc = AcadApp.ActiveDocument
                 AcadApp.Visible = True
             Catch

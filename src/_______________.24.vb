@@ -29,7 +29,7 @@ Partial Public Class Кабель_основная
                 Try
                     ' Attaches to an already running instance. If none is running, this throws and
                     ' the handler exits.
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
                     ' Only the AutoCAD branch brings the program window into view.
                     AcadApp.Visible = True
@@ -48,7 +48,7 @@ Partial Public Class Кабель_основная
 
             If progIDstr = "NanoCAD.Application" Then
                 Try
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
 
                 Catch
@@ -65,7 +65,7 @@ Partial Public Class Кабель_основная
 
             If progIDstr = "BricscadApp.AcadApplication" Then
                 Try
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
                 Catch
                     Exit Sub
@@ -105,7 +105,7 @@ Partial Public Class Кабель_основная
             MASSIVPAM = ""
             If progIDstr = "AutoCAD.Application" Then
                 Try
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
                     AcadApp.Visible = True
                 Catch
@@ -121,7 +121,7 @@ Partial Public Class Кабель_основная
 
             If progIDstr = "NanoCAD.Application" Then
                 Try
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
 
                 Catch
@@ -137,7 +137,7 @@ Partial Public Class Кабель_основная
 
             If progIDstr = "BricscadApp.AcadApplication" Then
                 Try
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
                 Catch
                     Exit Sub
@@ -171,7 +171,7 @@ Partial Public Class Кабель_основная
             MASSIVPAM = ""
             If progIDstr = "AutoCAD.Application" Then
                 Try
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
                     AcadApp.Visible = True
                 Catch
@@ -187,7 +187,7 @@ Partial Public Class Кабель_основная
 
             If progIDstr = "NanoCAD.Application" Then
                 Try
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
 
                 Catch
@@ -203,7 +203,7 @@ Partial Public Class Кабель_основная
 
             If progIDstr = "BricscadApp.AcadApplication" Then
                 Try
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
                 Catch
                     Exit Sub
@@ -237,7 +237,7 @@ Partial Public Class Кабель_основная
             MASSIVPAM = ""
             If progIDstr = "AutoCAD.Application" Then
                 Try
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
                     AcadApp.Visible = True
                 Catch
@@ -253,7 +253,7 @@ Partial Public Class Кабель_основная
 
             If progIDstr = "NanoCAD.Application" Then
                 Try
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
 
                 Catch
@@ -269,7 +269,7 @@ Partial Public Class Кабель_основная
 
             If progIDstr = "BricscadApp.AcadApplication" Then
                 Try
-                    AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
                 Catch
                     Exit Sub

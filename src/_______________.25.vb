@@ -13,7 +13,7 @@ Partial Public Class Кабель_основная
             ' Activdoc keeps the document from an earlier call.
             If progIDstr = "AutoCAD.Application" Then
                 Try
-                    AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
                     AcadApp.Visible = True
                 Catch
@@ -33,7 +33,7 @@ Partial Public Class Кабель_основная
             End If
             If progIDstr = "NanoCAD.Application" Then
                 Try
-                    AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
 
                 Catch
@@ -52,7 +52,7 @@ Partial Public Class Кабель_основная
             End If
             If progIDstr = "BricscadApp.AcadApplication" Then
                 Try
-                    AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(progIDstr)
+                    AcadApp = Marshal.GetActiveObject(progIDstr)
                     Activdoc = AcadApp.ActiveDocument
 
                 Catch

@@ -100,7 +100,7 @@ Partial Public Class Кабель_основная
 
                                 ' The length is shown with two decimals and a comma separator
                                 ' whatever the culture, so 12.3456 becomes "12,35".
-                                mass(hand, 5) = Format(objBlockprops(0).value, "0.00").Replace(".", ",")
+                                mass(hand, 5) = Strings.Format(objBlockprops(0).value, "0.00").Replace(".", ",")
                                 mass(hand, 6) = objBlockatrs(0).TextString
 
                                 tochvstavki(2) = 0
@@ -111,8 +111,8 @@ Partial Public Class Кабель_основная
                                 tochkoncavki(1) = tochvstavki(1) + (objBlockprops(0).value * Sin(objBlockprops(1).value))
                                 tochkoncavki(2) = 0
 
-                                mass(hand, 8) = Format(tochvstavki(0), "0.0000") & "; " & Format(tochvstavki(1), "0.0000")
-                                mass(hand, 9) = Format(tochkoncavki(0), "0.0000") & "; " & Format(tochkoncavki(1), "0.0000")
+                                mass(hand, 8) = Strings.Format(tochvstavki(0), "0.0000") & "; " & Strings.Format(tochvstavki(1), "0.0000")
+                                mass(hand, 9) = Strings.Format(tochkoncavki(0), "0.0000") & "; " & Strings.Format(tochkoncavki(1), "0.0000")
                                 Try
                                     Dim distanceText As String = ""
                                     distanceText = objBlockatrs(6).TextString
@@ -444,7 +444,7 @@ Partial Public Class Кабель_основная
                                                     If mass(i, 20) = "1" Then
                                                         storona_a = Sqrt((mass(i, 1) - TOCHKiKON(0)) * (mass(i, 1) - TOCHKiKON(0)) + (mass(i, 2) - TOCHKiKON(1)) * (mass(i, 2) - TOCHKiKON(1)))
                                                         storona_b = Sqrt((TOCHKINI(0) - mass(i, 1)) * (TOCHKINI(0) - mass(i, 1)) + (TOCHKINI(1) - mass(i, 2)) * (TOCHKINI(1) - mass(i, 2)))
-                                                        If Format(storona_a + storona_b, "0.000") = Format(dlinaPER, "0.000") Then
+                                                        If Strings.Format(storona_a + storona_b, "0.000") = Strings.Format(dlinaPER, "0.000") Then
                                                             ' The first match starts each list and later matches
                                                             ' are appended after ";". The four lists grow
                                                             ' together, so the n-th entry in each belongs to the
@@ -500,7 +500,7 @@ Partial Public Class Кабель_основная
                                                         ' closer to each end than the segment is long. A
                                                         ' zero-length segment fails the length test and so
                                                         ' matches nothing.
-                                                        If Format(pldobav - 0.001, "0.000") <= Format(CDbl(objBlockprops(24).value), "0.000") And dlinaPER > storona_a And dlinaPER > storona_b Then
+                                                        If Strings.Format(pldobav - 0.001, "0.000") <= Strings.Format(CDbl(objBlockprops(24).value), "0.000") And dlinaPER > storona_a And dlinaPER > storona_b Then
                                                             If runi = 0 Then
                                                                 KABYR = mass(i, 5)
                                                             Else

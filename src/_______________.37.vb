@@ -473,9 +473,9 @@ met2:
                     Dim sss As System.Windows.Forms.DialogResult = SaveFileDialog1.ShowDialog
                     If sss = Windows.Forms.DialogResult.OK Then
                         Try
-                            ' startForm1 runs on its own thread during filling and is aborted both
+                            ' startForm10 runs on its own thread during filling and is aborted both
                             ' here and at met1. Errors from aborting are ignored.
-                            thread1 = New Thread(AddressOf startForm1)
+                            thread1 = New Thread(AddressOf startForm10)
                             thread1.Start()
                         Catch ex As Exception
                         End Try

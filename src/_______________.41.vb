@@ -14,7 +14,6 @@ Partial Public Class Кабель_основная
     Inherits System.Windows.Forms.Form
 
     ' AutoCAD переменные
-    Const TopMostMsg As Integer = 4096
 
 
 #Region "СОКОЛ"

@@ -4,7 +4,7 @@ Imports System.Text.RegularExpressions
 Partial Class Кабель_редактор
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         '1-Заполнение и Пересчет
         koff = 1
         Dim result As Integer = MsgBox("Вы уверены, что хотите заполнить ТАБЛИЦУ???", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question + TopMostMsg, "Сообщение")

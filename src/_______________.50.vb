@@ -24,11 +24,6 @@ Imports System.Linq
 Partial Public Class Кабель_редактор
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' &amp;H1000 has the same value as MsgBoxStyle.SystemModal, so adding it keeps the question
-    ''' box above all windows, as the other boxes here do by name.
-    ''' </summary>
-    Private Const TopMostMsg As Int32 = &H1000 'открытие сообщения на верху всех форм и окон
 
     '###############################################################################################
     '###############################################################################################

@@ -11,9 +11,8 @@ Imports System.Drawing.Printing
 Partial Public Class Кабель_редактор
     Inherits System.Windows.Forms.Form
 
-    Const TopMostMsg As Integer = &H1000 ' Форма всегда поверх остальных (сообщения).
 
-    Private Sub ToolStripButton13_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton13_Click(sender As Object, e As EventArgs) Handles ToolStripButton13.Click
         Dim temp As Integer = 0
         Dim temp3 As Integer = 0
         ' koff stays 1 for the whole refresh. Every exit path, including the early aborts, reaches
@@ -250,7 +249,7 @@ Finish:
     ''' Includes every visible row. Column 6 holds the element type, which sets both the row colours
     ''' and which columns become editable.
     ''' </summary>
-    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem7.Click
         Try
             For i = 0 To DataGridView1.RowCount - 1
                 If DataGridView1.Rows(i).Visible = True Then
@@ -339,7 +338,7 @@ Finish:
     ''' <summary>
     ''' Excludes every visible row: green with white text, except yellow cells.
     ''' </summary>
-    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click
         Try
             For i = 0 To DataGridView1.RowCount - 1
                 If DataGridView1.Rows(i).Visible = True Then
@@ -371,7 +370,7 @@ Finish:
     End Sub
 
 
-    Private Sub ToolStripMenuItem33_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem33_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem33.Click
         Try
             ' A row with several selected cells is processed once per cell. Repeating it is
             ' harmless because the same values are written each time.
@@ -446,7 +445,7 @@ Finish:
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem34_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem34_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem34.Click
         Try
             ' As when including by selection, a row is handled once for each of its selected
             ' cells.

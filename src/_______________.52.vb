@@ -3,7 +3,7 @@ Imports System.ComponentModel
 Partial Public Class Кабель_редактор
     Inherits System.Windows.Forms.Form
 
-    Private Sub DataGridView1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
         Try
             ' This has its own Try, so a failure here does not stop the mark handling below.
             If e.ColumnIndex = 15 Then DataGridView1.CurrentCell = Nothing

@@ -1,7 +1,7 @@
 Partial Class Кабель_редактор
     Inherits System.Windows.Forms.Form
 
-    Private Sub DataGridView1_Click(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridView1_Click(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         Try
             ' Column 5 opens the circuit-name editor. Koffic stays 1 while DataGridView100 and
             ' ComboBox1 are being filled, and it is reset to 0 once the editor is shown or the
@@ -256,7 +256,7 @@ Partial Class Кабель_редактор
                                 Кабель_редактор2.Button5.Tag = "1"
                             End If
                         End If
-                        If str(0) = "8) 3 Линии с ВОЛС" Or str(0) = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or str(0) = "14) 3 Линии с ВОЛС (2 шт.нет н)" Then
+                        If str(0) = "8) 3 Линии с ВОЛС" Or str(0) = "9) 3 Линии с ВОЛС (1 шт. в)" Or str(0) = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or str(0) = "14) 3 Линии с ВОЛС (2 шт.нет н)" Then
                             Кабель_редактор2.CheckBox9.Checked = True
                             Кабель_редактор2.TextBox19.Text = str(3)
                             If str(6) = "1" Then
@@ -267,7 +267,7 @@ Partial Class Кабель_редактор
                                 Кабель_редактор2.Button6.Tag = "1"
                             End If
                         End If
-                        If str(0) = "8) 3 Линии с ВОЛС" Or str(0) = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or str(0) = "12) 3 Линии с ВОЛС (2 шт.нет в)" Then
+                        If str(0) = "8) 3 Линии с ВОЛС" Or str(0) = "11) 3 Линии с ВОЛС (1 шт. н)" Or str(0) = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or str(0) = "12) 3 Линии с ВОЛС (2 шт.нет в)" Then
                             Кабель_редактор2.CheckBox8.Checked = True
                             Кабель_редактор2.TextBox17.Text = str(5)
                             If str(8) = "1" Then

@@ -7,13 +7,12 @@ Imports System.Linq
 Partial Public Class Кабель_редактор
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function SetForegroundWindow Lib "user32.dll" (ByVal hWnd As IntPtr) As Boolean
     ''' <summary>
     ''' Zooms to and selects every pole that is ticked and visible in the table, brings the CAD
     ''' window to the front and shows a notice. Every step runs in its own Try, so a failure ends
     ''' the handler without an error dialog.
     ''' </summary>
-    Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs) Handles ToolStripButton8.Click
         Try
             If Кабель_основная.progIDstr = "AutoCAD.Application" Then
                 Try
@@ -162,7 +161,7 @@ Partial Public Class Кабель_редактор
     ''' Zooms to and selects the single pole in the current row of the table, then focuses the CAD
     ''' window and shows a notice.
     ''' </summary>
-    Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
         '---------------------- если платформа Autocad -----------------
         If Кабель_основная.progIDstr = "AutoCAD.Application" Then
             Try

@@ -6,7 +6,7 @@ Partial Class Кабель_редактор
     ''' counts crossings and couplings. ComboBox2 on "!Все" uses row lengths only; any other value
     ''' first looks up per-name lengths in column 18.
     ''' </summary>
-    Private Sub ToolStripButton14_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripButton14_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton14.Click
         Try
             ' An empty grid means no file is loaded, so nothing is summed.
             If DataGridView1.Rows.Count = 0 Then
@@ -159,7 +159,7 @@ Partial Class Кабель_редактор
         Catch t As Exception
         End Try
     End Sub
-    Private Sub ToolStripMenuItem14_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripMenuItem14_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem14.Click
         Try
             If DataGridView1.Rows.Count = 0 Then
                 MsgBox("Файл НЕ ЗАГРУЖЕН!!!", vbSystemModal + vbCritical, "Ошибка")
@@ -190,7 +190,7 @@ Partial Class Кабель_редактор
     ''' Picks a ground point in the drawing for the block of row stroka and hands it, with both row
     ''' indices, to Отметка.
     ''' </summary>
-    Private Sub ToolStripMenuItem6_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripMenuItem6_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem6.Click
         Отметка.Mykoff = 6
         Dim insPnt As Object
         Try

@@ -114,7 +114,7 @@ x1:
         End Try
     End Sub
 
-    Private Sub DataGridView1_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
         ' Any nonzero koff skips the comparison. The character check and number copying below
         ' still run.
         If koff = 0 Then '1а
@@ -155,7 +155,7 @@ x1:
 
     End Sub
 
-    Private Sub DataGridView1_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub DataGridView1_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseDown
         Try
             If e.ColumnIndex = (1) Then
                 stroka = e.RowIndex
@@ -219,7 +219,7 @@ x1:
         End Try
     End Sub
 
-    Private Sub DataGridView1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub DataGridView1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles DataGridView1.KeyDown
         'Действия при нажатии на кнопку Delete
         Try
             If e.KeyCode = Keys.Delete Then
@@ -239,7 +239,7 @@ x1:
     ''' <summary>
     ''' Hooks the digit filter when editing starts in column 9, 10, 11 or 16.
     ''' </summary>
-    Public Sub editStart(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
+    Public Sub editStart(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView1.EditingControlShowing
         'Действия при редактровании ячейки,в кот. хотят ввести только цифры
         Try
             'Проверка чтобы таблица не была пуста

@@ -7,7 +7,7 @@ Partial Public Class Кабель_редактор
     ''' Rebuilds every row's visibility from all filters at once. Rows are first made visible, and
     ''' each later filter can only hide.
     ''' </summary>
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) 'выбор фидера в списке
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged 'выбор фидера в списке
         If koff = 0 Then
             Try
                 ' The grid is hidden while rows are toggled one by one and shown again at the end.

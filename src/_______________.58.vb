@@ -2,7 +2,7 @@ Imports System.Text.RegularExpressions
 Partial Public Class Кабель_редактор
     Inherits System.Windows.Forms.Form
 
-    Private Sub ComboBox2_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
+    Private Sub ComboBox2_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged, ComboBox4.SelectedIndexChanged
         ' Filtering runs only while koff is 0. Any other value skips the whole pass.
         If koff = 0 Then
             Try

@@ -3,7 +3,7 @@ Imports System.Text.RegularExpressions
 Partial Public Class Кабель_редактор
     Inherits System.Windows.Forms.Form
 
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
         ' A nonzero koff turns this handler off, so the grid can be refilled or edited without
         ' re-filtering on each change.
         If koff = 0 Then

@@ -4,7 +4,7 @@ Partial Public Class Кабель_редактор
     ''' <summary>
     ''' Filtering runs only while koff is 0; any other value makes edits to this box do nothing.
     ''' </summary>
-    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles TextBox2.TextChanged
         If koff = 0 Then
             Try
                 ' The grid stays hidden while row visibility changes and is shown again at the

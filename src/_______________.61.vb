@@ -4,7 +4,7 @@ Imports System.Data.SQLite
 Partial Public Class Кабель_редактор
     Inherits System.Windows.Forms.Form
 
-    Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox2.CheckedChanged
         ' Filtering runs only while koff is 0; any other value makes this handler do nothing.
         If koff = 0 Then
             Try

@@ -2,7 +2,7 @@ Imports System.Text.RegularExpressions
 Partial Public Class Кабель_редактор
     Inherits System.Windows.Forms.Form
 
-    Private Sub CheckBox3_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox3_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox3.CheckedChanged
         ' The filter runs only while koff is 0.
         If koff = 0 Then
             Try

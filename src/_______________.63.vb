@@ -6,7 +6,7 @@ Partial Public Class Кабель_редактор
     ''' <summary>
     ''' Re-applies every filter to the grid and runs only while koff is 0.
     ''' </summary>
-    Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox4.CheckedChanged
         If koff = 0 Then
             Try
                 ' The grid stays hidden while rows are toggled and is shown again once the whole

@@ -7,13 +7,13 @@ Partial Class Кабель_редактор
     ''' Every early exit jumps to label 200, which closes Form4, aborts trd and shows this form
     ''' again.
     ''' </summary>
-    Private Sub ToolStripButton15_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton15_Click(sender As Object, e As EventArgs) Handles ToolStripButton15.Click
         Dim obj As Object = Nothing
         VLKL = 1
         Try
             If Кабель_основная.progIDstr = "AutoCAD.Application" Then
                 Try
-                    AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(Кабель_основная.progIDstr)
+                    AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
                     AcadApp.Visible = True
                 Catch
                     MsgBox("Не запущен AutoCAD!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
@@ -31,7 +31,7 @@ Partial Class Кабель_редактор
             End If
             If Кабель_основная.progIDstr = "NanoCAD.Application" Then
                 Try
-                    AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(Кабель_основная.progIDstr)
+                    AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
                 Catch
                     MsgBox("Не запущен NanoCAD!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                     GoTo 200
@@ -54,7 +54,8 @@ Partial Class Кабель_редактор
             End Try
         Catch ex As Exception
         End Try
-        Dim f5 As New Кабель_редактор5
+        ' The mark dialog is Профиль_отметка; VIBOR 2 reads and writes this editor's settings.
+        Dim f5 As New Профиль_отметка With {.VIBOR = 2}
         ' The dialog result is ignored; only DA, checked next, decides whether to go on.
         If f5.ShowDialog() = Windows.Forms.DialogResult.OK Then
 

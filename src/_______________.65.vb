@@ -4,15 +4,9 @@ Imports System.Runtime.InteropServices
 
 Partial Public Class Кабель_редактор
     Inherits System.Windows.Forms.Form
-    Private Declare Function SetForegroundWindow Lib "user32.dll" (ByVal hWnd As IntPtr) As Boolean
-    ''' <summary>
-    ''' 4096 is the value of MsgBoxStyle.SystemModal, so the confirmation boxes that add it stay
-    ''' above other windows.
-    ''' </summary>
-    Const TopMostMsg As Integer = 4096
 
 
-    Private Sub ToolStripButton11_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton11_Click(sender As Object, e As EventArgs) Handles ToolStripButton11.Click
         Try
             If DataGridView1.Rows.Count = 0 Then
                 MsgBox("Файл НЕ ЗАГРУЖЕН!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
@@ -133,7 +127,7 @@ Partial Public Class Кабель_редактор
     End Sub
 
 
-    Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
         koff = 1
         Try
             If DataGridView1.Rows.Count = 0 Then
@@ -181,7 +175,7 @@ Partial Public Class Кабель_редактор
         koff = 0
     End Sub
 
-    Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs) Handles ToolStripButton10.Click
         koff = 1
         Try
             If DataGridView1.Rows.Count = 0 Then
@@ -228,7 +222,7 @@ Partial Public Class Кабель_редактор
 
 
 
-    Private Sub ToolStripMenuItem16_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem16_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem16.Click
 
         koff = 1
 
@@ -442,7 +436,7 @@ Partial Public Class Кабель_редактор
         koff = 0
     End Sub
 
-    Private Sub ToolStrip1_ItemClicked(sender As Object, e As EventArgs)
+    Private Sub ToolStrip1_ItemClicked(sender As Object, e As EventArgs) Handles ToolStrip1.ItemClicked
         Try
             ' The progress bar takes the toolstrip width less 208 pixels.
             ToolStripProgressBar1.Width = ToolStrip1.Width - 208

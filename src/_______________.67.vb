@@ -1,10 +1,6 @@
 Partial Public Class Кабель_редактор
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' 4096 equals MsgBoxStyle.SystemModal and is added to the style below.
-    ''' </summary>
-    Private Const TopMostMsg As Integer = 4096
 
     ''' <summary>
     ''' Sums lengths of checked, visible route rows into sections split at joints. Each rounded

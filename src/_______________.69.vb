@@ -25,7 +25,7 @@ Partial Public Class Кабель_редактор
 
                 If Кабель_основная.progIDstr = "AutoCAD.Application" Then
                     Try
-                        AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(Кабель_основная.progIDstr)
+                        AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
                         AcadApp.Visible = True
                     Catch
                         MsgBox("Не запущен AutoCAD!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
@@ -45,7 +45,7 @@ Partial Public Class Кабель_редактор
                 ' Visible call.
                 If Кабель_основная.progIDstr = "NanoCAD.Application" Then
                     Try
-                        AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(Кабель_основная.progIDstr)
+                        AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
                     Catch
                         MsgBox("Не запущен NanoCAD!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
                         GoTo Завершение
@@ -1041,7 +1041,7 @@ Partial Public Class Кабель_редактор
 
                 If Кабель_основная.progIDstr = "AutoCAD.Application" Then
                     Try
-                        AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(Кабель_основная.progIDstr)
+                        AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
                         AcadApp.Visible = True
                     Catch
                         MsgBox("Не запущен AutoCAD!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
@@ -1058,7 +1058,7 @@ Partial Public Class Кабель_редактор
                 End If
                 If Кабель_основная.progIDstr = "NanoCAD.Application" Then
                     Try
-                        AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(Кабель_основная.progIDstr)
+                        AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
                     Catch
                         MsgBox("Не запущен NanoCAD!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
                         GoTo Завершение
@@ -1143,7 +1143,7 @@ Partial Public Class Кабель_редактор
 
                 If Кабель_основная.progIDstr = "AutoCAD.Application" Then
                     Try
-                        AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(Кабель_основная.progIDstr)
+                        AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
                         AcadApp.Visible = True
                     Catch
                         MsgBox("Не запущен AutoCAD!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
@@ -1160,7 +1160,7 @@ Partial Public Class Кабель_редактор
                 End If
                 If Кабель_основная.progIDstr = "NanoCAD.Application" Then
                     Try
-                        AcadApp = System.Runtime.InteropServices.Marshal.GetActiveObject(Кабель_основная.progIDstr)
+                        AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
                     Catch
                         MsgBox("Не запущен NanoCAD!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
                         GoTo Завершение

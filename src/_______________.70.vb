@@ -12,7 +12,7 @@ Imports Microsoft.Office.Interop.Excel.XlLineStyle
 Partial Public Class Кабель_редактор
     Inherits Form
 
-    Private Sub ToolStripButton17_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton17_Click(sender As Object, e As EventArgs) Handles ToolStripButton17.Click
         ' Shown before loading so the PDF control exists; any failure is silently ignored.
         Try
             Справка1.Show()

@@ -22,7 +22,7 @@ Partial Public Class Редактор_траншеи
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
     Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
 
-    Private Sub Button5_Click(sender As Object, e As EventArgs)
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Try
 
             ' Sections can only be added once a trench is chosen in ComboBox1.
@@ -102,7 +102,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
         ' MOZHNOIZM is 0 while the controls are filled from Baza and set back to 1 at the end.
         MOZHNOIZM = 0
 
@@ -305,7 +305,7 @@ Partial Public Class Редактор_траншеи
     End Sub
 
 
-    Private Sub Button6_Click(sender As Object, e As EventArgs)
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         Try
             If ComboBox1.Text = "" Then MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
             ' The count is taken before the list is cleared. The remaining sections are then
@@ -356,7 +356,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub ComboBox6_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox6_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox6.SelectedIndexChanged
         Try
             For i = 0 To Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows.Count - 1
                 If Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(i).Item(3) = "Плита" Then
@@ -384,7 +384,7 @@ Partial Public Class Редактор_траншеи
     ''' L=1000мм" and the area is 300*500/1000000 = 0.15 m². Any other part count leaves the label
     ''' and area unchanged.
     ''' </summary>
-    Private Sub ComboBox7_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox7_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox7.SelectedIndexChanged
         Try
             If Plita <> "" Then
                 Dim RazmerArray() As String

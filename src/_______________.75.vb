@@ -14,6 +14,7 @@ Partial Public Class Экспресс_панель
     Public Namelinii As String = ""
     Public Razm1 As Integer = 0
     Public Razm2 As Integer = 0
+    Dim thread1 As System.Threading.Thread
 
     Public Sub New()
         InitializeComponent()

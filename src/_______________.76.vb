@@ -11,7 +11,7 @@ Partial Public Class Экспресс_панель
     ''' Restores the window if minimized. Otherwise it rebuilds the lists and shows the window only
     ''' when it is hidden. A visible window that is not minimized is left unchanged.
     ''' </summary>
-    Private Sub ToolStripMenuItem76_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ToolStripMenuItem76_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem76.Click
         Try
             If Подбор_аналогов.WindowState = FormWindowState.Minimized Then
                 Подбор_аналогов.WindowState = FormWindowState.Maximized

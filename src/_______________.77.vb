@@ -91,7 +91,7 @@ Partial Public Class Экспресс_панель
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click
         Try
             ' Namelinii may name several lines separated by "^". Each is processed in turn.
             If Namelinii = "" Then

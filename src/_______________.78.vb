@@ -7,7 +7,7 @@ Partial Class Экспресс_панель
     ''' distance columns (DataGridView2) and the poles (DataGridView3). It then opens the dialog
     ''' modally and zooms to the line. Exceptions at every level are caught and ignored.
     ''' </summary>
-    Private Sub ToolStripMenuItem13_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem13_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem13.Click
         Try
             ' The handler needs a line name and at most one line. Both checks exit through
             ' konec, which closes Form4.

@@ -6,7 +6,7 @@ Partial Class Экспресс_панель
     ''' Marks the line Namelinii. It warns about repeated pole numbers, writes chainage labels at
     ''' poles and picket markers every PICKETL along main-line spans, then zooms to the poles found.
     ''' </summary>
-    Private Sub ToolStripMenuItem22_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem22_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem22.Click
         Try
             If Namelinii = "" Then
                 MsgBox("Выберите линию из списка!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")

@@ -3,9 +3,6 @@ Partial Public Class Кабель_основная
     Inherits System.Windows.Forms.Form
 
     'Определение функций, сообщений и классов
-    <DllImport("user32.dll", EntryPoint:="SetForegroundWindow")>
-    Private Shared Function SetForegroundWindow(ByVal hWnd As IntPtr) As Boolean
-    End Function
 
     'Объявление переменных
 

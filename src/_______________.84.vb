@@ -8,7 +8,7 @@ Imports System.Management
 Partial Public Class Экспресс_панель
     Inherits System.Windows.Forms.Form
 
-    Private Sub ToolStripMenuItem69_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem69_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem69.Click
         Try
             If Namelinii = "" Then
                 MsgBox("Выберите линию из списка!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")

@@ -6,7 +6,7 @@ Partial Public Class Экспресс_панель
     ''' blocks and copies their visible attribute values to text. The second deletes the block
     ''' references left behind, and unused objects are then purged.
     ''' </summary>
-    Private Sub ToolStripMenuItem75_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem75_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem75.Click
         Dim title As String = "Вы уверены, что хотите РАЗБИТЬ профиль ВЛ???"
         Dim defaultValue As String = "Сообщение"
         Dim style As MsgBoxStyle = MsgBoxStyle.YesNoCancel

@@ -177,7 +177,6 @@ Partial Public Class Кабель_основная
     Private Const TopMostMsg As Integer = &H1000
 
     Public starOpora As String
-    Public ObhandlePRI As String 'Segment ( это начальная точка размера)
     Public PREDDL As Double
 
     Dim koff1 As Integer
@@ -198,9 +197,7 @@ Partial Public Class Кабель_основная
     Dim trd As System.Threading.Thread
     Dim Cont As String
     Dim ContTR As String
-    Dim OKOF As Integer
     Private thread10 As System.Threading.Thread
-    Dim masdl As Object(,)
 
     ''' <summary>
     ''' Win32 SetForegroundWindow. Windows may refuse the request and return False; in that case the

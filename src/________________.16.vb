@@ -7,7 +7,7 @@ Partial Public Class Редактор_траншеи
     ''' Converts a typed point to a comma, keeps the remainder row in step with the chosen cable,
     ''' recomputes the area and stores the trench fields.
     ''' </summary>
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
         Try
             Dim selnum1 As Integer = TextBox1.SelectionStart
             ' Assigning Text moves the caret to the start, so the saved position is put back.
@@ -187,7 +187,7 @@ Partial Public Class Редактор_траншеи
     ''' separators can still be typed. Pasted text does not go through KeyPress, but the
     ''' point-to-comma step in TextChanged still applies to it.
     ''' </summary>
-    Private Sub TextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox2.KeyPress
         If Not Char.IsDigit(e.KeyChar) AndAlso e.KeyChar <> "," AndAlso e.KeyChar <> "." Then
             If e.KeyChar <> Chr(8) Then
                 e.Handled = True
@@ -198,7 +198,7 @@ Partial Public Class Редактор_траншеи
     ''' <summary>
     ''' Same steps as TextBox1_TextChanged, with the point-to-comma step applied to TextBox2.
     ''' </summary>
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
         Try
             Dim selnum1 As Integer = TextBox2.SelectionStart
             If TextBox2.Text.Contains(".") = True Then TextBox2.Text = TextBox2.Text.Replace(".", ",") : TextBox2.SelectionStart = selnum1
@@ -340,7 +340,7 @@ Partial Public Class Редактор_траншеи
     ''' <summary>
     ''' Same key filter as TextBox2_KeyPress.
     ''' </summary>
-    Private Sub TextBox3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox3_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox3.KeyPress
         If Not Char.IsDigit(e.KeyChar) AndAlso e.KeyChar <> "," AndAlso e.KeyChar <> "." Then
             If e.KeyChar <> Chr(8) Then
                 e.Handled = True

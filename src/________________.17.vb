@@ -6,7 +6,7 @@ Partial Public Class Редактор_траншеи
     ''' the grid in step with the fill material picked in ComboBox8, recalculates the area and
     ''' stores the edits in Baza.
     ''' </summary>
-    Private Sub TextBox3_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox3_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox3.TextChanged
         Try
             'если написали точку, заменяем её запятой
             Dim choords As Integer = TextBox3.SelectionStart
@@ -246,7 +246,7 @@ Partial Public Class Редактор_траншеи
     ''' Whole-number field: only digits and Backspace (Chr(8)) pass. Every other key is marked
     ''' handled and dropped.
     ''' </summary>
-    Private Sub TextBox4_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox4_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4.KeyPress
         If Char.IsDigit(e.KeyChar) = False Then
             If Not e.KeyChar = Chr(8) Then
                 e.Handled = True
@@ -254,7 +254,7 @@ Partial Public Class Редактор_траншеи
         End If
     End Sub
 
-    Private Sub TextBox5_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox5_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox5.KeyPress
         ' Digits, comma, dot and Backspace pass. A typed dot is turned into a comma by
         ' TextBox5_TextChanged.
         If Char.IsDigit(e.KeyChar) = False And e.KeyChar <> "," And e.KeyChar <> "." Then
@@ -268,7 +268,7 @@ Partial Public Class Редактор_траншеи
     ''' <summary>
     ''' Same dot-to-comma step as TextBox3, without the grid or Baza updates.
     ''' </summary>
-    Private Sub TextBox5_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox5_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox5.TextChanged
         Try
             'если написали точку, заменяем её запятой
             Dim choords As Integer = TextBox5.SelectionStart
@@ -282,7 +282,7 @@ Partial Public Class Редактор_траншеи
 
     End Sub
 
-    Private Sub TextBox6_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox6_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox6.KeyPress
         If Char.IsDigit(e.KeyChar) = False Then
             If Not e.KeyChar = Chr(8) Then
                 e.Handled = True
@@ -290,7 +290,7 @@ Partial Public Class Редактор_траншеи
         End If
     End Sub
 
-    Private Sub TextBox7_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox7_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox7.KeyPress
         If Char.IsDigit(e.KeyChar) = False And e.KeyChar <> "," And e.KeyChar <> "." Then
             If Not e.KeyChar = Chr(8) Then
                 e.Handled = True
@@ -298,7 +298,7 @@ Partial Public Class Редактор_траншеи
         End If
     End Sub
 
-    Private Sub TextBox7_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox7_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox7.TextChanged
         Try
             'если написали точку, заменяем её запятой
             Dim choords As Integer = TextBox7.SelectionStart
@@ -315,7 +315,7 @@ Partial Public Class Редактор_траншеи
     ''' Enter in TextBox4 acts as a click on Button7. TextBox5 and TextBox6 map to Button8 and
     ''' Button9 the same way.
     ''' </summary>
-    Private Sub TextBox4_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TextBox4_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TextBox4.KeyDown
         Try
             If e.KeyCode = Keys.Enter Then
                 Button7.PerformClick()
@@ -325,7 +325,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub TextBox5_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TextBox5_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TextBox5.KeyDown
         Try
             If e.KeyCode = Keys.Enter Then
                 Button8.PerformClick()
@@ -335,7 +335,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub TextBox6_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TextBox6_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles TextBox6.KeyDown
         Try
             If e.KeyCode = Keys.Enter Then
                 Button9.PerformClick()
@@ -345,7 +345,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub TextBox4M_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox4M_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox4M.KeyPress
         If Char.IsDigit(e.KeyChar) = False And e.KeyChar <> "," And e.KeyChar <> "." Then
             If Not e.KeyChar = Chr(8) Then
                 e.Handled = True
@@ -353,7 +353,7 @@ Partial Public Class Редактор_траншеи
         End If
     End Sub
 
-    Private Sub TextBox4M_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox4M_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox4M.TextChanged
         Try
             'если написали точку, заменяем её запятой
             Dim choords As Integer = TextBox4M.SelectionStart
@@ -366,7 +366,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub TextBox5M_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox5M_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox5M.KeyPress
         If Char.IsDigit(e.KeyChar) = False And e.KeyChar <> "," And e.KeyChar <> "." Then
             If Not e.KeyChar = Chr(8) Then
                 e.Handled = True
@@ -374,7 +374,7 @@ Partial Public Class Редактор_траншеи
         End If
     End Sub
 
-    Private Sub TextBox5M_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox5M_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox5M.TextChanged
         Try
             'если написали точку, заменяем её запятой
             Dim choords As Integer = TextBox5M.SelectionStart
@@ -387,7 +387,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub TextBox6M_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox6M_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox6M.KeyPress
         If Char.IsDigit(e.KeyChar) = False And e.KeyChar <> "," And e.KeyChar <> "." Then
             If Not e.KeyChar = Chr(8) Then
                 e.Handled = True
@@ -395,7 +395,7 @@ Partial Public Class Редактор_траншеи
         End If
     End Sub
 
-    Private Sub TextBox6M_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox6M_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox6M.TextChanged
         Try
             'если написали точку, заменяем её запятой
             Dim choords As Integer = TextBox6M.SelectionStart
@@ -408,7 +408,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub TextBox7M_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox7M_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox7M.KeyPress
         If Char.IsDigit(e.KeyChar) = False And e.KeyChar <> "," And e.KeyChar <> "." Then
             If Not e.KeyChar = Chr(8) Then
                 e.Handled = True
@@ -416,7 +416,7 @@ Partial Public Class Редактор_траншеи
         End If
     End Sub
 
-    Private Sub TextBox7M_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox7M_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox7M.TextChanged
         Try
             'если написали точку, заменяем её запятой
             Dim choords As Integer = TextBox7M.SelectionStart
@@ -429,7 +429,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub TextBox8M_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox8M_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox8M.KeyPress
         If Char.IsDigit(e.KeyChar) = False And e.KeyChar <> "," And e.KeyChar <> "." Then
             If Not e.KeyChar = Chr(8) Then
                 e.Handled = True
@@ -437,7 +437,7 @@ Partial Public Class Редактор_траншеи
         End If
     End Sub
 
-    Private Sub TextBox8m_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox8m_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox8m.TextChanged
         Try
             'если написали точку, заменяем её запятой
             Dim choords As Integer = TextBox8M.SelectionStart
@@ -450,7 +450,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub TextBox8_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox8_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox8.KeyPress
         If Char.IsDigit(e.KeyChar) = False And e.KeyChar <> "," And e.KeyChar <> "." Then
             If Not e.KeyChar = Chr(8) Then
                 e.Handled = True
@@ -458,7 +458,7 @@ Partial Public Class Редактор_траншеи
         End If
     End Sub
 
-    Private Sub TextBox8_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox8_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox8.TextChanged
         Try
             'если написали точку, заменяем её запятой
             Dim choords As Integer = TextBox8.SelectionStart
@@ -471,7 +471,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub TextBox9_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox9_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox9.KeyPress
         If Char.IsDigit(e.KeyChar) = False And e.KeyChar <> "," And e.KeyChar <> "." Then
             If Not e.KeyChar = Chr(8) Then
                 e.Handled = True
@@ -479,7 +479,7 @@ Partial Public Class Редактор_траншеи
         End If
     End Sub
 
-    Private Sub TextBox9_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox9_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox9.TextChanged
         Try
             'если написали точку, заменяем её запятой
             Dim choords As Integer = TextBox9.SelectionStart
@@ -492,7 +492,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub TextBox10_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TextBox10_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox10.KeyPress
         If Char.IsDigit(e.KeyChar) = False And e.KeyChar <> "," And e.KeyChar <> "." Then
             If Not e.KeyChar = Chr(8) Then
                 e.Handled = True
@@ -500,7 +500,7 @@ Partial Public Class Редактор_траншеи
         End If
     End Sub
 
-    Private Sub TextBox10_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub TextBox10_TextChanged(sender As System.Object, e As System.EventArgs) Handles TextBox10.TextChanged
         Try
             'если написали точку, заменяем её запятой
             Dim choords As Integer = TextBox10.SelectionStart

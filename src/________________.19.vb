@@ -243,7 +243,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub TextBox6T_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TextBox6T_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox6T.KeyPress
         If Not (Char.IsDigit(e.KeyChar)) Then
             If e.KeyChar <> ChrW(Keys.Back) Then
                 e.Handled = True
@@ -251,7 +251,7 @@ Partial Public Class Редактор_траншеи
         End If
     End Sub
 
-    Private Sub TextBox7T_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TextBox7T_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox7T.KeyPress
         If Not (Char.IsDigit(e.KeyChar)) Then
             If e.KeyChar <> CType(",", Char) Then
                 If e.KeyChar <> CType(".", Char) Then
@@ -263,7 +263,7 @@ Partial Public Class Редактор_траншеи
         End If
     End Sub
 
-    Private Sub TextBox7T_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox7T_TextChanged(sender As Object, e As EventArgs) Handles TextBox7T.TextChanged
         Try
             Dim b As Integer = TextBox7T.SelectionStart
             If TextBox7T.Text.Contains(".") Then

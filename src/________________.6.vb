@@ -1,7 +1,7 @@
 Partial Public Class Редактор_траншеи
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button9_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button9_Click(sender As System.Object, e As System.EventArgs) Handles Button9.Click
         Try
             If ComboBox1.Text = "" Then
                 MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + vbSystemModal, "Ошибка")
@@ -102,10 +102,10 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub ComboBox5_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub ComboBox5_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox5.SelectedIndexChanged
     End Sub
 
-    Private Sub Button8_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button8_Click(sender As System.Object, e As System.EventArgs) Handles Button8.Click
         Try
             If ComboBox2.Text = "" Then
                 MsgBox("Выберите участок траншеи!!!", MsgBoxStyle.Critical + vbSystemModal, "Ошибка")
@@ -170,7 +170,7 @@ Partial Public Class Редактор_траншеи
 
     End Sub
 
-    Private Sub ContextMenuStrip1_Opening(sender As System.Object, e As System.ComponentModel.CancelEventArgs)
+    Private Sub ContextMenuStrip1_Opening(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
         Try
             ' The menu is rebuilt on every opening, so units from an earlier row do not pile up.
             ContextMenuStrip1.Items.Clear()
@@ -187,7 +187,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub DataGridView1_CellMouseDown(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub DataGridView1_CellMouseDown(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseDown
         Try
             DataGridView1.ClearSelection()
             If e.ColumnIndex = 3 Then
@@ -209,7 +209,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub ContextMenuStrip1_Click(sender As Object, e As System.Windows.Forms.ToolStripItemClickedEventArgs)
+    Private Sub ContextMenuStrip1_Click(sender As Object, e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ContextMenuStrip1.ItemClicked
         Try
             ' The chosen unit goes to the row recorded at the last mouse-down, not to the row
             ' under the menu.
@@ -218,7 +218,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub DataGridView1_CellClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         Try
             If e.ColumnIndex = 7 Then   'удалить строку
                 ' MOZHNOIZM stays 0 while the row is removed and the rest renumbered. It is set to
@@ -256,7 +256,7 @@ Partial Public Class Редактор_траншеи
 
     End Sub
 
-    Private Sub DataGridView1_CellValueChanged(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellValueChanged(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
         Try
             ' Area edits on "Остаток" rows do not trigger PLOSHAD.
             If e.ColumnIndex = 2 And DataGridView1.Item(1, e.RowIndex).ToolTipText <> "Остаток" Then
@@ -285,7 +285,7 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub DataGridView1_CurrentCellDirtyStateChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub DataGridView1_CurrentCellDirtyStateChanged(sender As System.Object, e As System.EventArgs) Handles DataGridView1.CurrentCellDirtyStateChanged
         Try
             ' After an edit that began with a click in column 4, clearing the current cell ends
             ' editing straight away.

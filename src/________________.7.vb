@@ -19,7 +19,7 @@ Partial Public Class Редактор_траншеи
                 Try
                     If BazaT(t, 6) <> "" Then
                         Dim MS() As String = BazaT(t, 6).ToString.Split("^")
-                        For tt = 0 To MS.Length - 1
+                        For tt As Integer = 0 To MS.Length - 1
                             Dim MS2() As String = MS(tt).Split("*")
                             DataGridView2T.Rows.Add()
                             ' Column 0 holds the 1-based section number, so rows from all sections

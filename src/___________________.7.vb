@@ -385,7 +385,7 @@ aa:
                                                     ' that appears once keeps its fraction.
                                                     mas2(kk * 3 + 1) = CInt(mas2(kk * 3 + 1)) + CInt(mas2(kkk * 3 + 1))
                                                 Else
-                                                    mas2(kk * 3 + 1) = Format(CDbl(mas2(kk * 3 + 1)) + CDbl(mas2(kkk * 3 + 1)), "0.00")
+                                                    mas2(kk * 3 + 1) = Strings.Format(CDbl(mas2(kk * 3 + 1)) + CDbl(mas2(kkk * 3 + 1)), "0.00")
                                                 End If
                                                 mas2(kkk * 3) = "-0"
                                                 mas2(kkk * 3 + 1) = "-0"

@@ -75,7 +75,7 @@ Partial Public Class Корректировка_новая
 
                 '*************ЗАПОЛНЕНИЕ НИЖНЕГО ДАТАГРИД И МАССИВА ЛИНИЯ/ЛИНИЯ(ЧИСЛО?)*****************
                 Try
-                    My.Forms.Form1.FunLvinoska(My.Forms.Form1.varAttributesBlPAM, My.Forms.Form1.vardynamicblockpropertiesBlPAM, "", 1)
+                    My.Forms.Form1.FunLvinoska(My.Forms.Form1.varAttributesBlPAM, My.Forms.Form1.vardynamicblockpropertiesBlPAM, "", 1, "")
                 Catch ex As Exception
                 End Try
                 '*******************************************************************************

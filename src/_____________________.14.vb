@@ -233,7 +233,7 @@ Partial Public Class Экспресс_панель
                                     End If
                                     If Оформление_настройки.CheckBox7.Checked = True Then
                                         Try
-                                            Form1.FunLvinoska(vin, point2dyn, "", 1)
+                                            Form1.FunLvinoska(vin, point2dyn, "", 1, "")
                                         Catch ex As Exception
 
                                         End Try
@@ -471,7 +471,7 @@ Partial Public Class Экспресс_панель
                                         End Try
                                     End If
                                     Try
-                                        Form1.FunLvinoska2023(vinos, point2dyn, "", 1)
+                                        Form1.FunLvinoska2023(vinos, point2dyn, "", 1, "")
                                     Catch ex As Exception
 
                                     End Try

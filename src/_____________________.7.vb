@@ -3,7 +3,7 @@ Imports System.Runtime.InteropServices
 Partial Public Class Профиль_корректировка
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button9_Click(sender As Object, e As EventArgs)
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
         Try
             If Me.Text = "НЕ шаблон профиля трассы!!!" Then
                 MsgBox("Откорректировать можно только профиль трассы!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")

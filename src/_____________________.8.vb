@@ -17,7 +17,7 @@ Partial Public Class Профиль_корректировка
     ''' <summary>
     ''' CheckBox1 controls TextBox2. No checkbox here controls TextBox1 or TextBox7.
     ''' </summary>
-    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
         Try
             ' Unchecked means the field cannot be edited and is shown green. Checked makes it
             ' editable again with a white background. CheckBox2 to CheckBox4 do the same for
@@ -34,7 +34,7 @@ Partial Public Class Профиль_корректировка
 
     End Sub
 
-    Private Sub TextBox2_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TextBox2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox2.KeyPress
         ' The dot is allowed here so TextChanged can turn it into a comma.
         If Char.IsDigit(e.KeyChar) = False AndAlso e.KeyChar <> "," AndAlso e.KeyChar <> "." Then
             ' Backspace is the only key outside the allowed set that gets through. Setting Handled
@@ -46,7 +46,7 @@ Partial Public Class Профиль_корректировка
 
     End Sub
 
-    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles TextBox2.TextChanged
         Try
             ' Read before the Text assignment, which would otherwise reset it.
             Dim cursorPosition As Integer = TextBox2.SelectionStart
@@ -67,7 +67,7 @@ Partial Public Class Профиль_корректировка
     End Sub
 
 
-    Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox2.CheckedChanged
         Try
             If CheckBox2.Checked = False Then
                 TextBox3.Enabled = False
@@ -81,7 +81,7 @@ Partial Public Class Профиль_корректировка
 
     End Sub
 
-    Private Sub TextBox3_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TextBox3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox3.KeyPress
         If Char.IsDigit(e.KeyChar) = False AndAlso e.KeyChar <> "," AndAlso e.KeyChar <> "." Then
             If e.KeyChar <> Chr(8) Then
                 e.Handled = True
@@ -90,7 +90,7 @@ Partial Public Class Профиль_корректировка
 
     End Sub
 
-    Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs) Handles TextBox3.TextChanged
         Try
             Dim cursorPosition As Integer = TextBox3.SelectionStart
             If TextBox3.Text.Contains(".") Then
@@ -102,7 +102,7 @@ Partial Public Class Профиль_корректировка
 
     End Sub
 
-    Private Sub CheckBox3_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox3_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox3.CheckedChanged
         Try
             If CheckBox3.Checked = False Then
                 TextBox4.Enabled = False
@@ -116,7 +116,7 @@ Partial Public Class Профиль_корректировка
 
     End Sub
 
-    Private Sub TextBox4_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TextBox4_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox4.KeyPress
         If Char.IsDigit(e.KeyChar) = False AndAlso e.KeyChar <> "," AndAlso e.KeyChar <> "." Then
             If e.KeyChar <> Chr(8) Then
                 e.Handled = True
@@ -124,7 +124,7 @@ Partial Public Class Профиль_корректировка
         End If
     End Sub
 
-    Private Sub TextBox4_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox4_TextChanged(sender As Object, e As EventArgs) Handles TextBox4.TextChanged
         Try
             Dim cursorPosition As Integer = TextBox4.SelectionStart
             If TextBox4.Text.Contains(".") Then
@@ -137,7 +137,7 @@ Partial Public Class Профиль_корректировка
     End Sub
 
 
-    Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox4.CheckedChanged
         Try
             If CheckBox4.Checked = False Then
                 TextBox5.Enabled = False
@@ -150,7 +150,7 @@ Partial Public Class Профиль_корректировка
         End Try
     End Sub
 
-    Private Sub TextBox5_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub TextBox5_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox5.KeyPress
         If Char.IsDigit(e.KeyChar) = False AndAlso e.KeyChar <> "," AndAlso e.KeyChar <> "." Then
             If e.KeyChar <> Chr(8) Then
                 e.Handled = True
@@ -158,7 +158,7 @@ Partial Public Class Профиль_корректировка
         End If
     End Sub
 
-    Private Sub TextBox5_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox5_TextChanged(sender As Object, e As EventArgs) Handles TextBox5.TextChanged
         Try
             Dim cursorPosition As Integer = TextBox5.SelectionStart
             If TextBox5.Text.Contains(".") Then

@@ -7,11 +7,11 @@ Partial Public Class ПрофильГНБ_корректировка
     ''' Every exit jumps to ShowForm, which shows the form again and picks Button3 or Button2 by
     ''' whether GNBHandle holds a handle.
     ''' </summary>
-    Private Sub Button3_Click(sender As Object, e As EventArgs)
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
         Try
             If Кабель_основная.progIDstr = "AutoCAD.Application" Then
                 Try
-                    AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(Кабель_основная.progIDstr)
+                    AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
                     Activdoc0 = AcadApp.ActiveDocument
                     AcadApp.Visible = True
 

@@ -6,11 +6,11 @@ Partial Public Class ПрофильГНБ_корректировка
     ''' exit path ends at K1, which shows the form again and toggles the buttons depending on
     ''' whether GNBHandle was set.
     ''' </summary>
-    Private Sub Button2_Click(sender As Object, e As EventArgs)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Try
             If (Кабель_основная.progIDstr = "AutoCAD.Application") Then
                 Try
-                    AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(Кабель_основная.progIDstr)
+                    AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
                     Activdoc0 = AcadApp.ActiveDocument
                     AcadApp.Visible = True
                 Catch

@@ -3,7 +3,7 @@ Imports System.IO
 Partial Public Class ПрофильГНБ_корректировка
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         ' An empty GNBHandle builds a new profile drawing from the template. Otherwise the ground
         ' table is prepared for the object that handle names.
         If GNBHandle = "" Then

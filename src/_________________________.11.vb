@@ -6,8 +6,6 @@ Partial Public Class Редактор
 
 #Region "Объявление глобальных переменных обеих форм"
 
-    'чтобы клик мыши в таблицы обновлял объект в автокаде может быть только при выбранном 1 объекте в таблице
-    Private Const WM_SETREDRAW As Integer = 11
 
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
 #End Region
@@ -488,7 +486,7 @@ ra:
         End Try
     End Sub
 
-    Private Sub ToolStrip1_ItemClicked(sender As Object, e As EventArgs)
+    Private Sub ToolStrip1_ItemClicked(sender As Object, e As EventArgs) Handles ToolStrip1.ItemClicked
         Try
             ' The progress bar takes the toolstrip width minus 190 pixels. For example, a
             ' 600-pixel toolstrip leaves 410.

@@ -19,7 +19,7 @@ Partial Public Class Экспресс_панель
                 Try 'подключение к AutoCAD
                     ' GetActiveObject throws when no instance with this ProgID is running, and
                     ' that is reported as the program not being started.
-                    Form1.AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                    Form1.AcadApp = Marshal.GetActiveObject(Form1.progIDstr)
                     Form1.Activdoc = Form1.AcadApp.ActiveDocument
                     Form1.AcadApp.Visible = True
                 Catch
@@ -38,7 +38,7 @@ Partial Public Class Экспресс_панель
             End If
             If Form1.progIDstr = "NanoCAD.Application" Then
                 Try 'подключение к NanoCAD
-                    Form1.AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                    Form1.AcadApp = Marshal.GetActiveObject(Form1.progIDstr)
                     Form1.Activdoc = Form1.AcadApp.ActiveDocument
                     Form1.AcadApp.Visible = True
                 Catch
@@ -57,7 +57,7 @@ Partial Public Class Экспресс_панель
             End If
             If Form1.progIDstr = "BricscadApp.AcadApplication" Then
                 Try 'подключение к BricsCAD
-                    Form1.AcadApp = Runtime.InteropServices.Marshal.GetActiveObject(Form1.progIDstr)
+                    Form1.AcadApp = Marshal.GetActiveObject(Form1.progIDstr)
                     Form1.Activdoc = Form1.AcadApp.ActiveDocument
                     Form1.AcadApp.Visible = True
                 Catch
@@ -305,7 +305,7 @@ Partial Public Class Экспресс_панель
                         MsgBox("Параметры новой линии сохранены!!!", MsgBoxStyle.Information + vbSystemModal, "Сообщение")
                     Else
                         SRCFILE = ""
-                        For io = 0 To WordsArr.Length - 1
+                        For io As Integer = 0 To WordsArr.Length - 1
                             If SRCFILE = "" Then
                                 SRCFILE = WordsArr(io)
                             Else

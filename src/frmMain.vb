@@ -242,7 +242,7 @@ Partial Public Class Редактор
 
                             Try
                                 ' If the call fails, vinovka stays empty and column 9 is blank.
-                                OBRVIN(xProperty(4).Attribute("Value").Value, xProperty(3).Attribute("Value").Value, vinovka)
+                                Form1.OBRVINnov(xProperty(4).Attribute("Value").Value, xProperty(3).Attribute("Value").Value, vinovka)
                             Catch ex As Exception
 
                             End Try
@@ -263,9 +263,9 @@ Partial Public Class Редактор
                             R1(1) = k(62).value + R(1)
                             R1(2) = 0
 
-                            DataGridView2.Item(11, DataGridView2.RowCount - 1).Value = Format(R(0), "0.0000") + "; " + Format(R(1), "0.0000")
+                            DataGridView2.Item(11, DataGridView2.RowCount - 1).Value = Strings.Format(R(0), "0.0000") + "; " + Strings.Format(R(1), "0.0000")
 
-                            DataGridView2.Item(12, DataGridView2.RowCount - 1).Value = Format(R1(0), "0.0000") + "; " + Format(R1(1), "0.0000")
+                            DataGridView2.Item(12, DataGridView2.RowCount - 1).Value = Strings.Format(R1(0), "0.0000") + "; " + Strings.Format(R1(1), "0.0000")
 
 
                             DataGridView2.Item(13, DataGridView2.RowCount - 1).Value = xProperty(24).Attribute("Value").Value
@@ -287,7 +287,7 @@ Partial Public Class Редактор
                                         ' The span is the drawing distance between the insertion
                                         ' point and the offset point, divided by the scale.
                                         ' Example: l = 2500 with MASHTAB = 100 gives "25.0".
-                                        DataGridView2.Item(16, DataGridView2.RowCount - 1).Value = Format(l / Form1.MASHTAB, "0.0")
+                                        DataGridView2.Item(16, DataGridView2.RowCount - 1).Value = Strings.Format(l / Form1.MASHTAB, "0.0")
                                         DataGridView2.Item(16, DataGridView2.RowCount - 1).ToolTipText = "0"
                                     End If
                                 Else
@@ -510,7 +510,7 @@ Partial Public Class Редактор
                                 Dim vinovka As String = ""
 
                                 Try
-                                    OBRVIN(attc(0).TextString, attc(2).TextString, vinovka)
+                                    Form1.OBRVINnov(attc(0).TextString, attc(2).TextString, vinovka)
                                 Catch ex As Exception
 
                                 End Try
@@ -532,9 +532,9 @@ Partial Public Class Редактор
                                 Rirx(2) = 0
 
 
-                                DataGridView2.Item(11, DataGridView2.RowCount - 1).Value = Format(RUU(0), "0.0000") + "; " + Format(RUU(1), "0.0000")
+                                DataGridView2.Item(11, DataGridView2.RowCount - 1).Value = Strings.Format(RUU(0), "0.0000") + "; " + Strings.Format(RUU(1), "0.0000")
 
-                                DataGridView2.Item(12, DataGridView2.RowCount - 1).Value = Format(Rirx(0), "0.0000") + "; " + Format(Rirx(1), "0.0000")
+                                DataGridView2.Item(12, DataGridView2.RowCount - 1).Value = Strings.Format(Rirx(0), "0.0000") + "; " + Strings.Format(Rirx(1), "0.0000")
 
                                 DataGridView2.Item(13, DataGridView2.RowCount - 1).Value = attc(3).TextString
 
@@ -615,7 +615,7 @@ Partial Public Class Редактор
                                             DataGridView2.Item(16, DataGridView2.RowCount - 1).ToolTipText = "1"
                                         Else
 
-                                            DataGridView2.Item(16, DataGridView2.RowCount - 1).Value = Format(CDbl(k(0).value) / Form1.MASHTAB, "0.0")
+                                            DataGridView2.Item(16, DataGridView2.RowCount - 1).Value = Strings.Format(CDbl(k(0).value) / Form1.MASHTAB, "0.0")
                                             DataGridView2.Item(16, DataGridView2.RowCount - 1).ToolTipText = "0"
                                         End If
 

@@ -3,8 +3,12 @@ Partial Public Class Инфо
 
     Private Const TopMostMsg As Integer = 4096
     Dim rng As New Random
-    'Папка фотографий каталога; имя файла из столбца 11 дописывается к ней.
-    Public put As String = Application.StartupPath & "\Картинки\"
+    'Папка фотографий каталога (та же, что у База_данных); имя файла из столбца 11 дописывается к ней.
+    Public ReadOnly Property put As String
+        Get
+            Return База_данных.put
+        End Get
+    End Property
     'Столбцы 14 (аналоги), 16, 17 и 22 (стойки) позиции, которые правка сохраняет как есть.
     Public ANALOG As String = ""
     Public MAGIS As String = ""

@@ -32,7 +32,7 @@ Partial Public Class Каталог
         ToolStripComboBox2.Text = "!Все"
         ToolStripComboBox3.Text = "!Все категории"
         ToolStripComboBox4.Text = "!Все подкатегории"
-        DGV = DataGridView3
+        DGV = {DataGridView1, DataGridView2, DataGridView3, DataGridView4}(TabControl1.SelectedIndex)
         FILTR()
     End Sub
 

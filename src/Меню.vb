@@ -1,6 +1,6 @@
 ' The popup shown at the cursor after a line is drawn: the specification types of the project's
 ' poles (Form1.MassivOpor column 6); the chosen one is SPEC, used for an insulator set on an
-' existing pole.
+' existing pole. Choosing or closing it brings the main window back.
 Public Class Меню
     Inherits System.Windows.Forms.Form
 
@@ -35,5 +35,13 @@ Public Class Меню
         If e.RowIndex < 0 Then Exit Sub
         SPEC = CStr(DataGridView1(0, e.RowIndex).Value)
         Hide()
+        Form1.Show()
+    End Sub
+
+    Private Sub Меню_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Exit Sub
+        e.Cancel = True
+        Hide()
+        Form1.Show()
     End Sub
 End Class

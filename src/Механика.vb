@@ -139,7 +139,7 @@ Public Class Механика
     ''' <summary>Adds a pole column, and before it the span from the last pole (50 m).</summary>
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Try
-            Dim n As Integer = (DataGridView2P.ColumnCount + 1) \ 2
+            Dim n As Integer = DataGridView2P.ColumnCount \ 2 + 1
             For Each grid As DataGridView In {DataGridView2P, DataGridView1P}
                 If grid.ColumnCount > 1 Then
                     Dim span = grid.Columns.Add("", "Пролет")
@@ -231,6 +231,11 @@ Public Class Механика
             stolbec = ОПОРА()
             Dim f As New Механика_провода
             f.PROV = If(sender Is PictureBox1 Or sender Is PictureBox10, 1, 2)
+            For jj As Integer = 0 To DataGridView8.RowCount - 1
+                Dim name As String = DataGridView8(1, jj).Value + " - №" + CStr(jj + 1)
+                CType(f.DataGridView50.Columns(3), DataGridViewComboBoxColumn).Items.Add(name)
+                CType(f.DataGridView51.Columns(0), DataGridViewComboBoxColumn).Items.Add(name)
+            Next
             f.ShowDialog(Me)
         Catch ex As Exception
         End Try

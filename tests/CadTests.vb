@@ -11,7 +11,7 @@ Public Class CadTests
     Private Shared Function OpenDrawing(entities As String) As Object
         Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_cad_" & Guid.NewGuid().ToString("N") & ".dwg")
         IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & entities)
-        Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(file)
+        Dim doc As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(file)
         IO.File.Delete(file)
         Return doc
     End Function
@@ -71,5 +71,20 @@ Public Class CadTests
         Assert.Single(pictures)
         Assert.EndsWith("Травин.jpg", CStr(pictures(0).ImageFile))
         doc.Close(False)
+    End Sub
+
+    ' With no drawing open in the CAD the stamp stops at once and says so in its error window.
+    <Fact>
+    Public Sub StampWithoutDrawingShowsError()
+        Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+        For Each d In CType(app.Documents, IEnumerable).Cast(Of Object)().ToList()
+            d.Close(False)
+        Next
+        Using stamp As New TELREVAN.Редактирование_штампа()
+            stamp.ToolStripButton1.PerformClick()
+        End Using
+        Dim err = Application.OpenForms.OfType(Of TELREVAN.Ошибка)().Single()
+        Assert.Equal("Не запущен AutoCAD (нужной версии)!!!", err.RichTextBox1.Text)
+        err.Close()
     End Sub
 End Class

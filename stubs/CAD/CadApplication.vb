@@ -1,19 +1,33 @@
 ' Stand-in for the CAD host (AutoCAD, NanoCAD, BricsCAD, ZWCAD): a plain in-memory drawing that
 ' lets the program's late-bound calls run. Not a CAD system. One class a ProgId the program names;
-' each holds its documents, and a drawing is saved as a plain text listing (CadDocument.SaveAs).
+' the documents of each are shared by all its objects, and a drawing is saved as a plain text
+' listing (CadDocument.SaveAs).
 Imports System.Runtime.InteropServices
 
 Namespace TELREVAN.CadStub
 
-    ''' <summary>The application object: documents, the active one, window and state.</summary>
+    ''' <summary>
+    ''' The application object: documents, the active one, window and state. The CAD runs once a
+    ''' ProgId: every object of that ProgId (CreateObject) reaches the same documents, until one of
+    ''' them quits; the next then starts it again with a new drawing.
+    ''' </summary>
     Public Class CadApplication
-        Private ReadOnly _documents As CadDocuments
+        Private Shared ReadOnly Sessions As New Dictionary(Of Type, CadDocuments)
         Private _preferences As CadPreferences
 
-        Public Sub New()
-            _documents = New CadDocuments(Me)
-            _documents.Add()
-        End Sub
+        Private ReadOnly Property Session As CadDocuments
+            Get
+                SyncLock Sessions
+                    Dim docs As CadDocuments = Nothing
+                    If Not Sessions.TryGetValue([GetType](), docs) Then
+                        docs = New CadDocuments(Me)
+                        docs.Add()
+                        Sessions([GetType]()) = docs
+                    End If
+                    Return docs
+                End SyncLock
+            End Get
+        End Property
 
         Public ReadOnly Property Application As Object
             Get
@@ -23,17 +37,17 @@ Namespace TELREVAN.CadStub
 
         Public ReadOnly Property Documents As CadDocuments
             Get
-                Return _documents
+                Return Session
             End Get
         End Property
 
         Public Property ActiveDocument As CadDocument
             Get
-                If _documents.Count = 0 Then Throw New COMException("Нет открытого чертежа.")
-                Return _documents.Active
+                If Session.Count = 0 Then Throw New COMException("Нет открытого чертежа.")
+                Return Session.Active
             End Get
             Set(value As CadDocument)
-                _documents.Active = value
+                Session.Active = value
             End Set
         End Property
 
@@ -43,9 +57,6 @@ Namespace TELREVAN.CadStub
         Public Property WindowTop As Integer
         Public Property Width As Integer = 1024
         Public Property Height As Integer = 768
-
-        ''' <summary>True once Quit has closed this application.</summary>
-        Public Property HasQuit As Boolean
 
         Public ReadOnly Property Preferences As CadPreferences
             Get
@@ -70,10 +81,9 @@ Namespace TELREVAN.CadStub
         End Sub
 
         Public Sub Quit()
-            Do While _documents.Count > 0
-                _documents.Item(0).Close(False)
-            Loop
-            HasQuit = True
+            SyncLock Sessions
+                Sessions.Remove([GetType]())
+            End SyncLock
         End Sub
     End Class
 

@@ -42,7 +42,7 @@ Namespace TELREVAN.CadStub
         Public Property Linetype As String = "ByLayer"
         Public Property Lineweight As Integer = -1
         Public Property Visible As Boolean = True
-        Public Property Highlighted As Boolean
+        Friend Highlighted As Boolean
 
         ' Texts, attributes, mtexts
         Public Property TextString As String = ""
@@ -62,9 +62,6 @@ Namespace TELREVAN.CadStub
 
         ' Block references
         Public Property Name As String = ""
-        Public Property XScaleFactor As Double = 1
-        Public Property YScaleFactor As Double = 1
-        Public Property ZScaleFactor As Double = 1
 
         ' Arcs, ellipses, polylines, dimensions, rasters, tables
         Public Property Center As Object = New Double() {0, 0, 0}
@@ -215,12 +212,6 @@ Namespace TELREVAN.CadStub
             End Get
         End Property
 
-        Public ReadOnly Property Document As CadDocument
-            Get
-                Return _doc
-            End Get
-        End Property
-
         Public Function GetAttributes() As Object
             Return Attributes.Cast(Of Object).ToArray
         End Function
@@ -253,8 +244,6 @@ Namespace TELREVAN.CadStub
             Radius *= scaleFactor
             MajorRadius *= scaleFactor
             MinorRadius *= scaleFactor
-            XScaleFactor *= scaleFactor
-            YScaleFactor *= scaleFactor
         End Sub
 
         Private Sub Transform(f As Func(Of Double(), Double()))
@@ -492,10 +481,6 @@ Namespace TELREVAN.CadStub
             Green = g
             Blue = b
         End Sub
-
-        Public Overrides Function ToString() As String
-            Return Red & "," & Green & "," & Blue
-        End Function
     End Class
 
 End Namespace

@@ -220,3 +220,12 @@ Namespace TELREVAN.CadStub
     End Class
 
 End Namespace
+
+' The selection modes that the program names (AcSelect of the CAD's type library).
+Public Enum AcSelect
+    acSelectionSetWindow = 0
+    acSelectionSetCrossing = 1
+    acSelectionSetPrevious = 3
+    acSelectionSetLast = 4
+    acSelectionSetAll = 5
+End Enum

@@ -142,9 +142,6 @@ Namespace TELREVAN.CadStub
             Dim e = NewEntity("AcDbBlockReference")
             e.Name = block.Name
             e.InsertionPoint = insertionPoint
-            e.XScaleFactor = xScale
-            e.YScaleFactor = yScale
-            e.ZScaleFactor = zScale
             e.Rotation = rotation
             Append(e)
             For Each a In block.AttributeDefinitions

@@ -1,0 +1,99 @@
+' Events of the main window that its pieces left unhandled.
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>The number boxes take digits, one separator and Backspace only.</summary>
+    Private Sub TextBoxChislo_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox16.KeyPress, TextBox17.KeyPress, TextBox18.KeyPress, TextBox19.KeyPress
+        If Not (Char.IsDigit(e.KeyChar) OrElse e.KeyChar = "," OrElse e.KeyChar = "." OrElse e.KeyChar = ControlChars.Back) Then e.Handled = True
+    End Sub
+
+    Private Sub TextBoxChislo_TextChanged(sender As Object, e As EventArgs) Handles TextBox17.TextChanged, TextBox18.TextChanged, TextBox19.TextChanged
+        CSIFRA(sender)
+    End Sub
+
+    ''' <summary>The coefficient is kept in the drawing, as the scale is.</summary>
+    Private Sub TextBox16_TextChanged(sender As Object, e As EventArgs) Handles TextBox16.TextChanged
+        CSIFRA(TextBox16)
+        If MASHMOZHNO = 1 Then Exit Sub
+        Try
+            Activdoc.SummaryInfo.SetCustomByKey("Коэффициент_ЛЭП_ПРО", TextBox16.Text.Replace(",", "."))
+        Catch ex As Exception
+            Try
+                Activdoc.SummaryInfo.AddCustomInfo("Коэффициент_ЛЭП_ПРО", TextBox16.Text.Replace(",", "."))
+            Catch ex1 As Exception
+            End Try
+        End Try
+    End Sub
+
+    ' The three options are read back in Form1_Load.
+    Private Sub CheckBox10_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox10.CheckedChanged
+        My.Settings.Динамика = If(CheckBox10.Checked, 1, 0)
+        My.Settings.Save()
+    End Sub
+
+    Private Sub CheckBox11_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox11.CheckedChanged
+        My.Settings.Нумерация = If(CheckBox11.Checked, 1, 0)
+        My.Settings.Save()
+    End Sub
+
+    Private Sub CheckBox12_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox12.CheckedChanged
+        My.Settings.УОбозначение = If(CheckBox12.Checked, 1, 0)
+        My.Settings.Save()
+    End Sub
+
+    ''' <summary>Button11's text colour is the colour given to the objects drawn.</summary>
+    Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
+        ColorDialog1.Color = Button11.ForeColor
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then Button11.ForeColor = ColorDialog1.Color
+    End Sub
+
+    ''' <summary>
+    ''' ToolStripButton270 and 280 carry the handles of the objects linked to the chosen one (its
+    ''' XData "KVL_proekt"); a click shows that object in the drawing and makes it the chosen one.
+    ''' </summary>
+    Private Sub ToolStripButtonSvyaz_Click(sender As Object, e As EventArgs) Handles ToolStripButton270.Click, ToolStripButton280.Click
+        Try
+            Dim ob = Activdoc.HandleToObject(CStr(CType(sender, ToolStripItem).Tag))
+            Dim pmin As Object = Nothing, pmax As Object = Nothing
+            ob.GetBoundingBox(pmin, pmax)
+            Activdoc.Application.ZoomWindow(pmin, pmax)
+            Obhandle = ob.Handle
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ToolStripSplitButton4_ButtonClick(sender As Object, e As EventArgs) Handles ToolStripSplitButton4.ButtonClick, ToolStripSplitButton4.MouseHover
+        Try
+            ToolStripSplitButton4.ShowDropDown()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>ContextMenuStrip5 lists the projects by organisation, line type and country; the one clicked becomes the project.</summary>
+    Private Sub ToolStripMenuItemProekt_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ToolStripMenuItem30.DropDownItemClicked, ToolStripMenuItem31.DropDownItemClicked, ToolStripMenuItem32.DropDownItemClicked,
+        ToolStripMenuItem33.DropDownItemClicked, ToolStripMenuItem34.DropDownItemClicked, ToolStripMenuItem35.DropDownItemClicked, ToolStripMenuItem36.DropDownItemClicked,
+        ToolStripMenuItem37.DropDownItemClicked, ToolStripMenuItem38.DropDownItemClicked, ToolStripMenuItem39.DropDownItemClicked, ToolStripMenuItem40.DropDownItemClicked,
+        ToolStripMenuItem41.DropDownItemClicked, ToolStripMenuItem42.DropDownItemClicked, ToolStripMenuItem49.DropDownItemClicked, ToolStripMenuItem50.DropDownItemClicked,
+        ToolStripMenuItem52.DropDownItemClicked, ToolStripMenuItem53.DropDownItemClicked, ToolStripMenuItem85.DropDownItemClicked
+        ComboBox1.Text = e.ClickedItem.Text
+    End Sub
+
+    ''' <summary>
+    ''' Right click on the line name opens the list of lines (Линии) to choose several; its OK
+    ''' writes the choice back to Namelinii and ComboBox6.
+    ''' </summary>
+    Private Sub ComboBox6_MouseDown(sender As Object, e As MouseEventArgs) Handles ComboBox6.MouseDown
+        If e.Button <> MouseButtons.Right Then Exit Sub
+        Dim vybrany() As String = Namelinii.Split("^"c)
+        Линии.CheckedListBox1.Items.Clear()
+        For Each imya In ComboBox6.Items
+            Линии.CheckedListBox1.Items.Add(imya, vybrany.Contains(CStr(imya)))
+        Next
+        Линии.Show(Me)
+    End Sub
+
+    ''' <summary>The main window ends the program.</summary>
+    Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.UserClosing Then Application.Exit()
+    End Sub
+End Class

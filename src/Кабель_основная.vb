@@ -1,0 +1,278 @@
+Partial Public Class Кабель_основная
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>DXF group codes of the selection filters; Start (0) is the entity type.</summary>
+    Private Enum DxfCode As Short
+        Start = 0
+    End Enum
+
+    ''' <summary>Digits only, with one comma as the decimal separator (the rule of Охранная_зона).</summary>
+    Public Sub CSIFRA(ByRef TEXTBOXX)
+        Охранная_зона.CSIFRA(TEXTBOXX)
+    End Sub
+
+    ''' <summary>
+    ''' The check of the correction page: the apply button of the element shown (Button8 for a
+    ''' cable or a joint, Button16 for a closed crossing, Button21 for a pipe) is shown while any field differs from the values
+    ''' read from the block into svoistva, and hidden once they all match again.
+    ''' </summary>
+    Private Sub Proverca()
+        Dim izm As Boolean
+        If koffBL = 3 Then
+            Button16.Visible = TextBox10G.Text <> svoistva(0) Or TextBox12G.Text <> svoistva(1) Or TextBox13G.Text <> svoistva(2) Or
+                TextBox14G.Text <> svoistva(3) Or TextBox15G.Text <> svoistva(4) Or TextBox16G.Text <> svoistva(5) Or
+                TextBox44.Text <> svoistva(6) Or Флаг(CheckBox1GS) <> svoistva(7) Or Флаг(CheckBox2GS) <> svoistva(8) Or
+                Флаг(CheckBox3GS) <> svoistva(9) Or TextBox4GS.Text <> svoistva(10) Or TextBox5GS.Text <> svoistva(11) Or
+                TextBox6GS.Text <> svoistva(12) Or TextBox7GS.Text <> svoistva(13) Or TextBox8GS.Text <> svoistva(14)
+        ElseIf koffBL = 4 Then
+            izm = TextBox10T.Text <> svoistva(0) Or TextBox12T.Text <> svoistva(1) Or TextBox14T.Text <> svoistva(3) Or
+                Флаг(CheckBox23) <> svoistva(4) Or Флаг(CheckBox22) <> svoistva(5) Or TextBox40.Text <> svoistva(6) Or
+                TextBox45.Text <> svoistva(7) Or TextBox43.Text <> svoistva(8) Or TextBox46.Text <> svoistva(9) Or
+                TextBox42.Text <> svoistva(10) Or Флаг(CheckBox25) <> svoistva(11) Or Флаг(CheckBox26) <> svoistva(12) Or
+                TextBox48.Text <> svoistva(13)
+            Button21.Visible = izm
+        Else
+            izm = TextBox10.Text <> svoistva(0) Or TextBox12.Text <> svoistva(1) Or TextBox14.Text <> svoistva(3) Or
+                TextBox15.Text <> svoistva(4) Or TextBox16.Text <> svoistva(5) Or Флаг(CheckBox12) <> svoistva(6) Or
+                Флаг(CheckBox11) <> svoistva(7) Or Флаг(CheckBox8) <> svoistva(8) Or Флаг(CheckBox9) <> svoistva(9) Or
+                Флаг(CheckBox10) <> svoistva(10) Or TextBox21.Text <> svoistva(11) Or TextBox20.Text <> svoistva(12) Or
+                TextBox17.Text <> svoistva(13) Or TextBox18.Text <> svoistva(14) Or TextBox19.Text <> svoistva(15)
+            Button8.Visible = izm
+            If koffBL = 2 Then ProvercaM()
+        End If
+    End Sub
+
+    ''' <summary>The same check for the fields that only a joint has; its apply button is Button12.</summary>
+    Private Sub ProvercaM()
+        Button12.Visible = Button8.Visible Or TextBox26.Text <> svoistva(19) Or TextBox27.Text <> svoistva(21) Or
+            Флаг(CheckBox15) <> svoistva(22) Or TextBox31.Text <> svoistva(23) Or
+            TextBox28L1.Text <> svoistva(24) Or TextBox28P1.Text <> svoistva(25) Or TextBox28L11.Text <> svoistva(26) Or
+            TextBox28P11.Text <> svoistva(27) Or TextBox28L12.Text <> svoistva(28) Or TextBox28P12.Text <> svoistva(29) Or
+            TextBox28L2.Text <> svoistva(30) Or TextBox28P2.Text <> svoistva(31) Or TextBox28L21.Text <> svoistva(32) Or
+            TextBox28P21.Text <> svoistva(33) Or TextBox28L22.Text <> svoistva(34) Or TextBox28P22.Text <> svoistva(35) Or
+            TextBox28L111.Text <> svoistva(39) Or TextBox28P111.Text <> svoistva(40) Or
+            TextBox28L211.Text <> svoistva(41) Or TextBox28P211.Text <> svoistva(42)
+    End Sub
+
+    ''' <summary>A check box as svoistva holds it: "1" or "0".</summary>
+    Private Shared Function Флаг(ByVal box As CheckBox) As String
+        Return If(box.Checked, "1", "0")
+    End Function
+
+    ''' <summary>
+    ''' Cancels the changes of a pipe (koffBL = 4): the fields get back the values read from the
+    ''' block, and a block already changed by PRIMENITTR is applied again with them.
+    ''' </summary>
+    Private Sub OTMENITTR()
+        Try
+            GroupBox13.Visible = False
+            SvoistvIZM = 1
+            TextBox10T.Text = svoistva(0)
+            TextBox12T.Text = svoistva(1)
+            TextBox13T.Text = svoistva(2)
+            TextBox14T.Text = svoistva(3)
+            CheckBox23.Checked = svoistva(4) = "1"
+            CheckBox22.Checked = svoistva(5) = "1"
+            TextBox40.Text = svoistva(6)
+            TextBox45.Text = svoistva(7)
+            TextBox43.Text = svoistva(8)
+            TextBox46.Text = svoistva(9)
+            TextBox42.Text = svoistva(10)
+            CheckBox25.Checked = svoistva(11) = "1"
+            CheckBox26.Checked = svoistva(12) = "1"
+            TextBox48.Text = svoistva(13)
+            SvoistvIZM = 0
+            If sohr = 1 Then
+                PRIMENITTR()
+                sohr = 0
+            End If
+            Proverca()
+            Try
+                Dim ToastForm As New ToastForm(rng.Next(2000, 2000), "Изменения отменены!!!") With {.Height = rng.Next(100, 100)}
+                ToastForm.Show()
+            Catch ex As Exception
+            End Try
+        Catch ex As Exception
+        End Try
+        GroupBox13.Visible = True
+    End Sub
+
+    ''' <summary>
+    ''' Joins two cable segments without a bend radius: every conductor of both blocks is cut or
+    ''' lengthened to the corner where its two lines meet, the same corner SOPR fillets. The first
+    ''' block starts at the joint (T2), the second ends there (T3 is its insertion point).
+    ''' </summary>
+    Public Sub SOPRB(ByRef vardynamicblockproperties As Object, ByRef vardynamicblockpropertiespr As Object, ByVal T2 As Object, ByVal T3 As Object, ByVal block As Object, ByVal blockpr As Object)
+        ' For each conductor: its start and end point properties, then the length property of the
+        ' first block and that of the second, as SOPR writes them.
+        Dim provoda As Integer()() = {New Integer() {43, 45, 44, 42}, New Integer() {DISTANCE, 12, 11, 9},
+            New Integer() {17, 19, 18, 16}, New Integer() {21, 23, 22, 20}, New Integer() {29, 31, 30, 28},
+            New Integer() {35, 37, 36, 34}}
+        For Each p In provoda
+            Try
+                Dim a = vardynamicblockproperties(p(0)).value, b = vardynamicblockproperties(p(1)).value
+                Dim c = vardynamicblockpropertiespr(p(0)).value, d = vardynamicblockpropertiespr(p(1)).value
+                Dim M0() As Double = {a(0) + T2(0), a(1) + T2(1)}, DT0() As Double = {b(0) + T2(0), b(1) + T2(1)}
+                Dim M1() As Double = {c(0) + T3(0), c(1) + T3(1)}, M2() As Double = {d(0) + T3(0), d(1) + T3(1)}
+                Dim k1 = (M0(0) - DT0(0)) * (M2(1) - M1(1)) - (M0(1) - DT0(1)) * (M2(0) - M1(0))
+                Dim k2 = (M0(0) - M1(0)) * (M2(1) - M1(1)) - (M0(1) - M1(1)) * (M2(0) - M1(0))
+                ' Parallel lines have no corner: it is taken at M0, as SOPR does.
+                Dim q = If(k1 <> 0, k2 / k1, 0)
+                Dim ugol() As Double = {M0(0) + q * (DT0(0) - M0(0)), M0(1) + q * (DT0(1) - M0(1))}
+                vardynamicblockproperties(p(2)).value = Math.Sqrt((DT0(0) - ugol(0)) ^ 2 + (DT0(1) - ugol(1)) ^ 2)
+                vardynamicblockpropertiespr(p(3)).value = Math.Sqrt((M1(0) - ugol(0)) ^ 2 + (M1(1) - ugol(1)) ^ 2)
+            Catch ex As Exception
+            End Try
+        Next
+        Try
+            block.Update()
+            blockpr.Update()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reads the summary of a drawing file without keeping it open: slot DISTANCE gets its
+    ''' subject, which names what the drawing is ("Профиль закрытого перехода").
+    ''' </summary>
+    Private Sub GetPropertiesTest(ByVal fileName As String, ByRef properties() As String)
+        Dim doc = AcadApp.Documents.Open(fileName, True)
+        Try
+            properties(DISTANCE) = doc.SummaryInfo.Subject
+        Finally
+            doc.Close(False)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Takes the CAD chosen in the settings, loads the catalogue tables the window reads and
+    ''' starts the selection polling of the correction page.
+    ''' </summary>
+    Private Sub Кабель_основная_Load(sender As Object, e As EventArgs) Handles Me.Load
+        progIDstr = Form1.progIDstr
+        Try
+            Каталог_для_КЛTableAdapter1.Fill(Database1DataSet1.Каталог_для_КЛ)
+            ТраншеяTableAdapter1.Fill(Database1DataSet1.Траншея)
+            КабельTableAdapter1.Fill(Database1DataSet1.Кабель)
+        Catch ex As Exception
+            MsgBox("Файл базы данных Database1.sdf - повреждён или отсутствует!!!", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Ошибка")
+        End Try
+        Timer1.Enabled = True
+    End Sub
+
+    Private Sub Кабель_основная_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        Timer1.Enabled = False
+    End Sub
+
+    ''' <summary>The keys the buttons name: F1, Ctrl+1, Ctrl+2, Alt+1, Alt+2.</summary>
+    Private Sub Кабель_основная_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.F1 Then ToolStripButton12.PerformClick()
+        If e.Control And e.KeyCode = Keys.D1 Then ToolStripButton4.PerformClick()
+        If e.Control And e.KeyCode = Keys.D2 Then ToolStripButton5.PerformClick()
+        If e.Alt And e.KeyCode = Keys.D1 Then ToolStripButton17.PerformClick()
+        If e.Alt And e.KeyCode = Keys.D2 Then ToolStripButton18.PerformClick()
+    End Sub
+
+    Private Sub ToolStripMenuItem25_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem25.Click
+        Кабель_каталог.Show()
+    End Sub
+
+    Private Sub ToolStripButton24_Click(sender As Object, e As EventArgs) Handles ToolStripButton24.Click
+        Кабель_проект2.Show()
+    End Sub
+
+    ''' <summary>Number fields: digits, a comma or a point, and Backspace.</summary>
+    Private Sub Число_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox12G.KeyPress, TextBox14G.KeyPress,
+            TextBox14T.KeyPress, TextBox15G.KeyPress, TextBox16G.KeyPress, TextBox26.KeyPress, TextBox27.KeyPress,
+            TextBox28L11.KeyPress, TextBox28L111.KeyPress, TextBox28L21.KeyPress, TextBox28L211.KeyPress, TextBox28P11.KeyPress,
+            TextBox28P111.KeyPress, TextBox28P21.KeyPress, TextBox28P211.KeyPress, TextBox32.KeyPress, TextBox35.KeyPress,
+            TextBox38.KeyPress, TextBox39.KeyPress, TextBox40.KeyPress, TextBox43.KeyPress, TextBox45.KeyPress, TextBox46.KeyPress,
+            TextBox4GS.KeyPress, TextBox51.KeyPress, TextBox5GS.KeyPress, TextBox6GS.KeyPress, TextBox7GS.KeyPress, TextBox8GS.KeyPress
+        If Not Char.IsDigit(e.KeyChar) And e.KeyChar <> "," And e.KeyChar <> "." And e.KeyChar <> ChrW(Keys.Back) Then e.Handled = True
+    End Sub
+
+    ''' <summary>
+    ''' A number field of the correction page: the number is cleaned (CSIFRA), and unless the
+    ''' fields are being filled from a block the check shows or hides the apply button.
+    ''' </summary>
+    Private Sub Число_TextChanged(sender As Object, e As EventArgs) Handles TextBox12G.TextChanged, TextBox14G.TextChanged,
+            TextBox14T.TextChanged, TextBox15G.TextChanged, TextBox16G.TextChanged, TextBox26.TextChanged, TextBox27.TextChanged,
+            TextBox28L11.TextChanged, TextBox28L111.TextChanged, TextBox28L21.TextChanged, TextBox28L211.TextChanged,
+            TextBox28P11.TextChanged, TextBox28P111.TextChanged, TextBox28P21.TextChanged, TextBox28P211.TextChanged,
+            TextBox40.TextChanged, TextBox43.TextChanged, TextBox45.TextChanged, TextBox46.TextChanged, TextBox4GS.TextChanged,
+            TextBox5GS.TextChanged, TextBox6GS.TextChanged, TextBox7GS.TextChanged, TextBox8GS.TextChanged
+        Try
+            CSIFRA(sender)
+            If SvoistvIZM = 0 Then Proverca()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>The other fields of the correction page: only the check.</summary>
+    Private Sub Поле_Changed(sender As Object, e As EventArgs) Handles TextBox10G.TextChanged, TextBox10T.TextChanged,
+            TextBox12T.TextChanged, TextBox28L1.TextChanged, TextBox28L12.TextChanged, TextBox28L2.TextChanged,
+            TextBox28L22.TextChanged, TextBox28P1.TextChanged, TextBox28P12.TextChanged, TextBox28P2.TextChanged,
+            TextBox28P22.TextChanged, TextBox31.TextChanged, TextBox44.TextChanged, CheckBox15.CheckedChanged,
+            CheckBox22.CheckedChanged, CheckBox23.CheckedChanged, CheckBox25.CheckedChanged, CheckBox26.CheckedChanged
+        Try
+            If SvoistvIZM = 0 Then Proverca()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>The first and third line of a closed crossing: their diameter and count fields show with them.</summary>
+    Private Sub CheckBox1GS_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1GS.CheckedChanged, CheckBox3GS.CheckedChanged
+        Label54.Visible = CheckBox1GS.Checked : Label51.Visible = CheckBox1GS.Checked
+        TextBox6GS.Visible = CheckBox1GS.Checked : TextBox4GS.Visible = CheckBox1GS.Checked
+        Label52.Visible = CheckBox3GS.Checked : Label49.Visible = CheckBox3GS.Checked
+        TextBox8GS.Visible = CheckBox3GS.Checked : TextBox5GS.Visible = CheckBox3GS.Checked
+        If SvoistvIZM = 0 Then Proverca()
+    End Sub
+
+    ''' <summary>The same on the building page of a closed crossing.</summary>
+    Private Sub CheckBox1G_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1G.CheckedChanged, CheckBox3G.CheckedChanged
+        Label37.Visible = CheckBox1G.Checked : Label40.Visible = CheckBox1G.Checked
+        TextBox6G.Visible = CheckBox1G.Checked : TextBox4G.Visible = CheckBox1G.Checked
+        Label35.Visible = CheckBox3G.Checked : Label38.Visible = CheckBox3G.Checked
+        TextBox8G.Visible = CheckBox3G.Checked : TextBox5G.Visible = CheckBox3G.Checked
+    End Sub
+
+    ''' <summary>Apply and cancel of the pipe page.</summary>
+    Private Sub Button21_Click(sender As Object, e As EventArgs) Handles Button21.Click
+        Try
+            PRIMENITTR()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub Button20_Click(sender As Object, e As EventArgs) Handles Button20.Click
+        Try
+            OTMENITTR()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Number fields of the building pages.</summary>
+    Private Sub Построение_TextChanged(sender As Object, e As EventArgs) Handles TextBox32.TextChanged, TextBox35.TextChanged,
+            TextBox38.TextChanged, TextBox39.TextChanged
+        Try
+            CSIFRA(sender)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>A split button's own part opens its list of commands.</summary>
+    Private Sub ToolStripSplitButton_ButtonClick(sender As Object, e As EventArgs) Handles ToolStripSplitButton1.ButtonClick,
+            ToolStripSplitButton2.ButtonClick, ToolStripSplitButton3.ButtonClick, ToolStripSplitButton4.ButtonClick,
+            ToolStripSplitButton5.ButtonClick, ToolStripSplitButton6.ButtonClick, ToolStripSplitButton7.ButtonClick
+        DirectCast(sender, ToolStripSplitButton).ShowDropDown()
+    End Sub
+
+    Private Sub ToolStripMenuItem27_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem27.Click
+        Редактирование_штампа.Show()
+    End Sub
+
+    Private Sub ToolStripMenuItem30_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem30.Click
+        УРОКИ.Show()
+    End Sub
+End Class

@@ -1,0 +1,37 @@
+' Routines of the route editor that its pieces call and that no piece held: written from their
+' callers.
+Partial Public Class Кабель_редактор
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>Runs Form5 (the cancel window) on the calling thread; the caller waits for F2.</summary>
+    Sub Task_A()
+        Try
+            F2 = Form5
+            System.Windows.Forms.Application.Run(F2)
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>True when point P lies inside triangle ABC or on its edge (plan X and Y only).</summary>
+    Public Shared Function IsPointInABC(A As Double(), B As Double(), C As Double(), P As Double()) As Boolean
+        Dim d1 As Double = (P(0) - B(0)) * (A(1) - B(1)) - (A(0) - B(0)) * (P(1) - B(1))
+        Dim d2 As Double = (P(0) - C(0)) * (B(1) - C(1)) - (B(0) - C(0)) * (P(1) - C(1))
+        Dim d3 As Double = (P(0) - A(0)) * (C(1) - A(1)) - (C(0) - A(0)) * (P(1) - A(1))
+        Dim negative As Boolean = d1 < 0 Or d2 < 0 Or d3 < 0
+        Dim positive As Boolean = d1 > 0 Or d2 > 0 Or d3 > 0
+        Return Not (negative And positive)
+    End Function
+
+    ''' <summary>
+    ''' The mark at point P on the plane through the marks ZA, ZB, ZC of points A, B, C, written
+    ''' to otm with two decimals. A triangle with no area leaves otm as it was.
+    ''' </summary>
+    Public Shared Sub Raschet(A As Double(), B As Double(), C As Double(), P As Double(), ZA As String, ZB As String, ZC As String, ByRef otm As String)
+        Dim za1 As Double = CDbl(ZA), zb1 As Double = CDbl(ZB), zc1 As Double = CDbl(ZC)
+        Dim det As Double = (B(0) - A(0)) * (C(1) - A(1)) - (C(0) - A(0)) * (B(1) - A(1))
+        If det = 0 Then Exit Sub
+        Dim u As Double = ((P(0) - A(0)) * (C(1) - A(1)) - (C(0) - A(0)) * (P(1) - A(1))) / det
+        Dim v As Double = ((B(0) - A(0)) * (P(1) - A(1)) - (P(0) - A(0)) * (B(1) - A(1))) / det
+        otm = Format(za1 + u * (zb1 - za1) + v * (zc1 - za1), "0.00")
+    End Sub
+End Class

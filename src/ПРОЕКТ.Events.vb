@@ -1,0 +1,40 @@
+Partial Public Class ПРОЕКТ
+
+    ' As with the controls of the second page (REDAC3), a change made by the user (MOZHNO = 0)
+    ' marks its part of the project as edited: REDAC1 the line data, REDAC2 the tables.
+    Private Sub Линия_Changed(sender As Object, e As EventArgs) Handles TextBox1.TextChanged, ПрефОоры.TextChanged, НомОпоры.TextChanged,
+            ComboBox1.SelectedIndexChanged, ComboBox2.SelectedIndexChanged, ComboBox7.SelectedIndexChanged, ComboBox8.SelectedIndexChanged,
+            ComboBox10.SelectedIndexChanged, ComboBox11.SelectedIndexChanged, ComboBox19.SelectedIndexChanged, ComboBox20.SelectedIndexChanged,
+            ComboBox21.SelectedIndexChanged, ComboBox40.SelectedIndexChanged, ComboBox200.SelectedIndexChanged,
+            CheckBox1.CheckedChanged, CheckBox2.CheckedChanged, CheckBox7.Click
+        If MOZHNO = 0 Then REDAC1 = 1
+    End Sub
+
+    Private Sub ComboBox100_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox100.SelectedIndexChanged
+        If MOZHNO = 0 Then REDAC3 = 1
+    End Sub
+
+    Private Sub Число_TextChanged(sender As Object, e As EventArgs) Handles TextBox11.TextChanged, TextBox12.TextChanged
+        Try
+            Form1.CSIFRA(sender)
+            If MOZHNO = 0 Then REDAC1 = 1
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ' Digits, comma, period and backspace only, as in TextBox102; the pole number takes digits.
+    Private Sub Число_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox11.KeyPress, TextBox12.KeyPress, НомОпоры.KeyPress
+        If Char.IsDigit(e.KeyChar) Or e.KeyChar = Chr(8) Then Exit Sub
+        If sender Is НомОпоры Or (e.KeyChar <> "," And e.KeyChar <> ".") Then e.Handled = True
+    End Sub
+
+    Private Sub Таблица_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellValueChanged
+        If MOZHNO = 0 Then REDAC2 = 1
+    End Sub
+
+    ' Combo and check cells commit at once, so CellValueChanged comes with the choice.
+    Private Sub Таблица_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles DataGridView2.CurrentCellDirtyStateChanged, DataGridView22.CurrentCellDirtyStateChanged
+        Dim grid As DataGridView = sender
+        If grid.IsCurrentCellDirty Then grid.CommitEdit(DataGridViewDataErrorContexts.Commit)
+    End Sub
+End Class

@@ -1,0 +1,76 @@
+''' <summary>
+''' Handlers of the route editor that its pieces leave unwritten: closing, keys, window place,
+''' the specification and symbol modes, the two sorts and the installed span length.
+''' </summary>
+Partial Public Class Редактор
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>Closing by the user only hides the editor, so its table stays loaded.</summary>
+    Private Sub Редактор_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
+    End Sub
+
+    ''' <summary>Escape drops the current cell and the selection.</summary>
+    Private Sub Редактор_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then
+            DataGridView1.CurrentCell = Nothing
+            DataGridView1.ClearSelection()
+        End If
+    End Sub
+
+    ''' <summary>Places the editor across the lower half of its screen.</summary>
+    Private Sub ToolStripButton16_Click(sender As Object, e As EventArgs) Handles ToolStripButton16.Click
+        Dim wa As Rectangle = Screen.FromControl(Me).WorkingArea
+        Me.WindowState = FormWindowState.Normal
+        Me.SetBounds(wa.Left, wa.Top + wa.Height \ 2, wa.Width, wa.Height - wa.Height \ 2)
+    End Sub
+
+    ''' <summary>Specification changes go with (SPE = 1) or without (SPE = 0) the drawing's specification.</summary>
+    Private Sub ToolStripMenuItem45_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem45.Click, ToolStripMenuItem46.Click
+        SPE = If(sender Is ToolStripMenuItem45, 1, 0)
+        ToolStripMenuItem45.Checked = SPE = 1
+        ToolStripMenuItem46.Checked = SPE = 0
+    End Sub
+
+    ''' <summary>Symbol changes go with (ZNA = 1) or without (ZNA = 0) the symbols on the route.</summary>
+    Private Sub ToolStripMenuItem55_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem55.Click, ToolStripMenuItem56.Click
+        ZNA = If(sender Is ToolStripMenuItem55, 1, 0)
+        ToolStripMenuItem55.Checked = ZNA = 1
+        ToolStripMenuItem56.Checked = ZNA = 0
+    End Sub
+
+    Private Sub ToolStripMenuItem16_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem16.Click
+        koff = 1
+        SORTIROV()
+        koff = 0
+    End Sub
+
+    Private Sub ToolStripMenuItem17_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem17.Click
+        koff = 1
+        SORTIROVKOR()
+        koff = 0
+    End Sub
+
+    ''' <summary>The installed length takes digits, one separator and Backspace only.</summary>
+    Private Sub ToolStripTextBox11_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ToolStripTextBox11.KeyPress
+        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = "," Or e.KeyChar = "." Or e.KeyChar = vbBack) Then e.Handled = True
+    End Sub
+
+    ''' <summary>
+    ''' The installed length replaces the span length of the clicked row (stroka) and is shown
+    ''' bold, as a length set by hand; the row is marked changed and the total recounted.
+    ''' </summary>
+    Private Sub ToolStripTextBox11_TextChanged(sender As Object, e As EventArgs) Handles ToolStripTextBox11.TextChanged
+        Try
+            If ToolStripTextBox11.Text = "" Or Not ToolStripTextBox11.Focused Then Exit Sub
+            DataGridView1.Item(16, stroka).Value = ToolStripTextBox11.Text.Replace(".", ",")
+            DataGridView1.Item(16, stroka).Style.Font = New Font("Times New Roman", 14, FontStyle.Bold)
+            If DataGridView1.Item(3, stroka).Style.BackColor <> Color.Green Then DataGridView1.Item(3, stroka).Style.BackColor = Color.Yellow
+            DLINA()
+        Catch ex As Exception
+        End Try
+    End Sub
+End Class

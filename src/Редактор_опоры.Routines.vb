@@ -1,0 +1,104 @@
+''' <summary>
+''' The pole editor's start and the routines its pieces call: attaching to the CAD, reading the
+''' pole chosen in the drawing, selecting a block, and the small grid commands.
+''' </summary>
+Partial Public Class Редактор_опоры
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>Attaches to the running CAD and its drawing; PD = 1 when either is missing.</summary>
+    Public Sub FunCADprov(ByRef PD As Integer)
+        Form1.FunCAD(PD, AcadApp, Activdoc)
+    End Sub
+
+    ''' <summary>Makes the block the drawing's current selection.</summary>
+    Sub VIBOR(ByVal obj As Object)
+        Try
+            Dim ss = Activdoc.PickfirstSelectionSet
+            ss.Clear()
+            ss.AddItems(New Object() {obj})
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reads the pole chosen in the main window (Form1.Obhandle), or else the one selected in the
+    ''' drawing: its block, attributes and properties, its number and brand, the brands of its
+    ''' line from the catalogue and the branches stored with it.
+    ''' </summary>
+    Private Sub Редактор_опоры_Load(sender As Object, e As EventArgs) Handles Me.Load
+        koff = 1
+        Try
+            Dim PD As Integer = 0
+            FunCADprov(PD)
+            If PD = 1 Then Exit Try
+            Dim h As String = Form1.Obhandle
+            If h = "" Then h = Activdoc.PickfirstSelectionSet.Item(0).Handle
+            BlockPAM = Activdoc.HandleToObject(h)
+            Obhandle = h
+            ImaBlocka = BlockPAM.EffectiveName
+            varAttributesBlPAM = BlockPAM.GetAttributes
+            vardynamicblockpropertiesBlPAM = BlockPAM.GetDynamicBlockProperties
+            DataGridView5.RowCount = 0
+            ComboBox1.Items.Clear()
+            If ImaBlocka = "Блок_ЛЭП_ПРО_Опора2023" Then
+                Form1.InfoBLOCK2023(BlockPAM, 500)
+                TextBox1.Text = Form1.masBLOCK2023(500, 0) & Form1.masBLOCK2023(500, 1)
+                For i = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1
+                    If Первоначальная_База.DataGridView3.Item(11, i).Value = Form1.masBLOCK2023(500, 3) Then
+                        Dim marka As String = Первоначальная_База.DataGridView3.Item(1, i).Value.ToString
+                        If Not ComboBox1.Items.Contains(marka) Then ComboBox1.Items.Add(marka)
+                    End If
+                Next
+                If ComboBox1.Items.Contains(Form1.masBLOCK2023(500, 2)) Then ComboBox1.Text = Form1.masBLOCK2023(500, 2)
+                LabelMarka1.Text = Form1.masBLOCK2023(500, 2)
+                ' Field 23 lists the branch blocks joined by "^".
+                For Each otv In If(Form1.masBLOCK2023(500, 23), "").Split("^"c)
+                    If otv <> "" And otv <> "0" Then
+                        Try
+                            Dim b = Activdoc.HandleToObject(otv)
+                            DataGridView5.Rows.Add()
+                            Dim r = DataGridView5.Rows(DataGridView5.RowCount - 1)
+                            r.Cells(2).Value = otv
+                            r.Cells(3).Value = b.GetAttributes()(1).TextString
+                            r.Cells(13).Value = "Редактирование"
+                            r.Cells(14).ToolTipText = "Удалить абонента!"
+                        Catch ex As Exception
+                        End Try
+                    End If
+                Next
+            Else
+                ' "{\LПС10 3}\Pмарка": the number before \P, the brand after it.
+                Dim s As String = varAttributesBlPAM(1).TextString
+                Dim p As Integer = s.IndexOf("\P")
+                TextBox1.Text = If(p < 0, s, s.Substring(0, p)).Replace("{\L", "").Replace("}", "")
+                LabelMarka1.Text = If(p < 0, "", s.Substring(p + 2))
+            End If
+            Panel2.Visible = False
+            Panel3.Visible = False
+            TabControl1.SelectedIndex = 0
+            DataGridView5.CurrentCell = Nothing
+        Catch ex As Exception
+        End Try
+        koff = 0
+    End Sub
+
+    Private Sub DataGridView50_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles DataGridView50.CurrentCellDirtyStateChanged
+        If DataGridView50.IsCurrentCellDirty Then DataGridView50.CommitEdit(DataGridViewDataErrorContexts.Commit)
+    End Sub
+
+    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
+        DataGridView50.Rows.Add()
+    End Sub
+
+    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
+        If DataGridView50.CurrentRow IsNot Nothing Then DataGridView50.Rows.Remove(DataGridView50.CurrentRow)
+    End Sub
+
+    Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
+        DataGridView2.Rows.Add()
+    End Sub
+
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
+        DataGridView2.Rows.Clear()
+    End Sub
+End Class

@@ -1,0 +1,721 @@
+Imports System.Text.RegularExpressions
+
+''' <summary>
+''' Траншеи в базе (таблица Траншея набора Кабель_основная): выбор, добавление, сохранение,
+''' сохранение как и удаление для вкладок открытой траншеи, пересечения коммуникаций и дороги;
+''' ввод позиций и обработчики, которых не было у остальных вкладок.
+''' Строка траншеи: 1 название, 2 тип, 3 состав, 4 изображение, 5 параметры прокладки.
+''' Состав - участки через "#", поля участка (столбцы 1..6 массива Baza) через "@".
+''' </summary>
+Partial Public Class Редактор_траншеи
+
+    Private Function СтрокаТраншеи(имя As String, тип As String) As DataRow
+        For Each r As DataRow In Кабель_основная.Database1DataSet1.Траншея.Rows
+            If r.RowState <> DataRowState.Deleted AndAlso r(1).ToString = имя AndAlso r(2).ToString = тип Then Return r
+        Next
+        Return Nothing
+    End Function
+
+    Private Function СоставУчастков(baza(,) As Object, участки As ComboBox) As String
+        Dim состав As String = ""
+        For i = 0 To участки.Items.Count - 1
+            Dim поля(5) As String
+            For k = 1 To 6
+                поля(k - 1) = CStr(baza(i, k))
+            Next
+            состав = состав & If(i = 0, "", "#") & String.Join("@", поля)
+        Next
+        Return состав
+    End Function
+
+    Private Sub ЧитатьУчастки(состав As String, baza(,) As Object, участки As ComboBox)
+        For i = 0 To 200
+            For k = 0 To 6
+                baza(i, k) = Nothing
+            Next
+        Next
+        участки.Items.Clear()
+        If состав = "" Then Exit Sub
+        Dim уч() As String = состав.Split("#"c)
+        For i = 0 To уч.Length - 1
+            Dim поля() As String = уч(i).Split("@"c)
+            baza(i, 0) = CStr(i)
+            For k = 1 To 6
+                baza(i, k) = If(k - 1 < поля.Length, поля(k - 1), "")
+            Next
+            участки.Items.Add("Участок №" & i + 1)
+        Next
+    End Sub
+
+    ''' <summary>Пишет строку траншеи (новую, если row - Nothing) и сохраняет таблицу в базе.</summary>
+    Private Function ЗаписатьТраншею(row As DataRow, имя As String, тип As String, состав As String, фото As String, доп As String) As DataRow
+        Dim t As DataTable = Кабель_основная.Database1DataSet1.Траншея
+        If row Is Nothing Then
+            Dim номер As Decimal = 0
+            For Each r As DataRow In t.Rows
+                If r.RowState <> DataRowState.Deleted AndAlso CDec(r(0)) >= номер Then номер = CDec(r(0)) + 1
+            Next
+            row = t.NewRow()
+            row(0) = номер
+            row(1) = имя
+            row(2) = тип
+            t.Rows.Add(row)
+        End If
+        row(3) = состав
+        row(4) = фото
+        row(5) = доп
+        Кабель_основная.ТраншеяTableAdapter1.Update(Кабель_основная.Database1DataSet1.Траншея)
+        Return row
+    End Function
+
+    ''' <summary>Новое имя траншеи от пользователя; пустое, если отказался или такое уже есть.</summary>
+    Private Function НовоеИмя(тип As String) As String
+        Dim имя As String = InputBox("Название траншеи:", "Траншея").Trim
+        If имя <> "" AndAlso СтрокаТраншеи(имя, тип) IsNot Nothing Then
+            MsgBox("Траншея с таким названием уже есть!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Return ""
+        End If
+        Return имя
+    End Function
+
+    Private Sub УдалитьТраншею(список As ComboBox, тип As String)
+        If список.Text = "" Then MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+        If MsgBox("Удалить траншею " & список.Text & "?", MsgBoxStyle.YesNo + MsgBoxStyle.SystemModal, "Удаление") <> MsgBoxResult.Yes Then Exit Sub
+        Dim row As DataRow = СтрокаТраншеи(список.Text, тип)
+        If row IsNot Nothing Then
+            row.Delete()
+            Кабель_основная.ТраншеяTableAdapter1.Update(Кабель_основная.Database1DataSet1.Траншея)
+        End If
+        список.Items.Remove(список.Text)
+        список.SelectedItem = Nothing
+    End Sub
+
+    Private Function КартинкаТраншеи(путь As String) As Image
+        If путь <> "" AndAlso IO.File.Exists(путь) Then Return Image.FromFile(путь)
+        Return Nothing
+    End Function
+
+    ' ---- Прокладка в траншее (открытая траншея) ----
+
+    ''' <summary>Параметры прокладки: флажки 1M..6M, поля 4M..8M, направления 1M..3M.</summary>
+    Private Function ПараметрыПрокладки() As String
+        Dim f As New List(Of String)
+        For Each c As CheckBox In {CheckBox1M, CheckBox2M, CheckBox3M, CheckBox4M, CheckBox5M, CheckBox6M}
+            f.Add(If(c.Checked, "1", "0"))
+        Next
+        For Each t As TextBox In {TextBox4M, TextBox5M, TextBox6M, TextBox7M, TextBox8M}
+            f.Add(t.Text)
+        Next
+        For Each b As Button In {Button1M, Button2M, Button3M}
+            f.Add(If(CStr(b.Tag) = "1", "1", "0"))
+        Next
+        Return String.Join("^", f)
+    End Function
+
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
+        Try
+            Dim row As DataRow = СтрокаТраншеи(ComboBox1.Text, "Открытая траншея")
+            If row Is Nothing Then Exit Sub
+            Naimen = ComboBox1.Text
+            MOZHNOIZM = 0
+            DataGridView1.Rows.Clear()
+            ЧитатьУчастки(row(3).ToString, Baza, ComboBox2)
+            GroupBox1.Text = "Участок траншеи:" & If(ComboBox2.Items.Count > 0, " (всего " & ComboBox2.Items.Count & ")", "")
+            Pamkartinka = row(4).ToString
+            PamkartinkaOLD = Pamkartinka
+            PictureBox1.Image = КартинкаТраншеи(Pamkartinka)
+            Dim m() As String = row(5).ToString.Split("^"c)
+            If m.Length = 14 Then
+                Dim cb() As CheckBox = {CheckBox1M, CheckBox2M, CheckBox3M, CheckBox4M, CheckBox5M, CheckBox6M}
+                For i = 0 To 5 : cb(i).Checked = (m(i) = "1") : Next
+                Dim tb() As TextBox = {TextBox4M, TextBox5M, TextBox6M, TextBox7M, TextBox8M}
+                For i = 0 To 4 : tb(i).Text = m(6 + i) : Next
+                Dim bt() As Button = {Button1M, Button2M, Button3M}
+                For i = 0 To 2 : bt(i).Tag = m(11 + i) : Next
+            End If
+            СпискиКаталога(ComboBox4, ComboBox5, ComboBox6, ComboBox8)
+            If ComboBox2.Items.Count > 0 Then ComboBox2.SelectedIndex = 0
+            CPECIZM()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Кабели, слои и плиты каталога в списки вкладки, если они еще пусты.</summary>
+    Private Sub СпискиКаталога(кабели As ComboBox, слои As ComboBox, плиты As ComboBox, остаток As ComboBox)
+        If кабели.Items.Count > 0 Then Exit Sub
+        For Each r As DataRow In Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows
+            Dim имя As String = r(1).ToString & " " & r(9).ToString
+            If r(3).ToString = "Плита" AndAlso плиты IsNot Nothing Then плиты.Items.Add(имя)
+            If r(3).ToString = "Слой" Then
+                слои.Items.Add(имя)
+                If остаток IsNot Nothing Then остаток.Items.Add(имя)
+            End If
+        Next
+        For Each r As DataRow In Кабель_основная.Database1DataSet1.Кабель.Rows
+            кабели.Items.Add(r(1).ToString & " " & r(4).ToString)
+        Next
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Try
+            Dim имя As String = НовоеИмя("Открытая траншея")
+            If имя = "" Then Exit Sub
+            ЗаписатьТраншею(Nothing, имя, "Открытая траншея", "", "", ПараметрыПрокладки())
+            ComboBox1.Items.Add(имя)
+            ComboBox1.SelectedItem = имя
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+        End Try
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Try
+            If ComboBox1.Text = "" Then MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            ЗаписатьТраншею(СтрокаТраншеи(ComboBox1.Text, "Открытая траншея"), ComboBox1.Text, "Открытая траншея", СоставУчастков(Baza, ComboBox2), Pamkartinka, ПараметрыПрокладки())
+            PamkartinkaOLD = Pamkartinka
+            Dim t As New ToastForm(2000, "Траншея сохранена!!!") With {.Height = 100}
+            t.Show()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+        End Try
+    End Sub
+
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        Try
+            If ComboBox1.Text = "" Then MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            Dim имя As String = НовоеИмя("Открытая траншея")
+            If имя = "" Then Exit Sub
+            ЗаписатьТраншею(Nothing, имя, "Открытая траншея", СоставУчастков(Baza, ComboBox2), Pamkartinka, ПараметрыПрокладки())
+            ComboBox1.Items.Add(имя)
+            ComboBox1.SelectedItem = имя
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+        End Try
+    End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Try
+            УдалитьТраншею(ComboBox1, "Открытая траншея")
+            ComboBox2.Items.Clear()
+            DataGridView1.Rows.Clear()
+            DataGridView2.Rows.Clear()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Кабель из списка в указанном количестве - в выбранный участок (сетка позиций участка).</summary>
+    Private Sub ДобавитьКабель(участки As ComboBox, кабель As ComboBox, количество As TextBox, сетка As DataGridView, площадь As Action)
+        Try
+            If участки.Text = "" Then MsgBox("Выберите участок траншеи!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            If кабель.Text = "" Then MsgBox("Выберите кабель из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            If количество.Text = "" Or количество.Text = "0" Then MsgBox("Укажите количество кабелей!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            Dim диаметр As Double = 0
+            Dim объем As String = ""
+            For Each r As DataRow In Кабель_основная.Database1DataSet1.Кабель.Rows
+                If кабель.Text = r(1).ToString & " " & r(4).ToString Then
+                    Double.TryParse(r(11).ToString, диаметр)
+                    объем = r(3).ToString
+                    Exit For
+                End If
+            Next
+            сетка.Rows.Add()
+            Dim n As Integer = сетка.RowCount - 1
+            сетка.Item(0, n).Value = CStr(сетка.RowCount)
+            сетка.Item(1, n).Value = кабель.Text
+            сетка.Item(1, n).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+            ' Площадь сечения кабелей, м²: количество × π × d² / 4, d в мм.
+            сетка.Item(2, n).Value = Format(CDbl(количество.Text) * Math.PI * диаметр * диаметр / (4 * 1000 * 1000), "0.000")
+            сетка.Item(3, n).Value = количество.Text
+            сетка.Item(4, n).Value = "шт."
+            сетка.Item(4, n).ReadOnly = True
+            сетка.Item(5, n).ReadOnly = True
+            сетка.Item(6, n).Value = объем.Split("^"c)(0)
+            сетка.Item(6, n).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+            сетка.Item(9, n).Value = объем
+            сетка.Item(8, n).Value = "Кабель"
+            площадь()
+            кабель.SelectedItem = Nothing
+            количество.Text = ""
+            сетка.CurrentCell = Nothing
+            сетка.ClearSelection()
+            Dim t As New ToastForm(rng.Next(2000, 2000), "Кабель добавлен!!!") With {.Height = rng.Next(100, 100)}
+            t.Show()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click, Button7T.Click, Button7D.Click
+        If sender Is Button7 Then ДобавитьКабель(ComboBox2, ComboBox4, TextBox4, DataGridView1, AddressOf PLOSHAD)
+        If sender Is Button7T Then ДобавитьКабель(ComboBox2T, ComboBox4T, TextBox4T, DataGridView1T, AddressOf PLOSHADT)
+        If sender Is Button7D Then ДобавитьКабель(ComboBox2D, ComboBox4D, TextBox4D, DataGridView1D, AddressOf PLOSHADD)
+    End Sub
+
+    Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
+        If ComboBox2.Text = "" Then MsgBox("Выберите участок траншеи!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+        ПоказатьДобавить(1)
+    End Sub
+
+    ''' <summary>Окно выбора позиции каталога; эта форма ждет его закрытия.</summary>
+    Private Sub ПоказатьДобавить(вариант As Integer)
+        Добавить_КЛ.Show()
+        Добавить_КЛ.Varint = вариант
+        Добавить_КЛ.ComboBox1.Items.Clear()
+        Добавить_КЛ.ComboBox1.Items.Add("!Все")
+        Добавить_КЛ.ComboBox1.Items.Add("!Кабельная продукция")
+        For Each r As DataRow In Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows
+            If Добавить_КЛ.ComboBox1.Items.Contains(r(3)) = False Then Добавить_КЛ.ComboBox1.Items.Add(r(3))
+        Next
+        Добавить_КЛ.ComboBox1.SelectedItem = "!Все"
+        Enabled = False
+    End Sub
+
+    ' ---- Пересечение коммуникаций ----
+
+    Private Sub ComboBox1T_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1T.SelectedIndexChanged
+        Try
+            Dim row As DataRow = СтрокаТраншеи(ComboBox1T.Text, "Коммуникация")
+            If row Is Nothing Then Exit Sub
+            NaimenT = ComboBox1T.Text
+            DataGridView1T.Rows.Clear()
+            ЧитатьУчастки(row(3).ToString, BazaT, ComboBox2T)
+            GroupBox1T.Text = "Участок траншеи:" & If(ComboBox2T.Items.Count > 0, " (всего " & ComboBox2T.Items.Count & ")", "")
+            PamkartinkaT = row(4).ToString
+            PamkartinkaTOLD = PamkartinkaT
+            PictureBox1T.Image = КартинкаТраншеи(PamkartinkaT)
+            СпискиКаталога(ComboBox4T, ComboBox5T, ComboBox6T, ComboBox8T)
+            If ComboBox2T.Items.Count > 0 Then ComboBox2T.SelectedIndex = 0
+            CPECIZMT()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub Button1T_Click(sender As Object, e As EventArgs) Handles Button1T.Click
+        Try
+            Dim имя As String = НовоеИмя("Коммуникация")
+            If имя = "" Then Exit Sub
+            ЗаписатьТраншею(Nothing, имя, "Коммуникация", "", "", "")
+            ComboBox1T.Items.Add(имя)
+            ComboBox1T.SelectedItem = имя
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+        End Try
+    End Sub
+
+    Private Sub Button2T_Click(sender As Object, e As EventArgs) Handles Button2T.Click
+        Try
+            If ComboBox1T.Text = "" Then MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            Dim row As DataRow = СтрокаТраншеи(ComboBox1T.Text, "Коммуникация")
+            ЗаписатьТраншею(row, ComboBox1T.Text, "Коммуникация", СоставУчастков(BazaT, ComboBox2T), PamkartinkaT, If(row Is Nothing, "", row(5).ToString))
+            PamkartinkaTOLD = PamkartinkaT
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+        End Try
+    End Sub
+
+    Private Sub Button3T_Click(sender As Object, e As EventArgs) Handles Button3T.Click
+        Try
+            If ComboBox1T.Text = "" Then MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            Dim имя As String = НовоеИмя("Коммуникация")
+            If имя = "" Then Exit Sub
+            ЗаписатьТраншею(Nothing, имя, "Коммуникация", СоставУчастков(BazaT, ComboBox2T), PamkartinkaT, "")
+            ComboBox1T.Items.Add(имя)
+            ComboBox1T.SelectedItem = имя
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+        End Try
+    End Sub
+
+    Private Sub Button4T_Click(sender As Object, e As EventArgs) Handles Button4T.Click
+        Try
+            УдалитьТраншею(ComboBox1T, "Коммуникация")
+            ComboBox2T.Items.Clear()
+            DataGridView1T.Rows.Clear()
+            DataGridView2T.Rows.Clear()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ' ---- Пересечение дороги ----
+
+    Private Sub ComboBox1D_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1D.SelectedIndexChanged
+        Try
+            Dim row As DataRow = СтрокаТраншеи(ComboBox1D.Text, "Дорога")
+            If row Is Nothing Then Exit Sub
+            NaimenD = ComboBox1D.Text
+            DataGridView1D.Rows.Clear()
+            ЧитатьУчастки(row(3).ToString, BazaD, ComboBox2D)
+            GroupBox1D.Text = "Участок траншеи:" & If(ComboBox2D.Items.Count > 0, " (всего " & ComboBox2D.Items.Count & ")", "")
+            PamkartinkaD = row(4).ToString
+            PamkartinkaDOLD = PamkartinkaD
+            PictureBox1D.Image = КартинкаТраншеи(PamkartinkaD)
+            СпискиКаталога(ComboBox4D, ComboBox5D, ComboBox6D, ComboBox8D)
+            If ComboBox2D.Items.Count > 0 Then ComboBox2D.SelectedIndex = 0
+            CPECIZMD()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub Button1D_Click(sender As Object, e As EventArgs) Handles Button1D.Click
+        Try
+            Dim имя As String = НовоеИмя("Дорога")
+            If имя = "" Then Exit Sub
+            ЗаписатьТраншею(Nothing, имя, "Дорога", "", "", "")
+            ComboBox1D.Items.Add(имя)
+            ComboBox1D.SelectedItem = имя
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+        End Try
+    End Sub
+
+    Private Sub Button2D_Click(sender As Object, e As EventArgs) Handles Button2D.Click
+        Try
+            If ComboBox1D.Text = "" Then MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            Dim row As DataRow = СтрокаТраншеи(ComboBox1D.Text, "Дорога")
+            ЗаписатьТраншею(row, ComboBox1D.Text, "Дорога", СоставУчастков(BazaD, ComboBox2D), PamkartinkaD, If(row Is Nothing, "", row(5).ToString))
+            PamkartinkaDOLD = PamkartinkaD
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+        End Try
+    End Sub
+
+    Private Sub Button3D_Click(sender As Object, e As EventArgs) Handles Button3D.Click
+        Try
+            If ComboBox1D.Text = "" Then MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            Dim имя As String = НовоеИмя("Дорога")
+            If имя = "" Then Exit Sub
+            ЗаписатьТраншею(Nothing, имя, "Дорога", СоставУчастков(BazaD, ComboBox2D), PamkartinkaD, "")
+            ComboBox1D.Items.Add(имя)
+            ComboBox1D.SelectedItem = имя
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+        End Try
+    End Sub
+
+    Private Sub Button4D_Click(sender As Object, e As EventArgs) Handles Button4D.Click
+        Try
+            УдалитьТраншею(ComboBox1D, "Дорога")
+            ComboBox2D.Items.Clear()
+            DataGridView1D.Rows.Clear()
+            DataGridView2D.Rows.Clear()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub Button10D_Click(sender As Object, e As EventArgs) Handles Button10D.Click
+        If ComboBox1D.SelectedItem = Nothing Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+        PictureBox1D.Image = Nothing
+        PamkartinkaD = ""
+    End Sub
+
+    Private Sub Button11D_Click(sender As Object, e As EventArgs) Handles Button11D.Click
+        Try
+            If ComboBox1D.SelectedItem = Nothing Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            Dim d As New OpenFileDialog With {.Multiselect = False, .Filter = "Файлы изображения|*.jpg;*.gif;*.png;*.bmp;"}
+            If d.ShowDialog() = DialogResult.OK Then
+                PictureBox1D.Image = Image.FromFile(d.FileName)
+                PamkartinkaD = d.FileName
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub Button12D_Click(sender As Object, e As EventArgs) Handles Button12D.Click
+        SplitContainer3D.Panel1Collapsed = Not SplitContainer3D.Panel1Collapsed
+    End Sub
+
+    ' ---- Клавиша Enter в полях количества - то же, что кнопка добавления рядом ----
+
+    Private Sub TextBoxEnter_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox4T.KeyDown, TextBox4D.KeyDown, TextBox5D.KeyDown, TextBox6D.KeyDown, TextBox11D.KeyDown, TextBox4U.KeyDown, TextBox5U.KeyDown, TextBox6U.KeyDown, TextBox7U.KeyDown
+        If e.KeyCode <> Keys.Enter Then Exit Sub
+        Dim кнопка As Button = Nothing
+        If sender Is TextBox4T Then кнопка = Button7T
+        If sender Is TextBox4D Then кнопка = Button7D
+        If sender Is TextBox5D Then кнопка = Button8D
+        If sender Is TextBox6D Then кнопка = Button9D
+        If sender Is TextBox11D Then кнопка = Button15D
+        If sender Is TextBox4U Then кнопка = Button7U
+        If sender Is TextBox5U Then кнопка = Button8U
+        If sender Is TextBox6U Then кнопка = Button9U
+        If sender Is TextBox7U Then кнопка = Button15U
+        кнопка.PerformClick()
+    End Sub
+
+    Public Sub CellEditing100(sender As Object, e As EventArgs)
+        Try
+            Dim cell As DataGridViewCell = DataGridView100.CurrentCell
+            If cell.ColumnIndex = 3 Or cell.ColumnIndex = 7 Then 'разрешаем ввод только цифр и запятых
+                Dim tb As DataGridViewTextBoxEditingControl = DirectCast(sender, DataGridViewTextBoxEditingControl)
+                Dim pattern = "[^0-9,]"
+                If Regex.IsMatch(tb.Text, pattern) Then
+                    Dim pos = tb.SelectionStart
+                    tb.Text = Regex.Replace(tb.Text, pattern, "")
+                    tb.SelectionStart = Math.Max(pos - 1, 0)
+                    Tt.ForeColor = Color.White
+                    Tt.ToolTipIcon = ToolTipIcon.Info
+                    Tt.ToolTipTitle = "Ошибка!"
+                    Tt.BackColor = Color.DarkRed
+                    Tt.Show("Введите целое число (с запятой)!!!", Me, Me.Width \ 2, Me.Height \ 2, 3000)
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+
+    ' ---- Участки пересечений коммуникаций и дороги (как у открытой траншеи) ----
+
+    ''' <summary>Новый участок с размерами 0 и пустым составом; он же становится выбранным.</summary>
+    Private Sub ДобавитьУчасток(траншея As ComboBox, участки As ComboBox, baza(,) As Object, группа As GroupBox)
+        If траншея.Text = "" Then MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+        Dim i As Integer = участки.Items.Count
+        baza(i, 0) = CStr(i)
+        baza(i, 1) = "0"
+        baza(i, 2) = "0"
+        baza(i, 3) = "0"
+        baza(i, 4) = "0"
+        baza(i, 5) = ""
+        baza(i, 6) = ""
+        участки.Items.Add("Участок №" & i + 1)
+        участки.SelectedIndex = i
+        группа.Text = "Участок траншеи:" & " (всего " & участки.Items.Count & ")"
+    End Sub
+
+    ''' <summary>Убирает выбранный участок; следующие сдвигаются на его место.</summary>
+    Private Sub УдалитьУчасток(траншея As ComboBox, участки As ComboBox, baza(,) As Object, группа As GroupBox, сетка As DataGridView)
+        If траншея.Text = "" Then MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+        If участки.SelectedIndex < 0 Then Exit Sub
+        For i = участки.SelectedIndex To 199
+            For k = 0 To 6
+                baza(i, k) = baza(i + 1, k)
+            Next
+        Next
+        Dim n As Integer = участки.Items.Count - 1
+        участки.Items.Clear()
+        For i = 1 To n
+            участки.Items.Add("Участок №" & i)
+        Next
+        группа.Text = "Участок траншеи:" & If(n > 0, " (всего " & n & ")", "")
+        сетка.Rows.Clear()
+        If n > 0 Then участки.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>Позиции участка из состава в сетку: поля записи через "*", поле 8 - вид позиции.</summary>
+    Private Sub ПоказатьУчасток(baza(,) As Object, участок As Integer, сетка As DataGridView, вид As ComboBox, размеры() As TextBox, остаток As ComboBox)
+        сетка.Rows.Clear()
+        вид.SelectedIndex = CInt(baza(участок, 1))
+        For i = 0 To 2
+            размеры(i).Text = CStr(baza(участок, 2 + i))
+        Next
+        If CStr(baza(участок, 6)) = "" Then Exit Sub
+        For Each запись As String In CStr(baza(участок, 6)).Split("^"c)
+            Dim п() As String = запись.Split("*"c)
+            If п(8) = "Остаток" Then
+                остаток.Text = п(0)
+                сетка.Item(2, сетка.RowCount - 1).Value = п(2)
+                сетка.Item(6, сетка.RowCount - 1).Value = п(6)
+                Continue For
+            End If
+            сетка.Rows.Add()
+            Dim n As Integer = сетка.RowCount - 1
+            сетка.Item(0, n).Value = CStr(сетка.RowCount)
+            сетка.Item(1, n).Value = п(0)
+            сетка.Item(1, n).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+            сетка.Item(2, n).Value = п(2)
+            сетка.Item(3, n).Value = п(3)
+            сетка.Item(4, n).Value = If(п(4) = "м2", "м²", If(п(4) = "м3", "м³", п(4)))
+            сетка.Item(5, n).Value = п(5)
+            сетка.Item(6, n).Value = п(6)
+            сетка.Item(6, n).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+            сетка.Item(8, n).Value = п(8)
+            If п(8) = "Кабель" Then
+                For Each r As DataRow In Кабель_основная.Database1DataSet1.Кабель.Rows
+                    If п(0) = r(1).ToString & " " & r(4).ToString Then сетка.Item(9, n).Value = r(3).ToString : Exit For
+                Next
+            Else
+                For Each r As DataRow In Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows
+                    If п(0) = r(1).ToString & " " & r(9).ToString Then
+                        сетка.Item(1, n).ToolTipText = r(2).ToString
+                        сетка.Item(9, n).Value = r(12).ToString
+                        Exit For
+                    End If
+                Next
+            End If
+            If п(8) = "Слой" Then сетка.Item(3, n).ReadOnly = True
+            сетка.Item(4, n).ReadOnly = (п(8) <> "Плита")
+            сетка.Item(5, n).ReadOnly = (п(8) = "Слой" Or п(4) = "шт.")
+        Next
+        сетка.CurrentCell = Nothing
+        сетка.ClearSelection()
+    End Sub
+
+    Private Sub Button5T_Click(sender As Object, e As EventArgs) Handles Button5T.Click, Button5D.Click
+        If sender Is Button5T Then
+            СпискиКаталога(ComboBox4T, ComboBox5T, ComboBox6T, ComboBox8T)
+            ДобавитьУчасток(ComboBox1T, ComboBox2T, BazaT, GroupBox1T)
+        Else
+            СпискиКаталога(ComboBox4D, ComboBox5D, ComboBox6D, ComboBox8D)
+            ДобавитьУчасток(ComboBox1D, ComboBox2D, BazaD, GroupBox1D)
+        End If
+    End Sub
+
+    Private Sub Button6T_Click(sender As Object, e As EventArgs) Handles Button6T.Click, Button6D.Click
+        Try
+            If sender Is Button6T Then
+                УдалитьУчасток(ComboBox1T, ComboBox2T, BazaT, GroupBox1T, DataGridView1T)
+                CPECIZMT()
+            Else
+                УдалитьУчасток(ComboBox1D, ComboBox2D, BazaD, GroupBox1D, DataGridView1D)
+                CPECIZMD()
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ComboBox2T_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2T.SelectedIndexChanged
+        MOZHNOIZMT = 0
+        Try
+            ПоказатьУчасток(BazaT, ComboBox2T.SelectedIndex, DataGridView1T, ComboBox3T, {TextBox1T, TextBox2T, TextBox3T}, ComboBox8T)
+        Catch ex As Exception
+        End Try
+        MOZHNOIZMT = 1
+    End Sub
+
+    Private Sub ComboBox2D_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2D.SelectedIndexChanged
+        MOZHNOIZMD = 0
+        Try
+            ПоказатьУчасток(BazaD, ComboBox2D.SelectedIndex, DataGridView1D, ComboBox3D, {TextBox1D, TextBox2D, TextBox3D}, ComboBox8D)
+        Catch ex As Exception
+        End Try
+        MOZHNOIZMD = 1
+    End Sub
+
+    ''' <summary>Вид участка и материал остатка пересчитывают участок так же, как правка его размеров.</summary>
+    Private Sub ComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox3.SelectedIndexChanged, ComboBox8.SelectedIndexChanged, ComboBox3T.SelectedIndexChanged, ComboBox8T.SelectedIndexChanged, ComboBox3D.SelectedIndexChanged, ComboBox8D.SelectedIndexChanged
+        If sender Is ComboBox3 Or sender Is ComboBox8 Then
+            If MOZHNOIZM = 1 Then TextBox1_TextChanged(TextBox1, e)
+        ElseIf sender Is ComboBox3T Or sender Is ComboBox8T Then
+            If MOZHNOIZMT = 1 Then TextBox1T_TextChanged(TextBox1T, e)
+        ElseIf MOZHNOIZMD = 1 Then
+            TextBox1D_TextChanged(TextBox1D, e)
+        End If
+    End Sub
+
+    ' ---- Сетки позиций участков пересечений (как у открытой траншеи) ----
+
+    Private Sub DataGridView1T_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1T.CellMouseDown, DataGridView1D.CellMouseDown
+        Try
+            Dim g As DataGridView = sender
+            g.ClearSelection()
+            If e.ColumnIndex = 3 Then
+                Dim p As String = If(g.Item(8, e.RowIndex).Value = "Плита", CStr(g.Item(3, e.RowIndex).Value), "")
+                If g Is DataGridView1T Then pamT = p Else pamD = p
+            End If
+            g.Item(e.ColumnIndex, e.RowIndex).Selected = True
+            If g Is DataGridView1T Then
+                stroka10T = e.RowIndex
+                stroka11T = e.ColumnIndex
+            Else
+                stroka10D = e.RowIndex
+                stroka11D = e.ColumnIndex
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DataGridView1T_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1T.CellValueChanged, DataGridView1D.CellValueChanged
+        Try
+            Dim g As DataGridView = sender
+            Dim t As Boolean = g Is DataGridView1T
+            If e.ColumnIndex = 2 And g.Item(1, e.RowIndex).ToolTipText <> "Остаток" Then
+                If t Then PLOSHADT() Else PLOSHADD()
+            End If
+            If e.ColumnIndex = 3 And g.Item(8, e.RowIndex).Value = "Плита" Then
+                Try
+                    Dim p As Double = CDbl(If(t, pamT, pamD))
+                    g.Item(2, e.RowIndex).Value = If(p = 0, "0", CStr(g.Item(2, e.RowIndex).Value / p * CDbl(g.Item(3, e.RowIndex).Value)))
+                Catch ex As Exception
+                End Try
+            End If
+            If t Then BAZAIZMT(-1) Else BAZAIZMD(-1)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DataGridView1T_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1T.CellClick, DataGridView1D.CellClick
+        Try
+            If e.ColumnIndex <> 7 Then Exit Sub   'удалить строку
+            Dim g As DataGridView = sender
+            Dim t As Boolean = g Is DataGridView1T
+            If t Then MOZHNOIZMT = 0 Else MOZHNOIZMD = 0
+            If g.Item(1, e.RowIndex).ToolTipText = "Остаток" Then
+                If t Then ComboBox8T.SelectedItem = Nothing Else ComboBox8D.SelectedItem = Nothing
+            End If
+            g.Rows.RemoveAt(e.RowIndex)
+            For k As Integer = 0 To g.RowCount - 1
+                g.Item(0, k).Value = CStr(k + 1)
+            Next
+            If t Then
+                PLOSHADT()
+                MOZHNOIZMT = 1
+                BAZAIZMT(e.RowIndex)
+            Else
+                PLOSHADD()
+                MOZHNOIZMD = 1
+                BAZAIZMD(e.RowIndex)
+            End If
+            Dim uw As New ToastForm(rng.Next(2000, 2000), "Позиция удалена!!!") With {.Height = rng.Next(100, 100)}
+            uw.Show()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DataGridView1T_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles DataGridView1T.CurrentCellDirtyStateChanged, DataGridView1D.CurrentCellDirtyStateChanged
+        Dim g As DataGridView = sender
+        If If(g Is DataGridView1T, stroka11T, stroka11D) = 4 Then
+            g.ClearSelection()
+            g.CurrentCell = Nothing
+        End If
+    End Sub
+
+    ''' <summary>Объемы работ позиции (столбец 9, через "^") - на выбор для ее столбца 6.</summary>
+    Private Sub ContextMenuStrip2_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip2.Opening, ContextMenuStrip3.Opening
+        Try
+            Dim m As ContextMenuStrip = sender
+            Dim t As Boolean = m Is ContextMenuStrip2
+            m.Items.Clear()
+            If If(t, stroka11T, stroka11D) = 6 Then
+                For Each v As String In If(t, DataGridView1T, DataGridView1D).Item(9, If(t, stroka10T, stroka10D)).Value.ToString.Split("^"c)
+                    m.Items.Add(v)
+                Next
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ContextMenuStrip2_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip2.ItemClicked, ContextMenuStrip3.ItemClicked
+        Try
+            If sender Is ContextMenuStrip2 Then DataGridView1T.Item(6, stroka10T).Value = e.ClickedItem.Text Else DataGridView1D.Item(6, stroka10D).Value = e.ClickedItem.Text
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ' ---- Позиции каталога через Добавить_КЛ ----
+
+    Private Sub Button14D_Click(sender As Object, e As EventArgs) Handles Button14D.Click, Button14U.Click, Button100.Click
+        If sender Is Button14D Then
+            If ComboBox2D.Text = "" Then MsgBox("Выберите участок траншеи!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            ПоказатьДобавить(3)
+        ElseIf sender Is Button14U Then
+            If ComboBox1U.Text = "" Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            ПоказатьДобавить(4)
+        Else
+            If ComboBox100.Text = "" Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            ПоказатьДобавить(10)
+        End If
+    End Sub
+
+    Private Sub ToolStripButton14_Click(sender As Object, e As EventArgs) Handles ToolStripButton14.Click
+        Кабель_каталог.Show()
+    End Sub
+
+End Class

@@ -1,0 +1,44 @@
+Partial Public Class Экспресс_панель
+
+    ''' <summary>
+    ''' Takes the main window's lists and values that the panel's boxes hand on to it: pole number,
+    ''' the ComboBox21 and ComboBox7 lists, wire kind and rounding.
+    ''' </summary>
+    Private Sub Экспресс_панель_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Try
+            ToolStripComboBox3.Items.Clear()
+            For Each item In Form1.ComboBox21.Items
+                ToolStripComboBox3.Items.Add(item)
+            Next
+            ToolStripComboBox4.Items.Clear()
+            For Each item In Form1.ComboBox7.Items
+                ToolStripComboBox4.Items.Add(item)
+            Next
+            ToolStripComboBox3.Text = Form1.ComboBox21.Text
+            ToolStripComboBox4.Text = Form1.ComboBox7.Text
+            ToolStripComboBox5.Text = Form1.VIDPROVO
+            ToolStripComboBox2.Text = Первоначальная.OKRUGLENIE
+            ToolStripTextBox1.Text = Form1.НомОпоры.Text
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub Экспресс_панель_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        Try
+            Form1.FunActiv()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ' The panel has no border and no control box: Escape closes it.
+    Private Sub Экспресс_панель_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then Close()
+    End Sub
+
+    ' The labels and separators of the new-line drop-down keep it open while its boxes are
+    ' filled; the commands in it (ToolStripMenuItem62, 63) turn AutoClose back on.
+    Private Sub Метка_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem64.Click, ToolStripMenuItem65.Click,
+            ToolStripSeparator11.Click, ToolStripSeparator12.Click, ToolStripSeparator13.Click
+        ToolStripDropDownButton1.DropDown.AutoClose = False
+    End Sub
+End Class

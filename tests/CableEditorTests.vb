@@ -1,0 +1,163 @@
+Imports System.Reflection
+
+' J5: the cable route editor (Кабель_редактор) and its parameter forms, through the program's
+' own code on the CAD stand-in (stubs/CAD). The forms write into the editor's default instance,
+' as in the program.
+Public Class CableEditorTests
+    Private Shared Function Форма(name As String) As Object
+        Dim my As Type = GetType(TELREVAN.Кабель_редактор).Assembly.GetType("TELREVAN.My.MyProject")
+        Dim forms As Object = my.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return forms.GetType().GetProperty(name).GetValue(forms)
+    End Function
+
+    ' Answers the program's next message box with Yes, as a user at the screen would.
+    Private Shared Sub ОтветитьДа()
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   For Each b In f.Controls.OfType(Of Button)()
+                                       If b.DialogResult = DialogResult.Yes OrElse b.Text.Replace("&", "") = "Yes" Then t.Stop() : b.PerformClick() : Exit Sub
+                                   Next
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    ' A click on a cell of the editor's table, as the user makes it.
+    Private Shared Sub Щелчок(g As DataGridView, column As Integer, row As Integer)
+        g.CurrentCell = g(column, row)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellEventArgs(column, row)})
+    End Sub
+
+    ' A cable line block of the drawing: 100 m east from (x, 0), its scheme in dynamic property 8.
+    Private Shared Function Линия(handle As String, name As String, x As Integer, scheme As String) As String
+        Dim s As String = "ENTITY" & vbTab & handle & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=КЛ-1" & vbTab &
+            "Name=Кабельная линия" & vbTab & "InsertionPoint=" & x & ",0,0" & vbLf
+        For Each a In {name, "105", "", "Z", "Z", "В1#АПвПу 1х240*105"}
+            s &= vbTab & "ATTRIB" & vbTab & "A" & vbTab & a & vbLf
+        Next
+        Dim p(41) As String
+        For k = 0 To 41
+            p(k) = "0"
+        Next
+        p(3) = "100"
+        p(8) = scheme
+        For k = 0 To 41
+            s &= vbTab & "DYNPROP" & vbTab & "P" & k & vbTab & p(k) & vbLf
+        Next
+        Return s
+    End Function
+
+    Private Shared Function Чертеж(entities As String) As Object
+        Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_kl_" & Guid.NewGuid().ToString("N") & ".dwg")
+        IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & entities)
+        Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(file)
+        IO.File.Delete(file)
+        app.ActiveDocument = doc
+        Return doc
+    End Function
+
+    ' J5: the route drawn in the CAD is loaded, the line's layout changed in its parameter form
+    ' (two lines, 1,5 m apart) and saved: the block in the drawing takes the new scheme.
+    <Fact>
+    Public Sub ChangedParametersReachDrawing()
+        Dim doc As Object = Чертеж(Линия("2A0", "КЛ1", 0, "1) 1 Линия"))
+        Форма("Кабель_основная").progIDstr = "AutoCAD.Application"
+        Dim editor As TELREVAN.Кабель_редактор = Форма("Кабель_редактор")
+        editor.Show()
+        ОтветитьДа()
+        editor.ToolStripButton1.PerformClick()
+        Dim g As DataGridView = editor.DataGridView1
+        Assert.Equal(1, g.RowCount)
+        Assert.Equal({"2A0", "КЛ", "1", "Кабельная линия", "1) 1 Линия^0^0^0^0^0^0^0^0"}, {g(0, 0).Value, g(2, 0).Value, g(3, 0).Value, g(6, 0).Value, g(17, 0).Value})
+        Щелчок(g, 7, 0)
+        Dim param As TELREVAN.Кабель_редактор2 = Форма("Кабель_редактор2")
+        Assert.True(param.Visible)
+        param.CheckBox12.Checked = True
+        param.TextBox21.Text = "1,5"
+        param.Button2.PerformClick()
+        Assert.True(editor.Enabled)
+        Assert.Equal("3) 2 Линии^0,75^0,75^0^0^0^0^0^0", g(17, 0).Value)
+        ОтветитьДа()
+        editor.SOHRANENIE(0)
+        Dim props As Object = doc.HandleToObject("2A0").GetDynamicBlockProperties()
+        Assert.Equal("3) 2 Линии", CStr(props(8).Value))
+        Assert.Equal(0.75, CDbl(props(24).Value))
+        editor.Close()
+        doc.Close(False)
+    End Sub
+
+    ' Each layout read into the parameter form comes back as the same column 17 text, the fibre
+    ' lines and their sides included (schemes 9 and 11 tick the fibre line of their side).
+    <Theory>
+    <InlineData("2) 1 Линия с ВОЛС^0^0^0^0,5^0^0^1^0")>
+    <InlineData("4) 2 Линии с ВОЛС (2 шт.)^0,5^0,5^0,3^0^0,4^1^0^0")>
+    <InlineData("9) 3 Линии с ВОЛС (1 шт. в)^1^2^0,3^0^0^1^0^0")>
+    <InlineData("11) 3 Линии с ВОЛС (1 шт. н)^1^2^0^0^0,4^0^0^1")>
+    Public Sub LayoutReadBackUnchanged(layout As String)
+        Dim editor As TELREVAN.Кабель_редактор = Форма("Кабель_редактор")
+        Dim g As DataGridView = editor.DataGridView1
+        g.Rows.Clear()
+        Dim r = g.Rows.Add()
+        g(1, r).Value = True
+        g(6, r).Value = "Кабельная линия"
+        g(17, r).Value = layout
+        Щелчок(g, 7, r)
+        Dim param As TELREVAN.Кабель_редактор2 = Форма("Кабель_редактор2")
+        Assert.Equal(layout, param.PARAMETRY())
+        param.Close()
+    End Sub
+
+    ' A pipe under a road with three lines: the distance to line 3 is counted from line 1.
+    <Fact>
+    Public Sub PipeParametersCountThirdLineFromFirst()
+        Dim editor As TELREVAN.Кабель_редактор = Форма("Кабель_редактор")
+        Dim g As DataGridView = editor.DataGridView1
+        g.Rows.Clear()
+        Dim r = g.Rows.Add()
+        g(1, r).Value = True
+        g(6, r).Value = "Трубный блок"
+        g(17, r).Value = "2) На 2 ЛИНИИ^225^1000^1000^0,00^^0,00^^0"
+        Щелчок(g, 7, r)
+        Dim pipe As TELREVAN.Кабель_редактор4 = Форма("Кабель_редактор4")
+        pipe.ComboBox1.SelectedIndex = 1
+        pipe.CheckBox22.Checked = True
+        pipe.TextBox43.Text = "500"
+        pipe.Button2.PerformClick()
+        Assert.Equal({"Труба под дорогой", "8) Под дорогой 3 Линии^225^1000^1500^0,00^^0,00^^0"}, {g(6, r).Value, g(17, r).Value})
+    End Sub
+
+    ' Couplings one construction length apart along the installed length: a point inside a
+    ' crossing moves to the start of the next cable line; the distance is given on the plan.
+    <Fact>
+    Public Sub CouplingsPlacedOneLengthApart()
+        Dim editor As TELREVAN.Кабель_редактор = Форма("Кабель_редактор")
+        Dim g As DataGridView = editor.DataGridView1
+        g.Rows.Clear()
+        For Each row In {({"Кабельная линия", "300", "330"}), ({"Кабельная линия", "400", "400"}), ({"Закрытый переход", "300", "300"}), ({"Кабельная линия", "200", "200"})}
+            Dim r = g.Rows.Add()
+            g(1, r).Value = True
+            g(6, r).Value = row(0)
+            g(8, r).Value = row(1)
+            g(9, r).Value = row(2)
+        Next
+        Using f As New TELREVAN.Кабель_редактор9()
+            f.RASSTANOVKA(500)
+        End Using
+        Assert.Equal("", CStr(g(19, 0).ToolTipText))
+        Assert.Equal("Муфту соединительную ставим на расстоянии, м - " & Format(170, "0.0") & " от начала участка!", g(19, 1).ToolTipText)
+        Assert.Equal("Муфту соединительную ставим на расстоянии, м - " & Format(0, "0.0") & " от начала участка!", g(19, 3).ToolTipText)
+    End Sub
+
+    ' The mark at a point is taken from the plane through three marks around it.
+    <Fact>
+    Public Sub MarkInterpolatedInsideTriangle()
+        Dim a = {0.0, 0.0, 0.0}, b = {10.0, 0.0, 0.0}, c = {0.0, 10.0, 0.0}
+        Assert.True(TELREVAN.Кабель_редактор.IsPointInABC(a, b, c, {2.0, 3.0, 0.0}))
+        Assert.False(TELREVAN.Кабель_редактор.IsPointInABC(a, b, c, {6.0, 6.0, 0.0}))
+        Dim otm As String = ""
+        TELREVAN.Кабель_редактор.Raschet(a, b, c, {2.0, 3.0, 0.0}, "100", "110", "120", otm)
+        Assert.Equal(Format(108.0, "0.00"), otm)
+    End Sub
+End Class

@@ -1,0 +1,135 @@
+Imports System.Reflection
+
+' J10: the catalogue window (Каталог), an entry's card (Инфо) and the picker (Добавить), run on the
+' default forms the program itself uses, over a copy of the shipped catalogue.
+Public Class CatalogueTests
+    Implements IDisposable
+
+    Private ReadOnly work As String = Path.Combine(Path.GetTempPath(), "telrevan_cat_" & Guid.NewGuid().ToString("N") & ".db")
+
+    ' The program's default instance of a form (My.Forms), as its own code reaches it.
+    Private Shared Function Форма(name As String) As Object
+        Dim my As Type = GetType(TELREVAN.Каталог).Assembly.GetType("TELREVAN.My.MyProject")
+        Dim forms As Object = my.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return forms.GetType().GetProperty(name).GetValue(forms)
+    End Function
+
+    Public Sub New()
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        Dim start As TELREVAN.Первоначальная = Форма("Первоначальная")
+        start.SQLite_DB = "Data Source=" & work
+        start.Загрузка(Форма("Первоначальная_База"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each name In {"Инфо", "Каталог", "Добавить"}
+            CType(Форма(name), Form).Dispose()
+        Next
+        System.Data.SQLite.SQLiteConnection.ClearAllPools()
+        File.Delete(work)
+    End Sub
+
+    ' Search: a tab lists the entries of its manufacturers whose mark or name holds the text; a
+    ' chosen manufacturer lists each entry once; a voltage range holds the values between its ends.
+    <Fact>
+    Public Sub CatalogueFindsEntryByTextManufacturerAndVoltage()
+        Dim kat As TELREVAN.Каталог = Форма("Каталог")
+        kat.Show()
+        kat.TabControl1.SelectedIndex = 0
+        kat.ToolStripTextBox1.Text = "анкерный"
+        Assert.Equal(1, kat.DataGridView1.RowCount)
+        Assert.Equal({"SO 158", "Зажим анкерный", "0,35"}, {kat.DataGridView1.Item(0, 0).Value, kat.DataGridView1.Item(1, 0).Value, kat.DataGridView1.Item(2, 0).Value})
+        kat.ToolStripTextBox1.Text = "нет такой позиции"
+        Assert.Equal(0, kat.DataGridView1.RowCount)
+        kat.ToolStripTextBox1.Text = ""
+        kat.ToolStripComboBox1.Text = "35"
+        kat.FILTR()
+        Assert.Equal(1, kat.DataGridView1.RowCount)
+        kat.ToolStripComboBox1.Text = "120"
+        kat.FILTR()
+        Assert.Equal(0, kat.DataGridView1.RowCount)
+        ' The catalogue tab leaves НИЛЕД to its own tab unless that maker is chosen.
+        kat.ToolStripComboBox1.Text = ""
+        kat.TabControl1.SelectedIndex = 2
+        Assert.Equal(0, kat.DataGridView3.RowCount)
+        kat.PROIZVOD = "НИЛЕД"
+        kat.FILTR()
+        Assert.Equal(1, kat.DataGridView3.RowCount)
+        Assert.Equal({"SO 158", "НИЛЕД", "Арматура"}, {kat.DataGridView3.Item(0, 0).Value, kat.DataGridView3.Item(2, 0).Value, kat.DataGridView3.Item(3, 0).Value})
+    End Sub
+
+    ' Information: opening an entry fills its card in the rows the save reads back.
+    <Fact>
+    Public Sub OpeningEntryFillsCardRows()
+        Dim kat As TELREVAN.Каталог = Форма("Каталог")
+        kat.Show()
+        kat.TabControl1.SelectedIndex = 0
+        kat.NomDGV = 0
+        kat.NomKatalog = kat.NomIstochnika(0)
+        kat.INFOKATALOG(kat.NomKatalog)
+        Dim info As TELREVAN.Инфо = Форма("Инфо")
+        Assert.Equal(14, info.DataGridView2.RowCount)
+        Assert.Equal("SO 158", info.DataGridView2.Item(1, 0).Value)
+        Assert.Equal("НИЛЕД", info.DataGridView2.Item(1, 2).Value)
+        Assert.Equal("16-95", info.DataGridView2.Item(1, 6).Value)
+        Assert.Equal("Арматура", info.ComboBox1.Text)
+        Assert.Equal({"Сечение", "16-95"}, {info.DataGridView1.Item(0, 0).Value, info.DataGridView1.Item(1, 0).Value})
+        Assert.False(kat.ToolStrip1.Visible)
+        info.Close()
+        Assert.True(kat.ToolStrip1.Visible)
+    End Sub
+
+    ' Add: the picker puts the chosen entry with its quantity and unit into the card's kit.
+    <Fact>
+    Public Sub PickerAddsEntryToKit()
+        Dim dob As TELREVAN.Добавить = Форма("Добавить")
+        dob.dobavit = 100
+        dob.Show()
+        dob.ComboBox1.Text = "Арматура"
+        dob.ComboBox3.Text = "SO 158 НИЛЕД"
+        Assert.Equal("Зажим анкерный", dob.TextBox4.Text)
+        Assert.Equal("шт", dob.ComboBox6.Text)
+        dob.TextBox5.Text = "4"
+        dob.Button1.PerformClick()
+        Dim info As TELREVAN.Инфо = Форма("Инфо")
+        Assert.Equal(1, info.DataGridView3.RowCount)
+        Assert.Equal({"SO 158 НИЛЕД", "4", "шт"}, {info.DataGridView3.Item(0, 0).Value, info.DataGridView3.Item(1, 0).Value, info.DataGridView3.Item(2, 0).Value})
+    End Sub
+    ' Answers the program's next message box with Yes, as a user at the screen would.
+    Private Shared Sub ОтветитьДа()
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   For Each b In f.Controls.OfType(Of Button)()
+                                       If b.DialogResult = DialogResult.Yes OrElse b.Text.Replace("&", "") = "Yes" Then t.Stop() : b.PerformClick() : Exit Sub
+                                   Next
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    ' Add and change: a new entry saved from its card reaches the catalogue file; editing it
+    ' rewrites the row and marks it as changed by the user.
+    <Fact>
+    Public Sub SavedEntryReachesCatalogueFile()
+        Dim kat As TELREVAN.Каталог = Форма("Каталог")
+        kat.Show()
+        kat.TabControl1.SelectedIndex = 2
+        kat.INFOKATALOG(-1)
+        Dim info As TELREVAN.Инфо = Форма("Инфо")
+        info.ComboBox1.Text = "Арматура"
+        info.DataGridView2.Item(1, 0).Value = "ПС 70"
+        info.DataGridView2.Item(1, 1).Value = "Зажим поддерживающий"
+        info.DataGridView2.Item(1, 2).Value = "ЗаводТест"
+        info.DataGridView2.Item(1, 8).Value = "шт."
+        ОтветитьДа()
+        info.ToolStripButton2.PerformClick()
+        Assert.Equal(1, kat.DataGridView3.RowCount)
+        Dim baza As New TELREVAN.Первоначальная_База()
+        Dim start As New TELREVAN.Первоначальная With {.SQLite_DB = "Data Source=" & work}
+        start.Загрузка(baza)
+        Assert.Equal(2, baza.DataGridView2.RowCount)
+        Assert.Equal({"ПС 70", "ЗаводТест", "шт."}, {baza.DataGridView2.Item(1, 1).Value, baza.DataGridView2.Item(10, 1).Value, baza.DataGridView2.Item(13, 1).Value})
+        Assert.EndsWith("^2", CStr(baza.DataGridView2.Item(21, 1).Value))
+    End Sub
+End Class

@@ -1,0 +1,101 @@
+Imports System.Globalization
+
+Public Class ElectricsTests
+    Private Shared Function N(v As Object) As Double
+        Return Double.Parse(CStr(v).Replace(",", "."), CultureInfo.InvariantCulture)
+    End Function
+
+    ' A route segment as Электрика_добавить leaves it: length, Ro, Xo, Iдоп on the route row and the
+    ' load "P (kind);line" with its cos φ in the row of DataGridView100 that Cells(0).Tag names.
+    Private Shared Sub Участок(f As TELREVAN.Электрика, длина As String, idop As String, нагрузка As String, cos As String)
+        Dim r = f.DataGridView1.Rows.Add()
+        Dim ii = f.DataGridView100.Rows.Add()
+        f.DataGridView1.Item(0, r).Value = "Участок №" & (r + 1)
+        f.DataGridView1.Item(0, r).Tag = ii
+        f.DataGridView1.Item(3, r).Value = длина
+        f.DataGridView1.Item(5, r).Value = "0,5"
+        f.DataGridView1.Item(6, r).Value = "0"
+        f.DataGridView1.Item(7, r).Value = idop
+        f.DataGridView100.Item(0, ii).Value = ""
+        f.DataGridView100.Item(18, ii).Value = нагрузка
+        f.DataGridView100.Item(20, ii).Value = cos
+    End Sub
+
+    ' J12: a load saved on a segment through the load dialog gives its current and voltage drop.
+    <Fact>
+    Public Sub SavedLoadGivesCurrentAndVoltageDrop()
+        Dim el = TELREVAN.My.MyProject.Forms.Электрика
+        Try
+            Участок(el, "1000", "100", "", "")
+            Using d As New TELREVAN.Электрика_нагрузка()
+                d.IND = 0
+                d.ComboBox1.Items.Add("1")
+                d.ComboBox1.SelectedIndex = 0
+                d.ComboBox2.SelectedIndex = 0
+                d.TextBox1.Text = "10"
+                d.TextBox2.Text = "1"
+                d.Show()
+                d.Button2.PerformClick()
+            End Using
+            Assert.Equal("10 (3ф.);1", el.DataGridView100.Item(18, 0).Value)
+            ' I = 10 kW / (√3 · 380 V) = 15,19 A; ΔU = √3 · I · 1 km · 0,5 Ом/км = 13,16 V = 3,46 %.
+            Assert.Equal(15.19, N(el.DataGridView1.Item(11, 0).Value), 2)
+            Assert.Equal(3.46, N(el.DataGridView1.Item(14, 0).Value), 2)
+            Assert.Equal(366.8, N(el.DataGridView1.Item(19, 0).Value), 1)
+        Finally
+            el.Dispose()
+        End Try
+    End Sub
+
+    ' The voltage set in the voltage dialog is the one the calculation uses.
+    <Fact>
+    Public Sub VoltageDialogSetsNominalVoltage()
+        Dim el = TELREVAN.My.MyProject.Forms.Электрика
+        Try
+            Участок(el, "1000", "100", "10 (3ф.);1", "1")
+            Using d As New TELREVAN.Электрика_напряжение()
+                d.DataGridView4.Rows.Add()
+                d.DataGridView4.Item(2, 0).Value = "400"
+                d.Show()
+                d.Button2.PerformClick()
+            End Using
+            Assert.Equal("400", el.NAPRAIZH)
+            Assert.Equal(14.43, N(el.DataGridView1.Item(11, 0).Value), 2)
+        Finally
+            el.Dispose()
+        End Try
+    End Sub
+
+    ' A one-phase load loads its phase alone; upstream segments carry every downstream load.
+    <Fact>
+    Public Sub OnePhaseLoadAndDownstreamSum()
+        Using el As New TELREVAN.Электрика()
+            el.NAPRAIZH = "380"
+            Участок(el, "100", "100", "", "")
+            Участок(el, "100", "40", "10 (1ф.№2);1", "1")
+            el.ELRASCHET()
+            ' 10 kW on one phase: 10000 / 219,39 V = 45,58 A, above Iдоп 40 A.
+            Assert.Equal(45.58, N(el.DataGridView1.Item(11, 1).Value), 2)
+            Assert.Equal(Color.Red, el.DataGridView1.Item(11, 1).Style.BackColor)
+            Assert.Equal(45.58, N(el.DataGridView1.Item(11, 0).Value), 2)
+            Assert.Equal("0.00^45.58^0.00", CStr(el.DataGridView1.Item(17, 0).Value).Replace(",", "."))
+            ' The drop adds up from the source: the far segment shows both.
+            Assert.True(N(el.DataGridView1.Item(14, 1).Value) > N(el.DataGridView1.Item(14, 0).Value))
+        End Using
+    End Sub
+
+    ' The Ko table scales the current by the number of loads downstream.
+    <Fact>
+    Public Sub KoTableScalesByNumberOfLoads()
+        Using el As New TELREVAN.Электрика()
+            el.NAPRAIZH = "380"
+            Участок(el, "100", "100", "10 (3ф.);1", "1")
+            Участок(el, "100", "100", "10 (3ф.);1", "1")
+            el.MASKO(0, 0) = "1" : el.MASKO(0, 1) = "1"
+            el.MASKO(1, 0) = "2" : el.MASKO(1, 1) = "0,5"
+            el.ELRASCHET()
+            Assert.Equal(15.19, N(el.DataGridView1.Item(11, 0).Value), 2)
+            Assert.Equal(15.19, N(el.DataGridView1.Item(11, 1).Value), 2)
+        End Using
+    End Sub
+End Class

@@ -1,0 +1,113 @@
+' J8: the express panel (Экспресс_панель) and the dialogs it opens, run through the panel's own
+' menu items on the program's default instances.
+Public Class ExpressPanelTests
+    ' Answers the modal dialog that the click opens, then returns what the answer read from it.
+    Private Shared Function Answer(Of T As Form)(click As Action, act As Func(Of T, Object)) As Object
+        Dim result As Object = Nothing
+        Using timer As New Timer With {.Interval = 200}
+            AddHandler timer.Tick, Sub()
+                                       Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                                       If dialog Is Nothing OrElse Not dialog.Visible Then Exit Sub
+                                       timer.Stop()
+                                       result = act(dialog)
+                                   End Sub
+            timer.Start()
+            click()
+        End Using
+        Return result
+    End Function
+
+    ' "Длины пролётов..." shows the main window's spans; a common step typed in the last box goes
+    ' to every span but the subscriber span, and Применить writes them back.
+    <Fact>
+    Public Sub CommonStepReachesTheSpans()
+        Dim main = TELREVAN.My.MyProject.Forms.Form1
+        For i = 0 To 13
+            main.DLINAPROLET(i) = i + 1
+        Next
+        Dim panel = TELREVAN.My.MyProject.Forms.Экспресс_панель
+        Dim shown = Answer(Of TELREVAN.Длина_пролёта)(Sub() panel.ToolStripMenuItem62.PerformClick(),
+                                                    Function(d)
+                                                        Dim before = d.TextBox3.Text
+                                                        d.TextBox14.Text = "45,5"
+                                                        d.Button1.PerformClick()
+                                                        Return before
+                                                    End Function)
+        Assert.Equal("3", shown)
+        Assert.Equal(45.5, main.DLINAPROLET(0))
+        Assert.Equal(45.5, main.DLINAPROLET(10))
+        Assert.Equal(12.0, main.DLINAPROLET(11))
+        Assert.Equal(45.5, main.DLINAPROLET(13))
+    End Sub
+
+    ' Filling the boxes (kk = 1) must not spread the stored common step over differing spans.
+    <Fact>
+    Public Sub OpeningKeepsDifferingSpans()
+        Dim main = TELREVAN.My.MyProject.Forms.Form1
+        For i = 0 To 13
+            main.DLINAPROLET(i) = i + 1
+        Next
+        Dim panel = TELREVAN.My.MyProject.Forms.Экспресс_панель
+        Dim spans = Answer(Of TELREVAN.Длина_пролёта)(Sub() panel.ToolStripMenuItem62.PerformClick(),
+                                                    Function(d)
+                                                        Dim texts = {d.TextBox1.Text, d.TextBox11.Text, d.TextBox14.Text}
+                                                        d.Close()
+                                                        Return texts
+                                                    End Function)
+        Assert.Equal({"1", "11", "14"}, spans)
+    End Sub
+
+    ' "Список проектов..." lists the remembered projects whose folder holds Штамп.txt; opening
+    ' one puts it first in the setting.
+    <Fact>
+    Public Sub ProjectListShowsExistingProjectsAndRemembersTheChoice()
+        Dim root = Path.Combine(Path.GetTempPath(), "telrevan_proj_" & Guid.NewGuid().ToString("N"))
+        Dim first = Path.Combine(root, "Первый"), second = Path.Combine(root, "Второй")
+        For Each d In {first, second}
+            Directory.CreateDirectory(d)
+            File.WriteAllText(Path.Combine(d, "Штамп.txt"), "")
+        Next
+        TELREVAN.My.MySettings.Default.Списокпроектов = "1#" & first & "*ВЛ-0,4 кВ^" & Path.Combine(root, "Нет") & "*x^" & second & "*КЛ-10 кВ"
+        Dim panel = TELREVAN.My.MyProject.Forms.Экспресс_панель
+        Dim names = Answer(Of TELREVAN.Список_проектов)(Sub() panel.ToolStripMenuItem68.PerformClick(),
+                                                      Function(d)
+                                                          Dim listed = d.DataGridView10.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray()
+                                                          d.DataGridView10.CurrentCell = d.DataGridView10(1, 1)
+                                                          d.Button1.PerformClick()
+                                                          Return listed
+                                                      End Function)
+        Assert.Equal({"Первый", "Второй"}, names)
+        Assert.Equal("1#" & second & "*КЛ-10 кВ^" & first & "*ВЛ-0,4 кВ", TELREVAN.My.MySettings.Default.Списокпроектов)
+    End Sub
+
+    ' Оформить трассу asks for the settings first; closing them without Оформить changes nothing.
+    <Fact>
+    Public Sub DecorationStopsWhenSettingsAreCancelled()
+        Dim panel = TELREVAN.My.MyProject.Forms.Экспресс_панель
+        panel.Namelinii = "ВЛ-1"
+        Dim asked = Answer(Of TELREVAN.Оформление_настройки)(Sub() panel.ToolStripMenuItem34.PerformClick(),
+                                                           Function(d)
+                                                               d.Button2.PerformClick()
+                                                               Return True
+                                                           End Function)
+        Assert.Equal(True, asked)
+        Assert.Equal(0, TELREVAN.My.MyProject.Forms.Оформление_настройки.MOZHNO)
+    End Sub
+    ' Range mode (index 1): pole numbers "from" and "to" become comparable keys, part by part;
+    ' an empty "to" means no upper limit.
+    <Fact>
+    Public Sub PoleRangeBecomesComparableKeys()
+        Dim panel = TELREVAN.My.MyProject.Forms.Экспресс_панель
+        panel.ToolStripComboBox1.SelectedIndex = 1
+        panel.ToolStripTextBox2.Text = "5-2-7"
+        panel.ToolStripTextBox3.Text = "12/3"
+        Dim low As Double = 0, high As Double = 10 ^ 8, range As Integer = 0
+        panel.MINMAS(low, high, range)
+        Assert.Equal({502007.0, 1200003.0}, {low, high})
+        Assert.Equal(1, range)
+        panel.ToolStripTextBox3.Text = ""
+        high = 5
+        panel.MINMAS(low, high, range)
+        Assert.Equal(10 ^ 8, high)
+    End Sub
+End Class

@@ -1,0 +1,94 @@
+' The main window's jobs, through the program's own code: the start loads the catalogue and the
+' window lists its projects (J1); a line is drawn pole by pole on points picked in the CAD
+' stand-in, whose picks come from the file that TELREVAN_CAD_PICKS names (J2).
+Public Class MainWindowTests
+    Private Const PoleBlock As String = "Блок_ЛЭП_ПРО_Опора2023"
+
+    Private Shared Function Control(Of T As Control)(form As Form, name As String) As T
+        Return CType(form.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ' A drawing of the stand-in that defines the pole block, opened in the CAD the program finds.
+    Private Shared Function OpenDrawing() As Object
+        Dim block As New Text.StringBuilder("BLOCK" & vbTab & PoleBlock & vbLf)
+        For i As Integer = 0 To 9
+            block.Append(vbTab & "ATTDEF" & vbTab & "A" & i & vbTab & vbTab & vbLf)
+        Next
+        For i As Integer = 0 To 69
+            block.Append(vbTab & "DYNPROP" & vbTab & "P" & i & vbTab & "0" & vbLf)
+        Next
+        Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_vl_" & Guid.NewGuid().ToString("N") & ".dwg")
+        IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & block.ToString())
+        Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(file)
+        IO.File.Delete(file)
+        Return doc
+    End Function
+
+    Private Shared Function Poles(doc As Object) As List(Of Object)
+        Return CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.Name = PoleBlock).ToList()
+    End Function
+
+    Private Shared Sub WithPicks(lines As String(), action As Action)
+        Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_picks_" & Guid.NewGuid().ToString("N") & ".txt")
+        IO.File.WriteAllLines(file, lines)
+        Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", file)
+        Try
+            action()
+        Finally
+            Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", Nothing)
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    ' J1: after the start has loaded the catalogue, the main window lists the catalogue's project
+    ' that has poles, and the scale list is ready.
+    <Fact>
+    Public Sub MainWindowListsCatalogueProjects()
+        Using start As New TELREVAN.Первоначальная()
+            start.Show()
+            Application.DoEvents()
+            Using main As New TELREVAN.Form1()
+                main.Show()
+                Application.DoEvents()
+                Assert.Contains("ВЛИ 0,4кВ СИП", Control(Of ComboBox)(main, "ComboBox1").Items.Cast(Of Object)().Select(Function(o) CStr(o)))
+                Assert.Equal(6, Control(Of ComboBox)(main, "ComboBox14").Items.Count)
+                main.Hide()
+            End Using
+        End Using
+    End Sub
+
+    ' J2: three picked points give a pole at each, numbered from 1; cancelling ends the line.
+    <Fact>
+    Public Sub DrawingLinePutsNumberedPoleOnEachPickedPoint()
+        Dim doc As Object = OpenDrawing()
+        Using main As New TELREVAN.Form1()
+            main.progIDstr = "AutoCAD.Application"
+            main.Activdoc = doc
+            main.nastrBLOCK2023 = String.Join("^", Enumerable.Repeat("1", 30))
+            main.UGOL = 1000
+            Dim start() As Double = {0, 0, 0}
+            WithPicks({"100,0", "200,50", ""}, Sub() main.RISOVANIE2023(doc, start, main.UGOL, "", main.starBlock))
+            Dim placed = Poles(doc)
+            Assert.Equal(3, placed.Count)
+            Assert.Equal({0.0, 100.0, 200.0}, placed.Select(Function(p) CDbl(p.InsertionPoint(0))).OrderBy(Function(x) x).ToArray())
+            Assert.Equal({200.0, 50.0}, {start(0), start(1)})
+        End Using
+    End Sub
+
+    ' The drawing scale is taken from the drawing when it holds one, else the window's is stored.
+    <Fact>
+    Public Sub ScaleComesFromDrawingOrIsStoredInIt()
+        Dim doc As Object = OpenDrawing()
+        Using main As New TELREVAN.Form1()
+            Control(Of ComboBox)(main, "ComboBox14").SelectedIndex = 3
+            main.FunMASHTAB(doc)
+            Dim stored As String = ""
+            doc.SummaryInfo.GetCustomByKey("Масштаб_ЛЭП_ПРО", stored)
+            Assert.Equal("1:1000", stored)
+            Assert.Equal(1.0, main.MASHTAB)
+            doc.SummaryInfo.SetCustomByKey("Масштаб_ЛЭП_ПРО", "1:500")
+            main.FunMASHTAB(doc)
+            Assert.Equal(0.5, main.MASHTAB)
+        End Using
+    End Sub
+End Class

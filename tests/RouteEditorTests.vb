@@ -1,0 +1,75 @@
+Imports System.Drawing
+
+Public Class RouteEditorTests
+    ' A pole row of the route editor as its load leaves it: ticked in column 1, number in column
+    ' 3, start and end "X; Y" in columns 11 and 12, span length in column 16.
+    Private Shared Function Опора(f As TELREVAN.Редактор, номер As String, начало As String, конец As String, длина As String) As Integer
+        Dim r = f.DataGridView1.Rows.Add()
+        f.DataGridView1.Item(1, r).Value = True
+        f.DataGridView1.Item(3, r).Value = номер
+        f.DataGridView1.Item(11, r).Value = начало
+        f.DataGridView1.Item(12, r).Value = конец
+        f.DataGridView1.Item(16, r).Value = длина
+        Return r
+    End Function
+
+    Private Shared Function Номера(f As TELREVAN.Редактор) As String
+        Return String.Join(" ", f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(3).Value)))
+    End Function
+
+    ' J7: marking the visible rows recounts the route's total length from the ticked spans.
+    <Fact>
+    Public Sub MarkingAllRowsShowsTotalLength()
+        Using f As New TELREVAN.Редактор()
+            Опора(f, "1", "0; 0", "10; 0", "10,5")
+            Опора(f, "2", "10; 0", "30; 0", "20")
+            Dim r = Опора(f, "3", "30; 0", "40; 0", "7")
+            f.DataGridView1.Rows(r).Visible = False
+            f.ToolStripMenuItem1.PerformClick()
+            Assert.Equal("Итоговая длина - " & Format(30.5, "0.0") & " м", f.ToolStripLabel1.Text)
+        End Using
+    End Sub
+
+    ' Sorting by pole number compares the numbers, not the text: 2 comes before 10.
+    <Fact>
+    Public Sub SortByNumberIsNumeric()
+        Using f As New TELREVAN.Редактор()
+            Опора(f, "10", "0; 0", "1; 0", "1")
+            Опора(f, "2", "0; 0", "1; 0", "1")
+            Опора(f, "1", "0; 0", "1; 0", "1")
+            f.ToolStripMenuItem16.PerformClick()
+            Assert.Equal("1 2 10", Номера(f))
+        End Using
+    End Sub
+
+    ' Sorting by coordinates follows the route from its free end, each span starting where the
+    ' previous one ends.
+    <Fact>
+    Public Sub SortByCoordinatesFollowsRoute()
+        Using f As New TELREVAN.Редактор()
+            Опора(f, "В", "20; 0", "30; 0", "10")
+            Опора(f, "А", "0; 0", "10; 0", "10")
+            Опора(f, "Б", "10,000; 0", "20; 0", "10")
+            f.ToolStripMenuItem17.PerformClick()
+            Assert.Equal("А Б В", Номера(f))
+        End Using
+    End Sub
+
+    ' Clearing the table drops the equipment entries "1]" to "8]" from a pole's specification,
+    ' keeps the others, leaves flag 9 (column 38) alone and marks the row for saving.
+    <Fact>
+    Public Sub ClearingTableDropsEquipmentOfEachKind()
+        Using f As New TELREVAN.Редактор()
+            Dim r = Опора(f, "1", "0; 0", "1; 0", "1")
+            For k = 30 To 38
+                f.DataGridView1.Item(k, r).Value = True
+            Next
+            f.DataGridView1.Item(21, r).Value = "1]Заземление;1*a^8]Муфта;1*b^9]Доп;1*c^10]Доп2;1*d"
+            f.ToolStripMenuItem38.PerformClick()
+            Assert.Equal("9]Доп;1*c^10]Доп2;1*d", f.DataGridView1.Item(21, r).Value)
+            Assert.False(CBool(f.DataGridView1.Item(37, r).Value))
+            Assert.True(CBool(f.DataGridView1.Item(38, r).Value))
+            Assert.Equal(Color.Yellow, f.DataGridView1.Item(3, r).Style.BackColor)
+        End Using
+    End Sub
+End Class
