@@ -10,7 +10,7 @@ Partial Public Class Чужая_трасса
     ''' mark and column 3 a point array. The handler validates the table and project, classifies
     ''' each pole by its turn angle, then draws the poles one by one while a progress window runs.
     ''' </summary>
-    Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs) Handles ToolStripButton10.Click
         Try
 
             Try

@@ -92,6 +92,10 @@ Partial Public Class Form1
         Линии.Show(Me)
     End Sub
 
+    Private Sub ToolStripButton20_Click(sender As Object, e As EventArgs) Handles ToolStripButton20.Click
+        Экспресс_панель.Show()
+    End Sub
+
     ''' <summary>The main window ends the program.</summary>
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If e.CloseReason = CloseReason.UserClosing Then Application.Exit()

@@ -450,10 +450,17 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    ''' <summary>The middle of the segment from T1 to T2.</summary>
-    Public Function SEREDINA(ByVal T1() As Double, ByVal T2() As Double) As Double()
-        Return New Double() {(T1(0) + T2(0)) / 2, (T1(1) + T2(1)) / 2, 0}
-    End Function
+    ''' <summary>
+    ''' Puts the caption of a branch block in the middle of its span: the caption grip (dynamic
+    ''' properties 32, 33) takes the half-span point (34, 35) that FunDLINA has just set.
+    ''' </summary>
+    Public Sub SEREDINA(ByRef vardynamicblockpropertiesBlPAM As Object, ByRef varAttributesBlPAM As Object, ByRef Block As Object)
+        Try
+            vardynamicblockpropertiesBlPAM(32).value = vardynamicblockpropertiesBlPAM(34).value
+            vardynamicblockpropertiesBlPAM(33).value = vardynamicblockpropertiesBlPAM(35).value
+        Catch ex As Exception
+        End Try
+    End Sub
 #End Region
 
 #Region "Выбор"

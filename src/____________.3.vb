@@ -56,7 +56,7 @@ Partial Public Class Чужая_трасса
         End Try
     End Sub
 
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
 
         Try
             Dim Otvet As MsgBoxResult
@@ -67,9 +67,9 @@ Partial Public Class Чужая_трасса
             If Otvet = MsgBoxResult.Cancel Or Otvet = MsgBoxResult.Abort Or Otvet = MsgBoxResult.Ignore Or Otvet = MsgBoxResult.No Then GoTo vihod
 
             Try
-                SetDoubleBuffered(DataGridView1)
-                SetDoubleBuffered(DataGridView2)
-                SetDoubleBuffered(DataGridView3)
+                Form2.SetDoubleBuffered(DataGridView1)
+                Form2.SetDoubleBuffered(DataGridView2)
+                Form2.SetDoubleBuffered(DataGridView3)
             Catch ex As Exception
             End Try
 
@@ -318,7 +318,7 @@ vihod:
 
     End Sub
 
-    Private Sub DataGridView2_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridView2_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellClick
         Try
             If e.ColumnIndex = 2 Then
                 Stroka = e.RowIndex
@@ -341,7 +341,7 @@ vihod:
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
 
         Try
             For i = 0 To DataGridView2.RowCount - 1
@@ -352,7 +352,7 @@ vihod:
 
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
         Try
             For i = 0 To DataGridView2.RowCount - 1
                 DataGridView2.Item(0, i).Value = False
@@ -361,7 +361,7 @@ vihod:
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
         Try
             For i = 0 To DataGridView3.RowCount - 1
                 DataGridView3.Item(0, i).Value = True
@@ -370,7 +370,7 @@ vihod:
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem4.Click
         Try
             For i = 0 To DataGridView3.RowCount - 1
                 DataGridView3.Item(0, i).Value = False
@@ -379,7 +379,7 @@ vihod:
         End Try
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Try
             Dim Otvet As MsgBoxResult
             Dim Messa As String = "ПРИМЕНИТЬ изменения???" 'Текст запроса 

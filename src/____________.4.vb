@@ -1,7 +1,7 @@
 Partial Public Class Чужая_трасса
     Inherits Form
 
-    Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click
         Try
             Try
                 If DataGridView1.Rows.Count = 0 Then

@@ -40,7 +40,7 @@ Public Class Профиль_отметка
 
         End Try
         Try
-            ' VIBOR 0 reads and writes Профиль_земля. Any other value uses Механика.
+            ' VIBOR 0 reads and writes Профиль_земля, 2 Кабель_редактор. Any other value uses Механика.
             If VIBOR = 0 Then
                 If Профиль_земля.VNssilka = "0" Then
                     RadioButton1.Checked = True
@@ -83,6 +83,17 @@ Public Class Профиль_отметка
                 Else
                     ComboBox2.Enabled = True
                 End If
+            ElseIf VIBOR = 2 Then
+                ' The cable route editor (Кабель_редактор) keeps no spacing: ComboBox4 stays off.
+                Dim k As Кабель_редактор = Кабель_редактор
+                RadioButton1.Checked = k.VNssilka = "0"
+                RadioButton2.Checked = k.VNssilka <> "0"
+                If k.TriTochki = "0" Then ComboBox1.SelectedIndex = 1 Else ComboBox1.SelectedIndex = 0
+                If k.Filtr = "0" Or k.Filtr = "1" Or k.Filtr = "2" Then ComboBox3.SelectedIndex = CInt(k.Filtr)
+                If k.YAcheyka = "0" Then ComboBox2.SelectedIndex = 0 Else ComboBox2.SelectedIndex = 1
+                ComboBox4.Enabled = False
+                TextBox1.Text = k.Sloy
+                k.DA = "0"
             Else
                 If Механика.VNssilka = "0" Then
                     RadioButton1.Checked = True
@@ -146,6 +157,14 @@ Public Class Профиль_отметка
                 Профиль_земля.Filtr = "2"
             End If
             Профиль_земля.CHEREZ = ComboBox4.SelectedIndex
+        ElseIf VIBOR = 2 Then
+            Dim k As Кабель_редактор = Кабель_редактор
+            k.Sloy = TextBox1.Text
+            k.DA = "1"
+            If RadioButton1.Checked = True Then k.VNssilka = "0" Else k.VNssilka = "1"
+            If ComboBox1.SelectedIndex = 0 Then k.TriTochki = "1" Else k.TriTochki = "0"
+            If ComboBox2.SelectedIndex = 0 Then k.YAcheyka = "0" Else k.YAcheyka = "1"
+            If ComboBox3.SelectedIndex >= 0 Then k.Filtr = CStr(ComboBox3.SelectedIndex)
         Else
             Механика.Sloy = TextBox1.Text
             ' Only the Механика branch saves the layer list between sessions.

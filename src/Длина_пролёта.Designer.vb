@@ -65,7 +65,7 @@ Partial Class Длина_пролёта
         Me.Button2.Name = "Button2"
         Me.Button2.Text = "Отмена"
         Me.Button2.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.Button2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Button2.AutoSize = True
         '
         'Длина_пролёта
         '

@@ -181,6 +181,20 @@ Partial Public Class Кабель_основная
         Кабель_проект2.Show()
     End Sub
 
+    ''' <summary>The route editor, the trench editor and the closed-crossing profile; a minimized editor is restored.</summary>
+    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
+        If Кабель_редактор.WindowState = FormWindowState.Minimized Then Кабель_редактор.WindowState = FormWindowState.Normal
+        Кабель_редактор.Show()
+    End Sub
+
+    Private Sub ToolStripButton11_Click(sender As Object, e As EventArgs) Handles ToolStripButton11.Click
+        Редактор_траншеи.Show()
+    End Sub
+
+    Private Sub ToolStripMenuItem24_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem24.Click
+        ПрофильГНБ_корректировка.Show()
+    End Sub
+
     ''' <summary>Number fields: digits, a comma or a point, and Backspace.</summary>
     Private Sub Число_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox12G.KeyPress, TextBox14G.KeyPress,
             TextBox14T.KeyPress, TextBox15G.KeyPress, TextBox16G.KeyPress, TextBox26.KeyPress, TextBox27.KeyPress,

@@ -132,7 +132,7 @@ Public Class Кабель_редактор2
             For i = 0 To g.Rows.Count - 1
                 If g(1, i).Value = True And g.Rows(i).Visible = True And (g(6, i).Value = "Кабельная линия" Or g(6, i).Value = "Муфта") Then
                     ' Points are edited only by hand and keep their text.
-                    If Not CStr(g(17, i).Value).Contains("15) Точка") Then g(17, i).Value = txt
+                    If Not (g(17, i).Value & "").Contains("15) Точка") Then g(17, i).Value = txt
                 End If
             Next
             Me.Close()

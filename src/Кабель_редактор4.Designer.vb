@@ -45,11 +45,11 @@ Partial Class Кабель_редактор4
         'TableLayoutPanel1
         '
         Me.TableLayoutPanel1.ColumnCount = 2
-        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 190.0!))
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 240.0!))
         Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Top
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
-        Me.TableLayoutPanel1.Size = New System.Drawing.Size(300, 330)
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(340, 300)
         Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.ComboBox1.Items.AddRange(New Object() {"Трубный блок", "Труба под дорогой", "Труба с футляром"})
         Me.ComboBox1.Name = "ComboBox1"
@@ -77,17 +77,17 @@ Partial Class Кабель_редактор4
         '
         Me.Button2.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(300, 29)
+        Me.Button2.Size = New System.Drawing.Size(340, 29)
         Me.Button2.Text = "ПРИМЕНИТЬ ДЛЯ ТЕКУЩЕЙ ЯЧЕЙКИ"
         Me.Button1.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(300, 29)
+        Me.Button1.Size = New System.Drawing.Size(340, 29)
         Me.Button1.Text = "ПРИМЕНИТЬ ДЛЯ АКТИВНЫХ ЯЧЕЕК"
         '
         'Кабель_редактор4
         '
         Me.BackColor = System.Drawing.Color.FromArgb(192, 255, 192)
-        Me.ClientSize = New System.Drawing.Size(300, 390)
+        Me.ClientSize = New System.Drawing.Size(340, 360)
         Me.Controls.Add(Me.TableLayoutPanel1)
         Me.Controls.Add(Me.Button2)
         Me.Controls.Add(Me.Button1)

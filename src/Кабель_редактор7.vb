@@ -13,7 +13,7 @@ Public Class Кабель_редактор7
 
     Private Shared Function Chislo(v As Object) As Double
         Dim d As Double = 0
-        If Double.TryParse(CStr(v).Replace(".", ","), d) Then Return d
+        If Double.TryParse((v & "").Replace(".", ","), d) Then Return d
         Return 0
     End Function
 
@@ -28,7 +28,7 @@ Public Class Кабель_редактор7
             If L = 0 Then L = plan
             L += Chislo(g(16, i).Value)
             If g(6, i).Value = "Кабельная линия" Then
-                If CStr(g(19, i).ToolTipText).StartsWith("Муфту") Then
+                If g(19, i).ToolTipText.StartsWith("Муфту") Then
                     g(19, i).Value = ""
                     g(19, i).ToolTipText = ""
                 End If

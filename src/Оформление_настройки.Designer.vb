@@ -159,20 +159,20 @@ Partial Class Оформление_настройки
         '
         Me.Button1.Name = "Button1"
         Me.Button1.Text = "Оформить"
-        Me.Button1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Button1.AutoSize = True
         '
         'Button2
         '
         Me.Button2.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Button2.Name = "Button2"
         Me.Button2.Text = "Отмена"
-        Me.Button2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Button2.AutoSize = True
         '
         'Оформление_настройки
         '
         Me.AcceptButton = Me.Button1
         Me.CancelButton = Me.Button2
-        Me.ClientSize = New System.Drawing.Size(460, 330)
+        Me.ClientSize = New System.Drawing.Size(460, 280)
         Me.Controls.Add(Me.TableLayoutPanel1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False

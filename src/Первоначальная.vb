@@ -44,6 +44,7 @@ Public Class Первоначальная
         Catch ex As Exception
         End Try
         Label1.Text = "TELREVAN" & vbCrLf & "Каталог загружен, записей: " & Первоначальная_База.DataGridView2.Rows.Count
+        Form1.Show()
     End Sub
 
     ''' <summary>

@@ -141,11 +141,13 @@ Partial Public Class Редактор_траншеи
     End Sub
 
     ''' <summary>Кабели, слои и плиты каталога в списки вкладки, если они еще пусты.</summary>
-    Private Sub СпискиКаталога(кабели As ComboBox, слои As ComboBox, плиты As ComboBox, остаток As ComboBox)
+    Private Sub СпискиКаталога(кабели As ComboBox, слои As ComboBox, плиты As ComboBox, остаток As ComboBox, Optional трубы As ComboBox = Nothing, Optional муфты As ComboBox = Nothing)
         If кабели.Items.Count > 0 Then Exit Sub
         For Each r As DataRow In Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows
             Dim имя As String = r(1).ToString & " " & r(9).ToString
             If r(3).ToString = "Плита" AndAlso плиты IsNot Nothing Then плиты.Items.Add(имя)
+            If r(3).ToString = "Труба" AndAlso трубы IsNot Nothing Then трубы.Items.Add(имя)
+            If r(3).ToString = "Муфта" AndAlso муфты IsNot Nothing Then муфты.Items.Add(имя)
             If r(3).ToString = "Слой" Then
                 слои.Items.Add(имя)
                 If остаток IsNot Nothing Then остаток.Items.Add(имя)
@@ -282,7 +284,7 @@ Partial Public Class Редактор_траншеи
             PamkartinkaT = row(4).ToString
             PamkartinkaTOLD = PamkartinkaT
             PictureBox1T.Image = КартинкаТраншеи(PamkartinkaT)
-            СпискиКаталога(ComboBox4T, ComboBox5T, ComboBox6T, ComboBox8T)
+            СпискиКаталога(ComboBox4T, ComboBox5T, ComboBox6T, ComboBox8T, ComboBox9T)
             If ComboBox2T.Items.Count > 0 Then ComboBox2T.SelectedIndex = 0
             CPECIZMT()
         Catch ex As Exception
@@ -348,7 +350,7 @@ Partial Public Class Редактор_траншеи
             PamkartinkaD = row(4).ToString
             PamkartinkaDOLD = PamkartinkaD
             PictureBox1D.Image = КартинкаТраншеи(PamkartinkaD)
-            СпискиКаталога(ComboBox4D, ComboBox5D, ComboBox6D, ComboBox8D)
+            СпискиКаталога(ComboBox4D, ComboBox5D, ComboBox6D, ComboBox8D, ComboBox9D)
             If ComboBox2D.Items.Count > 0 Then ComboBox2D.SelectedIndex = 0
             CPECIZMD()
         Catch ex As Exception
@@ -401,26 +403,47 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub Button10D_Click(sender As Object, e As EventArgs) Handles Button10D.Click
-        If ComboBox1D.SelectedItem = Nothing Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
-        PictureBox1D.Image = Nothing
-        PamkartinkaD = ""
+    Private Sub Button10D_Click(sender As Object, e As EventArgs) Handles Button10D.Click, Button111.Click
+        Dim d As Boolean = sender Is Button10D
+        If If(d, ComboBox1D, ComboBox100).SelectedItem = Nothing Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+        If d Then
+            PictureBox1D.Image = Nothing
+            PamkartinkaD = ""
+        Else
+            PictureBox100.Image = Nothing
+            Pamkartinka100 = ""
+        End If
     End Sub
 
-    Private Sub Button11D_Click(sender As Object, e As EventArgs) Handles Button11D.Click
+    Private Sub Button11D_Click(sender As Object, e As EventArgs) Handles Button11D.Click, Button110.Click
         Try
-            If ComboBox1D.SelectedItem = Nothing Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
-            Dim d As New OpenFileDialog With {.Multiselect = False, .Filter = "Файлы изображения|*.jpg;*.gif;*.png;*.bmp;"}
-            If d.ShowDialog() = DialogResult.OK Then
-                PictureBox1D.Image = Image.FromFile(d.FileName)
-                PamkartinkaD = d.FileName
+            Dim d As Boolean = sender Is Button11D
+            If If(d, ComboBox1D, ComboBox100).SelectedItem = Nothing Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            Dim dlg As New OpenFileDialog With {.Multiselect = False, .Filter = "Файлы изображения|*.jpg;*.gif;*.png;*.bmp;"}
+            If dlg.ShowDialog() = DialogResult.OK Then
+                If d Then
+                    PictureBox1D.Image = Image.FromFile(dlg.FileName)
+                    PamkartinkaD = dlg.FileName
+                Else
+                    PictureBox100.Image = Image.FromFile(dlg.FileName)
+                    Pamkartinka100 = dlg.FileName
+                End If
             End If
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub Button12D_Click(sender As Object, e As EventArgs) Handles Button12D.Click
-        SplitContainer3D.Panel1Collapsed = Not SplitContainer3D.Panel1Collapsed
+    ''' <summary>Сворачивает и разворачивает панель рядом с изображением.</summary>
+    Private Sub Button12D_Click(sender As Object, e As EventArgs) Handles Button12D.Click, Button112.Click
+        If sender Is Button12D Then
+            SplitContainer3D.Panel2Collapsed = Not SplitContainer3D.Panel2Collapsed
+        Else
+            SplitContainer100.Panel1Collapsed = Not SplitContainer100.Panel1Collapsed
+        End If
+    End Sub
+
+    Private Sub Button112_MouseHover(sender As Object, e As EventArgs) Handles Button112.MouseHover
+        ToolTip1.SetToolTip(Button112, If(SplitContainer100.Panel1Collapsed, "Свернуть изображение!", "Развернуть изображение!"))
     End Sub
 
     ' ---- Клавиша Enter в полях количества - то же, что кнопка добавления рядом ----
@@ -550,10 +573,10 @@ Partial Public Class Редактор_траншеи
 
     Private Sub Button5T_Click(sender As Object, e As EventArgs) Handles Button5T.Click, Button5D.Click
         If sender Is Button5T Then
-            СпискиКаталога(ComboBox4T, ComboBox5T, ComboBox6T, ComboBox8T)
+            СпискиКаталога(ComboBox4T, ComboBox5T, ComboBox6T, ComboBox8T, ComboBox9T)
             ДобавитьУчасток(ComboBox1T, ComboBox2T, BazaT, GroupBox1T)
         Else
-            СпискиКаталога(ComboBox4D, ComboBox5D, ComboBox6D, ComboBox8D)
+            СпискиКаталога(ComboBox4D, ComboBox5D, ComboBox6D, ComboBox8D, ComboBox9D)
             ДобавитьУчасток(ComboBox1D, ComboBox2D, BazaD, GroupBox1D)
         End If
     End Sub
@@ -716,6 +739,393 @@ Partial Public Class Редактор_траншеи
 
     Private Sub ToolStripButton14_Click(sender As Object, e As EventArgs) Handles ToolStripButton14.Click
         Кабель_каталог.Show()
+    End Sub
+
+    ' ---- Муфты (котлованы), закрытые переходы и дополнительные узлы: один список позиций ----
+    ' Состав - строки сетки через "^", ее столбцы через "*" (флажки как 1 или 0): у муфт и
+    ' переходов столбцы 1, 2, 4, 5, 6, 7, 8, 10, 11, 12 (поле 2 - количество, поле 7 - вид позиции),
+    ' у узлов - столбцы 1..12.
+
+    Private Shared ReadOnly ПоляСписка() As Integer = {1, 2, 4, 5, 6, 7, 8, 10, 11, 12}
+    Private Shared ReadOnly ПоляУзла() As Integer = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12}
+
+    Private Function СоставСписка(сетка As DataGridView) As String
+        Dim поля() As Integer = If(сетка Is DataGridView100, ПоляУзла, ПоляСписка)
+        Dim флаг As Integer = If(сетка Is DataGridView100, 6, 7)
+        Dim строки As New List(Of String)
+        For i = 0 To сетка.RowCount - 1
+            Dim f As New List(Of String)
+            For Each c In поля
+                Dim v As Object = сетка.Item(c, i).Value
+                f.Add(If(c = 2 Or c = флаг, If(v IsNot Nothing AndAlso CBool(v), "1", "0"), CStr(v)))
+            Next
+            строки.Add(String.Join("*", f))
+        Next
+        Return String.Join("^", строки)
+    End Function
+
+    Private Sub ЧитатьСписок(состав As String, сетка As DataGridView)
+        Dim поля() As Integer = If(сетка Is DataGridView100, ПоляУзла, ПоляСписка)
+        Dim флаг As Integer = If(сетка Is DataGridView100, 6, 7)
+        сетка.Rows.Clear()
+        If состав = "" Then Exit Sub
+        For Each запись As String In состав.Split("^"c)
+            Dim п() As String = запись.Split("*"c)
+            сетка.Rows.Add()
+            Dim n As Integer = сетка.RowCount - 1
+            сетка.Item(0, n).Value = CStr(сетка.RowCount)
+            сетка.Item(1, n).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+            For k = 0 To Math.Min(п.Length, поля.Length) - 1
+                сетка.Item(поля(k), n).Value = If(поля(k) = 2 Or поля(k) = флаг, CObj(п(k) = "1"), п(k))
+            Next
+        Next
+        сетка.CurrentCell = Nothing
+        сетка.ClearSelection()
+    End Sub
+
+    ''' <summary>Параметры: муфты - размеры котлована и колодец транспозиции; перехода - флажки и поля.</summary>
+    Private Function ПараметрыУзла(список As ComboBox) As String
+        Dim f As New List(Of String)
+        If список Is ComboBox1U Then
+            For Each t As TextBox In {TextBox20U, TextBox21U, TextBox22U}
+                f.Add(t.Text)
+            Next
+            f.Add(If(CheckBox1U.Checked, "1", "0"))
+            For Each t As TextBox In {TextBox23U, TextBox24U, TextBox25U, TextBox26U, TextBox27U}
+                f.Add(t.Text)
+            Next
+        ElseIf список Is ComboBox1G Then
+            For Each c As CheckBox In {CheckBox1G, CheckBox2G, CheckBox3G}
+                f.Add(If(c.Checked, "1", "0"))
+            Next
+            For Each t As TextBox In {TextBox1G, TextBox2G, TextBox6G, TextBox7G, TextBox8G}
+                f.Add(t.Text)
+            Next
+            f.Add(If(CheckBox16.Checked, "1", "0"))
+        End If
+        Return String.Join("^", f)
+    End Function
+
+    Private Sub ЧитатьПараметрыУзла(список As ComboBox, доп As String)
+        Dim m() As String = доп.Split("^"c)
+        If список Is ComboBox1U And m.Length = 9 Then
+            Dim tb() As TextBox = {TextBox20U, TextBox21U, TextBox22U, Nothing, TextBox23U, TextBox24U, TextBox25U, TextBox26U, TextBox27U}
+            For i = 0 To 8
+                If i = 3 Then CheckBox1U.Checked = (m(i) = "1") Else tb(i).Text = m(i)
+            Next
+        ElseIf список Is ComboBox1G And m.Length = 9 Then
+            Dim cb() As CheckBox = {CheckBox1G, CheckBox2G, CheckBox3G}
+            For i = 0 To 2 : cb(i).Checked = (m(i) = "1") : Next
+            Dim tb() As TextBox = {TextBox1G, TextBox2G, TextBox6G, TextBox7G, TextBox8G}
+            For i = 0 To 4 : tb(i).Text = m(3 + i) : Next
+            CheckBox16.Checked = (m(8) = "1")
+        End If
+    End Sub
+
+    Private Function ТипУзла(список As ComboBox) As String
+        If список Is ComboBox1U Then Return "Муфта"
+        If список Is ComboBox1G Then Return "Закрытый переход"
+        Return "Дополнительный узел"
+    End Function
+
+    Private Function СеткаУзла(список As ComboBox) As DataGridView
+        If список Is ComboBox1U Then Return DataGridView2U
+        If список Is ComboBox1G Then Return DataGridView2G
+        Return DataGridView100
+    End Function
+
+    Private Function СписокКнопки(кнопка As Object) As ComboBox
+        If {Button1U, Button2U, Button3U, Button4U, Button13U}.Contains(кнопка) Then Return ComboBox1U
+        If {Button1G, Button2G, Button3G, Button4G, Button13G}.Contains(кнопка) Then Return ComboBox1G
+        Return ComboBox100
+    End Function
+
+    Private Sub ComboBox1U_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1U.SelectedIndexChanged, ComboBox1G.SelectedIndexChanged, ComboBox100.SelectedIndexChanged
+        Try
+            Dim список As ComboBox = sender
+            Dim row As DataRow = СтрокаТраншеи(список.Text, ТипУзла(список))
+            If row Is Nothing Then Exit Sub
+            ЧитатьСписок(row(3).ToString, СеткаУзла(список))
+            ЧитатьПараметрыУзла(список, row(5).ToString)
+            Dim фото As String = row(4).ToString
+            If список Is ComboBox1U Then
+                NaimenU = список.Text : PamkartinkaU = фото : PamkartinkaUOLD = фото : PictureBox1U.Image = КартинкаТраншеи(фото)
+                СпискиКаталога(ComboBox4U, ComboBox5U, ComboBox6U, Nothing, Nothing, ComboBox7U)
+            ElseIf список Is ComboBox1G Then
+                NaimenG = список.Text : PamkartinkaG = фото : PamkartinkaGOLD = фото : PictureBox1G.Image = КартинкаТраншеи(фото)
+                СпискиКаталога(ComboBox4G, ComboBox5G, Nothing, Nothing, ComboBox9G)
+                If ComboBox9.Items.Count = 0 Then ComboBox9.Items.AddRange(ComboBox9G.Items.Cast(Of Object)().ToArray())
+            Else
+                Naimen100 = список.Text : Pamkartinka100 = фото : Pamkartinka100OLD = фото : PictureBox100.Image = КартинкаТраншеи(фото)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Function ФотоУзла(список As ComboBox) As String
+        If список Is ComboBox1U Then Return PamkartinkaU
+        If список Is ComboBox1G Then Return PamkartinkaG
+        Return Pamkartinka100
+    End Function
+
+    Private Sub Button1U_Click(sender As Object, e As EventArgs) Handles Button1U.Click, Button1G.Click, Button101.Click, Button3U.Click, Button3G.Click, Button103.Click
+        Try
+            Dim список As ComboBox = СписокКнопки(sender)
+            Dim как As Boolean = sender Is Button3U Or sender Is Button3G Or sender Is Button103
+            If как And список.Text = "" Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            Dim имя As String = НовоеИмя(ТипУзла(список))
+            If имя = "" Then Exit Sub
+            If как Then
+                ЗаписатьТраншею(Nothing, имя, ТипУзла(список), СоставСписка(СеткаУзла(список)), ФотоУзла(список), ПараметрыУзла(список))
+            Else
+                СеткаУзла(список).Rows.Clear()
+                ЗаписатьТраншею(Nothing, имя, ТипУзла(список), "", "", ПараметрыУзла(список))
+            End If
+            список.Items.Add(имя)
+            список.SelectedItem = имя
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+        End Try
+    End Sub
+
+    Private Sub Button2U_Click(sender As Object, e As EventArgs) Handles Button2U.Click, Button2G.Click, Button102.Click
+        Try
+            Dim список As ComboBox = СписокКнопки(sender)
+            If список.Text = "" Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            ЗаписатьТраншею(СтрокаТраншеи(список.Text, ТипУзла(список)), список.Text, ТипУзла(список), СоставСписка(СеткаУзла(список)), ФотоУзла(список), ПараметрыУзла(список))
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+        End Try
+    End Sub
+
+    Private Sub Button4U_Click(sender As Object, e As EventArgs) Handles Button4U.Click, Button4G.Click, Button104.Click
+        Try
+            Dim список As ComboBox = СписокКнопки(sender)
+            УдалитьТраншею(список, ТипУзла(список))
+            СеткаУзла(список).Rows.Clear()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Первоначальное состояние: то, что сохранено в базе.</summary>
+    Private Sub Button13U_Click(sender As Object, e As EventArgs) Handles Button13U.Click, Button13G.Click, Button105.Click
+        Dim список As ComboBox = СписокКнопки(sender)
+        If список.Text = "" Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+        ComboBox1U_SelectedIndexChanged(список, e)
+    End Sub
+
+    ' ---- Слои, плиты и трубы участков дороги ----
+
+    ''' <summary>Новая позиция участка: имя, площадь, количество, единица, длина и вид; объемы работ - из каталога.</summary>
+    Private Sub ДобавитьВУчасток(сетка As DataGridView, имя As String, площадь As String, количество As String, ед As String, длина As String, вид As String)
+        сетка.Rows.Add()
+        Dim n As Integer = сетка.RowCount - 1
+        сетка.Item(0, n).Value = CStr(сетка.RowCount)
+        сетка.Item(1, n).Value = имя
+        сетка.Item(1, n).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+        For Each r As DataRow In Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows
+            If имя = r(1).ToString & " " & r(9).ToString Then
+                сетка.Item(1, n).ToolTipText = r(2).ToString
+                сетка.Item(6, n).Value = r(12).ToString.Split("^"c)(0)
+                сетка.Item(9, n).Value = r(12).ToString
+                Exit For
+            End If
+        Next
+        сетка.Item(6, n).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+        сетка.Item(2, n).Value = площадь
+        сетка.Item(3, n).Value = количество
+        сетка.Item(3, n).ReadOnly = (вид = "Слой")
+        сетка.Item(4, n).Value = ед
+        сетка.Item(4, n).ReadOnly = (вид <> "Плита")
+        сетка.Item(5, n).Value = длина
+        сетка.Item(5, n).ReadOnly = (вид <> "Плита")
+        сетка.Item(8, n).Value = вид
+        сетка.CurrentCell = Nothing
+        сетка.ClearSelection()
+        Dim t As New ToastForm(rng.Next(2000, 2000), вид & " добавлен(а)!!!") With {.Height = rng.Next(100, 100)}
+        t.Show()
+    End Sub
+
+    Private Function ЕстьУчасток(участки As ComboBox, позиция As ComboBox, количество As TextBox, что As String) As Boolean
+        If участки.Text = "" Then MsgBox("Выберите участок траншеи!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Return False
+        If позиция.Text = "" Then MsgBox("Выберите " & что & " из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Return False
+        If количество.Text = "" Or количество.Text = "0" Then MsgBox("Укажите количество!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Return False
+        Return True
+    End Function
+
+    Private Sub Button8D_Click(sender As Object, e As EventArgs) Handles Button8D.Click
+        Try
+            If Not ЕстьУчасток(ComboBox2D, ComboBox5D, TextBox5D, "слой") Then Exit Sub
+            ДобавитьВУчасток(DataGridView1D, ComboBox5D.Text, TextBox5D.Text, "", "м²", "", "Слой")
+            PLOSHADD()
+            ComboBox5D.SelectedItem = Nothing
+            TextBox5D.Text = ""
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub Button9D_Click(sender As Object, e As EventArgs) Handles Button9D.Click
+        Try
+            If Not ЕстьУчасток(ComboBox2D, ComboBox6D, TextBox6D, "плиту") Then Exit Sub
+            Dim длина As String = ""
+            Dim d() As String = PlitaD.Split("^"c)
+            If d.Length = 3 And ComboBox7D.SelectedIndex >= 0 Then длина = CStr(CDbl(d(2 - ComboBox7D.SelectedIndex)) / 1000)
+            ДобавитьВУчасток(DataGridView1D, ComboBox6D.Text, CStr(CDbl(TextBox6D.Text) * CDbl(TextBox7D.Text)), TextBox6D.Text, "шт.", длина, "Плита")
+            PLOSHADD()
+            PlitaD = ""
+            ComboBox6D.SelectedItem = Nothing
+            ComboBox7D.SelectedItem = Nothing
+            TextBox6D.Text = ""
+            TextBox7D.Text = ""
+            Label13D.Visible = False
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub Button15D_Click(sender As Object, e As EventArgs) Handles Button15D.Click
+        Try
+            If Not ЕстьУчасток(ComboBox2D, ComboBox9D, TextBox11D, "трубу") Then Exit Sub
+            Dim d As Double = 0
+            For Each r As DataRow In Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows
+                If ComboBox9D.Text = r(1).ToString & " " & r(9).ToString Then Double.TryParse(r(7).ToString.Split("^"c)(0), d) : Exit For
+            Next
+            ' Площадь труб, м²: количество × π × d² / 4, d в мм.
+            ДобавитьВУчасток(DataGridView1D, ComboBox9D.Text, Format(CDbl(TextBox11D.Text) * Math.PI * d * d / (4 * 1000 * 1000), "0.000"), TextBox11D.Text, "шт.", "", "Труба")
+            PLOSHADD()
+            ComboBox9D.SelectedItem = Nothing
+            TextBox11D.Text = ""
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ComboBox6D_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox6D.SelectedIndexChanged
+        For Each r As DataRow In Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows
+            If r(3).ToString = "Плита" AndAlso ComboBox6D.Text = r(1).ToString & " " & r(9).ToString Then
+                PlitaD = r(7).ToString
+                ComboBox7D.SelectedIndex = 1
+                ComboBox7D.SelectedIndex = 0
+                Exit For
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Положение плиты: два размера из трех - сечение, третий - длина.</summary>
+    Private Sub ComboBox7D_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox7D.SelectedIndexChanged
+        Try
+            Dim d() As String = PlitaD.Split("^"c)
+            If PlitaD = "" Or d.Length <> 3 Or ComboBox7D.SelectedIndex < 0 Then
+                Label13D.Visible = False
+                TextBox7D.Text = ""
+                Exit Sub
+            End If
+            Dim a As Integer = If(ComboBox7D.SelectedIndex = 2, 1, 0)
+            Dim b As Integer = If(ComboBox7D.SelectedIndex = 0, 1, 2)
+            Label13D.Visible = True
+            Label13D.Text = d(a) & "x" & d(b) & ", L=" & d(3 - a - b) & "мм"
+            TextBox7D.Text = CDbl(d(a)) * CDbl(d(b)) / (1000 * 1000)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ' ---- Позиции котлована муфты ----
+
+    Private Sub Button7U_Click(sender As Object, e As EventArgs) Handles Button7U.Click, Button8U.Click, Button9U.Click, Button15U.Click
+        Try
+            Dim позиция As ComboBox = ComboBox4U, количество As TextBox = TextBox4U, ед As String = "шт.", вид As String = "Кабель"
+            If sender Is Button8U Then позиция = ComboBox5U : количество = TextBox5U : ед = "м³" : вид = "Слой"
+            If sender Is Button9U Then позиция = ComboBox6U : количество = TextBox6U : вид = "Плита"
+            If sender Is Button15U Then позиция = ComboBox7U : количество = TextBox7U : вид = "Муфта"
+            If ComboBox1U.Text = "" Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            If позиция.Text = "" Then MsgBox("Выберите позицию из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            If количество.Text = "" Or количество.Text = "0" Then MsgBox("Укажите количество!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            Dim g As DataGridView = DataGridView2U
+            g.Rows.Add()
+            Dim n As Integer = g.RowCount - 1
+            g.Item(0, n).Value = CStr(g.RowCount)
+            g.Item(1, n).Value = позиция.Text
+            g.Item(1, n).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+            g.Item(2, n).Value = True
+            g.Item(4, n).Value = количество.Text
+            g.Item(5, n).Value = ед
+            If вид = "Кабель" Then
+                For Each r As DataRow In Кабель_основная.Database1DataSet1.Кабель.Rows
+                    If позиция.Text = r(1).ToString & " " & r(4).ToString Then
+                        g.Item(1, n).ToolTipText = r(2).ToString
+                        g.Item(6, n).Value = r(3).ToString.Split("^"c)(0)
+                        g.Item(11, n).Value = r(3).ToString
+                        g.Item(12, n).Value = r(5).ToString
+                        Exit For
+                    End If
+                Next
+            Else
+                For Each r As DataRow In Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows
+                    If позиция.Text = r(1).ToString & " " & r(9).ToString Then
+                        g.Item(1, n).ToolTipText = r(2).ToString
+                        g.Item(6, n).Value = r(12).ToString.Split("^"c)(0)
+                        g.Item(11, n).Value = r(12).ToString
+                        Exit For
+                    End If
+                Next
+            End If
+            g.Item(6, n).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+            g.Item(7, n).Value = True
+            g.Item(8, n).Value = ""
+            g.Item(10, n).Value = вид
+            позиция.SelectedItem = Nothing
+            количество.Text = ""
+            g.CurrentCell = Nothing
+            g.ClearSelection()
+            Dim t As New ToastForm(rng.Next(2000, 2000), вид & " добавлен(а)!!!") With {.Height = rng.Next(100, 100)}
+            t.Show()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ' ---- Выбор объема работ и единицы в списках перехода и узла ----
+
+    Private Sub DataGridView2G_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView2G.CellMouseDown, DataGridView2U.CellMouseDown, DataGridView100.CellMouseDown
+        Try
+            Dim g As DataGridView = sender
+            g.ClearSelection()
+            g.Item(e.ColumnIndex, e.RowIndex).Selected = True
+            If g Is DataGridView2G Then
+                stroka10G = e.RowIndex
+                stroka11G = e.ColumnIndex
+            ElseIf g Is DataGridView2U Then
+                stroka10U = e.RowIndex
+                stroka11U = e.ColumnIndex
+            Else
+                stroka100 = e.RowIndex
+                stroka110 = e.ColumnIndex
+                ' Объемы работ позиции узла (столбец 11, через "^") - на выбор для столбца 5.
+                ContextMenuStrip14.Items.Clear()
+                For Each v As String In CStr(g.Item(11, e.RowIndex).Value).Split("^"c)
+                    ContextMenuStrip14.Items.Add(v)
+                Next
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ContextMenuStrip8_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip8.Opening
+        Try
+            ContextMenuStrip8.Items.Clear()
+            If stroka11G = 6 Then
+                For Each v As String In CStr(DataGridView2G.Item(11, stroka10G).Value).Split("^"c)
+                    ContextMenuStrip8.Items.Add(v)
+                Next
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ContextMenuStrip8_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip8.ItemClicked, ContextMenuStrip14.ItemClicked, ContextMenuStrip15.ItemClicked
+        Try
+            If sender Is ContextMenuStrip8 Then DataGridView2G.Item(6, stroka10G).Value = e.ClickedItem.Text
+            If sender Is ContextMenuStrip14 Then DataGridView100.Item(5, stroka100).Value = e.ClickedItem.Text
+            If sender Is ContextMenuStrip15 Then DataGridView100.Item(8, stroka100).Value = e.ClickedItem.Text
+        Catch ex As Exception
+        End Try
     End Sub
 
 End Class

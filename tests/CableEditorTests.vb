@@ -10,13 +10,18 @@ Public Class CableEditorTests
         Return forms.GetType().GetProperty(name).GetValue(forms)
     End Function
 
-    ' Answers the program's next message box with Yes, as a user at the screen would.
-    Private Shared Sub ОтветитьДа()
+    ' Answers the program's next message boxes with Yes or OK, as a user at the screen would.
+    Private Shared Sub Ответить(count As Integer)
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                                    For Each b In f.Controls.OfType(Of Button)()
-                                       If b.DialogResult = DialogResult.Yes OrElse b.Text.Replace("&", "") = "Yes" Then t.Stop() : b.PerformClick() : Exit Sub
+                                       If {"Yes", "OK"}.Contains(b.Text.Replace("&", "")) Then
+                                           count -= 1
+                                           If count = 0 Then t.Stop()
+                                           b.PerformClick()
+                                           Exit Sub
+                                       End If
                                    Next
                                Next
                            End Sub
@@ -36,16 +41,25 @@ Public Class CableEditorTests
         For Each a In {name, "105", "", "Z", "Z", "В1#АПвПу 1х240*105"}
             s &= vbTab & "ATTRIB" & vbTab & "A" & vbTab & a & vbLf
         Next
-        Dim p(41) As String
-        For k = 0 To 41
-            p(k) = "0"
-        Next
-        p(3) = "100"
-        p(8) = scheme
-        For k = 0 To 41
-            s &= vbTab & "DYNPROP" & vbTab & "P" & k & vbTab & p(k) & vbLf
+        Return s & Свойства("100", scheme)
+    End Function
+
+    ' The dynamic properties of a block: length in 3, scheme in 8, zero elsewhere.
+    Private Shared Function Свойства(length As String, scheme As String) As String
+        Dim s As String = ""
+        For k = 0 To 79
+            s &= vbTab & "DYNPROP" & vbTab & "P" & k & vbTab & If(k = 3, length, If(k = 8, scheme, "0")) & vbLf
         Next
         Return s
+    End Function
+
+    ' The coupling block that the drawing holds for insertion.
+    Private Shared Function Муфта() As String
+        Dim s As String = "BLOCK" & vbTab & "Муфта" & vbLf
+        For k = 0 To 20
+            s &= vbTab & "ATTDEF" & vbTab & "A" & k & vbTab & "" & vbLf
+        Next
+        Return s & Свойства("0", "")
     End Function
 
     Private Shared Function Чертеж(entities As String) As Object
@@ -59,14 +73,17 @@ Public Class CableEditorTests
     End Function
 
     ' J5: the route drawn in the CAD is loaded, the line's layout changed in its parameter form
-    ' (two lines, 1,5 m apart) and saved: the block in the drawing takes the new scheme.
+    ' (two lines, 1,5 m apart) and saved: the block in the drawing takes the new scheme. A
+    ' connecting coupling placed one construction length on is inserted into the drawing, and
+    ' the line ends at it.
     <Fact>
-    Public Sub ChangedParametersReachDrawing()
-        Dim doc As Object = Чертеж(Линия("2A0", "КЛ1", 0, "1) 1 Линия"))
+    Public Sub ChangedParametersAndCouplingReachDrawing()
+        Dim doc As Object = Чертеж(Муфта() & Линия("2A0", "КЛ1", 0, "1) 1 Линия"))
+        doc.HandleToObject("2A0").GetDynamicBlockProperties()(3).Value = 100.0
         Форма("Кабель_основная").progIDstr = "AutoCAD.Application"
         Dim editor As TELREVAN.Кабель_редактор = Форма("Кабель_редактор")
         editor.Show()
-        ОтветитьДа()
+        Ответить(2)
         editor.ToolStripButton1.PerformClick()
         Dim g As DataGridView = editor.DataGridView1
         Assert.Equal(1, g.RowCount)
@@ -79,11 +96,26 @@ Public Class CableEditorTests
         param.Button2.PerformClick()
         Assert.True(editor.Enabled)
         Assert.Equal("3) 2 Линии^0,75^0,75^0^0^0^0^0^0", g(17, 0).Value)
-        ОтветитьДа()
+        Ответить(1)
         editor.SOHRANENIE(0)
         Dim props As Object = doc.HandleToObject("2A0").GetDynamicBlockProperties()
         Assert.Equal("3) 2 Линии", CStr(props(8).Value))
         Assert.Equal(0.75, CDbl(props(24).Value))
+        Using place As New TELREVAN.Кабель_редактор9()
+            place.RASSTANOVKA(63)
+        End Using
+        editor.stroka = 0
+        editor.ToolStripMenuItem12.PerformClick()
+        Dim mufta As TELREVAN.Кабель_редактор8 = Форма("Кабель_редактор8")
+        Assert.Equal(Format(60, "0.0"), mufta.TextBox1.Text)
+        mufta.TextBox2.Text = "1"
+        mufta.TextBox3.Text = "1"
+        Ответить(1)
+        mufta.Button2.PerformClick()
+        Dim couplings = CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.Name = "Муфта").ToList()
+        Assert.Single(couplings)
+        Assert.Equal({60.0, 0.0}, CType(couplings(0).InsertionPoint, Double()).Take(2).ToArray())
+        Assert.Equal(60.0, CDbl(doc.HandleToObject("2A0").GetDynamicBlockProperties()(3).Value))
         editor.Close()
         doc.Close(False)
     End Sub

@@ -83,6 +83,10 @@ Public Class ExpressPanelTests
     ' Оформить трассу asks for the settings first; closing them without Оформить changes nothing.
     <Fact>
     Public Sub DecorationStopsWhenSettingsAreCancelled()
+        Dim drawing = Path.Combine(Path.GetTempPath(), "telrevan_ep_" & Guid.NewGuid().ToString("N") & ".dwg")
+        File.WriteAllText(drawing, "TELREVAN CAD stand-in drawing" & vbLf)
+        TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(drawing)
+        TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
         Dim panel = TELREVAN.My.MyProject.Forms.Экспресс_панель
         panel.Namelinii = "ВЛ-1"
         Dim asked = Answer(Of TELREVAN.Оформление_настройки)(Sub() panel.ToolStripMenuItem34.PerformClick(),
@@ -109,5 +113,18 @@ Public Class ExpressPanelTests
         high = 5
         panel.MINMAS(low, high, range)
         Assert.Equal(10 ^ 8, high)
+    End Sub
+    ' Typed numbers (CSIFRA, behind every number box): a point becomes the decimal comma, only the
+    ' first comma stays, a minus stays only in front, a leading comma goes.
+    <Theory>
+    <InlineData("1.2.3", "1,23")>
+    <InlineData("5-4", "54")>
+    <InlineData("-3.5", "-3,5")>
+    <InlineData(",7", "7")>
+    Public Sub TypedNumbersAreNormalised(typed As String, expected As String)
+        Using box As New TextBox With {.Text = typed}
+            TELREVAN.My.MyProject.Forms.Охранная_зона.CSIFRA(box)
+            Assert.Equal(expected, box.Text)
+        End Using
     End Sub
 End Class

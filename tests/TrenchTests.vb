@@ -7,16 +7,17 @@ Public Class TrenchTests
         Directory.CreateDirectory(work)
         File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
         AppDomain.CurrentDomain.SetData("DataDirectory", work)
-        Dim ds = TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1
-        ds.Кабель.Clear()
-        ds.Траншея.Clear()
-        Dim cable = ds.Кабель.NewRow()
+        Dim ds As DataSet = TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1
+        ds.Tables("Кабель").Clear()
+        ds.Tables("Траншея").Clear()
+        Dim cable = ds.Tables("Кабель").NewRow()
         cable(0) = 1 : cable(1) = "АПвБП 4х120" : cable(3) = "Прокладка кабеля" : cable(4) = "Завод" : cable(11) = "40"
-        ds.Кабель.Rows.Add(cable)
-        Dim trench = ds.Траншея.NewRow()
+        ds.Tables("Кабель").Rows.Add(cable)
+        Dim trench = ds.Tables("Траншея").NewRow()
         trench(0) = 1 : trench(1) = "Т-1" : trench(2) = "Открытая траншея" : trench(3) = "" : trench(5) = ""
-        ds.Траншея.Rows.Add(trench)
-        New TELREVAN.Database1DataSet1TableAdapters.ТраншеяTableAdapter().Update(ds.Траншея)
+        ds.Tables("Траншея").Rows.Add(trench)
+        Dim adapter As Object = New TELREVAN.Database1DataSet1TableAdapters.ТраншеяTableAdapter()
+        adapter.Update(ds.Tables("Траншея"))
     End Sub
 
     <Fact>
@@ -34,8 +35,9 @@ Public Class TrenchTests
         f.Button2.PerformClick()
         f.Close()
 
-        Dim saved As New TELREVAN.Database1DataSet1.ТраншеяDataTable()
-        Call New TELREVAN.Database1DataSet1TableAdapters.ТраншеяTableAdapter().Fill(saved)
+        Dim saved As DataTable = New TELREVAN.Database1DataSet1().Tables("Траншея")
+        Dim adapter As Object = New TELREVAN.Database1DataSet1TableAdapters.ТраншеяTableAdapter()
+        adapter.Fill(saved)
         Assert.StartsWith("0@0@0@0@@", saved.Rows(0)(3).ToString)
         Assert.Contains("АПвБП 4х120 Завод*1*", saved.Rows(0)(3).ToString)
 
