@@ -76,7 +76,7 @@ Public Class ElectricsTests
             el.ELRASCHET()
             ' 10 kW on one phase: 10000 / 219,39 V = 45,58 A, above Iдоп 40 A.
             Assert.Equal(45.58, N(el.DataGridView1.Item(11, 1).Value), 2)
-            Assert.Equal(Color.Red, el.DataGridView1.Item(11, 1).Style.BackColor)
+            Assert.Equal(Drawing.Color.Red, el.DataGridView1.Item(11, 1).Style.BackColor)
             Assert.Equal(45.58, N(el.DataGridView1.Item(11, 0).Value), 2)
             Assert.Equal("0.00^45.58^0.00", CStr(el.DataGridView1.Item(17, 0).Value).Replace(",", "."))
             ' The drop adds up from the source: the far segment shows both.
