@@ -2,11 +2,7 @@ Partial Public Class ПРОЕКТ
 
     ' As with the controls of the second page (REDAC3), a change made by the user (MOZHNO = 0)
     ' marks its part of the project as edited: REDAC1 the line data, REDAC2 the tables.
-    Private Sub Линия_Changed(sender As Object, e As EventArgs) Handles TextBox1.TextChanged, ПрефОоры.TextChanged, НомОпоры.TextChanged,
-            ComboBox1.SelectedIndexChanged, ComboBox2.SelectedIndexChanged, ComboBox7.SelectedIndexChanged, ComboBox8.SelectedIndexChanged,
-            ComboBox10.SelectedIndexChanged, ComboBox11.SelectedIndexChanged, ComboBox19.SelectedIndexChanged, ComboBox20.SelectedIndexChanged,
-            ComboBox21.SelectedIndexChanged, ComboBox40.SelectedIndexChanged, ComboBox200.SelectedIndexChanged,
-            CheckBox1.CheckedChanged, CheckBox2.CheckedChanged, CheckBox7.Click
+    Private Sub Линия_Changed(sender As Object, e As EventArgs) Handles TextBox1.TextChanged, ПрефОоры.TextChanged, НомОпоры.TextChanged, ComboBox1.SelectedIndexChanged, ComboBox2.SelectedIndexChanged, ComboBox7.SelectedIndexChanged, ComboBox8.SelectedIndexChanged, ComboBox10.SelectedIndexChanged, ComboBox11.SelectedIndexChanged, ComboBox19.SelectedIndexChanged, ComboBox20.SelectedIndexChanged, ComboBox21.SelectedIndexChanged, ComboBox40.SelectedIndexChanged, ComboBox200.SelectedIndexChanged, CheckBox1.CheckedChanged, CheckBox2.CheckedChanged, CheckBox7.Click
         If MOZHNO = 0 Then REDAC1 = 1
     End Sub
 
@@ -36,5 +32,39 @@ Partial Public Class ПРОЕКТ
     Private Sub Таблица_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles DataGridView2.CurrentCellDirtyStateChanged, DataGridView22.CurrentCellDirtyStateChanged
         Dim grid As DataGridView = sender
         If grid.IsCurrentCellDirty Then grid.CommitEdit(DataGridViewDataErrorContexts.Commit)
+    End Sub
+
+    ' As the main window's grids: a click on a combo cell drops its list at once, and a press on
+    ' column 0 selects that cell alone and keeps its row and column (rr, colum; stroka22, stolbec22)
+    ' for the grid's menu.
+    Private Sub Таблица_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellClick, DataGridView22.CellClick
+        Dim grid As DataGridView = sender
+        Try
+            If e.RowIndex < 0 OrElse Not TypeOf grid.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then Exit Sub
+            grid.CurrentCell = grid(e.ColumnIndex, e.RowIndex)
+            If Not grid.CurrentCell.IsInEditMode Then
+                grid.BeginEdit(True)
+                SendKeys.Send("{F4}")
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub Таблица_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView2.CellMouseDown, DataGridView22.CellMouseDown
+        Dim grid As DataGridView = sender
+        Try
+            If e.ColumnIndex <> 0 Then Exit Sub
+            grid.ClearSelection()
+            grid(e.ColumnIndex, e.RowIndex).Selected = True
+            grid.CurrentCell = Nothing
+            If grid Is DataGridView2 Then
+                rr = e.RowIndex
+                colum = e.ColumnIndex
+            Else
+                stroka22 = e.RowIndex
+                stolbec22 = e.ColumnIndex
+            End If
+        Catch ex As Exception
+        End Try
     End Sub
 End Class

@@ -86,6 +86,20 @@ Partial Public Class Редактор_опоры
         If DataGridView50.IsCurrentCellDirty Then DataGridView50.CommitEdit(DataGridViewDataErrorContexts.Commit)
     End Sub
 
+    ' As in the branch grid DataGridView5: a click on a combo column (0, 1, 11) drops its list.
+    Private Sub DataGridView50_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView50.CellClick
+        Try
+            If e.ColumnIndex = 0 Or e.ColumnIndex = 1 Or e.ColumnIndex = 11 Then
+                DataGridView50.CurrentCell = DataGridView50(e.ColumnIndex, e.RowIndex)
+                If DataGridView50.CurrentCell.IsInEditMode = False Then
+                    DataGridView50.BeginEdit(True)
+                    SendKeys.Send("{F4}")
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         DataGridView50.Rows.Add()
     End Sub

@@ -37,8 +37,22 @@ Partial Public Class Экспресс_панель
 
     ' The labels and separators of the new-line drop-down keep it open while its boxes are
     ' filled; the commands in it (ToolStripMenuItem62, 63) turn AutoClose back on.
-    Private Sub Метка_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem64.Click, ToolStripMenuItem65.Click,
-            ToolStripSeparator11.Click, ToolStripSeparator12.Click, ToolStripSeparator13.Click
+    Private Sub Метка_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem64.Click, ToolStripMenuItem65.Click, ToolStripSeparator11.Click, ToolStripSeparator12.Click, ToolStripSeparator13.Click
         ToolStripDropDownButton1.DropDown.AutoClose = False
+    End Sub
+
+    ' "Выберите линию!": the drawing's lines as the main window lists them (ComboBox6); the one
+    ' picked is the line (Namelinii) that the panel's commands work on.
+    Private Sub ToolStripDropDownButton3_DropDownOpening(sender As Object, e As EventArgs) Handles ToolStripDropDownButton3.DropDownOpening
+        ToolStripDropDownButton3.DropDownItems.Clear()
+        For Each imya In Form1.ComboBox6.Items
+            If CStr(imya) <> "Идет обработка файла...!" Then ToolStripDropDownButton3.DropDownItems.Add(CStr(imya))
+        Next
+    End Sub
+
+    Private Sub ToolStripDropDownButton3_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ToolStripDropDownButton3.DropDownItemClicked
+        Namelinii = e.ClickedItem.Text
+        linii = 0
+        ToolStripDropDownButton3.Text = Namelinii
     End Sub
 End Class

@@ -72,4 +72,42 @@ Public Class RouteEditorTests
             Assert.Equal(Color.Yellow, f.DataGridView1.Item(3, r).Style.BackColor)
         End Using
     End Sub
+
+    ' J7, checking the poles: Заменить in the check window writes the catalogue's specification
+    ' back to the editor's row and into the pole block in the drawing, and drops the checked row.
+    <Fact>
+    Public Sub ReplacingCheckedPoleUpdatesRowAndBlock()
+        Dim definition As New System.Text.StringBuilder("BLOCK" & vbTab & "Блок_Опора_Нилед" & vbLf)
+        For i = 0 To 17
+            definition.Append(vbTab & "ATTDEF" & vbTab & "A" & i & vbTab & vbTab & vbLf)
+        Next
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "telrevan_check_" & Guid.NewGuid().ToString("N") & ".dwg")
+        IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & definition.ToString())
+        Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(file)
+        IO.File.Delete(file)
+        Dim pole As Object = doc.ModelSpace.InsertBlock(New Double() {0, 0, 0}, "Блок_Опора_Нилед", 1, 1, 1, 0)
+        Dim editor = TELREVAN.My.MyProject.Forms.Редактор
+        editor.Activdoc = doc
+        editor.progIDstr = "AutoCAD.Application"
+        Dim r = Опора(editor, "1", "0; 0", "1; 0", "1")
+        editor.DataGridView1.Item(0, r).Value = pole.Handle
+        editor.DataGridView1.Item(0, r).Tag = "Блок_Опора_Нилед"
+        editor.DataGridView1.Item(18, r).Value = "Старая*Завод*шт.*1"
+        Dim check = TELREVAN.My.MyProject.Forms.Редактор_проверка
+        check.DataGridView1.RowCount = 1
+        check.DataGridView1.Item(0, 0).Tag = r
+        check.DataGridView1.Item(4, 0).Value = "СВ95*Завод*шт.*1"
+        check.DataGridView1.Item(5, 0).Value = "0"
+        check.DataGridView1.Item(6, 0).Value = "3ф*СИП-2*3х70+1х95"
+        check.DataGridView1.Item(7, 0).Value = "Кабели"
+        check.DataGridView1.Item(8, 0).Value = "Рожки"
+        GetType(DataGridView).GetMethod("OnCellContentClick", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance).Invoke(check.DataGridView1, {New DataGridViewCellEventArgs(3, 0)})
+        Assert.Equal("СВ95*Завод*шт.*1", editor.DataGridView1.Item(18, r).Value)
+        Assert.Equal("Кабели", editor.DataGridView1.Item(11, r).Tag)
+        Dim attributes As Object = pole.GetAttributes()
+        Assert.Equal({"СВ95*Завод*шт.*1", "3ф*СИП-2*3х70+1х95", "0", "СИП-2", "3х70+1х95", "Рожки", "Кабели"},
+                     {attributes(7).TextString, attributes(8).TextString, attributes(9).TextString, attributes(10).TextString, attributes(12).TextString, attributes(16).TextString, attributes(17).TextString})
+        Assert.Equal(0, check.DataGridView1.RowCount)
+        editor.DataGridView1.Rows.Clear()
+    End Sub
 End Class
