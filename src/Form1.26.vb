@@ -70,7 +70,7 @@ Partial Public Class Form1
             Try
                 ' GetCustomByKey fills stroka1 through its second argument. If the key is missing
                 ' it throws, and the outer catch exits with the form in its reset state.
-                Activdoc.SummaryInfo.GetCustomByKey("Построение_НИЛЕД", stroka1)
+                Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", stroka1)
                 Dim mass As String() = stroka1.Split("$")
                 For i As Integer = 0 To mass.Length - 1
                     Dim Massiv1 As String() = mass(i).Split("^")

@@ -126,7 +126,7 @@ Partial Public Class Form1
                     Dim yy As String
                     yy = ""
                     '..............................................................
-                    Activdoc.SummaryInfo.GetCustomByKey("Построение_НИЛЕД", yy)
+                    Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", yy)
                     '# код из видео
                     '1-Получаем содержимое свойства
                     Dim razdelenie2() As String = Split(yy, "$")
@@ -155,9 +155,9 @@ Partial Public Class Form1
                     Try
                         ' Setting is tried first. Any failure falls back to adding the key with
                         ' the same value, so a drawing without the property still receives it.
-                        Activdoc.SummaryInfo.SetCustomByKey("Построение_НИЛЕД", vitalik)
+                        Activdoc.SummaryInfo.SetCustomByKey("Построение_TALRIVIO", vitalik)
                     Catch ex As Exception
-                        Activdoc.SummaryInfo.AddCustomInfo("Построение_НИЛЕД", vitalik)
+                        Activdoc.SummaryInfo.AddCustomInfo("Построение_TALRIVIO", vitalik)
                     End Try
                     Try
                         Dim infoToEditor2 As New ToastForm(rng.Next(2000, 2000), "Команда выполнена УСПЕШНО!!!") With {.Height = rng.Next(100, 100)}
@@ -182,9 +182,9 @@ Partial Public Class Form1
                     Try
                         ' An empty imaLINIA with LINIAVIB = 2 writes an empty string, which leaves
                         ' no stored line at all.
-                        Activdoc.SummaryInfo.SetCustomByKey("Построение_НИЛЕД", vital3)
+                        Activdoc.SummaryInfo.SetCustomByKey("Построение_TALRIVIO", vital3)
                     Catch ex As Exception
-                        Activdoc.SummaryInfo.AddCustomInfo("Построение_НИЛЕД", vital3)
+                        Activdoc.SummaryInfo.AddCustomInfo("Построение_TALRIVIO", vital3)
                     End Try
                     Try
                         Dim infoToEditor4 As New ToastForm(rng.Next(2000, 2000), "Команда выполнена УСПЕШНО!!!") With {.Height = rng.Next(100, 100)}
@@ -227,8 +227,8 @@ Partial Public Class Form1
                     DataGridView22.Columns(1).Visible = False
                     Try
                         '....................................................
-                        Activdoc.SummaryInfo.GetCustomByKey("Построение_НИЛЕД", yy)
-                        ' The property "Построение_НИЛЕД" holds one record per line, separated by
+                        Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", yy)
+                        ' The property "Построение_TALRIVIO" holds one record per line, separated by
                         ' "$". Fields inside a record are separated by "^". Field 1 is the line
                         ' name, and at least 9 fields are read below.
                         Dim razdelenie() As String = Split(yy, "$")

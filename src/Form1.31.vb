@@ -194,7 +194,7 @@ Partial Public Class Form1
                 ' проверка кабелей (есть ли начинающийся кабель в таблици fooldian) и автозаполнение
                 Try
                     Dim TABLEFooldian2023msg As String = ""
-                    Activdoc.SummaryInfo.GetCustomByKey("Построение_НИЛЕД", TABLEFooldian2023msg)
+                    Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", TABLEFooldian2023msg)
                     ' The custom property holds records split by "$", with fields split by "^".
                     ' Field 1 is compared with the pole's line value. A record with no "^" throws,
                     ' which abandons the search and falls through to the autofill below. Only the

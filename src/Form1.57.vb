@@ -74,7 +74,7 @@ Partial Public Class Form1
                                         ' The property holds records separated by "$" with fields
                                         ' separated by "^". Field 1 is matched against TextBox6,
                                         ' and only the first match is used.
-                                        Activdoc.SummaryInfo.GetCustomByKey("Построение_НИЛЕД", ss)
+                                        Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", ss)
                                         Dim cc As String() = ss.Split("$")
 
                                         For i As Integer = 0 To cc.Length - 1
@@ -240,7 +240,7 @@ Partial Public Class Form1
                         'Вариант (номер)
                         Dim ss1 As String = ""
                         Dim ss As String = ""
-                        Activdoc.SummaryInfo.GetCustomByKey("Построение_НИЛЕД", ss1)
+                        Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", ss1)
                         Dim cc As String() = ss1.Split("$")
 
                         For i As Integer = 0 To cc.Length - 1

@@ -64,7 +64,7 @@ Partial Public Class Form1
             Dim sArrOb() As String
             sOb = ""
             ' Fills sOb by reference. If this call throws, the outer Catch leaves the menu empty.
-            Activdoc.SummaryInfo.GetCustomByKey("Построение_НИЛЕД", sOb)
+            Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", sOb)
             ' Options are separated by "$" and the fields of each option by "^". Only the second
             ' field becomes the menu text, e.g. "a^Text^b" shows "Text".
             sArrOb = sOb.Split("$")

@@ -1529,13 +1529,13 @@ Partial Public Class Form1
                             End If
                         Catch ex As Exception
                         End Try
-                        ' The document's custom property "Построение_НИЛЕД" holds records
+                        ' The document's custom property "Построение_TALRIVIO" holds records
                         ' separated by "$", with fields separated by "^". The record whose field 1
                         ' equals TextBox6.Text is read. In its field 6, "#"-separated items with
                         ' "@"-separated fields are searched for ComboBox4.Text in field 0.
                         Try
                             Dim TABL As String = ""
-                            Activdoc.SummaryInfo.GetCustomByKey("Построение_НИЛЕД", TABL)
+                            Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", TABL)
                             Dim TABFILE() As String = TABL.Split("$")
                             For i1_ = 0 To TABFILE.Length - 1
                                 Dim MASTABL() = TABFILE(i1_).Split("^")

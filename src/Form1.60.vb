@@ -854,7 +854,7 @@ Partial Public Class Form1
                             Dim dopsvoistva As String = ""
                             svoistva(25) = ""
 
-                            Activdoc.SummaryInfo.GetCustomByKey("Построение_НИЛЕД", dopsvoistva)
+                            Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", dopsvoistva)
 
                             ' An empty property makes stjson(1) throw, which leaves
                             ' svoistva(25) empty.

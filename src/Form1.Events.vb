@@ -96,8 +96,68 @@ Partial Public Class Form1
         Экспресс_панель.Show()
     End Sub
 
+    ''' <summary>The tool windows of the line that only the main window opens.</summary>
+    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
+        Освещение.Show()
+    End Sub
+
+    Private Sub ToolStripMenuItem62_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem62.Click
+        Чужая_трасса.Show()
+    End Sub
+
+    Private Sub ToolStripMenuItem75_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem75.Click
+        Электрика.Show()
+    End Sub
+
+    Private Sub ToolStripMenuItem76_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem76.Click
+        Исполнительная.Show()
+    End Sub
+
+    Private Sub ToolStripMenuItem84_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem84.Click
+        Спецификация_абонент.Show()
+    End Sub
+
     ''' <summary>The main window ends the program.</summary>
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If e.CloseReason = CloseReason.UserClosing Then Application.Exit()
+    End Sub
+
+    ''' <summary>
+    ''' Button10 shows the span length of new poles; a click opens the span lengths (DLINAPROLET) to
+    ''' change them, as the express panel does.
+    ''' </summary>
+    Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
+        Try
+            Длина_пролёта.kk = 1
+            For i = 0 To 13
+                Длина_пролёта.Controls.Find("TextBox" & (i + 1), True)(0).Text = DLINAPROLET(i)
+            Next
+            Длина_пролёта.kk = 0
+            Длина_пролёта.ShowDialog(Me)
+            ComboBox7_SelectedIndexChanged(ComboBox7, EventArgs.Empty)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The wire grid of the line (DataGridView2) is laid out as the grid of added lines
+    ''' (DataGridView22_CellClick): its first row lists the catalogue's wires, which the saved-line
+    ''' loading (Form1_Load, ContextMenuStrip100) chooses from. A wire chosen loads the project's poles
+    ''' made for the line's wires (OSNOPORIProvod), as that loading does.
+    ''' </summary>
+    Private Sub DataGridView2_HandleCreated(sender As Object, e As EventArgs) Handles DataGridView2.HandleCreated
+        If DataGridView2.RowCount > 0 Then Exit Sub
+        DataGridView2.RowCount = 1
+        Dim cb As DataGridViewComboBoxCell = DataGridView2(0, 0)
+        For v = 0 To Первоначальная_База.DataGridView5.Rows.Count - 1
+            cb.Items.Add(Convert.ToString(Первоначальная_База.DataGridView5(1, v).Value) & " " & Convert.ToString(Первоначальная_База.DataGridView5(2, v).Value))
+        Next v
+    End Sub
+
+    Private Sub DataGridView2_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellValueChanged
+        If e.ColumnIndex <> 0 OrElse VLN = 1 Then Exit Sub
+        Dim spisok As String = String.Join(";", From r As DataGridViewRow In DataGridView2.Rows Where CStr(r.Cells(0).Value) <> "" Select CStr(r.Cells(0).Value))
+        Dim marka As String = ""
+        If spisok <> "" Then OSNOPORIProvod(spisok, marka)
     End Sub
 End Class

@@ -624,7 +624,7 @@ Partial Public Class Form1
         Me.ToolStripMenuItem7.Name = "ToolStripMenuItem7"
         Me.ToolStripMenuItem7.Text = "Пункт 7"
         Me.ToolStripMenuItem8.Name = "ToolStripMenuItem8"
-        Me.ToolStripMenuItem8.Text = "Открыть файл"
+        Me.ToolStripMenuItem8.Text = "Паспорт проекта"
         Me.ToolStripMenuItem9.Name = "ToolStripMenuItem9"
         Me.ToolStripMenuItem9.Text = "Пункт 9"
         Me.ToolStripButton20.Name = "ToolStripButton20"
@@ -902,9 +902,9 @@ Partial Public Class Form1
         Me.ToolStripMenuItem21.Text = "Удалить линию"
         Me.ContextMenuStrip100.Name = "ContextMenuStrip100"
         Me.Button2.Name = "Button2"
-        Me.Button2.Text = "Проект"
+        Me.Button2.Text = "Линии"
         Me.Button1.Name = "Button1"
-        Me.Button1.Text = "Выполнить"
+        Me.Button1.Text = "Сохранить"
         Me.ContextMenuStrip101.Name = "ContextMenuStrip101"
         Me.Button3.Name = "Button3"
         Me.Button3.Text = "Обновить"
@@ -1042,7 +1042,7 @@ Partial Public Class Form1
         Me.GroupBox4.Name = "GroupBox4"
         Me.GroupBox4.Text = "Опоры"
         Me.ToolStripMenuItem62.Name = "ToolStripMenuItem62"
-        Me.ToolStripMenuItem62.Text = "Пункт 62"
+        Me.ToolStripMenuItem62.Text = "Чужая трасса"
         Me.ToolStripMenuItem63.Name = "ToolStripMenuItem63"
         Me.ToolStripMenuItem63.Text = "Свойства опоры"
         Me.ToolStripMenuItem64.Name = "ToolStripMenuItem64"
@@ -1088,11 +1088,11 @@ Partial Public Class Form1
         Me.ToolStripTextBox16.Name = "ToolStripTextBox16"
         Me.ToolStripTextBox16.Size = New System.Drawing.Size(120, 23)
         Me.ToolStripMenuItem75.Name = "ToolStripMenuItem75"
-        Me.ToolStripMenuItem75.Text = "Пункт 75"
+        Me.ToolStripMenuItem75.Text = "Электрический расчёт"
         Me.ToolStripMenuItem77.Name = "ToolStripMenuItem77"
         Me.ToolStripMenuItem77.Text = "Пункт 77"
         Me.ToolStripMenuItem76.Name = "ToolStripMenuItem76"
-        Me.ToolStripMenuItem76.Text = "Пункт 76"
+        Me.ToolStripMenuItem76.Text = "Исполнительная документация"
         Me.ToolStripMenuItem78.Name = "ToolStripMenuItem78"
         Me.ToolStripMenuItem78.Text = "Линии на передний план"
         Me.TableLayoutPanel5.Name = "TableLayoutPanel5"
@@ -1156,13 +1156,13 @@ Partial Public Class Form1
         Me.TabPage9.Text = "Параметры"
         Me.TableLayoutPanel28.Name = "TableLayoutPanel28"
         Me.CheckBox7.Name = "CheckBox7"
-        Me.CheckBox7.Text = "Все опоры"
+        Me.CheckBox7.Text = "Цвет по слою"
         Me.TableLayoutPanel33.Name = "TableLayoutPanel33"
         Me.Label35.Name = "Label35"
         Me.Label35.Text = "Коэффициент:"
         Me.TextBox16.Name = "TextBox16"
         Me.Button11.Name = "Button11"
-        Me.Button11.Text = "Применить"
+        Me.Button11.Text = "Цвет"
         Me.Label36.Name = "Label36"
         Me.Label36.Text = "Статус опоры:"
         Me.ComboBox20.Name = "ComboBox20"
@@ -1225,7 +1225,7 @@ Partial Public Class Form1
         Me.ToolStripMenuItem83.Name = "ToolStripMenuItem83"
         Me.ToolStripMenuItem83.Text = "Ведомость абонентов"
         Me.ToolStripMenuItem84.Name = "ToolStripMenuItem84"
-        Me.ToolStripMenuItem84.Text = "Пункт 84"
+        Me.ToolStripMenuItem84.Text = "Узлы учёта абонентов"
         Me.CheckBox13.Name = "CheckBox13"
         Me.CheckBox13.Text = "Освещение"
         Me.ToolStripMenuItem85.Name = "ToolStripMenuItem85"
@@ -1233,7 +1233,7 @@ Partial Public Class Form1
         Me.ToolStripMenuItem86.Name = "ToolStripMenuItem86"
         Me.ToolStripMenuItem86.Text = "Ведомость отпаек"
         Me.ToolStripButton2.Name = "ToolStripButton2"
-        Me.ToolStripButton2.Text = "Выход"
+        Me.ToolStripButton2.Text = "Освещение"
         Me.ToolStripButton2.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
         Me.ToolStrip1.Items.Add(Me.ToolStripButton1)
@@ -1323,7 +1323,7 @@ Partial Public Class Form1
         Me.ToolStripSplitButton2.DropDownItems.Add(Me.ToolStripMenuItem9)
         Me.ToolStrip3.Items.Add(Me.ToolStripButton20)
         Me.ContextMenuStrip2.Items.Add(Me.ToolStripMenuItem10)
-        Me.GroupBox2.Controls.Add(Me.DataGridView2)
+        Me.TabPage6.Controls.Add(Me.DataGridView2)
         Me.ContextMenuStrip3.Items.Add(Me.ToolStripMenuItem11)
         Me.ToolStrip3.Items.Add(Me.ToolStripComboBox1)
         Me.ToolStrip3.Items.Add(Me.ToolStripSplitButton3)
@@ -1780,7 +1780,7 @@ Partial Public Class Form1
         Me.Label23.Location = New System.Drawing.Point(6, 72)
         Me.Label23.AutoSize = True
         Me.Label23.Size = New System.Drawing.Size(130, 20)
-        Me.DataGridView2.Location = New System.Drawing.Point(6, 98)
+        Me.DataGridView2.Location = New System.Drawing.Point(6, 6)
         Me.DataGridView2.Size = New System.Drawing.Size(520, 150)
         Me.Button9.Location = New System.Drawing.Point(6, 254)
         Me.Button9.Size = New System.Drawing.Size(110, 26)

@@ -156,6 +156,8 @@ Partial Public Class Form1
     ''' <summary>
     ''' Draws the line span by span from T2 until the point prompt is cancelled, then puts the end
     ''' pole at the last point. T2, Gold and starBlock come back as the last point, angle and block.
+    ''' A pole with no type given takes the project's pole for its turn (KLASSOPORI), the end pole
+    ''' MassivOpor row 3, as a line laid along a polyline or a foreign route does.
     ''' </summary>
     Public Sub RISOVANIE2023(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
         Dim kolOPORI As Integer = 0
@@ -168,16 +170,31 @@ Partial Public Class Form1
             Catch ex As Exception
                 Exit Do
             End Try
+            If kolOPORI > 0 AndAlso opora = "" Then opora = MassivOpor(KLASSOPORI(Gold, Math.Atan2(T1(1) - T2(1), T1(0) - T2(0))), 0)
             RISOVANIEpol2023(Activdoc, T2, Gold, opora, starBlock, T1, Nothing, kolOPORI)
             kolOPORI += 1
         Loop
         If kolOPORI > 0 Then
             Konc = 1
+            If opora = "" Then opora = MassivOpor(3, 0)
             Dim Tk() As Double = {T2(0), T2(1), T2(2)}
             RISOVANIEpol2023(Activdoc, T2, Gold, opora, starBlock, Tk, Nothing, kolOPORI)
             Konc = 0
         End If
     End Sub
+
+    ''' <summary>
+    ''' Row of MassivOpor for a pole where a span of direction ugol1 turns to ugol (radians): column
+    ''' 5 is each row's largest turn in degrees; 0 up to row 0's, 1 up to row 1's (unless "" or
+    ''' "-1"), else 2.
+    ''' </summary>
+    Public Function KLASSOPORI(ByVal ugol1 As Double, ByVal ugol As Double) As Integer
+        Dim povorot As Double = Math.Abs(ugol - ugol1) / Math.PI * 180 Mod 360
+        If povorot > 180 Then povorot = 360 - povorot
+        If povorot <= Val(Replace(MassivOpor(0, 5), ",", ".")) Then Return 0
+        If MassivOpor(1, 5) <> "" AndAlso MassivOpor(1, 5) <> "-1" AndAlso povorot <= Val(Replace(MassivOpor(1, 5), ",", ".")) Then Return 1
+        Return 2
+    End Function
 
     ' The older pole blocks are drawn by the same routine on every CAD program.
     Public Sub RISOVANIE(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
@@ -328,7 +345,7 @@ Partial Public Class Form1
                     If sss < 0 Then sss = N : N += 1
                     МаркаОпоры.Items.Add(.Item(1, ss).Value)
                     marka &= If(marka = "", "", ";") & CStr(.Item(1, ss).Value)
-                    For Each pair In {({0, 1}), ({1, 2}), ({2, 3}), ({3, 5}), ({4, 8}), ({7, 15}), ({11, 18}), ({12, 19}), ({18, 11})}
+                    For Each pair In {({0, 1}), ({1, 2}), ({2, 3}), ({3, 5}), ({4, 8}), ({5, 9}), ({7, 15}), ({11, 18}), ({12, 19}), ({18, 11})}
                         MassivOpor(sss, pair(0)) = CStr(If(.Item(pair(1), ss).Value, ""))
                     Next
                     MassivOpor(sss, 8) = CStr(If(.Item(16, ss).Value, "")) & CStr(If(.Item(24, ss).Value, ""))
@@ -451,13 +468,14 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Puts the caption of a branch block in the middle of its span: the caption grip (dynamic
-    ''' properties 32, 33) takes the half-span point (34, 35) that FunDLINA has just set.
+    ''' Puts the caption leader of a branch block at the middle of its span after its length (dynamic
+    ''' property 0) or direction (1, radians) changed: the leader start (34, 35) is the half-span
+    ''' point, as the branch is first drawn (MAGOTVETV2023).
     ''' </summary>
     Public Sub SEREDINA(ByRef vardynamicblockpropertiesBlPAM As Object, ByRef varAttributesBlPAM As Object, ByRef Block As Object)
         Try
-            vardynamicblockpropertiesBlPAM(32).value = vardynamicblockpropertiesBlPAM(34).value
-            vardynamicblockpropertiesBlPAM(33).value = vardynamicblockpropertiesBlPAM(35).value
+            vardynamicblockpropertiesBlPAM(34).value = vardynamicblockpropertiesBlPAM(0).value / 2 * Math.Cos(vardynamicblockpropertiesBlPAM(1).value)
+            vardynamicblockpropertiesBlPAM(35).value = vardynamicblockpropertiesBlPAM(0).value / 2 * Math.Sin(vardynamicblockpropertiesBlPAM(1).value)
         Catch ex As Exception
         End Try
     End Sub

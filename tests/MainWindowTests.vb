@@ -41,7 +41,7 @@ Public Class MainWindowTests
     End Sub
 
     ' J1: after the start has loaded the catalogue, the main window lists the catalogue's project
-    ' that has poles, and the scale list is ready.
+    ' that has poles, the scale list is ready, and the wire chosen for a line loads its poles.
     <Fact>
     Public Sub MainWindowListsCatalogueProjects()
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(MainWindowTests).Assembly.Location), "База")
@@ -52,12 +52,20 @@ Public Class MainWindowTests
             Assert.True(main.Visible)
             Assert.Contains("ВЛИ 0,4кВ СИП", Control(Of ComboBox)(main, "ComboBox1").Items.Cast(Of Object)().Select(Function(o) CStr(o)))
             Assert.Equal(6, Control(Of ComboBox)(main, "ComboBox14").Items.Count)
+            ' The line's wire is chosen from the catalogue's wires; the project's poles for it load.
+            Control(Of ComboBox)(main, "ComboBox1").Text = "ВЛИ 0,4кВ СИП"
+            Dim provoda = Control(Of DataGridView)(main, "DataGridView2")
+            Assert.Contains("СИП-2 3х35+1х54,6", CType(provoda(0, 0), DataGridViewComboBoxCell).Items.Cast(Of Object)().Select(Function(o) CStr(o)))
+            provoda(0, 0).Value = "СИП-2 3х35+1х54,6"
+            Assert.Equal({"П1"}, Control(Of ComboBox)(main, "МаркаОпоры").Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray())
+            Assert.Equal({"П1", "0"}, {main.MassivOpor(0, 0), main.MassivOpor(0, 5)})
             main.Hide()
         End Using
     End Sub
 
-    ' J2: three picked points give a pole at each, numbered from 1; cancelling ends the line.
-    <Fact(Skip:="J2 is not finished: the drawing loop places only the first pole on the CAD stand-in")>
+    ' J2: three picked points give a pole at each, numbered from 1, of the type its turn asks for;
+    ' cancelling ends the line.
+    <Fact>
     Public Sub DrawingLinePutsNumberedPoleOnEachPickedPoint()
         Dim doc As Object = OpenDrawing()
         Using main As New TELREVAN.Form1()
@@ -65,12 +73,38 @@ Public Class MainWindowTests
             main.Activdoc = doc
             main.nastrBLOCK2023 = String.Join("^", Enumerable.Repeat("1", 30))
             main.UGOL = 1000
+            ' The project's poles, straight, corner, anchor corner and end, with their largest turn.
+            Dim kniga = {"П10", "5", "УП10", "30", "УА10", "90", "А10", ""}
+            For i As Integer = 0 To 3
+                main.MassivOpor(i, 0) = kniga(2 * i) : main.MassivOpor(i, 5) = kniga(2 * i + 1)
+            Next
             Dim start() As Double = {0, 0, 0}
             WithPicks({"100,0", "200,50", ""}, Sub() main.RISOVANIE2023(doc, start, main.UGOL, "", main.starBlock))
             Dim placed = Poles(doc)
             Assert.Equal(3, placed.Count)
             Assert.Equal({0.0, 100.0, 200.0}, placed.Select(Function(p) CDbl(p.InsertionPoint(0))).OrderBy(Function(x) x).ToArray())
             Assert.Equal({200.0, 50.0}, {start(0), start(1)})
+            ' Attribute 6 holds the number, 5 the pole type: the turn of 27° at the middle pole asks
+            ' for the corner pole, both ends for the end pole.
+            Dim poOsi = placed.OrderBy(Function(p) CDbl(p.InsertionPoint(0))).Select(Function(p) CType(p.GetAttributes, Object())).ToList()
+            Assert.Equal({"1", "2", "3"}, poOsi.Select(Function(a) CStr(a(6).TextString)).ToArray())
+            Assert.Equal({"А10", "УП10", "А10"}, poOsi.Select(Function(a) CStr(a(5).TextString)).ToArray())
+        End Using
+    End Sub
+
+    ' The pole a turn asks for: up to row 0's largest turn the straight pole, up to row 1's the
+    ' corner pole, beyond it (or with no corner pole, "-1") the anchor corner pole; turns are
+    ' measured the short way round.
+    <Fact>
+    Public Sub TurnAngleChoosesPoleRow()
+        Using main As New TELREVAN.Form1()
+            main.MassivOpor(0, 5) = "5" : main.MassivOpor(1, 5) = "30"
+            Dim gradus = Function(g As Double) g * Math.PI / 180
+            Assert.Equal(0, main.KLASSOPORI(gradus(10), gradus(14)))
+            Assert.Equal(1, main.KLASSOPORI(gradus(350), gradus(15)))
+            Assert.Equal(2, main.KLASSOPORI(0, gradus(-40)))
+            main.MassivOpor(1, 5) = "-1"
+            Assert.Equal(2, main.KLASSOPORI(0, gradus(20)))
         End Using
     End Sub
 
