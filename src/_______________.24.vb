@@ -231,7 +231,7 @@ Partial Public Class Кабель_основная
     ''' <summary>
     ''' Same as TextBox1m_MouseDown, for TextBox10T.
     ''' </summary>
-    Private Sub TextBox10t_MouseDown(sender As Object, e As EventArgs) Handles TextBox10T.MouseDown
+    Private Sub TextBox10t_MouseDown(sender As Object, e As EventArgs) Handles TextBox10T.MouseDown, TextBox1T.MouseDown
         Try
             ContextMenuStrip2.Items.Clear()
             MASSIVPAM = ""

@@ -251,6 +251,25 @@ Partial Public Class Кабель_основная
         TextBox8G.Visible = CheckBox3G.Checked : TextBox5G.Visible = CheckBox3G.Checked
     End Sub
 
+    ''' <summary>The lengths added at the ends of a pipe and of its case show with their boxes.</summary>
+    Private Sub CheckBox20_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox20.CheckedChanged, CheckBox21.CheckedChanged
+        TextBox32.Visible = CheckBox20.Checked : Label59.Visible = CheckBox20.Checked
+        TextBox39.Visible = CheckBox21.Checked : Label60.Visible = CheckBox21.Checked
+    End Sub
+
+    ''' <summary>The chamber size of a closed crossing (ГШБ) shows with its box.</summary>
+    Private Sub CheckBox16_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox16.CheckedChanged
+        TextBox36.Visible = CheckBox16.Checked : Label41.Visible = CheckBox16.Checked
+        TextBox37.Visible = CheckBox16.Checked : Label42.Visible = CheckBox16.Checked
+    End Sub
+
+    ''' <summary>The lines of a coupling's scheme: each distance that the building checks shows with its line.</summary>
+    Private Sub CheckBox1M_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1M.CheckedChanged, CheckBox3M.CheckedChanged,
+            CheckBox4M.CheckedChanged, CheckBox5M.CheckedChanged, CheckBox6M.CheckedChanged
+        TextBox4M.Visible = CheckBox1M.Checked : TextBox5M.Visible = CheckBox3M.Checked : TextBox7M.Visible = CheckBox4M.Checked
+        TextBox6M.Visible = CheckBox5M.Checked : TextBox8M.Visible = CheckBox6M.Checked
+    End Sub
+
     ''' <summary>Apply and cancel of the pipe page.</summary>
     Private Sub Button21_Click(sender As Object, e As EventArgs) Handles Button21.Click
         Try
@@ -288,5 +307,155 @@ Partial Public Class Кабель_основная
 
     Private Sub ToolStripMenuItem30_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem30.Click
         УРОКИ.Show()
+    End Sub
+
+    ''' <summary>
+    ''' "Шаблоны файлов": a new drawing from the cable template (Шаблон_кабель.dwg, the one the
+    ''' window inserts its blocks from, in the template folder of the settings or in Файлы), saved
+    ''' under the name the user gives, as the main window does for an overhead line.
+    ''' </summary>
+    Private Sub СоздатьФайл(ByVal имя As String)
+        If MsgBox("Вы уверены, что хотите СОЗДАТЬ " & имя & " на основе шаблона???", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question + TopMostMsg, "Сообщение") <> MsgBoxResult.Yes Then Exit Sub
+        Dim put As String = Application.StartupPath & "\Файлы\"
+        If Первоначальная.SHABLON <> "0" AndAlso IO.File.Exists(Первоначальная.SHABLON & "\Шаблон_кабель.dwg") Then put = Первоначальная.SHABLON & "\"
+        SaveFileDialog1.FileName = имя
+        SaveFileDialog1.Filter = "(*.dwg)|*.dwg|All files (*.*)|*.*"
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        If IO.File.Exists(SaveFileDialog1.FileName) Then
+            MsgBox("Файл с таким именем уже существует!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End If
+        Try
+            AcadApp = Marshal.GetActiveObject(progIDstr)
+            Activdoc = AcadApp.Documents.Open(put & "Шаблон_кабель.dwg", True)
+            Activdoc.Activate()
+            Activdoc.SaveAs(SaveFileDialog1.FileName)
+        Catch ex As Exception
+            MsgBox("Нет доступа к ШАБЛОНАМ!!!!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End Try
+        MsgBox("Команда выполнена УСПЕШНО!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
+    End Sub
+
+    Private Sub ToolStripButton20_Click(sender As Object, e As EventArgs) Handles ToolStripButton20.Click
+        Form1.Show()
+        Hide()
+    End Sub
+
+    Private Sub ToolStripMenuItem20_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem20.Click
+        СоздатьФайл("Файл трассы КЛ")
+    End Sub
+
+    Private Sub ToolStripMenuItem21_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem21.Click
+        СоздатьФайл("Файл оформления 1-500")
+    End Sub
+
+    Private Sub ToolStripMenuItem22_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem22.Click
+        СоздатьФайл("Файл оформления 1-2000")
+    End Sub
+
+    Private Sub ToolStripMenuItem23_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem23.Click
+        СоздатьФайл("Файл профиля открытой прокладки")
+    End Sub
+
+    ''' <summary>
+    ''' "Обновить файл": the cable lines of the active drawing (the layers of its "Кабельная линия"
+    ''' blocks) are read again in the background into the list of lines (ComboBox6), with their
+    ''' circuits into VSEIMALINII; the line chosen before stays chosen.
+    ''' </summary>
+    Private Sub ToolStripButton21_Click(sender As Object, e As EventArgs) Handles ToolStripButton21.Click
+        If BackgroundWorker2.IsBusy Then
+            MsgBox("Не завершено предыдущее обновление, подождите!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End If
+        Try
+            AcadApp = Marshal.GetActiveObject(progIDstr)
+            Activdoc = AcadApp.ActiveDocument
+            ActName = Activdoc.Name
+        Catch ex As Exception
+            MsgBox("Не запущен AutoCAD!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End Try
+        ComboBox6.Items.Clear()
+        ComboBox6.Items.Add("Идет обработка файла...!")
+        ComboBox6.SelectedIndex = 0
+        BackgroundWorker2.RunWorkerAsync(Activdoc)
+    End Sub
+
+    Private Sub BackgroundWorker2_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
+        Dim imena As New List(Of String), n As Integer = 0
+        Array.Clear(VSEIMALINII, 0, VSEIMALINII.Length)
+        For Each ent In e.Argument.ModelSpace
+            Try
+                If ent.ObjectName = "AcDbBlockReference" AndAlso ent.EffectiveName = "Кабельная линия" Then
+                    If Not imena.Contains(ent.Layer) Then imena.Add(ent.Layer)
+                    ' Attribute 5 is "variant#circuit*^circuit*", as the cable window writes it.
+                    Dim kod As String = ent.GetAttributes(5).TextString
+                    For Each cep In kod.Substring(kod.IndexOf("#") + 1).Split("^"c)
+                        cep = cep.Split("*"c)(0)
+                        If cep = "" Or n > 1000 Then Continue For
+                        Dim est As Boolean = False
+                        For a = 0 To n - 1
+                            If VSEIMALINII(a, 0) = ent.Layer And VSEIMALINII(a, 1) = cep Then est = True
+                        Next
+                        If Not est Then
+                            VSEIMALINII(n, 0) = ent.Layer
+                            VSEIMALINII(n, 1) = cep
+                            n += 1
+                        End If
+                    Next
+                End If
+            Catch ex As Exception
+            End Try
+        Next
+        imena.Sort()
+        e.Result = imena
+    End Sub
+
+    Private Sub BackgroundWorker2_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
+        Dim staroe As String = Namelinii
+        ComboBox6.Items.Clear()
+        If e.Error Is Nothing Then ComboBox6.Items.AddRange(DirectCast(e.Result, List(Of String)).ToArray)
+        If ComboBox6.Items.Contains(staroe) Then ComboBox6.SelectedItem = staroe Else Namelinii = ""
+    End Sub
+
+    ''' <summary>One line chosen: it is Namelinii, and its circuits fill the circuit filter (ComboBox3), as Линии does.</summary>
+    Private Sub ComboBox6_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox6.SelectedIndexChanged
+        If ComboBox6.SelectedIndex < 0 OrElse ComboBox6.Text = "Идет обработка файла...!" Then Exit Sub
+        Namelinii = ComboBox6.Text
+        linii = 0
+        Label65.Text = "Имя линии (выбор одной линии):"
+        ComboBox3.Items.Clear()
+        ComboBox3.Items.Add("!Все")
+        For a = 0 To 1000
+            If VSEIMALINII(a, 0) = Namelinii AndAlso Not ComboBox3.Items.Contains(VSEIMALINII(a, 1)) Then ComboBox3.Items.Add(VSEIMALINII(a, 1))
+        Next
+        ComboBox3.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>"Выбор нескольких линий": the list of lines (Линии) to choose several; its OK writes the choice back.</summary>
+    Private Sub ToolStripMenuItem11_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem11.Click
+        Dim vybrany() As String = Namelinii.Split("^"c)
+        Линии.CheckedListBox1.Items.Clear()
+        For Each imya In ComboBox6.Items
+            Линии.CheckedListBox1.Items.Add(imya, vybrany.Contains(CStr(imya)))
+        Next
+        Линии.Show(Me)
+    End Sub
+
+    ''' <summary>
+    ''' "Спецификация выбранного варианта" of a coupling (building and correction pages): the chosen
+    ''' variant opens on the coupling page of the trench editor, as the project window opens one.
+    ''' </summary>
+    Private Sub Button27_Click(sender As Object, e As EventArgs) Handles Button27.Click, Button28.Click
+        Dim nam As String = If(sender Is Button27, ComboBox9.Text, ComboBox10.Text)
+        If nam = "" Then
+            MsgBox("Для данного варианта не выбрана спецификация!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
+            Exit Sub
+        End If
+        Редактор_траншеи.Show()
+        Редактор_траншеи.WindowState = FormWindowState.Maximized
+        Редактор_траншеи.TabControl1.SelectedIndex = 3
+        Редактор_траншеи.ComboBox1U.Text = nam
     End Sub
 End Class
