@@ -105,6 +105,10 @@ Partial Public Class Form1
         Чужая_трасса.Show()
     End Sub
 
+    Private Sub ToolStripMenuItem51_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem51.Click
+        Кабель_основная.Show()
+    End Sub
+
     Private Sub ToolStripMenuItem75_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem75.Click
         Электрика.Show()
     End Sub

@@ -920,7 +920,7 @@ Partial Public Class Form1
         Me.ToolStripMenuItem25.Name = "ToolStripMenuItem25"
         Me.ToolStripMenuItem25.Text = "Длины пролётов"
         Me.ToolStripMenuItem51.Name = "ToolStripMenuItem51"
-        Me.ToolStripMenuItem51.Text = "Пункт 51"
+        Me.ToolStripMenuItem51.Text = "Кабельная линия"
         Me.ToolStripMenuItem52.Name = "ToolStripMenuItem52"
         Me.ToolStripMenuItem52.Text = "Беларусь"
         Me.ToolStripMenuItem53.Name = "ToolStripMenuItem53"
