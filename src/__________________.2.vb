@@ -221,7 +221,9 @@ Public Class Электрика_добавить
                 ' stays unmarked until type, P and cos φ are all filled.
                 If DataGridView4.Item(1, e.RowIndex).Value <> "" And DataGridView4.Item(2, e.RowIndex).Value <> "" And DataGridView4.Item(3, e.RowIndex).Value <> "" Then
                     DataGridView4.Item(4, e.RowIndex).Value = "+"
-                    DataGridView4.CurrentCell = Nothing
+                    ' Raised by the commit of an edit, the grid cannot leave the cell from here (.NET
+                    ' refuses the reentrant call, Mono would recurse), so the cell is left only after.
+                    If Not DataGridView4.IsCurrentCellInEditMode Then DataGridView4.CurrentCell = Nothing
                 Else
                     DataGridView4.Item(4, e.RowIndex).Value = ""
                 End If

@@ -150,6 +150,17 @@ Public Class Спецификация_абонент
         End Try
     End Sub
 
+    ''' <summary>Lists the metering-node variants kept in My.Settings.Абонент (name*N3ф*N1ф*text, "^"-joined).</summary>
+    Private Sub Спецификация_абонент_Load(sender As Object, e As EventArgs) Handles Me.Load
+        DataGridView5.Rows.Clear()
+        For Each vid As String In My.Settings.Абонент.Split("^"c)
+            If vid = "" Then Continue For
+            Dim f() As String = (vid & "***").Split("*"c)
+            DataGridView5.Rows.Add(CStr(DataGridView5.RowCount + 1), f(0), f(1), f(2), f(3))
+        Next
+        DataGridView5.CurrentCell = Nothing
+    End Sub
+
     Private Sub DataGridView5_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView5.CellClick
         Try
             ' Column 5 is the info image; the variant name from column 1 is passed on.

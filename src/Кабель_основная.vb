@@ -195,6 +195,11 @@ Partial Public Class Кабель_основная
         ПрофильГНБ_корректировка.Show()
     End Sub
 
+    ''' <summary>The route profile's correction, among the windows of "Дополнительные команды".</summary>
+    Private Sub ToolStripMenuItem19_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem19.Click
+        Профиль_корректировка.Show()
+    End Sub
+
     ''' <summary>Number fields: digits, a comma or a point, and Backspace.</summary>
     Private Sub Число_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox12G.KeyPress, TextBox14G.KeyPress,
             TextBox14T.KeyPress, TextBox15G.KeyPress, TextBox16G.KeyPress, TextBox26.KeyPress, TextBox27.KeyPress,

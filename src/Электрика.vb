@@ -35,6 +35,10 @@ Public Class Электрика
         DataGridView1.Visible = False
     End Sub
 
+    Private Sub Электрика_Load(sender As Object, e As EventArgs) Handles Me.Load
+        progIDstr = Form1.progIDstr
+    End Sub
+
     ''' <summary>The route grid of the active tab.</summary>
     Public Function ТРАССА() As DataGridView
         If TabControl1.SelectedIndex = 0 Then Return DataGridView1
@@ -314,6 +318,11 @@ Public Class Электрика
             End If
         Catch ex As Exception
         End Try
+    End Sub
+
+    ''' <summary>The delete icons of column 20 are shown as bitmaps, which Mono's image cell can paint.</summary>
+    Private Sub DataGridView_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles DataGridView1.CellFormatting, DataGridView11.CellFormatting
+        If TypeOf e.Value Is Icon Then e.Value = DirectCast(e.Value, Icon).ToBitmap() : e.FormattingApplied = True
     End Sub
 
     Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox5.SelectedIndexChanged

@@ -98,4 +98,51 @@ Public Class ElectricsTests
             Assert.Equal(15.19, N(el.DataGridView1.Item(11, 1).Value), 2)
         End Using
     End Sub
+
+    ' J12: a segment added through the add dialog takes its wire's data from the catalogue, and its
+    ' row shows the delete icon as an image.
+    <Fact>
+    Public Sub AddedSegmentTakesWireFromCatalogue()
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_el_" & Guid.NewGuid().ToString("N") & ".db")
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(ElectricsTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        Dim baza = TELREVAN.My.MyProject.Forms.Первоначальная_База
+        TELREVAN.My.MyProject.Forms.Первоначальная.SQLite_DB = "Data Source=" & work
+        TELREVAN.My.MyProject.Forms.Первоначальная.Загрузка(baza)
+        Dim el = TELREVAN.My.MyProject.Forms.Электрика
+        Try
+            Using d As New TELREVAN.Электрика_добавить()
+                d.ComboBox2.SelectedIndex = 1
+                d.ComboBox3.Items.Add(baza.DataGridView5.Item(1, 0).Value & " " & baza.DataGridView5.Item(2, 0).Value)
+                d.ComboBox3.SelectedIndex = 0
+                d.TextBox1.Text = "40"
+                d.CheckBox3.Checked = False
+                d.Show()
+                d.Button2.PerformClick()
+            End Using
+            Assert.Equal("Участок №1", el.DataGridView1.Item(0, 0).Value)
+            Assert.Equal("40", el.DataGridView1.Item(3, 0).Value)
+            Assert.Equal(baza.DataGridView5.Item(12, 0).Value, el.DataGridView1.Item(5, 0).Value)
+            Assert.IsAssignableFrom(Of Drawing.Image)(el.DataGridView1.Item(20, 0).FormattedValue)
+        Finally
+            el.Dispose()
+        End Try
+    End Sub
+
+    ' A load row of the add dialog is marked for adding once its kind, P and cos φ are all entered,
+    ' the last one committed from the cell's editor.
+    <Fact>
+    Public Sub LoadRowIsMarkedWhenComplete()
+        Using d As New TELREVAN.Электрика_добавить()
+            d.DataGridView4.Rows.Add()
+            d.Show()
+            d.DataGridView4.Item(1, 0).Value = "3-ф."
+            d.DataGridView4.Item(2, 0).Value = "15"
+            Assert.Equal("", d.DataGridView4.Item(4, 0).Value)
+            d.DataGridView4.CurrentCell = d.DataGridView4.Item(3, 0)
+            d.DataGridView4.BeginEdit(True)
+            d.DataGridView4.EditingControl.Text = "0,9"
+            d.DataGridView4.EndEdit()
+            Assert.Equal("+", d.DataGridView4.Item(4, 0).Value)
+        End Using
+    End Sub
 End Class

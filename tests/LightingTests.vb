@@ -59,4 +59,100 @@ Public Class LightingTests
         Assert.Equal("12,5*0,9", опора.DataGridView1(7, 0).Value)
         Assert.Equal("", опора.DataGridView1(7, 1).Value)
     End Sub
+
+    ' J16: the metering-node window lists the variants kept in the settings, one row each with its
+    ' counts of three- and one-phase subscribers.
+    <Fact>
+    Public Sub MeteringNodeListsSavedVariants()
+        TELREVAN.My.MySettings.Default.Абонент = "Узел №1*2*0*Т1^Узел №2*0*3*"
+        Using f As New TELREVAN.Спецификация_абонент()
+            f.Show()
+            Assert.Equal(2, f.DataGridView5.RowCount)
+            Assert.Equal("Узел №2", f.DataGridView5.Item(1, 1).Value)
+            Assert.Equal("0", f.DataGridView5.Item(2, 1).Value)
+            Assert.Equal("3", f.DataGridView5.Item(3, 1).Value)
+            Assert.Equal("Т1", f.DataGridView5.Item(4, 0).Value)
+        End Using
+    End Sub
+
+    ' A pole block of another author's route, on its own layer, with its number and mark.
+    Private Shared Function ЧужаяОпора(handle As String, x As Integer, number As String, mark As String) As String
+        Return "ENTITY" & vbTab & handle & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=Чужие" & vbTab &
+            "Name=Опора_чужая" & vbTab & "InsertionPoint=" & x & ",0,0" & vbLf & vbTab & "ATTRIB" & vbTab & "НОМЕР" & vbTab & number & vbLf &
+            vbTab & "ATTRIB" & vbTab & "МАРКА" & vbTab & mark & vbLf
+    End Function
+
+    ' J16: a foreign route is read from the poles picked in the drawing: every pole with its handle,
+    ' each kind of block once with its first two attributes offered as number and mark, each layer once.
+    <Fact>
+    Public Sub ForeignRouteListsPickedPoles()
+        TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
+        ProfilesTests.OpenDrawing(ЧужаяОпора("F1", 0, "1", "П10") & ЧужаяОпора("F2", 50, "2", "П10"))
+        ProfilesTests.Picks("F1 F2")
+        Dim f = TELREVAN.My.MyProject.Forms.Чужая_трасса
+        f.Show()
+        ProfilesTests.Answering(Sub() f.ToolStripButton1.PerformClick())
+        Assert.Equal(2, f.DataGridView1.RowCount)
+        Assert.Equal("F2", f.DataGridView1.Item(5, 1).Value)
+        Assert.Equal(1, f.DataGridView2.RowCount)
+        Assert.Equal("0", f.DataGridView2.Item(4, 0).Value)
+        Assert.Equal("1", f.DataGridView2.Item(5, 0).Value)
+        Assert.Equal(1, f.DataGridView3.RowCount)
+        Assert.Equal("Чужие", f.DataGridView3.Item(1, 0).Value)
+    End Sub
+
+    ' J16: splitting a part removes the points strictly between its ends with their blocks in the
+    ' drawing; a point fixed in the point editor stays.
+    <Fact>
+    Public Sub SplitKeepsFixedPoint()
+        TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
+        Dim drawing As String = ""
+        For i = 1 To 4
+            drawing &= "ENTITY" & vbTab & "B" & i & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=0" & vbTab &
+                "Name=Промежуточная точка" & vbTab & "InsertionPoint=" & (30 * i) & ",0,0" & vbLf
+        Next
+        Dim osv = TELREVAN.My.MyProject.Forms.Освещение
+        osv.Activdoc = ProfilesTests.OpenDrawing(drawing)
+        For i = 1 To 4
+            osv.DataGridView1.Rows.Add(Nothing, CStr(i), "П10")
+            osv.DataGridView1.Item(1, i - 1).Tag = "B" & i
+        Next
+        Using ed As New TELREVAN.Освещение_Редактор()
+            ed.ComboBox1.Items.AddRange({"2", "3"})
+            ed.ComboBox1.SelectedIndex = 0
+            ed.Show()
+            ed.Button1.PerformClick()
+        End Using
+        Dim f = TELREVAN.My.MyProject.Forms.Освещение_разбить
+        f.ComboBox1.Items.AddRange({"1", "2", "3", "4"})
+        f.ComboBox2.Items.AddRange({"1", "2", "3", "4"})
+        f.ComboBox1.SelectedIndex = 0
+        f.ComboBox2.SelectedIndex = 3
+        f.Show()
+        ProfilesTests.Answering(Sub() f.Button1.PerformClick())
+        Assert.Equal({"1", "2", "4"}, osv.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray)
+        Assert.ThrowsAny(Of Exception)(Function() osv.Activdoc.HandleToObject("B3"))
+        Assert.Equal("B2", osv.Activdoc.HandleToObject("B2").Handle)
+    End Sub
+
+    ' J16: lighting laid out on a polyline picked near its far end is numbered from that end; each
+    ' point is a "Промежуточная точка" block on its own layer, numbered, with the main window's pole mark.
+    <Fact>
+    Public Sub LayoutNumbersPointsFromPickedEnd()
+        Dim main = TELREVAN.My.MyProject.Forms.Form1
+        main.progIDstr = "AutoCAD.Application"
+        main.МаркаОпоры.Text = "НП"
+        Dim doc As Object = ProfilesTests.OpenDrawing("BLOCK" & vbTab & "Промежуточная точка" & vbLf & vbTab & "ATTDEF" & vbTab & "НОМЕР" & vbTab & "0" & vbLf &
+            "ENTITY" & vbTab & "C1" & vbTab & "AcDbPolyline" & vbTab & "*Model_Space" & vbTab & "Layer=0" & vbTab & "Coordinates=0,0,90,0" & vbLf)
+        ProfilesTests.Picks("C1 88,1")
+        Dim osv = TELREVAN.My.MyProject.Forms.Освещение
+        osv.Show()
+        ProfilesTests.Answering(Sub() osv.ToolStripButton1.PerformClick())
+        Assert.Equal(2, osv.DataGridView1.RowCount)
+        Dim first As Object = doc.HandleToObject(osv.DataGridView1.Item(1, 0).Tag)
+        Assert.Equal(90.0, CDbl(first.InsertionPoint(0)))
+        Assert.Equal("1", first.GetAttributes()(0).TextString)
+        Assert.Equal("Блок_промежуточная точка", first.Layer)
+        Assert.Equal("НП", osv.DataGridView1.Item(2, 0).Value)
+    End Sub
 End Class

@@ -4,7 +4,7 @@ Public Class ProfilesTests
     Private Const Rod As String = "Скважина ГНБ"
 
     ' A drawing of the stand-in, opened in the CAD that the program finds running.
-    Private Shared Function OpenDrawing(lines As String) As Object
+    Friend Shared Function OpenDrawing(lines As String) As Object
         Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_gnb_" & Guid.NewGuid().ToString("N") & ".dwg")
         IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & lines)
         Dim doc As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(file)
@@ -39,14 +39,14 @@ Public Class ProfilesTests
     End Function
 
     ' Picks a run answers, from a file of its own.
-    Private Shared Sub Picks(ParamArray answers() As String)
+    Friend Shared Sub Picks(ParamArray answers() As String)
         Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_picks_" & Guid.NewGuid().ToString("N") & ".txt")
         IO.File.WriteAllLines(file, answers)
         Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", file)
     End Sub
 
     ' Runs the click while every message box it opens is answered Yes (OK).
-    Private Shared Sub Answering(click As Action)
+    Friend Shared Sub Answering(click As Action)
         Using timer As New Timer With {.Interval = 200}
             AddHandler timer.Tick, Sub()
                                        For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
