@@ -57,7 +57,7 @@ Public Class MainWindowTests
             Dim provoda = Control(Of DataGridView)(main, "DataGridView2")
             Assert.Contains("СИП-2 3х35+1х54,6", CType(provoda(0, 0), DataGridViewComboBoxCell).Items.Cast(Of Object)().Select(Function(o) CStr(o)))
             provoda(0, 0).Value = "СИП-2 3х35+1х54,6"
-            Assert.Equal({"П1"}, Control(Of ComboBox)(main, "МаркаОпоры").Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray())
+            Assert.Equal({"П1", "УП1", "УА1", "А1"}, Control(Of ComboBox)(main, "МаркаОпоры").Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray())
             Assert.Equal({"П1", "0"}, {main.MassivOpor(0, 0), main.MassivOpor(0, 5)})
             main.Hide()
         End Using
