@@ -12,7 +12,7 @@ Partial Public Class Редактор_БАЗЫ
     ''' Each stage has its own Try, so a failure in one table leaves the other tables loaded and
     ''' formatted. Only the database fill reports its error to the user.
     ''' </summary>
-    Private Sub Редактор_Load(sender As Object, e As EventArgs)
+    Private Sub Редактор_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             SetDoubleBuffered(DataGridView1)
             SetDoubleBuffered(DataGridView2)

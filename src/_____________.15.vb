@@ -14,7 +14,9 @@ Partial Public Class Редактор_БАЗЫ
     ''' column 26 adds a new item from the imported list to the catalogue. Both paths read fixed
     ''' column positions 2 to 24 of each grid.
     ''' </summary>
-    Private Sub DataGridView60_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView60.CellClick
+    Private Sub DataGridView60_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView60.CellClick, DataGridView50.CellClick
+        ' Видимая сетка загруженной арматуры - DataGridView50, ее столбцы те же.
+        Dim DataGridView60 As DataGridView = sender
         Try
             ' Column 25 opens the comparison window. Setting the row count to 0 before 20 discards
             ' the rows from the previous opening, so their values, tooltips and red text do not

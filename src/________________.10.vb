@@ -5,32 +5,38 @@ Partial Public Class Редактор_траншеи
 
     '''''' Если секция "В тр.бл." контекстменю
     '''''' Если секция "В тр.бл." контекстменю
-    Private Sub ToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem2.Click
+    Private Sub ToolStripMenuItem2_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem2.Click, ToolStripMenuItem4.Click
+        ' Меню участка дороги (ToolStripMenuItem4, 5) - то же для ее сетки.
+        Dim g As DataGridView = If(sender Is ToolStripMenuItem2 Or sender Is ToolStripMenuItem3, DataGridView1T, DataGridView1D)
+        Dim r As Integer = If(g Is DataGridView1T, stroka10T, stroka10D)
         Try
             ' Removes the trench-block mark and makes column 5 editable again.
-            If DataGridView1T(4, stroka10T).Value.ToString.Contains("/тр.бл.") = True Then
-                DataGridView1T(4, stroka10T).Value = DataGridView1T(4, stroka10T).Value.ToString.Replace("/тр.бл.", "")
-                DataGridView1T(5, stroka10T).ReadOnly = False
+            If g(4, r).Value.ToString.Contains("/тр.бл.") = True Then
+                g(4, r).Value = g(4, r).Value.ToString.Replace("/тр.бл.", "")
+                g(5, r).ReadOnly = False
             End If
         Catch ex As Exception
 
         End Try
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem3.Click
+    Private Sub ToolStripMenuItem3_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem3.Click, ToolStripMenuItem5.Click
+        ' Меню участка дороги (ToolStripMenuItem4, 5) - то же для ее сетки.
+        Dim g As DataGridView = If(sender Is ToolStripMenuItem2 Or sender Is ToolStripMenuItem3, DataGridView1T, DataGridView1D)
+        Dim r As Integer = If(g Is DataGridView1T, stroka10T, stroka10D)
         Try
             'МЕНЯТЬ НЕЛЬЗЯ В НАЧАЛЕ!!!
-            If DataGridView1T(4, stroka10T).Value = "м²" Or (DataGridView1T(8, stroka10T).Value = "Кабель" And DataGridView1T(4, stroka10T).Value = "шт.") Or (DataGridView1T(8, stroka10T).Value = "Труба" And DataGridView1T(4, stroka10T).Value = "шт.") Then
+            If g(4, r).Value = "м²" Or (g(8, r).Value = "Кабель" And g(4, r).Value = "шт.") Or (g(8, r).Value = "Труба" And g(4, r).Value = "шт.") Then
                 MsgBox("Для площади/кабеля/трубы изменить нельзя!!!", vbSystemModal + vbCritical, "Ошибка")
                 Exit Sub
             End If
             ' The check keeps the suffix from being added twice.
-            If DataGridView1T(4, stroka10T).Value.ToString.Contains("/тр.бл.") = False Then
-                DataGridView1T(4, stroka10T).Value = DataGridView1T(4, stroka10T).Value + "/тр.бл."
+            If g(4, r).Value.ToString.Contains("/тр.бл.") = False Then
+                g(4, r).Value = g(4, r).Value + "/тр.бл."
                 ' A marked row has no value in column 5, and it stays locked until the mark is
                 ' removed.
-                DataGridView1T(5, stroka10T).Value = ""
-                DataGridView1T(5, stroka10T).ReadOnly = True
+                g(5, r).Value = ""
+                g(5, r).ReadOnly = True
             End If
         Catch ex As Exception
 

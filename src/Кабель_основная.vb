@@ -177,6 +177,10 @@ Partial Public Class Кабель_основная
         Кабель_каталог.Show()
     End Sub
 
+    Private Sub ToolStripMenuItem9_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem9.Click
+        Кабель_спецификация.Show()
+    End Sub
+
     Private Sub ToolStripButton24_Click(sender As Object, e As EventArgs) Handles ToolStripButton24.Click
         Кабель_проект2.Show()
     End Sub

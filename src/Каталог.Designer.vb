@@ -42,6 +42,7 @@ Partial Class Каталог
         Me.ToolStrip1.Items.AddRange(New ToolStripItem() {Me.ToolStripButton1, New ToolStripSeparator(), New ToolStripLabel("Поиск"), Me.ToolStripTextBox1,
             New ToolStripLabel("U, кВ"), Me.ToolStripComboBox1, New ToolStripLabel("Производитель"), Me.ToolStripComboBox2,
             Me.ToolStripComboBox3, Me.ToolStripComboBox4, Me.ToolStripMenuItem1})
+        Me.ToolStripTextBox1.TextBox.MinimumSize = New Size(150, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Dock = DockStyle.Top
         Me.DataGridView1 = NewGrid("DataGridView1", {"Марка", "Наименование", "Масса, г", "Категория", "Подкатегория", "Напряжение, кВ", "Ед. изм."}, 7)

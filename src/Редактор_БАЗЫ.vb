@@ -54,6 +54,26 @@ Partial Public Class Редактор_БАЗЫ
         If TabControl1.SelectedIndex <> TabControl2.SelectedIndex Then TabControl1.SelectedIndex = TabControl2.SelectedIndex
     End Sub
 
+    ''' <summary>Столбец 10 рабочего проекта: сравнение с загруженным проектом того же шифра.</summary>
+    Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        Try
+            If e.ColumnIndex <> 10 Then Exit Sub
+            For i = 0 To DataGridView10.RowCount - 1
+                If DataGridView10.Item(2, i).Value = DataGridView1.Item(2, e.RowIndex).Value Then DataGridView10_CellClick(DataGridView10, New DataGridViewCellEventArgs(10, i)) : Exit Sub
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>Все новые опоры загруженной базы (значок "2" в столбце 27) - по одной, как кнопкой строки.</summary>
+    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
+        If ComboBox23.SelectedIndex <> 0 Then ComboBox23.SelectedIndex = 0
+        TabControl2.SelectedIndex = 2
+        For i = 0 To DataGridView30.RowCount - 1
+            If DataGridView30.Item(27, i).Tag = "2" Then DataGridView30_CellClick(DataGridView30, New DataGridViewCellEventArgs(29, i))
+        Next
+    End Sub
+
     Private Sub ToolStripSplitButton1_ButtonClick(sender As Object, e As EventArgs) Handles ToolStripSplitButton1.ButtonClick
         ToolStripSplitButton1.ShowDropDown()
     End Sub

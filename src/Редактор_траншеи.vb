@@ -914,6 +914,12 @@ Partial Public Class Редактор_траншеи
         ComboBox1U_SelectedIndexChanged(список, e)
     End Sub
 
+    Private Sub Button13D_Click(sender As Object, e As EventArgs) Handles Button13D.Click, Button13T.Click
+        Dim список As ComboBox = If(sender Is Button13D, ComboBox1D, ComboBox1T)
+        If список.Text = "" Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+        If список Is ComboBox1D Then ComboBox1D_SelectedIndexChanged(список, e) Else ComboBox1T_SelectedIndexChanged(список, e)
+    End Sub
+
     ' ---- Слои, плиты и трубы участков дороги ----
 
     ''' <summary>Новая позиция участка: имя, площадь, количество, единица, длина и вид; объемы работ - из каталога.</summary>

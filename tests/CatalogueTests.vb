@@ -22,7 +22,7 @@ Public Class CatalogueTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each name In {"Инфо", "Каталог", "Добавить"}
+        For Each name In {"Инфо", "Каталог", "Добавить", "База_данных", "База_данных_поиск", "Редактор_БАЗЫ"}
             CType(Форма(name), Form).Dispose()
         Next
         System.Data.SQLite.SQLiteConnection.ClearAllPools()
@@ -131,5 +131,46 @@ Public Class CatalogueTests
         Assert.Equal(2, baza.DataGridView2.RowCount)
         Assert.Equal({"ПС 70", "ЗаводТест", "шт."}, {baza.DataGridView2.Item(1, 1).Value, baza.DataGridView2.Item(10, 1).Value, baza.DataGridView2.Item(13, 1).Value})
         Assert.EndsWith("^2", CStr(baza.DataGridView2.Item(21, 1).Value))
+    End Sub
+    ' Search: the catalogue window opens the pole search, which keeps the poles whose mark holds the
+    ' text and that have one of the ticked kinds and one of the ticked voltages.
+    <Fact>
+    Public Sub PoleSearchFiltersByMarkKindAndVoltage()
+        Dim baza As TELREVAN.База_данных = Форма("База_данных")
+        baza.Show()
+        baza.ToolStripButton1.PerformClick()
+        Dim poisk As TELREVAN.База_данных_поиск = Форма("База_данных_поиск")
+        Assert.True(poisk.Visible)
+        Assert.Equal(1, poisk.DataGridView1.RowCount)
+        poisk.CheckBox1.Checked = True
+        poisk.TextBox1.Text = "П1"
+        Assert.Equal({"П1", "Промежуточная"}, {poisk.DataGridView1.Item(0, 0).Value, poisk.DataGridView1.Item(1, 0).Value})
+        poisk.CheckBox11.Checked = True
+        Assert.Equal(0, poisk.DataGridView1.RowCount)
+        poisk.CheckBox8.Checked = True
+        Assert.Equal(1, poisk.DataGridView1.RowCount)
+        poisk.TextBox1.Text = "П2"
+        Assert.Equal(0, poisk.DataGridView1.RowCount)
+    End Sub
+
+    ' The database editor, opened from the catalogue window, shows the projects of its own catalogue
+    ' (Database1.sdf) as it opens.
+    <Fact>
+    Public Sub DatabaseEditorOpensWithItsProjects()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "telrevan_ed_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueTests).Assembly.Location), "Database1.sdf"), Path.Combine(dir, "Database1.sdf"))
+        AppDomain.CurrentDomain.SetData("DataDirectory", dir)
+        Dim ds As DataSet = New TELREVAN.Database1DataSet1()
+        ds.Tables("Проект").Rows.Add(1, "ВЛИ-1", "Проектирование ВЛ", "0,4кВ", "1*4,5")
+        Dim adapter As Object = New TELREVAN.Database1DataSet1TableAdapters.ПроектTableAdapter()
+        adapter.Update(ds.Tables("Проект"))
+        Dim baza As TELREVAN.База_данных = Форма("База_данных")
+        baza.Show()
+        baza.ToolStripButton2.PerformClick()
+        Dim ed As TELREVAN.Редактор_БАЗЫ = Форма("Редактор_БАЗЫ")
+        Assert.True(ed.Visible)
+        Assert.Equal(1, ed.DataGridView1.RowCount)
+        Assert.Equal({"1", "ВЛИ-1"}, {ed.DataGridView1.Item(0, 0).Value, ed.DataGridView1.Item(2, 0).Value})
     End Sub
 End Class

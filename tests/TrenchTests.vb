@@ -7,6 +7,8 @@ Public Class TrenchTests
         Directory.CreateDirectory(work)
         File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
         AppDomain.CurrentDomain.SetData("DataDirectory", work)
+        ' A fresh cable window, so its adapters open this run's copy.
+        TELREVAN.My.MyProject.Forms.Кабель_основная = Nothing
         Dim ds As DataSet = TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1
         ds.Tables("Кабель").Clear()
         ds.Tables("Траншея").Clear()
@@ -65,5 +67,45 @@ Public Class TrenchTests
         TELREVAN.My.MyProject.Forms.Добавить_КЛ.Close()
         Assert.True(f.Enabled)
         f.Close()
+    End Sub
+    ' A road crossing: a plate of its section is marked as laid in a pipe block and unmarked from
+    ' the unit menu; after a change, "Первоначальное состояние" brings back the saved crossing.
+    <Fact>
+    Public Sub RoadCrossingPlateMarkedAndRestoredAsSaved()
+        Base()
+        Dim ds As DataSet = TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1
+        Dim plate = ds.Tables("Каталог для КЛ").NewRow()
+        plate(0) = 1 : plate(1) = "ПЗК" : plate(3) = "Плита" : plate(7) = "1000^500^300" : plate(9) = "Завод" : plate(12) = "Укладка плит"
+        ds.Tables("Каталог для КЛ").Rows.Add(plate)
+        Dim road = ds.Tables("Траншея").NewRow()
+        road(0) = 2 : road(1) = "Д-1" : road(2) = "Дорога" : road(3) = "" : road(5) = ""
+        ds.Tables("Траншея").Rows.Add(road)
+        Dim adapter As Object = New TELREVAN.Database1DataSet1TableAdapters.ТраншеяTableAdapter()
+        adapter.Update(ds.Tables("Траншея"))
+        Dim f = TELREVAN.My.MyProject.Forms.Редактор_траншеи
+        Try
+            f.Show()
+            f.TabControl1.SelectedIndex = 2
+            f.ComboBox1D.SelectedItem = "Д-1"
+            f.Button5D.PerformClick()
+            f.ComboBox6D.SelectedItem = "ПЗК Завод"
+            f.TextBox6D.Text = "2"
+            f.Button9D.PerformClick()
+            Assert.Equal({"ПЗК Завод", "2", "шт."}, {f.DataGridView1D.Item(1, 0).Value, f.DataGridView1D.Item(3, 0).Value, f.DataGridView1D.Item(4, 0).Value})
+            f.stroka10D = 0
+            f.ToolStripMenuItem5.PerformClick()
+            Assert.Equal("шт./тр.бл.", f.DataGridView1D.Item(4, 0).Value)
+            Assert.True(f.DataGridView1D.Item(5, 0).ReadOnly)
+            f.ToolStripMenuItem4.PerformClick()
+            Assert.Equal("шт.", f.DataGridView1D.Item(4, 0).Value)
+            Assert.False(f.DataGridView1D.Item(5, 0).ReadOnly)
+            f.Button2D.PerformClick()
+            f.DataGridView1D.Rows.Clear()
+            f.Button13D.PerformClick()
+            Assert.Equal(1, f.DataGridView1D.RowCount)
+            Assert.Equal("ПЗК Завод", f.DataGridView1D.Item(1, 0).Value)
+        Finally
+            f.Close()
+        End Try
     End Sub
 End Class
