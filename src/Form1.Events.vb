@@ -96,6 +96,27 @@ Partial Public Class Form1
         Экспресс_панель.Show()
     End Sub
 
+    ''' <summary>The tool windows of the line that only the main window opens.</summary>
+    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
+        Освещение.Show()
+    End Sub
+
+    Private Sub ToolStripMenuItem62_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem62.Click
+        Чужая_трасса.Show()
+    End Sub
+
+    Private Sub ToolStripMenuItem75_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem75.Click
+        Электрика.Show()
+    End Sub
+
+    Private Sub ToolStripMenuItem76_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem76.Click
+        Исполнительная.Show()
+    End Sub
+
+    Private Sub ToolStripMenuItem84_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem84.Click
+        Спецификация_абонент.Show()
+    End Sub
+
     ''' <summary>The main window ends the program.</summary>
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If e.CloseReason = CloseReason.UserClosing Then Application.Exit()

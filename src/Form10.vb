@@ -16,7 +16,8 @@ Public Class Form10
     ''' <summary>
     ''' Опрашивает файлы папки path по порядку имен. Строка DataArray на лист: 0 "л.N", 1 примечание,
     ''' 2 наименование, 3 шифр, 4 вид (1 чертеж, 2 документ), 5 приложение, 6 путь, 7 титул, 8 книга,
-    ''' 9 стадия, 10 страница (документ Word: наименование - Comments, шифр - Category). Документ Word
+    ''' 9 стадия, 10 страница (документ Word: наименование - Comments, шифр - Category; лист PDF - строка
+    ''' на страницу: наименование - Title или имя файла, шифр - Subject). Документ Word
     ''' без ключевого слова шаблона (Keywords) и чертеж без рамки попадают в
     ''' ne_word. kolvo - число строк.
     ''' </summary>
@@ -61,6 +62,21 @@ Public Class Form10
                     End Try
                 End Try
             End If
+            If ext = ".pdf" Then
+                Dim reader As New iTextSharp.text.pdf.PdfReader(f)
+                For p = 1 To reader.NumberOfPages
+                    DataArray(kolvo, 0) = "л." + p.ToString
+                    DataArray(kolvo, 1) = ""
+                    DataArray(kolvo, 2) = If(reader.Info.ContainsKey("Title"), reader.Info("Title"), System.IO.Path.GetFileNameWithoutExtension(f))
+                    DataArray(kolvo, 3) = If(reader.Info.ContainsKey("Subject"), reader.Info("Subject"), "")
+                    DataArray(kolvo, 4) = 1
+                    DataArray(kolvo, 5) = ""
+                    DataArray(kolvo, 6) = f
+                    DataArray(kolvo, 10) = p.ToString
+                    kolvo = kolvo + 1
+                Next
+                reader.Close()
+            End If
             If ext = ".dwg" Then
                 Dim n As Integer = kolvo
                 Dim cad As Object = CreateObject(progIDstr)
@@ -74,10 +90,10 @@ Public Class Form10
                             If it.ObjectName = "AcDbBlockReference" Then
                                 If it.EffectiveName = "Рамка" Then
                                     Dim a As Object = it.GetAttributes
-                                    DataArray(kolvo, 0) = "л." + a(5).TextString
+                                    DataArray(kolvo, 0) = "л." + a(26).TextString
                                     DataArray(kolvo, 1) = ""
-                                    DataArray(kolvo, 2) = a(25).TextString
-                                    DataArray(kolvo, 3) = a(0).TextString
+                                    DataArray(kolvo, 2) = a(0).TextString
+                                    DataArray(kolvo, 3) = a(5).TextString
                                     DataArray(kolvo, 4) = 1
                                     DataArray(kolvo, 5) = ""
                                     DataArray(kolvo, 6) = f

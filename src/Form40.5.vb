@@ -401,6 +401,14 @@ Partial Public Class Form40
         ZAPOLNIT()
     End Sub
 
+    ''' <summary>
+    ''' Правый щелчок по ячейке открывает меню ее столбца; таблица под Mono сама его не показывает.
+    ''' </summary>
+    Private Sub DataGridView1_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseClick
+        If e.Button <> MouseButtons.Right Or e.ColumnIndex < 0 Or Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        If DataGridView1.Columns(e.ColumnIndex).ContextMenuStrip IsNot Nothing Then DataGridView1.Columns(e.ColumnIndex).ContextMenuStrip.Show(Cursor.Position)
+    End Sub
+
     Private Sub ToolStripButton12_Click(sender As Object, e As EventArgs) Handles ToolStripButton12.Click
         ZAPOLNIT()
     End Sub

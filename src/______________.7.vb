@@ -8,7 +8,7 @@ Partial Public Class Исполнительная
     ''' pole counts by type plus materials, 7 gives page counts of the checked files, and 23 gives
     ''' cable route vertices. The existing rows are replaced.
     ''' </summary>
-    Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
+    Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click, ToolStripButton10.Click
         Try
             ' massiv1 holds one report row per index and uses columns 1 to 8; column 0 is never
             ' written. massiv2 holds name/quantity pairs for items, and massiv3 holds

@@ -28,9 +28,14 @@ Partial Public Class Редактирование_штампа
             Exit Sub
         End Try
         acad.Visible = True
-        proc = Process.GetProcessesByName("acad")(0)
-        proc_id = proc.Id
-        AppActivate(proc_id)
+        ' Bringing the CAD window forward needs its process; none running (or no window to
+        ' activate) leaves the window as it is.
+        Try
+            proc = Process.GetProcessesByName("acad")(0)
+            proc_id = proc.Id
+            AppActivate(proc_id)
+        Catch
+        End Try
 
         ramka = Form10.ramka
 

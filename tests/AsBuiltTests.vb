@@ -38,6 +38,76 @@ Public Class AsBuiltTests
         Assert.False(File.Exists(output))
     End Sub
 
+    Private Shared Function Папка() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "telrevan_ab_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
+    Private Shared Sub Docx(file As String, keywords As String)
+        Using d = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Create(file, DocumentFormat.OpenXml.WordprocessingDocumentType.Document)
+            d.AddMainDocumentPart().Document = New DocumentFormat.OpenXml.Wordprocessing.Document(New DocumentFormat.OpenXml.Wordprocessing.Body())
+            d.PackageProperties.Keywords = keywords
+        End Using
+    End Sub
+
+    Private Shared Function Файлы(dir As String) As String()
+        Return Directory.GetFiles(dir).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray()
+    End Function
+
+    ' Forming the set ("СФОРМИРОВАТЬ"): each listed document becomes "NN name.docx", a copy of the
+    ' template named in it, marked as as-built document NN, and the project list shows it; a
+    ' document without a template is skipped and named to the user.
+    <Fact>
+    Public Sub ListFormsNumberedDocumentsFromTemplates()
+        Dim kind As String = "Ведомость " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim template As String = Path.Combine(Application.StartupPath, "Файлы", kind & ".docx")
+        Directory.CreateDirectory(Path.GetDirectoryName(template))
+        Docx(template, "")
+        Dim project As String = Папка()
+        Try
+            Dim ab As TELREVAN.Исполнительная = TELREVAN.My.MyProject.Forms.Исполнительная
+            ab.put = project
+            Using list As New TELREVAN.Исполнительная_список(), user As New Ответчик(DialogResult.OK)
+                list.Show()
+                list.DataGridView1.Rows.Clear()
+                For Each t In {kind & " ВЛ", "Протокол без шаблона", kind & " КЛ"}
+                    list.DataGridView1.Rows.Add()
+                    list.DataGridView1(1, list.DataGridView1.RowCount - 1).Value = t
+                Next
+                list.Button1.PerformClick()
+            End Using
+            Assert.Equal({"00 " & kind & " ВЛ.docx", "02 " & kind & " КЛ.docx"}, Файлы(project))
+            Assert.Equal({"ИД", "ИД"}, ab.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(2).Value).ToArray)
+            Assert.Equal({"02", kind & " КЛ"}, {ab.DataGridView1(5, 1).Value, ab.DataGridView1(6, 1).Value})
+            Using d = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(Path.Combine(project, "02 " & kind & " КЛ.docx"), False)
+                Assert.Equal("Исполнительная документация №02", d.PackageProperties.Keywords)
+            End Using
+        Finally
+            File.Delete(template)
+        End Try
+    End Sub
+
+    ' The file editor: a document moved up and applied takes the lower number; the files are renamed
+    ' and the editor's buttons go away.
+    <Fact>
+    Public Sub FileEditorRenumbersFilesInListOrder()
+        Dim project As String = Папка()
+        Docx(Path.Combine(project, "00 Обложка.docx"), "Исполнительная документация №00")
+        Docx(Path.Combine(project, "01 Акт.docx"), "Исполнительная документация №01")
+        Using f As New TELREVAN.Исполнительная()
+            f.put = project
+            f.ZAPOLNITPROEKT()
+            f.ToolStripButton45.PerformClick()
+            f.DataGridView1.Rows(1).Cells(1).Selected = True
+            f.ToolStripButton51.PerformClick()
+            f.ToolStripButton52.PerformClick()
+            Assert.Equal({"00 Акт.docx", "01 Обложка.docx"}, Файлы(project))
+            Assert.Equal("00 Акт.docx", f.DataGridView1(1, 0).Value)
+            Assert.False(f.ToolStripButton52.Available)
+        End Using
+    End Sub
+
     ' "Выделить ИД" ticks the as-built documents alone.
     <Fact>
     Public Sub SelectAsBuiltTicksOnlyAsBuiltDocuments()

@@ -51,7 +51,20 @@ Namespace TELREVAN.CadStub
             End Set
         End Property
 
-        Public Property Visible As Boolean = True
+        Private Shared ReadOnly Windows As New Dictionary(Of Type, CadWindow)
+
+        ''' <summary>Made visible, the CAD shows the window of the person at the screen (CadWindow).</summary>
+        Public Property Visible As Boolean
+            Get
+                Return True
+            End Get
+            Set(value As Boolean)
+                If value AndAlso (Not Windows.ContainsKey([GetType]()) OrElse Windows([GetType]()).IsDisposed) Then
+                    Windows([GetType]()) = New CadWindow(Me)
+                    Windows([GetType]()).Show()
+                End If
+            End Set
+        End Property
         Public Property WindowState As Integer
         Public Property WindowLeft As Integer
         Public Property WindowTop As Integer
@@ -84,6 +97,7 @@ Namespace TELREVAN.CadStub
             SyncLock Sessions
                 Sessions.Remove([GetType]())
             End SyncLock
+            If Windows.ContainsKey([GetType]()) Then Windows([GetType]()).Close() : Windows.Remove([GetType]())
         End Sub
     End Class
 

@@ -33,6 +33,8 @@ Namespace TELREVAN.CadStub
         Public Property FullName As String = ""
         Public Property Saved As Boolean = True
         Public Property ActiveLayer As CadLayer
+        Public Property ActiveLayout As CadLayout
+        Public ReadOnly Property Plot As New CadPlot(Me)
         ''' <summary>1 while model space is current, 0 for paper space.</summary>
         Public Property ActiveSpace As Integer = 1
 
@@ -147,7 +149,7 @@ Namespace TELREVAN.CadStub
         End Function
 
         ' The file: a header, then BLOCK lines (each followed by its ATTDEF and DYNPROP lines),
-        ' SUMMARY, VAR and COMMAND lines, and one ENTITY line an entity, followed by its ATTRIB,
+        ' SUMMARY, SUBJECT, VAR and COMMAND lines, and one ENTITY line an entity, followed by its ATTRIB,
         ' DYNPROP, XDATA and CELL lines.
         Friend Function Listing() As List(Of String)
             Dim lines As New List(Of String) From {Header}
@@ -163,6 +165,7 @@ Namespace TELREVAN.CadStub
             For Each k In SummaryInfo.Custom.Keys
                 lines.Add("SUMMARY" & vbTab & k & vbTab & SummaryInfo.Custom(k))
             Next
+            If SummaryInfo.Subject <> "" Then lines.Add("SUBJECT" & vbTab & SummaryInfo.Subject)
             For Each k In _variables.Keys
                 lines.Add("VAR" & vbTab & k & vbTab & ValueText(_variables(k)))
             Next
@@ -191,6 +194,8 @@ Namespace TELREVAN.CadStub
                         ent = Nothing
                     Case "SUMMARY"
                         SummaryInfo.Custom(f(1)) = f(2)
+                    Case "SUBJECT"
+                        SummaryInfo.Subject = f(1)
                     Case "VAR"
                         _variables(f(1)) = f(2)
                     Case "COMMAND"
@@ -209,12 +214,30 @@ Namespace TELREVAN.CadStub
             Saved = True
         End Sub
 
+        ''' <summary>Brings the block definitions of a drawing file that this one lacks, and the file as a block.</summary>
+        Friend Sub InsertFile(fileName As String)
+            Dim other As New CadDocument(_app, IO.Path.GetFileName(fileName))
+            other.Load(fileName)
+            For Each b In other.Blocks.Values
+                If Not Blocks.ContainsKey(b.Name) Then Blocks(b.Name) = b
+            Next
+            Dim name = IO.Path.GetFileNameWithoutExtension(fileName)
+            If Not Blocks.ContainsKey(name) Then Blocks(name) = New CadBlock(name)
+        End Sub
+
         Friend Shared Function ValueText(value As Object) As String
             If value Is Nothing Then Return ""
             If TypeOf value Is Array Then
                 Return String.Join(",", DirectCast(value, Array).Cast(Of Object).Select(Function(v) ValueText(v)))
             End If
             Return Convert.ToString(value, CultureInfo.InvariantCulture)
+        End Function
+
+        ''' <summary>A value read from the file: a number where the text is one, else the text.</summary>
+        Friend Shared Function ValueOf(text As String) As Object
+            Dim d As Double
+            If Double.TryParse(text, NumberStyles.Float, CultureInfo.InvariantCulture, d) Then Return d
+            Return text
         End Function
 
         Friend Shared Function Point(text As String) As Double()

@@ -450,7 +450,7 @@ Namespace TELREVAN.CadStub
                 Case "ATTRIB"
                     Attributes.Add(New CadEntity(_doc, "AcDbAttribute") With {.TagString = f(2), .TextString = f(3), .Invisible = f.Length > 4 AndAlso f(4) = "invisible", .Layer = Layer})
                 Case "DYNPROP"
-                    DynamicProperties.Add(New CadDynamicProperty(f(2), f(3)))
+                    DynamicProperties.Add(New CadDynamicProperty(f(2), CadDocument.ValueOf(f(3))))
                 Case "XDATA"
                     XData(f(2)) = {f(3).Split(","c).Cast(Of Object).ToArray, f(4).Split(","c).Cast(Of Object).ToArray}
                 Case "CELL"

@@ -132,10 +132,13 @@ Namespace TELREVAN.CadStub
 
         ''' <summary>
         ''' A reference to a block defined in the drawing; it gets the block's attributes with their
-        ''' default values and its dynamic properties. A block the drawing lacks is refused.
+        ''' default values and its dynamic properties. A drawing file given by its path is first
+        ''' defined as a block of its name, bringing its block definitions. A block the drawing lacks
+        ''' is refused.
         ''' </summary>
         Public Function InsertBlock(insertionPoint As Object, name As String, xScale As Double, yScale As Double, zScale As Double, rotation As Double) As CadEntity
             Dim block As CadBlock = Nothing
+            If IO.Path.GetExtension(name).ToLower = ".dwg" AndAlso IO.File.Exists(name) Then _doc.InsertFile(name)
             If Not _doc.Blocks.TryGetValue(IO.Path.GetFileNameWithoutExtension(name), block) Then
                 Throw New COMException("В чертеже нет блока " & name)
             End If
@@ -170,7 +173,7 @@ Namespace TELREVAN.CadStub
             If f(1) = "ATTDEF" Then
                 AttributeDefinitions.Add(New CadEntity(Nothing, "AcDbAttributeDefinition") With {.TagString = f(2), .TextString = If(f.Length > 3, f(3), ""), .Invisible = f.Length > 4 AndAlso f(4) = "invisible"})
             ElseIf f(1) = "DYNPROP" Then
-                DynamicProperties.Add(New CadDynamicProperty(f(2), If(f.Length > 3, f(3), "")))
+                DynamicProperties.Add(New CadDynamicProperty(f(2), CadDocument.ValueOf(If(f.Length > 3, f(3), ""))))
             End If
         End Sub
     End Class
@@ -255,6 +258,14 @@ Namespace TELREVAN.CadStub
     Public Class CadLayout
         Inherits CadNamed
         Public Property Block As CadSpace
+        Public Property ConfigName As String = "None"
+        Public Property StyleSheet As String = ""
+        Public Property PlotType As Integer
+        Friend Window As Double()
+
+        Public Sub SetWindowToPlot(lowerLeft As Object, upperRight As Object)
+            Window = {CDbl(lowerLeft(0)), CDbl(lowerLeft(1)), CDbl(upperRight(0)), CDbl(upperRight(1))}
+        End Sub
 
         Public Sub New(itemName As String)
             MyBase.New(itemName)

@@ -3,7 +3,7 @@
 ' the members the program calls on it, its workbooks, sheets, rows, ranges and fonts. Not Excel:
 ' workbooks are real .xlsx files, read and written through DocumentFormat.OpenXml; a saved
 ' workbook (SaveAs) is an .xlsx that holds the template's content with the values the program put
-' in it. Visible and Activate only keep state, as there is no window.
+' in it. Activate only keeps state; a visible Excel shows HostWindow.
 Imports System.Globalization
 Imports System.IO
 Imports System.Runtime.InteropServices
@@ -15,13 +15,27 @@ Namespace TELREVAN.OfficeStub
 
     <ProgId("Excel.Application")>
     Public Class ExcelApplication
-        Public Property Visible As Boolean
+        Private _window As HostWindow
         Public ReadOnly Property Workbooks As New ExcelWorkbooks
+
+        ''' <summary>Made visible, Excel shows the window of the person at the screen (HostWindow).</summary>
+        Public Property Visible As Boolean
+            Get
+                Return _window IsNot Nothing
+            End Get
+            Set(value As Boolean)
+                If value AndAlso _window Is Nothing Then
+                    _window = New HostWindow("Excel", Function() Workbooks.Opened.Cast(Of Object), Sub(b) CType(b, ExcelWorkbook).SaveAs(CType(b, ExcelWorkbook).FullName))
+                    _window.Show()
+                End If
+            End Set
+        End Property
 
         Public Sub Quit()
             For Each b In Workbooks.Opened.ToList()
                 b.Close()
             Next
+            If _window IsNot Nothing Then _window.Close()
         End Sub
     End Class
 

@@ -5,7 +5,7 @@
 ' through DocumentFormat.OpenXml. A saved document (SaveAs, Save) is a .docx that holds the
 ' template's content with the text and tables the program put in it; ExportAsFixedFormat writes a
 ' PDF listing of its paragraphs and tables through iTextSharp. PrintOut prints nothing (no
-' printer here); Visible, Activate and Repaginate only keep state, as there is no window.
+' printer here); Activate and Repaginate only keep state; a visible Word shows HostWindow.
 Imports System.IO
 Imports System.Runtime.InteropServices
 Imports DocumentFormat.OpenXml
@@ -17,10 +17,23 @@ Namespace TELREVAN.OfficeStub
 
     <ProgId("Word.Application")>
     Public Class WordApplication
+        Private _window As HostWindow
+        Public ReadOnly Property Documents As New WordDocuments
+
+        ''' <summary>Made visible, Word shows the window of the person at the screen (HostWindow).</summary>
         Public Property Visible As Boolean
+            Get
+                Return _window IsNot Nothing
+            End Get
+            Set(value As Boolean)
+                If value AndAlso _window Is Nothing Then
+                    _window = New HostWindow("Word", Function() Documents.Opened.Cast(Of Object), Sub(d) CType(d, WordDocument).Save())
+                    _window.Show()
+                End If
+            End Set
+        End Property
         Public Property ActivePrinter As String = ""
         Public ReadOnly Property NormalTemplate As New WordTemplate
-        Public ReadOnly Property Documents As New WordDocuments
 
         ''' <summary>The document opened or activated last, as in Word.</summary>
         Public ReadOnly Property ActiveDocument As WordDocument
@@ -34,6 +47,7 @@ Namespace TELREVAN.OfficeStub
             For Each d In Documents.Opened.ToList()
                 d.Close()
             Next
+            If _window IsNot Nothing Then _window.Close()
         End Sub
     End Class
 

@@ -1,0 +1,40 @@
+' Part of the CAD stand-in: the person at the screen. A CAD that the program makes visible shows
+' this small window; it lists the open drawings and saves the chosen one (CadDocument.Save), as the
+' user does in the CAD. Not the CAD's own window.
+Imports System.Windows.Forms
+
+Namespace TELREVAN.CadStub
+
+    Friend Class CadWindow
+        Inherits Form
+        Private ReadOnly _app As CadApplication
+        Private ReadOnly _list As New ListBox With {.Dock = DockStyle.Fill, .DisplayMember = "Name"}
+        Private ReadOnly _timer As New Timer With {.Interval = 1000, .Enabled = True}
+
+        Friend Sub New(app As CadApplication)
+            _app = app
+            Text = "CAD"
+            Size = New Drawing.Size(360, 160)
+            Dim button As New Button With {.Text = "Сохранить", .Dock = DockStyle.Bottom}
+            AddHandler button.Click, Sub() If _list.SelectedItem IsNot Nothing Then CType(_list.SelectedItem, CadDocument).Save()
+            AddHandler _timer.Tick, Sub() Fill()
+            Controls.Add(_list)
+            Controls.Add(button)
+            Fill()
+        End Sub
+
+        Private Sub Fill()
+            Dim docs = _app.Documents.Cast(Of Object).ToList()
+            If docs.SequenceEqual(_list.Items.Cast(Of Object)) Then Exit Sub
+            _list.Items.Clear()
+            _list.Items.AddRange(docs.ToArray())
+            If docs.Count > 0 Then _list.SelectedItem = _app.Documents.Active
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then _timer.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
+    End Class
+
+End Namespace
