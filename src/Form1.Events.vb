@@ -109,6 +109,10 @@ Partial Public Class Form1
         Кабель_основная.Show()
     End Sub
 
+    Private Sub ToolStripMenuItem54_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem54.Click
+        Form10.Show()
+    End Sub
+
     Private Sub ToolStripMenuItem75_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem75.Click
         Электрика.Show()
     End Sub

@@ -926,7 +926,7 @@ Partial Public Class Form1
         Me.ToolStripMenuItem53.Name = "ToolStripMenuItem53"
         Me.ToolStripMenuItem53.Text = "Украина"
         Me.ToolStripMenuItem54.Name = "ToolStripMenuItem54"
-        Me.ToolStripMenuItem54.Text = "Пункт 54"
+        Me.ToolStripMenuItem54.Text = "Оформление и печать проекта"
         Me.ToolStripMenuItem55.Name = "ToolStripMenuItem55"
         Me.ToolStripMenuItem55.Text = "Охранная зона"
         Me.TextBox17.Name = "TextBox17"
@@ -1418,10 +1418,10 @@ Partial Public Class Form1
         Me.ContextMenuStrip101.Items.Add(Me.ToolStripMenuItem24)
         Me.ToolStrip4.Items.Add(Me.ToolStripSplitButton4)
         Me.ToolStripSplitButton4.DropDownItems.Add(Me.ToolStripMenuItem25)
-        Me.ToolStripSplitButton4.DropDownItems.Add(Me.ToolStripMenuItem51)
+        Me.ToolStripSplitButton6.DropDownItems.Add(Me.ToolStripMenuItem51)
         Me.ContextMenuStrip5.Items.Add(Me.ToolStripMenuItem52)
         Me.ContextMenuStrip5.Items.Add(Me.ToolStripMenuItem53)
-        Me.ToolStripSplitButton4.DropDownItems.Add(Me.ToolStripMenuItem54)
+        Me.ToolStripSplitButton6.DropDownItems.Add(Me.ToolStripMenuItem54)
         Me.ToolStripSplitButton4.DropDownItems.Add(Me.ToolStripMenuItem55)
         Me.TabPage7.Controls.Add(Me.TextBox17)
         Me.TabPage7.Controls.Add(Me.Label37)
