@@ -265,7 +265,7 @@ Partial Public Class Form2
         End Try
     End Sub
 
-    Private Sub TextBox12_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox12.KeyPress
+    Private Sub TextBox12_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox12.KeyPress, TextBox101.KeyPress, TextBox102.KeyPress, TextBox104.KeyPress, TextBox105.KeyPress
         'Разрешаем клавишу Backspace (ascii-код #8)
         If Not Char.IsDigit(e.KeyChar) Then
             ' Chr(8) is Backspace. Every other non-digit key is swallowed, so typed input stays
@@ -276,7 +276,7 @@ Partial Public Class Form2
         End If
     End Sub
 
-    Private Sub TextBox12_TextChanged(sender As Object, e As EventArgs) Handles TextBox12.TextChanged
+    Private Sub TextBox12_TextChanged(sender As Object, e As EventArgs) Handles TextBox12.TextChanged, TextBox13.TextChanged
         Try
 
 
@@ -318,7 +318,7 @@ Partial Public Class Form2
         End Try
     End Sub
 
-    Private Sub TextBox57_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox57.KeyPress
+    Private Sub TextBox57_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox57.KeyPress, TextBox13.KeyPress, TextBox19.KeyPress
         'Разрешаем стирать ключ Backspace (ascii-код #8), точку и запятую
         If Not Char.IsDigit(e.KeyChar) Then
             If Not e.KeyChar = "." Then

@@ -10,7 +10,7 @@ Partial Public Class Form2
     Friend WithEvents ToolStripButton44 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator26 As System.Windows.Forms.ToolStripSeparator
 
-    Private Sub TextBox101_TextChanged(sender As Object, e As EventArgs) Handles TextBox101.TextChanged
+    Private Sub TextBox101_TextChanged(sender As Object, e As EventArgs) Handles TextBox101.TextChanged, ComboBox103.SelectedIndexChanged
         Try
             ' The level text must match exactly; any other value skips every branch but the lists
             ' below are still cleared.

@@ -66,39 +66,58 @@ Partial Public Class Form2
     End Sub
 
     ''' <summary>
-    ''' The check of the insulator strings in normal modes: the greatest load on the suspension
-    ''' string, Gг = ice-and-wind load (masrez 35) · section (masrez 16) · wind span (TextBox58),
-    ''' against its electromechanical breaking load Gэм (TextBox33), and the greatest wire tension
-    ''' Qm · section against the tension string's breaking load Gи (TextBox59); each needs a safety
-    ''' factor of at least 2.5. Label63 gives the verdict.
+    ''' The loads on the insulator strings in normal modes, for the check ToolStripButton8 makes
+    ''' against Gэм of the chosen fittings (TextBox24, TextBox33). Suspension string: Gг = ice-and-wind
+    ''' load (MASREZ 39) and Gn = wire weight (MASREZ 33), each · section (MASREZ 16) · wind span
+    ''' (TextBox58); with the string's weight Gи (TextBox18), 2,5·(Gг + Gи) at the greatest load and
+    ''' 5·(Gn + Gи) at the mean annual temperature. Tension string: the greatest tension Gp1·F
+    ''' (MASREZ 100) and the one at the mean annual temperature (DataGridView9 row 11, or 0,75·Gp1),
+    ''' with its weight TextBox59, taken 2,5 and 5 times.
     ''' </summary>
     Public Sub ARMATURA()
         Try
             If REZKOF <> 1 Then Exit Sub
-            Dim Gg As Double = CDbl(masrez(35)) * CDbl(masrez(16)) * CDbl(TextBox58.Text.Replace(".", ","))
-            Dim Gem As Double = CDbl(TextBox33.Text.Replace(".", ","))
-            Dim T As Double = Qm * CDbl(masrez(16))
-            Dim Gi As Double = CDbl(TextBox59.Text.Replace(".", ","))
-            Label64.Text = "= " & Format(Gg, "0.00") & " Н"
-            Label65.Text = "= " & Format(If(Gg > 0, Gem / Gg, 0), "0.00")
-            Label67.Text = "= " & Format(T, "0.00") & " Н"
-            Label66.Text = "= " & Format(If(T > 0, Gi / T, 0), "0.00")
-            If Gem >= 2.5 * Gg And Gi >= 2.5 * T Then
-                Label63.Text = "Проверка выполнена!"
-                Label63.ForeColor = Color.Green
-            Else
-                Label63.Text = "Проверка НЕ выполнена!"
-                Label63.ForeColor = Color.Red
-            End If
+            Dim F As Double = CDbl(MASREZ(16)), Lv As Double = CDbl(TextBox58.Text.Replace(".", ","))
+            Dim Gg As Double = CDbl(MASREZ(39)) * F * Lv, Gn As Double = CDbl(MASREZ(33)) * F * Lv
+            Dim Gi As Double = CDbl(TextBox18.Text.Replace(".", ",")), Gi2 As Double = CDbl(TextBox59.Text.Replace(".", ","))
+            Dim Gp1 As Double = CDbl(MASREZ(100))
+            Dim Gsg As Double = 0.75 * Gp1
+            If DataGridView9(0, 10).Value = "Допустимое напряжение Gmax и Gtmin, МПа (ПУЭ т.2.5.7)" Then Gsg = CDbl(DataGridView9(1, 11).Value.ToString.Replace(".", ","))
+            Label52.Text = " = " & Format(Gg, "0.00") & " Н"
+            Label54.Text = " = " & Format(Gn, "0.00") & " Н"
+            Label64.Text = " = " & Format(2.5 * (Gg + Gi), "0.00") & " Н"
+            Label65.Text = " = " & Format(5 * (Gn + Gi), "0.00") & " Н"
+            Label61.Text = " = " & Format(Gp1 * F, "0.00") & " Н"
+            Label62.Text = " = " & Format(Gsg * F, "0.00") & " Н"
+            Label67.Text = " = " & Format(2.5 * (Gp1 * F + Gi2), "0.00") & " Н"
+            Label66.Text = " = " & Format(5 * (Gsg * F + Gi2), "0.00") & " Н"
         Catch ex As Exception
         End Try
     End Sub
 
     ''' <summary>
-    ''' Called after the calculation and after the supports of the crossing are set. What it
-    ''' chose is not known from its callers, so it changes nothing.
+    ''' Picks the fittings after a calculation or a change of wire: in each list (ComboBox24 for the
+    ''' suspension string, ComboBox25 for the tension string) the first fitting whose catalogue
+    ''' breaking load carries the greater of its two string loads from ARMATURA.
     ''' </summary>
     Public Sub PODBOR()
+        Try
+            If REZKOF <> 1 Then Exit Sub
+            ARMATURA()
+            Dim N = Function(l As Label) CDbl(l.Text.Replace(" Н", "").Replace(" = ", ""))
+            Dim nado() As Double = {Math.Max(N(Label64), N(Label65)), Math.Max(N(Label67), N(Label66))}
+            Dim spiski() As ComboBox = {ComboBox24, ComboBox25}
+            For k = 0 To 1
+                For i = 0 To spiski(k).Items.Count - 1
+                    Dim nagr As Double = NagruzkaArmatury(spiski(k).Items(i).ToString)
+                    If nagr > 0 And nagr >= nado(k) Then
+                        spiski(k).SelectedIndex = i
+                        Exit For
+                    End If
+                Next
+            Next
+        Catch ex As Exception
+        End Try
     End Sub
 
     ''' <summary>

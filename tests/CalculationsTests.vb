@@ -1,27 +1,105 @@
 Public Class CalculationsTests
 
-    ' J3: the fittings check of a calculated line: the suspension string carries ice-and-wind load
-    ' · section · wind span, the tension string the governing stress · section, and each needs a
-    ' safety factor of 2.5 against its breaking load.
+    ' J3: after a calculation the string loads come from its results: suspension string
+    ' 2,5·(Gг + Gи) and 5·(Gn + Gи) with Gг, Gn = specific load · section · wind span, tension string
+    ' 2,5·Gp1·F and 5·σсг·F; the string's weight entered afterwards counts at once.
     <Fact>
-    Public Sub FittingsCheckNeedsFactorOfTwoAndAHalf()
-        ' The program reads and writes numbers with a decimal comma.
+    Public Sub StringLoadsFollowTheCalculation()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         Using f As New TELREVAN.Form2()
-            f.REZKOF = 1
-            f.MASREZ(35) = "0,1" : f.MASREZ(16) = "50" : f.Qm = 10
-            f.TextBox33.Text = "2000" : f.TextBox59.Text = "1000"
-            f.TextBox58.Text = "100"
-            Assert.Equal("= 500,00 Н", f.Label64.Text)
-            Assert.Equal("Проверка НЕ выполнена!", f.Label63.Text)
-            f.TextBox59.Text = "1250"
+            Raschet(f)
             f.ARMATURA()
-            Assert.Equal("= 2,50", f.Label66.Text)
-            Assert.Equal("Проверка выполнена!", f.Label63.Text)
-            ' Once the line changes the results no longer hold and the check is not made.
+            Assert.Equal(" = 1000,00 Н", f.Label52.Text)
+            Assert.Equal(" = 2500,00 Н", f.Label64.Text)
+            Assert.Equal(" = 2500,00 Н", f.Label65.Text)
+            Assert.Equal(" = 12500,00 Н", f.Label67.Text)
+            Assert.Equal(" = 18750,00 Н", f.Label66.Text)
+            f.TextBox18.Text = "100"
+            Assert.Equal(" = 2750,00 Н", f.Label64.Text)
+            ' Once the line changes the results no longer hold, and no loads are given.
             f.Obnovlenie()
-            Assert.Equal(0, f.REZKOF)
+            f.TextBox18.Text = "200"
+            Assert.Equal(" = 2750,00 Н", f.Label64.Text)
         End Using
+    End Sub
+
+    ' The fittings are picked from the catalogue: the first one of the list that carries the load;
+    ' one the catalogue does not hold is never picked.
+    <Fact>
+    Public Sub FittingIsPickedByItsBreakingLoad()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim baza As DataGridView = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView2
+        Dim tablica = TryCast(baza.DataSource, DataView)
+        If tablica Is Nothing And baza.ColumnCount < 11 Then baza.ColumnCount = 11
+        For Each marka In {"PS 1500*1", "PS 2000*5"}
+            Dim m() As String = marka.Split("*"c)
+            If tablica Is Nothing Then
+                baza.Rows.Add("", m(0), "", "", "", m(1), "", "", "", "", "НИЛЕД")
+            Else
+                Dim r As DataRow = tablica.Table.NewRow
+                r(1) = m(0) : r(5) = m(1) : r(10) = "НИЛЕД"
+                tablica.Table.Rows.Add(r)
+            End If
+        Next
+        Using f As New TELREVAN.Form2()
+            Raschet(f)
+            f.PODBOR()
+            Assert.Equal("PS 2000 НИЛЕД", f.ComboBox24.Text)
+            Assert.Equal("5000", f.TextBox24.Text)
+            Assert.Equal(-1, f.ComboBox25.SelectedIndex)
+        End Using
+    End Sub
+
+    ' The number of insulators follows its inputs, and the degree of pollution sets λ.
+    <Fact>
+    Public Sub InsulatorCountFollowsPollution()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Using f As New TELREVAN.Form2()
+            f.TextBox37.Text = "35"
+            f.ComboBox13.SelectedIndex = 3
+            Assert.Equal("26", f.TextBox38.Text)
+            Assert.Equal("4", f.TextBox41.Text)
+        End Using
+    End Sub
+
+    ' The span editor gives the clearance under the calculated wire at the crossing.
+    <Fact>
+    Public Sub CrossingClearanceUnderTheWire()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Using f As New TELREVAN.Form2()
+            f.TextBox32.Text = "50" : f.TextBox26.Text = "100" : f.TextBox27.Text = "100"
+            f.TextBox20.Text = "8" : f.TextBox28.Text = "8"
+            f.REZKOF = 1 : f.Qm = 100 : f.Vm = 0.05
+            f.DataGridView16.RowCount = 1
+            f.DataGridView16(1, 0).Value = "101"
+            f.DataGridView16(0, 0).Value = "25"
+            Assert.Equal("6,84", f.DataGridView16(2, 0).Value)
+        End Using
+    End Sub
+
+    ' A pole's specification shown from its row reads back as the grid's edits write it.
+    <Fact>
+    Public Sub PoleSpecificationShowsWhatItsEditsWrite()
+        Using f As New TELREVAN.Form2()
+            f.DataGridView2.Rows.Add() : f.DataGridView2.Rows.Add()
+            f.DataGridView2(5, 1).Value = "SO 158*НИЛЕД*1*шт.*Зажим*2*шт."
+            f.DataGridView2(7, 1).Value = "Опоры*Арматура"
+            f.DataGridView2(8, 1).Value = ""
+            f.DataGridView2(9, 1).Value = "SO 158*НИЛЕД"
+            f.GetType().GetMethod("DataGridView2_CellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.DataGridView2, New DataGridViewCellEventArgs(3, 1)})
+            Assert.Equal(2, f.DataGridView4.RowCount)
+            Assert.Equal("SO 158 НИЛЕД", f.DataGridView4(0, 0).Value)
+            Assert.Equal("Арматура", f.DataGridView4(3, 1).Value)
+            f.DataGridView4(1, 1).Value = "3"
+            Assert.Equal("SO 158*НИЛЕД*1*шт.*Зажим*3*шт.", f.DataGridView2(5, 1).Value)
+        End Using
+    End Sub
+
+    Private Shared Sub Raschet(f As TELREVAN.Form2)
+        f.REZKOF = 1
+        f.MASREZ(39) = "0,2" : f.MASREZ(33) = "0,1" : f.MASREZ(16) = "50" : f.MASREZ(100) = "100"
+        f.TextBox58.Text = "100" : f.TextBox18.Text = "0" : f.TextBox59.Text = "0"
+        f.DataGridView9.RowCount = 12
     End Sub
 
     ' A repeated item of the specification keeps the marks and quantities it came with.

@@ -116,6 +116,13 @@ Namespace TELREVAN.CadStub
             _app.Documents.Active = Me
         End Sub
 
+        ''' <summary>True while this is the active drawing.</summary>
+        Public ReadOnly Property Active As Boolean
+            Get
+                Return _app.Documents.Active Is Me
+            End Get
+        End Property
+
         Public Sub PurgeAll()
             Dim used = New HashSet(Of String)(AllEntities.Where(Function(e) e.ObjectName = "AcDbBlockReference").Select(Function(e) e.Name), StringComparer.OrdinalIgnoreCase)
             For Each unused In Blocks.Keys.Where(Function(k) Not used.Contains(k)).ToList
