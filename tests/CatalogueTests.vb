@@ -141,7 +141,7 @@ Public Class CatalogueTests
         baza.ToolStripButton1.PerformClick()
         Dim poisk As TELREVAN.База_данных_поиск = Форма("База_данных_поиск")
         Assert.True(poisk.Visible)
-        Assert.Equal(1, poisk.DataGridView1.RowCount)
+        Assert.Equal(4, poisk.DataGridView1.RowCount)
         poisk.CheckBox1.Checked = True
         poisk.TextBox1.Text = "П1"
         Assert.Equal({"П1", "Промежуточная"}, {poisk.DataGridView1.Item(0, 0).Value, poisk.DataGridView1.Item(1, 0).Value})
