@@ -1,7 +1,7 @@
 Partial Public Class Корректировка_новая
     Inherits System.Windows.Forms.Form
 
-    Private Sub TextBox18V_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox18V.TextChanged
+    Private Sub TextBox18V_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox18V.TextChanged, TextBox19V.TextChanged
         ' The whole handler does nothing unless koff is 0. Any other value skips every check and
         ' write below.
         If koff = 0 Then

@@ -1,7 +1,7 @@
 Partial Public Class Корректировка_новая_геометрия
     Inherits Form
 
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
+    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged, TextBox2.TextChanged
         ' Errors are never shown to the user; the outer Catch only hides and resets the progress
         ' bar.
         Try

@@ -75,4 +75,113 @@ Public Class LinePropertiesTests
         Assert.Equal(5, s.DataGridView4.ColumnCount)
         Assert.Equal("", s.otvetv)
     End Sub
+
+    ' A drawing of the CAD stand-in with the 2023 pole block and the attribute layer, active in
+    ' the CAD that the program finds.
+    Private Shared Function Чертеж() As Object
+        Dim block As New Text.StringBuilder("BLOCK" & vbTab & "Блок_ЛЭП_ПРО_Опора2023" & vbLf)
+        For i As Integer = 0 To 20
+            block.Append(vbTab & "ATTDEF" & vbTab & "A" & i & vbTab & vbLf)
+        Next
+        For i As Integer = 0 To 79
+            block.Append(vbTab & "DYNPROP" & vbTab & "P" & i & vbTab & "0" & vbLf)
+        Next
+        Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_j6_" & Guid.NewGuid().ToString("N") & ".dwg")
+        IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & block.ToString())
+        Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(file)
+        IO.File.Delete(file)
+        app.ActiveDocument = doc
+        doc.Layers.Add("Блок_атрибут")
+        Return doc
+    End Function
+
+    ' A pole of line Л1 at (x, 0) with the record the program keeps in it (SOHRAN2023).
+    Private Shared Function Опора(doc As Object, x As Double, nomer As String) As Object
+        Dim pole As Object = doc.ModelSpace.InsertBlock(New Double() {x, 0, 0}, "Блок_ЛЭП_ПРО_Опора2023", 1, 1, 1, 0)
+        pole.Layer = "Л1"
+        Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+        For i As Integer = 0 To 50
+            k.masBLOCK2023(1, i) = If(i = 31 Or i = 38 Or i = 39, "0", "")
+        Next
+        k.masBLOCK2023(1, 1) = nomer
+        k.masBLOCK2023(1, 3) = "ВЛИ 0,4кВ СИП"
+        k.masBLOCK2023(1, 10) = "Л1"
+        k.masBLOCK2023(1, 20) = "50"
+        k.masBLOCK2023(1, 26) = "1. Стойка"
+        k.masBLOCK2023(1, 32) = "Основная трасса"
+        k.SOHRAN2023(pole, 1)
+        Return pole
+    End Function
+
+    ' The form's timer reads what is selected in the drawing, as it does every tick.
+    Private Shared Sub Прочитать(k As TELREVAN.Корректировка_новая)
+        TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
+        TELREVAN.My.MyProject.Forms.Form1.Obhandle = ""
+        k.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k, {k, EventArgs.Empty})
+    End Sub
+
+    ' J6: the pole selected in the drawing is read into the line properties; its grade, ground
+    ' mark, installed length and wire leader corrected there reach the pole, and the drawing
+    ' saved and opened again keeps them.
+    <Fact>
+    Public Sub CorrectedPoleReachesSavedDrawing()
+        Dim doc As Object = Чертеж()
+        Dim pole As Object = Опора(doc, 50, "2")
+        doc.SendCommand("_SELECT" & vbCr & "(handent """ & pole.Handle & """)" & vbCr)
+        Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+        k.Show()
+        Прочитать(k)
+        Assert.Equal({"Л1", "2", "50"}, {k.TextBox6V.Text, k.TextBox2V.Text, k.TextBox4V.Text})
+        k.ComboBox4V.SelectedIndex = k.ComboBox4V.Items.Add("П1")
+        k.TextBox3V.Text = "103,75"
+        k.TextBox4V.Text = "55"
+        k.Button100.PerformClick()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_j6_" & Guid.NewGuid().ToString("N") & ".dwg")
+        doc.SaveAs(file)
+        Dim back As Object = doc.Application.Documents.Open(file)
+        IO.File.Delete(file)
+        Dim saved As Object = back.HandleToObject(pole.Handle)
+        k.InfoBLOCK2023(saved, 300)
+        Assert.Equal({"П1", "103,75", "55", "8. Стойка (выноска)"}, {k.masBLOCK2023(300, 2), k.masBLOCK2023(300, 24), k.masBLOCK2023(300, 20), k.masBLOCK2023(300, 26)})
+        Assert.Equal("П1", saved.GetAttributes()(0).TextString)
+        Assert.Equal("8. Стойка (выноска)", CStr(saved.GetDynamicBlockProperties()(5).Value))
+        k.Hide()
+        back.Close(False)
+        doc.Close(False)
+    End Sub
+
+    ' The stand of a pole takes its variant with or without the wire leader, or the pole alone
+    ' when the wire is taken away; a pole alone keeps its variant when the leader is switched,
+    ' and gets the wire back without the leader once it is off.
+    <Fact>
+    Public Sub LeaderAndWireSwitchTheStandVariant()
+        Dim doc As Object = Чертеж()
+        Dim pole As Object = Опора(doc, 0, "1")
+        Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+        Dim f = TELREVAN.My.MyProject.Forms.Form1
+        f.Activdoc = doc
+        f.BlockPAM = pole
+        f.varAttributesBlPAM = pole.GetAttributes()
+        f.vardynamicblockpropertiesBlPAM = pole.GetDynamicBlockProperties()
+        f.kolBLOK = 1
+        f.koffBL = 50
+        k.Show()
+        k.Kolvl = 1
+        k.masBLOCK2023(1, 26) = "2. Стойка + 1 подкос"
+        k.koff = 0
+        k.Button100.Text = "ВЫКЛ"
+        k.CheckBox1.Checked = True
+        k.Button100.PerformClick()
+        Assert.Equal("9. Стойка + 1 подкос (выноска)", k.masBLOCK2023(1, 26))
+        k.CheckBox1.Checked = False
+        Assert.Equal("6. Стойка + 1 подкос (только опора)", k.masBLOCK2023(1, 26))
+        k.Button100.PerformClick()
+        Assert.Equal("6. Стойка + 1 подкос (только опора)", k.masBLOCK2023(1, 26))
+        k.CheckBox1.Checked = True
+        Assert.Equal({"2. Стойка + 1 подкос", "ВЫКЛ"}, {k.masBLOCK2023(1, 26), k.Button100.Text})
+        Assert.Equal("2. Стойка + 1 подкос", CStr(pole.GetDynamicBlockProperties()(5).Value))
+        k.Hide()
+        doc.Close(False)
+    End Sub
 End Class

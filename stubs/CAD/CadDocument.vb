@@ -22,7 +22,22 @@ Namespace TELREVAN.CadStub
         Public ReadOnly Property PaperSpace As CadSpace
         Public ReadOnly Property Utility As CadUtility
         Public ReadOnly Property SelectionSets As CadSelectionSets
+        Private ReadOnly _pickfirst As CadSelectionSet
+
+        ''' <summary>
+        ''' What the person has selected in the drawing. A picks answer "PICKFIRST handle ..." that
+        ''' comes next is that selection, made when the program next looks at it.
+        ''' </summary>
         Public ReadOnly Property PickfirstSelectionSet As CadSelectionSet
+            Get
+                Dim picked = CadUtility.Selection(Function(h) _handles.ContainsKey(h))
+                If picked IsNot Nothing Then
+                    _pickfirst.Clear()
+                    _pickfirst.AddItems(picked.Select(Function(h) HandleToObject(h)).ToArray)
+                End If
+                Return _pickfirst
+            End Get
+        End Property
         Public ReadOnly Property Layers As CadTable(Of CadLayer)
         Public ReadOnly Property TextStyles As CadTable(Of CadTextStyle)
         Public ReadOnly Property Dictionaries As CadTable(Of CadDictionary)
@@ -43,7 +58,7 @@ Namespace TELREVAN.CadStub
             PaperSpace = New CadSpace(Me, "*Paper_Space")
             Utility = New CadUtility(Me)
             SelectionSets = New CadSelectionSets(Me)
-            PickfirstSelectionSet = New CadSelectionSet(Me, "PICKFIRST")
+            _pickfirst = New CadSelectionSet(Me, "PICKFIRST")
             Layers = New CadTable(Of CadLayer)(Function(n) New CadLayer(n))
             TextStyles = New CadTable(Of CadTextStyle)(Function(n) New CadTextStyle(n))
             Dictionaries = New CadTable(Of CadDictionary)(Function(n) New CadDictionary(n))
@@ -104,9 +119,17 @@ Namespace TELREVAN.CadStub
             _variables(name) = value
         End Sub
 
-        ''' <summary>The stand-in runs no commands; it keeps them in the listing.</summary>
+        ''' <summary>
+        ''' The stand-in runs no commands; it keeps them in the listing. A _SELECT answered with
+        ''' (handent "…") entities leaves them selected (PICKFIRST), as the program reads the
+        ''' selection back after it.
+        ''' </summary>
         Public Sub SendCommand(command As String)
             Commands.Add(command.Replace(vbCr, "⏎").Replace(ChrW(27), "⎋"))
+            If Not command.StartsWith("_SELECT", StringComparison.OrdinalIgnoreCase) Then Return
+            Dim picked = Text.RegularExpressions.Regex.Matches(command, "\(handent\s+""([^""]+)""\)").Cast(Of Text.RegularExpressions.Match).Select(Function(m) HandleToObject(m.Groups(1).Value)).ToArray
+            _pickfirst.Clear()
+            _pickfirst.AddItems(picked)
         End Sub
 
         Public Sub Regen(which As Object)

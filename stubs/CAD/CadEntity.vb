@@ -213,11 +213,11 @@ Namespace TELREVAN.CadStub
         End Property
 
         Public Function GetAttributes() As Object
-            Return Attributes.Cast(Of Object).ToArray
+            Return New CadItems(Attributes)
         End Function
 
         Public Function GetDynamicBlockProperties() As Object
-            Return DynamicProperties.Cast(Of Object).ToArray
+            Return New CadItems(DynamicProperties)
         End Function
 
         Public Sub Update()
@@ -396,7 +396,8 @@ Namespace TELREVAN.CadStub
             Return Math.Sqrt((b(0) - a(0)) ^ 2 + (b(1) - a(1)) ^ 2)
         End Function
 
-        ' The listing: one ENTITY line of name=value fields, then ATTRIB, DYNPROP, XDATA, CELL lines.
+        ' The listing: one ENTITY line of name=value fields, then ATTRIB, DYNPROP, XDATA, CELL lines
+        ' and the XRECORD lines of its extension dictionary (line breaks as ⏎).
         Private Shared ReadOnly Fields As String() = {"Layer", "Color", "Linetype", "Lineweight", "Name", "TextString", "TagString",
             "InsertionPoint", "TextAlignmentPoint", "Height", "Width", "Rotation", "Alignment", "StyleName", "Coordinates",
             "Closed", "Center", "Radius", "StartAngle", "EndAngle", "MajorRadius", "MinorRadius", "ImageFile", "ImageHeight",
@@ -422,6 +423,12 @@ Namespace TELREVAN.CadStub
             Next
             For Each c In Cells
                 lines.Add(vbTab & "CELL" & vbTab & c.Key & vbTab & c.Value)
+            Next
+            For k = 0 To If(_dictionary Is Nothing, 0, _dictionary.Count) - 1
+                Dim types As Object = Nothing, values As Object = Nothing
+                _dictionary(k).GetXRecordData(types, values)
+                lines.Add(vbTab & "XRECORD" & vbTab & _dictionary(k).Name & vbTab & CadDocument.ValueText(types) & vbTab &
+                          String.Join(vbTab, DirectCast(values, Object()).Select(Function(v) CadDocument.ValueText(v).Replace(vbCr, "").Replace(vbLf, "⏎"))))
             Next
             Return lines
         End Function
@@ -455,8 +462,39 @@ Namespace TELREVAN.CadStub
                     XData(f(2)) = {f(3).Split(","c).Cast(Of Object).ToArray, f(4).Split(","c).Cast(Of Object).ToArray}
                 Case "CELL"
                     Cells(f(2)) = f(3)
+                Case "XRECORD"
+                    GetExtensionDictionary().AddXRecord(f(2)).SetXRecordData(f(3).Split(","c), f.Skip(4).Select(Function(v) v.Replace("⏎", vbLf)).ToArray)
             End Select
         End Sub
+    End Class
+
+    ''' <summary>
+    ''' The attributes or dynamic properties of a block reference: read by index, through Item and
+    ''' Length as the program reads the array the CAD hands over.
+    ''' </summary>
+    Public Class CadItems
+        Implements IEnumerable
+        Private ReadOnly _items As Object()
+
+        Friend Sub New(items As IEnumerable)
+            _items = items.Cast(Of Object).ToArray
+        End Sub
+
+        Default Public ReadOnly Property Item(index As Integer) As Object
+            Get
+                Return _items(index)
+            End Get
+        End Property
+
+        Public ReadOnly Property Length As Integer
+            Get
+                Return _items.Length
+            End Get
+        End Property
+
+        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+            Return _items.GetEnumerator
+        End Function
     End Class
 
     ''' <summary>A dynamic block property: its name and current value.</summary>

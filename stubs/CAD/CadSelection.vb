@@ -123,6 +123,12 @@ Namespace TELREVAN.CadStub
             _previous = _items.ToList
         End Sub
 
+        Public Sub AddItems(items As Object)
+            For Each e As CadEntity In DirectCast(items, Array)
+                If Not _items.Contains(e) Then _items.Add(e)
+            Next
+        End Sub
+
         Public Sub Clear()
             _items.Clear()
         End Sub

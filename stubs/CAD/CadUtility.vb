@@ -1,7 +1,8 @@
 ' Stand-in for the CAD host: the picks a person makes at the screen. In a run they are answered by
 ' the lines of the file that the environment variable TELREVAN_CAD_PICKS names, one answer a line
 ' (a point "x,y[,z]"; an entity "handle [x,y]"; a selection "handle handle ..."; an empty line is
-' Esc), and a run that has used them all is cancelled. Without the variable a dialog asks.
+' Esc; "PICKFIRST handle ..." the objects the person selects in the drawing), and a run that has
+' used them all is cancelled. Without the variable a dialog asks.
 Imports System.Globalization
 Imports System.IO
 Imports System.Runtime.InteropServices
@@ -32,6 +33,21 @@ Namespace TELREVAN.CadStub
             If _picks.Count = 0 Then Return Nothing
             Dim line = _picks.Dequeue.Trim
             Return If(line = "", Nothing, line)
+        End Function
+
+        ''' <summary>The handles of a "PICKFIRST" answer when it is the next one and names objects of the drawing; Nothing otherwise.</summary>
+        Friend Shared Function Selection(known As Func(Of String, Boolean)) As String()
+            Dim file = Environment.GetEnvironmentVariable(PicksVariable)
+            If String.IsNullOrEmpty(file) Then Return Nothing
+            If file <> _picksFile Then
+                _picksFile = file
+                _picks = New Queue(Of String)(IO.File.ReadAllLines(file))
+            End If
+            If _picks.Count = 0 OrElse Not _picks.Peek.StartsWith("PICKFIRST") Then Return Nothing
+            Dim picked = _picks.Peek.Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Skip(1).ToArray
+            If Not picked.All(known) Then Return Nothing
+            _picks.Dequeue()
+            Return picked
         End Function
 
         Private Shared Function Cancelled() As Exception
