@@ -79,7 +79,7 @@ Partial Class Корректировка_новая
                                         ' compared with TextBox6V. A record without a "^" makes
                                         ' subs2(1) throw. An empty property splits into one such
                                         ' record, so the catch keeps ByLayer.
-                                        Form1.Activdoc.SummaryInfo.GetCustomByKey("Построение_НИЛЕД", mat)
+                                        Form1.Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", mat)
                                         Dim subs = mat.Split("$"c)
                                         For Kolvo2 As Integer = 0 To subs.Length - 1
                                             Dim subs2 = subs(Kolvo2).Split("^"c)
@@ -302,7 +302,7 @@ Partial Class Корректировка_новая
                                     Try
                                         Dim mat As String = ""
                                         Dim proba2 As String = ""
-                                        Form1.Activdoc.SummaryInfo.GetCustomByKey("Построение_НИЛЕД", mat)
+                                        Form1.Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", mat)
                                         Dim subs = mat.Split("$"c)
                                         For Kolvo2 As Integer = 0 To subs.Length - 1
                                             Dim subs2 = subs(Kolvo2).Split("^"c)
@@ -567,7 +567,7 @@ Partial Class Корректировка_новая
                                     Try
                                         Dim mat As String = ""
                                         Dim proba2 As String = ""
-                                        Form1.Activdoc.SummaryInfo.GetCustomByKey("Построение_НИЛЕД", mat)
+                                        Form1.Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", mat)
                                         Dim subs = mat.Split("$"c)
                                         For Kolvo2 As Integer = 0 To subs.Length - 1
                                             Dim subs2 = subs(Kolvo2).Split("^"c)
