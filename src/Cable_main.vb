@@ -123,6 +123,16 @@ Partial Public Class Кабель_основная
     End Sub
 
     ''' <summary>
+    ''' The ground mark beside TextBox15: Button10's sequence, with Mykoff = 2 and the handle kept
+    ''' in Obhandle1, so Отметка returns its height to Otmetka and TextBox15.
+    ''' </summary>
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
+        Button10_Click(sender, e)
+        Отметка.Mykoff = 2
+        Obhandle1 = ObhandleKL
+    End Sub
+
+    ''' <summary>
     ''' Same sequence as Button10, but with Mykoff = 4 and the handle kept in Obhandle1.
     ''' </summary>
     Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click

@@ -7,6 +7,7 @@ Partial Public Class Кабель_каталог
         Try
             If e.ColumnIndex = 3 Then
                 SplitContainer2.Panel2Collapsed = False
+                SplitContainer1.Panel2Collapsed = False
                 SplitContainer1.Panel1Collapsed = True
                 ' DataGridView3 only ever gets rows appended, so it is emptied first to drop the
                 ' previous entry's pairs.

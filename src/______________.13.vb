@@ -117,6 +117,7 @@ Partial Public Class Кабель_каталог
             INDPOSK = -1
 
             SplitContainer20.Panel2Collapsed = False
+            SplitContainer10.Panel2Collapsed = False
             SplitContainer10.Panel1Collapsed = True
 
             DataGridView20.CurrentCell = Nothing

@@ -101,19 +101,20 @@ Public Class CableTests
         End Try
     End Sub
 
-    ' J4: the plane through (0,0,10), (10,0,12) and (0,10,15) gives 13,50 at (5,5); the three
-    ' edges are drawn and the height goes to the cable window's mark.
+    ' J4: the ground mark button beside TextBox15 (Button9) takes the first point; the plane
+    ' through (0,0,10), (10,0,12) and (0,10,15) gives 13,50 at (5,5); the three edges are drawn
+    ' and the height goes to the cable window's mark.
     <Fact>
     Public Sub GroundMarkFromThreePointsReachesCableWindow()
         Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
         Dim o = TELREVAN.My.MyProject.Forms.Отметка
         Try
-            k.Activdoc = Drawing()
             k.progIDstr = "AutoCAD.Application"
-            WithPicks({"10,0", "0,10"},
+            k.Activdoc = Drawing()
+            WithPicks({"0,0", "10,0", "0,10"},
                 Sub()
-                    o.Mykoff = 2 : o.kof = 1
-                    o.T1 = New Double() {0, 0, 0}
+                    Нажать(k.Button9)
+                    Assert.Equal(2, o.Mykoff)
                     o.T0(0) = 5 : o.T0(1) = 5
                     o.TextBox1.Text = "10"
                     Нажать(o.Button1)
@@ -155,7 +156,7 @@ Public Class CableTests
     End Sub
 
     ' J4: the catalogue lists the positions of the chosen maker, those with no maker, and those
-    ' whose name holds the search text.
+    ' whose name holds the search text; a position opens on its card.
     <Fact>
     Public Sub CatalogueFiltersPositions()
         Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
@@ -181,6 +182,10 @@ Public Class CableTests
                 kat.TextBox1.Text = "муфта"
                 Assert.Equal("М-1", kat.DataGridView1.Item(0, 0).Value)
                 Assert.Equal("Позиций: 1", kat.Label6.Text)
+                ' Opening the position shows its card in place of the list.
+                GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(kat.DataGridView1, {New DataGridViewCellEventArgs(3, 0)})
+                Assert.False(kat.SplitContainer1.Panel2Collapsed)
+                Assert.Equal("Муфта соединительная", kat.DataGridView2.Item(1, 1).Value)
             End Using
         Finally
             k.Dispose()

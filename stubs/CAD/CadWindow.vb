@@ -1,6 +1,7 @@
 ' Part of the CAD stand-in: the person at the screen. A CAD that the program makes visible shows
-' this small window; it lists the open drawings and saves the chosen one (CadDocument.Save), as the
-' user does in the CAD. Not the CAD's own window.
+' this small window; it lists the open drawings, saves the chosen one (CadDocument.Save) and selects
+' in it (its pickfirst set, answered as a pick: handles, an empty answer clears), as the user does
+' in the CAD. Not the CAD's own window.
 Imports System.Windows.Forms
 
 Namespace TELREVAN.CadStub
@@ -17,10 +18,18 @@ Namespace TELREVAN.CadStub
             Size = New Drawing.Size(360, 160)
             Dim button As New Button With {.Text = "Сохранить", .Dock = DockStyle.Bottom}
             AddHandler button.Click, Sub() If _list.SelectedItem IsNot Nothing Then CType(_list.SelectedItem, CadDocument).Save()
+            Dim pick As New Button With {.Text = "Выбрать", .Dock = DockStyle.Bottom}
+            AddHandler pick.Click, Sub() If _list.SelectedItem IsNot Nothing Then [Select](CType(_list.SelectedItem, CadDocument).PickfirstSelectionSet)
             AddHandler _timer.Tick, Sub() Fill()
             Controls.Add(_list)
             Controls.Add(button)
+            Controls.Add(pick)
             Fill()
+        End Sub
+
+        Private Shared Sub [Select](pickfirst As CadSelectionSet)
+            pickfirst.Clear()
+            pickfirst.SelectOnScreen()
         End Sub
 
         Private Sub Fill()
