@@ -129,4 +129,81 @@ Partial Public Class Исполнительная
         Catch ex As Exception
         End Try
     End Sub
+
+    ''' <summary>Окно работает с САПР главного окна и раз в секунду смотрит, что открыто в Word (Timer3).</summary>
+    Private Sub Исполнительная_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        progIDstr = Form1.progIDstr
+        rng = New Random
+        Timer3.Start()
+    End Sub
+
+    ''' <summary>
+    ''' "Обновить файл" в фоне: линии ВЛ (слои блоков опор) и КЛ (слои блоков "Кабельная линия")
+    ''' активного чертежа становятся списками линий (DataGridView5, DataGridView50).
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        Dim vl As New List(Of String), kl As New List(Of String)
+        For Each ent In Activdoc.ModelSpace
+            Try
+                If ent.ObjectName = "AcDbBlockReference" Then
+                    Dim imena As List(Of String) = If(ent.EffectiveName = "Кабельная линия", kl, If(ent.EffectiveName = "Блок_Опора_Talrivio" Or ent.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023", vl, Nothing))
+                    If imena IsNot Nothing AndAlso Not imena.Contains(ent.Layer) Then imena.Add(ent.Layer)
+                End If
+            Catch ex As Exception
+            End Try
+        Next
+        vl.Sort()
+        kl.Sort()
+        e.Result = {vl, kl}
+    End Sub
+
+    Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        Try
+            ToolStripLabel3.Text = Activdoc.Name
+        Catch ex As Exception
+            ToolStripLabel3.Text = ""
+        End Try
+        If e.Error IsNot Nothing Then Exit Sub
+        For Each imya In e.Result(0)
+            DataGridView5.Rows.Add(False, imya)
+            CheckedListBox1.Items.Add(imya)
+        Next
+        For Each imya In e.Result(1)
+            DataGridView50.Rows.Add(False, imya)
+            CheckedListBox2.Items.Add(imya)
+        Next
+    End Sub
+
+    ''' <summary>"Открыть файл" (столбец 3): документ проекта открывается в Word (MSWordPAM).</summary>
+    Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
+        If e.ColumnIndex <> 3 Or e.RowIndex < 0 Then Exit Sub
+        Try
+            MSWordPAM.Documents.Open(DataGridView1(1, e.RowIndex).Tag)
+        Catch ex As Exception
+            MSWordPAM = CreateObject("Word.Application")
+            MSWordPAM.Documents.Open(DataGridView1(1, e.RowIndex).Tag)
+        End Try
+        MSWordPAM.Visible = True
+        Timer3_Tick(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Раз в секунду: активный документ Word - WordDocPAM; VIBORdoc - номер вкладки его редактора
+    ''' (TabControl3, самое длинное название вкладки в имени файла), видной, пока он открыт; 0 - нет документа.
+    ''' </summary>
+    Private Sub Timer3_Tick(sender As Object, e As EventArgs) Handles Timer3.Tick
+        Dim v As Integer = 0, dlina As Integer = 0
+        Try
+            WordDocPAM = MSWordPAM.ActiveDocument
+            For Each t As TabPage In TabControl3.TabPages
+                If WordDocPAM.Name.Contains(t.Text) And t.Text.Length > dlina Then v = TabControl3.TabPages.IndexOf(t) + 1 : dlina = t.Text.Length
+            Next
+        Catch ex As Exception
+        End Try
+        If v <> VIBORdoc Then
+            VIBORdoc = v
+            SplitContainer3.Visible = v > 0
+            If v > 0 Then TabControl3.SelectedIndex = v - 1
+        End If
+    End Sub
 End Class

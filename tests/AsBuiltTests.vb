@@ -120,4 +120,34 @@ Public Class AsBuiltTests
             Assert.Equal({True, False}, {CBool(f.DataGridView1.Item(0, 0).Value), CBool(f.DataGridView1.Item(0, 1).Value)})
         End Using
     End Sub
+    ' ЗАПОЛНИТЬ: the pole list opened from the project list ("Открыть файл") gets its editor (Timer3);
+    ' the ticked line's poles, read from the drawing of the running CAD, fill its table, and the
+    ' document saved in Word holds them.
+    <Fact>
+    Public Sub FillWritesPolesOfTickedLineIntoOpenedDocument()
+        Dim project As String = Папка()
+        Dim doc As String = Path.Combine(project, "05 Ведомость опор ВЛ.docx")
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(AsBuiltTests).Assembly.Location), "Файлы", "Ведомость опор.docx"), doc)
+        Dim dwg As String = Path.Combine(project, "Линия.dwg")
+        File.WriteAllText(dwg, "TELREVAN CAD stand-in drawing" & vbLf & "ENTITY" & vbTab & "A1" & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=VL1" & vbTab & "Name=Блок_Опора_Нилед" & vbLf &
+            String.Concat(Enumerable.Range(0, 12).Select(Function(i) vbTab & "ATTRIB" & vbTab & "A" & i & vbTab & If(i = 1, "{\LN-7}\PА1", "") & vbTab & vbLf)))
+        TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(dwg)
+        Using f As New TELREVAN.Исполнительная(), user As New Ответчик(DialogResult.Yes)
+            f.Show()
+            f.progIDstr = "AutoCAD.Application"
+            f.put = project
+            f.ZAPOLNITPROEKT()
+            GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(3, 0)})
+            Assert.Equal(2, f.VIBORdoc)
+            f.DataGridView5.Rows.Add(True, "VL1")
+            f.ToolStripButton7.PerformClick()
+            f.WordDocPAM.Save()
+            f.MSWordPAM.Quit()
+        End Using
+        Using d = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(doc, False)
+            Dim rows = d.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableRow).Select(Function(r) r.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableCell).Select(Function(c) c.InnerText).Take(2).ToArray).ToList
+            Assert.Equal({"1.", "VL1"}, rows(2))
+            Assert.Equal("7", rows(3)(0))
+        End Using
+    End Sub
 End Class
