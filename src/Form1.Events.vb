@@ -113,6 +113,10 @@ Partial Public Class Form1
         Электрика.Show()
     End Sub
 
+    Private Sub ToolStripMenuItem77_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem77.Click
+        Механика.Show()
+    End Sub
+
     Private Sub ToolStripMenuItem76_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem76.Click
         Исполнительная.Show()
     End Sub

@@ -1090,7 +1090,7 @@ Partial Public Class Form1
         Me.ToolStripMenuItem75.Name = "ToolStripMenuItem75"
         Me.ToolStripMenuItem75.Text = "Электрический расчёт"
         Me.ToolStripMenuItem77.Name = "ToolStripMenuItem77"
-        Me.ToolStripMenuItem77.Text = "Пункт 77"
+        Me.ToolStripMenuItem77.Text = "Механический расчёт"
         Me.ToolStripMenuItem76.Name = "ToolStripMenuItem76"
         Me.ToolStripMenuItem76.Text = "Исполнительная документация"
         Me.ToolStripMenuItem78.Name = "ToolStripMenuItem78"

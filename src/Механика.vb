@@ -136,7 +136,8 @@ Public Class Механика
         End Try
     End Sub
 
-    ''' <summary>Adds a pole column, and before it the span from the last pole (50 m).</summary>
+    ''' <summary>Adds a pole column, and before it the span from the last pole (50 m). The Tag of row 2,
+    ''' the height factor of the wind pressure on the pole (qn of Механика_нагрузки), starts at 1.</summary>
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Try
             Dim n As Integer = DataGridView2P.ColumnCount \ 2 + 1
@@ -153,6 +154,9 @@ Public Class Механика
                 grid.Item(c, 0).Value = "Оп." & n
                 grid.Item(c, 0).Tag = ""
                 grid.Item(c, 2).Value = ""
+                grid.Item(c, 3).Value = ""
+                grid.Item(c, 14).Value = ""
+                grid.Item(c, 2).Tag = "1"
                 grid.Item(c, 4).Value = If(n = 1, "А", "")
                 grid.Item(c, 5).Tag = ""
                 grid.Item(c, 12).Value = TextBox18.Text
@@ -162,6 +166,103 @@ Public Class Механика
         Catch ex As Exception
         End Try
     End Sub
+
+    Const БЛОК As String = "Блок_ЛЭП_ПРО_Опора2023"
+
+    ''' <summary>
+    ''' The window works on the drawing of the main window: its document takes the picks
+    ''' (Activdoc) and holds the pole blocks that the pole and profile editors read by the handles
+    ''' in row 0 (Activdoc99). ComboBox11 lists the layers that hold poles, a line each.
+    ''' </summary>
+    Private Sub Механика_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Try
+            Activdoc = Form1.Activdoc
+            Activdoc99 = Form1.Activdoc
+            Dim ms As Object = Activdoc.ModelSpace
+            For i As Integer = 0 To ms.Count - 1
+                If ms.Item(i).EffectiveName = БЛОК AndAlso Not ComboBox11.Items.Contains(ms.Item(i).Layer) Then ComboBox11.Items.Add(ms.Item(i).Layer)
+            Next
+            If ComboBox11.Items.Count > 0 Then ComboBox11.SelectedIndex = 0
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reads the line of layer ComboBox11: a pole column per block in drawing order (number
+    ''' ОПОРА6 as header, handle in the Tag of row 0, type ОПОРА5 in row 2), the span between two
+    ''' poles in row 8, and the wires of the first pole (ОПОРА3, "х(марка)") in DataGridView8,
+    ''' 8P and 81, with their catalogue data (Первоначальная_База.DataGridView5) in MASPROVODP.
+    ''' </summary>
+    Private Sub ComboBox11_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox11.SelectedIndexChanged
+        Try
+            For Each grid As DataGridView In {DataGridView2P, DataGridView1P}
+                While grid.ColumnCount > 1
+                    grid.Columns.RemoveAt(1)
+                End While
+            Next
+            For Each grid As DataGridView In {DataGridView8, DataGridView8P, DataGridView81}
+                grid.Rows.Clear()
+            Next
+            Dim ms As Object = Activdoc.ModelSpace
+            Dim p0() As Double = Nothing
+            For i As Integer = 0 To ms.Count - 1
+                Dim b As Object = ms.Item(i)
+                If b.EffectiveName <> БЛОК OrElse b.Layer <> ComboBox11.Text Then Continue For
+                Dim att As Object = b.GetAttributes
+                If DataGridView8.RowCount = 0 Then
+                    For Each m As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(att(3).TextString, "\(([^()]+)\)")
+                        Dim name As String = m.Groups(1).Value
+                        Dim n As Integer = DataGridView8.Rows.Add(CStr(DataGridView8.RowCount + 1), name)
+                        DataGridView8P.Rows.Add(True, "Провод", name, True, CStr(n + 1))
+                        DataGridView81.Rows.Add(CStr(n + 1), name, name, "", CStr(n + 1))
+                        For Each r As DataGridViewRow In Первоначальная_База.DataGridView5.Rows
+                            If r.Cells(1).Value & " " & r.Cells(2).Value <> name Then Continue For
+                            Dim f(16) As String
+                            Dim cols() As Integer = {4, 3, 11, 15, 18, 19, 20, 23, 24, 8}
+                            For k As Integer = 0 To 9
+                                f(k) = "" & r.Cells(cols(k)).Value
+                            Next
+                            f(14) = "Провод" : f(15) = name
+                            MASPROVODP(n) = String.Join("^", f)
+                        Next
+                    Next
+                End If
+                ToolStripButton1_Click(Nothing, Nothing)
+                Dim c As Integer = DataGridView1P.ColumnCount - 1
+                Dim p() As Double = b.InsertionPoint
+                For Each grid As DataGridView In {DataGridView2P, DataGridView1P}
+                    grid.Columns(c).HeaderText = att(6).TextString
+                    grid.Item(c, 0).Value = att(6).TextString
+                    grid.Item(c, 0).Tag = b.Handle
+                    grid.Item(c, 2).Value = att(5).TextString
+                    If c > 1 Then grid.Item(c - 1, 8).Value = Format(Math.Sqrt((p(0) - p0(0)) ^ 2 + (p(1) - p0(1)) ^ 2), "0.00")
+                Next
+                p0 = p
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The loads per metre that each wire of DataGridView81 brings to the pole in column c, in the
+    ''' Tag of row 17 as "ff*fx*k_d*d_otv" records joined by "^" (Механика_нагрузки multiplies them
+    ''' by its wind and weight spans): the weight ff = 9,81·m/1000, no ice fx = 0, k_d = 1, and
+    ''' the wind d_otv = W·d/1000, W the wind pressure (TextBox5, or v²/1,6 from TextBox4, as
+    ''' Механика_нагрузки takes it). Returns the span of the pole, half the spans beside it.
+    ''' </summary>
+    Public Function НАГРУЗКИ(ByVal c As Integer) As Double
+        Dim lw As Double = 0
+        If c > 1 Then lw += ЧИСЛО(DataGridView1P.Item(c - 1, 8).Value) / 2
+        If c + 1 < DataGridView1P.ColumnCount Then lw += ЧИСЛО(DataGridView1P.Item(c + 1, 8).Value) / 2
+        Dim w As Double = If(TextBox5.Text = "", ЧИСЛО(TextBox4.Text) ^ 2 / 1.6, ЧИСЛО(TextBox5.Text))
+        Dim rec As New List(Of String)
+        For i As Integer = 0 To DataGridView81.RowCount - 1
+            Dim f() As String = ("" & MASPROVODP(CInt(DataGridView81.Item(4, i).Value) - 1) & "^^").Split("^"c)
+            rec.Add(Format(9.81 * ЧИСЛО(f(0)) / 1000, "0.000") & "*0*1*" & Format(w * ЧИСЛО(f(1)) / 1000, "0.000"))
+        Next
+        DataGridView1P.Item(c, 17).Tag = String.Join("^", rec)
+        Return lw
+    End Function
 
     ''' <summary>Column of the selected pole (an odd column), or the first pole.</summary>
     Private Function ОПОРА() As Integer
@@ -185,11 +286,34 @@ Public Class Механика
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Opens the loads on the selected pole, filled from the line: its wind and weight span, the
+    ''' wires on its two sides (the Tag of row 5) and their loads (НАГРУЗКИ); then it computes,
+    ''' and each change of its data recomputes (MOZHNO = 0).
+    ''' </summary>
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
         Try
             Dim f As New Механика_нагрузки
             f.NOMER = ОПОРА()
+            f.TextBox15.Text = Format(НАГРУЗКИ(f.NOMER), "0.00")
+            f.TextBox16.Text = f.TextBox15.Text
+            For c As Integer = 1 To DataGridView1P.ColumnCount - 1 Step 2
+                f.ToolStripComboBox1.Items.Add(DataGridView1P.Columns(c).HeaderText)
+            Next
+            f.ToolStripComboBox1.SelectedIndex = (f.NOMER - 1) \ 2
+            Dim sides() As String = ("" & DataGridView1P.Item(f.NOMER, 5).Tag & "^").Split("^"c)
+            For s As Integer = 0 To 1
+                Dim v() As String = sides(s).Split("*"c)
+                For k As Integer = 0 To v.Length - 4 Step 4
+                    Dim name As String = DataGridView8(1, CInt(v(k + 3)) - 1).Value & " - №" & v(k + 3)
+                    Dim combo As DataGridViewComboBoxColumn = If(s = 0, f.DataGridView50.Columns(3), f.DataGridView51.Columns(0))
+                    If Not combo.Items.Contains(name) Then combo.Items.Add(name)
+                    If s = 0 Then f.DataGridView50.Rows.Add(v(k), v(k + 1), v(k + 2), name) Else f.DataGridView51.Rows.Add(name, v(k), v(k + 1), v(k + 2))
+                Next
+            Next
+            f.MOZHNO = 0
             f.Show(Me)
+            f.RASCHET()
         Catch ex As Exception
         End Try
     End Sub

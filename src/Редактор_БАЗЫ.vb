@@ -18,6 +18,38 @@ Partial Public Class Редактор_БАЗЫ
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Mono leaves the byte() fields (photos) out when it builds the columns of a loaded table and
+    ''' builds them again when the grid is shown, so the columns the comparison indexes would
+    ''' shift: each photo column is put back after the field that comes before it in the table.
+    ''' </summary>
+    Private Sub Фото_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DataGridView20.DataBindingComplete, DataGridView30.DataBindingComplete, DataGridView40.DataBindingComplete, DataGridView50.DataBindingComplete
+        Dim grid As DataGridView = CType(sender, DataGridView)
+        Dim table As DataTable = TryCast(grid.DataSource, DataTable)
+        If table Is Nothing Then Exit Sub
+        For Each c As DataColumn In table.Columns
+            If c.DataType IsNot GetType(Byte()) Then Continue For
+            Dim prev As String = If(c.Ordinal = 0, Nothing, table.Columns(c.Ordinal - 1).ColumnName)
+            Dim col As DataGridViewColumn = If(grid.Columns.Contains(c.ColumnName), grid.Columns(c.ColumnName), New DataGridViewImageColumn With {.Name = c.ColumnName, .DataPropertyName = c.ColumnName, .HeaderText = c.ColumnName})
+            If col.Index >= 0 AndAlso col.Index = If(prev Is Nothing, 0, grid.Columns(prev).Index + 1) Then Continue For
+            If col.Index >= 0 Then grid.Columns.Remove(col)
+            grid.Columns.Insert(If(prev Is Nothing, 0, grid.Columns(prev).Index + 1), col)
+        Next
+    End Sub
+
+    Private Shared ReadOnly ПустоеИзображение As New Bitmap(1, 1)
+
+    ''' <summary>
+    ''' An image cell holding DBNull (an empty photo, or the add mark the comparison hides) shows
+    ''' nothing: Mono would convert DBNull to an image, fail and stop painting the window.
+    ''' </summary>
+    Private Sub Изображение_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles DataGridView1.CellFormatting, DataGridView2.CellFormatting, DataGridView3.CellFormatting, DataGridView4.CellFormatting, DataGridView5.CellFormatting, DataGridView10.CellFormatting, DataGridView20.CellFormatting, DataGridView30.CellFormatting, DataGridView40.CellFormatting, DataGridView50.CellFormatting
+        If TypeOf e.Value Is DBNull AndAlso TypeOf CType(sender, DataGridView).Columns(e.ColumnIndex) Is DataGridViewImageColumn Then
+            e.Value = ПустоеИзображение
+            e.FormattingApplied = True
+        End If
+    End Sub
+
     Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
         ФильтрТаблицы(DataGridView10, 9, ComboBox2.SelectedIndex)
     End Sub

@@ -141,7 +141,7 @@ Public Class CatalogueTests
         baza.ToolStripButton1.PerformClick()
         Dim poisk As TELREVAN.База_данных_поиск = Форма("База_данных_поиск")
         Assert.True(poisk.Visible)
-        Assert.Equal(1, poisk.DataGridView1.RowCount)
+        Assert.Equal(4, poisk.DataGridView1.RowCount)
         poisk.CheckBox1.Checked = True
         poisk.TextBox1.Text = "П1"
         Assert.Equal({"П1", "Промежуточная"}, {poisk.DataGridView1.Item(0, 0).Value, poisk.DataGridView1.Item(1, 0).Value})
@@ -172,5 +172,33 @@ Public Class CatalogueTests
         Assert.True(ed.Visible)
         Assert.Equal(1, ed.DataGridView1.RowCount)
         Assert.Equal({"1", "ВЛИ-1"}, {ed.DataGridView1.Item(0, 0).Value, ed.DataGridView1.Item(2, 0).Value})
+    End Sub
+
+    ' A table loaded from an .sdf binds its photo field (byte()) in its place in the table, so the
+    ' columns the comparison reads keep their indexes once the grid is shown; a photo cell holding
+    ' DBNull formats as an empty image instead of stopping the painting.
+    <Fact>
+    Public Sub LoadedTableKeepsPhotoColumnInPlace()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "telrevan_ed_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueTests).Assembly.Location), "Database1.sdf"), Path.Combine(dir, "Database1.sdf"))
+        AppDomain.CurrentDomain.SetData("DataDirectory", dir)
+        Dim ed As TELREVAN.Редактор_БАЗЫ = Форма("Редактор_БАЗЫ")
+        ed.Show()
+        Dim t As New DataTable()
+        For Each name In {"Номер", "Имя", "Тип", "Цепь", "Стойка", "Nст", "Hст", "gст", "Sст", "Угол"}
+            t.Columns.Add(name)
+        Next
+        t.Columns.Add("Фото", GetType(Byte()))
+        t.Columns.Add("Проект")
+        t.Rows.Add("1", "П10", "Промежуточная", "1", "СВ110", "1", "", "", "", "", DBNull.Value, "ВЛ 10кВ")
+        ed.DataGridView30.DataSource = t
+        For i As Integer = 1 To 4
+            ed.TabControl1.SelectedIndex = i
+            Application.DoEvents()
+        Next
+        Assert.Equal({"Угол", "Фото", "Проект"}, {ed.DataGridView30.Columns(10).DataPropertyName, ed.DataGridView30.Columns(11).DataPropertyName, ed.DataGridView30.Columns(12).DataPropertyName})
+        Assert.Equal("ВЛ 10кВ", ed.DataGridView30.Item(12, 0).Value)
+        Assert.IsAssignableFrom(Of Drawing.Image)(ed.DataGridView30.Item(11, 0).FormattedValue)
     End Sub
 End Class

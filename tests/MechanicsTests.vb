@@ -40,6 +40,83 @@ Public Class MechanicsTests
         End Try
     End Sub
 
+    ' J11 from a drawn line: the window opens on the main window's drawing and reads its poles,
+    ' spans and wire (with the catalogue's data); the loads window of a pole with a wire placed on
+    ' it gets its wind span and the wire's loads, and computes the moments.
+    <Fact>
+    Public Sub LoadsOnPoleOfDrawnLine()
+        Dim block As New System.Text.StringBuilder("BLOCK" & vbTab & "Блок_ЛЭП_ПРО_Опора2023" & vbLf)
+        For i As Integer = 0 To 20
+            block.Append(vbTab & "ATTDEF" & vbTab & "ОПОРА" & i & vbTab & vbTab & vbLf)
+        Next
+        For i As Integer = 0 To 9
+            block.Append(vbTab & "DYNPROP" & vbTab & "Параметр" & i & vbTab & "0" & vbLf)
+        Next
+        Dim doc As Object = ProfilesTests.OpenDrawing(block.ToString())
+        For Each pole In {({0.0, "А1", "N-1"}), ({100.0, "П1", "N-2"}), ({160.0, "А1", "N-3"})}
+            Dim b As Object = doc.ModelSpace.InsertBlock(New Double() {CDbl(pole(0)), 0, 0}, "Блок_ЛЭП_ПРО_Опора2023", 1, 1, 1, 0)
+            b.Layer = "VL1"
+            Dim att As Object = b.GetAttributes()
+            att(3).TextString = "х(СИП-2 3х35+1х54,6)"
+            att(5).TextString = pole(1)
+            att(6).TextString = pole(2)
+        Next
+        Dim work As String = IO.Path.Combine(IO.Path.GetTempPath(), "telrevan_mech_" & Guid.NewGuid().ToString("N") & ".db")
+        IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        TELREVAN.My.MyProject.Forms.Первоначальная.SQLite_DB = "Data Source=" & work
+        TELREVAN.My.MyProject.Forms.Первоначальная.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+        TELREVAN.My.MyProject.Forms.Form1.Activdoc = doc
+        Dim m = TELREVAN.My.MyProject.Forms.Механика
+        Try
+            m.Show()
+            Assert.Equal("VL1", m.ComboBox11.Text)
+            Assert.Equal({"N-1", "N-2", "N-3"}, {m.DataGridView1P.Columns(1).HeaderText, m.DataGridView1P.Columns(3).HeaderText, m.DataGridView1P.Columns(5).HeaderText})
+            Assert.Equal({"100,00", "60,00"}, {m.DataGridView2P.Item(2, 8).Value, m.DataGridView2P.Item(4, 8).Value})
+            Assert.Equal("П1", m.DataGridView1P.Item(3, 2).Value)
+            Assert.Equal("СИП-2 3х35+1х54,6", m.DataGridView81.Item(1, 0).Value)
+            Assert.StartsWith("480^26^", m.MASPROVODP(0))
+            m.DataGridView1P.Item(3, 5).Tag = "Крюк*8000*0*1^"
+            m.DataGridView1P.Item(3, 6).Value = "10"
+            m.DataGridView2P.CurrentCell = m.DataGridView2P.Item(3, 0)
+            m.ToolStripButton3.PerformClick()
+            Dim f = Application.OpenForms.OfType(Of TELREVAN.Механика_нагрузки)().Single()
+            Try
+                Assert.Equal("80,00", f.TextBox15.Text)
+                Assert.Equal("4,709*0*1*10,156", m.DataGridView1P.Item(3, 17).Tag)
+                Assert.Equal("СИП-2 3х35+1х54,6 - №1", f.DataGridView50.Item(3, 0).Value)
+                For Each box In {f.TextBox1, f.TextBox2, f.TextBox3, f.TextBox4, f.TextBox5, f.TextBox6, f.TextBox7, f.TextBox8, f.TextBox9, f.TextBox10, f.TextBox11, f.TextBox12, f.TextBox13, f.TextBox14}
+                    box.Text = "1"
+                Next
+                f.TextBox16.Text = "80"
+                ' q = qn·F·Kv·Nkr = 1·160·1·1 (the wind floor); the wire adds 10,156 N/m · 80 m to the
+                ' horizontal forces, ql = (q + qn1·q)·Kh·Kw·γ = 320 N.
+                Assert.Equal("160,00", f.TextBoxR1.Text)
+                Assert.Equal("1132,48", f.TextBoxR9.Text)
+            Finally
+                f.Dispose()
+            End Try
+            ' The pole editor writes the pole's height back to its column.
+            m.ToolStripButton2.PerformClick()
+            Using p = Application.OpenForms.OfType(Of TELREVAN.Механика_Редактор_опоры)().Single()
+                p.TextBox1.Text = "11"
+                p.Button2.PerformClick()
+            End Using
+            Assert.Equal("11", m.DataGridView1P.Item(3, 6).Value)
+            ' The profile editor reads the spans from the blocks, and a new number goes to the
+            ' column and to the pole's label in the drawing.
+            Using pr As New TELREVAN.Механика_редактор_профиля()
+                pr.Show()
+                Assert.Equal("100,00", pr.TextBox4.Text)
+                pr.TextBox2.Text = "7"
+                Assert.Equal("7", m.DataGridView2P.Columns(1).HeaderText)
+                Assert.StartsWith("{\LОпора №7}", doc.HandleToObject(m.DataGridView2P.Item(1, 0).Tag).GetAttributes()(1).TextString)
+            End Using
+        Finally
+            m.Dispose()
+            IO.File.Delete(work)
+        End Try
+    End Sub
+
     ' The stress γ·L²/(8·f) is checked against 40 % of the breaking stress (80 MPa here).
     <Fact>
     Public Sub WireStressAgainstAllowed()
