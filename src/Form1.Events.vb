@@ -117,7 +117,7 @@ Partial Public Class Form1
         Электрика.Show()
     End Sub
 
-    Private Sub ToolStripMenuItem77_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem77.Click
+    Private Sub ToolStripMenuItem56_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem56.Click
         Механика.Show()
     End Sub
 

@@ -939,7 +939,7 @@ Partial Public Class Form1
         Me.TabPage10.Name = "TabPage10"
         Me.TabPage10.Text = "Стойка"
         Me.ToolStripMenuItem56.Name = "ToolStripMenuItem56"
-        Me.ToolStripMenuItem56.Text = "Пункт 56"
+        Me.ToolStripMenuItem56.Text = "Механический расчёт"
         Me.Button12.Name = "Button12"
         Me.Button12.Text = "Применить"
         Me.ComboBox16.Name = "ComboBox16"
@@ -1090,7 +1090,7 @@ Partial Public Class Form1
         Me.ToolStripMenuItem75.Name = "ToolStripMenuItem75"
         Me.ToolStripMenuItem75.Text = "Электрический расчёт"
         Me.ToolStripMenuItem77.Name = "ToolStripMenuItem77"
-        Me.ToolStripMenuItem77.Text = "Механический расчёт"
+        Me.ToolStripMenuItem77.Text = "Пункт 77"
         Me.ToolStripMenuItem76.Name = "ToolStripMenuItem76"
         Me.ToolStripMenuItem76.Text = "Исполнительная документация"
         Me.ToolStripMenuItem78.Name = "ToolStripMenuItem78"
@@ -1428,7 +1428,7 @@ Partial Public Class Form1
         Me.TabPage7.Controls.Add(Me.ComboBox15)
         Me.TabPage7.Controls.Add(Me.Label34)
         Me.TabControl2.TabPages.Add(Me.TabPage10)
-        Me.ToolStripSplitButton4.DropDownItems.Add(Me.ToolStripMenuItem56)
+        Me.ToolStripSplitButton6.DropDownItems.Add(Me.ToolStripMenuItem56)
         Me.TabPage10.Controls.Add(Me.Button12)
         Me.TabPage10.Controls.Add(Me.ComboBox16)
         Me.TabPage10.Controls.Add(Me.Label38)
