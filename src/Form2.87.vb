@@ -10,7 +10,9 @@ Partial Public Class Form2
     Sub IZMPROVOD()
         Try
             DataGridView8.ClearSelection()
-            DataGridView8.CurrentCell = Nothing
+            ' Raised by the commit of an edit, the grid cannot leave the cell from here (.NET
+            ' refuses the reentrant call, Mono would lose the cell), so the cell is left only after.
+            If Not DataGridView8.IsCurrentCellInEditMode Then DataGridView8.CurrentCell = Nothing
             ' And evaluates both sides, so Rows(rr) is read even when colum isn't 0. If rr is out
             ' of range, control jumps straight to the reset at the end.
             If colum = 0 And DataGridView8.Rows(rr).Cells(0).Value <> "" Then

@@ -605,4 +605,14 @@ Partial Public Class Form2
         Catch ex As Exception
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Picture cells of the specification grids hold DBNull where a row has no picture (the project
+    ''' row of ComboBox100, the section rows); they show the style's null picture or none, as .NET
+    ''' formats DBNull, which Mono's image cell cannot convert.
+    ''' </summary>
+    Private Sub DataGridView_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles DataGridView2.CellFormatting,
+        DataGridView5.CellFormatting, DataGridView13.CellFormatting, DataGridView130.CellFormatting, DataGridView500.CellFormatting
+        If e.Value Is DBNull.Value Then e.Value = TryCast(e.CellStyle.NullValue, Image) : e.FormattingApplied = True
+    End Sub
 End Class

@@ -130,4 +130,38 @@ Public Class CalculationsTests
             Assert.Equal("СИП-2 3х50; СИП-4 4х16", g.Item(4, 0).Value)
         End Using
     End Sub
+
+    ' A wire picked by hand from the cell's list of DataGridView8 is committed and ticked in its row.
+    <Fact>
+    Public Sub WirePickedFromListIsTaken()
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.DataGridView8.RowCount = 1
+            CType(f.DataGridView8(0, 0), DataGridViewComboBoxCell).Items.Add("СИП-2 3х35+1х54,6")
+            f.rr = 0 : f.colum = 0
+            f.DataGridView8.CurrentCell = f.DataGridView8(0, 0)
+            f.DataGridView8.BeginEdit(True)
+            CType(f.DataGridView8.EditingControl, ComboBox).SelectedIndex = 0
+            f.DataGridView8.EndEdit()
+            Assert.Equal("СИП-2 3х35+1х54,6", f.DataGridView8(0, 0).Value)
+            Assert.Equal(True, f.DataGridView8(2, 0).Value)
+        End Using
+    End Sub
+
+    ' Choosing a project on the preliminary specification paints its first row, whose pictures are
+    ' empty: the cells show the style's null picture, if it is one.
+    <Fact>
+    Public Sub ProjectRowPaintsWithEmptyPictures()
+        Dim work As String = IO.Path.Combine(IO.Path.GetTempPath(), "telrevan_f2_" & Guid.NewGuid().ToString("N") & ".db")
+        IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(CalculationsTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        TELREVAN.My.MyProject.Forms.Первоначальная.SQLite_DB = "Data Source=" & work
+        TELREVAN.My.MyProject.Forms.Первоначальная.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+        Using f As New TELREVAN.Form2(), picture As New Drawing.Bitmap(f.DataGridView2.Width, f.DataGridView2.Height)
+            f.ComboBox100.Items.Add("ВЛИ 0,4кВ СИП")
+            f.ComboBox100.SelectedIndex = 0
+            Assert.Equal("ВЛИ 0,4кВ СИП", f.DataGridView2(0, 0).Value)
+            f.DataGridView2.DrawToBitmap(picture, New Drawing.Rectangle(0, 0, picture.Width, picture.Height))
+            Assert.Same(TryCast(f.DataGridView2(3, 0).InheritedStyle.NullValue, Drawing.Image), f.DataGridView2(3, 0).FormattedValue)
+        End Using
+    End Sub
 End Class
