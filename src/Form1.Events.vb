@@ -92,6 +92,35 @@ Partial Public Class Form1
         Линии.Show(Me)
     End Sub
 
+    ''' <summary>
+    ''' The lines of the active drawing (the layers of its pole blocks) are read in the background
+    ''' into the list of lines (ComboBox6); the line chosen before the refresh stays chosen.
+    ''' </summary>
+    Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+        Dim imena As New List(Of String)
+        For Each ent In Activdoc.ModelSpace
+            If BackgroundWorker1.CancellationPending Then e.Cancel = True : Exit Sub
+            Try
+                If ent.ObjectName = "AcDbBlockReference" AndAlso (ent.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023" Or ent.EffectiveName = "Блок_Опора_Нилед") AndAlso Not imena.Contains(ent.Layer) Then imena.Add(ent.Layer)
+            Catch ex As Exception
+            End Try
+        Next
+        imena.Sort()
+        e.Result = imena
+    End Sub
+
+    Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        ComboBox6.Items.Clear()
+        ComboBox6.Text = ""
+        If e.Error Is Nothing AndAlso Not e.Cancelled Then ComboBox6.Items.AddRange(DirectCast(e.Result, List(Of String)).ToArray)
+        If ComboBox6.Items.Contains(OLDNameLin) Then ComboBox6.SelectedItem = OLDNameLin
+    End Sub
+
+    ''' <summary>One line chosen in the list is the line (Namelinii) that the commands work on.</summary>
+    Private Sub ComboBox6_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox6.SelectedIndexChanged
+        If linii = 0 AndAlso ComboBox6.SelectedIndex >= 0 AndAlso ComboBox6.Text <> "Идет обработка файла...!" Then Namelinii = ComboBox6.Text
+    End Sub
+
     Private Sub ToolStripButton20_Click(sender As Object, e As EventArgs) Handles ToolStripButton20.Click
         Экспресс_панель.Show()
     End Sub

@@ -530,6 +530,7 @@ Partial Public Class Form1
         Me.RadioButton1.Name = "RadioButton1"
         Me.RadioButton1.Text = "Все линии"
         Me.ComboBox6.Name = "ComboBox6"
+        Me.BackgroundWorker1.WorkerSupportsCancellation = True
         Me.Label14.Name = "Label14"
         Me.Label14.Text = "Имя линии (выбор одной линии):"
         Me.ToolStripButton6.Name = "ToolStripButton6"

@@ -87,15 +87,15 @@ Public Class Редактор_Список_опор
                 ' C: "A1*A11*a1*a2*B0*B1*B2*C0*C1*C2". If no base row matches A, A contributes
                 ' nothing.
                 For he = 0 To Спецификация.DataGridView1.Rows.Count - 1
-                    ' With a single row, index 0 is also the last index, so this branch wins and
-                    ' the base-grid lookup never runs.
-                    If he = Спецификация.DataGridView1.Rows.Count - 1 Then
+                    ' The first row always goes through the base-grid lookup, also when it is the
+                    ' only row.
+                    If he = Спецификация.DataGridView1.Rows.Count - 1 And he > 0 Then
                         mp = mp + Спецификация.DataGridView1.Item(0, he).Value + "*" + Спецификация.DataGridView1.Item(1, he).Value + "*" + Спецификация.DataGridView1.Item(2, he).Value
                     Else
                         If he = 0 Then
                             For she = 0 To Первоначальная_База.DataGridView4.Rows.Count - 1
                                 If Первоначальная_База.DataGridView4.Item(1, she).Value + " " + Первоначальная_База.DataGridView4.Item(11, she).Value = Спецификация.DataGridView1.Item(0, he).Value Then
-                                    mp = mp + Первоначальная_База.DataGridView4.Item(1, she).Value + "*" + Первоначальная_База.DataGridView4.Item(11, she).Value + "*" + Спецификация.DataGridView1.Item(1, he).Value + "*" + Спецификация.DataGridView1.Item(2, he).Value + "*"
+                                    mp = mp + Первоначальная_База.DataGridView4.Item(1, she).Value + "*" + Первоначальная_База.DataGridView4.Item(11, she).Value + "*" + Спецификация.DataGridView1.Item(1, he).Value + "*" + Спецификация.DataGridView1.Item(2, he).Value + If(he < Спецификация.DataGridView1.Rows.Count - 1, "*", "")
                                     Exit For
                                 End If
                             Next
@@ -105,7 +105,7 @@ Public Class Редактор_Список_опор
                     End If
 
                     If he = 0 Then
-                        mpg = Спецификация.DataGridView1.Item(3, he).Value
+                        mpg = Спецификация.DataGridView1.Item(3, he).Value & ""
                     Else
                         mpg = mpg + "*" + Спецификация.DataGridView1.Item(3, he).Value
                     End If

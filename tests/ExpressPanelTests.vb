@@ -127,4 +127,32 @@ Public Class ExpressPanelTests
             Assert.Equal(expected, box.Text)
         End Using
     End Sub
+
+    ' J8, choosing the line: the main window's line list holds the layers of the drawing's pole
+    ' blocks once its route tab is opened, and the panel's "Выберите линию!" offers them.
+    <Fact>
+    Public Sub PanelOffersTheDrawingsLines()
+        Dim drawing = Path.Combine(Path.GetTempPath(), "telrevan_ep_" & Guid.NewGuid().ToString("N") & ".dwg")
+        File.WriteAllText(drawing, "TELREVAN CAD stand-in drawing" & vbLf & "BLOCK" & vbTab & "Блок_ЛЭП_ПРО_Опора2023" & vbLf & "BLOCK" & vbTab & "Рамка" & vbLf)
+        Dim doc As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(drawing)
+        File.Delete(drawing)
+        For Each pole In {"ВЛ-2", "ВЛ-1", "ВЛ-2", "Рамки"}
+            doc.ModelSpace.InsertBlock(New Double() {0, 0, 0}, If(pole = "Рамки", "Рамка", "Блок_ЛЭП_ПРО_Опора2023"), 1, 1, 1, 0).Layer = pole
+        Next
+        Dim main = TELREVAN.My.MyProject.Forms.Form1
+        main.Activdoc = doc
+        ' The route tab is opened; a tab control with no window yet raises no event itself.
+        main.TabControl1.SelectedIndex = 2
+        GetType(TabControl).GetMethod("OnSelectedIndexChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.TabControl1, {EventArgs.Empty})
+        Dim until = Date.Now.AddSeconds(10)
+        Do While (main.BackgroundWorker1.IsBusy OrElse main.ComboBox6.Items.Contains("Идет обработка файла...!")) AndAlso Date.Now < until
+            Application.DoEvents()
+        Loop
+        Assert.Equal({"ВЛ-1", "ВЛ-2"}, main.ComboBox6.Items.Cast(Of Object).Select(Function(o) CStr(o)).ToArray())
+        Dim panel = TELREVAN.My.MyProject.Forms.Экспресс_панель
+        panel.ToolStripDropDownButton3.ShowDropDown()
+        Assert.Equal({"ВЛ-1", "ВЛ-2"}, panel.ToolStripDropDownButton3.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToArray())
+        panel.ToolStripDropDownButton3.DropDownItems(1).PerformClick()
+        Assert.Equal("ВЛ-2", panel.Namelinii)
+    End Sub
 End Class

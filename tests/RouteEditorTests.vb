@@ -110,4 +110,30 @@ Public Class RouteEditorTests
         Assert.Equal(0, check.DataGridView1.RowCount)
         editor.DataGridView1.Rows.Clear()
     End Sub
+
+    ' J7, "Применить к опорам": a one-row specification reaches each ticked pole as
+    ' "mark*plant*count*unit", and an empty wire sign as "", the forms that the editor reads back
+    ' when the pole is opened again.
+    <Fact>
+    Public Sub ApplyingOneRowSpecificationKeepsMarkAndPlantApart()
+        Dim posts = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView4
+        If posts.ColumnCount < 12 Then posts.ColumnCount = 12
+        Dim post = posts.Rows.Add()
+        posts.Item(1, post).Value = "СВ95-3"
+        posts.Item(11, post).Value = "НИЛЕД"
+        Dim spec = TELREVAN.My.MyProject.Forms.Спецификация
+        spec.DataGridView1.Rows.Clear()
+        spec.DataGridView1.Rows.Add("СВ95-3 НИЛЕД", "2", "шт.")
+        Dim editor = TELREVAN.My.MyProject.Forms.Редактор
+        Dim r = Опора(editor, "2", "0; 0", "1; 0", "1")
+        Dim list = TELREVAN.My.MyProject.Forms.Редактор_Список_опор
+        list.CheckedListBox1.Items.Clear()
+        list.CheckedListBox1.Items.Add("N-2", True)
+        list.MASOP(0) = r
+        GetType(Button).GetMethod("OnClick", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance).Invoke(list.Button1, {EventArgs.Empty})
+        Assert.Equal("СВ95-3*НИЛЕД*2*шт.", editor.DataGridView1.Item(18, r).Value)
+        Assert.Equal("", editor.DataGridView1.Item(11, r).Tag)
+        posts.Rows.RemoveAt(post)
+        editor.DataGridView1.Rows.Clear()
+    End Sub
 End Class
