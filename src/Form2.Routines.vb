@@ -121,18 +121,36 @@ Partial Public Class Form2
     End Sub
 
     ''' <summary>
-    ''' Reads the poles of one line (the pole blocks on its layer) out of selset into the
-    ''' specification through Provod1, and lists the line in ToolStripComboBox1. lin is 1 when the
-    ''' line has poles; stopmt names the poles that could not be read.
+    ''' Reads the poles of one line (the pole blocks on its layer) out of selset: DataGridView100
+    ''' gets the line's name in a yellow row, then a row a pole (prefix, number, the pole's
+    ''' specification, branch, mark, additions, handle, sections and works, as a 2023 pole keeps
+    ''' them in its extension record); its wires go through Provod2 (2023 poles) or Provod1 (older
+    ''' blocks) into DataGridView201 and from there, under the line's yellow row, into
+    ''' DataGridView101. The line is listed in ToolStripComboBox1. lin is 1 when the line has
+    ''' poles; stopmt names the poles that could not be read.
     ''' </summary>
     Public Sub Zapolnenie1(ByVal line As String, ByRef lin As Integer, ByRef stopmt As String, ByVal selset As Object)
+        DataGridView201.Rows.Clear()
         For Each ent In selset
             Try
                 If ent.ObjectName = "AcDbBlockReference" AndAlso ent.Layer = line AndAlso
                     (ent.EffectiveName = "Блок_Опора_Нилед" Or ent.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023") Then
+                    If lin = 0 Then StrokaLinii(DataGridView100, line)
                     lin = 1
                     Try
-                        Provod1(ent.GetAttributes, ent.GetDynamicBlockProperties, ent)
+                        If ent.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023" Then
+                            Form1.InfoBLOCK2023(ent, 500)
+                            Dim m(50) As String
+                            For i = 0 To 50
+                                m(i) = Form1.masBLOCK2023(500, i)
+                            Next
+                            If m(8) = "" Then Throw New Exception()
+                            DataGridView100.Rows.Add(True, m(0), m(1), Nothing, m(7), m(40), m(2), m(16), "", "", ent.Handle, Nothing, m(19), m(18))
+                            DataGridView100(7, DataGridView100.RowCount - 1).Tag = m(17)
+                            Provod2(ent, m(20), m(5), ent.GetDynamicBlockProperties(5).value, m(3), m(17), m(12), m(40))
+                        Else
+                            Provod1(ent.GetAttributes, ent.GetDynamicBlockProperties, ent)
+                        End If
                     Catch ex As Exception
                         stopmt = stopmt + "На линии: " + line + " не прочитана опора " + CStr(ent.Handle) + vbCr
                     End Try
@@ -141,7 +159,27 @@ Partial Public Class Form2
             Catch ex As Exception
             End Try
         Next
-        If lin = 1 And Not ToolStripComboBox1.Items.Contains(line) Then ToolStripComboBox1.Items.Add(line)
+        If lin = 0 Then Exit Sub
+        StrokaLinii(DataGridView101, line)
+        For Each r As DataGridViewRow In DataGridView201.Rows
+            DataGridView101.Rows.Add()
+            For c = 0 To r.Cells.Count - 1
+                Dim cel = DataGridView101(c, DataGridView101.RowCount - 1)
+                cel.Value = r.Cells(c).Value : cel.Tag = r.Cells(c).Tag : cel.ToolTipText = r.Cells(c).ToolTipText
+                cel.Style.BackColor = r.Cells(c).Style.BackColor
+            Next
+        Next
+        DataGridView201.Rows.Clear()
+        If Not ToolStripComboBox1.Items.Contains(line) Then ToolStripComboBox1.Items.Add(line)
+    End Sub
+
+    ''' <summary>The yellow row that heads a line's rows in DataGridView100 and DataGridView101.</summary>
+    Private Sub StrokaLinii(ByVal grid As DataGridView, ByVal line As String)
+        grid.Rows.Add()
+        grid(0, grid.RowCount - 1).Value = True
+        grid(1, grid.RowCount - 1).Value = line
+        grid(1, grid.RowCount - 1).Style.BackColor = Color.Yellow
+        grid(2, grid.RowCount - 1).Style.BackColor = Color.Yellow
     End Sub
 
     ''' <summary>

@@ -164,4 +164,38 @@ Public Class CalculationsTests
             Assert.Same(TryCast(f.DataGridView2(3, 0).InheritedStyle.NullValue, Drawing.Image), f.DataGridView2(3, 0).FormattedValue)
         End Using
     End Sub
+    ' J3, final specification: the poles of a line drawn through the program (2023 blocks, their
+    ' data in the block's record) are read by the line's name: the line heads its poles in the
+    ' pole list, and the wire, over the span length the CAD gives, heads to the wire list.
+    <Fact>
+    Public Sub DrawnLineFillsFinalSpecificationLists()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim doc As Object = MainWindowTests.OpenDrawing()
+        Using main As New TELREVAN.Form1(), f As New TELREVAN.Form2()
+            main.progIDstr = "AutoCAD.Application"
+            main.Activdoc = doc
+            main.nastrBLOCK2023 = String.Join("^", Enumerable.Repeat("1", 30))
+            main.UGOL = 1000
+            main.TextBox1.Text = "VL1" : main.ПрефОоры.Text = "N-"
+            main.VINOSKAPROVODполная = "СИП-2 3х35"
+            For i As Integer = 0 To 3
+                main.MassivOpor(i, 0) = "П" & i : main.MassivOpor(i, 5) = "180"
+            Next
+            Dim start() As Double = {0, 0, 0}
+            MainWindowTests.WithPicks({"100,0", "200,0", ""}, Sub() main.RISOVANIE2023(doc, start, main.UGOL, "", main.starBlock))
+            For Each p In CType(doc.ModelSpace, IEnumerable)
+                p.GetDynamicBlockProperties(0).Value = 100
+            Next
+            f.Activdoc = doc
+            Dim z As Integer = 0, oshibki As String = ""
+            f.Zapolnenie10("VL1", z, oshibki)
+            Assert.Equal(1, z)
+            Assert.Equal("", oshibki)
+            Assert.Equal({"VL1", "N-", "N-", "N-"}, f.DataGridView100.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+            Assert.Equal({"1", "2", "3"}, f.DataGridView100.Rows.Cast(Of DataGridViewRow).Skip(1).Select(Function(r) CStr(r.Cells(2).Value)).OrderBy(Function(n) n).ToArray())
+            Assert.Equal(Drawing.Color.Yellow, f.DataGridView100(1, 0).Style.BackColor)
+            Assert.Equal({"VL1", "СИП-2 3х35"}, f.DataGridView101.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+            Assert.Equal({"VL1"}, f.ToolStripComboBox1.Items.Cast(Of Object).Select(Function(o) CStr(o)).ToArray())
+        End Using
+    End Sub
 End Class

@@ -9,7 +9,7 @@ Public Class MainWindowTests
     End Function
 
     ' A drawing of the stand-in that defines the pole block, opened in the CAD the program finds.
-    Private Shared Function OpenDrawing() As Object
+    Friend Shared Function OpenDrawing() As Object
         Dim block As New Text.StringBuilder("BLOCK" & vbTab & PoleBlock & vbLf)
         For i As Integer = 0 To 9
             block.Append(vbTab & "ATTDEF" & vbTab & "A" & i & vbTab & vbTab & vbLf)
@@ -28,7 +28,7 @@ Public Class MainWindowTests
         Return CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.Name = PoleBlock).ToList()
     End Function
 
-    Private Shared Sub WithPicks(lines As String(), action As Action)
+    Friend Shared Sub WithPicks(lines As String(), action As Action)
         Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_picks_" & Guid.NewGuid().ToString("N") & ".txt")
         IO.File.WriteAllLines(file, lines)
         Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", file)

@@ -278,6 +278,13 @@ Namespace TELREVAN.CadStub
             c._coordinates = CType(_coordinates.Clone, Double())
             c.Attributes = Attributes.Select(Function(a) a.Clone(a.ObjectName)).ToList
             c.DynamicProperties = DynamicProperties.Select(Function(p) New CadDynamicProperty(p.PropertyName, p.Value)).ToList
+            ' The copy gets its own extension dictionary, holding copies of the records.
+            c._dictionary = Nothing
+            For k = 0 To If(_dictionary Is Nothing, 0, _dictionary.Count) - 1
+                Dim types As Object = Nothing, values As Object = Nothing
+                _dictionary(k).GetXRecordData(types, values)
+                c.GetExtensionDictionary().AddXRecord(_dictionary(k).Name).SetXRecordData(types, values)
+            Next
             Return c
         End Function
 
