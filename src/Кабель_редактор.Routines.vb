@@ -3,13 +3,26 @@
 Partial Public Class Кабель_редактор
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>Runs Form5 (the cancel window) on the calling thread; the caller waits for F2.</summary>
+    ''' <summary>
+    ''' Runs Form5 (the cancel window) on the calling thread; the caller waits for F2 and ends the
+    ''' run with trd.Abort. The window is closed with its thread, as Windows does and Mono doesn't.
+    ''' </summary>
     Sub Task_A()
         Try
             F2 = Form5
             System.Windows.Forms.Application.Run(F2)
         Catch
+        Finally
+            F2.Dispose()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' A right click opens the menu that CellMouseDown gave the cell, as the Windows grid does;
+    ''' Mono's grid never opens a cell's own menu.
+    ''' </summary>
+    Private Sub DataGridView1_CellMouseUp(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseUp
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then DataGridView1(e.ColumnIndex, e.RowIndex).ContextMenuStrip?.Show(Cursor.Position)
     End Sub
 
     ''' <summary>True when point P lies inside triangle ABC or on its edge (plan X and Y only).</summary>

@@ -150,7 +150,7 @@ Public Class Спецификация
         For he = 0 To DataGridView1.Rows.Count - 1
             Dim mark As String = DataGridView1(0, he).Value & ""
             If he = 0 Then
-                ' The first mark is shown as "mark section"; it is stored as "mark*section".
+                ' The first mark is shown as "mark section" (a stand as "mark maker"); it is stored as "mark*section".
                 Dim found As Boolean = False
                 For she = 0 To Первоначальная_База.DataGridView4.Rows.Count - 1
                     If Первоначальная_База.DataGridView4(1, she).Value & " " & Первоначальная_База.DataGridView4(11, she).Value = mark Then
@@ -159,7 +159,7 @@ Public Class Спецификация
                         Exit For
                     End If
                 Next
-                If Not found And mark.Contains(" ") Then mark = mark.Substring(0, mark.IndexOf(" ")) & "*" & mark.Substring(mark.IndexOf(" ") + 1)
+                If Not found And mark.Contains(" ") Then mark = mark.Substring(0, mark.LastIndexOf(" ")) & "*" & mark.Substring(mark.LastIndexOf(" ") + 1)
                 mpg = DataGridView1(3, he).Value & ""
             Else
                 mp = mp & "*"
@@ -237,15 +237,19 @@ Public Class Спецификация
                 End If
                 If KofOB = 0 Then Form1.svoistva(25) = pr
                 If forma = 20 Then
-                    Dim k As Integer = Form1.kolBLOK
-                    Корректировка_новая.masBLOCK2023(k, 7) = mp
-                    Корректировка_новая.masBLOCK2023(k, 19) = mpg
-                    Корректировка_новая.masBLOCK2023(k, 18) = mvn
-                    If KofDOP = 0 Then
-                        Корректировка_новая.masBLOCK2023(k, 40) = otv
-                        Корректировка_новая.masBLOCK2023(k, 16) = oa
-                    End If
-                    If KofOB = 0 Then Корректировка_новая.masBLOCK2023(k, 17) = pr
+                    ' Each selected pole gets the specification, and its block keeps it.
+                    Dim kn = Корректировка_новая
+                    For k As Integer = 1 To kn.Kolvl
+                        kn.masBLOCK2023(k, 7) = mp
+                        kn.masBLOCK2023(k, 19) = mpg
+                        kn.masBLOCK2023(k, 18) = mvn
+                        If KofDOP = 0 Then
+                            kn.masBLOCK2023(k, 40) = otv
+                            kn.masBLOCK2023(k, 16) = oa
+                        End If
+                        If KofOB = 0 Then kn.masBLOCK2023(k, 17) = pr
+                        If Form1.koffBL = 50 Then kn.SOHRAN2023(kn.Blok(k, 51), k)
+                    Next
                 End If
         End Select
     End Sub

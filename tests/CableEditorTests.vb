@@ -104,8 +104,13 @@ Public Class CableEditorTests
         Using place As New TELREVAN.Кабель_редактор9()
             place.RASSTANOVKA(63)
         End Using
-        editor.stroka = 0
-        editor.ToolStripMenuItem12.PerformClick()
+        ' A right click on the coupling column opens the cell's menu; its item inserts the coupling.
+        Dim right As New DataGridViewCellMouseEventArgs(19, 0, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        For Each m In {"OnCellMouseDown", "OnCellMouseUp"}
+            GetType(DataGridView).GetMethod(m, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {right})
+        Next
+        Assert.True(editor.ContextMenuStrip11.Visible)
+        editor.ContextMenuStrip11.Items(0).PerformClick()
         Dim mufta As TELREVAN.Кабель_редактор8 = Форма("Кабель_редактор8")
         Assert.Equal(Format(60, "0.0"), mufta.TextBox1.Text)
         mufta.TextBox2.Text = "1"
@@ -191,5 +196,25 @@ Public Class CableEditorTests
         Dim otm As String = ""
         TELREVAN.Кабель_редактор.Raschet(a, b, c, {2.0, 3.0, 0.0}, "100", "110", "120", otm)
         Assert.Equal(Format(108.0, "0.00"), otm)
+    End Sub
+
+    ' The wait window of a save ("Процесс идет..."): the editor ends its thread with Abort when the
+    ' work is done, and the window goes with the thread.
+    <Fact>
+    Public Sub WaitWindowClosesWithItsThread()
+        Dim r As TELREVAN.Кабель_редактор = CType(Форма("Кабель_редактор"), TELREVAN.Кабель_редактор)
+        r.F2 = Nothing
+        Dim t As New Threading.Thread(AddressOf r.Task_A) With {.IsBackground = True}
+        t.SetApartmentState(Threading.ApartmentState.STA)
+        t.Start()
+        Dim w As Form = Nothing
+        For i As Integer = 1 To 100
+            w = TryCast(r.F2, Form)
+            If w IsNot Nothing AndAlso w.IsHandleCreated Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        t.Abort()
+        Assert.True(t.Join(10000))
+        Assert.True(w.IsDisposed)
     End Sub
 End Class

@@ -16,22 +16,33 @@ Public Class LinePropertiesTests
         Return s
     End Function
 
-    ' J6: the corrected specification goes back to the pole being corrected, in the formats
-    ' that the pole's block keeps (wires "mark*section*qty*unit", works four fields a row,
+    ' J6: the corrected specification goes back to the pole being corrected and its block, in
+    ' the formats that the block keeps (a stand "mark*maker*qty*unit", works four fields a row,
     ' branches with the chosen phase and count).
     <Fact>
     Public Sub SavedSpecificationReachesThePole()
+        Dim doc As Object = Чертеж()
+        Dim block As Object = Опора(doc, 0, "1")
         Dim s = Заполнить()
+        s.DataGridView1(0, 0).Value = "SO 158 НИЛЕД"
         s.ToolStripComboBox1.Text = "1-фазное (фаза №2)"
-        TELREVAN.My.MyProject.Forms.Form1.kolBLOK = 1
+        Dim f = TELREVAN.My.MyProject.Forms.Form1
+        f.kolBLOK = 1
+        f.koffBL = 50
+        f.BlockPAM = block
+        Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+        k.Kolvl = 1
         s.SOHRSPEC()
-        Dim pole = TELREVAN.My.MyProject.Forms.Корректировка_новая.masBLOCK2023
-        Assert.Equal("СИП-2*3х35*1*шт.", pole(1, 7))
+        Dim pole = k.masBLOCK2023
+        Assert.Equal("SO 158*НИЛЕД*1*шт.", pole(1, 7))
         Assert.Equal("а", pole(1, 19))
         Assert.Equal("Установка опоры*1*шт.*", pole(1, 18))
         Assert.Equal("3ф*СИП-4 4х16 (1ф.№2);2*15", pole(1, 40))
         Assert.Equal("0", pole(1, 16))
-        Assert.Equal("СИП-2*3х35*1*шт.", TELREVAN.My.MyProject.Forms.Form1.svoistva(11))
+        Assert.Equal("SO 158*НИЛЕД*1*шт.", f.svoistva(11))
+        k.InfoBLOCK2023(block, 300)
+        Assert.Equal({"SO 158*НИЛЕД*1*шт.", "Установка опоры*1*шт.*"}, {pole(300, 7), pole(300, 18)})
+        doc.Close(False)
     End Sub
 
     ' Branches that differ between the selected poles stay as they are unless the user replaces
@@ -76,8 +87,8 @@ Public Class LinePropertiesTests
         Assert.Equal("", s.otvetv)
     End Sub
 
-    ' A drawing of the CAD stand-in with the 2023 pole block and the attribute layer, active in
-    ' the CAD that the program finds.
+    ' A drawing of the CAD stand-in with the 2023 pole block, active in the CAD that the program
+    ' finds.
     Private Shared Function Чертеж() As Object
         Dim block As New Text.StringBuilder("BLOCK" & vbTab & "Блок_ЛЭП_ПРО_Опора2023" & vbLf)
         For i As Integer = 0 To 20
@@ -92,7 +103,9 @@ Public Class LinePropertiesTests
         Dim doc As Object = app.Documents.Open(file)
         IO.File.Delete(file)
         app.ActiveDocument = doc
-        doc.Layers.Add("Блок_атрибут")
+        ' The attribute layer comes with the shipped template, as the main window brings it in.
+        TELREVAN.My.MyProject.Forms.Form1.Activdoc = doc
+        TELREVAN.My.MyProject.Forms.Form1.InsertBlock(Path.Combine(Path.GetDirectoryName(GetType(LinePropertiesTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), 0)
         Return doc
     End Function
 

@@ -86,7 +86,7 @@ Public Class MainWindowTests
             Assert.Equal({200.0, 50.0}, {start(0), start(1)})
             ' Attribute 6 holds the number, 5 the pole type: the turn of 27° at the middle pole asks
             ' for the corner pole, both ends for the end pole.
-            Dim poOsi = placed.OrderBy(Function(p) CDbl(p.InsertionPoint(0))).Select(Function(p) CType(p.GetAttributes, Object())).ToList()
+            Dim poOsi = placed.OrderBy(Function(p) CDbl(p.InsertionPoint(0))).Select(Function(p) p.GetAttributes).ToList()
             Assert.Equal({"1", "2", "3"}, poOsi.Select(Function(a) CStr(a(6).TextString)).ToArray())
             Assert.Equal({"А10", "УП10", "А10"}, poOsi.Select(Function(a) CStr(a(5).TextString)).ToArray())
         End Using

@@ -178,11 +178,14 @@ Namespace TELREVAN.CadStub
             Return ModelSpace.Entities.Concat(PaperSpace.Entities)
         End Function
 
-        ' The file: a header, then BLOCK lines (each followed by its ATTDEF and DYNPROP lines),
+        ' The file: a header, then LAYER lines, BLOCK lines (each followed by its ATTDEF and DYNPROP lines),
         ' SUMMARY, SUBJECT, VAR and COMMAND lines, and one ENTITY line an entity, followed by its ATTRIB,
         ' DYNPROP, XDATA and CELL lines.
         Friend Function Listing() As List(Of String)
             Dim lines As New List(Of String) From {Header}
+            For Each l As CadLayer In Layers
+                lines.Add("LAYER" & vbTab & l.Name)
+            Next
             For Each b In Blocks.Values
                 lines.Add("BLOCK" & vbTab & b.Name)
                 For Each a In b.AttributeDefinitions
@@ -218,6 +221,8 @@ Namespace TELREVAN.CadStub
             For Each line In lines.Skip(1)
                 Dim f = line.Split(vbTab(0))
                 Select Case f(0)
+                    Case "LAYER"
+                        Layers.Add(f(1))
                     Case "BLOCK"
                         block = New CadBlock(f(1))
                         Blocks(block.Name) = block
@@ -244,10 +249,13 @@ Namespace TELREVAN.CadStub
             Saved = True
         End Sub
 
-        ''' <summary>Brings the block definitions of a drawing file that this one lacks, and the file as a block.</summary>
+        ''' <summary>Brings the layers and block definitions of a drawing file that this one lacks, and the file as a block.</summary>
         Friend Sub InsertFile(fileName As String)
             Dim other As New CadDocument(_app, IO.Path.GetFileName(fileName))
             other.Load(fileName)
+            For Each l As CadLayer In other.Layers
+                Layers.Add(l.Name)
+            Next
             For Each b In other.Blocks.Values
                 If Not Blocks.ContainsKey(b.Name) Then Blocks(b.Name) = b
             Next

@@ -9,7 +9,7 @@ Namespace TELREVAN.CadStub
     Public Class CadEntity
         Private ReadOnly _doc As CadDocument
         Friend Space As CadSpace
-        Friend ReadOnly XData As New Dictionary(Of String, Object())(StringComparer.OrdinalIgnoreCase)
+        Friend XData As New Dictionary(Of String, Object())(StringComparer.OrdinalIgnoreCase)
         Friend Attributes As New List(Of CadEntity)
         Friend DynamicProperties As New List(Of CadDynamicProperty)
         Friend ReadOnly Cells As New Dictionary(Of String, String)
@@ -278,6 +278,14 @@ Namespace TELREVAN.CadStub
             c._coordinates = CType(_coordinates.Clone, Double())
             c.Attributes = Attributes.Select(Function(a) a.Clone(a.ObjectName)).ToList
             c.DynamicProperties = DynamicProperties.Select(Function(p) New CadDynamicProperty(p.PropertyName, p.Value)).ToList
+            ' A copy has its own XData and extension dictionary, with the records of the original.
+            c.XData = New Dictionary(Of String, Object())(XData, StringComparer.OrdinalIgnoreCase)
+            c._dictionary = Nothing
+            For i = 0 To If(_dictionary Is Nothing, 0, _dictionary.Count) - 1
+                Dim types As Object = Nothing, values As Object = Nothing
+                _dictionary(i).GetXRecordData(types, values)
+                c.GetExtensionDictionary().AddXRecord(_dictionary(i).Name).SetXRecordData(types, values)
+            Next
             Return c
         End Function
 
