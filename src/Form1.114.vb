@@ -469,6 +469,8 @@ Partial Public Class Редактор
             F2 = Form5
             System.Windows.Forms.Application.Run(F2)
         Catch
+        Finally
+            F2.Dispose()
         End Try
     End Sub
 

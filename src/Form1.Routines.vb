@@ -30,6 +30,8 @@ Partial Public Class Form1
             F2 = Form5
             System.Windows.Forms.Application.Run(F2)
         Catch
+        Finally
+            F2.Dispose()
         End Try
     End Sub
 

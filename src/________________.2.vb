@@ -11,6 +11,8 @@ Partial Class Кабель_основная
             Application.Run(F2)
         Catch ex As Exception
 
+        Finally
+            F2.Dispose()
         End Try
 
     End Sub

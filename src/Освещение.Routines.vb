@@ -15,6 +15,8 @@ Partial Public Class Освещение
             F2 = Form5
             System.Windows.Forms.Application.Run(F2)
         Catch
+        Finally
+            F2.Dispose()
         End Try
     End Sub
 

@@ -198,4 +198,28 @@ Public Class CalculationsTests
             Assert.Equal({"VL1"}, f.ToolStripComboBox1.Items.Cast(Of Object).Select(Function(o) CStr(o)).ToArray())
         End Using
     End Sub
+    ' The export's wait window ("Процесс идет..."): shown with ShowDialog on a thread of its own and
+    ' ended with Abort when the file is written; it goes with the thread and the windows stay usable.
+    <Fact>
+    Public Sub ExportWaitWindowGoesWithItsThread()
+        Using main As New Form()
+            main.Show()
+            Dim w As TELREVAN.fStatus = Nothing
+            Dim t As New Threading.Thread(Sub()
+                                              w = New TELREVAN.fStatus()
+                                              w.ShowDialog()
+                                          End Sub) With {.IsBackground = True}
+            t.SetApartmentState(Threading.ApartmentState.STA)
+            t.Start()
+            For i As Integer = 1 To 100
+                If w IsNot Nothing AndAlso w.IsHandleCreated Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            t.Abort()
+            Assert.True(t.Join(10000))
+            Application.DoEvents()
+            Assert.True(w.IsDisposed)
+            Assert.True(main.Enabled)
+        End Using
+    End Sub
 End Class
