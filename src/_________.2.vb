@@ -613,7 +613,8 @@ Partial Public Class Освещение
                     ' 5 means there is no next point.
                     Form1.VIDOP2 = 5
                 Else
-                    Form1.TN = DataGridView1.Item(4, i).Value
+                    ' A copy: the drawing routine moves TN on to the next point, and the table's points must stay.
+                    Form1.TN = DataGridView1.Item(4, i).Value.Clone
                     K1 = DataGridView1.Item(4, i + 1).Value
                     K1(2) = 0
                     Form1.VIDOP1 = MASIVRASOLTYPE(i) '0 - анкерная A, 1- анкерная B, 2-промежуточная, 3- концевая опора, 4- промежуточная точка

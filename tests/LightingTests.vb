@@ -62,6 +62,18 @@ Public Class LightingTests
 
     ' J16: the metering-node window lists the variants kept in the settings, one row each with its
     ' counts of three- and one-phase subscribers.
+    ' J16: the metering node is opened from the main window's "Ведомости" list. Under Mono a split
+    ' button's arrow opens its list only while the button lies on the first row of its strip.
+    <Fact>
+    Public Sub StatementListsLieOnFirstRowOfStrip()
+        Using main As New TELREVAN.Form1()
+            main.PerformLayout()
+            For Each b In New ToolStripSplitButton() {main.ToolStripSplitButton1, main.ToolStripSplitButton2, main.ToolStripSplitButton3}
+                Assert.True(b.Bounds.Top < b.Height, b.Text)
+            Next
+        End Using
+    End Sub
+
     <Fact>
     Public Sub MeteringNodeListsSavedVariants()
         TELREVAN.My.MySettings.Default.Абонент = "Узел №1*2*0*Т1^Узел №2*0*3*"
