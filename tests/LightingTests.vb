@@ -160,7 +160,8 @@ Public Class LightingTests
         Dim osv = TELREVAN.My.MyProject.Forms.Освещение
         osv.Show()
         ProfilesTests.Answering(Sub() osv.ToolStripButton1.PerformClick())
-        Assert.Equal(2, osv.DataGridView1.RowCount)
+        Assert.Equal(4, osv.DataGridView1.RowCount)
+        Assert.Equal({90.0, 60.0, 30.0, 0.0}, Enumerable.Range(0, 4).Select(Function(i) CDbl(doc.HandleToObject(osv.DataGridView1.Item(1, i).Tag).InsertionPoint(0))).ToArray())
         Dim first As Object = doc.HandleToObject(osv.DataGridView1.Item(1, 0).Tag)
         Assert.Equal(90.0, CDbl(first.InsertionPoint(0)))
         Assert.Equal("1", first.GetAttributes()(0).TextString)

@@ -128,10 +128,30 @@ Namespace TELREVAN.CadStub
         ''' </summary>
         Public Sub SendCommand(command As String)
             Commands.Add(command.Replace(vbCr, "⏎").Replace(ChrW(27), "⎋"))
+            If command.StartsWith("_.MEASURE", StringComparison.OrdinalIgnoreCase) Then Measure(command.Split(vbCr(0)))
             If Not command.StartsWith("_SELECT", StringComparison.OrdinalIgnoreCase) Then Return
             Dim picked = Text.RegularExpressions.Regex.Matches(command, "\(handent\s+""([^""]+)""\)").Cast(Of Text.RegularExpressions.Match).Select(Function(m) HandleToObject(m.Groups(1).Value)).ToArray
             _pickfirst.Clear()
             _pickfirst.AddItems(picked)
+        End Sub
+
+        ' _.MEASURE⏎(handent "h")⏎interval: a point object on the current layer at every interval along
+        ' the polyline from its start, its end left out, as the CAD command does.
+        Private Sub Measure(f As String())
+            Dim line As CadEntity = HandleToObject(Text.RegularExpressions.Regex.Match(f(1), "handent\s+""([^""]+)""").Groups(1).Value)
+            Dim pitch = Double.Parse(f(2), Globalization.CultureInfo.InvariantCulture)
+            Dim count = CType(line.Coordinates, Double()).Length \ If(line.ObjectName = "AcDbPolyline", 2, 3)
+            Dim walked = 0.0, nextAt = pitch
+            For i = 1 To count - 1
+                Dim a = CType(line.Coordinate(i - 1), Double()), b = CType(line.Coordinate(i), Double())
+                Dim segment = Math.Sqrt((b(0) - a(0)) ^ 2 + (b(1) - a(1)) ^ 2)
+                Do While pitch > 0 AndAlso nextAt < walked + segment - 0.000001
+                    Dim k = (nextAt - walked) / segment
+                    ModelSpace.AddPoint(New Double() {a(0) + k * (b(0) - a(0)), a(1) + k * (b(1) - a(1)), 0})
+                    nextAt += pitch
+                Loop
+                walked += segment
+            Next
         End Sub
 
         Public Sub Regen(which As Object)

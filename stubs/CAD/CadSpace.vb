@@ -51,6 +51,13 @@ Namespace TELREVAN.CadStub
             Return Append(e)
         End Function
 
+        Public Function AddPoint(point As Object) As CadEntity
+            Dim e = NewEntity("AcDbPoint")
+            e.Coordinates = CadEntity.Point3(point)
+            e.InsertionPoint = point
+            Return Append(e)
+        End Function
+
         Public Function AddText(textString As String, insertionPoint As Object, height As Double) As CadEntity
             Dim e = NewEntity("AcDbText")
             e.TextString = textString
