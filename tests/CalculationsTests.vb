@@ -166,11 +166,13 @@ Public Class CalculationsTests
     End Sub
     ' J3, final specification: the poles of a line drawn through the program (2023 blocks, their
     ' data in the block's record) are read by the line's name: the line heads its poles in the
-    ' pole list, and the wire, over the span length the CAD gives, heads to the wire list.
+    ' pole list, and the wire, over the span lengths the CAD derives from the poles' end grips,
+    ' heads to the wire list.
     <Fact>
     Public Sub DrawnLineFillsFinalSpecificationLists()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim doc As Object = MainWindowTests.OpenDrawing()
+        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(CalculationsTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
+        Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(template)
         Using main As New TELREVAN.Form1(), f As New TELREVAN.Form2()
             main.progIDstr = "AutoCAD.Application"
             main.Activdoc = doc
@@ -182,19 +184,18 @@ Public Class CalculationsTests
                 main.MassivOpor(i, 0) = "П" & i : main.MassivOpor(i, 5) = "180"
             Next
             Dim start() As Double = {0, 0, 0}
-            MainWindowTests.WithPicks({"100,0", "200,0", ""}, Sub() main.RISOVANIE2023(doc, start, main.UGOL, "", main.starBlock))
-            For Each p In CType(doc.ModelSpace, IEnumerable)
-                p.GetDynamicBlockProperties(0).Value = 100
-            Next
+            MainWindowTests.WithPicks({"100,0", "200,0", "300,60", ""}, Sub() main.RISOVANIE2023(doc, start, main.UGOL, "", main.starBlock))
             f.Activdoc = doc
             Dim z As Integer = 0, oshibki As String = ""
             f.Zapolnenie10("VL1", z, oshibki)
             Assert.Equal(1, z)
             Assert.Equal("", oshibki)
-            Assert.Equal({"VL1", "N-", "N-", "N-"}, f.DataGridView100.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
-            Assert.Equal({"1", "2", "3"}, f.DataGridView100.Rows.Cast(Of DataGridViewRow).Skip(1).Select(Function(r) CStr(r.Cells(2).Value)).OrderBy(Function(n) n).ToArray())
+            Assert.Equal({"VL1", "N-", "N-", "N-", "N-"}, f.DataGridView100.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+            Assert.Equal({"1", "2", "3", "4"}, f.DataGridView100.Rows.Cast(Of DataGridViewRow).Skip(1).Select(Function(r) CStr(r.Cells(2).Value)).OrderBy(Function(n) n).ToArray())
             Assert.Equal(Drawing.Color.Yellow, f.DataGridView100(1, 0).Style.BackColor)
             Assert.Equal({"VL1", "СИП-2 3х35"}, f.DataGridView101.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+            ' Spans 100, 100 and 116,6 from the first three poles; the end pole has none.
+            Assert.Equal("316,6", f.DataGridView101(2, 1).Value)
             Assert.Equal({"VL1"}, f.ToolStripComboBox1.Items.Cast(Of Object).Select(Function(o) CStr(o)).ToArray())
         End Using
     End Sub

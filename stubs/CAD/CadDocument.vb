@@ -1,5 +1,8 @@
 ' Stand-in for the CAD host: one drawing held in memory. Its file (Open, Save, SaveAs) is a plain
-' text listing, one line a block definition, entity or setting, with tab-separated fields.
+' text listing, one line a block definition, entity or setting, with tab-separated fields. A
+' DYNPROP line with two more fields, the names of the X and Y properties of an end grip, declares a
+' distance property (DYNPROP<tab>Параметр0<tab>0<tab>Параметр61<tab>Параметр62): its value is the
+' distance from the insertion point to that grip, as a CAD derives it.
 Imports System.Globalization
 Imports System.IO
 Imports System.Runtime.InteropServices
@@ -192,7 +195,7 @@ Namespace TELREVAN.CadStub
                     lines.Add(vbTab & "ATTDEF" & vbTab & a.TagString & vbTab & a.TextString & vbTab & If(a.Invisible, "invisible", ""))
                 Next
                 For Each p In b.DynamicProperties
-                    lines.Add(vbTab & "DYNPROP" & vbTab & p.PropertyName & vbTab & ValueText(p.Value))
+                    lines.Add(p.ListingLine)
                 Next
             Next
             For Each k In SummaryInfo.Custom.Keys
@@ -245,6 +248,9 @@ Namespace TELREVAN.CadStub
                             ent.ReadDetail(f)
                         End If
                 End Select
+            Next
+            For Each e In AllEntities()
+                e.DynamicProperties = CadDynamicProperty.Copies(e.DynamicProperties)
             Next
             Saved = True
         End Sub

@@ -277,7 +277,7 @@ Namespace TELREVAN.CadStub
             c._point = CType(_point.Clone, Double())
             c._coordinates = CType(_coordinates.Clone, Double())
             c.Attributes = Attributes.Select(Function(a) a.Clone(a.ObjectName)).ToList
-            c.DynamicProperties = DynamicProperties.Select(Function(p) New CadDynamicProperty(p.PropertyName, p.Value)).ToList
+            c.DynamicProperties = CadDynamicProperty.Copies(DynamicProperties)
             ' The copy gets its own extension dictionary, holding copies of the records.
             c._dictionary = Nothing
             For k = 0 To If(_dictionary Is Nothing, 0, _dictionary.Count) - 1
@@ -423,7 +423,7 @@ Namespace TELREVAN.CadStub
                 lines.Add(vbTab & "ATTRIB" & vbTab & a.TagString & vbTab & a.TextString & vbTab & If(a.Invisible, "invisible", ""))
             Next
             For Each p In DynamicProperties
-                lines.Add(vbTab & "DYNPROP" & vbTab & p.PropertyName & vbTab & CadDocument.ValueText(p.Value))
+                lines.Add(p.ListingLine)
             Next
             For Each x In XData
                 lines.Add(vbTab & "XDATA" & vbTab & x.Key & vbTab & CadDocument.ValueText(x.Value(0)) & vbTab & CadDocument.ValueText(x.Value(1)))
@@ -464,7 +464,7 @@ Namespace TELREVAN.CadStub
                 Case "ATTRIB"
                     Attributes.Add(New CadEntity(_doc, "AcDbAttribute") With {.TagString = f(2), .TextString = f(3), .Invisible = f.Length > 4 AndAlso f(4) = "invisible", .Layer = Layer})
                 Case "DYNPROP"
-                    DynamicProperties.Add(New CadDynamicProperty(f(2), CadDocument.ValueOf(f(3))))
+                    DynamicProperties.Add(CadDynamicProperty.FromListing(f))
                 Case "XDATA"
                     XData(f(2)) = {f(3).Split(","c).Cast(Of Object).ToArray, f(4).Split(","c).Cast(Of Object).ToArray}
                 Case "CELL"
@@ -504,15 +504,49 @@ Namespace TELREVAN.CadStub
         End Function
     End Class
 
-    ''' <summary>A dynamic block property: its name and current value.</summary>
+    ''' <summary>
+    ''' A dynamic block property: its name and current value. A distance property follows the X and
+    ''' Y properties of its end grip (GripNames), as a CAD derives it: its value is the distance from
+    ''' the insertion point to the grip, e.g. grip (60, 80) gives 100.
+    ''' </summary>
     Public Class CadDynamicProperty
         Public ReadOnly Property PropertyName As String
+        Private _value As Object
+        Friend GripNames As String()
+        Private _grips As CadDynamicProperty()
+
         Public Property Value As Object
+            Get
+                If _grips Is Nothing Then Return _value
+                Return Math.Sqrt(CDbl(_grips(0).Value) ^ 2 + CDbl(_grips(1).Value) ^ 2)
+            End Get
+            Set(value As Object)
+                _value = value
+            End Set
+        End Property
 
         Friend Sub New(name As String, value As Object)
             PropertyName = name
             Me.Value = value
         End Sub
+
+        ''' <summary>A DYNPROP line: name, value, and a distance property's two grip names.</summary>
+        Friend Shared Function FromListing(f As String()) As CadDynamicProperty
+            Return New CadDynamicProperty(f(2), CadDocument.ValueOf(If(f.Length > 3, f(3), ""))) With {.GripNames = If(f.Length > 5, {f(4), f(5)}, Nothing)}
+        End Function
+
+        Friend Function ListingLine() As String
+            Return vbTab & "DYNPROP" & vbTab & PropertyName & vbTab & CadDocument.ValueText(Value) & If(GripNames Is Nothing, "", vbTab & String.Join(vbTab, GripNames))
+        End Function
+
+        ''' <summary>The properties of a new block reference or copy: distance properties follow the copies of their grips.</summary>
+        Friend Shared Function Copies(list As List(Of CadDynamicProperty)) As List(Of CadDynamicProperty)
+            Dim c = list.Select(Function(p) New CadDynamicProperty(p.PropertyName, p.Value) With {.GripNames = p.GripNames}).ToList
+            For Each p In c.Where(Function(x) x.GripNames IsNot Nothing)
+                p._grips = p.GripNames.Select(Function(n) c.First(Function(g) g.PropertyName = n)).ToArray
+            Next
+            Return c
+        End Function
     End Class
 
     ''' <summary>A true colour: red, green and blue.</summary>

@@ -153,7 +153,7 @@ Namespace TELREVAN.CadStub
                 attr.TextAlignmentPoint = insertionPoint
                 e.Attributes.Add(_doc.Register(attr))
             Next
-            e.DynamicProperties = block.DynamicProperties.Select(Function(p) New CadDynamicProperty(p.PropertyName, p.Value)).ToList
+            e.DynamicProperties = CadDynamicProperty.Copies(block.DynamicProperties)
             _doc.LastAdded = e
             Return e
         End Function
@@ -173,7 +173,7 @@ Namespace TELREVAN.CadStub
             If f(1) = "ATTDEF" Then
                 AttributeDefinitions.Add(New CadEntity(Nothing, "AcDbAttributeDefinition") With {.TagString = f(2), .TextString = If(f.Length > 3, f(3), ""), .Invisible = f.Length > 4 AndAlso f(4) = "invisible"})
             ElseIf f(1) = "DYNPROP" Then
-                DynamicProperties.Add(New CadDynamicProperty(f(2), CadDocument.ValueOf(If(f.Length > 3, f(3), ""))))
+                DynamicProperties.Add(CadDynamicProperty.FromListing(f))
             End If
         End Sub
     End Class
