@@ -467,4 +467,47 @@ Partial Public Class Кабель_основная
         Редактор_траншеи.TabControl1.SelectedIndex = 3
         Редактор_траншеи.ComboBox1U.Text = nam
     End Sub
+
+    ''' <summary>A direction button of the coupling page turns over: Tag "0" with the Forward image,
+    ''' "1" with Back, as the page's reading of a coupling sets them.</summary>
+    Private Sub Button1M_Click(sender As Object, e As EventArgs) Handles Button1M.Click, Button2M.Click, Button3M.Click
+        Dim b As Button = sender
+        If b.Tag = "0" Then
+            b.BackgroundImage = My.Resources.Back.ToBitmap
+            b.Tag = "1"
+        Else
+            b.BackgroundImage = My.Resources.Forward.ToBitmap
+            b.Tag = "0"
+        End If
+    End Sub
+
+    ''' <summary>The trench editor on the trench of the route variant chosen in the tab: value 1 of
+    ''' the variant's six-value group (open trench), on the closed-crossing tab value 5.</summary>
+    Private Sub Button25_Click(sender As Object, e As EventArgs) Handles Button25.Click, Button19.Click, Button26.Click, Button30.Click
+        Dim imya As String = If(sender Is Button25, TextBox1.Text, If(sender Is Button19, TextBox1T.Text, If(sender Is Button26, TextBox1M.Text, TextBox1G.Text)))
+        Dim vari As String = If(sender Is Button25, ComboBox4.Text, If(sender Is Button19, ComboBox5.Text, If(sender Is Button26, ComboBox8.Text, ComboBox11.Text)))
+        Dim nam As String = ""
+        For Each zap As String In MASSIVPAM.Split("#")
+            Dim ras1() As String = zap.Split("^")
+            If ras1(0) = imya And ras1.Length > 1 Then
+                Dim ras2() As String = ras1(1).Split("*")
+                For n = 0 To ras2.Length \ 6 - 1
+                    If ras2(n * 6) = vari Then nam = ras2(n * 6 + If(sender Is Button30, 5, 1))
+                Next
+            End If
+        Next
+        If nam = "" Then
+            MsgBox("Для данного варианта не выбрана спецификация!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
+            Exit Sub
+        End If
+        Редактор_траншеи.Show()
+        Редактор_траншеи.WindowState = FormWindowState.Maximized
+        If sender Is Button30 Then
+            Редактор_траншеи.TabControl1.SelectedIndex = 4
+            Редактор_траншеи.ComboBox1G.Text = nam
+        Else
+            Редактор_траншеи.TabControl1.SelectedIndex = 0
+            Редактор_траншеи.ComboBox1.Text = nam
+        End If
+    End Sub
 End Class

@@ -191,4 +191,53 @@ Public Class CableTests
             k.Dispose()
         End Try
     End Sub
+
+    ' "Спецификация выбранного варианта" beside a route variant opens the trench editor on that
+    ' variant's trench: value 5 of its group (the crossing) on the closed-crossing tab, value 1 (the
+    ' open trench) on the cable tab.
+    <Fact>
+    Public Sub VariantSpecificationOpensItsTrench()
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Dim t As DataTable = k.Database1DataSet1.Tables("Траншея")
+        t.Clear()
+        For Each r In {New String() {"Т-1", "Открытая траншея"}, New String() {"ГНБ-1", "Закрытый переход"}}
+            Dim row = t.NewRow()
+            For c = 1 To t.Columns.Count - 1
+                If t.Columns(c).DataType Is GetType(String) Then row(c) = ""
+            Next
+            row(0) = t.Rows.Count : row(1) = r(0) : row(2) = r(1)
+            t.Rows.Add(row)
+        Next
+        k.MASSIVPAM = "КЛ-1^В1*Т-1*0*0*0*ГНБ-1"
+        k.TextBox1G.Text = "КЛ-1" : k.TextBox1.Text = "КЛ-1"
+        k.ComboBox11.Items.Add("В1") : k.ComboBox11.SelectedItem = "В1"
+        k.ComboBox4.Items.Add("В1") : k.ComboBox4.SelectedItem = "В1"
+        Dim ed = TELREVAN.My.MyProject.Forms.Редактор_траншеи
+        Try
+            Нажать(k.Button30)
+            Assert.Equal(4, ed.TabControl1.SelectedIndex)
+            Assert.Equal("ГНБ-1", ed.ComboBox1G.Text)
+            Нажать(k.Button25)
+            Assert.Equal(0, ed.TabControl1.SelectedIndex)
+            Assert.Equal("Т-1", ed.ComboBox1.Text)
+        Finally
+            ed.Close()
+            k.Dispose()
+        End Try
+    End Sub
+
+    ' A direction button of the coupling page turns over at each click.
+    <Fact>
+    Public Sub CouplingDirectionButtonTurnsOver()
+        Dim k As New TELREVAN.Кабель_основная()
+        Try
+            k.Button2M.Tag = "0"
+            Нажать(k.Button2M)
+            Assert.Equal("1", k.Button2M.Tag)
+            Нажать(k.Button2M)
+            Assert.Equal("0", k.Button2M.Tag)
+        Finally
+            k.Dispose()
+        End Try
+    End Sub
 End Class

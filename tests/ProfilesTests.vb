@@ -158,4 +158,37 @@ Public Class ProfilesTests
         End Using
         doc.Close(False)
     End Sub
+
+    ' J13: the route profile's correction: a new vertical scale moves the profile's lines and is
+    ' stored; a drawing without a route profile's values marks the window as not a profile.
+    <Fact>
+    Public Sub RouteProfileCorrectionRescalesAndRefusesOtherDrawings()
+        Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = OpenDrawing("SUMMARY" & vbTab & "Масштаб вертикальный" & vbTab & "50" & vbLf & "SUMMARY" & vbTab & "Масштаб горизонтальный" & vbTab & "500" & vbLf &
+            "SUMMARY" & vbTab & "Шифр проекта" & vbTab & "P-1" & vbLf & "SUMMARY" & vbTab & "Высота подсыпки" & vbTab & "0.1" & vbLf &
+            "ENTITY" & vbTab & "2A" & vbTab & "AcDbLine" & vbTab & "*Model_Space" & vbTab & "Layer=0" & vbTab & "Coordinates=11,20,0,21,30,0" & vbLf)
+        app.ActiveDocument = doc
+        TELREVAN.My.MyProject.Forms.Кабель_основная.progIDstr = "AutoCAD.Application"
+        Using f As New TELREVAN.Профиль_корректировка()
+            f.Show()
+            Assert.Equal("1:50", f.ComboBox1.Text)
+            f.ComboBox1.Text = "1:100"
+            Answering(Sub() f.Button9.PerformClick())
+        End Using
+        Dim st As String = ""
+        doc.SummaryInfo.GetCustomByKey("Масштаб вертикальный", st)
+        Assert.Equal("100", st)
+        Dim line As Object = doc.HandleToObject("2A")
+        Assert.Equal({11.0, 10.0}, {CDbl(line.StartPoint(0)), CDbl(line.StartPoint(1))})
+        Assert.Equal(15.0, CDbl(line.EndPoint(1)))
+        doc.Close(False)
+
+        Dim other As Object = OpenDrawing("")
+        app.ActiveDocument = other
+        Using f As New TELREVAN.Профиль_корректировка()
+            f.Show()
+            Assert.Equal("НЕ шаблон профиля трассы!!!", f.Text)
+        End Using
+        other.Close(False)
+    End Sub
 End Class
