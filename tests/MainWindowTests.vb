@@ -89,6 +89,14 @@ Public Class MainWindowTests
             Dim poOsi = placed.OrderBy(Function(p) CDbl(p.InsertionPoint(0))).Select(Function(p) p.GetAttributes).ToList()
             Assert.Equal({"1", "2", "3"}, poOsi.Select(Function(a) CStr(a(6).TextString)).ToArray())
             Assert.Equal({"А10", "УП10", "А10"}, poOsi.Select(Function(a) CStr(a(5).TextString)).ToArray())
+            ' Each pole's stored data, which the line check reads back, keeps its own number: the
+            ' end pole, copied from the first of its type, leaves the first pole's data as it was.
+            Dim hranimye As New List(Of String)
+            For Each opora As Object In placed.OrderBy(Function(p) CDbl(p.InsertionPoint(0)))
+                main.InfoBLOCK2023(opora, 199)
+                hranimye.Add(main.masBLOCK2023(199, 1))
+            Next
+            Assert.Equal({"1", "2", "3"}, hranimye.ToArray())
         End Using
     End Sub
 

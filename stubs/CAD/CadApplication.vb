@@ -60,8 +60,11 @@ Namespace TELREVAN.CadStub
             End Get
             Set(value As Boolean)
                 If value AndAlso (Not Windows.ContainsKey([GetType]()) OrElse Windows([GetType]()).IsDisposed) Then
-                    Windows([GetType]()) = New CadWindow(Me)
+                    ' The CAD comes up beside the program and leaves it the keyboard, as a separate program
+                    ' does: a form that can't take focus while it is shown.
+                    Windows([GetType]()) = New CadWindow(Me) With {.Enabled = False}
                     Windows([GetType]()).Show()
+                    Windows([GetType]()).Enabled = True
                 End If
             End Set
         End Property
