@@ -239,6 +239,8 @@ Partial Public Class Редактор
                         ' cell stays current.
                         DataGridView1.CurrentCell = Nothing
                         DataGridView1.CurrentCell = DataGridView1.Item(colin, rowin)
+                        ' A cell ticked here opens the picker of that kind's specifications.
+                        If DataGridView1.Item(colin, rowin).Value = True Then OBORUD(rowin, colin)
                     End If
                 End If
             End If

@@ -146,6 +146,30 @@ Partial Public Class Редактор
     End Sub
 
     ''' <summary>
+    ''' Opens the picker Оборудование for the equipment cell (kolonka 30 to 39) of row i: it lists
+    ''' the pole's catalogue entries of that kind (prefix "1]" to "10]" in catalogue columns 16 and
+    ''' 24 of the row whose brand and project are the pole's columns 10 and 8), as
+    ''' Редактор_спецификация reads them. The row is marked changed so that saving writes it.
+    ''' </summary>
+    Public Sub OBORUD(ByVal i As Integer, ByVal kolonka As Integer)
+        Оборудование.DataGridView1.Rows.Clear()
+        Dim baza = Первоначальная_База.DataGridView3
+        For k = 0 To baza.Rows.Count - 1
+            If baza(1, k).Value = DataGridView1(10, i).Value And baza(11, k).Value = DataGridView1(8, i).Value Then
+                For Each zap As String In (baza(16, k).Value & baza(24, k).Value).ToString.Split("^"c)
+                    If zap.StartsWith(CStr(kolonka - 29) & "]") Then Оборудование.DataGridView1.Rows.Add(zap.Split("*"c)(0).Substring(zap.IndexOf("]") + 1), False, Nothing, zap)
+                Next
+                Exit For
+            End If
+        Next
+        Оборудование.stroka = i
+        Оборудование.stolb = kolonka
+        If DataGridView1.Item(3, i).Style.BackColor <> Color.Green Then DataGridView1.Item(3, i).Style.BackColor = Color.Yellow
+        Enabled = False
+        Оборудование.Show(Me)
+    End Sub
+
+    ''' <summary>
     ''' Erases from the drawing the symbol blocks ("Блок_Дополнительно_Нилед") of the equipment in
     ''' column kolonka that stand at the pole of row i (within 2 units of its point in column 11);
     ''' a symbol belongs to the column when one of its attribute texts names the column header.

@@ -115,4 +115,48 @@ Partial Public Class Редактор_опоры
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         DataGridView2.Rows.Clear()
     End Sub
+
+    ''' <summary>
+    ''' Fills the span table DataGridView3 with the open pole's line in route order, in the layout
+    ''' that Button4 and ToolStripButton6 read: for each pole a column headed by its number, with
+    ''' its brand in row 0 and its block in row 1 (handle in Tag), then a "Длина, м" column with the
+    ''' span to the next pole. Fields 21 and 22 of a pole's record hold the previous and next pole.
+    ''' </summary>
+    Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
+        Try
+            Dim PD As Integer = 0
+            FunCADprov(PD)
+            If PD = 1 Or ImaBlocka <> "Блок_ЛЭП_ПРО_Опора2023" Then Exit Sub
+            Dim opora As Object = BlockPAM
+            Form1.InfoBLOCK2023(opora, 300)
+            Do While Form1.masBLOCK2023(300, 21) <> "" And Form1.masBLOCK2023(300, 21) <> "0"
+                opora = Activdoc.HandleToObject(Form1.masBLOCK2023(300, 21))
+                Form1.InfoBLOCK2023(opora, 300)
+            Loop
+            DataGridView3.Columns.Clear()
+            Do
+                Dim j As Integer = DataGridView3.Columns.Add("", Form1.masBLOCK2023(300, 0) & Form1.masBLOCK2023(300, 1))
+                If j = 0 Then DataGridView3.RowCount = 2
+                DataGridView3(j, 0).Value = Form1.masBLOCK2023(300, 2)
+                DataGridView3(j, 1).Value = opora
+                DataGridView3(j, 1).Tag = opora.Handle
+                Dim sled As String = Form1.masBLOCK2023(300, 22)
+                If sled = "" Or sled = "0" Then Exit Do
+                Dim p1() As Double = opora.InsertionPoint
+                opora = Activdoc.HandleToObject(sled)
+                Dim p2() As Double = opora.InsertionPoint
+                DataGridView3(DataGridView3.Columns.Add("", "Длина, м"), 0).Value = Format(Math.Sqrt((p2(0) - p1(0)) ^ 2 + (p2(1) - p1(1)) ^ 2), "0.00")
+                Form1.InfoBLOCK2023(opora, 300)
+            Loop
+            ToolStripComboBox6.Items.Clear()
+            ToolStripComboBox7.Items.Clear()
+            For j = 0 To DataGridView3.ColumnCount - 1 Step 2
+                ToolStripComboBox6.Items.Add(DataGridView3.Columns(j).HeaderText)
+                ToolStripComboBox7.Items.Add(DataGridView3.Columns(j).HeaderText)
+            Next
+            ToolStripComboBox6.SelectedIndex = 0
+            ToolStripComboBox7.SelectedIndex = ToolStripComboBox7.Items.Count - 1
+        Catch ex As Exception
+        End Try
+    End Sub
 End Class

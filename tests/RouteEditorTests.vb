@@ -17,6 +17,13 @@ Public Class RouteEditorTests
         Return String.Join(" ", f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(3).Value)))
     End Function
 
+    ' The shipped catalogue in the hidden form's grids, as the program's start loads it.
+    Private Shared Sub Каталог()
+        Dim start = TELREVAN.My.MyProject.Forms.Первоначальная
+        start.SQLite_DB = "Data Source=" & IO.Path.Combine(IO.Path.GetDirectoryName(GetType(RouteEditorTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
+        start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+    End Sub
+
     ' J7: marking the visible rows recounts the route's total length from the ticked spans.
     <Fact>
     Public Sub MarkingAllRowsShowsTotalLength()
@@ -116,11 +123,7 @@ Public Class RouteEditorTests
     ' when the pole is opened again.
     <Fact>
     Public Sub ApplyingOneRowSpecificationKeepsMarkAndPlantApart()
-        Dim posts = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView4
-        If posts.ColumnCount < 12 Then posts.ColumnCount = 12
-        Dim post = posts.Rows.Add()
-        posts.Item(1, post).Value = "СВ95-3"
-        posts.Item(11, post).Value = "НИЛЕД"
+        Каталог()
         Dim spec = TELREVAN.My.MyProject.Forms.Спецификация
         spec.DataGridView1.Rows.Clear()
         spec.DataGridView1.Rows.Add("СВ95-3 НИЛЕД", "2", "шт.")
@@ -133,7 +136,73 @@ Public Class RouteEditorTests
         GetType(Button).GetMethod("OnClick", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance).Invoke(list.Button1, {EventArgs.Empty})
         Assert.Equal("СВ95-3*НИЛЕД*2*шт.", editor.DataGridView1.Item(18, r).Value)
         Assert.Equal("", editor.DataGridView1.Item(11, r).Tag)
-        posts.Rows.RemoveAt(post)
         editor.DataGridView1.Rows.Clear()
+    End Sub
+
+    ' J16, equipment on a pole: ticking an equipment cell of a ticked pole opens Оборудование with
+    ' the catalogue entries of that kind for the pole's brand and project; the one chosen goes into
+    ' the pole's specification (column 21), the cell stays ticked and the row is marked for saving.
+    <Fact>
+    Public Sub TickingEquipmentCellAddsChosenEntryToPole()
+        Каталог()
+        Dim poles = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView3
+        Dim p = Enumerable.Range(0, poles.RowCount).First(Function(i) CStr(poles(1, i).Value) = "П1")
+        poles(24, p).Value = "^1]Заземление*ЗП-1*1*шт.^2]Разрядник*ОПН*1*шт."
+        Dim editor = TELREVAN.My.MyProject.Forms.Редактор
+        Dim r = Опора(editor, "2", "0; 0", "1; 0", "1")
+        editor.DataGridView1.Item(8, r).Value = "ВЛИ 0,4кВ СИП"
+        editor.DataGridView1.Item(9, r).Value = "СИП-2 3х35"
+        editor.DataGridView1.Item(10, r).Value = "П1"
+        editor.DataGridView1.Item(21, r).Value = "0"
+        editor.ToolStripComboBox1.Items.Clear()
+        editor.ToolStripComboBox1.Items.AddRange({"Все", "1"})
+        editor.ToolStripComboBox1.SelectedIndex = 1
+        GetType(DataGridView).GetMethod("OnCellClick", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance).Invoke(editor.DataGridView1, {New DataGridViewCellEventArgs(30, r)})
+        Dim picker = TELREVAN.My.MyProject.Forms.Оборудование
+        Assert.Equal({"Заземление"}, picker.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells(0).Value)).ToArray)
+        Assert.False(editor.Enabled)
+        picker.DataGridView1.Item(1, 0).Value = True
+        picker.Button1.PerformClick()
+        Assert.Equal("1]Заземление;1*ЗП-1*1*шт.", editor.DataGridView1.Item(21, r).Value)
+        Assert.True(CBool(editor.DataGridView1.Item(30, r).Value))
+        Assert.True(editor.Enabled)
+        Assert.Equal(Color.Yellow, editor.DataGridView1.Item(3, r).Style.BackColor)
+        poles(24, p).Value = ""
+        editor.DataGridView1.Rows.Clear()
+    End Sub
+
+    ' J7, a pole's spans: "Загрузить пролёты" lays out the open pole's whole line from its first
+    ' pole, following the records (field 21 the previous pole, 22 the next), with the spans between.
+    <Fact>
+    Public Sub LoadingSpansListsLineFromFirstPole()
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "telrevan_spans_" & Guid.NewGuid().ToString("N") & ".dwg")
+        IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & "BLOCK" & vbTab & "Блок_ЛЭП_ПРО_Опора2023" & vbLf)
+        Dim app As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(file)
+        IO.File.Delete(file)
+        app.ActiveDocument = doc
+        Dim poles = {0, 30, 70}.Select(Function(x) doc.ModelSpace.InsertBlock(New Double() {x, 0, 0}, "Блок_ЛЭП_ПРО_Опора2023", 1, 1, 1, 0)).ToArray
+        Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+        For n = 0 To 2
+            For i As Integer = 0 To 50
+                k.masBLOCK2023(1, i) = ""
+            Next
+            k.masBLOCK2023(1, 0) = "N-"
+            k.masBLOCK2023(1, 1) = CStr(n + 1)
+            k.masBLOCK2023(1, 2) = If(n = 1, "П1", "А1")
+            If n > 0 Then k.masBLOCK2023(1, 21) = poles(n - 1).Handle
+            If n < 2 Then k.masBLOCK2023(1, 22) = poles(n + 1).Handle
+            k.SOHRAN2023(poles(n), 1)
+        Next
+        TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
+        Using f As New TELREVAN.Редактор_опоры()
+            f.BlockPAM = poles(1)
+            f.ImaBlocka = "Блок_ЛЭП_ПРО_Опора2023"
+            f.ToolStripButton5.PerformClick()
+            Assert.Equal({"N-1", "Длина, м", "N-2", "Длина, м", "N-3"}, f.DataGridView3.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText).ToArray)
+            Assert.Equal({"А1", Format(30, "0.00"), "П1", Format(40, "0.00"), "А1"}, Enumerable.Range(0, 5).Select(Function(j) CStr(f.DataGridView3(j, 0).Value)).ToArray)
+            Assert.Equal(poles(2).Handle, f.DataGridView3(4, 1).Tag)
+            Assert.Equal(2, f.ToolStripComboBox7.SelectedIndex)
+        End Using
     End Sub
 End Class
