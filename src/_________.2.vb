@@ -615,7 +615,8 @@ Partial Public Class Освещение
                 Else
                     ' A copy: the drawing routine moves TN on to the next point, and the table's points must stay.
                     Form1.TN = DataGridView1.Item(4, i).Value.Clone
-                    K1 = DataGridView1.Item(4, i + 1).Value
+                    ' A copy too: on the last row K1 is rewritten 10 units beyond, and it must not move the last point.
+                    K1 = DataGridView1.Item(4, i + 1).Value.Clone
                     K1(2) = 0
                     Form1.VIDOP1 = MASIVRASOLTYPE(i) '0 - анкерная A, 1- анкерная B, 2-промежуточная, 3- концевая опора, 4- промежуточная точка
                     Form1.VIDOP2 = MASIVRASOLTYPE(i + 1)
