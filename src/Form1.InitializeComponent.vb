@@ -486,9 +486,9 @@ Partial Public Class Form1
         Me.ToolStripButton5.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Text = "Удалить строку"
+        Me.ToolStripMenuItem1.Text = "Добавить цепь"
         Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.Text = "Очистить"
+        Me.ToolStripMenuItem2.Text = "Удалить цепь"
         Me.TextBox5.Name = "TextBox5"
         Me.Label10.Name = "Label10"
         Me.Label10.Text = "Подкос, мм"
@@ -525,10 +525,10 @@ Partial Public Class Form1
         Me.ComboBox5.Items.AddRange(New Object() {"Вариант 1", "Вариант 2"})
         Me.ToolStrip3.Name = "ToolStrip3"
         Me.ToolStripButton3.Name = "ToolStripButton3"
-        Me.ToolStripButton3.Text = "Обновить"
+        Me.ToolStripButton3.Text = "Выделить"
         Me.ToolStripButton3.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.RadioButton1.Name = "RadioButton1"
-        Me.RadioButton1.Text = "Все линии"
+        Me.RadioButton1.Text = "Вся линия"
         Me.ComboBox6.Name = "ComboBox6"
         Me.BackgroundWorker1.WorkerSupportsCancellation = True
         Me.Label14.Name = "Label14"
@@ -537,7 +537,7 @@ Partial Public Class Form1
         Me.ToolStripButton6.Text = "Обновить файл"
         Me.ToolStripButton6.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.ToolStripButton7.Name = "ToolStripButton7"
-        Me.ToolStripButton7.Text = "Проверить"
+        Me.ToolStripButton7.Text = "Параметры трассы"
         Me.ToolStripButton7.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.ToolStripButton8.Name = "ToolStripButton8"
         Me.ToolStripButton8.Text = "Расчёты"
@@ -545,13 +545,13 @@ Partial Public Class Form1
         Me.CheckBox3.Name = "CheckBox3"
         Me.CheckBox3.Text = "Заземление"
         Me.ToolStripButton9.Name = "ToolStripButton9"
-        Me.ToolStripButton9.Text = "Построить линии"
+        Me.ToolStripButton9.Text = "Оформить трассу"
         Me.ToolStripButton9.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.ToolStripProgressBar1.Name = "ToolStripProgressBar1"
         Me.RadioButton4.Name = "RadioButton4"
         Me.RadioButton4.Text = "Выбрать на трассе"
         Me.RadioButton2.Name = "RadioButton2"
-        Me.RadioButton2.Text = "Одна линия"
+        Me.RadioButton2.Text = "Участок между опорами"
         Me.Label15.Name = "Label15"
         Me.Label15.Text = ""
         Me.TextBox7.Name = "TextBox7"
@@ -654,9 +654,9 @@ Partial Public Class Form1
         Me.ToolStripMenuItem12.Name = "ToolStripMenuItem12"
         Me.ToolStripMenuItem12.Text = "Полоса отвода"
         Me.ToolStripMenuItem13.Name = "ToolStripMenuItem13"
-        Me.ToolStripMenuItem13.Text = "Ведомость пролётов"
+        Me.ToolStripMenuItem13.Text = "Полилиния по оси трассы"
         Me.ToolStripMenuItem14.Name = "ToolStripMenuItem14"
-        Me.ToolStripMenuItem14.Text = "Ведомость координат"
+        Me.ToolStripMenuItem14.Text = "Ведомость координат по полилинии (Word)"
         Me.ToolStripButton16.Name = "ToolStripButton16"
         Me.ToolStripButton16.Text = "Подбор аналогов"
         Me.ToolStripButton16.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
@@ -679,7 +679,7 @@ Partial Public Class Form1
         Me.ToolStripMenuItem16.Name = "ToolStripMenuItem16"
         Me.ToolStripMenuItem16.Text = "Ведомость опор (DWG)"
         Me.ToolStripMenuItem17.Name = "ToolStripMenuItem17"
-        Me.ToolStripMenuItem17.Text = "Ведомость пересечений (DWG)"
+        Me.ToolStripMenuItem17.Text = "Развернуть трассу"
         Me.DataGridView10.Name = "DataGridView10"
         Me.DataGridViewTextBoxColumn3.HeaderText = "0"
         Me.DataGridViewTextBoxColumn7.HeaderText = "1"
@@ -724,7 +724,7 @@ Partial Public Class Form1
         Me.Panel1.Name = "Panel1"
         Me.ToolStrip4.Name = "ToolStrip4"
         Me.ToolStripButton23.Name = "ToolStripButton23"
-        Me.ToolStripButton23.Text = "Ответвление"
+        Me.ToolStripButton23.Text = "Абоненты опоры"
         Me.ToolStripButton23.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.Label30.Name = "Label30"
         Me.Label30.Text = ""
@@ -780,9 +780,9 @@ Partial Public Class Form1
         Me.ToolStripMenuItem27.Name = "ToolStripMenuItem27"
         Me.ToolStripMenuItem27.Text = "Выбрать линию"
         Me.ToolStripMenuItem28.Name = "ToolStripMenuItem28"
-        Me.ToolStripMenuItem28.Text = "Выбрать участок"
+        Me.ToolStripMenuItem28.Text = "Выбрать опоры одной марки"
         Me.ToolStripMenuItem29.Name = "ToolStripMenuItem29"
-        Me.ToolStripMenuItem29.Text = "Выбрать опоры одной марки"
+        Me.ToolStripMenuItem29.Text = "Выбрать опоры одной марки провода"
         Me.ContextMenuStrip5.Name = "ContextMenuStrip5"
         Me.ToolStripMenuItem30.Name = "ToolStripMenuItem30"
         Me.ToolStripMenuItem30.Text = "НИЛЕД"
@@ -811,9 +811,9 @@ Partial Public Class Form1
         Me.ToolStripMenuItem42.Name = "ToolStripMenuItem42"
         Me.ToolStripMenuItem42.Text = "АС"
         Me.ToolStripMenuItem43.Name = "ToolStripMenuItem43"
-        Me.ToolStripMenuItem43.Text = "Ведомость заземления"
+        Me.ToolStripMenuItem43.Text = "Ведомость координат с пикетом (Word)"
         Me.ToolStripMenuItem44.Name = "ToolStripMenuItem44"
-        Me.ToolStripMenuItem44.Text = "Ведомость изоляторов"
+        Me.ToolStripMenuItem44.Text = "Ведомость координат с пикетом (DWG)"
         Me.TabControl4.Name = "TabControl4"
         Me.TabPage8.Name = "TabPage8"
         Me.TabPage8.Text = "Линии"
@@ -824,7 +824,7 @@ Partial Public Class Form1
         Me.Column6.Name = "Column6"
         Me.Column7.Name = "Column7"
         Me.ToolStripMenuItem45.Name = "ToolStripMenuItem45"
-        Me.ToolStripMenuItem45.Text = "Ведомость арматуры"
+        Me.ToolStripMenuItem45.Text = "Ведомость опор №2 (DWG)"
         Me.ToolStripSplitButton6.Name = "ToolStripSplitButton6"
         Me.ToolStripSplitButton6.Text = "Инструменты"
         Me.ToolStripSplitButton6.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
@@ -910,16 +910,16 @@ Partial Public Class Form1
         Me.Button3.Name = "Button3"
         Me.Button3.Text = "Обновить"
         Me.ToolStripMenuItem22.Name = "ToolStripMenuItem22"
-        Me.ToolStripMenuItem22.Text = "Ведомость монтажа"
+        Me.ToolStripMenuItem22.Text = "Ведомость координат (Word)"
         Me.ToolStripMenuItem23.Name = "ToolStripMenuItem23"
-        Me.ToolStripMenuItem23.Text = "Ведомость стрел провеса"
+        Me.ToolStripMenuItem23.Text = "Ведомость координат (DWG)"
         Me.ToolStripMenuItem24.Name = "ToolStripMenuItem24"
         Me.ToolStripMenuItem24.Text = "Ведомость оборудования"
         Me.ToolStripSplitButton4.Name = "ToolStripSplitButton4"
         Me.ToolStripSplitButton4.Text = "Пролёты"
         Me.ToolStripSplitButton4.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.ToolStripMenuItem25.Name = "ToolStripMenuItem25"
-        Me.ToolStripMenuItem25.Text = "Длины пролётов"
+        Me.ToolStripMenuItem25.Text = "Сбросить размер подписей"
         Me.ToolStripMenuItem51.Name = "ToolStripMenuItem51"
         Me.ToolStripMenuItem51.Text = "Кабельная линия"
         Me.ToolStripMenuItem52.Name = "ToolStripMenuItem52"
@@ -1045,7 +1045,7 @@ Partial Public Class Form1
         Me.ToolStripMenuItem62.Name = "ToolStripMenuItem62"
         Me.ToolStripMenuItem62.Text = "Чужая трасса"
         Me.ToolStripMenuItem63.Name = "ToolStripMenuItem63"
-        Me.ToolStripMenuItem63.Text = "Свойства опоры"
+        Me.ToolStripMenuItem63.Text = "Удалить у.о. опоры"
         Me.ToolStripMenuItem64.Name = "ToolStripMenuItem64"
         Me.ToolStripMenuItem64.Text = "Пункт 64"
         Me.ToolStripMenuItem65.Name = "ToolStripMenuItem65"
@@ -1123,9 +1123,9 @@ Partial Public Class Form1
         Me.Column4.Name = "Column4"
         Me.Column5.Name = "Column5"
         Me.ToolStripMenuItem79.Name = "ToolStripMenuItem79"
-        Me.ToolStripMenuItem79.Text = "Ведомость подвеса"
+        Me.ToolStripMenuItem79.Text = "Координаты X, Y на трассе"
         Me.ToolStripMenuItem80.Name = "ToolStripMenuItem80"
-        Me.ToolStripMenuItem80.Text = "Ведомость опор освещения"
+        Me.ToolStripMenuItem80.Text = "Выноска трассы"
         Me.TableLayoutPanel26.Name = "TableLayoutPanel26"
         Me.Label44.Name = "Label44"
         Me.Label44.Text = "Смещение подписи:"
@@ -1222,9 +1222,9 @@ Partial Public Class Form1
         Me.ComboBox11.Name = "ComboBox11"
         Me.ComboBox11.Items.AddRange(New Object() {"Нет", "Да"})
         Me.ToolStripMenuItem82.Name = "ToolStripMenuItem82"
-        Me.ToolStripMenuItem82.Text = "Ведомость светильников"
+        Me.ToolStripMenuItem82.Text = "Ведомость расстановки опор и фундаментов"
         Me.ToolStripMenuItem83.Name = "ToolStripMenuItem83"
-        Me.ToolStripMenuItem83.Text = "Ведомость абонентов"
+        Me.ToolStripMenuItem83.Text = "Ведомость опор №2 (Word)"
         Me.ToolStripMenuItem84.Name = "ToolStripMenuItem84"
         Me.ToolStripMenuItem84.Text = "Узлы учёта абонентов"
         Me.CheckBox13.Name = "CheckBox13"
@@ -1232,7 +1232,7 @@ Partial Public Class Form1
         Me.ToolStripMenuItem85.Name = "ToolStripMenuItem85"
         Me.ToolStripMenuItem85.Text = "Кабельное освещение"
         Me.ToolStripMenuItem86.Name = "ToolStripMenuItem86"
-        Me.ToolStripMenuItem86.Text = "Ведомость отпаек"
+        Me.ToolStripMenuItem86.Text = "Ведомость опор №3 (Word)"
         Me.ToolStripButton2.Name = "ToolStripButton2"
         Me.ToolStripButton2.Text = "Освещение"
         Me.ToolStripButton2.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
@@ -1329,8 +1329,8 @@ Partial Public Class Form1
         Me.TabPage6.Controls.Add(Me.DataGridView2)
         Me.ContextMenuStrip3.Items.Add(Me.ToolStripMenuItem11)
         Me.ToolStrip3.Items.Add(Me.ToolStripComboBox1)
-        Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem12)
-        Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem13)
+        Me.ToolStripSplitButton6.DropDownItems.Add(Me.ToolStripMenuItem12)
+        Me.ToolStripSplitButton6.DropDownItems.Add(Me.ToolStripMenuItem13)
         Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem14)
         Me.ToolStrip3.Items.Add(Me.ToolStripButton16)
         Me.GroupBox2.Controls.Add(Me.Button9)
@@ -1342,7 +1342,7 @@ Partial Public Class Form1
         Me.GroupBox2.Controls.Add(Me.CheckBox2)
         Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem15)
         Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem16)
-        Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem17)
+        Me.ToolStripSplitButton6.DropDownItems.Add(Me.ToolStripMenuItem17)
         Me.TabPage3.Controls.Add(Me.DataGridView10)
         Me.GroupBox2.Controls.Add(Me.PictureBox2)
         Me.GroupBox2.Controls.Add(Me.PictureBox1)
@@ -1366,7 +1366,7 @@ Partial Public Class Form1
         Me.TabPage5.Controls.Add(Me.Label32)
         Me.ToolStrip4.Items.Add(Me.ToolStripButton25)
         Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem18)
-        Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem26)
+        Me.ToolStripSplitButton4.DropDownItems.Add(Me.ToolStripMenuItem26)
         Me.Panel1.Controls.Add(Me.ProgressBar1)
         Me.TabPage5.Controls.Add(Me.Button5)
         Me.ContextMenuStrip4.Items.Add(Me.ToolStripTextBox1)
@@ -1415,9 +1415,9 @@ Partial Public Class Form1
         Me.TabPage7.Controls.Add(Me.Button2)
         Me.TabPage7.Controls.Add(Me.Button1)
         Me.TabPage7.Controls.Add(Me.Button3)
-        Me.ContextMenuStrip101.Items.Add(Me.ToolStripMenuItem22)
-        Me.ContextMenuStrip101.Items.Add(Me.ToolStripMenuItem23)
-        Me.ContextMenuStrip101.Items.Add(Me.ToolStripMenuItem24)
+        Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem22)
+        Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem23)
+        Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem24)
         Me.ToolStrip4.Items.Add(Me.ToolStripSplitButton4)
         Me.ToolStripSplitButton4.DropDownItems.Add(Me.ToolStripMenuItem25)
         Me.ToolStripSplitButton6.DropDownItems.Add(Me.ToolStripMenuItem51)
@@ -1512,8 +1512,8 @@ Partial Public Class Form1
         Me.TableLayoutPanel25.Controls.Add(Me.TableLayoutPanel23)
         Me.TableLayoutPanel23.Controls.Add(Me.TableLayoutPanel24)
         Me.TableLayoutPanel24.Controls.Add(Me.TableLayoutPanel20)
-        Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem79)
-        Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem80)
+        Me.ToolStripSplitButton6.DropDownItems.Add(Me.ToolStripMenuItem79)
+        Me.ToolStripSplitButton6.DropDownItems.Add(Me.ToolStripMenuItem80)
         Me.TableLayoutPanel20.Controls.Add(Me.TableLayoutPanel26)
         Me.TableLayoutPanel26.Controls.Add(Me.Label44)
         Me.TableLayoutPanel26.Controls.Add(Me.ComboBox22)
