@@ -1162,6 +1162,7 @@ Partial Public Class Form1
         Me.Label35.Name = "Label35"
         Me.Label35.Text = "Коэффициент:"
         Me.TextBox16.Name = "TextBox16"
+        Me.TextBox16.Text = "1"
         Me.Button11.Name = "Button11"
         Me.Button11.Text = "Цвет"
         Me.Label36.Name = "Label36"
@@ -1173,6 +1174,7 @@ Partial Public Class Form1
         Me.Label17.Text = "Масштаб:"
         Me.ComboBox14.Name = "ComboBox14"
         Me.ComboBox14.Items.AddRange(New Object() {"1:10000", "1:5000", "1:2000", "1:1000", "1:500", "1:200"})
+        Me.ComboBox14.Text = "1:1000"
         Me.CheckBox12.Name = "CheckBox12"
         Me.CheckBox12.Text = "Фундамент"
         Me.TableLayoutPanel31.Name = "TableLayoutPanel31"
