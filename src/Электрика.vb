@@ -2,8 +2,9 @@
 ''' Electrical calculation of a line: its route segments (DataGridView1 on tab 0 for 0,4 kV,
 ''' DataGridView11 on tab 1 for 6-10 kV), the lines (circuits) of the route (DataGridView10 and
 ''' DataGridView101) and every segment of every line in the hidden DataGridView100. Each route
-''' row keeps its DataGridView100 row in Cells(0).Tag. ELRASCHET computes currents, voltage drop
-''' and short-circuit currents into the route grid.
+''' row keeps its DataGridView100 row in Cells(0).Tag. A line of the drawing chosen in ComboBox1 or
+''' ComboBox11 fills the route with its poles. ELRASCHET computes currents, voltage drop and
+''' short-circuit currents into the route grid.
 ''' </summary>
 Public Class Электрика
     Public AcadApp As Object
@@ -37,6 +38,117 @@ Public Class Электрика
 
     Private Sub Электрика_Load(sender As Object, e As EventArgs) Handles Me.Load
         progIDstr = Form1.progIDstr
+        ЛИНИИ()
+    End Sub
+
+    ''' <summary>
+    ''' Attaches to the CAD's drawing and lists its lines in ComboBox1 and ComboBox11, chosen as
+    ''' Редактор chooses them: the lines stored in the drawing are ticked in Редактор10, whose OK
+    ''' sets DELAY; "all" ticked, or no stored lines, lists every layer that holds a 2023 pole.
+    ''' </summary>
+    Public Sub ЛИНИИ()
+        Dim itog As Integer = 0
+        Form1.FunCAD(itog, Form1.AcadApp, Form1.Activdoc)
+        If itog = 1 Then Exit Sub
+        AcadApp = Form1.AcadApp
+        Activdoc = Form1.Activdoc
+        Text = "Электрический расчёт для файла: " & Activdoc.Name
+        DELAY = 0
+        Редактор10.Close()
+        Редактор10.CheckBox1.Checked = True
+        Try
+            Dim TT As String = ""
+            Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", TT)
+            For Each s As String In TT.Split("$"c)
+                Редактор10.DataGridView100.Rows.Add(True, s.Split("^"c)(1))
+            Next
+        Catch ex As Exception
+        End Try
+        If Редактор10.DataGridView100.RowCount > 0 Then
+            Редактор10.ShowDialog(Me)
+            If DELAY = 0 Then Exit Sub
+        End If
+        Dim names As New List(Of String)
+        If Редактор10.CheckBox1.Checked Or DELAY = 0 Then
+            For Each ent As Object In Activdoc.ModelSpace
+                If ent.ObjectName = "AcDbBlockReference" AndAlso ent.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023" AndAlso Not names.Contains(ent.Layer) Then names.Add(ent.Layer)
+            Next
+        Else
+            For r As Integer = 0 To Редактор10.DataGridView100.RowCount - 1
+                If Редактор10.DataGridView100(0, r).Value = True Then names.Add(Редактор10.DataGridView100(1, r).Value)
+            Next
+        End If
+        ComboBox1.Items.AddRange(names.ToArray)
+        ComboBox11.Items.AddRange(names.ToArray)
+    End Sub
+
+    ''' <summary>
+    ''' The line chosen in ComboBox1 (ComboBox11 on tab 1) becomes the route of the tab: its poles
+    ''' as Экспресс_панель.MASSIVPAM lists them, in the order of their numbers, a row a pole. The
+    ''' length of a row is the span from the pole before (the first pole, the source, has none), its
+    ''' wire the pole's own with the catalogue's data, its load and cos φ those the pole keeps
+    ''' (fields 14 and 15 of its record). DataGridView100 then holds this route alone, row r for
+    ''' route row r as Электрика_добавить takes them; the pole's row there keeps its handle and line
+    ''' type, with which Электрика_нагрузка writes a load back into the pole.
+    ''' </summary>
+    Private Sub ComboBox1_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles ComboBox1.SelectionChangeCommitted, ComboBox11.SelectionChangeCommitted
+        Try
+            Dim grid = ТРАССА()
+            Dim lines = If(grid Is DataGridView1, DataGridView10, DataGridView101)
+            Dim name As String = sender.SelectedItem
+            For Each g As DataGridView In {DataGridView1, DataGridView11, DataGridView10, DataGridView101, DataGridView100}
+                g.Rows.Clear()
+            Next
+            lines.Rows.Add("1", name)
+            ' MASSIVPAM shows its progress window, which its callers close.
+            Экспресс_панель.MASSIVPAM(name)
+            Form4.Close()
+            Dim poles = Экспресс_панель.DataGridView10
+            Dim m = Form1.masBLOCK2023
+            For p As Integer = 0 To poles.RowCount - 1
+                Form1.InfoBLOCK2023(Activdoc.HandleToObject(poles(0, p).Value), 501)
+                Dim r As Integer = grid.Rows.Add()
+                Dim ii As Integer = DataGridView100.Rows.Add()
+                grid.Item(0, r).Value = m(501, 0) & m(501, 1)
+                grid.Item(0, r).Tag = ii
+                grid.Item(1, r).Value = m(501, 14).Split("^"c)(0).Split(";"c)(0)
+                grid.Item(2, r).Value = m(501, 15).Split("^"c)(0)
+                grid.Item(3, r).Value = If(p = 0, "0", poles(16, p - 1).Value)
+                grid.Item(8, r).Value = m(501, 3)
+                grid.Item(8, r).Tag = 0
+                ПРОВОД(grid, r, m(501, 5).Split(";"c)(0).Trim)
+                grid.Item(20, r).Value = My.Resources.delete
+                grid.Item(20, r).ToolTipText = "Удалить участок..."
+                DataGridView100.Item(0, ii).Value = poles(0, p).Value
+                DataGridView100.Item(3, ii).Value = grid.Item(0, r).Value
+                DataGridView100.Item(4, ii).Value = name
+                DataGridView100.Item(7, ii).Value = m(501, 6)
+                DataGridView100.Item(18, ii).Value = m(501, 14)
+                DataGridView100.Item(18, ii).ToolTipText = m(501, 14)
+                DataGridView100.Item(20, ii).Value = m(501, 15)
+                DataGridView100.Item(20, ii).ToolTipText = m(501, 15)
+            Next
+            grid.Visible = True
+            ELRASCHET()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>A wire and its data from the catalogue into a route row, as Электрика_добавить takes them.</summary>
+    Private Sub ПРОВОД(ByVal grid As DataGridView, ByVal r As Integer, ByVal wire As String)
+        grid.Item(4, r).Value = wire
+        Dim base = Первоначальная_База.DataGridView5
+        For n As Integer = 0 To base.RowCount - 1
+            If base.Item(1, n).Value & " " & base.Item(2, n).Value = wire Then
+                grid.Item(5, r).Value = base.Item(12, n).Value
+                grid.Item(6, r).Value = base.Item(13, n).Value
+                grid.Item(15, r).Value = base.Item(11, n).Value
+                grid.Item(9, r).Value = base.Item(25, n).Value
+                grid.Item(10, r).Value = base.Item(26, n).Value
+                grid.Item(7, r).Value = Format(ЧИСЛО(base.Item(14, n).Value) * ЧИСЛО(poprkof(Math.Max(ComboBox5.SelectedIndex, 0), 1)), "0.0")
+                Exit For
+            End If
+        Next
     End Sub
 
     ''' <summary>The route grid of the active tab.</summary>
@@ -102,6 +214,14 @@ Public Class Электрика
         Return ko
     End Function
 
+    ''' <summary>The nominal voltage of the current line, from NAPRAIZH; 380 V, or 10 kV on tab 1, when unset.</summary>
+    Public Function НАПРЯЖЕНИЕ() As Double
+        Dim mas() As String = NAPRAIZH.Split("^"c)
+        Dim lin As Integer = If(TabControl1.SelectedIndex = 0, LINIA, LINIA1)
+        If lin < mas.Length AndAlso ЧИСЛО(mas(lin)) > 0 Then Return ЧИСЛО(mas(lin))
+        Return If(TabControl1.SelectedIndex = 0, 380, 10000)
+    End Function
+
     ''' <summary>
     ''' Calculates the route of the active tab, source first. Going from the far end, the loads
     ''' downstream of each segment give its phase currents (Ko applied by the number of loads); the
@@ -114,13 +234,7 @@ Public Class Электрика
             Dim grid = ТРАССА()
             Dim n As Integer = grid.RowCount
             If n = 0 Then Exit Sub
-            Dim un As Double = If(TabControl1.SelectedIndex = 0, 380, 10000)
-            Try
-                Dim mas() As String = NAPRAIZH.Split("^"c)
-                Dim lin As Integer = If(TabControl1.SelectedIndex = 0, LINIA, LINIA1)
-                If lin < mas.Length AndAlso ЧИСЛО(mas(lin)) > 0 Then un = ЧИСЛО(mas(lin))
-            Catch ex As Exception
-            End Try
+            Dim un As Double = НАПРЯЖЕНИЕ()
             Dim uf As Double = un / Math.Sqrt(3)
 
             Dim I(n - 1, 2) As Double
@@ -262,11 +376,15 @@ Public Class Электрика
         ELRASCHET()
     End Sub
 
-    ''' <summary>Hands the results of the route, one row a segment, to the results window.</summary>
+    ''' <summary>
+    ''' Hands the results of the route, one row a pole or segment, to the results window, as its
+    ''' leaders read them: "= value" after the name, and the nominal U from which it takes dU.
+    ''' </summary>
     Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
         Try
             Dim grid = ТРАССА()
             Dim f As New Электрика_Результаты
+            f.Text = Text
             For r As Integer = 0 To grid.RowCount - 1
                 f.DataGridView1.Rows.Add()
                 f.DataGridView1.Item(0, r).Value = False
@@ -275,11 +393,11 @@ Public Class Электрика
                     f.DataGridView1.Item(2, r).Value = DataGridView100.Item(0, grid.Item(0, r).Tag).Value
                 Catch ex As Exception
                 End Try
-                f.DataGridView1.Item(3, r).Value = grid.Item(0, r).Value
-                f.DataGridView1.Item(4, r).Value = grid.Item(11, r).Value
-                f.DataGridView1.Item(5, r).Value = grid.Item(14, r).Value
-                f.DataGridView1.Item(6, r).Value = grid.Item(12, r).Value
-                f.DataGridView1.Item(7, r).Value = grid.Item(19, r).Value
+                f.DataGridView1.Item(3, r).Value = ""
+                f.DataGridView1.Item(4, r).Value = "= " & grid.Item(11, r).Value
+                f.DataGridView1.Item(5, r).Value = "= " & grid.Item(14, r).Value
+                f.DataGridView1.Item(6, r).Value = "= " & grid.Item(12, r).Value
+                f.DataGridView1.Item(7, r).Value = CStr(НАПРЯЖЕНИЕ())
             Next
             f.Show(Me)
         Catch ex As Exception

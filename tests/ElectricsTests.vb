@@ -145,4 +145,64 @@ Public Class ElectricsTests
             Assert.Equal("+", d.DataGridView4.Item(4, 0).Value)
         End Using
     End Sub
+
+    ' J12 on a drawn line: the line chosen in the window lists its poles in order, each with the span
+    ' from the pole before and the load it keeps, and a load saved on a pole goes into its record.
+    <Fact>
+    Public Sub ChosenLineListsItsPolesAndSavedLoadReachesThePole()
+        Dim block As New Text.StringBuilder("BLOCK" & vbTab & "Блок_ЛЭП_ПРО_Опора2023" & vbLf)
+        For i As Integer = 0 To 79
+            block.Append(vbTab & "DYNPROP" & vbTab & "P" & i & vbTab & "0" & vbLf)
+        Next
+        Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_el_" & Guid.NewGuid().ToString("N") & ".dwg")
+        IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & block.ToString())
+        Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(file)
+        IO.File.Delete(file)
+        app.ActiveDocument = doc
+        Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+        Dim poles As New List(Of Object)
+        For Each x As Integer In {0, 30, 70}
+            Dim pole As Object = doc.ModelSpace.InsertBlock(New Double() {x, 0, 0}, "Блок_ЛЭП_ПРО_Опора2023", 1, 1, 1, 0)
+            pole.Layer = "Л1"
+            pole.GetDynamicBlockProperties()(61).Value = If(x = 0, 30, 40)
+            For i As Integer = 0 To 50
+                k.masBLOCK2023(1, i) = ""
+            Next
+            k.masBLOCK2023(1, 0) = "N-"
+            k.masBLOCK2023(1, 1) = CStr(poles.Count + 1)
+            k.masBLOCK2023(1, 6) = "Магистральная линия"
+            If x = 70 Then k.masBLOCK2023(1, 14) = "10 (3ф.);1" : k.masBLOCK2023(1, 15) = "1"
+            k.SOHRAN2023(pole, 1)
+            poles.Add(pole)
+        Next
+        Dim main = TELREVAN.My.MyProject.Forms.Form1
+        main.progIDstr = "AutoCAD.Application"
+        Dim el = TELREVAN.My.MyProject.Forms.Электрика
+        Try
+            el.Show()
+            Assert.Equal({"Л1"}, el.ComboBox1.Items.Cast(Of Object).ToArray)
+            el.ComboBox1.SelectedIndex = 0
+            GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(el.ComboBox1, {EventArgs.Empty})
+            Assert.Equal({"N-1", "N-2", "N-3"}, Enumerable.Range(0, 3).Select(Function(r) CStr(el.DataGridView1.Item(0, r).Value)).ToArray)
+            Assert.Equal({"0", Format(30, "0.0"), Format(40, "0.0")}, Enumerable.Range(0, 3).Select(Function(r) CStr(el.DataGridView1.Item(3, r).Value)).ToArray)
+            Assert.Equal("10 (3ф.)", el.DataGridView1.Item(1, 2).Value)
+            Assert.Equal(15.19, N(el.DataGridView1.Item(11, 0).Value), 2)
+            Using d As New TELREVAN.Электрика_нагрузка()
+                d.IND = 1
+                d.ComboBox1.Items.Add("1")
+                d.ComboBox1.SelectedIndex = 0
+                d.ComboBox2.SelectedIndex = 0
+                d.TextBox1.Text = "5"
+                d.TextBox2.Text = "1"
+                d.Show()
+                d.Button2.PerformClick()
+            End Using
+            main.InfoBLOCK2023(poles(1), 501)
+            Assert.Equal("5 (3ф.);1", main.masBLOCK2023(501, 14))
+            Assert.Equal(22.79, N(el.DataGridView1.Item(11, 0).Value), 2)
+        Finally
+            el.Dispose()
+        End Try
+    End Sub
 End Class
