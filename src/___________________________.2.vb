@@ -1654,17 +1654,15 @@ Public Class Редактор_спецификация
                             ' Editor column 0 holds the block's handle, which
                             ' Activdoc.HandleToObject turns back into the block object.
                             Dim a17 = a67.HandleToObject(Редактор.DataGridView1(0, j).Value)
-                            ' Редактор.DataGridView2 is read at the same row index j, so its rows
-                            ' must stay in the same order as DataGridView1. The Tag of its first
-                            ' cell names the block type. Blocks of other types get only the Update
-                            ' call below.
-                            If Редактор.DataGridView2(0, j).Tag = "Блок_Опора_Нилед" Then
+                            ' The Tag of the row's column 0 cell names the block type, as the load
+                            ' left it. Blocks of other types get only the Update call below.
+                            If Редактор.DataGridView1(0, j).Tag = "Блок_Опора_Нилед" Then
                                 ' This block type gets the whole column 21 text in attribute index
                                 ' 9 (zero-based) of GetAttributes, so the attribute order in the
                                 ' block definition must not change.
                                 a17.GetAttributes()(9).TextString = Редактор.DataGridView1(21, j).Value
                             End If
-                            If Редактор.DataGridView2(0, j).Tag = "Блок_ЛЭП_ПРО_Опора2023" Then
+                            If Редактор.DataGridView1(0, j).Tag = "Блок_ЛЭП_ПРО_Опора2023" Then
                                 ' For the 2023 block, the order is InfoBLOCK2023, then the write
                                 ' to masBLOCK2023(501, 16), then SOHRAN2023, all on slot 501. All
                                 ' three must keep the same slot number.

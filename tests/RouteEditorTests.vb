@@ -171,6 +171,58 @@ Public Class RouteEditorTests
         editor.DataGridView1.Rows.Clear()
     End Sub
 
+    ' J16, equipment into the drawing: after the picker, "Добавить дополнительное оборудование в
+    ' спецификацию" and ДОБАВИТЬ write the pole's specification (column 21) into its block's record
+    ' (field 16), the block type being the one that the load left on the row.
+    <Fact>
+    Public Sub AddedEquipmentReachesPoleRecord()
+        Каталог()
+        Dim poles = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView3
+        Dim p = Enumerable.Range(0, poles.RowCount).First(Function(i) CStr(poles(1, i).Value) = "П1")
+        poles(24, p).Value = "^1]Заземление*ЗП-1*1*шт."
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "telrevan_equipment_" & Guid.NewGuid().ToString("N") & ".dwg")
+        IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & "BLOCK" & vbTab & "Блок_ЛЭП_ПРО_Опора2023" & vbLf)
+        Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(file)
+        IO.File.Delete(file)
+        Dim pole As Object = doc.ModelSpace.InsertBlock(New Double() {0, 0, 0}, "Блок_ЛЭП_ПРО_Опора2023", 1, 1, 1, 0)
+        Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+        For i As Integer = 0 To 50
+            k.masBLOCK2023(1, i) = ""
+        Next
+        k.SOHRAN2023(pole, 1)
+        Dim editor = TELREVAN.My.MyProject.Forms.Редактор
+        editor.Activdoc = doc
+        Dim r = Опора(editor, "2", "0; 0", "1; 0", "1")
+        editor.DataGridView1.Item(0, r).Value = pole.Handle
+        editor.DataGridView1.Item(0, r).Tag = "Блок_ЛЭП_ПРО_Опора2023"
+        editor.DataGridView1.Item(8, r).Value = "ВЛИ 0,4кВ СИП"
+        editor.DataGridView1.Item(9, r).Value = "СИП-2 3х35"
+        editor.DataGridView1.Item(10, r).Value = "П1"
+        editor.DataGridView1.Item(21, r).Value = "0"
+        editor.ToolStripComboBox1.Items.Clear()
+        editor.ToolStripComboBox1.Items.AddRange({"Все", "1"})
+        editor.ToolStripComboBox1.SelectedIndex = 1
+        ' A click on the pole's equipment cell: mouse down, then click.
+        Dim mouse = System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance
+        GetType(DataGridView).GetMethod("OnCellMouseDown", mouse).Invoke(editor.DataGridView1, {New DataGridViewCellMouseEventArgs(30, r, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+        GetType(DataGridView).GetMethod("OnCellClick", mouse).Invoke(editor.DataGridView1, {New DataGridViewCellEventArgs(30, r)})
+        Dim picker = TELREVAN.My.MyProject.Forms.Оборудование
+        picker.DataGridView1.Item(1, 0).Value = True
+        picker.Button1.PerformClick()
+        ' The button closes the dialog that it opens anew, so ДОБАВИТЬ is pressed on the one shown.
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim dialog = TELREVAN.My.MyProject.Forms.Редактор_спецификация
+                               If dialog.Visible Then t.Stop() : dialog.Button5.PerformClick()
+                           End Sub
+        t.Start()
+        editor.ToolStripButton23.PerformClick()
+        k.InfoBLOCK2023(pole, 2)
+        Assert.Equal("1]Заземление;1*ЗП-1*1*шт.", k.masBLOCK2023(2, 16))
+        poles(24, p).Value = ""
+        editor.DataGridView1.Rows.Clear()
+    End Sub
+
     ' J7, a pole's spans: "Загрузить пролёты" lays out the open pole's whole line from its first
     ' pole, following the records (field 21 the previous pole, 22 the next), with the spans between.
     <Fact>
