@@ -6,6 +6,24 @@ Partial Public Class ПРОЕКТ
         If MOZHNO = 0 Then REDAC1 = 1
     End Sub
 
+    ' As in the main window: Button11's text colour is the colour of the poles drawn (unless
+    ' CheckBox7 takes the layer's), Button10 beside ComboBox7 opens the span lengths.
+    Private Sub Button11_Click(sender As Object, e As EventArgs) Handles Button11.Click
+        ColorDialog1.Color = Button11.ForeColor
+        If ColorDialog1.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        Button11.ForeColor = ColorDialog1.Color
+        If MOZHNO = 0 Then REDAC1 = 1
+    End Sub
+
+    Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
+        Длина_пролёта.kk = 1
+        For i = 0 To 13
+            Длина_пролёта.Controls.Find("TextBox" & (i + 1), True)(0).Text = Form1.DLINAPROLET(i)
+        Next
+        Длина_пролёта.kk = 0
+        If Длина_пролёта.ShowDialog(Me) = DialogResult.OK And MOZHNO = 0 Then REDAC1 = 1
+    End Sub
+
     Private Sub ComboBox100_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox100.SelectedIndexChanged
         If MOZHNO = 0 Then REDAC3 = 1
     End Sub

@@ -35,6 +35,13 @@ Partial Public Class Экспресс_панель
         If e.KeyCode = Keys.Escape Then Close()
     End Sub
 
+    ' "ПРОЕКТ", as the cable window's tool strip (which repeats this one's buttons 20 and 24) names
+    ' it: the project's data, at the size it had when it was last closed (Razm1, Razm2).
+    Private Sub ToolStripButton24_Click(sender As Object, e As EventArgs) Handles ToolStripButton24.Click
+        If Razm1 <> 0 Then ПРОЕКТ.Size = New Size(Razm1, Razm2)
+        ПРОЕКТ.Show()
+    End Sub
+
     ' The labels and separators of the new-line drop-down keep it open while its boxes are
     ' filled; the commands in it (ToolStripMenuItem62, 63) turn AutoClose back on.
     Private Sub Метка_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem64.Click, ToolStripMenuItem65.Click, ToolStripSeparator11.Click, ToolStripSeparator12.Click, ToolStripSeparator13.Click

@@ -155,4 +155,47 @@ Public Class ExpressPanelTests
         panel.ToolStripDropDownButton3.DropDownItems(1).PerformClick()
         Assert.Equal("ВЛ-2", panel.Namelinii)
     End Sub
+    ' J8, the project's data: the panel's "ПРОЕКТ" opens it, and it opens again at the size it was
+    ' closed at.
+    <Fact>
+    Public Sub ProjectDataOpensAtTheSizeItWasClosedAt()
+        Dim panel = TELREVAN.My.MyProject.Forms.Экспресс_панель
+        panel.ToolStripButton24.PerformClick()
+        Dim data = TELREVAN.My.MyProject.Forms.ПРОЕКТ
+        Assert.True(data.Visible)
+        data.Size = New Drawing.Size(700, 500)
+        data.Close()
+        panel.ToolStripButton24.PerformClick()
+        Assert.NotSame(data, TELREVAN.My.MyProject.Forms.ПРОЕКТ)
+        Assert.Equal(New Drawing.Size(700, 500), TELREVAN.My.MyProject.Forms.ПРОЕКТ.Size)
+        TELREVAN.My.MyProject.Forms.ПРОЕКТ.Close()
+    End Sub
+
+    ' J8, adding a span: "Добавить пролёт" of the electric calculation heads an empty table with
+    ' circuit 1, and the span with a three-phase load on its pole takes its wire's data from the
+    ' catalogue and is numbered.
+    <Fact>
+    Public Sub AddedSpanTakesWireFromCatalogue()
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_sp_" & Guid.NewGuid().ToString("N") & ".db")
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(ExpressPanelTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        Dim baza = TELREVAN.My.MyProject.Forms.Первоначальная_База
+        TELREVAN.My.MyProject.Forms.Первоначальная.SQLite_DB = "Data Source=" & work
+        TELREVAN.My.MyProject.Forms.Первоначальная.Загрузка(baza)
+        Dim f = TELREVAN.My.MyProject.Forms.Form2
+        Try
+            f.ToolStripButton34.PerformClick()
+            Dim d = TELREVAN.My.MyProject.Forms.Пролет
+            d.TextBox1.Text = "45"
+            d.ComboBox1.SelectedIndex = 0
+            d.ComboBox2.SelectedIndex = 1
+            d.ComboBox3.SelectedIndex = 0
+            d.Button2.PerformClick()
+            Assert.Equal("Цепь №1", f.DataGridView1(0, 0).Value)
+            Assert.Equal({"1", "15 (3ф.)", "0,9", "45", CStr(d.ComboBox1.Items(0))}, Enumerable.Range(0, 5).Select(Function(c) CStr(f.DataGridView1(c, 1).Value)).ToArray())
+            Assert.Equal(baza.DataGridView5.Item(12, 0).Value.ToString, f.DataGridView1(5, 1).Value)
+            Assert.True(f.Enabled)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
 End Class
