@@ -46,6 +46,7 @@ Partial Public Class Исполнительная
                     ReDim Flterl(1) : ReDim Datal(1)
                     Flterl(0) = 0 : Datal(0) = "insert"
                     Flterl(1) = 8 : Datal(1) = Imaliniy
+                    blkObjl.Delete()
                     blkObjl = Activdoc.SelectionSets.Add("Brirolio7")
                     blkObjl.Select(5, , , Flterl, Datal)
                 End If
@@ -75,7 +76,10 @@ Partial Public Class Исполнительная
                         Dim dynpropsl As Object = st.GetDynamicBlockProperties
                         Dim insptl As Object = st.Insertionpoint
                         Try
-                            txt$ = attributesl(1).TextString
+                            ' A 2023 pole keeps its number in attribute 6 and its type in attribute 5
+                            ' (VSTAVKABLock2023): they are read as the older pole's attribute 1.
+                            Dim nadpis As String = If(st.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023", "{\L" & attributesl(6).TextString & "}\P" & attributesl(5).TextString, attributesl(1).TextString)
+                            txt$ = nadpis
                             Try
                                 ' Strips MText width codes from \W up to the first ";" (or "}"
                                 ' when there is none). Any exception leaves the text as it stands.
@@ -118,7 +122,7 @@ Partial Public Class Исполнительная
                                 If matches.Length = 1 Then
                                     DataGridView10.Item(2, DataGridView10.Rows.Count - 1).Value = txt1.Replace(matches(0), "")
                                     DataGridView10.Item(3, DataGridView10.Rows.Count - 1).Value = matches(0)
-                                    DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = attributesl(1).TextString.ToString.Remove(0, attributesl(1).TextString.ToString.IndexOf("\P") + 2)
+                                    DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = nadpis.Remove(0, nadpis.IndexOf("\P") + 2)
                                     DataGridView10.Item(38, DataGridView10.Rows.Count - 1).Value = CDbl(matches(0)) * 100000
                                 End If
                                 If matches.Length = 2 Then
@@ -128,7 +132,7 @@ Partial Public Class Исполнительная
                                     Else
                                         DataGridView10.Item(3, DataGridView10.Rows.Count - 1).Value = txt1
                                     End If
-                                    DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = attributesl(1).TextString.ToString.Remove(0, attributesl(1).TextString.ToString.IndexOf("\P") + 2)
+                                    DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = nadpis.Remove(0, nadpis.IndexOf("\P") + 2)
                                     ' With two numbers the second is added unscaled, e.g. 12 and 3
                                     ' give 1200003.
                                     DataGridView10.Item(38, DataGridView10.Rows.Count - 1).Value = CDbl(matches(0)) * 100000 + CDbl(matches(1))
@@ -140,7 +144,7 @@ Partial Public Class Исполнительная
                                     Else
                                         DataGridView10.Item(3, DataGridView10.Rows.Count - 1).Value = txt1
                                     End If
-                                    DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = attributesl(1).TextString.ToString.Remove(0, attributesl(1).TextString.ToString.IndexOf("\P") + 2)
+                                    DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = nadpis.Remove(0, nadpis.IndexOf("\P") + 2)
                                     ' The sort key packs up to three numbers into one value, e.g.
                                     ' 12, 3, 5 gives 12*100000 + 3*1000 + 5 = 1203005. Order holds
                                     ' only while the second part stays below 100 and the third
@@ -151,7 +155,7 @@ Partial Public Class Исполнительная
                                     DataGridView10.Item(2, DataGridView10.Rows.Count - 1).Value = "-//-"
                                     DataGridView10.Item(3, DataGridView10.Rows.Count - 1).Value = "-//-"
                                     Try
-                                        DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = attributesl(1).TextString.ToString.Remove(0, attributesl(1).TextString.ToString.IndexOf("\P") + 2)
+                                        DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = nadpis.Remove(0, nadpis.IndexOf("\P") + 2)
                                     Catch ex As Exception
                                         DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = " "
                                     End Try
@@ -162,7 +166,9 @@ Partial Public Class Исполнительная
 
                                 DataGridView10.Item(4, DataGridView10.RowCount - 1).Value = attributesl(4).TextString
                                 DataGridView10.Item(5, DataGridView10.RowCount - 1).Value = Imaliniy
-                                DataGridView10.Item(6, DataGridView10.RowCount - 1).Value = dynpropsl(23).value
+                                ' Kept as text, as the express panel keeps it: the fill compares it with the branch
+                                ' kinds, and a number there (a 2023 pole's) would stop its catalogue lookup.
+                                DataGridView10.Item(6, DataGridView10.RowCount - 1).Value = CStr(dynpropsl(23).value)
                                 Try
                                     If progIDstr = "AutoCAD.Application" Then
                                         ' Column 7 is set only for these two line-type values. Any
@@ -188,7 +194,7 @@ Partial Public Class Исполнительная
 
                                 DataGridView10.Item(9, DataGridView10.RowCount - 1).Value = razmerl
 
-                                DataGridView10.Item(10, DataGridView10.RowCount - 1).Value = attributesl(1).TextString.ToString.Remove(0, attributesl(1).TextString.ToString.IndexOf("\P") + 2)
+                                DataGridView10.Item(10, DataGridView10.RowCount - 1).Value = nadpis.Remove(0, nadpis.IndexOf("\P") + 2)
 
                                 Dim blok As Double() = New Double(2) {}
                                 Dim rr As Double() = New Double(2) {}

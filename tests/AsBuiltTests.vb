@@ -122,16 +122,24 @@ Public Class AsBuiltTests
     End Sub
     ' ЗАПОЛНИТЬ: the pole list opened from the project list ("Открыть файл") gets its editor (Timer3);
     ' the ticked line's poles, read from the drawing of the running CAD, fill its table, and the
-    ' document saved in Word holds them.
-    <Fact>
-    Public Sub FillWritesPolesOfTickedLineIntoOpenedDocument()
+    ' document saved in Word holds them, with the type's name from the catalogue. An older pole holds
+    ' number and type in attribute 1; a pole the program draws now (Блок_ЛЭП_ПРО_Опора2023) holds the
+    ' number in attribute 6, the type in 5.
+    <Theory>
+    <InlineData("Блок_Опора_Нилед", "|{\LN-7}\PА1")>
+    <InlineData("Блок_ЛЭП_ПРО_Опора2023", "|||||А1|N-7")>
+    Public Sub FillWritesPolesOfTickedLineIntoOpenedDocument(block As String, attributes As String)
         Dim project As String = Папка()
         Dim doc As String = Path.Combine(project, "05 Ведомость опор ВЛ.docx")
         File.Copy(Path.Combine(Path.GetDirectoryName(GetType(AsBuiltTests).Assembly.Location), "Файлы", "Ведомость опор.docx"), doc)
         Dim dwg As String = Path.Combine(project, "Линия.dwg")
-        File.WriteAllText(dwg, "TELREVAN CAD stand-in drawing" & vbLf & "ENTITY" & vbTab & "A1" & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=VL1" & vbTab & "Name=Блок_Опора_Нилед" & vbLf &
-            String.Concat(Enumerable.Range(0, 12).Select(Function(i) vbTab & "ATTRIB" & vbTab & "A" & i & vbTab & If(i = 1, "{\LN-7}\PА1", "") & vbTab & vbLf)))
+        Dim texts As String() = attributes.Split("|"c)
+        File.WriteAllText(dwg, "TELREVAN CAD stand-in drawing" & vbLf & "ENTITY" & vbTab & "A1" & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=VL1" & vbTab & "Name=" & block & vbLf &
+            String.Concat(Enumerable.Range(0, 21).Select(Function(i) vbTab & "ATTRIB" & vbTab & "A" & i & vbTab & If(i < texts.Length, texts(i), "") & vbTab & vbLf)) &
+            String.Concat(Enumerable.Range(0, 24).Select(Function(i) vbTab & "DYNPROP" & vbTab & "P" & i & vbTab & "0" & vbLf)))
         TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(dwg)
+        TELREVAN.My.MyProject.Forms.Первоначальная.SQLite_DB = "Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(AsBuiltTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
+        TELREVAN.My.MyProject.Forms.Первоначальная.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
         Using f As New TELREVAN.Исполнительная(), user As New Ответчик(DialogResult.Yes)
             f.Show()
             f.progIDstr = "AutoCAD.Application"
@@ -145,9 +153,9 @@ Public Class AsBuiltTests
             f.MSWordPAM.Quit()
         End Using
         Using d = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(doc, False)
-            Dim rows = d.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableRow).Select(Function(r) r.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableCell).Select(Function(c) c.InnerText).Take(2).ToArray).ToList
-            Assert.Equal({"1.", "VL1"}, rows(2))
-            Assert.Equal("7", rows(3)(0))
+            Dim rows = d.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableRow).Select(Function(r) r.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableCell).Select(Function(c) c.InnerText).ToArray).ToList
+            Assert.Equal({"1.", "VL1"}, rows(2).Take(2))
+            Assert.Equal({"7", "Концевая", "А1"}, {rows(3)(0), rows(3)(1), rows(3)(3)})
         End Using
     End Sub
 End Class
