@@ -58,6 +58,7 @@ Partial Public Class Form1
                     FilterType(1) = 8
                     FilterData(1) = Imaliniy
 
+                    blkRef.Delete()
                     blkRef = Activdoc.SelectionSets.Add("Sokol7")
                     blkRef.Select(5, , , FilterType, FilterData)
 
@@ -119,7 +120,9 @@ Partial Public Class Form1
                         Try
                             ' Attributes and dynamic properties are read by position, so
                             ' reordering them in the block definition shifts every column below.
-                            Dim namePAM As String = attrs(1).TextString
+                            ' A 2023 pole keeps its number in attribute 6 and its type in attribute 5
+                            ' (VSTAVKABLock2023): they are read as the older pole's attribute 1.
+                            Dim namePAM As String = If(dro.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023", "{\L" & attrs(6).TextString & "}\P" & attrs(5).TextString, attrs(1).TextString)
                             Dim NAMETEXT As String = namePAM
                             Try
                                 ' Strips MText width codes, so "{\W0.8;ТП12}" becomes "{ТП12}".
@@ -255,7 +258,9 @@ Partial Public Class Form1
 
                                 DataGridView10.Item(4, DataGridView10.RowCount - 1).Value = attrs(4).TextString
                                 DataGridView10.Item(5, DataGridView10.RowCount - 1).Value = Imaliniy
-                                DataGridView10.Item(6, DataGridView10.RowCount - 1).Value = dynprops(23).value
+                                ' Kept as text, as the express panel keeps it: the statements compare it with the
+                                ' branch kinds, and a number there (a 2023 pole's) would stop their catalogue lookup.
+                                DataGridView10.Item(6, DataGridView10.RowCount - 1).Value = CStr(dynprops(23).value)
                                 Try
                                     If attrs(6).TextString = "" Then
                                         ' An empty attribute 6 is filled with the default in the

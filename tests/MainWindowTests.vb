@@ -1,6 +1,7 @@
 ' The main window's jobs, through the program's own code: the start loads the catalogue and the
 ' window lists its projects (J1); a line is drawn pole by pole on points picked in the CAD
-' stand-in, whose picks come from the file that TELREVAN_CAD_PICKS names (J2).
+' stand-in, whose picks come from the file that TELREVAN_CAD_PICKS names (J2); the statements read
+' the drawn poles of a line.
 Public Class MainWindowTests
     Private Const PoleBlock As String = "Блок_ЛЭП_ПРО_Опора2023"
 
@@ -113,6 +114,26 @@ Public Class MainWindowTests
             Assert.Equal(2, main.KLASSOPORI(0, gradus(-40)))
             main.MassivOpor(1, 5) = "-1"
             Assert.Equal(2, main.KLASSOPORI(0, gradus(20)))
+        End Using
+    End Sub
+
+    ' The statements read a line's poles through MASSIVPAM: a pole the program draws
+    ' (Блок_ЛЭП_ПРО_Опора2023, number in attribute 6, type in 5) is found by its layer alone and
+    ' gives its row, the branch kind kept as text.
+    <Fact>
+    Public Sub StatementsReadDrawnPolesOfLine()
+        Dim dwg As String = Path.Combine(Path.GetTempPath(), "telrevan_ved_" & Guid.NewGuid().ToString("N") & ".dwg")
+        IO.File.WriteAllText(dwg, "TELREVAN CAD stand-in drawing" & vbLf & "ENTITY" & vbTab & "A1" & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=VL1" & vbTab & "Name=" & PoleBlock & vbLf &
+            String.Concat({"", "", "", "", "", "А1", "N-7"}.Select(Function(t, i) vbTab & "ATTRIB" & vbTab & "A" & i & vbTab & t & vbTab & vbLf)) &
+            String.Concat(Enumerable.Range(0, 24).Select(Function(i) vbTab & "DYNPROP" & vbTab & "P" & i & vbTab & "0" & vbLf)))
+        Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(dwg)
+        IO.File.Delete(dwg)
+        Using main As New TELREVAN.Form1()
+            main.Activdoc = doc
+            main.MASSIVPAM("VL1")
+            Dim poles = Control(Of DataGridView)(main, "DataGridView10")
+            Assert.Equal(1, poles.RowCount)
+            Assert.Equal({"N-", "7", "А1", "0"}, {poles(2, 0).Value, poles(3, 0).Value, poles(10, 0).Value, poles(6, 0).Value})
         End Using
     End Sub
 
