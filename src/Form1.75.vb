@@ -262,7 +262,11 @@ Partial Public Class Form1
                                 ' branch kinds, and a number there (a 2023 pole's) would stop their catalogue lookup.
                                 DataGridView10.Item(6, DataGridView10.RowCount - 1).Value = CStr(dynprops(23).value)
                                 Try
-                                    If attrs(6).TextString = "" Then
+                                    ' A 2023 pole keeps its line kind in its record (field 6): its attribute 6 is the number.
+                                    If dro.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023" Then
+                                        InfoBLOCK2023(dro, 501)
+                                        DataGridView10.Item(7, DataGridView10.RowCount - 1).Value = masBLOCK2023(501, 6)
+                                    ElseIf attrs(6).TextString = "" Then
                                         ' An empty attribute 6 is filled with the default in the
                                         ' drawing as well as in the table.
                                         attrs(6).TextString = "Магистральная линия"

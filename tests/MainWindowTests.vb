@@ -119,7 +119,7 @@ Public Class MainWindowTests
 
     ' The statements read a line's poles through MASSIVPAM: a pole the program draws
     ' (Блок_ЛЭП_ПРО_Опора2023, number in attribute 6, type in 5) is found by its layer alone and
-    ' gives its row, the branch kind kept as text.
+    ' gives its row, the branch kind kept as text and the line kind its record's.
     <Fact>
     Public Sub StatementsReadDrawnPolesOfLine()
         Dim dwg As String = Path.Combine(Path.GetTempPath(), "telrevan_ved_" & Guid.NewGuid().ToString("N") & ".dwg")
@@ -130,10 +130,14 @@ Public Class MainWindowTests
         IO.File.Delete(dwg)
         Using main As New TELREVAN.Form1()
             main.Activdoc = doc
+            For i As Integer = 0 To 50
+                main.masBLOCK2023(1, i) = If(i = 6, "Магистральная линия", "")
+            Next
+            main.SOHRAN2023(doc.HandleToObject("A1"), 1)
             main.MASSIVPAM("VL1")
             Dim poles = Control(Of DataGridView)(main, "DataGridView10")
             Assert.Equal(1, poles.RowCount)
-            Assert.Equal({"N-", "7", "А1", "0"}, {poles(2, 0).Value, poles(3, 0).Value, poles(10, 0).Value, poles(6, 0).Value})
+            Assert.Equal({"N-", "7", "А1", "0", "Магистральная линия"}, {poles(2, 0).Value, poles(3, 0).Value, poles(10, 0).Value, poles(6, 0).Value, poles(7, 0).Value})
         End Using
     End Sub
 
