@@ -198,4 +198,17 @@ Public Class ExpressPanelTests
             f.Dispose()
         End Try
     End Sub
+    ' The panel's statements in DWG ("Ведомость опор в DWG", "С пикетом в AutoCAD") fill the first
+    ' table of their template below its header rows: the shipped templates carry that table.
+    <Fact>
+    Public Sub DrawingStatementTemplatesHoldTheTableTheyFill()
+        Dim cad As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+        For Each t In {("Ведомость опор.dwg", 8, "№ опоры", 2), ("Ведомость координат №2.dwg", 5, "№ опоры", 1)}
+            Dim doc As Object = cad.Documents.Open(Path.Combine(Path.GetDirectoryName(GetType(ExpressPanelTests).Assembly.Location), "Файлы", t.Item1), True)
+            Dim table As Object = Enumerable.Range(0, doc.ModelSpace.Count).Select(Function(i) doc.ModelSpace.Item(i)).First(Function(e) e.ObjectName = "AcDbTable")
+            Assert.Equal(t.Item2, CInt(table.Columns))
+            Assert.Equal(t.Item3, CStr(table.GetText(t.Item4 - 1, 0)))
+            doc.Close(False)
+        Next
+    End Sub
 End Class
