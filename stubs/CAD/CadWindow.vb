@@ -1,7 +1,7 @@
 ' Part of the CAD stand-in: the person at the screen. A CAD that the program makes visible shows
-' this small window; it lists the open drawings, saves the chosen one (CadDocument.Save) and selects
-' in it (its pickfirst set, answered as a pick: handles, an empty answer clears), as the user does
-' in the CAD. Not the CAD's own window.
+' this small window; it lists the open drawings (a click makes one active), saves the chosen one
+' (CadDocument.Save) and selects in it (its pickfirst set, answered as a pick: handles, an empty
+' answer clears), as the user does in the CAD. Not the CAD's own window.
 Imports System.Windows.Forms
 
 Namespace TELREVAN.CadStub
@@ -20,6 +20,7 @@ Namespace TELREVAN.CadStub
             AddHandler button.Click, Sub() If _list.SelectedItem IsNot Nothing Then CType(_list.SelectedItem, CadDocument).Save()
             Dim pick As New Button With {.Text = "Выбрать", .Dock = DockStyle.Bottom}
             AddHandler pick.Click, Sub() If _list.SelectedItem IsNot Nothing Then [Select](CType(_list.SelectedItem, CadDocument).PickfirstSelectionSet)
+            AddHandler _list.Click, Sub() If _list.SelectedItem IsNot Nothing Then CType(_list.SelectedItem, CadDocument).Activate()
             AddHandler _timer.Tick, Sub() Fill()
             Controls.Add(_list)
             Controls.Add(button)
