@@ -159,10 +159,12 @@ Partial Public Class Form1
     ''' Draws the line span by span from T2 until the point prompt is cancelled, then puts the end
     ''' pole at the last point. T2, Gold and starBlock come back as the last point, angle and block.
     ''' A pole with no type given takes the project's pole for its turn (KLASSOPORI), the end pole
-    ''' MassivOpor row 3, as a line laid along a polyline or a foreign route does.
+    ''' MassivOpor row 3, and the specification of its catalogue row (POSTRPOLY), as a line laid along
+    ''' a polyline or a foreign route does.
     ''' </summary>
     Public Sub RISOVANIE2023(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
         Dim kolOPORI As Integer = 0
+        Dim poly As Integer = POSTRPOLY
         Konc = 0
         Do
             Dim T1() As Double
@@ -173,14 +175,18 @@ Partial Public Class Form1
                 Exit Do
             End Try
             If kolOPORI > 0 AndAlso opora = "" Then opora = MassivOpor(KLASSOPORI(Gold, Math.Atan2(T1(1) - T2(1), T1(0) - T2(0))), 0)
+            If kolOPORI > 0 Then POSTRPOLY = 1
             RISOVANIEpol2023(Activdoc, T2, Gold, opora, starBlock, T1, Nothing, kolOPORI)
+            POSTRPOLY = poly
             kolOPORI += 1
         Loop
         If kolOPORI > 0 Then
             Konc = 1
             If opora = "" Then opora = MassivOpor(3, 0)
             Dim Tk() As Double = {T2(0), T2(1), T2(2)}
+            POSTRPOLY = 1
             RISOVANIEpol2023(Activdoc, T2, Gold, opora, starBlock, Tk, Nothing, kolOPORI)
+            POSTRPOLY = poly
             Konc = 0
         End If
     End Sub

@@ -77,7 +77,7 @@ Public Class MainWindowTests
             ' The project's poles, straight, corner, anchor corner and end, with their largest turn.
             Dim kniga = {"П10", "5", "УП10", "30", "УА10", "90", "А10", ""}
             For i As Integer = 0 To 3
-                main.MassivOpor(i, 0) = kniga(2 * i) : main.MassivOpor(i, 5) = kniga(2 * i + 1)
+                main.MassivOpor(i, 0) = kniga(2 * i) : main.MassivOpor(i, 5) = kniga(2 * i + 1) : main.MassivOpor(i, 6) = "С-" & kniga(2 * i)
             Next
             Dim start() As Double = {0, 0, 0}
             WithPicks({"100,0", "200,50", ""}, Sub() main.RISOVANIE2023(doc, start, main.UGOL, "", main.starBlock))
@@ -90,14 +90,15 @@ Public Class MainWindowTests
             Dim poOsi = placed.OrderBy(Function(p) CDbl(p.InsertionPoint(0))).Select(Function(p) p.GetAttributes).ToList()
             Assert.Equal({"1", "2", "3"}, poOsi.Select(Function(a) CStr(a(6).TextString)).ToArray())
             Assert.Equal({"А10", "УП10", "А10"}, poOsi.Select(Function(a) CStr(a(5).TextString)).ToArray())
-            ' Each pole's stored data, which the line check reads back, keeps its own number: the
-            ' end pole, copied from the first of its type, leaves the first pole's data as it was.
+            ' Each pole's stored data, which the line check reads back, keeps its own number and its
+            ' type's specification: the end pole, copied from the first of its type, leaves the first
+            ' pole's data as it was.
             Dim hranimye As New List(Of String)
             For Each opora As Object In placed.OrderBy(Function(p) CDbl(p.InsertionPoint(0)))
                 main.InfoBLOCK2023(opora, 199)
-                hranimye.Add(main.masBLOCK2023(199, 1))
+                hranimye.Add(main.masBLOCK2023(199, 1) & " " & main.masBLOCK2023(199, 7))
             Next
-            Assert.Equal({"1", "2", "3"}, hranimye.ToArray())
+            Assert.Equal({"1 С-А10", "2 С-УП10", "3 С-А10"}, hranimye.ToArray())
         End Using
     End Sub
 
