@@ -3,7 +3,7 @@
 ''' пользователем окно (Visible = False) означает отмену команды.
 ''' </summary>
 Public Class Form5
-    Inherits Form4
+    Inherits fStatus
 
     Private Sub Form5_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ProgressBar1.Style = ProgressBarStyle.Marquee
