@@ -89,10 +89,10 @@ Partial Public Class Механика_нагрузки
                 Dim Nkr As Double = TextBox6.Text
                 Dim Kv As Double = TextBox7.Text
                 Try
-                    ' With TextBox5 empty, Fv is Механика.TextBox4 squared over 1.6, so 20 gives
+                    ' With Механика.TextBox5 empty, Fv is Механика.TextBox4 squared over 1.6, so 20 gives
                     ' 400 / 1.6 = 250. If the conversion fails, Fv stays 0 and the calculation
                     ' continues.
-                    If TextBox5.Text = "" Then Fv = Механика.TextBox4.Text * Механика.TextBox4.Text / 1.6 Else Fv = Механика.TextBox5.Text
+                    If Механика.TextBox5.Text = "" Then Fv = Механика.TextBox4.Text * Механика.TextBox4.Text / 1.6 Else Fv = Механика.TextBox5.Text
                 Catch ex As Exception
 
                 End Try
@@ -355,7 +355,7 @@ Format(Fm, "0.000") + " = " : TextBoxR13.Text = Format(Mo1, "0.00")
                 Dim Nkr As Double = TextBox6.Text
                 Dim Kv As Double = TextBox7.Text
                 Try
-                    If TextBox5.Text = "" Then Fv = Механика.TextBox4.Text * Механика.TextBox4.Text / 1.6 Else Fv = Механика.TextBox5.Text
+                    If Механика.TextBox5.Text = "" Then Fv = Механика.TextBox4.Text * Механика.TextBox4.Text / 1.6 Else Fv = Механика.TextBox5.Text
                 Catch ex As Exception
 
                 End Try
@@ -691,7 +691,7 @@ Format(Fm, "0.000") + " = " : TextBoxL13.Text = Format(Mo1, "0.00")
                 Dim Nkr As Double = TextBox6.Text
                 Dim Kv As Double = TextBox7.Text
                 Try
-                    If TextBox5.Text = "" Then Fv = Механика.TextBox4.Text * Механика.TextBox4.Text / 1.6 Else Fv = Механика.TextBox5.Text
+                    If Механика.TextBox5.Text = "" Then Fv = Механика.TextBox4.Text * Механика.TextBox4.Text / 1.6 Else Fv = Механика.TextBox5.Text
                 Catch ex As Exception
 
                 End Try

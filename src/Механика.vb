@@ -101,39 +101,70 @@ Public Class Механика
     End Sub
 
     ''' <summary>
-    ''' Checks the wires of the spans between columns v1 and v2: the stress of a wire with its sag f
-    ''' in the longest span L is γ·L²/(8·f), γ = 9,81·m/1000/S. Above the allowed stress (field 10,
-    ''' or 40 % of the breaking stress) vozvrat is 1, else 0. The result of each wire goes to
-    ''' DataGridView5R.
+    ''' Checks the wires of each span between columns v1 and v2. A wire strung with the sag f
+    ''' (field 16) in the longest span Lmax has in a span L of the same section the sag
+    ''' f·(L/Lmax)² and the stress γ·L²/(8·f), γ = 9,81·m/1000/S, S the carrying section (the
+    ''' neutral of a self-supporting wire, field 3, else field 2). Above the allowed stress (field
+    ''' 10, or 40 % of the breaking stress) vozvrat is 1, else 0. A row of DataGridView5R per span
+    ''' and wire.
     ''' </summary>
     Public Sub RASCHETPROVOD1(ByVal v1 As Integer, ByVal v2 As Integer, ByRef vozvrat As Integer)
         vozvrat = 0
         Try
-            Dim l As Double = 0
+            Dim lmax As Double = 0
             For c As Integer = Math.Max(v1, 1) To Math.Min(v2, DataGridView2P.ColumnCount - 1)
-                If c Mod 2 = 0 Then l = Math.Max(l, ЧИСЛО(DataGridView2P.Item(c, 8).Value))
+                If c Mod 2 = 0 Then lmax = Math.Max(lmax, ЧИСЛО(DataGridView2P.Item(c, 8).Value))
             Next
             DataGridView5R.Rows.Clear()
-            For i As Integer = 0 To DataGridView8P.RowCount - 1
-                Dim f() As String = ("" & MASPROVODP(i)).Split("^"c)
-                If f.Length < 17 Then Continue For
-                Dim s As Double = ЧИСЛО(f(2))
-                Dim sag As Double = ЧИСЛО(f(16))
-                If s <= 0 Or sag <= 0 Or l <= 0 Then Continue For
-                Dim g As Double = 9.81 * ЧИСЛО(f(0)) / 1000 / s
-                Dim sigma As Double = g * l * l / (8 * sag)
-                Dim dop As Double = ЧИСЛО(f(10))
-                If dop <= 0 Then dop = 0.4 * ЧИСЛО(f(9)) * 1000 / s
-                Dim r As Integer = DataGridView5R.Rows.Add()
-                DataGridView5R.Item(0, r).Value = DataGridView8P.Item(1, i).Value
-                DataGridView5R.Item(1, r).Value = "L = " & Format(l, "0.0") & " м, f = " & Format(sag, "0.00") & " м"
-                DataGridView5R.Item(2, r).Value = Format(sigma, "0.00")
-                DataGridView5R.Item(3, r).Value = Format(dop, "0.00")
-                DataGridView5R.Item(4, r).Value = If(sigma > dop, "Превышено!", "Норма")
-                If sigma > dop Then vozvrat = 1
+            For c As Integer = Math.Max(v1, 1) To Math.Min(v2, DataGridView2P.ColumnCount - 1)
+                If c Mod 2 = 1 Then Continue For
+                Dim l As Double = ЧИСЛО(DataGridView2P.Item(c, 8).Value)
+                For i As Integer = 0 To DataGridView8P.RowCount - 1
+                    Dim f() As String = ("" & MASPROVODP(i)).Split("^"c)
+                    If f.Length < 17 Or l <= 0 Then Continue For
+                    Dim s As Double = If(ЧИСЛО(f(3)) > 0, ЧИСЛО(f(3)), ЧИСЛО(f(2)))
+                    Dim sag As Double = ЧИСЛО(f(16)) * (l / lmax) ^ 2
+                    If s <= 0 Or sag <= 0 Then Continue For
+                    Dim g As Double = 9.81 * ЧИСЛО(f(0)) / 1000 / s
+                    Dim sigma As Double = g * l * l / (8 * sag)
+                    Dim dop As Double = ЧИСЛО(f(10))
+                    If dop <= 0 Then dop = 0.4 * ЧИСЛО(f(9)) * 1000 / s
+                    Dim r As Integer = DataGridView5R.Rows.Add()
+                    DataGridView5R.Item(0, r).Value = DataGridView2P.Columns(c - 1).HeaderText & " - " & DataGridView2P.Columns(c + 1).HeaderText & ": " & f(15)
+                    DataGridView5R.Item(1, r).Value = "L = " & Format(l, "0.0") & " м, f = " & Format(sag, "0.00") & " м"
+                    DataGridView5R.Item(2, r).Value = Format(sigma, "0.00")
+                    DataGridView5R.Item(3, r).Value = Format(dop, "0.00")
+                    DataGridView5R.Item(4, r).Value = If(sigma > dop, "Превышено!", "Норма")
+                    If sigma > dop Then vozvrat = 1
+                Next
             Next
         Catch ex As Exception
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Fills the allowed stress (field 10, 40 % of the breaking stress of the carrying section)
+    ''' and the sag (field 16) of each wire: under the climate of the window, its weight and the
+    ''' wind W·d/1000 per metre (W from TextBox5, or v²/1,6 from TextBox4), the wire is strung at
+    ''' its allowed stress in the longest span Lmax, f = γw·Lmax²/(8·Gmax).
+    ''' </summary>
+    Public Sub СТРЕЛЫ()
+        Dim lmax As Double = 0
+        For c As Integer = 2 To DataGridView2P.ColumnCount - 1 Step 2
+            lmax = Math.Max(lmax, ЧИСЛО(DataGridView2P.Item(c, 8).Value))
+        Next
+        Dim w As Double = If(TextBox5.Text = "", ЧИСЛО(TextBox4.Text) ^ 2 / 1.6, ЧИСЛО(TextBox5.Text))
+        For i As Integer = 0 To DataGridView8P.RowCount - 1
+            Dim f() As String = ("" & MASPROVODP(i)).Split("^"c)
+            If f.Length < 17 Then Continue For
+            Dim s As Double = If(ЧИСЛО(f(3)) > 0, ЧИСЛО(f(3)), ЧИСЛО(f(2)))
+            If s <= 0 Or ЧИСЛО(f(9)) <= 0 Then Continue For
+            Dim dop As Double = 0.4 * ЧИСЛО(f(9)) * 1000 / s
+            Dim p As Double = Math.Sqrt((9.81 * ЧИСЛО(f(0)) / 1000) ^ 2 + (w * ЧИСЛО(f(1)) / 1000) ^ 2)
+            f(10) = Format(dop, "0.00")
+            f(16) = Format(p / s * lmax * lmax / (8 * dop), "0.000")
+            MASPROVODP(i) = String.Join("^", f)
+        Next
     End Sub
 
     ''' <summary>Adds a pole column, and before it the span from the last pole (50 m). The Tag of row 2,
@@ -170,14 +201,13 @@ Public Class Механика
     Const БЛОК As String = "Блок_ЛЭП_ПРО_Опора2023"
 
     ''' <summary>
-    ''' The window works on the drawing of the main window: its document takes the picks
-    ''' (Activdoc) and holds the pole blocks that the pole and profile editors read by the handles
-    ''' in row 0 (Activdoc99). ComboBox11 lists the layers that hold poles, a line each.
+    ''' The window works on the drawing of the main window (Activdoc): it takes the picks and holds
+    ''' the line's pole blocks; the profile editor works on the profile built from them
+    ''' (Activdoc99, ПРОФИЛЬ). ComboBox11 lists the layers that hold poles, a line each.
     ''' </summary>
     Private Sub Механика_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             Activdoc = Form1.Activdoc
-            Activdoc99 = Form1.Activdoc
             Dim ms As Object = Activdoc.ModelSpace
             For i As Integer = 0 To ms.Count - 1
                 If ms.Item(i).EffectiveName = БЛОК AndAlso Not ComboBox11.Items.Contains(ms.Item(i).Layer) Then ComboBox11.Items.Add(ms.Item(i).Layer)
@@ -195,6 +225,7 @@ Public Class Механика
     ''' </summary>
     Private Sub ComboBox11_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox11.SelectedIndexChanged
         Try
+            Activdoc99 = Nothing
             For Each grid As DataGridView In {DataGridView2P, DataGridView1P}
                 While grid.ColumnCount > 1
                     grid.Columns.RemoveAt(1)
@@ -235,12 +266,74 @@ Public Class Механика
                     grid.Item(c, 0).Value = att(6).TextString
                     grid.Item(c, 0).Tag = b.Handle
                     grid.Item(c, 2).Value = att(5).TextString
+                    grid.Item(c, 4).Value = If(АНКЕРНАЯ(att(5).TextString), "А", "")
                     If c > 1 Then grid.Item(c - 1, 8).Value = Format(Math.Sqrt((p(0) - p0(0)) ^ 2 + (p(1) - p0(1)) ^ 2), "0.00")
                 Next
                 p0 = p
             Next
         Catch ex As Exception
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' An anchor pole, as the catalogue row of the type (Первоначальная_База.DataGridView3, name
+    ''' in column 1) says: its flag in column 23 (1 anchor, 2 end), else its kind in column 2
+    ''' naming an anchor or an end pole.
+    ''' </summary>
+    Private Shared Function АНКЕРНАЯ(ByVal tip As String) As Boolean
+        For Each r As DataGridViewRow In Первоначальная_База.DataGridView3.Rows
+            If "" & r.Cells(1).Value <> tip Then Continue For
+            Dim flag As String = "" & r.Cells(23).Value
+            If flag <> "" Then Return flag = "1" Or flag = "2"
+            Dim kind As String = ("" & r.Cells(2).Value).ToLower
+            Return kind.Contains("анкер") Or kind.Contains("концев")
+        Next
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Builds the profile of the line in a new drawing from Файлы\Профиль ВЛ.dwg, the drawing the
+    ''' profile editor works on (Activdoc99): per pole a block "Опора ВЛ" at its distance along the
+    ''' line over the scale of ComboBox7 and its mark (row 12) above TextBox18 over the scale of
+    ''' ComboBox8, labelled with its number and mark, with its post's depth and height from the
+    ''' catalogue (dynamic properties 5 and 7, mm) and its kind (9); under it a ground mark
+    ''' "Отметка земли" whose handle its attribute 10 holds. Row 0 of DataGridView2P then names
+    ''' the profile's blocks, row 6 their X, and row 16 the sags of the wires (СТРЕЛЫ) that the
+    ''' editor's rebuild of an anchor span reads.
+    ''' </summary>
+    Public Sub ПРОФИЛЬ()
+        Dim mg As Double = {1, 2, 5, 10, 20}(Math.Max(ComboBox7.SelectedIndex, 0))
+        Dim mv As Double = {1, 2}(Math.Max(ComboBox8.SelectedIndex, 0))
+        СТРЕЛЫ()
+        Dim sags As New List(Of String)
+        For i As Integer = 0 To DataGridView8P.RowCount - 1
+            sags.Add(("" & MASPROVODP(i) & "^^^^^^^^^^^^^^^^^").Split("^"c)(16))
+        Next
+        Dim doc As Object = Activdoc.Application.Documents.Add(Application.StartupPath & "\Файлы\Профиль ВЛ.dwg")
+        Dim x As Double = 0
+        For c As Integer = 1 To DataGridView2P.ColumnCount - 1 Step 2
+            If c > 1 Then x += ЧИСЛО(DataGridView2P.Item(c - 1, 8).Value) / mg
+            Dim p() As Double = {x, (ЧИСЛО(DataGridView2P.Item(c, 12).Value) - ЧИСЛО(TextBox18.Text)) / mv, 0}
+            Dim b As Object = doc.ModelSpace.InsertBlock(p, "Опора ВЛ", 1, 1, 1, 0)
+            Dim otm As Object = doc.ModelSpace.InsertBlock(p, "Отметка земли", 1, 1, 1, 0)
+            Dim att As Object = b.GetAttributes
+            att(0).TextString = "" & DataGridView2P.Item(c, 12).Value
+            att(1).TextString = "{\LОпора №" & DataGridView2P.Columns(c).HeaderText & "}\P" & DataGridView2P.Item(c, 3).Value
+            att(10).TextString = otm.Handle
+            Dim dyn As Object = b.GetDynamicBlockProperties
+            For Each r As DataGridViewRow In Первоначальная_База.DataGridView3.Rows
+                If "" & r.Cells(1).Value <> "" & DataGridView2P.Item(c, 2).Value Then Continue For
+                dyn(5).Value = ЧИСЛО(("" & r.Cells(7).Value).Split("^"c)(0)) / 1000 / mv
+                dyn(7).Value = ЧИСЛО(("" & r.Cells(6).Value).Split("^"c)(0)) / 1000 / mv
+            Next
+            dyn(9).Value = If(DataGridView2P.Item(c, 4).Value = "А", "2. Угловая", "1. Промежуточная")
+            otm.GetAttributes()(0).TextString = "№" & DataGridView2P.Columns(c).HeaderText
+            otm.GetDynamicBlockProperties()(2).Value = p(1)
+            DataGridView2P.Item(c, 0).Tag = b.Handle
+            DataGridView2P.Item(c, 6).Tag = x
+            DataGridView2P.Item(c, 16).Tag = String.Join("*", sags) & "^" & String.Join("*", sags)
+        Next
+        Activdoc99 = doc
     End Sub
 
     ''' <summary>
@@ -320,6 +413,7 @@ Public Class Механика
 
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         Try
+            If Activdoc99 Is Nothing Then ПРОФИЛЬ()
             Dim f As New Механика_редактор_профиля
             f.Show(Me)
         Catch ex As Exception
@@ -335,7 +429,7 @@ Public Class Механика
         End Try
     End Sub
 
-    ''' <summary>Checks the wires of the whole line.</summary>
+    ''' <summary>Checks the wires of the whole line under the climate of the window.</summary>
     Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
         Dim text_err As String = ""
         PROVERKIRASCHETALINIA(text_err)
@@ -344,6 +438,7 @@ Public Class Механика
             Exit Sub
         End If
         Dim vozvrat As Integer
+        СТРЕЛЫ()
         RASCHETPROVOD1(1, DataGridView2P.ColumnCount - 1, vozvrat)
         TabControl1.SelectedIndex = 3
         If vozvrat = 1 Then MsgBox("Напряжение в проводе превышает допустимое!!!", 16 + 4096, "Сообщение")

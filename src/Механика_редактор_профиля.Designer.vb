@@ -67,11 +67,11 @@ Partial Class Механика_редактор_профиля
         Me.ToolStripButton4.Name = "ToolStripButton4"
         Me.ToolStripButton4.Text = "►"
         Me.ToolStripLabel2.Name = "ToolStripLabel2"
-        Me.ToolStripLabel2.Text = "Показ, м:"
+        Me.ToolStripLabel2.Text = "Шаг, м:"
         Me.ToolStripComboBox2.Name = "ToolStripComboBox2"
-        Me.ToolStripComboBox2.Items.AddRange(New Object() {"20", "50", "100", "200", "500"})
+        Me.ToolStripComboBox2.Items.AddRange(New Object() {"0,1", "0,5", "1", "2,5", "5", "10"})
         Me.ToolStripButton8.Name = "ToolStripButton8"
-        Me.ToolStripButton8.Text = "Показать на профиле"
+        Me.ToolStripButton8.Text = "Перестроить анкерный пролёт"
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Items.Add(Me.ToolStripMenuItem1)
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
@@ -100,17 +100,19 @@ Partial Class Механика_редактор_профиля
             New System.Windows.Forms.Control() {Me.Label9, Me.TextBox5, Me.Label10},
             New System.Windows.Forms.Control() {Me.TextBox6, Me.TextBox7, Me.TrackBar1},
             New System.Windows.Forms.Control() {Me.Button1, Me.Button2, Me.Button3, Me.Button4, Me.Button5}}
-        Dim ТЕКСТЫ As String() = {"Тип опоры:", "Марка:", "Вид:", "Пролёт слева, м:", "Пролёт справа, м:", "Номер:", "Вынос, м:", "Закрепление:", "Отметка, м:", "ΔH"}
+        Dim ТЕКСТЫ As String() = {"Тип опоры:", "Марка:", "Вид:", "Пролёт слева, м:", "Пролёт справа, м:", "Номер:", "Вынос, м:", "Анкерная (А):", "Отметка, м:", "ΔH"}
         Dim ЛЕЙБЛЫ As System.Windows.Forms.Label() = {Me.Label1, Me.Label2, Me.Label3, Me.Label4, Me.Label7, Me.Label5, Me.Label6, Me.Label8, Me.Label9, Me.Label10}
         For k As Integer = 0 To ЛЕЙБЛЫ.Length - 1
             ЛЕЙБЛЫ(k).Text = ТЕКСТЫ(k)
         Next
-        Dim КНОПКИ As String() = {"Вставить", "Переместить", "Удалить", "ПРИМЕНИТЬ", "Указать"}
+        Dim КНОПКИ As String() = {"Показать", "Вправо на шаг", "Выше на шаг", "Ниже на шаг", "Влево на шаг"}
         Dim ИМЕНА As String() = {"Button1", "Button2", "Button3", "Button4", "Button5"}
         For k As Integer = 0 To 4
             ПОЛЯ(10)(k).Text = КНОПКИ(k)
             ПОЛЯ(10)(k).Name = ИМЕНА(k)
         Next
+        Me.ComboBox4.Items.AddRange(New Object() {"А", ""})
+        Me.TextBox5.ReadOnly = True
         Me.TrackBar1.Name = "TrackBar1"
         Me.TrackBar1.Maximum = 10
         For r As Integer = 0 To СТРОКИ.Length - 1

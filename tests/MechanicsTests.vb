@@ -102,15 +102,23 @@ Public Class MechanicsTests
                 p.Button2.PerformClick()
             End Using
             Assert.Equal("11", m.DataGridView1P.Item(3, 6).Value)
-            ' The profile editor reads the spans from the blocks, and a new number goes to the
-            ' column and to the pole's label in the drawing.
-            Using pr As New TELREVAN.Механика_редактор_профиля()
-                pr.Show()
+            ' The profile editor works on the profile built from the line: it reads the spans from
+            ' its blocks, a new number goes to the column and to the pole's label in the profile,
+            ' a step up raises the pole's mark there, and the plan poles stay.
+            Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            m.ToolStripButton4.PerformClick()
+            Using pr = Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single()
                 Assert.Equal("100,00", pr.TextBox4.Text)
                 pr.TextBox2.Text = "7"
                 Assert.Equal("7", m.DataGridView2P.Columns(1).HeaderText)
-                Assert.StartsWith("{\LОпора №7}", doc.HandleToObject(m.DataGridView2P.Item(1, 0).Tag).GetAttributes()(1).TextString)
+                Assert.StartsWith("{\LОпора №7}", m.Activdoc99.HandleToObject(m.DataGridView2P.Item(1, 0).Tag).GetAttributes()(1).TextString)
+                pr.ToolStripComboBox2.Text = "2,5"
+                pr.Button3.PerformClick()
+                Assert.Equal("2,50", m.DataGridView2P.Item(1, 12).Value)
             End Using
+            Assert.Equal({0.0, 0.0}, {CDbl(doc.HandleToObject(m.DataGridView1P.Item(1, 0).Tag).InsertionPoint(0)), CDbl(doc.HandleToObject(m.DataGridView1P.Item(1, 0).Tag).InsertionPoint(1))})
         Finally
             m.Dispose()
             IO.File.Delete(work)
