@@ -170,6 +170,7 @@ Partial Class Механика
         Me.DataGridView81.Width = 300
         Me.DataGridView8P.Height = 150
         Me.DataGridView14.Width = 300
+        Me.DataGridView5R.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Dim КОЭФ As String() = {"Kh (трос)", "Kw (трос)", "—", "Kh (провод)", "Kw (провод)", "Kf"}
         For i As Integer = 0 To 5
             Me.DataGridView14.Item(0, i).Value = КОЭФ(i)

@@ -219,8 +219,8 @@ Public Class Механика
 
     ''' <summary>
     ''' Reads the line of layer ComboBox11: a pole column per block in drawing order (number
-    ''' ОПОРА6 as header, handle in the Tag of row 0, type ОПОРА5 in row 2), the span between two
-    ''' poles in row 8, and the wires of the first pole (ОПОРА3, "х(марка)") in DataGridView8,
+    ''' ОПОРА6 as header, handle in the Tag of row 0, type ОПОРА5 in row 2, "А" in row 4 for an
+    ''' anchor pole), the span between two poles in row 8, and the wires of the first pole (ОПОРА3, "х(марка)") in DataGridView8,
     ''' 8P and 81, with their catalogue data (Первоначальная_База.DataGridView5) in MASPROVODP.
     ''' </summary>
     Private Sub ComboBox11_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox11.SelectedIndexChanged

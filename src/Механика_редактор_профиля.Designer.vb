@@ -105,7 +105,7 @@ Partial Class Механика_редактор_профиля
         For k As Integer = 0 To ЛЕЙБЛЫ.Length - 1
             ЛЕЙБЛЫ(k).Text = ТЕКСТЫ(k)
         Next
-        Dim КНОПКИ As String() = {"Показать", "Вправо на шаг", "Выше на шаг", "Ниже на шаг", "Влево на шаг"}
+        Dim КНОПКИ As String() = {"Показать", "Вправо", "Выше", "Ниже", "Влево"}
         Dim ИМЕНА As String() = {"Button1", "Button2", "Button3", "Button4", "Button5"}
         For k As Integer = 0 To 4
             ПОЛЯ(10)(k).Text = КНОПКИ(k)
