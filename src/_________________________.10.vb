@@ -360,6 +360,7 @@ Partial Public Class ПрофильГНБ_корректировка
                     Me.Hide()
                     MsgBox("Команда выполнена УСПЕШНО!!!", +MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
                     Me.Close()
+                    Профиль.Show()
 
                 End If
             End If

@@ -336,7 +336,7 @@ Partial Public Class Кабель_основная
         End If
         Try
             AcadApp = Marshal.GetActiveObject(progIDstr)
-            Activdoc = AcadApp.Documents.Open(put & "Шаблон_кабель.dwg", True)
+            Activdoc = AcadApp.Documents.Open(put & If(имя = "Файл профиля открытой прокладки", "Профиль КЛ.dwg", "Шаблон_кабель.dwg"), True)
             Activdoc.Activate()
             Activdoc.SaveAs(SaveFileDialog1.FileName)
         Catch ex As Exception

@@ -20,6 +20,7 @@ Partial Class Профиль
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Label42 = New System.Windows.Forms.Label()
+        Me.Button1 = New System.Windows.Forms.Button()
         Me.TextBox28 = New System.Windows.Forms.TextBox()
         Me.TextBox29 = New System.Windows.Forms.TextBox()
         Me.ComboBox9 = New System.Windows.Forms.ComboBox()
@@ -124,6 +125,7 @@ Partial Class Профиль
         Me.GroupBox1.Controls.Add(Me.ComboBox10)
         Me.GroupBox1.Controls.Add(Me.CheckBox8)
         Me.GroupBox1.Controls.Add(Me.CheckBox10)
+        Me.GroupBox1.Controls.Add(Me.Button1)
         Me.GroupBox1.Location = New System.Drawing.Point(350, 30)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(330, 250)
@@ -167,6 +169,10 @@ Partial Class Профиль
         Me.CheckBox10.Location = New System.Drawing.Point(8, 165)
         Me.CheckBox10.Name = "CheckBox10"
         Me.CheckBox10.Text = "Сохранять уклон предыдущей штанги"
+        Me.Button1.Location = New System.Drawing.Point(8, 200)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(312, 30)
+        Me.Button1.Text = "Скважина ГНБ (штанги)"
         '
         'Профиль
         '
@@ -196,6 +202,7 @@ Partial Class Профиль
     End Sub
 
     Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents TextBox28 As System.Windows.Forms.TextBox
     Friend WithEvents TextBox29 As System.Windows.Forms.TextBox
     Friend WithEvents ComboBox9 As System.Windows.Forms.ComboBox

@@ -28,4 +28,9 @@ Public Class Профиль
         propertiesPr(0).value = Math.Abs(dx)
         If propertiesPr(17).value = 1 Then propertiesPr(18).value = Math.Abs(dx) / 2
     End Sub
+
+    ''' <summary>The rods are laid in the open profile by Кабель_ГНБ.</summary>
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Кабель_ГНБ.Show()
+    End Sub
 End Class

@@ -58,7 +58,8 @@ Partial Class Профиль_земля
         '
         'ToolStrip1
         '
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton1, Me.ToolStripSeparator1, Me.ToolStripButton2, Me.ToolStripButton3, Me.ToolStripLabel2, Me.ToolStripSplitButton1, Me.ToolStripSeparator2, Me.ToolStripButton4, Me.ToolStripButton5, Me.ToolStripButton6, Me.ToolStripButton7, Me.ToolStripSeparator3, Me.ToolStripLabel1})
+        ' Only the marks from the drawing have code; the other buttons stay off the strip.
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton1})
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Text = "ToolStrip1"
         Me.ToolStripButton1.Name = "ToolStripButton1"
@@ -147,7 +148,6 @@ Partial Class Профиль_земля
         '
         Me.DataGridView3.AllowUserToAddRows = False
         Me.DataGridView3.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column29, Me.DataGridViewTextBoxColumn29})
-        Me.DataGridView3.ContextMenuStrip = Me.ContextMenuStrip2
         Me.DataGridView3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridView3.Name = "DataGridView3"
         Me.DataGridView3.RowHeadersVisible = False

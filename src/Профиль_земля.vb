@@ -25,6 +25,52 @@ Partial Public Class Профиль_земля
         otmetka = Format(h1 - (A * (T(0) - T1(0)) + B * (T(1) - T1(1))) / C, "0.00")
     End Sub
 
+    ''' <summary>
+    ''' "Отметки земли из чертежа": with the settings of Профиль_отметка, each point of the linked
+    ''' crossing (column 1 its start, column 2 its end) takes the ground mark that OTMETKA reads
+    ''' near it in the plan drawing, or in the external reference picked there.
+    ''' </summary>
+    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
+        Dim plan As Object, tochki As New List(Of Double())
+        Try
+            AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
+            plan = ПрофильГНБ_корректировка.Activdoc0
+            Dim zp As Object = plan.HandleToObject(ПрофильГНБ_корректировка.GNBHandle)
+            If zp.ObjectName = "AcDbBlockReference" Then
+                Dim p As Object = zp.Insertionpoint, props As Object = zp.GetDynamicBlockProperties
+                tochki.Add(New Double() {p(0), p(1), 0})
+                tochki.Add(New Double() {p(0) + props(4).value * Math.Cos(props(5).value), p(1) + props(4).value * Math.Sin(props(5).value), 0})
+            Else
+                Dim c As Object = zp.Coordinates
+                tochki.Add(New Double() {c(0), c(1), 0})
+                tochki.Add(New Double() {c(c.Length - 2), c(c.Length - 1), 0})
+            End If
+        Catch ex As Exception
+            MsgBox("Не запущен AutoCAD или закрыт загруженный файл!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End Try
+        Dim f5 As New Профиль_отметка With {.VIBOR = 0}
+        f5.ShowDialog()
+        If DA = "0" Then Exit Sub
+        Dim massloy() As String = Sloy.Replace(vbLf, "").Split(vbCr)
+        Dim obj As Object = plan
+        If VNssilka = "1" Then
+            Try
+                Dim ssylka As Object = Nothing, tochka As Object = Nothing
+                plan.Utility.GetEntity(ssylka, tochka, "Выберите внешнюю ссылку с координатами Z!")
+                obj = AcadApp.Documents.Open(ssylka.Path)
+            Catch ex As Exception
+                MsgBox("Выберите внешнюю ссылку!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                Exit Sub
+            End Try
+        End If
+        Профиль.Activdoc = plan
+        For i = 1 To Math.Min(tochki.Count, DataGridView3.ColumnCount - 1)
+            OTMETKA(i, obj, massloy, tochki(i - 1))
+        Next
+        If VNssilka = "1" Then obj.Close(SaveChanges:=False)
+    End Sub
+
     Private Sub Профиль_земля_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
             If Первоначальная.STILLEPRPO = 1 Then Me.BackColor = Color.FromArgb(64, 64, 64)
