@@ -36,8 +36,9 @@ Public Class ProfileJobsTests
         doc.Close(False)
     End Sub
 
-    ' The rods button of Профиль opens Кабель_ГНБ; from the template's entry rod (its end at
-    ' about (18;19,7)) a rod is laid toward a picked point and the profile counts it.
+    ' The rods button of Профиль opens Кабель_ГНБ; Esc at the rod pick lays nothing and shows the
+    ' window again; then from the template's entry rod (its end at about (18;19,7)) a rod is laid
+    ' toward a picked point and the profile counts it.
     <Fact>
     Public Sub BoreIsLaidInTheCrossingTemplate()
         Dim doc As Object = Template("Профиль ГНБ.dwg")
@@ -49,7 +50,10 @@ Public Class ProfileJobsTests
         profile.Button1.PerformClick()
         Dim bore = TELREVAN.My.MyProject.Forms.Кабель_ГНБ
         Assert.True(bore.Visible)
-        ProfilesTests.Picks("21", "30,18", "")
+        ProfilesTests.Picks("", "21", "30,18", "")
+        ProfilesTests.Answering(Sub() bore.Button2.PerformClick())
+        Assert.True(bore.Visible)
+        Assert.Equal(0, profile.KolSCVA)
         ProfilesTests.Answering(Sub() bore.Button2.PerformClick())
         Dim rods = CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.Name = "Скважина ГНБ").ToList()
         Assert.True(rods.Count > 1)
