@@ -142,6 +142,11 @@ Public Class Form10
         Содержание.Show()
     End Sub
 
+    ''' <summary>Справка по страницам окна: создать, документы, рабочие чертежи, приложения, штамп.</summary>
+    Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
+        Form20.Show()
+    End Sub
+
     ''' <summary>
     ''' Выбор рамки в CAD: ее атрибуты переносятся в поля редактора штампа, который затем открывается
     ''' вместо этого окна.

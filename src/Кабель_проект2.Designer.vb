@@ -37,6 +37,9 @@ Partial Class Кабель_проект2
         Me.DataGridView4 = New System.Windows.Forms.DataGridView()
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ToolStripMenuItem7 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripButton2 = New System.Windows.Forms.ToolStripButton()
         Me.SuspendLayout()
         Dim страницы() As String = {"Линии", "Варианты прокладки", "Цепи/кабели", "Спецификации прокладки"}
         Dim сетки() As DataGridView = {Me.DataGridView1, Me.DataGridView2, Me.DataGridView3, Me.DataGridView4}
@@ -60,6 +63,15 @@ Partial Class Кабель_проект2
         Me.ToolStripMenuItem7.Text = "Открыть спецификацию"
         AddHandler Me.ToolStripMenuItem7.Click, AddressOf Me.ToolStripMenuItem7_Click
         '
+        'ToolStrip1: a name added to or renamed in the list of the page shown
+        '
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton1, Me.ToolStripButton2})
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStripButton1.Name = "ToolStripButton1"
+        Me.ToolStripButton1.Text = "Добавить"
+        Me.ToolStripButton2.Name = "ToolStripButton2"
+        Me.ToolStripButton2.Text = "Переименовать"
+        '
         'ComboBox1
         '
         Me.ComboBox1.Dock = System.Windows.Forms.DockStyle.Top
@@ -77,6 +89,7 @@ Partial Class Кабель_проект2
         Me.ClientSize = New System.Drawing.Size(600, 400)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.ComboBox1)
+        Me.Controls.Add(Me.ToolStrip1)
         Me.Name = "Кабель_проект2"
         Me.Text = "Проект КЛ"
         Me.ResumeLayout(False)
@@ -88,4 +101,7 @@ Partial Class Кабель_проект2
     Friend WithEvents DataGridView3 As System.Windows.Forms.DataGridView
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
 End Class

@@ -41,7 +41,9 @@ Public Class CatalogueImportTests
             start.PUTBAZASQLite = folder
             start.SQLite_DB = "Data Source=" & work
             start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
-            Using settings As New TELREVAN.Первоначальная_настройки(), answer As New Timer() With {.Interval = 300}
+            ' The main window's "Настройки" opens the settings window.
+            TELREVAN.My.MyProject.Forms.Form1.ToolStripButton12.PerformClick()
+            Using settings = TELREVAN.My.MyProject.Forms.Первоначальная_настройки, answer As New Timer() With {.Interval = 300}
                 ' Yes to the question, OK to the closing message, and the old file typed into the file dialog.
                 AddHandler answer.Tick, Sub()
                                             For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
@@ -54,7 +56,7 @@ Public Class CatalogueImportTests
                                             Next
                                         End Sub
                 answer.Start()
-                settings.Show()
+                Assert.True(settings.Visible)
                 settings.Button8.PerformClick()
             End Using
 
