@@ -510,4 +510,268 @@ Partial Public Class Кабель_основная
             Редактор_траншеи.ComboBox1.Text = nam
         End If
     End Sub
+
+    ' ---- The page "Оформление трассы": ranges, the report and the route length picked by hand ----
+
+    ''' <summary>
+    ''' The range of the route commands: the number boxes take input only for a range between
+    ''' points or between couplings, and their labels name which (the statement routines read them).
+    ''' </summary>
+    Private Sub RadioButton_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton1.CheckedChanged,
+            RadioButton2.CheckedChanged, RadioButton3.CheckedChanged, RadioButton4.CheckedChanged
+        Dim nomera As Boolean = RadioButton2.Checked Or RadioButton3.Checked
+        For Each t In {TextBox49, TextBox50}
+            t.ReadOnly = Not nomera
+            t.BackColor = If(nomera, Color.White, Color.FromArgb(192, 255, 192))
+            If Not nomera Then t.Text = ""
+        Next
+        Label66.Text = If(RadioButton3.Checked, "От муфты №:", "От точки №:")
+        Label67.Text = If(RadioButton3.Checked, "До муфты №:", "До точки №:")
+    End Sub
+
+    ''' <summary>The sections of the route length picked by hand, each a list of picked points.</summary>
+    Private ручнаяТрасса As New List(Of List(Of Double()))
+
+    ''' <summary>"Очистить расчет!": the report of the page and the route picked by hand are cleared.</summary>
+    Private Sub Button22_Click(sender As Object, e As EventArgs) Handles Button22.Click
+        ручнаяТрасса.Clear()
+        RichTextBox2.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' "2. Длина трассы вручную": a new count, its first section picked point by point; the buttons
+    ''' of the count show (the route parameters hide them again).
+    ''' </summary>
+    Private Sub ToolStripMenuItem14_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem14.Click
+        ручнаяТрасса.Clear()
+        Panel1.Visible = True
+        ВручнуюУчасток(True)
+    End Sub
+
+    ''' <summary>"Добавить новый участок!": one more section, from a new first point.</summary>
+    Private Sub Button31_Click(sender As Object, e As EventArgs) Handles Button31.Click
+        ВручнуюУчасток(True)
+    End Sub
+
+    ''' <summary>"Продолжить/Добавить участок": the last section goes on from its last point.</summary>
+    Private Sub Button24_Click(sender As Object, e As EventArgs) Handles Button24.Click
+        ВручнуюУчасток(ручнаяТрасса.Count = 0)
+    End Sub
+
+    ''' <summary>"Удалить последний отрезок!": the last picked point of the last section is dropped.</summary>
+    Private Sub Button23_Click(sender As Object, e As EventArgs) Handles Button23.Click
+        If ручнаяТрасса.Count = 0 Then
+            MsgBox("Нет отрезков трассы!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End If
+        Dim uch = ручнаяТрасса(ручнаяТрасса.Count - 1)
+        uch.RemoveAt(uch.Count - 1)
+        If uch.Count < 2 Then ручнаяТрасса.Remove(uch)
+        ВручнуюОтчет()
+    End Sub
+
+    ''' <summary>
+    ''' Points are picked in the CAD, each from the last (the rubber line), until Esc; a section
+    ''' of fewer than two points is dropped. The report lists each section and the total.
+    ''' </summary>
+    Private Sub ВручнуюУчасток(ByVal novyi As Boolean)
+        Try
+            AcadApp = Marshal.GetActiveObject(progIDstr)
+            Activdoc = AcadApp.ActiveDocument
+        Catch ex As Exception
+            MsgBox("Не запущен AutoCAD!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End Try
+        If novyi Then ручнаяТрасса.Add(New List(Of Double()))
+        Dim uch = ручнаяТрасса(ручнаяТрасса.Count - 1)
+        Hide()
+        Try
+            Do
+                If uch.Count = 0 Then
+                    uch.Add(Activdoc.Utility.GetPoint(, "Укажите начальную точку трассы"))
+                Else
+                    uch.Add(Activdoc.Utility.GetPoint(uch(uch.Count - 1), "Укажите следующую точку трассы"))
+                End If
+            Loop
+        Catch ex As Exception
+        End Try
+        If uch.Count < 2 Then ручнаяТрасса.Remove(uch)
+        MyBase.Show()
+        ВручнуюОтчет()
+    End Sub
+
+    Private Sub ВручнуюОтчет()
+        Dim otchet As String = "Длина трассы (вручную):", vsego As Double = 0
+        For n = 0 To ручнаяТрасса.Count - 1
+            Dim uch = ручнаяТрасса(n), dl As Double = 0
+            For i = 1 To uch.Count - 1
+                dl += Math.Sqrt((uch(i)(0) - uch(i - 1)(0)) ^ 2 + (uch(i)(1) - uch(i - 1)(1)) ^ 2)
+            Next
+            vsego += dl
+            otchet &= vbCr & "Участок " & (n + 1) & ": " & Format(dl, "0.0") & " м (отрезков: " & (uch.Count - 1) & ")"
+        Next
+        RichTextBox2.Text = If(ручнаяТрасса.Count = 0, "", otchet & vbCr & "Общая длина: " & Format(vsego, "0.0") & " м")
+    End Sub
+
+    ' ---- Pipe blocks ----
+
+    ''' <summary>
+    ''' "БЕЗ ПРИВЯЗКИ" (Alt+2): the twin of "С ПРИВЯЗКОЙ" for a pipe block that follows no cable,
+    ''' a casing pipe among them: its two ends are picked, and the block takes the pipe page's
+    ''' values as its twin gives them (diameter, spacing, road or casing, ends lengthened).
+    ''' </summary>
+    Private Sub ToolStripButton18_Click(sender As Object, e As EventArgs) Handles ToolStripButton18.Click
+        Try
+            AcadApp = Marshal.GetActiveObject(progIDstr)
+            Activdoc = AcadApp.ActiveDocument
+        Catch ex As Exception
+            MsgBox("Не запущен AutoCAD!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End Try
+        If TextBox1T.Text = "" Then
+            MsgBox("Заполни ИМЯ линии/трассы!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End If
+        If TextBox100.Text = "" AndAlso MsgBox("Отсутствует информация по трубам, продолжить???", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question + TopMostMsg, "Сообщение") <> MsgBoxResult.Yes Then Exit Sub
+        For Each t In {TextBox34, TextBox32, TextBox33}
+            If t.Text = "" Then t.Text = "0"
+        Next
+        Hide()
+        Do
+            Dim pt0(2) As Double, pt00(2) As Double
+            Try
+                pt0 = Activdoc.Utility.GetPoint(, "Укажите 1-ую точку ТРУБЫ")
+                pt00 = Activdoc.Utility.GetPoint(pt0, "Укажите 2-ую точку ТРУБЫ")
+            Catch ex As Exception
+                Exit Do
+            End Try
+            Dim dl As Double = Math.Sqrt((pt00(0) - pt0(0)) ^ 2 + (pt00(1) - pt0(1)) ^ 2)
+            If dl = 0 Then Exit Do
+            Dim ugol As Double = Math.Atan2(pt00(1) - pt0(1), pt00(0) - pt0(0))
+            ' The ends lengthened by TextBox32 each, along the pipe, as with a binding.
+            If CheckBox20.Checked And TextBox32.Text <> "0" Then
+                Dim hDX As Double = TextBox32.Text.Replace(".", ",")
+                pt0 = {pt0(0) - hDX * Math.Cos(ugol), pt0(1) - hDX * Math.Sin(ugol), 0}
+                dl += 2 * hDX
+            End If
+            Dim newblc As Object
+            Try
+                newblc = Activdoc.ModelSpace.InsertBlock(pt0, "Труба", 1, 1, 1, 0)
+            Catch
+                Try
+                    InsertBlock1()
+                    newblc = Activdoc.ModelSpace.InsertBlock(pt0, "Труба", 1, 1, 1, 0)
+                Catch
+                    MsgBox("Нет доступа к шаблону блоков, вставь блок в файл вручную!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                    Exit Do
+                End Try
+            End Try
+            Dim tb = newblc.GetAttributes, dbz = newblc.GetDynamicBlockProperties
+            tb(3).TextString = TextBox100.Text.Replace("Ø", "%%C")
+            dbz(0).value = dl
+            dbz(1).value = ugol
+            dbz(15).value = CDbl(TextBox34.Text) / 1000
+            dbz(17).value = CDbl(TextBox34.Text) / 1000
+            If CheckBox17.Checked Then
+                dbz(5).value = "4) С футляром d710"
+                dbz(23).value = CDbl(TextBox33.Text) / 2000
+                dbz(25).value = CDbl(TextBox33.Text) / 2000
+            ElseIf CheckBox18.Checked Then
+                dbz(5).value = "6) Под дорогой 1 Линия"
+            Else
+                dbz(5).value = "1) На 1 ЛИНИЮ"
+            End If
+            Try
+                tb(3).Height = CDbl(RAZtruba)
+                tb(5).Height = CDbl(RAZtruba)
+                tb(7).Height = CDbl(RAZtruba)
+            Catch ex As Exception
+            End Try
+            ' The leader: picked where CheckBox19 asks for it, else 15 to the right of the middle.
+            dbz(3).value = (pt00(0) - pt0(0)) / 2
+            dbz(4).value = (pt00(1) - pt0(1)) / 2
+            dbz(8).value = dl * Math.Cos(ugol) / 2 + 15
+            dbz(9).value = dl * Math.Sin(ugol) / 2 - 15
+            If CheckBox19.Checked Then
+                Try
+                    Dim ptu = Activdoc.Utility.GetPoint({pt0(0) + dl * Math.Cos(ugol) / 2, pt0(1) + dl * Math.Sin(ugol) / 2, 0}, "Укажите расположение выноски")
+                    dbz(8).value = ptu(0) - pt0(0)
+                    dbz(9).value = ptu(1) - pt0(1)
+                Catch ex As Exception
+                End Try
+            End If
+            Try
+                newblc.Layer = TextBox1T.Text
+            Catch ex As Exception
+                Activdoc.Layers.Add(TextBox1T.Text)
+                newblc.Layer = TextBox1T.Text
+            End Try
+            Try
+                Activdoc.SendCommand("_UPDATEFIELD " & "(handent """ & newblc.Handle & """" & ")" & vbCr & vbCr)
+            Catch ex As Exception
+            End Try
+        Loop While MsgBox("Продолжить построение???", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question + TopMostMsg, "Сообщение") = MsgBoxResult.Yes
+        MyBase.Show()
+    End Sub
+
+    ''' <summary>"Добавить трубу": the pipe bound to a cable.</summary>
+    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem4.Click
+        ToolStripButton17.PerformClick()
+    End Sub
+
+    ''' <summary>"Добавить - Ø": the diameter sign at the caret of the pipe's text (the blocks write it as %%C).</summary>
+    Private Sub ToolStripMenuItem8_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem8.Click, ToolStripMenuItem6.Click
+        Dim t As TextBox = If(sender Is ToolStripMenuItem8, TextBox100, TextBox12T)
+        Dim p As Integer = t.SelectionStart
+        t.Text = t.Text.Insert(p, "Ø")
+        t.SelectionStart = p + 1
+    End Sub
+
+    ' ---- Values of the combo boxes ----
+
+    ''' <summary>
+    ''' The route variant chosen on the correction page (written into attribute 5, 7 or 20 of the
+    ''' block by its apply button): the group names it again, and the element's apply button
+    ''' shows while it differs from the block's.
+    ''' </summary>
+    Private Sub ComboBox7_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox7.SelectedIndexChanged
+        If SvoistvIZM <> 0 Or ComboBox7.SelectedIndex < 0 Then Exit Sub
+        GroupBox13.Text = "Вариант трассы:"
+        Proverca()
+        If ComboBox7.Text = svoistva(37) Then Exit Sub
+        Select Case koffBL
+            Case 1 : Button8.Visible = True
+            Case 2 : Button8.Visible = True : Button12.Visible = True
+            Case 3 : Button16.Visible = True
+            Case 4 : Button21.Visible = True
+        End Select
+    End Sub
+
+    ''' <summary>The same for the coupling's variant (attribute 20 of a "Муфта"), applied by Button12.</summary>
+    Private Sub ComboBox10_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox10.SelectedIndexChanged
+        If SvoistvIZM <> 0 Or ComboBox10.SelectedIndex < 0 Then Exit Sub
+        GroupBox21.Text = "Вариант исполнения муфты:"
+        Proverca()
+        If ComboBox10.Text <> svoistva(38) Then Button12.Visible = True
+    End Sub
+
+    ''' <summary>The coupling's variant of the building page, written into attribute 20 as it is built.</summary>
+    Private Sub ComboBox9_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox9.SelectedIndexChanged
+        GroupBox20.Text = If(ComboBox9.SelectedIndex < 0, "Не выбран вариант!!!", "Выбор варианта исполнения муфты:")
+    End Sub
+
+    ''' <summary>The list of lines: its tip names the line or lines chosen, as the main window's does.</summary>
+    Private Sub ComboBox6_TextChanged(sender As Object, e As EventArgs) Handles ComboBox6.TextChanged
+        Dim imya As String = If(linii = 0, ComboBox6.Text, Namelinii)
+        If imya = "" Or imya = "Идет обработка файла...!" Then
+            ToolTip1.SetToolTip(ComboBox6, "Выбор линий!")
+        Else
+            ToolTip1.SetToolTip(ComboBox6, "Выбранная линия:" & vbCr & imya.Replace("^", vbCr))
+        End If
+    End Sub
+
+    ''' <summary>"Быстрые свойства": the correction page, which shows the block selected in the CAD.</summary>
+    Private Sub ToolStripButton22_Click(sender As Object, e As EventArgs) Handles ToolStripButton22.Click
+        TabControl1.SelectedIndex = 1
+    End Sub
 End Class

@@ -1,0 +1,149 @@
+' The cable window's route commands through the program's own code: the route length picked by
+' hand on the page "Оформление трассы" (sections, the last segment dropped, the report cleared),
+' the range of the route commands, and the pipe block built without a binding to a cable.
+Public Class CableRouteCommandsTests
+
+    Private Shared ReadOnly Папка As String = Path.GetDirectoryName(GetType(CableRouteCommandsTests).Assembly.Location)
+
+    Public Sub New()
+        AppDomain.CurrentDomain.SetData("DataDirectory", Папка)
+    End Sub
+
+    Private Shared Sub WithPicks(lines As String(), action As Action)
+        Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_picks_" & Guid.NewGuid().ToString("N") & ".txt")
+        IO.File.WriteAllLines(file, lines)
+        Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", file)
+        Try
+            action()
+        Finally
+            Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", Nothing)
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    ' Answers the program's next message boxes in turn (button texts), as a user at the screen would.
+    Private Shared Sub Ответить(ParamArray otvety As String())
+        Dim q As New Queue(Of String)(otvety)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If f.GetType().Name <> "MessageBoxForm" Then Continue For
+                                   For Each b In f.Controls.OfType(Of Button)()
+                                       If b.Text.Replace("&", "") = q.Peek() Then
+                                           q.Dequeue()
+                                           If q.Count = 0 Then t.Stop()
+                                           b.PerformClick()
+                                           Exit Sub
+                                       End If
+                                   Next
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Shared Function FromTemplate() As Object
+        Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(Path.Combine(Папка, "Файлы", "Шаблон_кабель.dwg"), True)
+        app.ActiveDocument = doc
+        Return doc
+    End Function
+
+    Private Shared Function Трубы(doc As Object) As List(Of Object)
+        Dim r As New List(Of Object)
+        For Each ent In doc.ModelSpace
+            If ent.ObjectName = "AcDbBlockReference" AndAlso ent.Name = "Труба" Then r.Add(ent)
+        Next
+        Return r
+    End Function
+
+    ' "Длина трассы вручную" picks a section; "Продолжить" goes on from its last point, "Добавить
+    ' новый участок" starts another; the last segment is dropped, and the report cleared.
+    <Fact>
+    Public Sub RouteLengthPickedByHandBySections()
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Try
+            FromTemplate()
+            k.Show()
+            k.progIDstr = "AutoCAD.Application"
+            k.TabControl1.SelectedIndex = 2
+            WithPicks({"0,0", "30,40", ""}, Sub() k.ToolStripMenuItem14.PerformClick())
+            Assert.Equal("Длина трассы (вручную):" & vbCr & "Участок 1: " & Format(50.0, "0.0") & " м (отрезков: 1)" & vbCr & "Общая длина: " & Format(50.0, "0.0") & " м", k.RichTextBox2.Text)
+            WithPicks({"60,40", ""}, Sub() k.Button24.PerformClick())
+            WithPicks({"0,100", "0,110", "0,130", ""}, Sub() k.Button31.PerformClick())
+            Assert.Contains("Участок 1: " & Format(80.0, "0.0") & " м (отрезков: 2)", k.RichTextBox2.Text)
+            Assert.Contains("Участок 2: " & Format(30.0, "0.0") & " м (отрезков: 2)", k.RichTextBox2.Text)
+            Assert.EndsWith("Общая длина: " & Format(110.0, "0.0") & " м", k.RichTextBox2.Text)
+            k.Button23.PerformClick()
+            Assert.EndsWith("Общая длина: " & Format(90.0, "0.0") & " м", k.RichTextBox2.Text)
+            k.Button23.PerformClick()
+            Assert.DoesNotContain("Участок 2", k.RichTextBox2.Text)
+            Assert.True(k.Visible)
+            k.Button22.PerformClick()
+            Assert.Equal("", k.RichTextBox2.Text)
+            ' Nothing left to drop: the message, and the report stays empty.
+            Ответить("OK")
+            k.Button23.PerformClick()
+            Assert.Equal("", k.RichTextBox2.Text)
+        Finally
+            k.Dispose()
+        End Try
+    End Sub
+
+    ' The range: the number boxes take input only between points or couplings, named so.
+    <Fact>
+    Public Sub RangeBoxesFollowTheChosenRange()
+        Dim k As New TELREVAN.Кабель_основная()
+        Try
+            Assert.True(k.TextBox49.ReadOnly)
+            k.RadioButton3.Checked = True
+            Assert.False(k.TextBox49.ReadOnly)
+            Assert.Equal("От муфты №:", k.Label66.Text)
+            k.TextBox49.Text = "2" : k.TextBox50.Text = "5"
+            k.RadioButton2.Checked = True
+            Assert.Equal("До точки №:", k.Label67.Text)
+            Assert.Equal("5", k.TextBox50.Text)
+            k.RadioButton1.Checked = True
+            Assert.True(k.TextBox50.ReadOnly)
+            Assert.Equal("", k.TextBox50.Text)
+        Finally
+            k.Dispose()
+        End Try
+    End Sub
+
+    ' "БЕЗ ПРИВЯЗКИ": a casing pipe from two picked ends on the line's layer, with the page's
+    ' diameter (its sign added from the menu), spacing and casing; no line name builds nothing.
+    <Fact>
+    Public Sub PipeWithoutBindingFromTwoPicks()
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Try
+            Dim doc = FromTemplate()
+            k.Show()
+            k.progIDstr = "AutoCAD.Application"
+            Ответить("OK")
+            k.ToolStripButton18.PerformClick()
+            Assert.Empty(Трубы(doc))
+            k.TextBox1T.Text = "КЛ-1"
+            k.CheckBox17.Checked = True
+            k.CheckBox20.Checked = False
+            k.TextBox100.Text = "110"
+            k.TextBox100.SelectionStart = 0
+            k.ToolStripMenuItem8.PerformClick()
+            Assert.Equal("Ø110", k.TextBox100.Text)
+            k.TextBox34.Text = "500" : k.TextBox33.Text = "710"
+            Ответить("No")
+            WithPicks({"0,0", "30,40"}, Sub() k.ToolStripButton18.PerformClick())
+            Dim t = Assert.Single(Трубы(doc))
+            Assert.Equal("КЛ-1", t.Layer)
+            Assert.Equal("%%C110", t.GetAttributes()(3).TextString)
+            Dim d = t.GetDynamicBlockProperties()
+            Assert.Equal(50.0, CDbl(d(0).Value), 6)
+            Assert.Equal(Math.Atan2(40, 30), CDbl(d(1).Value), 6)
+            Assert.Equal("4) С футляром d710", d(5).Value)
+            Assert.Equal(0.5, CDbl(d(15).Value), 6)
+            Assert.Equal(0.355, CDbl(d(23).Value), 6)
+            Assert.True(k.Visible)
+        Finally
+            k.Dispose()
+        End Try
+    End Sub
+End Class
