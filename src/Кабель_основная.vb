@@ -525,6 +525,8 @@ Partial Public Class Кабель_основная
             t.BackColor = If(nomera, Color.White, Color.FromArgb(192, 255, 192))
             If Not nomera Then t.Text = ""
         Next
+        ' A part selected on the screen is read again, as in the main window.
+        If RadioButton4.Checked Then OKOF = 0
         Label66.Text = If(RadioButton3.Checked, "От муфты №:", "От точки №:")
         Label67.Text = If(RadioButton3.Checked, "До муфты №:", "До точки №:")
     End Sub
@@ -738,7 +740,11 @@ Partial Public Class Кабель_основная
         If SvoistvIZM <> 0 Or ComboBox7.SelectedIndex < 0 Then Exit Sub
         GroupBox13.Text = "Вариант трассы:"
         Proverca()
-        If ComboBox7.Text = svoistva(37) Then Exit Sub
+        If ComboBox7.Text <> svoistva(37) Then ПоказатьПрименить()
+    End Sub
+
+    ''' <summary>The apply button of the element shown on the correction page.</summary>
+    Private Sub ПоказатьПрименить()
         Select Case koffBL
             Case 1 : Button8.Visible = True
             Case 2 : Button8.Visible = True : Button12.Visible = True
@@ -762,6 +768,8 @@ Partial Public Class Кабель_основная
 
     ''' <summary>The list of lines: its tip names the line or lines chosen, as the main window's does.</summary>
     Private Sub ComboBox6_TextChanged(sender As Object, e As EventArgs) Handles ComboBox6.TextChanged
+        ' The route table of the statements (DataGridView2) is of the line it was read for.
+        OKOF = 0
         Dim imya As String = If(linii = 0, ComboBox6.Text, Namelinii)
         If imya = "" Or imya = "Идет обработка файла...!" Then
             ToolTip1.SetToolTip(ComboBox6, "Выбор линий!")
@@ -773,5 +781,30 @@ Partial Public Class Кабель_основная
     ''' <summary>"Быстрые свойства": the correction page, which shows the block selected in the CAD.</summary>
     Private Sub ToolStripButton22_Click(sender As Object, e As EventArgs) Handles ToolStripButton22.Click
         TabControl1.SelectedIndex = 1
+    End Sub
+
+    ' ---- The lines of the element on the correction page (DataGridView100: name, L, coupling) ----
+
+    Private Sub DataGridView100_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles DataGridView100.CurrentCellDirtyStateChanged
+        If DataGridView100.IsCurrentCellDirty Then DataGridView100.CommitEdit(DataGridViewDataErrorContexts.Commit)
+    End Sub
+
+    ''' <summary>A line's name or length changed by the user: the apply button writes it into the block.</summary>
+    Private Sub DataGridView100_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView100.CellValueChanged
+        ' Only an edit counts: the page's check (Timer1) sets empty lengths itself.
+        If SvoistvIZM = 0 AndAlso DataGridView100.IsCurrentCellInEditMode Then ПоказатьПрименить()
+    End Sub
+
+    ''' <summary>The length (column 2) is a number, cleaned as the number fields are.</summary>
+    Private Sub DataGridView100_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView100.EditingControlShowing
+        RemoveHandler e.Control.TextChanged, AddressOf Длина100_TextChanged
+        If DataGridView100.CurrentCell.ColumnIndex = 2 Then AddHandler e.Control.TextChanged, AddressOf Длина100_TextChanged
+    End Sub
+
+    Private Sub Длина100_TextChanged(sender As Object, e As EventArgs)
+        Try
+            CSIFRA(sender)
+        Catch ex As Exception
+        End Try
     End Sub
 End Class

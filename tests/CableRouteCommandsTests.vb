@@ -146,4 +146,38 @@ Public Class CableRouteCommandsTests
             k.Dispose()
         End Try
     End Sub
+
+    ' The correction page: a cable line selected in the CAD shows its route variant; another
+    ' variant chosen shows the apply button, which writes it into attribute 5 of the block.
+    <Fact>
+    Public Sub ChosenVariantIsWrittenIntoTheBlock()
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Try
+            Dim doc = FromTemplate()
+            Dim b = doc.ModelSpace.InsertBlock(New Double() {0, 0, 0}, "Кабельная линия", 1, 1, 1, 0)
+            b.Layer = "КЛ-1"
+            b.GetAttributes()(5).TextString = "В1#Ц1*"
+            b.GetDynamicBlockProperties()(3).Value = 100.0
+            b.GetDynamicBlockProperties()(8).Value = "1) 1 Линия"
+            k.Show()
+            k.progIDstr = "AutoCAD.Application"
+            k.ComboBox7.Items.AddRange({"В1", "В2"})
+            k.TabControl1.SelectedIndex = 1
+            WithPicks({"PICKFIRST " & CStr(b.Handle)},
+                Sub()
+                    Dim limit = DateTime.Now.AddSeconds(10)
+                    While k.ComboBox7.Text <> "В1" AndAlso DateTime.Now < limit
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(20)
+                    End While
+                End Sub)
+            Assert.Equal("В1", k.ComboBox7.Text)
+            k.ComboBox7.SelectedItem = "В2"
+            Assert.True(k.Button8.Visible)
+            k.Button8.PerformClick()
+            Assert.StartsWith("В2#", CStr(b.GetAttributes()(5).TextString))
+        Finally
+            k.Dispose()
+        End Try
+    End Sub
 End Class
