@@ -620,7 +620,8 @@ Partial Public Class Кабель_основная
     ''' <summary>
     ''' "БЕЗ ПРИВЯЗКИ" (Alt+2): the twin of "С ПРИВЯЗКОЙ" for a pipe block that follows no cable,
     ''' a casing pipe among them: its two ends are picked, and the block takes the pipe page's
-    ''' values as its twin gives them (diameter, spacing, road or casing, ends lengthened).
+    ''' values as its twin gives them (diameter, spacing, road or casing, ends lengthened), with
+    ''' the lines of the page's group for a pipe without binding.
     ''' </summary>
     Private Sub ToolStripButton18_Click(sender As Object, e As EventArgs) Handles ToolStripButton18.Click
         Try
@@ -672,16 +673,27 @@ Partial Public Class Кабель_основная
             tb(3).TextString = TextBox100.Text.Replace("Ø", "%%C")
             dbz(0).value = dl
             dbz(1).value = ugol
+            ' The lines of the group "без привязки к КЛ" (ComboBox2): two lines TextBox35 apart, or
+            ' three with TextBox35 between the first two and TextBox38 between the outer ones.
+            Dim linii As Integer = Math.Max(ComboBox2.SelectedIndex, 0) + 1, krai As Double = 0
+            If linii = 2 Then
+                krai = CDbl(TextBox35.Text) / 1000
+                dbz(19).value = krai
+            ElseIf linii = 3 Then
+                krai = CDbl(TextBox38.Text) / 1000
+                dbz(19).value = CDbl(TextBox35.Text) / 1000
+                dbz(21).value = krai
+            End If
             dbz(15).value = CDbl(TextBox34.Text) / 1000
-            dbz(17).value = CDbl(TextBox34.Text) / 1000
+            dbz(17).value = CDbl(TextBox34.Text) / 1000 + krai
             If CheckBox17.Checked Then
                 dbz(5).value = "4) С футляром d710"
                 dbz(23).value = CDbl(TextBox33.Text) / 2000
                 dbz(25).value = CDbl(TextBox33.Text) / 2000
             ElseIf CheckBox18.Checked Then
-                dbz(5).value = "6) Под дорогой 1 Линия"
+                dbz(5).value = {"6) Под дорогой 1 Линия", "7) Под дорогой 2 Линии", "8) Под дорогой 3 Линии"}(linii - 1)
             Else
-                dbz(5).value = "1) На 1 ЛИНИЮ"
+                dbz(5).value = {"1) На 1 ЛИНИЮ", "2) На 2 ЛИНИИ", "3) На 3 ЛИНИИ"}(linii - 1)
             End If
             Try
                 tb(3).Height = CDbl(RAZtruba)
