@@ -819,4 +819,70 @@ Partial Public Class Кабель_основная
         Catch ex As Exception
         End Try
     End Sub
+
+    ' ---- The points of a line ----
+
+    ''' <summary>
+    ''' "Нумерация точек КЛ": the points of the chosen line, the starts of its "Кабельная линия"
+    ''' blocks, are numbered again along the route from 1, with the building page's prefix, into
+    ''' attribute 0 as the building writes them. The route is followed from the block that starts
+    ''' at no other's end, each next block being the one that starts nearest the last one's end
+    ''' (a coupling or a crossing between them keeps its own number).
+    ''' </summary>
+    Private Sub ToolStripButton26_Click(sender As Object, e As EventArgs) Handles ToolStripButton26.Click
+        Try
+            AcadApp = Marshal.GetActiveObject(progIDstr)
+            Activdoc = AcadApp.ActiveDocument
+        Catch ex As Exception
+            MsgBox("Не запущен AutoCAD!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End Try
+        If ComboBox6.Text = "" Or linii <> 0 Or ComboBox6.Text = "Идет обработка файла...!" Then
+            MsgBox("НЕ выбрано имя линии (одной)!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End If
+        If MsgBox("Вы уверены, что хотите ПРОНУМЕРОВАТЬ точки КЛ: " & ComboBox6.Text & "???", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question + TopMostMsg, "Сообщение") <> MsgBoxResult.Yes Then Exit Sub
+        Dim bloki As New List(Of Object), nachala As New List(Of Double()), konzy As New List(Of Double())
+        For Each ent In Activdoc.ModelSpace
+            Try
+                If ent.ObjectName = "AcDbBlockReference" AndAlso ent.EffectiveName = "Кабельная линия" AndAlso ent.Layer = ComboBox6.Text AndAlso ent.Visible Then
+                    Dim p As Double() = ent.InsertionPoint, d = ent.GetDynamicBlockProperties
+                    bloki.Add(ent)
+                    nachala.Add(p)
+                    konzy.Add({p(0) + d(3).Value * Math.Cos(d(4).Value), p(1) + d(3).Value * Math.Sin(d(4).Value)})
+                End If
+            Catch ex As Exception
+            End Try
+        Next
+        If bloki.Count = 0 Then
+            MsgBox("НЕ обнаружена линия: " & ComboBox6.Text, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
+            Exit Sub
+        End If
+        Dim rast = Function(a As Double(), b As Double()) Math.Sqrt((a(0) - b(0)) ^ 2 + (a(1) - b(1)) ^ 2)
+        ' The start: the block whose start lies farthest from every other block's end.
+        Dim tek As Integer = 0, dalshe As Double = -1
+        For i = 0 To bloki.Count - 1
+            Dim blizh As Double = Double.MaxValue
+            For j = 0 To bloki.Count - 1
+                If j <> i Then blizh = Math.Min(blizh, rast(nachala(i), konzy(j)))
+            Next
+            If blizh > dalshe Then dalshe = blizh : tek = i
+        Next
+        Dim ostalos As New List(Of Integer)(Enumerable.Range(0, bloki.Count))
+        Dim nomer As Integer = 1
+        Do
+            ostalos.Remove(tek)
+            bloki(tek).GetAttributes()(0).TextString = TextBox2.Text & nomer
+            nomer += 1
+            If ostalos.Count = 0 Then Exit Do
+            Dim konez = konzy(tek)
+            tek = ostalos.OrderBy(Function(i) rast(nachala(i), konez)).First()
+        Loop
+        OKOF = 0
+        Try
+            Dim ToastForm As New ToastForm(rng.Next(2000, 2000), "Команда выполнена УСПЕШНО!!!") With {.Height = rng.Next(100, 100)}
+            ToastForm.Show()
+        Catch ex As Exception
+        End Try
+    End Sub
 End Class

@@ -180,4 +180,37 @@ Public Class CableRouteCommandsTests
             k.Dispose()
         End Try
     End Sub
+
+    ' "Нумерация точек КЛ": the points of the chosen line numbered again along the route with the
+    ' building page's prefix; with no line chosen, nothing is numbered.
+    <Fact>
+    Public Sub LinePointsNumberedAlongTheRoute()
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Try
+            Dim doc = FromTemplate()
+            k.Show()
+            k.progIDstr = "AutoCAD.Application"
+            k.TextBox1.Text = "КЛ-1"
+            k.ComboBox1.SelectedIndex = 0
+            WithPicks({"0,0", "100,0", "100,60", "160,60", ""}, Sub() k.ToolStripButton4.PerformClick())
+            TELREVAN.My.MyProject.Forms.Кабель_меню.Close()
+            Dim bloki As New List(Of Object)
+            For Each ent In doc.ModelSpace
+                If ent.ObjectName = "AcDbBlockReference" AndAlso ent.Name = "Кабельная линия" Then bloki.Add(ent) : ent.GetAttributes()(0).TextString = "9"
+            Next
+            k.TabControl1.SelectedIndex = 2
+            Ответить("OK")
+            k.ToolStripButton26.PerformClick()
+            Assert.All(bloki, Sub(b) Assert.Equal("9", b.GetAttributes()(0).TextString))
+            k.ComboBox6.Items.Add("КЛ-1")
+            k.ComboBox6.SelectedIndex = 0
+            k.TextBox2.Text = "Т"
+            Ответить("Yes")
+            k.ToolStripButton26.PerformClick()
+            Dim nomera = bloki.OrderBy(Function(b) CDbl(b.InsertionPoint(0)) + CDbl(b.InsertionPoint(1))).Select(Function(b) CStr(b.GetAttributes()(0).TextString)).ToArray()
+            Assert.Equal({"Т1", "Т2", "Т3"}, nomera)
+        Finally
+            k.Dispose()
+        End Try
+    End Sub
 End Class
