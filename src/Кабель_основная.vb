@@ -602,6 +602,7 @@ Partial Public Class Кабель_основная
         ВручнуюОтчет()
     End Sub
 
+    ''' <summary>The report: a line a section, then the total (vbLf, a line break on every system).</summary>
     Private Sub ВручнуюОтчет()
         Dim otchet As String = "Длина трассы (вручную):", vsego As Double = 0
         For n = 0 To ручнаяТрасса.Count - 1
@@ -610,9 +611,9 @@ Partial Public Class Кабель_основная
                 dl += Math.Sqrt((uch(i)(0) - uch(i - 1)(0)) ^ 2 + (uch(i)(1) - uch(i - 1)(1)) ^ 2)
             Next
             vsego += dl
-            otchet &= vbCr & "Участок " & (n + 1) & ": " & Format(dl, "0.0") & " м (отрезков: " & (uch.Count - 1) & ")"
+            otchet &= vbLf & "Участок " & (n + 1) & ": " & Format(dl, "0.0") & " м (отрезков: " & (uch.Count - 1) & ")"
         Next
-        RichTextBox2.Text = If(ручнаяТрасса.Count = 0, "", otchet & vbCr & "Общая длина: " & Format(vsego, "0.0") & " м")
+        RichTextBox2.Text = If(ручнаяТрасса.Count = 0, "", otchet & vbLf & "Общая длина: " & Format(vsego, "0.0") & " м")
     End Sub
 
     ' ---- Pipe blocks ----

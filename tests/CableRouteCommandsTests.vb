@@ -67,7 +67,7 @@ Public Class CableRouteCommandsTests
             k.progIDstr = "AutoCAD.Application"
             k.TabControl1.SelectedIndex = 2
             WithPicks({"0,0", "30,40", ""}, Sub() k.ToolStripMenuItem14.PerformClick())
-            Assert.Equal("Длина трассы (вручную):" & vbCr & "Участок 1: " & Format(50.0, "0.0") & " м (отрезков: 1)" & vbCr & "Общая длина: " & Format(50.0, "0.0") & " м", k.RichTextBox2.Text)
+            Assert.Equal("Длина трассы (вручную):" & vbLf & "Участок 1: " & Format(50.0, "0.0") & " м (отрезков: 1)" & vbLf & "Общая длина: " & Format(50.0, "0.0") & " м", k.RichTextBox2.Text)
             WithPicks({"60,40", ""}, Sub() k.Button24.PerformClick())
             WithPicks({"0,100", "0,110", "0,130", ""}, Sub() k.Button31.PerformClick())
             Assert.Contains("Участок 1: " & Format(80.0, "0.0") & " м (отрезков: 2)", k.RichTextBox2.Text)
