@@ -637,7 +637,7 @@ Partial Public Class Кабель_основная
             Exit Sub
         End If
         If TextBox100.Text = "" AndAlso MsgBox("Отсутствует информация по трубам, продолжить???", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question + TopMostMsg, "Сообщение") <> MsgBoxResult.Yes Then Exit Sub
-        For Each t In {TextBox34, TextBox32, TextBox33}
+        For Each t In {TextBox34, TextBox32, TextBox33, TextBox35, TextBox38}
             If t.Text = "" Then t.Text = "0"
         Next
         Hide()
