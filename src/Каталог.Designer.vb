@@ -48,11 +48,13 @@ Partial Class Каталог
         Me.DataGridView1 = NewGrid("DataGridView1", {"Марка", "Наименование", "Масса, г", "Категория", "Подкатегория", "Напряжение, кВ", "Ед. изм."}, 7)
         Me.DataGridView2 = NewGrid("DataGridView2", {"Марка", "Наименование", "Масса, г", "Категория", "Подкатегория", "Напряжение, кВ", "Ед. изм."}, 7)
         Me.DataGridView3 = NewGrid("DataGridView3", {"Марка", "Наименование", "Производитель", "Категория", "Подкатегория", "Напряжение, кВ", "Ед. изм."}, 7)
-        Me.DataGridView4 = NewGrid("DataGridView4", {"Марка стойки", "Тип стойки", "Завод-изготовитель", "Категория", "ГОСТ"}, 5)
+        Me.DataGridView4 = NewGrid("DataGridView4", {"Марка стойки", "Тип стойки", "Завод-изготовитель", "", ""}, 5)
         For c = 3 To 6
             Me.DataGridView1.Columns(c).Visible = False
             Me.DataGridView2.Columns(c).Visible = False
         Next
+        Me.DataGridView4.Columns(3).Visible = False
+        Me.DataGridView4.Columns(4).Visible = False
         Me.TabPage1 = New TabPage("НИЛЕД")
         Me.TabPage2 = New TabPage("ВК")
         Me.TabPage3 = New TabPage("Каталог")

@@ -524,6 +524,7 @@ Partial Public Class Редактор_траншеи
 
     ''' <summary>Позиции участка из состава в сетку: поля записи через "*", поле 8 - вид позиции.</summary>
     Private Sub ПоказатьУчасток(baza(,) As Object, участок As Integer, сетка As DataGridView, вид As ComboBox, размеры() As TextBox, остаток As ComboBox)
+        остаток.SelectedItem = Nothing
         сетка.Rows.Clear()
         вид.SelectedIndex = CInt(baza(участок, 1))
         For i = 0 To 2
@@ -612,15 +613,29 @@ Partial Public Class Редактор_траншеи
         MOZHNOIZMD = 1
     End Sub
 
-    ''' <summary>Вид участка и материал остатка пересчитывают участок так же, как правка его размеров.</summary>
+    ''' <summary>
+    ''' Вид участка и материал остатка пересчитывают участок так же, как правка его размеров; при
+    ''' загрузке участка выбор материала остатка добавляет строку остатка, в которую загрузка
+    ''' пишет его запись. Трапеции открывается "Ширина №2".
+    ''' </summary>
     Private Sub ComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox3.SelectedIndexChanged, ComboBox8.SelectedIndexChanged, ComboBox3T.SelectedIndexChanged, ComboBox8T.SelectedIndexChanged, ComboBox3D.SelectedIndexChanged, ComboBox8D.SelectedIndexChanged
+        If sender Is ComboBox3 Then ВидУчастка(ComboBox3, Label5, TextBox3)
+        If sender Is ComboBox3T Then ВидУчастка(ComboBox3T, Label5T, TextBox3T)
+        If sender Is ComboBox3D Then ВидУчастка(ComboBox3D, Label5D, TextBox3D)
         If sender Is ComboBox3 Or sender Is ComboBox8 Then
-            If MOZHNOIZM = 1 Then TextBox1_TextChanged(TextBox1, e)
+            TextBox1_TextChanged(TextBox1, e)
         ElseIf sender Is ComboBox3T Or sender Is ComboBox8T Then
-            If MOZHNOIZMT = 1 Then TextBox1T_TextChanged(TextBox1T, e)
-        ElseIf MOZHNOIZMD = 1 Then
+            TextBox1T_TextChanged(TextBox1T, e)
+        Else
             TextBox1D_TextChanged(TextBox1D, e)
         End If
+    End Sub
+
+    Private Sub ВидУчастка(вид As ComboBox, подпись As Label, ширина2 As TextBox)
+        Dim трапеция As Boolean = вид.SelectedIndex = 1
+        подпись.Visible = трапеция
+        ширина2.Enabled = трапеция
+        ширина2.BackColor = If(трапеция, Color.White, Color.Green)
     End Sub
 
     ' ---- Сетки позиций участков пересечений (как у открытой траншеи) ----

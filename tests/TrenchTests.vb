@@ -40,8 +40,9 @@ Public Class TrenchTests
         Dim saved As DataTable = New TELREVAN.Database1DataSet1().Tables("Траншея")
         Dim adapter As Object = New TELREVAN.Database1DataSet1TableAdapters.ТраншеяTableAdapter()
         adapter.Fill(saved)
-        Assert.StartsWith("0@0@0@0@@", saved.Rows(0)(3).ToString)
-        Assert.Contains("АПвБП 4х120 Завод*1*", saved.Rows(0)(3).ToString)
+        Dim состав As String = saved.Select("[Наименование] = 'Т-1'")(0)(3).ToString
+        Assert.StartsWith("0@0@0@0@@", состав)
+        Assert.Contains("АПвБП 4х120 Завод*1*", состав)
 
         ' Chosen again, the trench brings back its section and the cable in it.
         f = TELREVAN.My.MyProject.Forms.Редактор_траншеи
