@@ -49,11 +49,13 @@ Partial Class Кабель_каталог
 
         ' Page 4
         Me.ToolStrip1 = New ToolStrip() With {.Name = "ToolStrip1"}
-        Me.ToolStripButton14 = New ToolStripButton("Добавить позицию") With {.Name = "ToolStripButton14"}
+        ' No routine of the class adds a position to this catalogue or saves one: the add and save
+        ' buttons stay out of the strip, and the card's apply and close buttons are hidden.
+        Me.ToolStripButton14 = New ToolStripButton() With {.Name = "ToolStripButton14"}
         Me.ToolStripButton15 = New ToolStripButton("К списку") With {.Name = "ToolStripButton15"}
         Me.ToolStripSeparator1 = New ToolStripSeparator() With {.Name = "ToolStripSeparator1"}
-        Me.ToolStripButton1 = New ToolStripButton("Сохранить") With {.Name = "ToolStripButton1"}
-        Me.ToolStrip1.Items.AddRange(New ToolStripItem() {Me.ToolStripButton15, Me.ToolStripButton14, Me.ToolStripSeparator1, Me.ToolStripButton1})
+        Me.ToolStripButton1 = New ToolStripButton() With {.Name = "ToolStripButton1"}
+        Me.ToolStrip1.Items.AddRange(New ToolStripItem() {Me.ToolStripButton15})
         Me.SplitContainer1 = New SplitContainer() With {.Name = "SplitContainer1", .Dock = DockStyle.Fill, .Panel2Collapsed = True}
         Me.TabPage4.Controls.Add(Me.SplitContainer1)
         Me.TabPage4.Controls.Add(Me.ToolStrip1)
@@ -115,8 +117,8 @@ Partial Class Кабель_каталог
         Me.DataGridViewTextBoxColumn13 = New DataGridViewTextBoxColumn() With {.Name = "DataGridViewTextBoxColumn13", .HeaderText = "Наименование", .AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill}
         Me.DataGridViewTextBoxColumn14 = New DataGridViewTextBoxColumn() With {.Name = "DataGridViewTextBoxColumn14", .HeaderText = "Значение", .Width = 120}
         Me.DataGridView3.Columns.AddRange(New DataGridViewColumn() {Me.DataGridViewTextBoxColumn13, Me.DataGridViewTextBoxColumn14})
-        Me.Button5 = Поместить(New Button(), "Button5", Me.Panel3, 6, 568, 120, "Применить")
-        Me.Button10 = Поместить(New Button(), "Button10", Me.Panel3, 406, 568, 120, "Закрыть")
+        Me.Button5 = Поместить(New Button() With {.Visible = False}, "Button5", Me.Panel3, 6, 568, 120)
+        Me.Button10 = Поместить(New Button() With {.Visible = False}, "Button10", Me.Panel3, 406, 568, 120)
 
         ' Page 5
         Me.SplitContainer10 = New SplitContainer() With {.Name = "SplitContainer10", .Dock = DockStyle.Fill, .Panel2Collapsed = True}
