@@ -34,6 +34,8 @@ Partial Class Кабель_спецификация
         Me.TabPage7 = New System.Windows.Forms.TabPage()
         Me.DataGridView8 = New System.Windows.Forms.DataGridView()
         Me.DataGridViewComboBoxColumn1 = New System.Windows.Forms.DataGridViewComboBoxColumn()
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton("Добавить позицию")
         Me.TabControl1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -169,8 +171,13 @@ Partial Class Кабель_спецификация
         '
         'Кабель_спецификация
         '
+        Me.ToolStripButton1.Name = "ToolStripButton1"
+        Me.ToolStripButton1.ToolTipText = "Позиция каталога в открытую вкладку"
+        Me.ToolStrip1.Items.Add(Me.ToolStripButton1)
+        Me.ToolStrip1.Name = "ToolStrip1"
         Me.ClientSize = New System.Drawing.Size(900, 500)
         Me.Controls.Add(Me.TabControl1)
+        Me.Controls.Add(Me.ToolStrip1)
         Me.Font = New System.Drawing.Font("Times New Roman", 12.0!)
         Me.Name = "Кабель_спецификация"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
@@ -196,4 +203,6 @@ Partial Class Кабель_спецификация
     Friend WithEvents TabPage7 As System.Windows.Forms.TabPage
     Friend WithEvents DataGridView8 As System.Windows.Forms.DataGridView
     Friend WithEvents DataGridViewComboBoxColumn1 As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
 End Class
