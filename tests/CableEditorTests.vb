@@ -104,6 +104,13 @@ Public Class CableEditorTests
         Using place As New TELREVAN.Кабель_редактор9()
             place.RASSTANOVKA(63)
         End Using
+        ' The coupling variants the database ships are offered in the insertion window.
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_ce_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(work)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CableEditorTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
+        AppDomain.CurrentDomain.SetData("DataDirectory", work)
+        Dim trenches As Object = New TELREVAN.Database1DataSet1TableAdapters.ТраншеяTableAdapter()
+        trenches.Fill(TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1.Tables("Траншея"))
         ' A right click on the coupling column opens the cell's menu; its item inserts the coupling.
         Dim right As New DataGridViewCellMouseEventArgs(19, 0, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
         For Each m In {"OnCellMouseDown", "OnCellMouseUp"}
@@ -113,6 +120,8 @@ Public Class CableEditorTests
         editor.ContextMenuStrip11.Items(0).PerformClick()
         Dim mufta As TELREVAN.Кабель_редактор8 = Форма("Кабель_редактор8")
         Assert.Equal(Format(60, "0.0"), mufta.TextBox1.Text)
+        mufta.ComboBox1.SelectedItem = "Муфта соединительная"
+        Assert.Equal("М-1", mufta.TextBox4.Text)
         mufta.TextBox2.Text = "1"
         mufta.TextBox3.Text = "1"
         Ответить(1)
