@@ -121,7 +121,7 @@ Public Class CableEditorTests
         Dim mufta As TELREVAN.Кабель_редактор8 = Форма("Кабель_редактор8")
         Assert.Equal(Format(60, "0.0"), mufta.TextBox1.Text)
         mufta.ComboBox1.SelectedItem = "Муфта соединительная"
-        Assert.Equal("М-1", mufta.TextBox4.Text)
+        Assert.Equal({"2", "1,5", "М-1"}, {mufta.TextBox2.Text, mufta.TextBox3.Text, mufta.TextBox4.Text})
         mufta.TextBox2.Text = "1"
         mufta.TextBox3.Text = "1"
         Ответить(1)
