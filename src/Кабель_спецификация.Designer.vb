@@ -171,6 +171,12 @@ Partial Class Кабель_спецификация
         '
         'Кабель_спецификация
         '
+        For Each g As System.Windows.Forms.DataGridView In {Me.DataGridView3, Me.DataGridView6}
+            Dim заголовки() As String = {"№", "Наименование", "Показать", "S, м²", "Кол-во", "Ед. изм.", "", "Объем работ", "В проект", "", "", "", "", "Вид", ""}
+            For c = 0 To 14
+                g.Columns(c).HeaderText = заголовки(c)
+            Next
+        Next
         Me.ToolStripButton1.Name = "ToolStripButton1"
         Me.ToolStripButton1.ToolTipText = "Позиция каталога в открытую вкладку"
         Me.ToolStrip1.Items.Add(Me.ToolStripButton1)
