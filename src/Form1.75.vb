@@ -384,6 +384,20 @@ Partial Public Class Form1
                                 Catch ex As Exception
                                     DataGridView10.Item(40, DataGridView10.RowCount - 1).Value = ""
                                 End Try
+                                ' A 2023 pole keeps in its record what the older pole keeps in attributes 3, 7, 8, 9
+                                ' and 11 (its attributes there hold the wire): the fields the express panel reads.
+                                If dro.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023" Then
+                                    With DataGridView10.Rows(DataGridView10.RowCount - 1)
+                                        .Cells(13).Value = masBLOCK2023(501, 24)
+                                        .Cells(18).Value = masBLOCK2023(501, 7)
+                                        .Cells(20).Value = masBLOCK2023(501, 7)
+                                        .Cells(19).Value = masBLOCK2023(501, 40)
+                                        .Cells(22).Value = masBLOCK2023(501, 40)
+                                        .Cells(21).Value = masBLOCK2023(501, 16)
+                                        .Cells(23).Value = masBLOCK2023(501, 16)
+                                        .Cells(24).Value = masBLOCK2023(501, 37)
+                                    End With
+                                End If
 
                             End If
                         Catch ex As Exception

@@ -413,10 +413,16 @@ Partial Public Class Form1
 #End Region
 
 #Region "Выноски и знаки"
-    ''' <summary>The pole leader (attribute 6) repeats the pole's number (attribute 1).</summary>
+    ''' <summary>
+    ''' Lays out a 2023 pole's number (attribute 6) and type (attribute 5) on one line: property 56
+    ''' is twice the longer label's gap between insertion and alignment point, as the pole's first
+    ''' placing (VSTAVKABLock2023) does. The texts stay.
+    ''' </summary>
     Public Sub VINOSKAOP(ByRef varAttributes As Object, ByRef varProps As Object)
         Try
-            varAttributes(6).TextString = varAttributes(1).TextString
+            Dim T001 As Double = Math.Abs(varAttributes(5).InsertionPoint(0) - varAttributes(5).TextAlignmentPoint(0))
+            Dim T002 As Double = Math.Abs(varAttributes(6).InsertionPoint(0) - varAttributes(6).TextAlignmentPoint(0))
+            varProps(56).value = CDbl(Format(Math.Max(T001, T002) * 2, "0.00"))
         Catch ex As Exception
         End Try
     End Sub

@@ -272,6 +272,21 @@ Partial Public Class Исполнительная
                                 Catch ex As Exception
                                 End Try
                                 DataGridView10.Item(39, DataGridView10.RowCount - 1).Value = dynpropsl(23).value
+                                ' A 2023 pole keeps in its record what the older pole keeps in attributes 3, 7, 8, 9
+                                ' and 11 (its attributes there hold the wire): the fields the express panel reads.
+                                If st.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023" Then
+                                    Form1.InfoBLOCK2023(st, 501)
+                                    With DataGridView10.Rows(DataGridView10.RowCount - 1)
+                                        .Cells(13).Value = Form1.masBLOCK2023(501, 24)
+                                        .Cells(18).Value = Form1.masBLOCK2023(501, 7)
+                                        .Cells(20).Value = Form1.masBLOCK2023(501, 7)
+                                        .Cells(19).Value = Form1.masBLOCK2023(501, 40)
+                                        .Cells(22).Value = Form1.masBLOCK2023(501, 40)
+                                        .Cells(21).Value = Form1.masBLOCK2023(501, 16)
+                                        .Cells(23).Value = Form1.masBLOCK2023(501, 16)
+                                        .Cells(24).Value = Form1.masBLOCK2023(501, 37)
+                                    End With
+                                End If
 
                             End If
                         Catch ex As Exception

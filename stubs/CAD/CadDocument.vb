@@ -3,6 +3,8 @@
 ' DYNPROP line with two more fields, the names of the X and Y properties of an end grip, declares a
 ' distance property (DYNPROP<tab>Параметр0<tab>0<tab>Параметр61<tab>Параметр62): its value is the
 ' distance from the insertion point to that grip, as a CAD derives it.
+' ANGLE after the two grip names declares the angle property of the same polar parameter: the
+' direction to the grip in radians.
 Imports System.Globalization
 Imports System.IO
 Imports System.Runtime.InteropServices

@@ -508,17 +508,23 @@ Namespace TELREVAN.CadStub
     ''' <summary>
     ''' A dynamic block property: its name and current value. A distance property follows the X and
     ''' Y properties of its end grip (GripNames), as a CAD derives it: its value is the distance from
-    ''' the insertion point to the grip, e.g. grip (60, 80) gives 100.
+    ''' the insertion point to the grip, e.g. grip (60, 80) gives 100. An angle property (ANGLE after
+    ''' the grip names) is the direction to the grip in radians, 0 to 2π, as a CAD's polar parameter.
     ''' </summary>
     Public Class CadDynamicProperty
         Public ReadOnly Property PropertyName As String
         Private _value As Object
         Friend GripNames As String()
+        Friend IsAngle As Boolean
         Private _grips As CadDynamicProperty()
 
         Public Property Value As Object
             Get
                 If _grips Is Nothing Then Return _value
+                If IsAngle Then
+                    Dim a = Math.Atan2(CDbl(_grips(1).Value), CDbl(_grips(0).Value))
+                    Return If(a < 0, a + 2 * Math.PI, a)
+                End If
                 Return Math.Sqrt(CDbl(_grips(0).Value) ^ 2 + CDbl(_grips(1).Value) ^ 2)
             End Get
             Set(value As Object)
@@ -533,16 +539,16 @@ Namespace TELREVAN.CadStub
 
         ''' <summary>A DYNPROP line: name, value, and a distance property's two grip names.</summary>
         Friend Shared Function FromListing(f As String()) As CadDynamicProperty
-            Return New CadDynamicProperty(f(2), CadDocument.ValueOf(If(f.Length > 3, f(3), ""))) With {.GripNames = If(f.Length > 5, {f(4), f(5)}, Nothing)}
+            Return New CadDynamicProperty(f(2), CadDocument.ValueOf(If(f.Length > 3, f(3), ""))) With {.GripNames = If(f.Length > 5, {f(4), f(5)}, Nothing), .IsAngle = f.Length > 6 AndAlso f(6) = "ANGLE"}
         End Function
 
         Friend Function ListingLine() As String
-            Return vbTab & "DYNPROP" & vbTab & PropertyName & vbTab & CadDocument.ValueText(Value) & If(GripNames Is Nothing, "", vbTab & String.Join(vbTab, GripNames))
+            Return vbTab & "DYNPROP" & vbTab & PropertyName & vbTab & CadDocument.ValueText(Value) & If(GripNames Is Nothing, "", vbTab & String.Join(vbTab, GripNames)) & If(IsAngle, vbTab & "ANGLE", "")
         End Function
 
         ''' <summary>The properties of a new block reference or copy: distance properties follow the copies of their grips.</summary>
         Friend Shared Function Copies(list As List(Of CadDynamicProperty)) As List(Of CadDynamicProperty)
-            Dim c = list.Select(Function(p) New CadDynamicProperty(p.PropertyName, p.Value) With {.GripNames = p.GripNames}).ToList
+            Dim c = list.Select(Function(p) New CadDynamicProperty(p.PropertyName, p.Value) With {.GripNames = p.GripNames, .IsAngle = p.IsAngle}).ToList
             For Each p In c.Where(Function(x) x.GripNames IsNot Nothing)
                 p._grips = p.GripNames.Select(Function(n) c.First(Function(g) g.PropertyName = n)).ToArray
             Next
