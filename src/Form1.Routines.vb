@@ -204,21 +204,93 @@ Partial Public Class Form1
         Return 2
     End Function
 
-    ' The older pole blocks are drawn by the same routine on every CAD program.
+    ''' <summary>
+    ''' Draws the line with the older pole block (Блок_Опора_Нилед) span by span from T2 until the
+    ''' point prompt is cancelled, then the end pole at the last point, as RISOVANIE2023 does: the
+    ''' first and last pole take MassivOpor row 3, the others the row their turn asks for
+    ''' (KLASSOPORI), unless opora names the type. Each pole holds what the older pole's readers read
+    ''' (MAGOTVETV writes the same places): attribute 0 the wires, 1 "{\L number}\P type", 2 the
+    ''' project, 4 the line, 6 the line kind, 7 the posts, 9, 13, 16, 17 the pole book's columns 9,
+    ''' 13, 19, 20, 19 the status; property 0 the span, 1 its direction, 23 the pole's kind.
+    ''' </summary>
     Public Sub RISOVANIE(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
-        RISOVANIE2023(Activdoc, T2, Gold, opora, starBlock)
+        Dim kolOPORI As Integer = 0
+        Dim tip As String = opora
+        If НомОпоры.Text = "" Then НомОпоры.Text = "1"
+        Do
+            Dim T1() As Double
+            Try
+                T1 = CType(Activdoc.Utility.GetPoint(T2, "Укажите следующую точку ВЛ!"), Double())
+                T1(2) = 0
+            Catch ex As Exception
+                Exit Do
+            End Try
+            Dim uA As Double = Math.Atan2(T1(1) - T2(1), T1(0) - T2(0))
+            If uA < 0 Then uA += 2 * Math.PI
+            OPORANILED(Activdoc, T2, T1, If(kolOPORI = 0, 3, KLASSOPORI(Gold, uA)), tip, starBlock)
+            Gold = uA
+            UGOL = uA
+            T2 = New Double() {T1(0), T1(1), 0}
+            kolOPORI += 1
+        Loop
+        If kolOPORI > 0 Then OPORANILED(Activdoc, T2, T2, 3, tip, starBlock)
     End Sub
 
+    ''' <summary>One older pole at T2 for the span to T1 (none when T1 is T2), pole book row r.</summary>
+    Private Sub OPORANILED(ByVal Activdoc As Object, ByVal T2() As Double, ByVal T1() As Double, ByVal r As Integer, ByVal tip As String, ByRef starBlock As Object)
+        Dim blok As Object
+        Try
+            blok = Activdoc.ModelSpace.InsertBlock(T2, "Блок_Опора_Нилед", 1, 1, 1, 0)
+        Catch ex As Exception
+            InsertBlock1()
+            blok = Activdoc.ModelSpace.InsertBlock(T2, "Блок_Опора_Нилед", 1, 1, 1, 0)
+        End Try
+        For s As Integer = 0 To 200
+            If tip <> "" AndAlso MassivOpor(s, 0) = tip Then r = s : Exit For
+        Next
+        Dim atr = blok.GetAttributes
+        Dim din = blok.GetDynamicBlockProperties
+        Try
+            Activdoc.Layers.Add(TextBox1.Text)
+            blok.Layer = TextBox1.Text
+        Catch ex As Exception
+        End Try
+        Try
+            VINOSKAOB(DataGridView2, atr, ComboBox1)
+            atr(1).TextString = "{\L" & ПрефОоры.Text & НомОпоры.Text & "}\P" & MassivOpor(r, 0)
+            atr(4).TextString = TextBox1.Text
+            atr(6).TextString = If(OTVETVLEN = 1, "Ответвительная линия", "Магистральная линия")
+            atr(7).TextString = MassivOpor(r, 6)
+            atr(9).TextString = If(MassivOpor(r, 9) = "", "0", MassivOpor(r, 9))
+            atr(13).TextString = MassivOpor(r, 13)
+            atr(16).TextString = MassivOpor(r, 19)
+            atr(17).TextString = MassivOpor(r, 20)
+            atr(19).TextString = CStr(ComboBox20.SelectedIndex)
+            atr(1).Height = CDbl(RAZopora)
+        Catch ex As Exception
+        End Try
+        Try
+            din(0).value = Math.Sqrt((T1(0) - T2(0)) ^ 2 + (T1(1) - T2(1)) ^ 2)
+            din(1).value = If(T1(0) = T2(0) And T1(1) = T2(1), UGOL, Math.Atan2(T1(1) - T2(1), T1(0) - T2(0)))
+            din(23).value = If(T1(0) = T2(0) And T1(1) = T2(1), "2. Только опора", "1. Основной")
+            VINOSKA(T1, T2, din)
+        Catch ex As Exception
+        End Try
+        starBlock = blok
+        НомОпоры.Text = CStr(CInt(НомОпоры.Text) + 1)
+    End Sub
+
+    ' The older pole blocks are drawn by the same routine on every CAD program.
     Public Sub RISOVANIEN(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
-        RISOVANIE2023(Activdoc, T2, Gold, opora, starBlock)
+        RISOVANIE(Activdoc, T2, Gold, opora, starBlock)
     End Sub
 
     Public Sub RISOVANIEB(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
-        RISOVANIE2023(Activdoc, T2, Gold, opora, starBlock)
+        RISOVANIE(Activdoc, T2, Gold, opora, starBlock)
     End Sub
 
     Public Sub RISOVANIEZ(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
-        RISOVANIE2023(Activdoc, T2, Gold, opora, starBlock)
+        RISOVANIE(Activdoc, T2, Gold, opora, starBlock)
     End Sub
 
     ''' <summary>One pole at T2 for the span from T2 to T1 (a line laid out from a list of points).</summary>

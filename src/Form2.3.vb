@@ -279,8 +279,8 @@ Partial Public Class Form2
                                 If rec.ObjectName = "AcDbBlockReference" Then
                                     ' The name check goes by EffectiveName so that anonymous
                                     ' dynamic references count under their base block name. Only
-                                    ' these two block names add a layer.
-                                    If rec.EffectiveName = "Блок_Опора_Talrivio" Or rec.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023" Then
+                                    ' these block names add a layer: the older pole (Блок_Опора_Нилед, which the fill reads) too.
+                                    If rec.EffectiveName = "Блок_Опора_Talrivio" Or rec.EffectiveName = "Блок_Опора_Нилед" Or rec.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023" Then
                                         Try
                                             IMALINII(ggg) = rec.layer
                                             ggg = ggg + 1

@@ -1,0 +1,88 @@
+' A line drawn from the start read back by what reads it: a new line draws the older pole
+' (Блок_Опора_Нилед, BLOCK2023 = 0), which the calculations read; a 2023 pole is read by the
+' statements through the main window's MASSIVPAM, its posts from its record and its direction from
+' its end grip; its labels laid out keep its number.
+Public Class DrawnLineReadBackTests
+    Private Shared ReadOnly Tochki As String() = {"55,20", "125,20", "205,20", "245,50", "293,86", ""}
+
+    ' The main window after the start, its project and wire chosen, on a drawing of the line
+    ' template, line L7 from pole T-5 at (10, 20).
+    Private Shared Function Glavnoe() As TELREVAN.Form1
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim papka = Path.GetDirectoryName(GetType(DrawnLineReadBackTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        main.TextBox1.Text = "L7" : main.ПрефОоры.Text = "T-" : main.НомОпоры.Text = "5"
+        main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+        main.UGOL = 1000 : main.RIS = 0
+        Return main
+    End Function
+
+    ' J3: the calculations list the older line and "ЗАПОЛНИТЬ" fills the section T-5 to T-10 from
+    ' its poles: span, pole type and post of the start pole, post of the end pole.
+    <Fact>
+    Public Sub CalculationsFillFromOlderLine()
+        Dim main = Glavnoe()
+        MainWindowTests.WithPicks(Tochki, Sub() main.RISOVANIE(main.Activdoc, New Double() {10, 20, 0}, main.UGOL, "", main.starBlock))
+        Dim f = TELREVAN.My.MyProject.Forms.Form2
+        f.Activdoc = main.Activdoc
+        f.Show()
+        Do While f.BackgroundWorker1.IsBusy
+            Application.DoEvents()
+        Loop
+        Application.DoEvents()
+        Assert.Contains("L7", f.ComboBox9.Items.Cast(Of Object)().Select(Function(o) CStr(o)))
+        f.ComboBox9.Text = "L7" : f.TextBox30.Text = "T-5" : f.TextBox31.Text = "T-10"
+        Dim soobshcheniya As New List(Of String)
+        Dim otvet As New Timer With {.Interval = 300}
+        AddHandler otvet.Tick, Sub()
+                                   For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm").ToList()
+                                       soobshcheniya.Add(okno.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(okno))
+                                       okno.DialogResult = DialogResult.Yes
+                                   Next
+                               End Sub
+        otvet.Start()
+        f.ToolStripButton30.PerformClick()
+        otvet.Stop()
+        Assert.Equal("Команда выполнена УСПЕШНО!!!", soobshcheniya.Last())
+        Assert.Equal({"45", "А1", "СВ95-3 НИЛЕД", "А1", "СВ95-3 НИЛЕД"}, {f.TextBox32.Text, f.ComboBox30.Text, f.ComboBox21.Text, f.ComboBox31.Text, f.ComboBox22.Text})
+        f.Hide()
+    End Sub
+
+    ' J18: the statements read a drawn 2023 line through MASSIVPAM: each pole's posts (its
+    ' record's, not the wire in its attribute 7) and its span's direction, from which the
+    ' placement statement takes the turn (0,6435 rad, 36° 52', at T-8).
+    <Fact>
+    Public Sub StatementsRead2023PolesPostsAndTurns()
+        Dim main = Glavnoe()
+        main.nastrBLOCK2023 = String.Join("^", Enumerable.Repeat("1", 30))
+        MainWindowTests.WithPicks(Tochki, Sub() main.RISOVANIE2023(main.Activdoc, New Double() {10, 20, 0}, main.UGOL, "", main.starBlock))
+        main.MASSIVPAM("L7")
+        Dim g = main.DataGridView10
+        Assert.Equal(6, g.RowCount)
+        Assert.All(Enumerable.Range(0, 6), Sub(r) Assert.StartsWith("СВ95-3*НИЛЕД*1*шт.", CStr(g(18, r).Value)))
+        Assert.Equal({"45,0", "70,0", "80,0", "50,0", "60,0"}, Enumerable.Range(0, 5).Select(Function(r) CStr(g(16, r).Value)).ToArray())
+        Assert.Equal({0.0, 0.0, 0.0, 0.6435, 0.6435}, Enumerable.Range(0, 5).Select(Function(r) Math.Round(CDbl(g(1, r).Value(1).value), 4)).ToArray())
+    End Sub
+
+    ' J7: the pole editor lays out a 2023 pole's number and type labels after its mark changed; the
+    ' number stays in attribute 6.
+    <Fact>
+    Public Sub PoleLabelsLaidOutKeepNumber()
+        Dim main = Glavnoe()
+        main.nastrBLOCK2023 = String.Join("^", Enumerable.Repeat("1", 30))
+        MainWindowTests.WithPicks({"55,20", ""}, Sub() main.RISOVANIE2023(main.Activdoc, New Double() {10, 20, 0}, main.UGOL, "", main.starBlock))
+        Dim opora = main.starBlock
+        Dim atr = opora.GetAttributes
+        atr(5).TextString = "УА1"
+        main.VINOSKAOP(atr, opora.GetDynamicBlockProperties)
+        Assert.Equal({"T-6", "УА1"}, {CStr(opora.GetAttributes(6).TextString), CStr(opora.GetAttributes(5).TextString)})
+    End Sub
+End Class
