@@ -21,7 +21,11 @@ Public Class DrawnLineReadBackTests
         main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
         main.TextBox1.Text = "L7" : main.ПрефОоры.Text = "T-" : main.НомОпоры.Text = "5"
         main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+        ' As "Нарисовать ВЛ" starts a line: no previous pole, none of this line's poles to copy.
         main.UGOL = 1000 : main.RIS = 0
+        For i As Integer = 0 To 200
+            main.MassivPAM99(i, 0) = "" : main.MassivPAM99(i, 1) = 0
+        Next
         Return main
     End Function
 
@@ -84,5 +88,37 @@ Public Class DrawnLineReadBackTests
         atr(5).TextString = "УА1"
         main.VINOSKAOP(atr, opora.GetDynamicBlockProperties)
         Assert.Equal({"T-6", "УА1"}, {CStr(opora.GetAttributes(6).TextString), CStr(opora.GetAttributes(5).TextString)})
+    End Sub
+
+    ' J6: three straight poles of a drawn 2023 line chosen in the drawing and changed to the anchor
+    ' pole in the line properties: the three take the new grade, the others keep theirs, and every
+    ' pole keeps its number.
+    <Fact>
+    Public Sub LinePropertiesChangeOnlyChosenPoles()
+        Dim main = Glavnoe()
+        main.nastrBLOCK2023 = "1^2,5^0^1^2,5^0^1^5^-10^1^0^1^2,5^0^1^0^1^2^0^0^2^1"
+        MainWindowTests.WithPicks(Tochki, Sub() main.RISOVANIE2023(main.Activdoc, New Double() {10, 20, 0}, main.UGOL, "", main.starBlock))
+        Dim doc = main.Activdoc
+        Dim opory = CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbBlockReference").OrderBy(Function(e) CDbl(e.InsertionPoint(0))).ToList()
+        For Each o In opory
+            main.InfoBLOCK2023(o, 300)
+            main.masBLOCK2023(300, 24) = "101,5"
+            main.SOHRAN2023(o, 300)
+        Next
+        Dim vybor = {opory(1), opory(2), opory(4)}
+        doc.SendCommand("_SELECT" & vbCr & String.Join(" ", vybor.Select(Function(o) "(handent """ & o.Handle & """)")) & vbCr)
+        Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+        k.Show()
+        main.Obhandle = ""
+        k.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k, {k, EventArgs.Empty})
+        Assert.Equal(3, k.Kolvl)
+        k.ComboBox4V.SelectedIndex = k.ComboBox4V.Items.IndexOf("УА1")
+        Dim itog As New List(Of String)
+        For Each o In opory
+            k.InfoBLOCK2023(o, 300)
+            itog.Add(CStr(o.GetAttributes(6).TextString) & " " & CStr(o.GetAttributes(5).TextString) & " " & k.masBLOCK2023(300, 2) & " " & k.masBLOCK2023(300, 24))
+        Next
+        Assert.Equal({"T-5 А1 А1 101,5", "T-6 УА1 УА1 101,5", "T-7 УА1 УА1 101,5", "T-8 УА1 УА1 101,5", "T-9 УА1 УА1 101,5", "T-10 А1 А1 101,5"}, itog.ToArray())
+        k.Close()
     End Sub
 End Class
