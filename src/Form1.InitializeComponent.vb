@@ -1038,7 +1038,7 @@ Partial Public Class Form1
         Me.Column10.Name = "Column10"
         Me.Column11.Name = "Column11"
         Me.ToolStripButton10.Name = "ToolStripButton10"
-        Me.ToolStripButton10.Text = "Отмена"
+        Me.ToolStripButton10.Text = "Ответвление"
         Me.ToolStripButton10.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.GroupBox4.Name = "GroupBox4"
         Me.GroupBox4.Text = "Опоры"

@@ -22,4 +22,10 @@ Public Class Ответвление
     Private Sub Ответвление_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         If ComboBox1.SelectedIndex < 0 And ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
     End Sub
+
+    ' A subscriber branch (Form1.Vopros 1 or 3) reads its wire from Form1.Marca; a main branch (4,
+    ' 5) the numbers of its wires, "^" between them, from Form1.pommag.
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        If Form1.Vopros >= 4 Then Form1.pommag = ComboBox1.Text Else Form1.Marca = ComboBox1.Text
+    End Sub
 End Class
