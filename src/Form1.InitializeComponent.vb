@@ -637,6 +637,8 @@ Partial Public Class Form1
         Me.DataGridView2.Name = "DataGridView2"
         Me.DataGridViewComboBoxColumn2.HeaderText = "Провод/Кабель"
         Me.Column2.HeaderText = "Кол-во"
+        ' Hidden: the project's circuits are rows of the grid (ToolStripMenuItem1); the count applies to a line of bare wires.
+        Me.Column2.Visible = False
         Me.DataGridViewImageColumn2.HeaderText = ""
         Me.DataGridViewTextBoxColumn2.HeaderText = "3"
         Me.Column4.HeaderText = "4"

@@ -1,12 +1,14 @@
-' Asks for the wire of a branch (ответвление); the caller reads ComboBox1 after OK.
+' Asks for the wire of a subscriber branch, or for a main branch the main line's wire of each of its
+' wires (Form1.Vopros 4, 5); the choice goes back to Form1 on OK.
 Public Class Ответвление
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents ComboBox1 As ComboBox
     Friend WithEvents Button1 As Button
+    Private ReadOnly Label1 As Label
 
     Public Sub New()
-        Dim Label1 As New Label With {.Text = "Провод ответвления:", .Location = New Point(10, 12), .AutoSize = True}
+        Label1 = New Label With {.Text = "Провод ответвления:", .Location = New Point(10, 12), .AutoSize = True}
         ComboBox1 = New ComboBox With {.Name = "ComboBox1", .Location = New Point(10, 34), .Size = New Size(300, 22)}
         Button1 = New Button With {.Name = "Button1", .Text = "ОК", .Location = New Point(235, 66), .DialogResult = DialogResult.OK}
         Controls.AddRange(New Control() {Label1, ComboBox1, Button1})
@@ -20,6 +22,7 @@ Public Class Ответвление
     End Sub
 
     Private Sub Ответвление_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        If Form1.Vopros >= 4 Then Label1.Text = "Номера проводов магистрали (через ^):"
         If ComboBox1.SelectedIndex < 0 And ComboBox1.Items.Count > 0 Then ComboBox1.SelectedIndex = 0
     End Sub
 

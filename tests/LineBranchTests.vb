@@ -24,7 +24,6 @@ Public Class LineBranchTests
             TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(baza, "Файлы", "Шаблон файла ВЛ.dwg"))
             Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
             Control(Of ComboBox)(main, "ComboBox1").Text = "ВЛИ 0,4кВ СИП"
-            Control(Of DataGridView)(main, "DataGridView2").Columns(1).Visible = False
             Control(Of DataGridView)(main, "DataGridView2")(0, 0).Value = "СИП-2 3х35+1х54,6"
             Control(Of TextBox)(main, "TextBox1").Text = "VL1"
             Control(Of TextBox)(main, "ПрефОоры").Text = "N-"
