@@ -81,4 +81,16 @@ Public Class LineBranchTests
                 Next
             End Sub)
     End Sub
+
+    ' Button13 selects the object the window showed last (Obhandle100) in the drawing.
+    <Fact>
+    Public Sub LastShownObjectIsSelected()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = MainWindowTests.OpenDrawing()
+        Dim pole = main.Activdoc.ModelSpace.InsertBlock(New Double() {10, 20, 0}, "Блок_ЛЭП_ПРО_Опора2023", 1, 1, 1, 0)
+        main.Obhandle100 = pole.Handle
+        GetType(TELREVAN.Form1).GetMethod("Button13_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {Nothing, EventArgs.Empty})
+        Assert.Equal(CStr(pole.Handle), CStr(main.Activdoc.PickfirstSelectionSet.Item(0).Handle))
+    End Sub
 End Class
