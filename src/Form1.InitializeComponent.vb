@@ -637,6 +637,8 @@ Partial Public Class Form1
         Me.DataGridView2.Name = "DataGridView2"
         Me.DataGridViewComboBoxColumn2.HeaderText = "Провод/Кабель"
         Me.Column2.HeaderText = "Кол-во"
+        ' Hidden: the project's circuits are rows of the grid (ToolStripMenuItem1); the count applies to a line of bare wires.
+        Me.Column2.Visible = False
         Me.DataGridViewImageColumn2.HeaderText = ""
         Me.DataGridViewTextBoxColumn2.HeaderText = "3"
         Me.Column4.HeaderText = "4"
@@ -1038,7 +1040,7 @@ Partial Public Class Form1
         Me.Column10.Name = "Column10"
         Me.Column11.Name = "Column11"
         Me.ToolStripButton10.Name = "ToolStripButton10"
-        Me.ToolStripButton10.Text = "Отмена"
+        Me.ToolStripButton10.Text = "Ответвление"
         Me.ToolStripButton10.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.GroupBox4.Name = "GroupBox4"
         Me.GroupBox4.Text = "Опоры"
