@@ -165,6 +165,7 @@ Partial Public Class Form1
     Public Sub RISOVANIE2023(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
         Dim kolOPORI As Integer = 0
         Dim poly As Integer = POSTRPOLY
+        Dim prodol As Boolean = UGOL <> 1000
         Konc = 0
         Do
             Dim T1() As Double
@@ -174,8 +175,8 @@ Partial Public Class Form1
             Catch ex As Exception
                 Exit Do
             End Try
-            If kolOPORI > 0 AndAlso opora = "" Then opora = MassivOpor(KLASSOPORI(Gold, Math.Atan2(T1(1) - T2(1), T1(0) - T2(0))), 0)
-            If kolOPORI > 0 Then POSTRPOLY = 1
+            If (kolOPORI > 0 OrElse prodol) AndAlso opora = "" Then opora = MassivOpor(KLASSOPORI(Gold, Math.Atan2(T1(1) - T2(1), T1(0) - T2(0))), 0)
+            If kolOPORI > 0 OrElse prodol Then POSTRPOLY = 1
             RISOVANIEpol2023(Activdoc, T2, Gold, opora, starBlock, T1, Nothing, kolOPORI)
             POSTRPOLY = poly
             kolOPORI += 1
