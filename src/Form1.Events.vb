@@ -48,6 +48,38 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' The pole status takes its colour: the line's record keeps one per status (MAScolor(0 to 3, 1),
+    ''' an ARGB number, "" for none), and the code colours a pole of this status with Button11's.
+    ''' </summary>
+    Private Sub ComboBox20_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox20.SelectedIndexChanged
+        Try
+            If ComboBox20.SelectedIndex < 0 Or ComboBox20.SelectedIndex > 3 Then Exit Sub
+            Dim cvet As String = CStr(MAScolor(ComboBox20.SelectedIndex, 1) & "")
+            If IsNumeric(cvet) Then Button11.ForeColor = Color.FromArgb(255, Color.FromArgb(CInt(cvet)))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>With the colour by layer (256) Button11's colour is not used, so it can't be chosen.</summary>
+    Private Sub CheckBox7_Click(sender As Object, e As EventArgs) Handles CheckBox7.Click
+        Button11.Enabled = Not CheckBox7.Checked
+    End Sub
+
+    ''' <summary>The wire list keeps the clicked row and column (rr, colum), as Form2's keeps rr1 and colum1.</summary>
+    Private Sub DataGridView3_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView3.CellMouseDown
+        If e.RowIndex < 0 Or e.ColumnIndex < 0 Then Exit Sub
+        rr = e.RowIndex
+        colum = e.ColumnIndex
+    End Sub
+
+    ''' <summary>Keys as in the cable window: F1 help, Ctrl+1 draw the line, Ctrl+2 continue it.</summary>
+    Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.F1 Then ToolStripButton13.PerformClick()
+        If e.Control And e.KeyCode = Keys.D1 Then ToolStripButton4.PerformClick()
+        If e.Control And e.KeyCode = Keys.D2 Then ToolStripButton5.PerformClick()
+    End Sub
+
+    ''' <summary>
     ''' ToolStripButton270 and 280 carry the handles of the objects linked to the chosen one (its
     ''' XData "KVL_proekt"); a click shows that object in the drawing and makes it the chosen one.
     ''' </summary>

@@ -1168,7 +1168,7 @@ Partial Public Class Form1
         Me.Label36.Name = "Label36"
         Me.Label36.Text = "Статус опоры:"
         Me.ComboBox20.Name = "ComboBox20"
-        Me.ComboBox20.Items.AddRange(New Object() {"Существующая", "Проектируемая", "Демонтируемая"})
+        Me.ComboBox20.Items.AddRange(New Object() {"Проектируемая опора", "Существующая опора", "Демонтируемая опора", "Замена опоры"})
         Me.TableLayoutPanel32.Name = "TableLayoutPanel32"
         Me.Label17.Name = "Label17"
         Me.Label17.Text = "Масштаб:"
@@ -2077,6 +2077,7 @@ Partial Public Class Form1
         Me.ClientSize = New System.Drawing.Size(900, 720)
         Me.Name = "Form1"
         Me.Text = "TELREVAN"
+        Me.KeyPreview = True
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub

@@ -53,6 +53,20 @@ Partial Public Class Form2
 
             End Try
 
+            PROVODA()
+        Catch
+
+        End Try
+        pred = 0
+    End Sub
+
+    ''' <summary>
+    ''' Rebuilds the poles and equipment in DataGridView2 and their specifications for the wires now in
+    ''' DataGridView3, then clears the specification and work-volume results (after a wire is added
+    ''' or removed).
+    ''' </summary>
+    Public Sub PROVODA()
+        Try
             DataGridView2.Rows.Clear()
 
             'добавление опоры
@@ -368,6 +382,5 @@ Partial Public Class Form2
         Catch
 
         End Try
-        pred = 0
     End Sub
 End Class

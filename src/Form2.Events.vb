@@ -542,6 +542,48 @@ Partial Public Class Form2
         SbrosSPEC()
     End Sub
 
+    ''' <summary>
+    ''' The wire list: a click on the wire opens its list at once, as in DataGridView8; the picture in
+    ''' column 1 shows the wire in the catalogue; the one in column 3 ("Удалить провод") removes it.
+    ''' </summary>
+    Private Sub DataGridView3_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView3.CellClick
+        If e.RowIndex < 0 Then Exit Sub
+        Try
+            If e.ColumnIndex = 0 Then
+                DataGridView3.CurrentCell = DataGridView3(0, e.RowIndex)
+                If Not DataGridView3.CurrentCell.IsInEditMode Then
+                    DataGridView3.BeginEdit(True)
+                    SendKeys.Send("{F4}")
+                End If
+            End If
+            If e.ColumnIndex = 1 And DataGridView3(0, e.RowIndex).Value <> "" Then Form1.INFOKATALOG(DataGridView3(0, e.RowIndex).Value)
+            If e.ColumnIndex = 3 Then UDALITPROVOD(e.RowIndex)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>"Удалить цепь": the wire of the row clicked last (rr1); "Добавить цепь" adds one with Button26.</summary>
+    Private Sub ToolStripMenuItem14_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem14.Click
+        UDALITPROVOD(rr1)
+    End Sub
+
+    ''' <summary>
+    ''' Removes the wire of row stroka and rebuilds the poles for the wires left (PROVODA), as Button26
+    ''' does after adding one; a ВЛН changes its wire count instead, and the last wire stays.
+    ''' </summary>
+    Private Sub UDALITPROVOD(ByVal stroka As Integer)
+        If ComboBox37.Visible = True Then
+            MsgBox("Для ВЛН меняем количество проводов!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Information, "Сообщение")
+            Exit Sub
+        End If
+        If stroka < 0 Or stroka >= DataGridView3.RowCount Or DataGridView3.RowCount < 2 Then Exit Sub
+        pred = 1
+        DataGridView3.Rows.RemoveAt(stroka)
+        DataGridView3.Columns(0).HeaderText = "Провод (" + CStr(DataGridView3.Rows.Count) + " шт.)"
+        PROVODA()
+        pred = 0
+    End Sub
+
     Private Sub SbrosSPEC()
         Try
             PRAZDEL = "" : PRAZDELV = ""
