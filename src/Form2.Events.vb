@@ -584,6 +584,17 @@ Partial Public Class Form2
         pred = 0
     End Sub
 
+    ''' <summary>
+    ''' "Показать": the circuit chosen in ComboBox8 ("Все" for all) becomes the one the table works on
+    ''' (chep), as the table's creation sets it; the button turns green, as ComboBox8 shows it when
+    ''' the two agree.
+    ''' </summary>
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        If ComboBox8.Text = "" Then Exit Sub
+        chep = ComboBox8.Text
+        Button3.BackColor = Color.Green
+    End Sub
+
     Private Sub SbrosSPEC()
         Try
             PRAZDEL = "" : PRAZDELV = ""

@@ -35,7 +35,8 @@ Public Class ListedEventsTests
         Assert.Equal({1, 1}, {f.rr, f.colum})
     End Sub
 
-    ' Removing a wire rebuilds the project's poles for the wires left; the last wire stays.
+    ' Removing a wire rebuilds the project's poles for the wires left; the last wire stays. The
+    ' circuit chosen is the one shown and worked on once "Показать" is pressed.
     <Fact>
     Public Sub CalculationsWireIsRemoved()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
@@ -57,6 +58,12 @@ Public Class ListedEventsTests
             f.rr1 = 0
             f.ToolStripMenuItem14.PerformClick()
             Assert.Equal(1, f.DataGridView3.RowCount)
+            f.ComboBox8.Items.AddRange({"1", "Все"})
+            f.chep = "1"
+            f.ComboBox8.SelectedItem = "Все"
+            Assert.Equal(Color.Yellow, f.Button3.BackColor)
+            Vyzvat(f.Button3, "OnClick", EventArgs.Empty)
+            Assert.Equal({"Все", Color.Green.Name}, {f.chep, f.Button3.BackColor.Name})
         End Using
     End Sub
 
