@@ -303,16 +303,23 @@ Partial Public Class Корректировка_новая
     ''' <summary>
     ''' "Список линий!": the drawing's lines (the main window's ComboBox6) in the list of lines, as the
     ''' main window's right click opens it, with the pole's line (TextBox6V) checked; one line
-    ''' checked on OK becomes the pole's line, which saving writes as its layer.
+    ''' checked when its OK hides the list becomes the pole's line, which saving writes as its layer.
     ''' </summary>
     Private Sub Button3V_Click(sender As Object, e As EventArgs) Handles Button3V.Click
-        If Линии.Visible Then Линии.Hide()
         Линии.CheckedListBox1.Items.Clear()
         For Each imya In Form1.ComboBox6.Items
             If CStr(imya) <> "Идет обработка файла...!" Then Линии.CheckedListBox1.Items.Add(imya, CStr(imya) = TextBox6V.Text)
         Next
-        Линии.ShowDialog(Me)
-        If Линии.CheckedListBox1.CheckedItems.Count = 1 Then TextBox6V.Text = CStr(Линии.CheckedListBox1.CheckedItems(0))
+        RemoveHandler Линии.VisibleChanged, AddressOf Линии_VisibleChanged
+        AddHandler Линии.VisibleChanged, AddressOf Линии_VisibleChanged
+        Линии.Show(Me)
+    End Sub
+
+    Private Sub Линии_VisibleChanged(sender As Object, e As EventArgs)
+        Dim spisok As Линии = sender
+        If spisok.Visible Then Exit Sub
+        RemoveHandler spisok.VisibleChanged, AddressOf Линии_VisibleChanged
+        If spisok.CheckedListBox1.CheckedItems.Count = 1 Then TextBox6V.Text = CStr(spisok.CheckedListBox1.CheckedItems(0))
     End Sub
 
     ''' <summary>"Открыть БД" under the typical project and the pole grade: the catalogue editor.</summary>

@@ -76,18 +76,13 @@ Public Class ListedEventsTests
         Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
         k.TextBox6V.Text = "VL1"
         For Each vybor In {({1}), ({0, 1})}
-            Dim t As New Timer With {.Interval = 200}
-            AddHandler t.Tick, Sub()
-                                   If Not TELREVAN.My.MyProject.Forms.Линии.Visible Then Exit Sub
-                                   t.Stop()
-                                   Dim spisok = TELREVAN.My.MyProject.Forms.Линии.CheckedListBox1
-                                   For i As Integer = 0 To spisok.Items.Count - 1
-                                       spisok.SetItemChecked(i, vybor.Contains(i))
-                                   Next
-                                   TELREVAN.My.MyProject.Forms.Линии.Button1.PerformClick()
-                               End Sub
-            t.Start()
             Vyzvat(k.Button3V, "OnClick", EventArgs.Empty)
+            Dim spisok = TELREVAN.My.MyProject.Forms.Линии
+            Assert.True(spisok.Visible)
+            For i As Integer = 0 To spisok.CheckedListBox1.Items.Count - 1
+                spisok.CheckedListBox1.SetItemChecked(i, vybor.Contains(i))
+            Next
+            spisok.Button1.PerformClick()
             Assert.Equal("VL2", k.TextBox6V.Text)
         Next
     End Sub
