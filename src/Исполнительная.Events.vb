@@ -146,7 +146,7 @@ Partial Public Class Исполнительная
         For Each ent In Activdoc.ModelSpace
             Try
                 If ent.ObjectName = "AcDbBlockReference" Then
-                    Dim imena As List(Of String) = If(ent.EffectiveName = "Кабельная линия", kl, If(ent.EffectiveName = "Блок_Опора_Talrivio" Or ent.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023", vl, Nothing))
+                    Dim imena As List(Of String) = If(ent.EffectiveName = "Кабельная линия", kl, If(ent.EffectiveName = "Блок_Опора_Talrivio" Or ent.EffectiveName = "Блок_Опора_Нилед" Or ent.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023", vl, Nothing))
                     If imena IsNot Nothing AndAlso Not imena.Contains(ent.Layer) Then imena.Add(ent.Layer)
                 End If
             Catch ex As Exception

@@ -199,6 +199,7 @@ Public Class Механика
     End Sub
 
     Const БЛОК As String = "Блок_ЛЭП_ПРО_Опора2023"
+    Const НИЛЕД As String = "Блок_Опора_Нилед"
 
     ''' <summary>
     ''' The window works on the drawing of the main window (Activdoc): it takes the picks and holds
@@ -210,7 +211,7 @@ Public Class Механика
             Activdoc = Form1.Activdoc
             Dim ms As Object = Activdoc.ModelSpace
             For i As Integer = 0 To ms.Count - 1
-                If ms.Item(i).EffectiveName = БЛОК AndAlso Not ComboBox11.Items.Contains(ms.Item(i).Layer) Then ComboBox11.Items.Add(ms.Item(i).Layer)
+                If (ms.Item(i).EffectiveName = БЛОК Or ms.Item(i).EffectiveName = НИЛЕД) AndAlso Not ComboBox11.Items.Contains(ms.Item(i).Layer) Then ComboBox11.Items.Add(ms.Item(i).Layer)
             Next
             If ComboBox11.Items.Count > 0 Then ComboBox11.SelectedIndex = 0
         Catch ex As Exception
@@ -238,11 +239,20 @@ Public Class Механика
             Dim p0() As Double = Nothing
             For i As Integer = 0 To ms.Count - 1
                 Dim b As Object = ms.Item(i)
-                If b.EffectiveName <> БЛОК OrElse b.Layer <> ComboBox11.Text Then Continue For
+                If (b.EffectiveName <> БЛОК And b.EffectiveName <> НИЛЕД) OrElse b.Layer <> ComboBox11.Text Then Continue For
                 Dim att As Object = b.GetAttributes
+                ' An older pole keeps "{\L number}\P type" in attribute 1 and its wires in attribute 0,
+                ' listed by OBRVIN as the main window reads them.
+                Dim nt() As String = {att(6).TextString, att(5).TextString}
+                Dim wires As String = ""
+                If b.EffectiveName = НИЛЕД Then
+                    nt = (att(1).TextString.Replace("{\L", "").Replace("}", "") & "\P").Split({"\P"}, StringSplitOptions.None)
+                    Form1.OBRVIN(att, att(2).TextString, wires)
+                End If
                 If DataGridView8.RowCount = 0 Then
-                    For Each m As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(att(3).TextString, "\(([^()]+)\)")
-                        Dim name As String = m.Groups(1).Value
+                    Dim names = System.Text.RegularExpressions.Regex.Matches(att(3).TextString, "\(([^()]+)\)").Cast(Of System.Text.RegularExpressions.Match).Select(Function(m) m.Groups(1).Value)
+                    If b.EffectiveName = НИЛЕД Then names = wires.Split(";"c).Select(Function(w) w.Trim).Where(Function(w) w <> "").Distinct
+                    For Each name As String In names
                         Dim n As Integer = DataGridView8.Rows.Add(CStr(DataGridView8.RowCount + 1), name)
                         DataGridView8P.Rows.Add(True, "Провод", name, True, CStr(n + 1))
                         DataGridView81.Rows.Add(CStr(n + 1), name, name, "", CStr(n + 1))
@@ -262,11 +272,11 @@ Public Class Механика
                 Dim c As Integer = DataGridView1P.ColumnCount - 1
                 Dim p() As Double = b.InsertionPoint
                 For Each grid As DataGridView In {DataGridView2P, DataGridView1P}
-                    grid.Columns(c).HeaderText = att(6).TextString
-                    grid.Item(c, 0).Value = att(6).TextString
+                    grid.Columns(c).HeaderText = nt(0)
+                    grid.Item(c, 0).Value = nt(0)
                     grid.Item(c, 0).Tag = b.Handle
-                    grid.Item(c, 2).Value = att(5).TextString
-                    grid.Item(c, 4).Value = If(АНКЕРНАЯ(att(5).TextString), "А", "")
+                    grid.Item(c, 2).Value = nt(1)
+                    grid.Item(c, 4).Value = If(АНКЕРНАЯ(nt(1)), "А", "")
                     If c > 1 Then grid.Item(c - 1, 8).Value = Format(Math.Sqrt((p(0) - p0(0)) ^ 2 + (p(1) - p0(1)) ^ 2), "0.00")
                 Next
                 p0 = p

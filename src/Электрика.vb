@@ -44,7 +44,7 @@ Public Class Электрика
     ''' <summary>
     ''' Attaches to the CAD's drawing and lists its lines in ComboBox1 and ComboBox11, chosen as
     ''' Редактор chooses them: the lines stored in the drawing are ticked in Редактор10, whose OK
-    ''' sets DELAY; "all" ticked, or no stored lines, lists every layer that holds a 2023 pole.
+    ''' sets DELAY; "all" ticked, or no stored lines, lists every layer that holds a pole of either generation.
     ''' </summary>
     Public Sub ЛИНИИ()
         Dim itog As Integer = 0
@@ -71,7 +71,7 @@ Public Class Электрика
         Dim names As New List(Of String)
         If Редактор10.CheckBox1.Checked Or DELAY = 0 Then
             For Each ent As Object In Activdoc.ModelSpace
-                If ent.ObjectName = "AcDbBlockReference" AndAlso ent.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023" AndAlso Not names.Contains(ent.Layer) Then names.Add(ent.Layer)
+                If ent.ObjectName = "AcDbBlockReference" AndAlso (ent.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023" Or ent.EffectiveName = "Блок_Опора_Нилед") AndAlso Not names.Contains(ent.Layer) Then names.Add(ent.Layer)
             Next
         Else
             For r As Integer = 0 To Редактор10.DataGridView100.RowCount - 1
@@ -106,7 +106,18 @@ Public Class Электрика
             Dim poles = Экспресс_панель.DataGridView10
             Dim m = Form1.masBLOCK2023
             For p As Integer = 0 To poles.RowCount - 1
-                Form1.InfoBLOCK2023(Activdoc.HandleToObject(poles(0, p).Value), 501)
+                If "" & poles(0, p).Tag = "Блок_Опора_Нилед" Then
+                    ' An older pole as MASSIVPAM read it takes the fields of a 2023 record: number,
+                    ' project, wires, line kind, and the load and cos φ that Электрика_нагрузка
+                    ' writes into its attributes 10 and 12.
+                    Dim a As Object = poles(17, p).Value
+                    Dim v() As Object = {poles(2, p).Value, poles(3, p).Value, poles(8, p).Value, poles(9, p).Value, poles(7, p).Value, a(10).TextString, a(12).TextString}
+                    For k As Integer = 0 To 6
+                        m(501, {0, 1, 3, 5, 6, 14, 15}(k)) = "" & v(k)
+                    Next
+                Else
+                    Form1.InfoBLOCK2023(Activdoc.HandleToObject(poles(0, p).Value), 501)
+                End If
                 Dim r As Integer = grid.Rows.Add()
                 Dim ii As Integer = DataGridView100.Rows.Add()
                 grid.Item(0, r).Value = m(501, 0) & m(501, 1)
