@@ -26,8 +26,8 @@ Public Class fStatus
 
     ' All the program's windows share Mono's one X11 connection: an abort that lands while this
     ' window is made or painted leaves that connection broken (BadWindow errors, other windows gone).
-    ' So the window is made and its messages are handled in Finally blocks, which an abort waits
-    ' for, and the abort lands in the Sleep between them.
+    ' So the window is made, painted and its messages are handled in Finally blocks, which an abort
+    ' waits for, and the abort lands in the Sleep between them.
     Protected Overrides Sub CreateHandle()
         Try
         Finally
@@ -35,12 +35,21 @@ Public Class fStatus
         End Try
     End Sub
 
+    ' Under Mono a second thread that reads the shared connection's events takes the expose event
+    ' that the working thread waits for when its grid scrolls, and both hang: there the window is
+    ' painted once and reads no events; under Windows each thread has its own queue.
     Private Sub fStatus_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        Dim mono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+        Try
+        Finally
+            Refresh()
+            ProgressBar1.Update()
+        End Try
         While Visible
             Threading.Thread.Sleep(40)
             Try
             Finally
-                Application.DoEvents()
+                If Not mono Then Application.DoEvents()
             End Try
         End While
     End Sub
