@@ -351,9 +351,7 @@ Partial Public Class Редактор_опоры
 
                 ADinProperties = B_obj.GetDynamicBlockProperties
 
-                C_COR(0) = A_COR(0) + (B_COR(0) - A_COR(0)) * DDX / DX
-                C_COR(1) = A_COR(1) + (B_COR(1) - A_COR(1)) * DDX / DX
-                Call Form1.KONEC(C_COR, A_COR, ADinProperties)
+                Call Form1.KONEC(DataGridView3.Item(ToolStripComboBox7.SelectedIndex * 2, 1).Value.InsertionPoint, B_obj.InsertionPoint, ADinProperties)
 
                 ' Text of the last span, which ends at the fixed end pole.
                 DataGridView3.Item(ToolStripComboBox7.SelectedIndex * 2 - 1, 0).Value = Format(DDX, "0.00")

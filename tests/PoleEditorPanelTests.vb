@@ -1,0 +1,52 @@
+Imports System.IO
+
+' Issue 34: the route and pole editor, the express panel, lighting and the start window, through
+' the program's own forms.
+Public Class PoleEditorPanelTests
+    ' Line VL7 of five 2023 poles on the points given, each pole's end grip (properties 61, 62) on
+    ' the next pole and its record naming its neighbours (fields 21, 22), as a drawn line holds them.
+    Private Shared Function Линия(doc As Object, points As Double()()) As Object()
+        Dim poles = points.Select(Function(p) doc.ModelSpace.InsertBlock(New Double() {p(0), p(1), 0}, "Блок_ЛЭП_ПРО_Опора2023", 1, 1, 1, 0)).ToArray
+        Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+        For n = 0 To poles.Length - 1
+            For i As Integer = 0 To 50
+                k.masBLOCK2023(1, i) = ""
+            Next
+            k.masBLOCK2023(1, 0) = "S-"
+            k.masBLOCK2023(1, 1) = CStr(n + 11)
+            k.masBLOCK2023(1, 2) = If(n = 0 Or n = poles.Length - 1, "А1", "П1")
+            If n > 0 Then k.masBLOCK2023(1, 21) = poles(n - 1).Handle
+            If n < poles.Length - 1 Then
+                k.masBLOCK2023(1, 22) = poles(n + 1).Handle
+                TELREVAN.My.MyProject.Forms.Form1.KONEC(points(n + 1), points(n), poles(n).GetDynamicBlockProperties)
+            End If
+            k.SOHRAN2023(poles(n), 1)
+        Next
+        Return poles
+    End Function
+
+    ' J7, "Расставить равномерно" from S-12 to S-14 on the line 5,5 / 85,5 / 165,5 / 225,85 /
+    ' 305,85: the turn pole S-13 goes halfway, and both spans, as the CAD derives them from the end
+    ' grips, are the table's 80,62.
+    <Fact>
+    Public Sub EvenSpansGiveEachPoleTheTableSpan()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(PoleEditorPanelTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
+        Dim app As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(template)
+        app.ActiveDocument = doc
+        Dim poles = Линия(doc, {New Double() {5, 5}, New Double() {85, 5}, New Double() {165, 5}, New Double() {225, 85}, New Double() {305, 85}})
+        TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
+        Using f As New TELREVAN.Редактор_опоры(), user As New Ответчик(DialogResult.Yes)
+            f.BlockPAM = poles(2)
+            f.ImaBlocka = "Блок_ЛЭП_ПРО_Опора2023"
+            f.ToolStripButton5.PerformClick()
+            f.ToolStripComboBox6.SelectedIndex = 1
+            f.ToolStripComboBox7.SelectedIndex = 3
+            f.ToolStripButton6.PerformClick()
+            Assert.Equal({155.0, 45.0}, {CDbl(poles(2).InsertionPoint(0)), CDbl(poles(2).InsertionPoint(1))})
+            Assert.Equal({"80,62", "80,62"}, {f.DataGridView3(3, 0).Value, f.DataGridView3(5, 0).Value})
+            Assert.Equal({"80,62", "80,62"}, {Format(CDbl(poles(1).GetDynamicBlockProperties(0).Value), "0.00"), Format(CDbl(poles(2).GetDynamicBlockProperties(0).Value), "0.00")})
+        End Using
+    End Sub
+End Class
