@@ -628,6 +628,7 @@ Partial Public Class Form1
 
                                                     Else
                                                         Dim flDD As Integer = 0
+                                                        If Охранная_зона.DataGridView1.Rows.Cast(Of DataGridViewRow).Any(Function(w) w.Cells(1).Value = ssotr(r)) Then flDD = 1
                                                         If flDD = 0 Then
                                                             Охранная_зона.DataGridView1.Rows.Add()
                                                             Охранная_зона.DataGridView1.Item(0, Охранная_зона.DataGridView1.RowCount - 1).Value = True

@@ -221,8 +221,8 @@ Partial Class Экспресс_панель
                                                     ' The first wire of the first pole type seeds
                                                     ' DataGridView1. The Continue For below sends the
                                                     ' following wires of that type to the single-pass
-                                                    ' block after it, which adds them without looking
-                                                    ' for an existing row of the same name.
+                                                    ' block after it, which adds each name not listed
+                                                    ' yet.
                                                     If Охранная_зона.DataGridView1.RowCount = 0 Then
                                                         Охранная_зона.DataGridView1.Rows.Add()
                                                         Охранная_зона.DataGridView1.Item(0, Охранная_зона.DataGridView1.RowCount - 1).Value = True
@@ -361,6 +361,7 @@ Partial Class Экспресс_панель
                                                     ' and its columns, then repeats the earth wire
                                                     ' check. So each such wire with a qualifying column
                                                     ' 9 Tag also adds a "Трос" row and column.
+                                                    If Охранная_зона.DataGridView1.Rows.Cast(Of DataGridViewRow).Any(Function(w) w.Cells(1).Value = sp(n)) Then Continue For
                                                     For n222 = 0 To 0
                                                         Охранная_зона.DataGridView1.Rows.Add()
                                                         Охранная_зона.DataGridView1.Item(0, Охранная_зона.DataGridView1.RowCount - 1).Value = True
@@ -871,6 +872,7 @@ Partial Class Экспресс_панель
                                                         Continue For
                                                     End If
 
+                                                    If Охранная_зона.DataGridView1.Rows.Cast(Of DataGridViewRow).Any(Function(w) w.Cells(1).Value = sp(n)) Then Continue For
                                                     For n222 = 0 To 0
                                                         Охранная_зона.DataGridView1.Rows.Add()
                                                         Охранная_зона.DataGridView1.Item(0, Охранная_зона.DataGridView1.RowCount - 1).Value = True

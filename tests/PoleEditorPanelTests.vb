@@ -9,12 +9,15 @@ Public Class PoleEditorPanelTests
         Dim poles = points.Select(Function(p) doc.ModelSpace.InsertBlock(New Double() {p(0), p(1), 0}, "Блок_ЛЭП_ПРО_Опора2023", 1, 1, 1, 0)).ToArray
         Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
         For n = 0 To poles.Length - 1
+            poles(n).Layer = "VL7"
             For i As Integer = 0 To 50
                 k.masBLOCK2023(1, i) = ""
             Next
             k.masBLOCK2023(1, 0) = "S-"
             k.masBLOCK2023(1, 1) = CStr(n + 11)
             k.masBLOCK2023(1, 2) = If(n = 0 Or n = poles.Length - 1, "А1", "П1")
+            k.masBLOCK2023(1, 5) = "СИП-2 3х35+1х54,6; СИП-2 3х35+1х54,6"
+            k.masBLOCK2023(1, 32) = "Основная трасса"
             If n > 0 Then k.masBLOCK2023(1, 21) = poles(n - 1).Handle
             If n < poles.Length - 1 Then
                 k.masBLOCK2023(1, 22) = poles(n + 1).Handle
@@ -25,17 +28,48 @@ Public Class PoleEditorPanelTests
         Return poles
     End Function
 
+    Private Shared Function Чертёж() As Object
+        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(PoleEditorPanelTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
+        Dim app As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(template)
+        app.ActiveDocument = doc
+        doc.Layers.Add("VL7")
+        Return doc
+    End Function
+
+    Private Shared ReadOnly VL7 As Double()() = {New Double() {5, 5}, New Double() {85, 5}, New Double() {165, 5}, New Double() {225, 85}, New Double() {305, 85}}
+
+    ' J8, the protected zone from the express panel: a line whose poles hold their wire twice
+    ' (two conductors of one kind, as the main window records them) lists that wire once.
+    <Fact>
+    Public Sub ProtectedZoneListsEachWireOnce()
+        Dim doc = Чертёж()
+        Линия(doc, VL7)
+        TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
+        Dim panel = TELREVAN.My.MyProject.Forms.Экспресс_панель
+        Dim zone = TELREVAN.My.MyProject.Forms.Охранная_зона
+        panel.Namelinii = "VL7"
+        Dim wires As String() = Nothing
+        Using closer As New Timer With {.Interval = 200}, user As New Ответчик(DialogResult.Yes)
+            AddHandler closer.Tick, Sub()
+                                        If zone.Visible Then
+                                            wires = zone.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray
+                                            zone.Close()
+                                        End If
+                                    End Sub
+            closer.Start()
+            panel.GetType().GetMethod("ToolStripMenuItem13_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(panel, {panel, EventArgs.Empty})
+        End Using
+        Assert.Equal({"СИП-2 3х35+1х54,6"}, wires)
+    End Sub
+
     ' J7, "Расставить равномерно" from S-12 to S-14 on the line 5,5 / 85,5 / 165,5 / 225,85 /
     ' 305,85: the turn pole S-13 goes halfway, and both spans, as the CAD derives them from the end
     ' grips, are the table's 80,62.
     <Fact>
     Public Sub EvenSpansGiveEachPoleTheTableSpan()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(PoleEditorPanelTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
-        Dim app As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application")
-        Dim doc As Object = app.Documents.Open(template)
-        app.ActiveDocument = doc
-        Dim poles = Линия(doc, {New Double() {5, 5}, New Double() {85, 5}, New Double() {165, 5}, New Double() {225, 85}, New Double() {305, 85}})
+        Dim poles = Линия(doc:=Чертёж(), points:=VL7)
         TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
         Using f As New TELREVAN.Редактор_опоры(), user As New Ответчик(DialogResult.Yes)
             f.BlockPAM = poles(2)
