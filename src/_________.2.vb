@@ -680,6 +680,8 @@ Partial Public Class Освещение
                     ' Konc = 1 tells the routine that this is the last point.
                     If i = DataGridView1.RowCount - 1 Then Form1.Konc = 1
                     If Form1.progIDstr = "AutoCAD.Application" Then Form1.RISOVANIEpol2023(Form1.Activdoc, Form1.TN, Form1.UGOL, yy1, Form1.starBlock, K1, MASSIVEND, MASSIVK)
+                    ' The point 10 beyond the last only turns the end pole; it has no span.
+                    If Form1.Konc = 1 Then Form1.KONEC(PT, PT, Form1.starBlock.GetDynamicBlockProperties)
 
 
                 End If

@@ -44,6 +44,13 @@ Partial Public Class Освещение
                 GoTo Zak
             End If
 
+            ' The points of an earlier layout go with their rows.
+            For Each r As DataGridViewRow In DataGridView1.Rows
+                Try
+                    Activdoc.HandleToObject(r.Cells(1).Tag).Delete()
+                Catch ex As Exception
+                End Try
+            Next
             DataGridView1.RowCount = 0
             Dim Nomer As Integer = 0
             Form1.FunCAD(Nomer, AcadApp, Activdoc)

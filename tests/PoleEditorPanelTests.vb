@@ -83,4 +83,23 @@ Public Class PoleEditorPanelTests
             Assert.Equal({"80,62", "80,62"}, {Format(CDbl(poles(1).GetDynamicBlockProperties(0).Value), "0.00"), Format(CDbl(poles(2).GetDynamicBlockProperties(0).Value), "0.00")})
         End Using
     End Sub
+
+    ' J16: laying the lighting points out again on the polyline replaces the earlier points: the
+    ' drawing holds only the new layout's point blocks.
+    <Fact>
+    Public Sub LayingPointsOutAgainReplacesOldPoints()
+        TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
+        Dim doc As Object = ProfilesTests.OpenDrawing("BLOCK" & vbTab & "Промежуточная точка" & vbLf & vbTab & "ATTDEF" & vbTab & "НОМЕР" & vbTab & "0" & vbLf &
+            "ENTITY" & vbTab & "C1" & vbTab & "AcDbPolyline" & vbTab & "*Model_Space" & vbTab & "Layer=0" & vbTab & "Coordinates=0,0,90,0" & vbLf)
+        TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").ActiveDocument = doc
+        Dim osv = TELREVAN.My.MyProject.Forms.Освещение
+        osv.Show()
+        For Each pick In {"C1 1,0", "C1 88,1"}
+            ProfilesTests.Picks(pick)
+            ProfilesTests.Answering(Sub() osv.ToolStripButton1.PerformClick())
+        Next
+        Dim points = CType(doc.ModelSpace, IEnumerable).Cast(Of Object).Where(Function(e) e.ObjectName = "AcDbBlockReference").ToList
+        Assert.Equal(4, points.Count)
+        Assert.Equal(osv.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Tag)).OrderBy(Function(h) h), points.Select(Function(e) CStr(e.Handle)).OrderBy(Function(h) h))
+    End Sub
 End Class
