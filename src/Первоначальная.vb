@@ -36,15 +36,26 @@ Public Class Первоначальная
     Public dsПровод As New DataSet
     Public daПровод As New SQLiteDataAdapter
 
+    ''' <summary>
+    ''' Loads the settings and the catalogue and opens the main window. The start window then goes
+    ''' out of sight; after a failed load it stays and says so.
+    ''' </summary>
     Private Sub Первоначальная_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Try
             Application.DoEvents()
             Настройки()
             Загрузка(Первоначальная_База)
+            Label1.Text = "TELREVAN" & vbCrLf & "Каталог загружен, записей: " & Первоначальная_База.DataGridView2.Rows.Count
         Catch ex As Exception
+            Label1.Text = "TELREVAN" & vbCrLf & "Каталог не загружен: " & ex.Message
         End Try
-        Label1.Text = "TELREVAN" & vbCrLf & "Каталог загружен, записей: " & Первоначальная_База.DataGridView2.Rows.Count
         Form1.Show()
+        If Label1.Text.Contains("Каталог загружен") Then Hide()
+    End Sub
+
+    ''' <summary>Its close box ends the program as the main window's does.</summary>
+    Private Sub Первоначальная_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.UserClosing Then Application.Exit()
     End Sub
 
     ''' <summary>

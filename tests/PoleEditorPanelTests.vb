@@ -102,4 +102,23 @@ Public Class PoleEditorPanelTests
         Assert.Equal(4, points.Count)
         Assert.Equal(osv.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Tag)).OrderBy(Function(h) h), points.Select(Function(e) CStr(e.Handle)).OrderBy(Function(h) h))
     End Sub
+
+    ' J1: the start window goes out of sight once the main window is up; after a failed catalogue
+    ' open it stays and says the load failed.
+    <Fact>
+    Public Sub StartWindowGoesOnceMainWindowIsUp()
+        Dim folder = Path.GetDirectoryName(GetType(PoleEditorPanelTests).Assembly.Location)
+        For Each base In {Path.Combine(folder, "База"), Path.Combine(folder, "Нет базы")}
+            TELREVAN.My.MySettings.Default.ПутьБД = base
+            Using start As New TELREVAN.Первоначальная()
+                start.Show()
+                Application.DoEvents()
+                Assert.True(TELREVAN.My.MyProject.Forms.Form1.Visible)
+                Dim found = Directory.Exists(base)
+                Assert.Equal(Not found, start.Visible)
+                Assert.Equal(found, start.Label1.Text.Contains("Каталог загружен, записей: 1"))
+                Assert.Equal(Not found, start.Label1.Text.Contains("Каталог не загружен"))
+            End Using
+        Next
+    End Sub
 End Class
