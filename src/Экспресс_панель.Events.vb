@@ -21,6 +21,14 @@ Partial Public Class Экспресс_панель
             ToolStripTextBox1.Text = Form1.НомОпоры.Text
         Catch ex As Exception
         End Try
+        ' The drawing's lines, read into the main window's list as its "Трасса" tab reads them.
+        Try
+            If Not Form1.BackgroundWorker1.IsBusy Then
+                Form1.Activdoc = Marshal.GetActiveObject(Form1.progIDstr).ActiveDocument
+                Form1.BackgroundWorker1.RunWorkerAsync()
+            End If
+        Catch ex As Exception
+        End Try
     End Sub
 
     Private Sub Экспресс_панель_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
@@ -48,8 +56,8 @@ Partial Public Class Экспресс_панель
         ToolStripDropDownButton1.DropDown.AutoClose = False
     End Sub
 
-    ' "Выберите линию!": the drawing's lines as the main window lists them (ComboBox6); the one
-    ' picked is the line (Namelinii) that the panel's commands work on.
+    ' "Выберите линию!": the drawing's lines as the main window lists them (ComboBox6, read when
+    ' the panel opens); the one picked is the line (Namelinii) that the panel's commands work on.
     Private Sub ToolStripDropDownButton3_DropDownOpening(sender As Object, e As EventArgs) Handles ToolStripDropDownButton3.DropDownOpening
         ToolStripDropDownButton3.DropDownItems.Clear()
         For Each imya In Form1.ComboBox6.Items

@@ -121,4 +121,23 @@ Public Class PoleEditorPanelTests
             End Using
         Next
     End Sub
+
+    ' J8: the express panel lists the drawing's lines when it opens, without the main window's
+    ' "Трасса" tab.
+    <Fact>
+    Public Sub ExpressPanelListsDrawingLinesWhenItOpens()
+        Линия(Чертёж(), VL7)
+        Dim main = TELREVAN.My.MyProject.Forms.Form1
+        main.progIDstr = "AutoCAD.Application"
+        main.ComboBox6.Items.Clear()
+        Using panel As New TELREVAN.Экспресс_панель()
+            panel.Show()
+            Dim until = Now.AddSeconds(10)
+            While main.ComboBox6.Items.Count = 0 AndAlso Now < until
+                Application.DoEvents()
+            End While
+            panel.ToolStripDropDownButton3.ShowDropDown()
+            Assert.Equal({"VL7"}, panel.ToolStripDropDownButton3.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToArray)
+        End Using
+    End Sub
 End Class
