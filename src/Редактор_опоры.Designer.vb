@@ -199,11 +199,11 @@ Partial Class Редактор_опоры
         Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.TableLayoutPanel1.Controls.Add(Me.PictureBox1)
         Me.Button1.Name = "Button1"
-        Me.Button1.Text = "Показать"
+        Me.Button1.Visible = False
         Me.Button1.AutoSize = True
         Me.TableLayoutPanel1.Controls.Add(Me.Button1)
         Me.Button2.Name = "Button2"
-        Me.Button2.Text = "Обновить"
+        Me.Button2.Visible = False
         Me.Button2.AutoSize = True
         Me.TableLayoutPanel1.Controls.Add(Me.Button2)
         Me.TableLayoutPanel9.Name = "TableLayoutPanel9"
@@ -211,7 +211,7 @@ Partial Class Редактор_опоры
         Me.TableLayoutPanel9.AutoSize = True
         Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel9)
         Me.Button5.Name = "Button5"
-        Me.Button5.Text = "Закрыть"
+        Me.Button5.Visible = False
         Me.Button5.AutoSize = True
         Me.TableLayoutPanel9.Controls.Add(Me.Button5)
         Me.SplitContainer3.Name = "SplitContainer3"
