@@ -140,4 +140,29 @@ Public Class PoleEditorPanelTests
             Assert.Equal({"VL7"}, panel.ToolStripDropDownButton3.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToArray)
         End Using
     End Sub
+
+    ' J16: the shipped catalogue gives each pole an equipment entry: a pole's lighting cell in the
+    ' route editor offers it in the picker, and the one chosen goes to the pole's specification.
+    <Fact>
+    Public Sub ShippedCatalogueOffersEquipmentForPole()
+        Dim start = TELREVAN.My.MyProject.Forms.Первоначальная
+        start.SQLite_DB = "Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(PoleEditorPanelTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
+        start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+        Dim editor = TELREVAN.My.MyProject.Forms.Редактор
+        Dim r = editor.DataGridView1.Rows.Add()
+        editor.DataGridView1.Item(1, r).Value = True
+        editor.DataGridView1.Item(8, r).Value = "ВЛИ 0,4кВ СИП"
+        editor.DataGridView1.Item(9, r).Value = "СИП-2 3х35"
+        editor.DataGridView1.Item(10, r).Value = "УП1"
+        editor.DataGridView1.Item(21, r).Value = "0"
+        editor.ToolStripComboBox1.Items.Clear()
+        editor.ToolStripComboBox1.Items.AddRange({"Все", "1"})
+        editor.ToolStripComboBox1.SelectedIndex = 1
+        GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(editor.DataGridView1, {New DataGridViewCellEventArgs(33, r)})
+        Dim picker = TELREVAN.My.MyProject.Forms.Оборудование
+        Assert.Equal({"Светильник"}, picker.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells(0).Value)).ToArray)
+        picker.DataGridView1.Item(1, 0).Value = True
+        picker.Button1.PerformClick()
+        Assert.Equal("4]Светильник;1*Светильник уличный*1*шт.", editor.DataGridView1.Item(21, r).Value)
+    End Sub
 End Class
