@@ -147,11 +147,11 @@ Partial Class ПРОЕКТ
         Me.SuspendLayout()
         Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripLabel1, Me.ToolStripButton1, Me.ToolStripSeparator1, Me.ToolStripButton4, Me.ToolStripSeparator2, Me.ToolStripButton5, Me.ToolStripButton6})
         Me.ToolStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripLabel2, Me.ToolStripButton2, Me.ToolStripButton3})
-        Me.ToolStripLabel1.Text = "Проекты"
-        Me.ToolStripButton1.Text = "Открыть"
-        Me.ToolStripButton4.Text = "Новый"
-        Me.ToolStripButton5.Text = "Цвет"
-        Me.ToolStripButton6.Text = "Удалить"
+        Me.ToolStripLabel1.Visible = False
+        Me.ToolStripButton1.Visible = False
+        Me.ToolStripButton4.Visible = False
+        Me.ToolStripButton5.Visible = False
+        Me.ToolStripButton6.Visible = False
         Me.ToolStripLabel2.Text = "Данные проекта"
         Me.ToolStripButton2.Text = "Сохранить"
         Me.ToolStripButton3.Text = "Отменить"
@@ -162,13 +162,13 @@ Partial Class ПРОЕКТ
         Me.GroupBox4.Text = "Опора"
         Me.Label1.Text = "Имя проекта:"
         Me.Label2.Text = "Типовой проект:"
-        Me.Button1.Text = "Выбрать"
+        Me.Button1.Visible = False
         Me.Label3.Text = "Номер первой опоры:"
-        Me.Button6.Text = "Сбросить"
+        Me.Button6.Visible = False
         Me.Label4.Text = "Напряжение:"
         Me.Label5.Text = "Район:"
         Me.Label6.Text = "Марка опоры:"
-        Me.Button2.Text = "Выбрать"
+        Me.Button2.Visible = False
         Me.Label7.Text = "Длина пролёта:"
         Me.Button10.Text = "L="
         Me.CheckBox1.Text = "Ответвление"
@@ -201,7 +201,7 @@ Partial Class ПРОЕКТ
         Me.Label200.Text = ""
         Me.Label100.Text = ""
         Me.CheckBox2.Text = "Пикетаж"
-        Me.Button3.Text = "Обновить"
+        Me.Button3.Visible = False
         Me.SplitContainer1.Name = "SplitContainer1"
         Me.SplitContainer2.Name = "SplitContainer2"
         Me.ToolStrip1.Name = "ToolStrip1"

@@ -85,4 +85,54 @@ Partial Public Class ПРОЕКТ
         Catch ex As Exception
         End Try
     End Sub
+
+    ' The project's line data are the main window's drawing panel: the fields of the same name.
+    Private Shared ReadOnly ПоляЛинии As String() = {"TextBox1", "ПрефОоры", "НомОпоры", "ComboBox1", "ComboBox19", "ComboBox7", "ComboBox10", "ComboBox2", "ComboBox11", "ComboBox20", "ComboBox8", "ComboBox21", "TextBox11", "TextBox12", "CheckBox1", "CheckBox2", "CheckBox7", "CheckBox13", "Button11"}
+    Private Shared ReadOnly Таблицы As String() = {"DataGridView2", "DataGridView22"}
+
+    ''' <summary>Copies the line fields (and with tables, the wire grids) of one window into the other's.</summary>
+    Private Shared Sub Перенести(iz As Form, v As Form, tablicy As Boolean)
+        For Each imya In ПоляЛинии
+            Dim a = iz.Controls.Find(imya, True), b = v.Controls.Find(imya, True)
+            If a.Length = 0 Or b.Length = 0 Then Continue For
+            If TypeOf a(0) Is ComboBox Then
+                Dim k As ComboBox = b(0)
+                k.Items.Clear()
+                For Each item In CType(a(0), ComboBox).Items
+                    k.Items.Add(item)
+                Next
+            End If
+            If TypeOf a(0) Is CheckBox Then CType(b(0), CheckBox).Checked = CType(a(0), CheckBox).Checked
+            If TypeOf a(0) Is Button Then b(0).ForeColor = a(0).ForeColor Else b(0).Text = a(0).Text
+        Next
+        If Not tablicy Then Exit Sub
+        For Each imya In Таблицы
+            Dim a As DataGridView = iz.Controls.Find(imya, True)(0), b As DataGridView = v.Controls.Find(imya, True)(0)
+            b.Rows.Clear()
+            For Each r As DataGridViewRow In a.Rows
+                If r.IsNewRow Then Continue For
+                Dim n = b.Rows.Add()
+                For c = 0 To Math.Min(a.ColumnCount, b.ColumnCount) - 1
+                    If TypeOf r.Cells(c) Is DataGridViewComboBoxCell And TypeOf b(c, n) Is DataGridViewComboBoxCell Then
+                        CType(b(c, n), DataGridViewComboBoxCell).Items.AddRange(CType(r.Cells(c), DataGridViewComboBoxCell).Items.Cast(Of Object).ToArray)
+                    End If
+                    If Not TypeOf b(c, n) Is DataGridViewImageCell Then b(c, n).Value = r.Cells(c).Value
+                Next
+            Next
+        Next
+    End Sub
+
+    ''' <summary>The window opens on the main window's data (its edit marks cleared); "Отменить" reads them again.</summary>
+    Private Sub Загрузить() Handles Me.Load, ToolStripButton3.Click
+        MOZHNO = 1
+        Перенести(Form1, Me, True)
+        MOZHNO = 0
+        REDAC1 = 0 : REDAC2 = 0
+    End Sub
+
+    ''' <summary>"Сохранить": the edited line data (REDAC1) and tables (REDAC2) go back to the main window.</summary>
+    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
+        If REDAC1 = 1 Or REDAC2 = 1 Then Перенести(Me, Form1, REDAC2 = 1)
+        REDAC1 = 0 : REDAC2 = 0
+    End Sub
 End Class

@@ -165,4 +165,27 @@ Public Class PoleEditorPanelTests
         picker.Button1.PerformClick()
         Assert.Equal("4]Светильник;1*Светильник уличный*1*шт.", editor.DataGridView1.Item(21, r).Value)
     End Sub
+
+    ' J8, "ПРОЕКТ" from the express panel: it opens on the main window's drawing panel (line name,
+    ' prefix, number, project, wire grid), and "Сохранить" hands an edit back to the main window.
+    <Fact>
+    Public Sub ProjectWindowMirrorsAndSavesMainWindowData()
+        Dim main = TELREVAN.My.MyProject.Forms.Form1
+        main.TextBox1.Text = "VL9" : main.ПрефОоры.Text = "Z-" : main.НомОпоры.Text = "7"
+        main.ComboBox1.Items.Clear()
+        main.ComboBox1.Items.Add("ВЛИ 0,4кВ СИП")
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2.Rows.Clear()
+        Dim w As DataGridViewComboBoxCell = main.DataGridView2(0, main.DataGridView2.Rows.Add())
+        w.Items.Add("СИП-2 3х35+1х54,6")
+        w.Value = "СИП-2 3х35+1х54,6"
+        Using f As New TELREVAN.ПРОЕКТ()
+            f.Show()
+            Assert.Equal({"VL9", "Z-", "7", "ВЛИ 0,4кВ СИП"}, {f.TextBox1.Text, f.ПрефОоры.Text, f.НомОпоры.Text, f.ComboBox1.Text})
+            Assert.Equal("СИП-2 3х35+1х54,6", f.DataGridView2(0, 0).Value)
+            f.TextBox1.Text = "VL10"
+            f.ToolStripButton2.PerformClick()
+        End Using
+        Assert.Equal("VL10", main.TextBox1.Text)
+    End Sub
 End Class
