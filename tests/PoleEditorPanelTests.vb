@@ -189,3 +189,35 @@ Public Class PoleEditorPanelTests
         Assert.Equal("VL10", main.TextBox1.Text)
     End Sub
 End Class
+
+' J16 in a process of its own: the main window chooses the project from the shipped catalogue.
+Public Class LightingLayoutTests
+    ' J16: poles laid out along the lighting points: the end pole has no span, so the spans the
+    ' CAD derives from the poles' end grips add up to the polyline's length.
+    <Fact>
+    Public Sub LightingEndPoleHasNoSpan()
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(LightingLayoutTests).Assembly.Location), "База")
+        Using start As New TELREVAN.Первоначальная()
+            start.Show()
+            Application.DoEvents()
+        End Using
+        Dim main = TELREVAN.My.MyProject.Forms.Form1
+        main.progIDstr = "AutoCAD.Application"
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.BLOCK2023 = 1
+        main.nastrBLOCK2023 = String.Join("^", Enumerable.Repeat("1", 30))
+        main.TextBox1.Text = "VL8" : main.ПрефОоры.Text = "L-" : main.НомОпоры.Text = "1" : main.МаркаОпоры.Text = "П1"
+        Dim doc = ProfilesTests.OpenDrawing(IO.File.ReadAllText(Path.Combine(Path.GetDirectoryName(GetType(LightingLayoutTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")).Substring(30))
+        TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").ActiveDocument = doc
+        Dim line = doc.ModelSpace.AddLightWeightPolyline(New Double() {0, 0, 90, 0})
+        ProfilesTests.Picks(line.Handle & " 1,0")
+        Dim osv = TELREVAN.My.MyProject.Forms.Освещение
+        osv.Show()
+        ProfilesTests.Answering(Sub() osv.ToolStripButton1.PerformClick())
+        ProfilesTests.Answering(Sub() osv.ToolStripButton3.PerformClick())
+        Dim poles = CType(doc.ModelSpace, IEnumerable).Cast(Of Object).Where(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023").ToList
+        Assert.Equal(4, poles.Count)
+        Assert.Equal(90.0, poles.Sum(Function(p) CDbl(p.GetDynamicBlockProperties()(0).Value)), 3)
+    End Sub
+End Class
