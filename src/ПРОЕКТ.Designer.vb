@@ -169,10 +169,10 @@ Partial Class ПРОЕКТ
         Me.Label5.Text = "Район:"
         Me.Label6.Text = "Марка опоры:"
         Me.Button2.Visible = False
-        Me.Label7.Text = "Длина пролёта:"
+        Me.Label7.Text = "Материал опор:"
         Me.Button10.Text = "L="
         Me.CheckBox1.Text = "Ответвление"
-        Me.Label8.Text = "Провод:"
+        Me.Label8.Text = "Вид выноски:"
         Me.Label24.Text = "Выноска:"
         Me.Label9.Text = "Сечение:"
         Me.Label10.Text = "Траверса:"
