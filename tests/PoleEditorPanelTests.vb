@@ -108,7 +108,7 @@ Public Class PoleEditorPanelTests
     <Fact>
     Public Sub StartWindowGoesOnceMainWindowIsUp()
         Dim folder = Path.GetDirectoryName(GetType(PoleEditorPanelTests).Assembly.Location)
-        For Each base In {Path.Combine(folder, "Нет базы"), Path.Combine(folder, "База")}
+        For Each base In {Path.Combine(folder, "База"), Path.Combine(folder, "Нет базы")}
             TELREVAN.My.MySettings.Default.ПутьБД = base
             Using start As New TELREVAN.Первоначальная()
                 start.Show()
