@@ -166,6 +166,7 @@ Partial Public Class Form1
         Dim kolOPORI As Integer = 0
         Dim poly As Integer = POSTRPOLY
         Dim prodol As Boolean = UGOL <> 1000
+        Dim svoya As Boolean = SvoyaOpora(T2, starBlock)
         Konc = 0
         Do
             Dim T1() As Double
@@ -175,6 +176,12 @@ Partial Public Class Form1
             Catch ex As Exception
                 Exit Do
             End Try
+            If svoya Then
+                KONEC(T1, T2, starBlock.GetDynamicBlockProperties)
+                Gold = Activdoc.Utility.AngleFromXAxis(T2, T1)
+                T2 = T1 : svoya = False : kolOPORI += 1
+                Continue Do
+            End If
             If (kolOPORI > 0 OrElse prodol) AndAlso opora = "" Then opora = MassivOpor(KLASSOPORI(Gold, Math.Atan2(T1(1) - T2(1), T1(0) - T2(0))), 0)
             If kolOPORI > 0 OrElse prodol Then POSTRPOLY = 1
             RISOVANIEpol2023(Activdoc, T2, Gold, opora, starBlock, T1, Nothing, kolOPORI)
@@ -216,6 +223,8 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub RISOVANIE(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
         Dim kolOPORI As Integer = 0
+        Dim prodol As Boolean = UGOL <> 1000
+        Dim svoya As Boolean = SvoyaOpora(T2, starBlock)
         Dim tip As String = opora
         If НомОпоры.Text = "" Then НомОпоры.Text = "1"
         Do
@@ -228,7 +237,15 @@ Partial Public Class Form1
             End Try
             Dim uA As Double = Math.Atan2(T1(1) - T2(1), T1(0) - T2(0))
             If uA < 0 Then uA += 2 * Math.PI
-            OPORANILED(Activdoc, T2, T1, If(kolOPORI = 0, 3, KLASSOPORI(Gold, uA)), tip, starBlock)
+            If svoya Then
+                Dim din = starBlock.GetDynamicBlockProperties
+                din(0).value = Math.Sqrt((T1(0) - T2(0)) ^ 2 + (T1(1) - T2(1)) ^ 2)
+                din(1).value = uA
+                VINOSKA(T1, T2, din)
+                svoya = False
+            Else
+                OPORANILED(Activdoc, T2, T1, If(kolOPORI = 0 And Not prodol, 3, KLASSOPORI(Gold, uA)), tip, starBlock)
+            End If
             Gold = uA
             UGOL = uA
             T2 = New Double() {T1(0), T1(1), 0}
@@ -236,6 +253,19 @@ Partial Public Class Form1
         Loop
         If kolOPORI > 0 Then OPORANILED(Activdoc, T2, T2, 3, tip, starBlock)
     End Sub
+
+    ''' <summary>
+    ''' True when the line goes on from the pole it was continued from (PRODOL, PRODOL2023 hand its
+    ''' own point): that pole takes the first span, and no second pole is put on it.
+    ''' </summary>
+    Private Function SvoyaOpora(ByVal T2() As Double, ByVal starBlock As Object) As Boolean
+        If UGOL = 1000 OrElse starBlock Is Nothing Then Return False
+        Try
+            Return Math.Abs(starBlock.InsertionPoint(0) - T2(0)) < 0.0001 AndAlso Math.Abs(starBlock.InsertionPoint(1) - T2(1)) < 0.0001
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
 
     ''' <summary>One older pole at T2 for the span to T1 (none when T1 is T2), pole book row r.</summary>
     Private Sub OPORANILED(ByVal Activdoc As Object, ByVal T2() As Double, ByVal T1() As Double, ByVal r As Integer, ByVal tip As String, ByRef starBlock As Object)
