@@ -17,8 +17,9 @@ Public Class LineBranchTests
     End Function
 
     ' From the start, in the line template (which defines both pole blocks), line VL1 of the
-    ' catalogue's project: poles N-1, N-2, N-3 at 0,0 / 100,0 / 200,0, drawn by "Нарисовать ВЛ"
-    ' with the older poles (BLOCK2023 0) or the 2023 ones (1, as a saved line's record sets it).
+    ' catalogue's project: poles N-1 (А1), N-2 (УА1, turning 45°), N-3 at 0,0 / 100,0 / 200,100,
+    ' drawn by "Нарисовать ВЛ" with the older poles (BLOCK2023 0) or the 2023 ones (1, as a saved
+    ' line's record sets it).
     Private Shared Sub NarisovatLiniyu(block2023 As Integer, action As Action(Of TELREVAN.Form1, Object))
         Dim baza As String = Path.GetDirectoryName(GetType(LineBranchTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
@@ -34,7 +35,7 @@ Public Class LineBranchTests
             Control(Of TextBox)(main, "ПрефОоры").Text = "N-"
             Control(Of TextBox)(main, "НомОпоры").Text = "1"
             Control(Of ComboBox)(main, "ComboBox19").Text = "трос"
-            MainWindowTests.WithPicks({"0,0", "100,0", "200,0", ""}, Sub() Control(Of ToolStrip)(main, "ToolStrip2").Items("ToolStripButton4").PerformClick())
+            MainWindowTests.WithPicks({"0,0", "100,0", "200,100", ""}, Sub() Control(Of ToolStrip)(main, "ToolStrip2").Items("ToolStripButton4").PerformClick())
             TELREVAN.My.MyProject.Forms.Меню.Hide()
             action(main, main.Activdoc)
             main.Hide()
@@ -54,12 +55,83 @@ Public Class LineBranchTests
                     MainWindowTests.WithPicks({""}, Sub() knopka.PerformClick())
                     Assert.True(main.Visible)
                     Assert.Equal(3, Poles(doc).Count)
-                    MainWindowTests.WithPicks({last.Handle, "300,50", "400,50", ""}, Sub() knopka.PerformClick())
-                    Dim opory = Poles(doc).Select(Function(p) Nomer(p) & " " & CDbl(p.InsertionPoint(0)) & "," & CDbl(p.InsertionPoint(1))).OrderBy(Function(t) t).ToList()
-                    Assert.Equal({"N-1 0,0", "N-2 100,0", "N-3 200,0", "N-4 300,50", "N-5 400,50"}, opory)
+                    MainWindowTests.WithPicks({last.Handle, "300,150", "400,150", ""}, Sub() knopka.PerformClick())
+                    Assert.Equal({"N-1 0,0", "N-2 100,0", "N-3 200,100", "N-4 300,150", "N-5 400,150"}, Opory(Poles(doc)))
                 End Sub)
         Next
     End Sub
+
+    ' "Ответвление", a subscriber branch of one and of three phases, on a line of each generation:
+    ' pole N-2's grade (УА1) allows none, and the code says so; from N-1 the branch block stands at
+    ' the pole with its span to the point picked, and the window asks whether to draw another.
+    <Fact>
+    Public Sub SubscriberBranchIsDrawnFromAPole()
+        For Each block2023 In {0, 1}
+            For Each tri In {DialogResult.No, DialogResult.Yes}
+                NarisovatLiniyu(block2023,
+                    Sub(main, doc)
+                        Dim knopka = Control(Of ToolStrip)(main, "ToolStrip4").Items("ToolStripButton10")
+                        Dim opory = Poles(doc)
+                        Dim soobshcheniya = Otvety(tri, Sub() MainWindowTests.WithPicks({opory.Single(Function(p) Nomer(p) = "N-2").Handle}, Sub() knopka.PerformClick()))
+                        Assert.Equal("Нельзя построить ответвление для данной марки опоры!!!", soobshcheniya.Last())
+                        Assert.Equal(3, Poles(doc).Count)
+                        soobshcheniya = Otvety(tri, Sub() MainWindowTests.WithPicks({opory.Single(Function(p) Nomer(p) = "N-1").Handle, "0,-50", ""}, Sub() knopka.PerformClick()))
+                        Assert.Equal("ПОСТРОИТЬ ещё одно ответвление???", soobshcheniya.Last())
+                        Dim vetv = Poles(doc).Except(opory).Single()
+                        Dim din = vetv.GetDynamicBlockProperties()
+                        Assert.Equal("0,0", CDbl(vetv.InsertionPoint(0)) & "," & CDbl(vetv.InsertionPoint(1)))
+                        Assert.Equal(50.0, CDbl(din(0).Value), 6)
+                        Assert.Equal(3 * Math.PI / 2, CDbl(din(1).Value), 6)
+                    End Sub)
+            Next
+        Next
+    End Sub
+
+    ' A main branch from N-2 starts the line named in the window (VL2), a branch of the existing
+    ' line from N-1 stays on VL1, on a line of each generation: each puts its branch block at the
+    ' pole and its poles on the points picked, on its line.
+    <Fact>
+    Public Sub BranchesAreDrawnFromAPole()
+        For Each block2023 In {0, 1}
+            NarisovatLiniyu(block2023,
+                Sub(main, doc)
+                    Dim ko As Integer = 0
+                    Dim opory = Poles(doc)
+                    Control(Of TextBox)(main, "TextBox1").Text = "VL2"
+                    Dim pole = opory.Single(Function(p) Nomer(p) = "N-2")
+                    MainWindowTests.WithPicks({"100,-100", "100,-200", ""}, Sub() If block2023 = 1 Then main.MAGOTVETV2023(pole, ko, Nothing, Nothing) Else main.MAGOTVETV(pole, ko, Nothing, Nothing))
+                    Control(Of TextBox)(main, "TextBox1").Text = "VL1"
+                    pole = opory.Single(Function(p) Nomer(p) = "N-1")
+                    MainWindowTests.WithPicks({"0,100", "0,200", ""}, Sub() If block2023 = 1 Then main.SUCHOTVETV2023(pole, ko, Nothing, Nothing) Else main.SUCHOTVETV(pole, ko, Nothing, Nothing))
+                    Dim novye = Poles(doc).Except(opory).Select(Function(p) p.Layer & " " & CDbl(p.InsertionPoint(0)) & "," & CDbl(p.InsertionPoint(1))).OrderBy(Function(t) t, StringComparer.Ordinal).ToList()
+                    Assert.Equal({"VL1 0,0", "VL1 0,100", "VL1 0,200", "VL2 100,-100", "VL2 100,-200", "VL2 100,0"}, novye)
+                End Sub)
+        Next
+    End Sub
+
+    Private Shared Function Opory(poles As List(Of Object)) As List(Of String)
+        Return poles.Select(Function(p) Nomer(p) & " " & CDbl(p.InsertionPoint(0)) & "," & CDbl(p.InsertionPoint(1))).OrderBy(Function(t) t, StringComparer.Ordinal).ToList()
+    End Function
+
+    ' Runs the action answering the program's questions: "Трёхфазное ответвление?" with tri,
+    ' another branch with No, the others with Yes, the branch wire window with its OK; returns the
+    ' messages shown.
+    Private Shared Function Otvety(tri As DialogResult, action As Action) As List(Of String)
+        Dim soobshcheniya As New List(Of String)
+        Dim otvet As New Timer With {.Interval = 200}
+        AddHandler otvet.Tick, Sub()
+                                   For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso o.Modal).ToList()
+                                       If okno.GetType().Name <> "MessageBoxForm" Then CType(okno.AcceptButton, Button).PerformClick() : Continue For
+                                       Dim tekst As String = okno.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(okno)
+                                       soobshcheniya.Add(tekst)
+                                       okno.DialogResult = If(tekst = "Трёхфазное ответвление?", tri, If(tekst.StartsWith("ПОСТРОИТЬ"), DialogResult.No, DialogResult.Yes))
+                                   Next
+                               End Sub
+        otvet.Start()
+        action()
+        otvet.Stop()
+        Return soobshcheniya
+    End Function
 
     ' Button13 selects the object the window showed last (Obhandle100) in the drawing.
     <Fact>
