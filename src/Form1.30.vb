@@ -232,9 +232,9 @@ Partial Public Class Form1
                                 Catch
                                 End Try
                             End If
-                            ' A matching record ends the method here. Nothing is drawn, Меню is
-                            ' not shown and ko keeps its incoming value.
-                            GoTo 7
+                            ' A matching record has set the line; the autofill from the pole is
+                            ' skipped and the line is drawn on, as PRODOL2023 does.
+                            GoTo 6
                         End If
                     Next
                 End If
