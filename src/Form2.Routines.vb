@@ -124,7 +124,7 @@ Partial Public Class Form2
     ''' Reads the poles of one line (the pole blocks on its layer) out of selset: DataGridView100
     ''' gets the line's name in a yellow row, then a row a pole (prefix, number, the pole's
     ''' specification, branch, mark, additions, handle, sections and works, as a 2023 pole keeps
-    ''' them in its extension record); its wires go through Provod2 (2023 poles) or Provod1 (older
+    ''' them in its extension record, an older pole in its attributes); its wires go through Provod2 (2023 poles) or Provod1 (older
     ''' blocks) into DataGridView201 and from there, under the line's yellow row, into
     ''' DataGridView101. The line is listed in ToolStripComboBox1. lin is 1 when the line has
     ''' poles; stopmt names the poles that could not be read.
@@ -150,6 +150,11 @@ Partial Public Class Form2
                             Provod2(ent, m(20), m(5), ent.GetDynamicBlockProperties(5).value, m(3), m(17), m(12), m(40))
                         Else
                             Provod1(ent.GetAttributes, ent.GetDynamicBlockProperties, ent)
+                            ' An older pole: number and mark in attribute 1 ("{\LN-1}\PА1"), specification in 7.
+                            Dim a = ent.GetAttributes, t As String = a(1).TextString
+                            Dim nom As String = t.Remove(t.IndexOf("\P")).Replace("{\L", "").Replace("}", "").Replace("%%U", "")
+                            Dim p As Integer = nom.IndexOfAny("0123456789".ToCharArray())
+                            DataGridView100.Rows.Add(True, nom.Substring(0, p), nom.Substring(p), Nothing, a(7).TextString, "", t.Substring(t.IndexOf("\P") + 2), "", "", "", ent.Handle)
                         End If
                     Catch ex As Exception
                         stopmt = stopmt + "На линии: " + line + " не прочитана опора " + CStr(ent.Handle) + vbCr
