@@ -324,20 +324,30 @@ Partial Public Class Form1
         RISOVANIE(Activdoc, T2, Gold, opora, starBlock)
     End Sub
 
-    ''' <summary>One pole at T2 for the span from T2 to T1 (a line laid out from a list of points).</summary>
+    ''' <summary>
+    ''' One older pole at T2 for the span from T2 to T1 (a line laid out from a list of points), as
+    ''' RISOVANIE puts it: the first (UGOL 1000) and the last (VIDOP2 5, no span) take MassivOpor
+    ''' row 3, the others the row their turn asks for, unless opora names the type; T2 moves on to T1.
+    ''' </summary>
     Public Sub RISOVANIE10(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String,
                            ByRef starBlock As Object, ByRef T1() As Double, ByRef OPORI As Object, ByRef kolOPORI As Integer)
-        RISOVANIEpol2023(Activdoc, T2, Gold, opora, starBlock, T1, OPORI, kolOPORI)
+        If НомОпоры.Text = "" Then НомОпоры.Text = "1"
+        Dim uA As Double = Math.Atan2(T1(1) - T2(1), T1(0) - T2(0))
+        If uA < 0 Then uA += 2 * Math.PI
+        OPORANILED(Activdoc, T2, If(VIDOP2 = 5, T2, T1), If(UGOL = 1000 Or VIDOP2 = 5, 3, KLASSOPORI(Gold, uA)), opora, starBlock)
+        Gold = uA
+        UGOL = uA
+        T2 = New Double() {T1(0), T1(1), 0}
     End Sub
 
     Public Sub RISOVANIE10N(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String,
                             ByRef starBlock As Object, ByRef T1() As Double, ByRef OPORI As Object, ByRef kolOPORI As Integer)
-        RISOVANIEpol2023(Activdoc, T2, Gold, opora, starBlock, T1, OPORI, kolOPORI)
+        RISOVANIE10(Activdoc, T2, Gold, opora, starBlock, T1, OPORI, kolOPORI)
     End Sub
 
     Public Sub RISOVANIE10B(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String,
                             ByRef starBlock As Object, ByRef T1() As Double, ByRef OPORI As Object, ByRef kolOPORI As Integer)
-        RISOVANIEpol2023(Activdoc, T2, Gold, opora, starBlock, T1, OPORI, kolOPORI)
+        RISOVANIE10(Activdoc, T2, Gold, opora, starBlock, T1, OPORI, kolOPORI)
     End Sub
 
     ''' <summary>

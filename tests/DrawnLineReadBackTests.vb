@@ -121,4 +121,22 @@ Public Class DrawnLineReadBackTests
         Assert.Equal({"T-5 А1 А1 101,5", "T-6 УА1 УА1 101,5", "T-7 УА1 УА1 101,5", "T-8 УА1 УА1 101,5", "T-9 УА1 УА1 101,5", "T-10 А1 А1 101,5"}, itog.ToArray())
         k.Close()
     End Sub
+
+    ' J16 on an older line (BLOCK2023 = 0): poles laid out along the lighting points are the older
+    ' pole on the line's layer, one a point, numbered on, the end pole without a span.
+    <Fact>
+    Public Sub LightingOnOlderLineDrawsOlderPoles()
+        Dim main = Glavnoe()
+        main.BLOCK2023 = 0 : main.МаркаОпоры.Text = "П1"
+        Dim line = main.Activdoc.ModelSpace.AddLightWeightPolyline(New Double() {0, 0, 90, 0})
+        ProfilesTests.Picks(line.Handle & " 1,0")
+        Dim osv = TELREVAN.My.MyProject.Forms.Освещение
+        osv.Show()
+        ProfilesTests.Answering(Sub() osv.ToolStripButton1.PerformClick())
+        ProfilesTests.Answering(Sub() osv.ToolStripButton3.PerformClick())
+        Dim poles = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object).Where(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.Layer = "L7").ToList
+        Assert.Equal({"Блок_Опора_Нилед 0 30 T-5", "Блок_Опора_Нилед 30 30 T-6", "Блок_Опора_Нилед 60 30 T-7", "Блок_Опора_Нилед 90 0 T-8"},
+                     poles.Select(Function(p) p.Name & " " & CDbl(p.InsertionPoint(0)) & " " & Math.Round(CDbl(p.GetDynamicBlockProperties()(0).Value)) & " " & CStr(p.GetAttributes()(1).TextString).Split("}"c)(0).Substring(3)).ToArray())
+        osv.Hide()
+    End Sub
 End Class
