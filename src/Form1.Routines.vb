@@ -351,8 +351,9 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' A stretch of the polyline that needs no pole: the wire is drawn from T2 to the point on the
-    ''' line's layer, its handle and ends kept in MassivStar1 row star, and T2 moves to the point.
+    ''' A stretch of the polyline from T2 to the point: on an older line (BLOCK2023 0) the older pole at
+    ''' T2 (RISOVANIE10); else the wire is drawn on the line's layer, its handle and ends kept in
+    ''' MassivStar1 row star. T2 moves to the point.
     ''' </summary>
     Public Sub RISOVANIE1(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String,
                           ByRef starBlock As Object, ByRef Point() As Double, ByRef MassivStar1 As Object(,), ByRef star As Integer)
@@ -374,6 +375,10 @@ Partial Public Class Form1
 
     Public Function RISOVANIE1B(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String,
                                 ByRef starBlock As Object, ByRef Point() As Double) As Object
+        If BLOCK2023 = 0 Then
+            RISOVANIE10(Activdoc, T2, Gold, opora, starBlock, Point, Nothing, 0)
+            Return Nothing
+        End If
         Try
             Dim liniya = Activdoc.ModelSpace.AddLine(T2, Point)
             Try
