@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Data.SQLite
 
 ''' <summary>
-''' Стартовая форма. Берет настройки, открывает рабочую базу База\DatabaseLEPPRO.db и загружает
+''' Стартовая форма. Берет настройки, открывает рабочую базу DatabaseLEPPRO.db и загружает
 ''' таблицы Проект, Каталог, Опора, Стойка и Провод в наборы данных и в сетки 1-5 формы
 ''' Первоначальная_База, которые читают все остальные формы.
 ''' </summary>
@@ -59,15 +59,21 @@ Public Class Первоначальная
     End Sub
 
     ''' <summary>
-    ''' Настройки программы: папка базы (ПутьБД, "0" - папка База программы) и общие значения
+    ''' Настройки программы: папка базы (ПутьБД, "0" - папка TELREVAN\База в данных приложений
+    ''' пользователя, при первом запуске копия базы программы) и общие значения
     ''' Первоначальныенастройки через "^": стиль, округление, окна, шаблоны, подписи.
     ''' </summary>
     Public Sub Настройки()
-        PUTBAZASQLite = Application.StartupPath & "\База"
+        Dim своя As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "TELREVAN", "База")
+        PUTBAZASQLite = своя
         Try
             If My.Settings.ПутьБД <> "0" AndAlso My.Settings.ПутьБД <> "" Then PUTBAZASQLite = My.Settings.ПутьБД
         Catch ex As Exception
         End Try
+        If PUTBAZASQLite = своя AndAlso Not File.Exists(своя & "\DatabaseLEPPRO.db") Then
+            Directory.CreateDirectory(своя)
+            File.Copy(Application.StartupPath & "\База\DatabaseLEPPRO.db", своя & "\DatabaseLEPPRO.db")
+        End If
         SQLite_DB = "Data Source=" & PUTBAZASQLite & "\DatabaseLEPPRO.db"
         Try
             If My.Settings.Первоначальныенастройки <> "0" Then
