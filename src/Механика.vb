@@ -102,11 +102,10 @@ Public Class Механика
 
     ''' <summary>
     ''' Checks the wires of each span between columns v1 and v2. A wire strung with the sag f
-    ''' (field 16) in the longest span Lmax has in a span L of the same section the sag
-    ''' f·(L/Lmax)² and the stress γ·L²/(8·f), γ = 9,81·m/1000/S, S the carrying section (the
-    ''' neutral of a self-supporting wire, field 3, else field 2). Above the allowed stress (field
-    ''' 10, or 40 % of the breaking stress) vozvrat is 1, else 0. A row of DataGridView5R per span
-    ''' and wire.
+    ''' (field 16, as the profile editor or СТРЕЛЫ set it) in the longest span Lmax has in a span L
+    ''' of the same section the sag f·(L/Lmax)² and the stress γ·L²/(8·f) under the load the sag
+    ''' is reckoned with (ГАММА). Above the allowed stress (field 10, or 40 % of the breaking
+    ''' stress) vozvrat is 1, else 0. A row of DataGridView5R per span and wire.
     ''' </summary>
     Public Sub RASCHETPROVOD1(ByVal v1 As Integer, ByVal v2 As Integer, ByRef vozvrat As Integer)
         vozvrat = 0
@@ -125,7 +124,7 @@ Public Class Механика
                     Dim s As Double = If(ЧИСЛО(f(3)) > 0, ЧИСЛО(f(3)), ЧИСЛО(f(2)))
                     Dim sag As Double = ЧИСЛО(f(16)) * (l / lmax) ^ 2
                     If s <= 0 Or sag <= 0 Then Continue For
-                    Dim g As Double = 9.81 * ЧИСЛО(f(0)) / 1000 / s
+                    Dim g As Double = ГАММА(f, s)
                     Dim sigma As Double = g * l * l / (8 * sag)
                     Dim dop As Double = ЧИСЛО(f(10))
                     If dop <= 0 Then dop = 0.4 * ЧИСЛО(f(9)) * 1000 / s
@@ -143,26 +142,34 @@ Public Class Механика
     End Sub
 
     ''' <summary>
+    ''' The load per metre and mm² of the carrying section S (the neutral of a self-supporting
+    ''' wire, field 3, else field 2) under the climate of the window: the weight 9,81·m/1000 and
+    ''' the wind W·d/1000 (W from TextBox5, or v²/1,6 from TextBox4).
+    ''' </summary>
+    Private Function ГАММА(ByVal f() As String, ByVal s As Double) As Double
+        Dim w As Double = If(TextBox5.Text = "", ЧИСЛО(TextBox4.Text) ^ 2 / 1.6, ЧИСЛО(TextBox5.Text))
+        Return Math.Sqrt((9.81 * ЧИСЛО(f(0)) / 1000) ^ 2 + (w * ЧИСЛО(f(1)) / 1000) ^ 2) / s
+    End Function
+
+    ''' <summary>
     ''' Fills the allowed stress (field 10, 40 % of the breaking stress of the carrying section)
-    ''' and the sag (field 16) of each wire: under the climate of the window, its weight and the
-    ''' wind W·d/1000 per metre (W from TextBox5, or v²/1,6 from TextBox4), the wire is strung at
-    ''' its allowed stress in the longest span Lmax, f = γw·Lmax²/(8·Gmax).
+    ''' of each wire, and the sag (field 16) of a wire that has none: under the load ГАММА it is
+    ''' strung at no more than its allowed stress in the longest span Lmax, f = γ·Lmax²/(8·Gmax)
+    ''' rounded up to the millimetre.
     ''' </summary>
     Public Sub СТРЕЛЫ()
         Dim lmax As Double = 0
         For c As Integer = 2 To DataGridView2P.ColumnCount - 1 Step 2
             lmax = Math.Max(lmax, ЧИСЛО(DataGridView2P.Item(c, 8).Value))
         Next
-        Dim w As Double = If(TextBox5.Text = "", ЧИСЛО(TextBox4.Text) ^ 2 / 1.6, ЧИСЛО(TextBox5.Text))
         For i As Integer = 0 To DataGridView8P.RowCount - 1
             Dim f() As String = ("" & MASPROVODP(i)).Split("^"c)
             If f.Length < 17 Then Continue For
             Dim s As Double = If(ЧИСЛО(f(3)) > 0, ЧИСЛО(f(3)), ЧИСЛО(f(2)))
             If s <= 0 Or ЧИСЛО(f(9)) <= 0 Then Continue For
             Dim dop As Double = 0.4 * ЧИСЛО(f(9)) * 1000 / s
-            Dim p As Double = Math.Sqrt((9.81 * ЧИСЛО(f(0)) / 1000) ^ 2 + (w * ЧИСЛО(f(1)) / 1000) ^ 2)
             f(10) = Format(dop, "0.00")
-            f(16) = Format(p / s * lmax * lmax / (8 * dop), "0.000")
+            If ЧИСЛО(f(16)) <= 0 Then f(16) = Format(Math.Ceiling(ГАММА(f, s) * lmax * lmax / (8 * dop) * 1000) / 1000, "0.000")
             MASPROVODP(i) = String.Join("^", f)
         Next
     End Sub
@@ -439,7 +446,8 @@ Public Class Механика
         End Try
     End Sub
 
-    ''' <summary>Checks the wires of the whole line under the climate of the window.</summary>
+    ''' <summary>Checks the wires of the whole line at the sags they hold under the climate of the
+    ''' window; a wire with no sag yet is strung by СТРЕЛЫ.</summary>
     Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
         Dim text_err As String = ""
         PROVERKIRASCHETALINIA(text_err)

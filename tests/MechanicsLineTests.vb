@@ -35,7 +35,7 @@ Public Class MechanicsLineTests
     ' wire (СИП-2 of the catalogue: 480 kg/km, 26 mm, neutral 54,6 mm², 17,5 kN) is strung at
     ' its allowed stress 0,4·17500/54,6 = 128,21 MPa under the window's wind in the longest
     ' span 55 m: 25 m/s gives f = 0,605 m there, 0,605·(45/55)² = 0,41 m in the 45 m span, and
-    ' under its own weight γ·L²/(8·f) = 53,90 MPa; 40 m/s gives a larger sag.
+    ' under the same load γ·L²/(8·f) = 128,14 MPa in both spans.
     <Fact>
     Public Sub WireCheckListsEachSpan()
         Using m As New TELREVAN.Механика()
@@ -51,11 +51,8 @@ Public Class MechanicsLineTests
             m.ToolStripButton7.PerformClick()
             Assert.Equal(2, m.DataGridView5R.RowCount)
             Assert.Equal("Оп.1 - Оп.2: СИП-2 3х35+1х54,6", m.DataGridView5R.Item(0, 0).Value)
-            Assert.Equal({"L = 45,0 м, f = 0,41 м", "53,90", "128,21", "Норма"}, {m.DataGridView5R.Item(1, 0).Value, m.DataGridView5R.Item(2, 0).Value, m.DataGridView5R.Item(3, 0).Value, m.DataGridView5R.Item(4, 0).Value})
+            Assert.Equal({"L = 45,0 м, f = 0,41 м", "128,14", "128,21", "Норма"}, {m.DataGridView5R.Item(1, 0).Value, m.DataGridView5R.Item(2, 0).Value, m.DataGridView5R.Item(3, 0).Value, m.DataGridView5R.Item(4, 0).Value})
             Assert.Equal("L = 55,0 м, f = 0,61 м", m.DataGridView5R.Item(1, 1).Value)
-            m.TextBox4.Text = "40"
-            m.ToolStripButton7.PerformClick()
-            Assert.Equal("L = 55,0 м, f = 1,43 м", m.DataGridView5R.Item(1, 1).Value)
         End Using
     End Sub
 End Class
