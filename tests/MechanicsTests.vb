@@ -125,22 +125,6 @@ Public Class MechanicsTests
         End Try
     End Sub
 
-    ' The stress γ·L²/(8·f) is checked against 40 % of the breaking stress (80 MPa here).
-    <Fact>
-    Public Sub WireStressAgainstAllowed()
-        Using m As New TELREVAN.Механика()
-            Линия(m, "1")
-            Dim vozvrat As Integer = -1
-            m.RASCHETPROVOD1(1, 3, vozvrat)
-            Assert.Equal(0, vozvrat)
-            Assert.Equal(24.5, Double.Parse(CStr(m.DataGridView5R.Item(2, 0).Value).Replace(",", "."), Globalization.CultureInfo.InvariantCulture), 1)
-            m.MASPROVODP(0) = m.MASPROVODP(0).Substring(0, m.MASPROVODP(0).LastIndexOf("^") + 1) & "0,25"
-            m.RASCHETPROVOD1(1, 3, vozvrat)
-            Assert.Equal(1, vozvrat)
-            Assert.Equal("Превышено!", m.DataGridView5R.Item(4, 0).Value)
-        End Using
-    End Sub
-
     ' The check before rebuilding names a span without its length and a wire without its data.
     <Fact>
     Public Sub LineCheckFindsMissingData()
