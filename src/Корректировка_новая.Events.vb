@@ -303,7 +303,8 @@ Partial Public Class Корректировка_новая
     ''' <summary>
     ''' "Список линий!": the drawing's lines (the main window's ComboBox6) in the list of lines, as the
     ''' main window's right click opens it, with the pole's line (TextBox6V) checked; one line
-    ''' checked when its OK hides the list becomes the pole's line, which saving writes as its layer.
+    ''' checked when its OK hides the list becomes the line of the selected poles: their layer and
+    ''' field 10, which the 2023 pole keeps in its record.
     ''' </summary>
     Private Sub Button3V_Click(sender As Object, e As EventArgs) Handles Button3V.Click
         Линии.CheckedListBox1.Items.Clear()
@@ -319,7 +320,16 @@ Partial Public Class Корректировка_новая
         Dim spisok As Линии = sender
         If spisok.Visible Then Exit Sub
         RemoveHandler spisok.VisibleChanged, AddressOf Линии_VisibleChanged
-        If spisok.CheckedListBox1.CheckedItems.Count = 1 Then TextBox6V.Text = CStr(spisok.CheckedListBox1.CheckedItems(0))
+        If spisok.CheckedListBox1.CheckedItems.Count <> 1 Then Exit Sub
+        TextBox6V.Text = CStr(spisok.CheckedListBox1.CheckedItems(0))
+        For b As Integer = 1 To Kolvl
+            Try
+                masBLOCK2023(b, 10) = TextBox6V.Text
+                Blok(b, 51).Layer = TextBox6V.Text
+                If Form1.koffBL = 50 Then SOHRAN2023(Blok(b, 51), b)
+            Catch ex As Exception
+            End Try
+        Next
     End Sub
 
     ''' <summary>"Открыть БД" under the typical project and the pole grade: the catalogue editor.</summary>
