@@ -122,16 +122,16 @@ Public Class AsBuiltTests
     End Sub
     ' ЗАПОЛНИТЬ: the pole list opened from the project list ("Открыть файл") gets its editor (Timer3);
     ' the ticked line's poles, read from the drawing of the running CAD, fill its table, and the
-    ' document saved in Word holds them, with the type's name from the catalogue. An older pole holds
-    ' number and type in attribute 1; a pole the program draws now (Блок_ЛЭП_ПРО_Опора2023) holds the
-    ' number in attribute 6, the type in 5.
+    ' document saved in Word holds them, with the type's name from the catalogue, under every heading
+    ' but the remark. An older pole holds number and type in attribute 1; a pole the program draws now
+    ' (Блок_ЛЭП_ПРО_Опора2023) holds the number in attribute 6, the type in 5.
     <Theory>
     <InlineData("Блок_Опора_Нилед", "|{\LN-7}\PА1")>
     <InlineData("Блок_ЛЭП_ПРО_Опора2023", "|||||А1|N-7")>
     Public Sub FillWritesPolesOfTickedLineIntoOpenedDocument(block As String, attributes As String)
         Dim project As String = Папка()
         Dim doc As String = Path.Combine(project, "05 Ведомость опор ВЛ.docx")
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(AsBuiltTests).Assembly.Location), "Файлы", "Ведомость опор.docx"), doc)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(AsBuiltTests).Assembly.Location), "Файлы", "Ведомость опор ВЛ.docx"), doc)
         Dim dwg As String = Path.Combine(project, "Линия.dwg")
         Dim texts As String() = attributes.Split("|"c)
         File.WriteAllText(dwg, "TELREVAN CAD stand-in drawing" & vbLf & "ENTITY" & vbTab & "A1" & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=VL1" & vbTab & "Name=" & block & vbLf &
@@ -155,7 +155,8 @@ Public Class AsBuiltTests
         Using d = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(doc, False)
             Dim rows = d.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableRow).Select(Function(r) r.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableCell).Select(Function(c) c.InnerText).ToArray).ToList
             Assert.Equal({"1.", "VL1"}, rows(2).Take(2))
-            Assert.Equal({"7", "Концевая", "А1"}, {rows(3)(0), rows(3)(1), rows(3)(3)})
+            Assert.Equal({"7", "Концевая", "СВ95-3", "А1"}, rows(3).Take(4))
+            Assert.DoesNotContain("", rows(3).Take(rows(0).Length - 1))
         End Using
     End Sub
 End Class
