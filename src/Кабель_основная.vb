@@ -766,6 +766,53 @@ Partial Public Class Кабель_основная
         End Select
     End Sub
 
+    ''' <summary>
+    ''' The variants of a line of the project (MASSIVPAM, as the drawing's "ПРОЕКТ" gives it): the
+    ''' first fields of the six-value groups of the line's record.
+    ''' </summary>
+    Private Sub ВариантыЛинии(ByVal combo As ComboBox, ByVal линия As String)
+        combo.Items.Clear()
+        For Each zap As String In MASSIVPAM.Split("#")
+            Dim ras1() As String = zap.Split("^")
+            If ras1(0) = линия And ras1.Length > 1 Then
+                Dim ras2() As String = ras1(1).Split("*")
+                For n = 0 To ras2.Length \ 6 - 1
+                    combo.Items.Add(ras2(n * 6))
+                Next
+            End If
+        Next
+    End Sub
+
+    ''' <summary>The line name of the cable page: its menu lists the project's lines, as the other pages' names do.</summary>
+    Private Sub TextBox1_MouseDown(sender As Object, e As MouseEventArgs) Handles TextBox1.MouseDown
+        TextBox1m_MouseDown(sender, e)
+    End Sub
+
+    ''' <summary>A line of the project chosen in the menu of a line name becomes that name.</summary>
+    Private Sub ContextMenuStrip2_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip2.ItemClicked
+        If ContextMenuStrip2.SourceControl IsNot Nothing Then ContextMenuStrip2.SourceControl.Text = e.ClickedItem.Text
+    End Sub
+
+    ''' <summary>The route variants of the cable page (ComboBox4) are the variants of its line in the project; the first is chosen.</summary>
+    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
+        ВариантыЛинии(ComboBox4, TextBox1.Text)
+        If ComboBox4.Items.Count > 0 Then ComboBox4.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>
+    ''' The line of the element shown on the correction page: its route variants (ComboBox7), from
+    ''' the drawing's project, before the element's own variant is looked up among them.
+    ''' </summary>
+    Private Sub TextBox10_TextChanged(sender As Object, e As EventArgs) Handles TextBox10.TextChanged
+        Try
+            Dim proekt As String = ""
+            Activdoc.SummaryInfo.GetCustomByKey("ПРОЕКТ", proekt)
+            MASSIVPAM = proekt
+        Catch ex As Exception
+        End Try
+        ВариантыЛинии(ComboBox7, TextBox10.Text)
+    End Sub
+
     ''' <summary>The same for the coupling's variant (attribute 20 of a "Муфта"), applied by Button12.</summary>
     Private Sub ComboBox10_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox10.SelectedIndexChanged
         If SvoistvIZM <> 0 Or ComboBox10.SelectedIndex < 0 Then Exit Sub
@@ -825,10 +872,10 @@ Partial Public Class Кабель_основная
 
     ''' <summary>
     ''' "Нумерация точек КЛ": the points of the chosen line, the starts of its "Кабельная линия"
-    ''' blocks, are numbered again along the route from 1, with the building page's prefix, into
-    ''' attribute 0 as the building writes them. The route is followed from the block that starts
-    ''' at no other's end, each next block being the one that starts nearest the last one's end
-    ''' (a coupling or a crossing between them keeps its own number).
+    ''' and "Муфта" blocks, are numbered again along the route from 1, with the building page's
+    ''' prefix, into attribute 0 as the building writes them (one sequence, as the route editor
+    ''' sorts its rows). The route is followed from the block that starts at no other's end, each
+    ''' next block being the one that starts nearest the last one's end.
     ''' </summary>
     Private Sub ToolStripButton26_Click(sender As Object, e As EventArgs) Handles ToolStripButton26.Click
         Try
@@ -846,7 +893,7 @@ Partial Public Class Кабель_основная
         Dim bloki As New List(Of Object), nachala As New List(Of Double()), konzy As New List(Of Double())
         For Each ent In Activdoc.ModelSpace
             Try
-                If ent.ObjectName = "AcDbBlockReference" AndAlso ent.EffectiveName = "Кабельная линия" AndAlso ent.Layer = ComboBox6.Text AndAlso ent.Visible Then
+                If ent.ObjectName = "AcDbBlockReference" AndAlso (ent.EffectiveName = "Кабельная линия" OrElse ent.EffectiveName = "Муфта") AndAlso ent.Layer = ComboBox6.Text AndAlso ent.Visible Then
                     Dim p As Double() = ent.InsertionPoint, d = ent.GetDynamicBlockProperties
                     bloki.Add(ent)
                     nachala.Add(p)

@@ -24,8 +24,9 @@ Partial Class Кабель_проект2
     Public NAIMEN As String = ""
     Public MOZHNO As Integer
 
-    ' One page a list: lines, laying variants, chains/cables, and the specification of each laying
-    ' method (column 1 holds the name that ToolStripMenuItem7 opens in Редактор_траншеи).
+    ' ComboBox1 chooses the line; one page a list: lines, its laying variants, its chains/cables (and
+    ' whether the variant chosen in the variants' list lays them), and the specification of each laying
+    ' method of that variant (column 1 holds the name that ToolStripMenuItem7 opens in Редактор_траншеи).
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
@@ -54,9 +55,12 @@ Partial Class Кабель_проект2
             сетки(i).Columns(0).HeaderText = столбцы(i)(0)
             сетки(i).Columns(1).HeaderText = столбцы(i)(1)
             сетки(i).Columns(1).AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
+            сетки(i).Columns(0).ReadOnly = True
+            сетки(i).Columns(1).ReadOnly = i < 3
             page.Controls.Add(сетки(i))
             Me.TabControl1.TabPages.Add(page)
         Next
+        Me.DataGridView3.Columns.Add(New System.Windows.Forms.DataGridViewCheckBoxColumn() With {.HeaderText = "В выбранном варианте"})
         Me.DataGridView4.ContextMenuStrip = Me.ContextMenuStrip1
         Me.ContextMenuStrip1.Items.Add(Me.ToolStripMenuItem7)
         Me.ToolStripMenuItem7.Name = "ToolStripMenuItem7"
@@ -76,6 +80,7 @@ Partial Class Кабель_проект2
         '
         Me.ComboBox1.Dock = System.Windows.Forms.DockStyle.Top
         Me.ComboBox1.Name = "ComboBox1"
+        Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         '
         'TabControl1
         '

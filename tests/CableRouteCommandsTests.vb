@@ -147,8 +147,9 @@ Public Class CableRouteCommandsTests
         End Try
     End Sub
 
-    ' The correction page: a cable line selected in the CAD shows its route variant; another
-    ' variant chosen shows the apply button, which writes it into attribute 5 of the block.
+    ' The correction page: a cable line selected in the CAD shows its route variant among the
+    ' variants of its line in the drawing's "ПРОЕКТ"; another variant chosen shows the apply button,
+    ' which writes it into attribute 5 of the block.
     <Fact>
     Public Sub ChosenVariantIsWrittenIntoTheBlock()
         Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
@@ -161,7 +162,7 @@ Public Class CableRouteCommandsTests
             b.GetDynamicBlockProperties()(8).Value = "1) 1 Линия"
             k.Show()
             k.progIDstr = "AutoCAD.Application"
-            k.ComboBox7.Items.AddRange({"В1", "В2"})
+            doc.SummaryInfo.AddCustomInfo("ПРОЕКТ", "КЛ-2^В3*****^#КЛ-1^В1******В2*****^")
             k.TabControl1.SelectedIndex = 1
             WithPicks({"PICKFIRST " & CStr(b.Handle)},
                 Sub()
@@ -172,6 +173,7 @@ Public Class CableRouteCommandsTests
                     End While
                 End Sub)
             Assert.Equal("В1", k.ComboBox7.Text)
+            Assert.Equal({"В1", "В2"}, k.ComboBox7.Items.Cast(Of String)())
             k.ComboBox7.SelectedItem = "В2"
             Assert.True(k.Button8.Visible)
             k.Button8.PerformClick()
@@ -181,8 +183,8 @@ Public Class CableRouteCommandsTests
         End Try
     End Sub
 
-    ' "Нумерация точек КЛ": the points of the chosen line numbered again along the route with the
-    ' building page's prefix; with no line chosen, nothing is numbered.
+    ' "Нумерация точек КЛ": the points of the chosen line, couplings included, numbered again along
+    ' the route with the building page's prefix; with no line chosen, nothing is numbered.
     <Fact>
     Public Sub LinePointsNumberedAlongTheRoute()
         Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
@@ -194,9 +196,15 @@ Public Class CableRouteCommandsTests
             k.ComboBox1.SelectedIndex = 0
             WithPicks({"0,0", "100,0", "100,60", "160,60", ""}, Sub() k.ToolStripButton4.PerformClick())
             TELREVAN.My.MyProject.Forms.Кабель_меню.Close()
+            ' Two couplings, at the start and at the end of the route.
+            For Each m In {New Double() {-40, 0, 0}, New Double() {160, 60, 0}}
+                Dim mufta = doc.ModelSpace.InsertBlock(m, "Муфта", 1, 1, 1, 0)
+                mufta.Layer = "КЛ-1"
+                mufta.GetDynamicBlockProperties()(3).Value = 40.0
+            Next
             Dim bloki As New List(Of Object)
             For Each ent In doc.ModelSpace
-                If ent.ObjectName = "AcDbBlockReference" AndAlso ent.Name = "Кабельная линия" Then bloki.Add(ent) : ent.GetAttributes()(0).TextString = "9"
+                If ent.ObjectName = "AcDbBlockReference" AndAlso (ent.Name = "Кабельная линия" Or ent.Name = "Муфта") Then bloki.Add(ent) : ent.GetAttributes()(0).TextString = "9"
             Next
             k.TabControl1.SelectedIndex = 2
             Ответить("OK")
@@ -208,7 +216,7 @@ Public Class CableRouteCommandsTests
             Ответить("Yes")
             k.ToolStripButton26.PerformClick()
             Dim nomera = bloki.OrderBy(Function(b) CDbl(b.InsertionPoint(0)) + CDbl(b.InsertionPoint(1))).Select(Function(b) CStr(b.GetAttributes()(0).TextString)).ToArray()
-            Assert.Equal({"Т1", "Т2", "Т3"}, nomera)
+            Assert.Equal({"Т1", "Т2", "Т3", "Т4", "Т5"}, nomera)
         Finally
             k.Dispose()
         End Try

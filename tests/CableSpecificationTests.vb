@@ -27,8 +27,8 @@ Public Class CableSpecificationTests
         main.TabControl1.SelectedTab = main.TabPage2
         main.TabControl3.Visible = True
         main.TabControl3.SelectedTab = main.TabPage12
-        main.MASSIVPAM = "В1^Участок 1*Т-1****"
-        main.ComboBox7.Items.Add("В1")
+        main.MASSIVPAM = "КЛ-1^В1*Т-1****"
+        main.TextBox10.Text = "КЛ-1"
         main.ComboBox7.SelectedItem = "В1"
         main.Button29.PerformClick()
 

@@ -22,10 +22,12 @@ Public Class SettingsHelpTests
         Assert.True(TELREVAN.My.MyProject.Forms.Form20.Visible)
     End Sub
 
-    ' A chain and a line named and renamed through the dialog; a chain's duplicate name is refused
-    ' with a message and the dialog waits for another.
+    ' A line and its chains named and renamed through the dialog; a chain's duplicate name is
+    ' refused with a message and the dialog waits for another.
     <Fact>
     Public Sub NamesAreAddedRenamedAndDuplicatesRefused()
+        TELREVAN.My.MyProject.Forms.Кабель_основная.progIDstr = "AutoCAD.Application"
+        TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Add()
         Dim project = TELREVAN.My.MyProject.Forms.Кабель_проект2
         project.Show()
         Dim names As New Queue(Of String)
@@ -45,6 +47,8 @@ Public Class SettingsHelpTests
                                         Next
                                     End Sub
             answer.Start()
+            names.Enqueue("Л1")
+            project.ToolStripButton1.PerformClick()
             project.TabControl1.SelectedIndex = 2
             names.Enqueue("Ц1")
             project.ToolStripButton1.PerformClick()
@@ -54,8 +58,6 @@ Public Class SettingsHelpTests
             names.Enqueue("Ц3")
             project.ToolStripButton2.PerformClick()
             project.TabControl1.SelectedIndex = 0
-            names.Enqueue("Л1")
-            project.ToolStripButton1.PerformClick()
             names.Enqueue("Л2")
             project.ToolStripButton2.PerformClick()
         End Using

@@ -1,0 +1,101 @@
+' J4, the cable project window (Кабель_проект2, "Проект"): a line, its variants and chains named
+' there and a laying specification chosen are written into the drawing's "ПРОЕКТ", from which the
+' cable window lists the variants, lays a section in one and shows that variant's specification.
+Public Class CableProjectTests
+
+    Private Shared ReadOnly Папка As String = Path.GetDirectoryName(GetType(CableProjectTests).Assembly.Location)
+
+    Public Sub New()
+        AppDomain.CurrentDomain.SetData("DataDirectory", Папка)
+    End Sub
+
+    Private Shared Sub WithPicks(lines As String(), action As Action)
+        Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_picks_" & Guid.NewGuid().ToString("N") & ".txt")
+        IO.File.WriteAllLines(file, lines)
+        Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", file)
+        Try
+            action()
+        Finally
+            Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", Nothing)
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    ' "Добавить" on the page shown, the name typed into the name dialog as a user would.
+    Private Shared Sub Добавить(p As TELREVAN.Кабель_проект2, страница As Integer, имя As String)
+        p.TabControl1.SelectedIndex = страница
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each d In Application.OpenForms.OfType(Of TELREVAN.Кабель_проект_наименование)().ToArray()
+                                   t.Stop()
+                                   d.RichTextBox1.Text = имя
+                                   d.Button1.PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+        p.ToolStripButton1.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub VariantNamedInTheProjectReachesItsSpecification()
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Dim p = TELREVAN.My.MyProject.Forms.Кабель_проект2
+        Try
+            Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+            Dim doc As Object = app.Documents.Open(Path.Combine(Папка, "Файлы", "Шаблон_кабель.dwg"), True)
+            app.ActiveDocument = doc
+            k.Show()
+            k.progIDstr = "AutoCAD.Application"
+            Dim trench = k.Database1DataSet1.Tables("Траншея").NewRow()
+            trench(0) = 99 : trench(1) = "Т-1" : trench(2) = "Открытая траншея" : trench(5) = "0^0^0^0^0^0^^^^^^0^0^0"
+            trench(3) = "0@2@1@0@@Песок Карьер*1*2**м2**Подсыпка песком*1*Слой*"
+            k.Database1DataSet1.Tables("Траншея").Rows.Add(trench)
+
+            p.Show()
+            Добавить(p, 0, "КЛ-1")
+            Добавить(p, 1, "В1")
+            Добавить(p, 1, "В2")
+            Добавить(p, 2, "Ц1")
+            p.DataGridView2.CurrentCell = p.DataGridView2(1, 0)
+            p.DataGridView3(2, 0).Value = True
+            p.DataGridView4(1, 0).Value = "Т-1"
+            Dim proekt As String = ""
+            doc.SummaryInfo.GetCustomByKey("ПРОЕКТ", proekt)
+            Assert.Equal("КЛ-1^В1*Т-1*****В2*****^Ц1*1*0", proekt)
+            p.Close()
+
+            ' The cable page: a click into the line name reads the project, the name gives its variants.
+            GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k.TextBox1, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+            k.TextBox1.Text = "КЛ-1"
+            Assert.Equal({"В1", "В2"}, k.ComboBox4.Items.Cast(Of String)())
+            Assert.Equal("Ц1", k.DataGridView1.Item(1, 0).Value)
+            k.ComboBox1.SelectedIndex = 0
+            WithPicks({"0,0", "100,0", ""}, Sub() k.ToolStripButton4.PerformClick())
+            TELREVAN.My.MyProject.Forms.Кабель_меню.Close()
+            Dim b As Object = Nothing
+            For Each ent In doc.ModelSpace
+                If ent.ObjectName = "AcDbBlockReference" AndAlso ent.Name = "Кабельная линия" Then b = ent
+            Next
+
+            ' The correction page shows the section in В1; its specification: the trench's and the cable's.
+            k.TabControl1.SelectedIndex = 1
+            WithPicks({"PICKFIRST " & CStr(b.Handle)},
+                Sub()
+                    Dim limit = DateTime.Now.AddSeconds(10)
+                    While k.ComboBox7.Text <> "В1" AndAlso DateTime.Now < limit
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(20)
+                    End While
+                End Sub)
+            Assert.Equal({"В1", "В2"}, k.ComboBox7.Items.Cast(Of String)())
+            GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k.Button29, {EventArgs.Empty})
+            Dim spec = TELREVAN.My.MyProject.Forms.Кабель_спецификация
+            Dim rows = spec.DataGridView3.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value) & "|" & CStr(r.Cells(4).Value) & "|" & CStr(r.Cells(5).Value)).ToArray()
+            Assert.Equal({"Песок Карьер||м²", "Ц1|" & Format(100.0, "0.00") & "|м"}, rows)
+            spec.Close()
+        Finally
+            p.Dispose()
+            k.Dispose()
+        End Try
+    End Sub
+End Class
