@@ -783,14 +783,9 @@ Partial Public Class Кабель_основная
         Next
     End Sub
 
-    ''' <summary>The line name of the cable page: its menu lists the project's lines, as the other pages' names do.</summary>
+    ''' <summary>A click into the line name of the cable page reads the drawing's project, as the other pages' names do.</summary>
     Private Sub TextBox1_MouseDown(sender As Object, e As MouseEventArgs) Handles TextBox1.MouseDown
         TextBox1m_MouseDown(sender, e)
-    End Sub
-
-    ''' <summary>A line of the project chosen in the menu of a line name becomes that name.</summary>
-    Private Sub ContextMenuStrip2_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip2.ItemClicked
-        If ContextMenuStrip2.SourceControl IsNot Nothing Then ContextMenuStrip2.SourceControl.Text = e.ClickedItem.Text
     End Sub
 
     ''' <summary>The route variants of the cable page (ComboBox4) are the variants of its line in the project; the first is chosen.</summary>

@@ -76,8 +76,12 @@ Public Class CableProjectTests
             For Each ent In doc.ModelSpace
                 If ent.ObjectName = "AcDbBlockReference" AndAlso ent.Name = "Кабельная линия" Then b = ent
             Next
+            Dim truba = doc.ModelSpace.InsertBlock(New Double() {20, 0, 0}, "Труба", 1, 1, 1, 0)
+            truba.Layer = "КЛ-1"
+            truba.GetAttributes()(3).TextString = "%%C110"
+            truba.GetDynamicBlockProperties()(0).Value = 30.0
 
-            ' The correction page shows the section in В1; its specification: the trench's and the cable's.
+            ' The correction page shows the section in В1; its specification: the trench's, the cable's and the pipe's on it.
             k.TabControl1.SelectedIndex = 1
             WithPicks({"PICKFIRST " & CStr(b.Handle)},
                 Sub()
@@ -91,7 +95,7 @@ Public Class CableProjectTests
             GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k.Button29, {EventArgs.Empty})
             Dim spec = TELREVAN.My.MyProject.Forms.Кабель_спецификация
             Dim rows = spec.DataGridView3.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value) & "|" & CStr(r.Cells(4).Value) & "|" & CStr(r.Cells(5).Value)).ToArray()
-            Assert.Equal({"Песок Карьер||м²", "Ц1|" & Format(100.0, "0.00") & "|м"}, rows)
+            Assert.Equal({"Песок Карьер||м²", "Ц1|" & Format(100.0, "0.00") & "|м", "Труба Ø110|" & Format(30.0, "0.00") & "|м"}, rows)
             spec.Close()
         Finally
             p.Dispose()
