@@ -547,7 +547,7 @@ Partial Public Class Form2
     ''' column 1 shows the wire in the catalogue; the one in column 3 ("Удалить провод") removes it.
     ''' </summary>
     Private Sub DataGridView3_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView3.CellClick
-        If e.RowIndex < 0 Then Exit Sub
+        If e.RowIndex < 0 Or Control.MouseButtons = MouseButtons.Right Then Exit Sub
         Try
             If e.ColumnIndex = 0 Then
                 DataGridView3.CurrentCell = DataGridView3(0, e.RowIndex)
@@ -560,6 +560,27 @@ Partial Public Class Form2
             If e.ColumnIndex = 3 Then UDALITPROVOD(e.RowIndex)
         Catch ex As Exception
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' A right click opens the menu of the cell's column ("Добавить цепь", "Удалить цепь"); the grid
+    ''' under Mono doesn't show it itself, and its wire list, while edited, drops down on any button.
+    ''' </summary>
+    Private Sub DataGridView3_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView3.CellMouseClick
+        If e.Button <> MouseButtons.Right Or e.ColumnIndex < 0 Or Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        DataGridView3.Columns(e.ColumnIndex).ContextMenuStrip?.Show(Cursor.Position)
+    End Sub
+
+    Private Sub DataGridView3_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView3.EditingControlShowing
+        RemoveHandler e.Control.MouseDown, AddressOf SpisokProvoda_MouseDown
+        AddHandler e.Control.MouseDown, AddressOf SpisokProvoda_MouseDown
+    End Sub
+
+    Private Sub SpisokProvoda_MouseDown(sender As Object, e As MouseEventArgs)
+        If e.Button <> MouseButtons.Right Or Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        CType(sender, ComboBox).DroppedDown = False
+        rr1 = DataGridView3.CurrentCell.RowIndex
+        DataGridView3.Columns(DataGridView3.CurrentCell.ColumnIndex).ContextMenuStrip?.Show(Cursor.Position)
     End Sub
 
     ''' <summary>"Удалить цепь": the wire of the row clicked last (rr1); "Добавить цепь" adds one with Button26.</summary>

@@ -150,11 +150,13 @@ Partial Public Class Form2
                             Provod2(ent, m(20), m(5), ent.GetDynamicBlockProperties(5).value, m(3), m(17), m(12), m(40))
                         Else
                             Provod1(ent.GetAttributes, ent.GetDynamicBlockProperties, ent)
-                            ' An older pole: number and mark in attribute 1 ("{\LN-1}\PА1"), specification in 7.
+                            ' An older pole: number and mark in attribute 1 ("{\LN-1}\PА1"), specification in 7, the
+                            ' rest in the attributes Form1 writes for the fields the 2023 row takes (8, 9, 13, 17, 16).
                             Dim a = ent.GetAttributes, t As String = a(1).TextString
                             Dim nom As String = t.Remove(t.IndexOf("\P")).Replace("{\L", "").Replace("}", "").Replace("%%U", "")
                             Dim p As Integer = nom.IndexOfAny("0123456789".ToCharArray())
-                            DataGridView100.Rows.Add(True, nom.Substring(0, p), nom.Substring(p), Nothing, a(7).TextString, "", t.Substring(t.IndexOf("\P") + 2), "", "", "", ent.Handle)
+                            DataGridView100.Rows.Add(True, nom.Substring(0, p), nom.Substring(p), Nothing, a(7).TextString, a(8).TextString, t.Substring(t.IndexOf("\P") + 2), a(9).TextString, "", "", ent.Handle, Nothing, a(17).TextString, a(16).TextString)
+                            DataGridView100(7, DataGridView100.RowCount - 1).Tag = a(13).TextString
                         End If
                     Catch ex As Exception
                         stopmt = stopmt + "На линии: " + line + " не прочитана опора " + CStr(ent.Handle) + vbCr

@@ -249,6 +249,13 @@ Public Class Спецификация
                         End If
                         If KofOB = 0 Then kn.masBLOCK2023(k, 17) = pr
                         If Form1.koffBL = 50 Then kn.SOHRAN2023(kn.Blok(k, 51), k)
+                        If Form1.koffBL = 5 Then
+                            ' The older pole keeps them in its attributes, where Form1 writes them.
+                            Dim a = kn.Blok(k, 52)
+                            a(7).TextString = mp : a(17).TextString = mpg : a(16).TextString = mvn
+                            If KofDOP = 0 Then a(8).TextString = otv : a(9).TextString = oa
+                            If KofOB = 0 Then a(13).TextString = pr
+                        End If
                     Next
                 End If
         End Select

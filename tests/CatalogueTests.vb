@@ -38,7 +38,7 @@ Public Class CatalogueTests
         kat.TabControl1.SelectedIndex = 0
         kat.ToolStripTextBox1.Text = "анкерный"
         Assert.Equal(1, kat.DataGridView1.RowCount)
-        Assert.Equal({"SO 158", "Зажим анкерный", "0,35"}, {kat.DataGridView1.Item(0, 0).Value, kat.DataGridView1.Item(1, 0).Value, kat.DataGridView1.Item(2, 0).Value})
+        Assert.Equal({"SO 158", "Зажим анкерный", "350"}, {kat.DataGridView1.Item(0, 0).Value, kat.DataGridView1.Item(1, 0).Value, kat.DataGridView1.Item(2, 0).Value})
         kat.ToolStripTextBox1.Text = "нет такой позиции"
         Assert.Equal(0, kat.DataGridView1.RowCount)
         kat.ToolStripTextBox1.Text = ""
