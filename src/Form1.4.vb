@@ -36,7 +36,7 @@ Partial Public Class Form1
                         ' Under AutoCAD a failed GetActiveObject is not caught here. It reaches
                         ' the outer catch, which hides and clears the panel, whereas the other two
                         ' progIDs just end the tick.
-                        AcadApp = System.Runtime.InteropServices.Marshal.
+                        AcadApp = Marshal.
                         GetActiveObject(progIDstr)
                         Activdoc = AcadApp.ActiveDocument
                         Try
@@ -53,7 +53,7 @@ Partial Public Class Form1
 
                     If progIDstr = "NanoCAD.Application" Then
                         Try
-                            AcadApp = System.Runtime.InteropServices.Marshal.
+                            AcadApp = Marshal.
                             GetActiveObject(progIDstr)
                             Activdoc = AcadApp.ActiveDocument
                         Catch
@@ -71,7 +71,7 @@ Partial Public Class Form1
 
                     If progIDstr = "BricscadApp.AcadApplication" Then
                         Try
-                            AcadApp = System.Runtime.InteropServices.Marshal.
+                            AcadApp = Marshal.
                             GetActiveObject(progIDstr)
                             Activdoc = AcadApp.ActiveDocument
                         Catch

@@ -190,9 +190,13 @@ Partial Public Class Form1
         Спецификация_абонент.Show()
     End Sub
 
-    ''' <summary>The main window ends the program.</summary>
+    ''' <summary>
+    ''' The main window ends the program, whatever windows are open: the program's loop ends without
+    ''' closing them one by one, which some refuse (they only hide) and others can't bear (their
+    ''' closing calls on windows already closed).
+    ''' </summary>
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then Application.Exit()
+        If e.CloseReason = CloseReason.UserClosing Then Application.ExitThread()
     End Sub
 
     ''' <summary>

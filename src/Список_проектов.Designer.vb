@@ -63,7 +63,7 @@ Partial Class Список_проектов
         Me.Controls.Add(Me.CheckBox1)
         Me.Controls.Add(Me.Button1)
         Me.Name = "Список_проектов"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Список проектов"
         CType(Me.DataGridView10, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)

@@ -68,11 +68,12 @@ Namespace TELREVAN.CadStub
                 End If
             End Set
         End Property
+        ' The CAD's window fills the screen's working area.
         Public Property WindowState As Integer
-        Public Property WindowLeft As Integer
-        Public Property WindowTop As Integer
-        Public Property Width As Integer = 1024
-        Public Property Height As Integer = 768
+        Public Property WindowLeft As Integer = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Left
+        Public Property WindowTop As Integer = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Top
+        Public Property Width As Integer = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
+        Public Property Height As Integer = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height
 
         Public ReadOnly Property Preferences As CadPreferences
             Get
