@@ -172,11 +172,13 @@ Partial Public Class Form1
                                 sohr = 0   ' Это вставка одного блока ЛЭП
                                 ' EffectiveName is used because a dynamic block reference gets an
                                 ' anonymous name once a property changes, and it must still match
-                                ' the pole block name.
+                                ' the pole block name (the program inserts the older pole as
+                                ' Блок_Опора_Нилед).
                                 If Obekt4.ObjectName = "AcDbBlockReference" Then
-                                    If Obekt4.EffectiveName = "Блок_Опора_Talrivio" Then
+                                    If Obekt4.EffectiveName = "Блок_Опора_Talrivio" Or Obekt4.EffectiveName = "Блок_Опора_Нилед" Then
                                         TabControl1.TabPages(1).Text = "Корректировка - 1 шт."
                                         kolBLOK = 1
+                                        koffBL = 5 : varAttributesBlPAM = Obekt5 ' the older pole, as the grids' handlers take it (Form1.Grid3)
                                         'проверяем кейс
                                         Try
                                             Dim Array2 = Nothing
@@ -1810,7 +1812,7 @@ Partial Public Class Form1
 
                                         'Клик по объекту "Опора"
                                         If Obekt4.ObjectName = "AcDbBlockReference" Then
-                                            If Obekt4.EffectiveName = "Блок_Опора_Talrivio" Then
+                                            If Obekt4.EffectiveName = "Блок_Опора_Talrivio" Or Obekt4.EffectiveName = "Блок_Опора_Нилед" Then
                                                 PERFEKS += 1
 
                                                 ' Handles are joined with "^". The joined text is

@@ -999,7 +999,7 @@ Partial Public Class Form1
         Me.Column8.Name = "Column8"
         Me.DataGridViewImageColumn7.Name = "DataGridViewImageColumn7"
         Me.Button13.Name = "Button13"
-        Me.Button13.Text = "Применить"
+        Me.Button13.Text = "Выделить и показать"
         Me.TabPage13.Name = "TabPage13"
         Me.TabPage13.Text = "Абоненты"
         Me.DataGridView5.Name = "DataGridView5"
@@ -1761,7 +1761,7 @@ Partial Public Class Form1
         Me.DataGridView4.Location = New System.Drawing.Point(6, 162)
         Me.DataGridView4.Size = New System.Drawing.Size(520, 150)
         Me.Button13.Location = New System.Drawing.Point(6, 318)
-        Me.Button13.Size = New System.Drawing.Size(110, 26)
+        Me.Button13.Size = New System.Drawing.Size(140, 26)
         Me.DataGridView5.Location = New System.Drawing.Point(6, 6)
         Me.DataGridView5.Size = New System.Drawing.Size(520, 150)
         Me.Button14.Location = New System.Drawing.Point(6, 162)

@@ -46,9 +46,12 @@ Public Class ToastForm
         Timer1.Start()
     End Sub
 
+    ' Время вышло: сообщение скрывается. Пока другое окно открыто модально (InputBox точки), Mono
+    ' не закрывает отключённую форму, и попытка повторяется на следующем тике.
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
-        Timer1.Stop()
+        Me.Hide()
         Me.Close()
+        If Me.IsDisposed Then Timer1.Stop()
     End Sub
 
     Private Sub Label1_Click(sender As Object, e As EventArgs) Handles Label1.Click
