@@ -36,7 +36,7 @@ Partial Public Class Form1
                         ' Under AutoCAD a failed GetActiveObject is not caught here. It reaches
                         ' the outer catch, which hides and clears the panel, whereas the other two
                         ' progIDs just end the tick.
-                        AcadApp = System.Runtime.InteropServices.Marshal.
+                        AcadApp = Marshal.
                         GetActiveObject(progIDstr)
                         Activdoc = AcadApp.ActiveDocument
                         Try
@@ -53,7 +53,7 @@ Partial Public Class Form1
 
                     If progIDstr = "NanoCAD.Application" Then
                         Try
-                            AcadApp = System.Runtime.InteropServices.Marshal.
+                            AcadApp = Marshal.
                             GetActiveObject(progIDstr)
                             Activdoc = AcadApp.ActiveDocument
                         Catch
@@ -71,7 +71,7 @@ Partial Public Class Form1
 
                     If progIDstr = "BricscadApp.AcadApplication" Then
                         Try
-                            AcadApp = System.Runtime.InteropServices.Marshal.
+                            AcadApp = Marshal.
                             GetActiveObject(progIDstr)
                             Activdoc = AcadApp.ActiveDocument
                         Catch
@@ -172,11 +172,13 @@ Partial Public Class Form1
                                 sohr = 0   ' Это вставка одного блока ЛЭП
                                 ' EffectiveName is used because a dynamic block reference gets an
                                 ' anonymous name once a property changes, and it must still match
-                                ' the pole block name.
+                                ' the pole block name (the program inserts the older pole as
+                                ' Блок_Опора_Нилед).
                                 If Obekt4.ObjectName = "AcDbBlockReference" Then
-                                    If Obekt4.EffectiveName = "Блок_Опора_Talrivio" Then
+                                    If Obekt4.EffectiveName = "Блок_Опора_Talrivio" Or Obekt4.EffectiveName = "Блок_Опора_Нилед" Then
                                         TabControl1.TabPages(1).Text = "Корректировка - 1 шт."
                                         kolBLOK = 1
+                                        koffBL = 5 : varAttributesBlPAM = Obekt5 ' the older pole, as the grids' handlers take it (Form1.Grid3)
                                         'проверяем кейс
                                         Try
                                             Dim Array2 = Nothing
@@ -1810,7 +1812,7 @@ Partial Public Class Form1
 
                                         'Клик по объекту "Опора"
                                         If Obekt4.ObjectName = "AcDbBlockReference" Then
-                                            If Obekt4.EffectiveName = "Блок_Опора_Talrivio" Then
+                                            If Obekt4.EffectiveName = "Блок_Опора_Talrivio" Or Obekt4.EffectiveName = "Блок_Опора_Нилед" Then
                                                 PERFEKS += 1
 
                                                 ' Handles are joined with "^". The joined text is
