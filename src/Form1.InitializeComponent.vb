@@ -2051,6 +2051,9 @@ Partial Public Class Form1
         Me.ComboBox1.ContextMenuStrip = Me.ContextMenuStrip5
         Me.TextBox1.ContextMenuStrip = Me.ContextMenuStrip100
         Me.TextBox6.ContextMenuStrip = Me.ContextMenuStrip101
+        ' Mono gives a text box its own edit menu, which would stand before the menu strip.
+        Me.TextBox1.ContextMenu = Nothing
+        Me.TextBox6.ContextMenu = Nothing
         Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TabPage1.AutoScroll = True
         Me.TabPage2.AutoScroll = True

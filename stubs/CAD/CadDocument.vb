@@ -35,7 +35,7 @@ Namespace TELREVAN.CadStub
         ''' </summary>
         Public ReadOnly Property PickfirstSelectionSet As CadSelectionSet
             Get
-                Dim picked = CadUtility.Selection(Function(h) _handles.ContainsKey(h))
+                Dim picked = CadUtility.Selection(AddressOf Holds)
                 If picked IsNot Nothing Then
                     _pickfirst.Clear()
                     _pickfirst.AddItems(picked.Select(Function(h) HandleToObject(h)).ToArray)
@@ -95,6 +95,10 @@ Namespace TELREVAN.CadStub
                 Throw New COMException("Неверный дескриптор объекта: " & handle)
             End If
             Return ent
+        End Function
+
+        Friend Function Holds(handle As String) As Boolean
+            Return _handles.ContainsKey(handle)
         End Function
 
         Friend Function Register(ent As CadEntity, Optional handle As String = Nothing) As CadEntity

@@ -102,13 +102,16 @@ Namespace TELREVAN.CadStub
             Take(found, filterType, filterData)
         End Sub
 
-        ''' <summary>The entities a person picks: handles, from the picks file or a dialog.</summary>
+        ''' <summary>
+        ''' The entities a person picks: handles, from the picks file or a dialog. A handle that the
+        ''' drawing doesn't hold is a pick that selects nothing, as in the CAD.
+        ''' </summary>
         Public Sub SelectOnScreen(Optional filterType As Object = Nothing, Optional filterData As Object = Nothing)
             Dim answer = CadUtility.Answer("Выберите объекты (дескрипторы через пробел)")
             Dim picked As New List(Of CadEntity)
             If answer IsNot Nothing Then
                 For Each h In answer.Split({" "c, ","c, ";"c}, StringSplitOptions.RemoveEmptyEntries)
-                    picked.Add(_doc.HandleToObject(h))
+                    If _doc.Holds(h) Then picked.Add(_doc.HandleToObject(h))
                 Next
             End If
             Take(picked, filterType, filterData)

@@ -1,7 +1,8 @@
 ' Part of the CAD stand-in: the person at the screen. A CAD that the program makes visible shows
-' this small window; it lists the open drawings (a click makes one active), saves the chosen one
-' (CadDocument.Save) and selects in it (its pickfirst set, answered as a pick: handles, an empty
-' answer clears), as the user does in the CAD. Not the CAD's own window.
+' this small window; it lists the open drawings (a click makes one active), opens a drawing file
+' and makes it the active one (the file chosen in a dialog, or the next line of the picks file),
+' saves the chosen one (CadDocument.Save) and selects in it (its pickfirst set, answered as a pick:
+' handles, an empty answer clears), as the user does in the CAD. Not the CAD's own window.
 Imports System.Windows.Forms
 
 Namespace TELREVAN.CadStub
@@ -18,6 +19,8 @@ Namespace TELREVAN.CadStub
             Size = New Drawing.Size(360, 160)
             Dim button As New Button With {.Text = "Сохранить", .Dock = DockStyle.Bottom}
             AddHandler button.Click, Sub() If _list.SelectedItem IsNot Nothing Then CType(_list.SelectedItem, CadDocument).Save()
+            Dim open As New Button With {.Text = "Открыть", .Dock = DockStyle.Bottom}
+            AddHandler open.Click, Sub() OpenDrawing()
             Dim pick As New Button With {.Text = "Выбрать", .Dock = DockStyle.Bottom}
             AddHandler pick.Click, Sub() If _list.SelectedItem IsNot Nothing Then [Select](CType(_list.SelectedItem, CadDocument).PickfirstSelectionSet)
             AddHandler _list.Click, Sub() If _list.SelectedItem IsNot Nothing Then CType(_list.SelectedItem, CadDocument).Activate()
@@ -25,12 +28,31 @@ Namespace TELREVAN.CadStub
             Controls.Add(_list)
             Controls.Add(button)
             Controls.Add(pick)
+            Controls.Add(open)
             Fill()
         End Sub
 
         Private Shared Sub [Select](pickfirst As CadSelectionSet)
             pickfirst.Clear()
             pickfirst.SelectOnScreen()
+        End Sub
+
+        ' The drawing file the person chooses; Documents.Open makes it the active drawing.
+        Private Sub OpenDrawing()
+            Dim file As String
+            If String.IsNullOrEmpty(Environment.GetEnvironmentVariable(CadUtility.PicksVariable)) Then
+                Using dialog As New OpenFileDialog With {.Filter = "Чертежи (*.dwg)|*.dwg|Все файлы|*.*"}
+                    file = If(dialog.ShowDialog(Me) = DialogResult.OK, dialog.FileName, Nothing)
+                End Using
+            Else
+                file = CadUtility.Answer("Откройте чертёж (путь к файлу)")
+            End If
+            Try
+                If file IsNot Nothing Then _app.Documents.Open(file)
+            Catch ex As Runtime.InteropServices.COMException
+                MessageBox.Show(ex.Message, "CAD")
+            End Try
+            Fill()
         End Sub
 
         Private Sub Fill()
