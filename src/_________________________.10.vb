@@ -248,6 +248,9 @@ Partial Public Class ПрофильГНБ_корректировка
                                     End If
                                 End If
                                 If ent.Item(i).ObjectName = "AcDbBlockReference" Then
+                                    ' The template's entry rod, from which the bore is laid, starts
+                                    ' where the ground starts: at the moved start point.
+                                    If ent.Item(i).EffectiveName = "Скважина ГНБ" Then ent.Item(i).Insertionpoint = point_1
                                     If ent.Item(i).EffectiveName = "Сетка ГНБ" Then
                                         Dim [SET] As Object = ent.Item(i)
                                         DynamicBlockProps = [SET].GetDynamicBlockProperties
