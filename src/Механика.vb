@@ -57,8 +57,10 @@ Public Class Механика
     ''' </summary>
     Public Sub OBNOVITRASCHET()
         Try
-            DataGridView1P.Item(stolbec, 5).Tag = PROVOD1
-            If PROVOD2 <> "" And stolbec + 2 < DataGridView1P.ColumnCount Then DataGridView1P.Item(stolbec + 2, 5).Tag = PROVOD2
+            For Each grid As DataGridView In {DataGridView1P, DataGridView2P}
+                grid.Item(stolbec, 5).Tag = PROVOD1
+                If PROVOD2 <> "" And stolbec + 2 < grid.ColumnCount Then grid.Item(stolbec + 2, 5).Tag = PROVOD2
+            Next
             While DataGridView5R.RowCount <= rr
                 DataGridView5R.Rows.Add()
             End While
@@ -105,7 +107,9 @@ Public Class Механика
     ''' (field 16, as the profile editor or СТРЕЛЫ set it) in the longest span Lmax has in a span L
     ''' of the same section the sag f·(L/Lmax)² and the stress γ·L²/(8·f) under the load the sag
     ''' is reckoned with (ГАММА). Above the allowed stress (field 10, or 40 % of the breaking
-    ''' stress) vozvrat is 1, else 0. A row of DataGridView5R per span and wire.
+    ''' stress) vozvrat is 1, else 0. A row of DataGridView5R per span and wire; the span's first
+    ''' pole column gets the stresses (rows 19, 21 … 29) and loads (20 … 30) of its wires, "^"-joined,
+    ''' one pair per mode of ComboBox50P, that the profile editor draws the sag curves from.
     ''' </summary>
     Public Sub RASCHETPROVOD1(ByVal v1 As Integer, ByVal v2 As Integer, ByRef vozvrat As Integer)
         vozvrat = 0
@@ -118,6 +122,7 @@ Public Class Механика
             For c As Integer = Math.Max(v1, 1) To Math.Min(v2, DataGridView2P.ColumnCount - 1)
                 If c Mod 2 = 1 Then Continue For
                 Dim l As Double = ЧИСЛО(DataGridView2P.Item(c, 8).Value)
+                Dim sig(DataGridView8P.RowCount - 1), gam(DataGridView8P.RowCount - 1) As String
                 For i As Integer = 0 To DataGridView8P.RowCount - 1
                     Dim f() As String = ("" & MASPROVODP(i)).Split("^"c)
                     If f.Length < 17 Or l <= 0 Then Continue For
@@ -126,6 +131,7 @@ Public Class Механика
                     If s <= 0 Or sag <= 0 Then Continue For
                     Dim g As Double = ГАММА(f, s)
                     Dim sigma As Double = g * l * l / (8 * sag)
+                    sig(i) = CStr(sigma) : gam(i) = CStr(g)
                     Dim dop As Double = ЧИСЛО(f(10))
                     If dop <= 0 Then dop = 0.4 * ЧИСЛО(f(9)) * 1000 / s
                     Dim r As Integer = DataGridView5R.Rows.Add()
@@ -135,6 +141,10 @@ Public Class Механика
                     DataGridView5R.Item(3, r).Value = Format(dop, "0.00")
                     DataGridView5R.Item(4, r).Value = If(sigma > dop, "Превышено!", "Норма")
                     If sigma > dop Then vozvrat = 1
+                Next
+                For r As Integer = 19 To 29 Step 2
+                    DataGridView2P.Item(c - 1, r).Value = String.Join("^", sig)
+                    DataGridView2P.Item(c - 1, r + 1).Value = String.Join("^", gam)
                 Next
             Next
         Catch ex As Exception
