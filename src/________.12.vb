@@ -214,9 +214,9 @@ Partial Public Class Редактор
                 For Each ent As Object In ent3  'Собираем все примитивы
                     If ent.ObjectName = "AcDbBlockReference" Then
                         ' EffectiveName is compared rather than Name, so dynamic block references
-                        ' with anonymous names still match. Only these two block names count as
-                        ' poles.
-                        If ent.EffectiveName = "Блок_Опора_Talrivio" Or ent.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023" Then
+                        ' with anonymous names still match. The older pole, which the program
+                        ' inserts as Блок_Опора_Нилед, and the 2023 pole count as poles.
+                        If ent.EffectiveName = "Блок_Опора_Talrivio" Or ent.EffectiveName = "Блок_Опора_Нилед" Or ent.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023" Then
                             Try
                                 BROBRO += 1
                                 ' Layers whose name contains "#" are never offered. A layer
