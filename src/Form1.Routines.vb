@@ -624,15 +624,26 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Compares the shown pole with its block: when the block's number or mark was changed in the
-    ''' drawing, the boxes show the drawing's values.
+    ''' Compares the shown pole with its block: when the block's number, mark or project was changed
+    ''' in the drawing, TextBox2, ComboBox4 and ComboBox3 show the drawing's values, read as Timer1
+    ''' reads them. koff = 1 (the tick keeps it until its end) stops TextBox2 writing them back.
     ''' </summary>
     Sub PROVIZM()
         Try
-            Dim blok = Activdoc.HandleToObject(Obhandle)
-            Dim atr = blok.GetAttributes
-            If НомОпоры.Text <> atr(1).TextString Then НомОпоры.Text = atr(1).TextString
-            If МаркаОпоры.Text <> atr(2).TextString Then МаркаОпоры.Text = atr(2).TextString
+            Dim atr = Activdoc.HandleToObject(Obhandle).GetAttributes
+            Dim adr As String = atr(1).TextString
+            Do While adr.Contains("\W")
+                adr = adr.Remove(adr.IndexOf("\W"), If(adr.Contains(";"), adr.IndexOf(";"), adr.IndexOf("}")) - adr.IndexOf("\W") + 1)
+            Loop
+            Dim nomer As String = adr.Substring(0, adr.IndexOf("\P")).Replace("{\L", "").Replace("}", "").Replace("%%U", "")
+            If PEREKL = 0 Then nomer = nomer.Replace("Отв. №", "")
+            Dim marka As String = atr(1).TextString.Remove(0, atr(1).TextString.IndexOf("\P") + 2)
+            If TextBox2.Text <> nomer Or ComboBox4.Text <> marka Or ComboBox3.Text <> atr(2).TextString Then
+                koff = 1
+                ComboBox3.Text = atr(2).TextString
+                ComboBox4.Text = marka
+                TextBox2.Text = nomer
+            End If
         Catch ex As Exception
         End Try
     End Sub
