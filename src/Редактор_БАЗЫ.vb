@@ -18,23 +18,9 @@ Partial Public Class Редактор_БАЗЫ
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Mono leaves the byte() fields (photos) out when it builds the columns of a loaded table and
-    ''' builds them again when the grid is shown, so the columns the comparison indexes would
-    ''' shift: each photo column is put back after the field that comes before it in the table.
-    ''' </summary>
+    ' Mono leaves the photo columns out of a loaded table: Первоначальная_База.СтолбцыНаМесто puts them back.
     Private Sub Фото_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DataGridView20.DataBindingComplete, DataGridView30.DataBindingComplete, DataGridView40.DataBindingComplete, DataGridView50.DataBindingComplete
-        Dim grid As DataGridView = CType(sender, DataGridView)
-        Dim table As DataTable = TryCast(grid.DataSource, DataTable)
-        If table Is Nothing Then Exit Sub
-        For Each c As DataColumn In table.Columns
-            If c.DataType IsNot GetType(Byte()) Then Continue For
-            Dim prev As String = If(c.Ordinal = 0, Nothing, table.Columns(c.Ordinal - 1).ColumnName)
-            Dim col As DataGridViewColumn = If(grid.Columns.Contains(c.ColumnName), grid.Columns(c.ColumnName), New DataGridViewImageColumn With {.Name = c.ColumnName, .DataPropertyName = c.ColumnName, .HeaderText = c.ColumnName})
-            If col.Index >= 0 AndAlso col.Index = If(prev Is Nothing, 0, grid.Columns(prev).Index + 1) Then Continue For
-            If col.Index >= 0 Then grid.Columns.Remove(col)
-            grid.Columns.Insert(If(prev Is Nothing, 0, grid.Columns(prev).Index + 1), col)
-        Next
+        Первоначальная_База.СтолбцыНаМесто(CType(sender, DataGridView))
     End Sub
 
     Private Shared ReadOnly ПустоеИзображение As New Bitmap(1, 1)
