@@ -265,13 +265,22 @@ HideProgress:
         ToolStripProgressBar1.Value = 0
     End Sub
 
+    ''' <summary>The combo shows the theme the start read, and the form takes its colours.</summary>
+    Private Sub Первоначальная_настройки_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ComboBox2.SelectedIndex = Первоначальная.STILLEPRPO
+    End Sub
+
     ''' <summary>
     ''' Index 0, 1 and 2 select the green, gray and red themes. Any other index, such as -1, only
-    ''' stores the value and leaves the colours as they are.
+    ''' stores the value and leaves the colours as they are. The index is saved as field 0 of
+    ''' Первоначальныенастройки, which the next start reads.
     ''' </summary>
     Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
         Try
             STILLEPRPO = ComboBox2.SelectedIndex
+            Первоначальная.STILLEPRPO = STILLEPRPO
+            My.Settings.Первоначальныенастройки = String.Join("^", STILLEPRPO, Первоначальная.OKRUGLENIE, Первоначальная.OKNO, Первоначальная.SHABLON, Первоначальная.PODPISI)
+            My.Settings.Save()
             Try
                 If STILLEPRPO = 0 Then 'Зелёный
                     Me.BackColor = Color.DarkGreen

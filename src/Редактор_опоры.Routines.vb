@@ -21,9 +21,9 @@ Partial Public Class Редактор_опоры
     End Sub
 
     ''' <summary>
-    ''' Reads the pole chosen in the main window (Form1.Obhandle), or else the one selected in the
-    ''' drawing: its block, attributes and properties, its number and brand, the brands of its
-    ''' line from the catalogue and the branches stored with it.
+    ''' Reads the pole selected in the drawing, or else the one chosen in the main window
+    ''' (Form1.Obhandle): its block, attributes and properties, its number and brand, the brands
+    ''' of its line from the catalogue and the branches stored with it.
     ''' </summary>
     Private Sub Редактор_опоры_Load(sender As Object, e As EventArgs) Handles Me.Load
         koff = 1
@@ -31,8 +31,8 @@ Partial Public Class Редактор_опоры
             Dim PD As Integer = 0
             FunCADprov(PD)
             If PD = 1 Then Exit Try
-            Dim h As String = Form1.Obhandle
-            If h = "" Then h = Activdoc.PickfirstSelectionSet.Item(0).Handle
+            Dim ss = Activdoc.PickfirstSelectionSet
+            Dim h As String = If(ss.Count > 0, ss.Item(0).Handle, Form1.Obhandle)
             BlockPAM = Activdoc.HandleToObject(h)
             Obhandle = h
             ImaBlocka = BlockPAM.EffectiveName
