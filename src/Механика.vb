@@ -103,31 +103,34 @@ Public Class Механика
     End Sub
 
     ''' <summary>
-    ''' Checks the wires of each span between columns v1 and v2. A wire strung with the sag f
-    ''' (field 16, as the profile editor or СТРЕЛЫ set it) in the longest span Lmax has in a span L
-    ''' of the same section the sag f·(L/Lmax)² and the stress γ·L²/(8·f) under the load the sag
-    ''' is reckoned with (ГАММА). Above the allowed stress (field 10, or 40 % of the breaking
-    ''' stress) vozvrat is 1, else 0. A row of DataGridView5R per span and wire; the span's first
-    ''' pole column gets the stresses (rows 19, 21 … 29) and loads (20 … 30) of its wires, "^"-joined,
-    ''' one pair per mode of ComboBox50P, that the profile editor draws the sag curves from.
+    ''' Checks the wires of each span between columns v1 and v2. A wire strung in an anchor section
+    ''' with the sag f that the section's first pole holds (row 16, as СТРЕЛЫ or the profile editor
+    ''' set it) in the section's longest span Lmax (ПРОЛЕТ) has in a span L of the section the sag
+    ''' f·(L/Lmax)² and the stress γ·L²/(8·f) under the load the sag is reckoned with (ГАММА).
+    ''' Above the allowed stress (field 10, or 40 % of the breaking stress) vozvrat is 1, else 0.
+    ''' A row of DataGridView5R per span and wire; the span's first pole column gets the stresses
+    ''' (rows 19, 21 … 29) and loads (20 … 30) of its wires, "^"-joined, one pair per mode of
+    ''' ComboBox50P, that the profile editor draws the sag curves from.
     ''' </summary>
     Public Sub RASCHETPROVOD1(ByVal v1 As Integer, ByVal v2 As Integer, ByRef vozvrat As Integer)
         vozvrat = 0
         Try
-            Dim lmax As Double = 0
-            For c As Integer = Math.Max(v1, 1) To Math.Min(v2, DataGridView2P.ColumnCount - 1)
-                If c Mod 2 = 0 Then lmax = Math.Max(lmax, ЧИСЛО(DataGridView2P.Item(c, 8).Value))
-            Next
             DataGridView5R.Rows.Clear()
             For c As Integer = Math.Max(v1, 1) To Math.Min(v2, DataGridView2P.ColumnCount - 1)
                 If c Mod 2 = 1 Then Continue For
                 Dim l As Double = ЧИСЛО(DataGridView2P.Item(c, 8).Value)
+                Dim a As Integer = c - 1
+                While a > 1 AndAlso DataGridView2P.Item(a, 4).Value <> "А"
+                    a -= 2
+                End While
+                Dim lmax As Double = ПРОЛЕТ(a)
+                Dim held() As String = ("" & DataGridView2P.Item(a, 16).Tag & "^").Split("^"c)(1).Split("*"c)
                 Dim sig(DataGridView8P.RowCount - 1), gam(DataGridView8P.RowCount - 1) As String
                 For i As Integer = 0 To DataGridView8P.RowCount - 1
                     Dim f() As String = ("" & MASPROVODP(i)).Split("^"c)
                     If f.Length < 17 Or l <= 0 Then Continue For
                     Dim s As Double = If(ЧИСЛО(f(3)) > 0, ЧИСЛО(f(3)), ЧИСЛО(f(2)))
-                    Dim sag As Double = ЧИСЛО(f(16)) * (l / lmax) ^ 2
+                    Dim sag As Double = ЧИСЛО(If(i < held.Length, held(i), "")) * (l / lmax) ^ 2
                     If s <= 0 Or sag <= 0 Then Continue For
                     Dim g As Double = ГАММА(f, s)
                     Dim sigma As Double = g * l * l / (8 * sag)
@@ -163,26 +166,48 @@ Public Class Механика
 
     ''' <summary>
     ''' Fills the allowed stress (field 10, 40 % of the breaking stress of the carrying section)
-    ''' of each wire, and the sag (field 16) of a wire that has none: under the load ГАММА it is
-    ''' strung at no more than its allowed stress in the longest span Lmax, f = γ·Lmax²/(8·Gmax)
-    ''' rounded up to the millimetre.
+    ''' of each wire, and the sags each anchor section holds, from the first pole or an anchor pole
+    ''' ("А" in row 4) to the next one or the last pole: in the Tag of row 16 of its poles, sides
+    ''' "left^right", each the sags of the wires "*"-joined, as the profile editor's rebuild reads and
+    ''' keeps them. A wire with no sag in its section takes its own (field 16) where one is set,
+    ''' else under the load ГАММА it is strung at no more than its allowed stress in the section's
+    ''' longest span Lmax (ПРОЛЕТ), f = γ·Lmax²/(8·Gmax) rounded up to the millimetre.
     ''' </summary>
     Public Sub СТРЕЛЫ()
-        Dim lmax As Double = 0
-        For c As Integer = 2 To DataGridView2P.ColumnCount - 1 Step 2
-            lmax = Math.Max(lmax, ЧИСЛО(DataGridView2P.Item(c, 8).Value))
-        Next
-        For i As Integer = 0 To DataGridView8P.RowCount - 1
-            Dim f() As String = ("" & MASPROVODP(i)).Split("^"c)
-            If f.Length < 17 Then Continue For
-            Dim s As Double = If(ЧИСЛО(f(3)) > 0, ЧИСЛО(f(3)), ЧИСЛО(f(2)))
-            If s <= 0 Or ЧИСЛО(f(9)) <= 0 Then Continue For
-            Dim dop As Double = 0.4 * ЧИСЛО(f(9)) * 1000 / s
-            f(10) = Format(dop, "0.00")
-            If ЧИСЛО(f(16)) <= 0 Then f(16) = Format(Math.Ceiling(ГАММА(f, s) * lmax * lmax / (8 * dop) * 1000) / 1000, "0.000")
-            MASPROVODP(i) = String.Join("^", f)
+        Dim a As Integer = 1
+        For c As Integer = 1 To DataGridView2P.ColumnCount - 1 Step 2
+            If c > 1 And c < DataGridView2P.ColumnCount - 1 And DataGridView2P.Item(c, 4).Value <> "А" Then Continue For
+            Dim held() As String = ("" & DataGridView2P.Item(a, 16).Tag & "^").Split("^"c)(1).Split("*"c)
+            Dim sags(DataGridView8P.RowCount - 1) As String
+            For i As Integer = 0 To DataGridView8P.RowCount - 1
+                Dim f() As String = ("" & MASPROVODP(i)).Split("^"c)
+                If f.Length < 17 Then Continue For
+                sags(i) = If(i < held.Length AndAlso ЧИСЛО(held(i)) > 0, held(i), f(16))
+                Dim s As Double = If(ЧИСЛО(f(3)) > 0, ЧИСЛО(f(3)), ЧИСЛО(f(2)))
+                If s <= 0 Or ЧИСЛО(f(9)) <= 0 Then Continue For
+                Dim dop As Double = 0.4 * ЧИСЛО(f(9)) * 1000 / s
+                f(10) = Format(dop, "0.00")
+                If ЧИСЛО(sags(i)) <= 0 And c > 1 Then sags(i) = Format(Math.Ceiling(ГАММА(f, s) * ПРОЛЕТ(a) ^ 2 / (8 * dop) * 1000) / 1000, "0.000")
+                MASPROVODP(i) = String.Join("^", f)
+            Next
+            For k As Integer = a To c Step 2
+                Dim t() As String = ("" & DataGridView2P.Item(k, 16).Tag & "^").Split("^"c)
+                DataGridView2P.Item(k, 16).Tag = If(k = a, t(0), String.Join("*", sags)) & "^" & If(k = c, t(1), String.Join("*", sags))
+            Next
+            a = c
         Next
     End Sub
+
+    ''' <summary>The longest span of the anchor section that begins at the pole in column a, up to
+    ''' the next anchor pole ("А" in row 4) or the last pole.</summary>
+    Private Function ПРОЛЕТ(ByVal a As Integer) As Double
+        Dim lmax As Double = 0
+        For c As Integer = a + 1 To DataGridView2P.ColumnCount - 2 Step 2
+            lmax = Math.Max(lmax, ЧИСЛО(DataGridView2P.Item(c, 8).Value))
+            If DataGridView2P.Item(c + 1, 4).Value = "А" Then Exit For
+        Next
+        Return lmax
+    End Function
 
     ''' <summary>Adds a pole column, and before it the span from the last pole (50 m). The Tag of row 2,
     ''' the height factor of the wind pressure on the pole (qn of Механика_нагрузки), starts at 1.</summary>
@@ -325,17 +350,13 @@ Public Class Механика
     ''' ComboBox8, labelled with its number and mark, with its post's depth and height from the
     ''' catalogue (dynamic properties 5 and 7, mm) and its kind (9); under it a ground mark
     ''' "Отметка земли" whose handle its attribute 10 holds. Row 0 of DataGridView2P then names
-    ''' the profile's blocks, row 6 their X, and row 16 the sags of the wires (СТРЕЛЫ) that the
-    ''' editor's rebuild of an anchor span reads.
+    ''' the profile's blocks and row 6 their X; row 16 holds the sags of each anchor section
+    ''' (СТРЕЛЫ) that the editor's rebuild of an anchor span reads.
     ''' </summary>
     Public Sub ПРОФИЛЬ()
         Dim mg As Double = {1, 2, 5, 10, 20}(Math.Max(ComboBox7.SelectedIndex, 0))
         Dim mv As Double = {1, 2}(Math.Max(ComboBox8.SelectedIndex, 0))
         СТРЕЛЫ()
-        Dim sags As New List(Of String)
-        For i As Integer = 0 To DataGridView8P.RowCount - 1
-            sags.Add(("" & MASPROVODP(i) & "^^^^^^^^^^^^^^^^^").Split("^"c)(16))
-        Next
         Dim doc As Object = Activdoc.Application.Documents.Add(Application.StartupPath & "\Файлы\Профиль ВЛ.dwg")
         Dim x As Double = 0
         For c As Integer = 1 To DataGridView2P.ColumnCount - 1 Step 2
@@ -358,7 +379,6 @@ Public Class Механика
             otm.GetDynamicBlockProperties()(2).Value = p(1)
             DataGridView2P.Item(c, 0).Tag = b.Handle
             DataGridView2P.Item(c, 6).Tag = x
-            DataGridView2P.Item(c, 16).Tag = String.Join("*", sags) & "^" & String.Join("*", sags)
         Next
         Activdoc99 = doc
     End Sub
