@@ -150,6 +150,10 @@ Partial Public Class Кабель_основная
     ''' </summary>
     Private Sub Кабель_основная_Load(sender As Object, e As EventArgs) Handles Me.Load
         progIDstr = Form1.progIDstr
+        ' Mono gives a text box its own edit menu, which would stand before the menu strip.
+        For Each box In {TextBox1, TextBox1T, TextBox1M, TextBox1G, TextBox10, TextBox10T, TextBox10G, TextBox26, TextBox27, TextBox28, TextBox44}
+            box.ContextMenu = Nothing
+        Next
         Try
             Каталог_для_КЛTableAdapter1.Fill(Database1DataSet1.Каталог_для_КЛ)
             ТраншеяTableAdapter1.Fill(Database1DataSet1.Траншея)
