@@ -660,6 +660,7 @@ Partial Public Class Редактор
             MsgBox("Команда выполнена УСПЕШНО!!!", vbInformation + vbSystemModal, "Сообщение")
 
             Me.Text = "Редактор трассы для файла: " + Activdoc.Name
+            ToolStripSplitButton3.Visible = True
         Catch ex As Exception
 
         End Try

@@ -26,12 +26,13 @@ Namespace TELREVAN.CadStub
         Public Property Handle As String
         Private _layer As String = "0"
 
-        ''' <summary>The entity's layer; a layer the drawing lacks is added to it.</summary>
+        ''' <summary>The entity's layer; a layer the drawing lacks is added to it. A layer without a name is refused, as the CAD refuses it.</summary>
         Public Property Layer As String
             Get
                 Return _layer
             End Get
             Set(value As String)
+                If String.IsNullOrEmpty(value) Then Throw New COMException("Нет слоя без имени")
                 If _doc IsNot Nothing Then _doc.Layers.Add(value)
                 _layer = value
             End Set
