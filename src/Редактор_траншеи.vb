@@ -759,7 +759,7 @@ Partial Public Class Редактор_траншеи
     ' ---- Муфты (котлованы), закрытые переходы и дополнительные узлы: один список позиций ----
     ' Состав - строки сетки через "^", ее столбцы через "*" (флажки как 1 или 0): у муфт и
     ' переходов столбцы 1, 2, 4, 5, 6, 7, 8, 10, 11, 12 (поле 2 - количество, поле 7 - вид позиции),
-    ' у узлов - столбцы 1..12.
+    ' у узлов - столбцы 1..12. Объемы работ в столбце 11 (через "^") пишутся через "#".
 
     Private Shared ReadOnly ПоляСписка() As Integer = {1, 2, 4, 5, 6, 7, 8, 10, 11, 12}
     Private Shared ReadOnly ПоляУзла() As Integer = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12}
@@ -772,7 +772,7 @@ Partial Public Class Редактор_траншеи
             Dim f As New List(Of String)
             For Each c In поля
                 Dim v As Object = сетка.Item(c, i).Value
-                f.Add(If(c = 2 Or c = флаг, If(v IsNot Nothing AndAlso CBool(v), "1", "0"), CStr(v)))
+                f.Add(If(c = 2 Or c = флаг, If(v IsNot Nothing AndAlso CBool(v), "1", "0"), Replace(CStr(v), "^", "#")))
             Next
             строки.Add(String.Join("*", f))
         Next
@@ -791,7 +791,7 @@ Partial Public Class Редактор_траншеи
             сетка.Item(0, n).Value = CStr(сетка.RowCount)
             сетка.Item(1, n).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             For k = 0 To Math.Min(п.Length, поля.Length) - 1
-                сетка.Item(поля(k), n).Value = If(поля(k) = 2 Or поля(k) = флаг, CObj(п(k) = "1"), п(k))
+                сетка.Item(поля(k), n).Value = If(поля(k) = 2 Or поля(k) = флаг, CObj(п(k) = "1"), п(k).Replace("#", "^"))
             Next
         Next
         сетка.CurrentCell = Nothing
