@@ -273,6 +273,23 @@ Partial Public Class Редактор_траншеи
 
     ' ---- Пересечение коммуникаций ----
 
+    ''' <summary>Трубный блок перехода, его читает окно кабельной линии (поля 0, 1 и 3): у коммуникации
+    ''' наименование, выступ трубы, футляр (флажок, диаметр), высота блока; у дороги наименование,
+    ''' выступ трубы, высота блока, высота и длина плиты.</summary>
+    Private Function ПараметрыПерехода(дорога As Boolean) As String
+        If дорога Then Return String.Join("^", {TextBox21D.Text, TextBox22D.Text, TextBox24D.Text, TextBox25D.Text, TextBox26D.Text})
+        Return String.Join("^", {TextBox21T.Text, TextBox22T.Text, If(CheckBox1T.Checked, "1", "0"), TextBox23T.Text, TextBox24T.Text})
+    End Function
+
+    Private Sub ЧитатьПараметрыПерехода(дорога As Boolean, доп As String)
+        Dim m() As String = доп.Split("^"c)
+        If m.Length <> 5 Then Exit Sub
+        Dim поля() As TextBox = If(дорога, {TextBox21D, TextBox22D, TextBox24D, TextBox25D, TextBox26D}, {TextBox21T, TextBox22T, Nothing, TextBox23T, TextBox24T})
+        For i = 0 To 4
+            If поля(i) Is Nothing Then CheckBox1T.Checked = (m(i) = "1") Else поля(i).Text = m(i)
+        Next
+    End Sub
+
     Private Sub ComboBox1T_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1T.SelectedIndexChanged
         Try
             Dim row As DataRow = СтрокаТраншеи(ComboBox1T.Text, "Коммуникация")
@@ -284,6 +301,7 @@ Partial Public Class Редактор_траншеи
             PamkartinkaT = row(4).ToString
             PamkartinkaTOLD = PamkartinkaT
             PictureBox1T.Image = КартинкаТраншеи(PamkartinkaT)
+            ЧитатьПараметрыПерехода(False, row(5).ToString)
             СпискиКаталога(ComboBox4T, ComboBox5T, ComboBox6T, ComboBox8T, ComboBox9T)
             If ComboBox2T.Items.Count > 0 Then ComboBox2T.SelectedIndex = 0
             CPECIZMT()
@@ -295,7 +313,7 @@ Partial Public Class Редактор_траншеи
         Try
             Dim имя As String = НовоеИмя("Коммуникация")
             If имя = "" Then Exit Sub
-            ЗаписатьТраншею(Nothing, имя, "Коммуникация", "", "", "")
+            ЗаписатьТраншею(Nothing, имя, "Коммуникация", "", "", ПараметрыПерехода(False))
             ComboBox1T.Items.Add(имя)
             ComboBox1T.SelectedItem = имя
         Catch ex As Exception
@@ -307,7 +325,7 @@ Partial Public Class Редактор_траншеи
         Try
             If ComboBox1T.Text = "" Then MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
             Dim row As DataRow = СтрокаТраншеи(ComboBox1T.Text, "Коммуникация")
-            ЗаписатьТраншею(row, ComboBox1T.Text, "Коммуникация", СоставУчастков(BazaT, ComboBox2T), PamkartinkaT, If(row Is Nothing, "", row(5).ToString))
+            ЗаписатьТраншею(row, ComboBox1T.Text, "Коммуникация", СоставУчастков(BazaT, ComboBox2T), PamkartinkaT, ПараметрыПерехода(False))
             PamkartinkaTOLD = PamkartinkaT
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
@@ -319,7 +337,7 @@ Partial Public Class Редактор_траншеи
             If ComboBox1T.Text = "" Then MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
             Dim имя As String = НовоеИмя("Коммуникация")
             If имя = "" Then Exit Sub
-            ЗаписатьТраншею(Nothing, имя, "Коммуникация", СоставУчастков(BazaT, ComboBox2T), PamkartinkaT, "")
+            ЗаписатьТраншею(Nothing, имя, "Коммуникация", СоставУчастков(BazaT, ComboBox2T), PamkartinkaT, ПараметрыПерехода(False))
             ComboBox1T.Items.Add(имя)
             ComboBox1T.SelectedItem = имя
         Catch ex As Exception
@@ -350,6 +368,7 @@ Partial Public Class Редактор_траншеи
             PamkartinkaD = row(4).ToString
             PamkartinkaDOLD = PamkartinkaD
             PictureBox1D.Image = КартинкаТраншеи(PamkartinkaD)
+            ЧитатьПараметрыПерехода(True, row(5).ToString)
             СпискиКаталога(ComboBox4D, ComboBox5D, ComboBox6D, ComboBox8D, ComboBox9D)
             If ComboBox2D.Items.Count > 0 Then ComboBox2D.SelectedIndex = 0
             CPECIZMD()
@@ -361,7 +380,7 @@ Partial Public Class Редактор_траншеи
         Try
             Dim имя As String = НовоеИмя("Дорога")
             If имя = "" Then Exit Sub
-            ЗаписатьТраншею(Nothing, имя, "Дорога", "", "", "")
+            ЗаписатьТраншею(Nothing, имя, "Дорога", "", "", ПараметрыПерехода(True))
             ComboBox1D.Items.Add(имя)
             ComboBox1D.SelectedItem = имя
         Catch ex As Exception
@@ -373,7 +392,7 @@ Partial Public Class Редактор_траншеи
         Try
             If ComboBox1D.Text = "" Then MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
             Dim row As DataRow = СтрокаТраншеи(ComboBox1D.Text, "Дорога")
-            ЗаписатьТраншею(row, ComboBox1D.Text, "Дорога", СоставУчастков(BazaD, ComboBox2D), PamkartinkaD, If(row Is Nothing, "", row(5).ToString))
+            ЗаписатьТраншею(row, ComboBox1D.Text, "Дорога", СоставУчастков(BazaD, ComboBox2D), PamkartinkaD, ПараметрыПерехода(True))
             PamkartinkaDOLD = PamkartinkaD
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
@@ -385,7 +404,7 @@ Partial Public Class Редактор_траншеи
             If ComboBox1D.Text = "" Then MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
             Dim имя As String = НовоеИмя("Дорога")
             If имя = "" Then Exit Sub
-            ЗаписатьТраншею(Nothing, имя, "Дорога", СоставУчастков(BazaD, ComboBox2D), PamkartinkaD, "")
+            ЗаписатьТраншею(Nothing, имя, "Дорога", СоставУчастков(BazaD, ComboBox2D), PamkartinkaD, ПараметрыПерехода(True))
             ComboBox1D.Items.Add(имя)
             ComboBox1D.SelectedItem = имя
         Catch ex As Exception
