@@ -87,7 +87,7 @@ Public Class Электрика
     ''' as Экспресс_панель.MASSIVPAM lists them, in the order of their numbers, a row a pole. The
     ''' length of a row is the span from the pole before (the first pole, the source, has none), its
     ''' wire the pole's own with the catalogue's data, its load and cos φ those the pole keeps
-    ''' (fields 14 and 15 of its record). DataGridView100 then holds this route alone, row r for
+    ''' (fields 14 and 15 of its record), whole in the Tags of cells 1 and 2, where the load dialogs read them. DataGridView100 then holds this route alone, row r for
     ''' route row r as Электрика_добавить takes them; the pole's row there keeps its handle and line
     ''' type, with which Электрика_нагрузка writes a load back into the pole.
     ''' </summary>
@@ -124,6 +124,8 @@ Public Class Электрика
                 grid.Item(0, r).Tag = ii
                 grid.Item(1, r).Value = m(501, 14).Split("^"c)(0).Split(";"c)(0)
                 grid.Item(2, r).Value = m(501, 15).Split("^"c)(0)
+                grid.Item(1, r).Tag = m(501, 14)
+                grid.Item(2, r).Tag = m(501, 15)
                 grid.Item(3, r).Value = If(p = 0, "0", poles(16, p - 1).Value)
                 grid.Item(8, r).Value = m(501, 3)
                 grid.Item(8, r).Tag = 0
@@ -378,6 +380,8 @@ Public Class Электрика
                 f.DataGridView1.Item(0, i).Value = nn
                 f.DataGridView1.Item(1, i).Value = If(f.Napr < 1000, MASKO(i, 1), MASKO10(i, 1))
             Next
+            ' The table's grid adds rows only from a row's add icon: an empty table opens with Ko 1, as КО takes it.
+            If f.DataGridView1.RowCount = 0 Then f.DataGridView1.Rows.Add("1", "1")
             f.ShowDialog(Me)
         Catch ex As Exception
         End Try
