@@ -87,7 +87,7 @@ Public Class Электрика
     ''' as Экспресс_панель.MASSIVPAM lists them, in the order of their numbers, a row a pole. The
     ''' length of a row is the span from the pole before (the first pole, the source, has none), its
     ''' wire the pole's own with the catalogue's data, its load and cos φ those the pole keeps
-    ''' (fields 14 and 15 of its record), whole in the Tags of cells 1 and 2, where the load dialogs read them. DataGridView100 then holds this route alone, row r for
+    ''' (fields 14 and 15 of its record). DataGridView100 then holds this route alone, row r for
     ''' route row r as Электрика_добавить takes them; the pole's row there keeps its handle and line
     ''' type, with which Электрика_нагрузка writes a load back into the pole.
     ''' </summary>
@@ -124,8 +124,6 @@ Public Class Электрика
                 grid.Item(0, r).Tag = ii
                 grid.Item(1, r).Value = m(501, 14).Split("^"c)(0).Split(";"c)(0)
                 grid.Item(2, r).Value = m(501, 15).Split("^"c)(0)
-                grid.Item(1, r).Tag = m(501, 14)
-                grid.Item(2, r).Tag = m(501, 15)
                 grid.Item(3, r).Value = If(p = 0, "0", poles(16, p - 1).Value)
                 grid.Item(8, r).Value = m(501, 3)
                 grid.Item(8, r).Tag = 0
@@ -339,11 +337,19 @@ Public Class Электрика
         End Try
     End Sub
 
-    ''' <summary>Opens the load distribution dialog for the rows of the route.</summary>
+    ''' <summary>
+    ''' Opens the load distribution dialog for the rows of the route. It reads a row's loads and
+    ''' cos φ, all lines "^"-joined, from the Tags of cells 1 and 2: they are handed on from the
+    ''' row's DataGridView100 columns 18 and 20, where the line's poles and the add dialog keep them.
+    ''' </summary>
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         Try
             Dim grid = ТРАССА()
             If grid.RowCount = 0 Then Exit Sub
+            For r As Integer = 0 To grid.RowCount - 1
+                grid.Item(1, r).Tag = "" & DataGridView100.Item(18, grid.Item(0, r).Tag).Value
+                grid.Item(2, r).Tag = "" & DataGridView100.Item(20, grid.Item(0, r).Tag).Value
+            Next
             Dim f As New Электрика_нагрузки
             f.ShowDialog(Me)
         Catch ex As Exception

@@ -55,15 +55,21 @@ Public Class ElectricsJobTests
             el.ComboBox1.SelectedIndex = 0
             GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(el.ComboBox1, {EventArgs.Empty})
             Assert.Equal("5 (1ф.№2)", el.DataGridView1.Item(1, 1).Value)
-            Using d As New TELREVAN.Электрика_нагрузки()
-                d.Show()
-                d.ComboBox2.SelectedIndex = 1
-                d.ComboBox3.SelectedIndex = 0
-                d.TextBox1.Text = "3"
-                d.TextBox2.Text = "0,9"
-                Ответить("Yes")
-                d.Button2.PerformClick()
-            End Using
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   Dim d = Application.OpenForms.OfType(Of TELREVAN.Электрика_нагрузки)().FirstOrDefault()
+                                   If d Is Nothing Then Exit Sub
+                                   t.Stop()
+                                   d.ComboBox2.SelectedIndex = 1
+                                   d.ComboBox3.SelectedIndex = 0
+                                   d.TextBox1.Text = "3"
+                                   d.TextBox2.Text = "0,9"
+                                   Ответить("Yes")
+                                   d.Button2.PerformClick()
+                                   If Not d.IsDisposed Then d.Close()
+                               End Sub
+            t.Start()
+            el.ToolStripButton2.PerformClick()
             Assert.Equal("3 (3ф.);1", el.DataGridView100.Item(18, 0).Value)
             Assert.Equal("3 (1ф.№2);1", el.DataGridView100.Item(18, 1).Value)
         Finally
