@@ -438,9 +438,11 @@ Public Class Электрика
                 Dim ii As Integer = grid.Item(0, e.RowIndex).Tag
                 grid.Rows.RemoveAt(e.RowIndex)
                 DataGridView100.Rows.RemoveAt(ii)
+                ' Added segments are numbered again as Электрика_добавить numbers them; a pole keeps its number.
+                Dim y As Integer = 0
                 For r As Integer = 0 To grid.RowCount - 1
                     If grid.Item(0, r).Tag > ii Then grid.Item(0, r).Tag = grid.Item(0, r).Tag - 1
-                    grid.Item(0, r).Value = "Участок №" & (r + 1)
+                    If CStr(grid.Item(0, r).Value).Contains("Участок №") Then y += 1 : grid.Item(0, r).Value = "Участок №" & y
                 Next
                 ELRASCHET()
             ElseIf e.ColumnIndex = 1 Or e.ColumnIndex = 2 Then

@@ -82,7 +82,6 @@ Public Class ElectricsJobTests
     Public Sub EmptyKoTableOpensWithARowToEdit()
         Dim el = TELREVAN.My.MyProject.Forms.Электрика
         Try
-            el.Show()
             Dim rows As Integer = -1
             Dim t As New Timer With {.Interval = 200}
             AddHandler t.Tick, Sub()
@@ -102,5 +101,21 @@ Public Class ElectricsJobTests
         Finally
             el.Dispose()
         End Try
+    End Sub
+
+    ' Deleting a segment from its row's icon keeps the numbers of the poles that stay.
+    <Fact>
+    Public Sub DeletedSegmentLeavesThePoleNumbers()
+        Using el As New TELREVAN.Электрика()
+            For Each name As String In {"N-1", "N-2", "N-3"}
+                Dim r = el.DataGridView1.Rows.Add()
+                el.DataGridView1.Item(0, r).Value = name
+                el.DataGridView1.Item(0, r).Tag = el.DataGridView100.Rows.Add()
+            Next
+            Ответить("Yes")
+            GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(el.DataGridView1, {New DataGridViewCellEventArgs(20, 1)})
+            Assert.Equal({"N-1", "N-3"}, Enumerable.Range(0, 2).Select(Function(r) CStr(el.DataGridView1.Item(0, r).Value)).ToArray)
+            Assert.Equal(2, el.DataGridView100.RowCount)
+        End Using
     End Sub
 End Class
