@@ -466,7 +466,11 @@ Public Class Электрика
         If TypeOf e.Value Is Icon Then e.Value = DirectCast(e.Value, Icon).ToBitmap() : e.FormattingApplied = True
     End Sub
 
+    ''' <summary>The air temperature corrects the allowed current of every row's wire, as when it was taken.</summary>
     Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox5.SelectedIndexChanged
+        For r As Integer = 0 To ТРАССА().RowCount - 1
+            ПРОВОД(ТРАССА(), r, "" & ТРАССА().Item(4, r).Value)
+        Next
         ELRASCHET()
     End Sub
 End Class

@@ -118,4 +118,21 @@ Public Class ElectricsJobTests
             Assert.Equal(2, el.DataGridView100.RowCount)
         End Using
     End Sub
+
+    ' The air temperature chosen in the window corrects the allowed current of a segment's wire.
+    <Fact>
+    Public Sub AirTemperatureCorrectsTheAllowedCurrent()
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_el_" & Guid.NewGuid().ToString("N") & ".db")
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(ElectricsJobTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        Dim baza = TELREVAN.My.MyProject.Forms.Первоначальная_База
+        TELREVAN.My.MyProject.Forms.Первоначальная.SQLite_DB = "Data Source=" & work
+        TELREVAN.My.MyProject.Forms.Первоначальная.Загрузка(baza)
+        Using el As New TELREVAN.Электрика()
+            Dim r = el.DataGridView1.Rows.Add()
+            el.DataGridView1.Item(0, r).Tag = el.DataGridView100.Rows.Add()
+            el.DataGridView1.Item(4, r).Value = baza.DataGridView5.Item(1, 0).Value & " " & baza.DataGridView5.Item(2, 0).Value
+            el.ComboBox5.Text = "40"
+            Assert.Equal(Format(CDbl(baza.DataGridView5.Item(14, 0).Value) * 0.88, "0.0"), el.DataGridView1.Item(7, r).Value)
+        End Using
+    End Sub
 End Class
