@@ -337,11 +337,19 @@ Public Class Электрика
         End Try
     End Sub
 
-    ''' <summary>Opens the load distribution dialog for the rows of the route.</summary>
+    ''' <summary>
+    ''' Opens the load distribution dialog for the rows of the route. It reads a row's loads and
+    ''' cos φ, all lines "^"-joined, from the Tags of cells 1 and 2: they are handed on from the
+    ''' row's DataGridView100 columns 18 and 20, where the line's poles and the add dialog keep them.
+    ''' </summary>
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         Try
             Dim grid = ТРАССА()
             If grid.RowCount = 0 Then Exit Sub
+            For r As Integer = 0 To grid.RowCount - 1
+                grid.Item(1, r).Tag = "" & DataGridView100.Item(18, grid.Item(0, r).Tag).Value
+                grid.Item(2, r).Tag = "" & DataGridView100.Item(20, grid.Item(0, r).Tag).Value
+            Next
             Dim f As New Электрика_нагрузки
             f.ShowDialog(Me)
         Catch ex As Exception
@@ -378,6 +386,8 @@ Public Class Электрика
                 f.DataGridView1.Item(0, i).Value = nn
                 f.DataGridView1.Item(1, i).Value = If(f.Napr < 1000, MASKO(i, 1), MASKO10(i, 1))
             Next
+            ' The table's grid adds rows only from a row's add icon: an empty table opens with Ko 1, as КО takes it.
+            If f.DataGridView1.RowCount = 0 Then f.DataGridView1.Rows.Add("1", "1")
             f.ShowDialog(Me)
         Catch ex As Exception
         End Try
@@ -428,9 +438,11 @@ Public Class Электрика
                 Dim ii As Integer = grid.Item(0, e.RowIndex).Tag
                 grid.Rows.RemoveAt(e.RowIndex)
                 DataGridView100.Rows.RemoveAt(ii)
+                ' Added segments are numbered again as Электрика_добавить numbers them; a pole keeps its number.
+                Dim y As Integer = 0
                 For r As Integer = 0 To grid.RowCount - 1
                     If grid.Item(0, r).Tag > ii Then grid.Item(0, r).Tag = grid.Item(0, r).Tag - 1
-                    grid.Item(0, r).Value = "Участок №" & (r + 1)
+                    If CStr(grid.Item(0, r).Value).Contains("Участок №") Then y += 1 : grid.Item(0, r).Value = "Участок №" & y
                 Next
                 ELRASCHET()
             ElseIf e.ColumnIndex = 1 Or e.ColumnIndex = 2 Then
@@ -454,7 +466,11 @@ Public Class Электрика
         If TypeOf e.Value Is Icon Then e.Value = DirectCast(e.Value, Icon).ToBitmap() : e.FormattingApplied = True
     End Sub
 
+    ''' <summary>The air temperature corrects the allowed current of every row's wire, as when it was taken.</summary>
     Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox5.SelectedIndexChanged
+        For r As Integer = 0 To ТРАССА().RowCount - 1
+            ПРОВОД(ТРАССА(), r, "" & ТРАССА().Item(4, r).Value)
+        Next
         ELRASCHET()
     End Sub
 End Class
