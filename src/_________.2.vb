@@ -369,9 +369,9 @@ Partial Public Class Освещение
 
                     NA1 = DataGridView1.Item(4, i).Value
                     Try
-                        ' End points take no angle. An unnamed end point gets 3 and a named one
-                        ' gets 4.
-                        If i = 0 Or i = DataGridView1.RowCount - 1 Then
+                        ' The first point takes no angle: unnamed it gets 3, named 4. The last
+                        ' point's span still grades the turn at the point before it.
+                        If i = 0 Then
 
                             If DataGridView1.Item(2, i).Tag = "" Then
                                 MASIVRASOLTYPE(0) = 3

@@ -138,6 +138,7 @@ Namespace TELREVAN.CadStub
         Public Sub SendCommand(command As String)
             Commands.Add(command.Replace(vbCr, "⏎").Replace(ChrW(27), "⎋"))
             If command.StartsWith("_.MEASURE", StringComparison.OrdinalIgnoreCase) Then Measure(command.Split(vbCr(0)))
+            If command.StartsWith("_REVERSE", StringComparison.OrdinalIgnoreCase) Then Reverse(command)
             If Not command.StartsWith("_SELECT", StringComparison.OrdinalIgnoreCase) Then Return
             Dim picked = Text.RegularExpressions.Regex.Matches(command, "\(handent\s+""([^""]+)""\)").Cast(Of Text.RegularExpressions.Match).Select(Function(m) HandleToObject(m.Groups(1).Value)).ToArray
             _pickfirst.Clear()
@@ -161,6 +162,13 @@ Namespace TELREVAN.CadStub
                 Loop
                 walked += segment
             Next
+        End Sub
+
+        ' _REVERSE⏎(handent "h"): the polyline's vertices in the reverse order, as the CAD command turns it.
+        Private Sub Reverse(command As String)
+            Dim line As CadEntity = HandleToObject(Text.RegularExpressions.Regex.Match(command, "handent\s+""([^""]+)""").Groups(1).Value)
+            Dim count = CType(line.Coordinates, Double()).Length \ If(line.ObjectName = "AcDbPolyline", 2, 3)
+            line.Coordinates = Enumerable.Range(0, count).Reverse.SelectMany(Function(i) CType(line.Coordinate(i), Double())).ToArray
         End Sub
 
         Public Sub Regen(which As Object)

@@ -1,0 +1,68 @@
+' J16 from the main window after the start (project and wire chosen, line L7 on the line template):
+' the lighting layout along a polyline and a line built over a foreign route.
+Public Class LightingJobTests
+    Private Shared Function Glavnoe() As TELREVAN.Form1
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim papka = Path.GetDirectoryName(GetType(LightingJobTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        main.TextBox1.Text = "L7" : main.ПрефОоры.Text = "T-" : main.НомОпоры.Text = "1"
+        main.BLOCK2023 = 0 : main.МаркаОпоры.Text = "П1"
+        Return main
+    End Function
+
+    ' Runs the click, answering each message box Yes, and returns the texts of the boxes.
+    Private Shared Function Soobshcheniya(click As Action) As List(Of String)
+        Dim teksty As New List(Of String)
+        Using otvet As New Timer With {.Interval = 200}
+            AddHandler otvet.Tick, Sub()
+                                       For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm").ToList()
+                                           teksty.Add(okno.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(okno))
+                                           okno.DialogResult = DialogResult.Yes
+                                       Next
+                                   End Sub
+            otvet.Start()
+            click()
+        End Using
+        Return teksty
+    End Function
+
+    ' J16: points laid out on a street turning 45° at its last-but-one point, all with the straight
+    ' pole П1 (no turn allowed): placing the poles warns that the turn is too large for the pole.
+    <Fact>
+    Public Sub TurnAtLastButOnePointIsChecked()
+        Dim main = Glavnoe()
+        Dim line = main.Activdoc.ModelSpace.AddLightWeightPolyline(New Double() {0, 0, 60, 0, 70, 10})
+        ProfilesTests.Picks(line.Handle & " 1,0")
+        Dim osv = TELREVAN.My.MyProject.Forms.Освещение
+        osv.Show()
+        ProfilesTests.Answering(Sub() osv.ToolStripButton1.PerformClick())
+        Assert.Equal(4, osv.DataGridView1.RowCount)
+        Dim teksty = Soobshcheniya(Sub() osv.ToolStripButton3.PerformClick())
+        Assert.Contains("Угол поворота трассы больше допустимого для опоры, продолжить???", teksty)
+        osv.Hide()
+    End Sub
+
+    ' J16: lighting points on a 90 m street picked at its far end with a 40 m step are laid out
+    ' from that end: 40 m apart from the picked end, the short span at the start of the street.
+    <Fact>
+    Public Sub LayoutStepsFromPickedEnd()
+        Dim main = Glavnoe()
+        Dim line = main.Activdoc.ModelSpace.AddLightWeightPolyline(New Double() {0, 0, 90, 0})
+        ProfilesTests.Picks(line.Handle & " 89,0")
+        Dim osv = TELREVAN.My.MyProject.Forms.Освещение
+        osv.ToolStripTextBox1.Text = "40"
+        osv.Show()
+        ProfilesTests.Answering(Sub() osv.ToolStripButton1.PerformClick())
+        Assert.Equal({90.0, 50.0, 10.0, 0.0}, Enumerable.Range(0, osv.DataGridView1.RowCount).Select(Function(i) CDbl(main.Activdoc.HandleToObject(osv.DataGridView1.Item(1, i).Tag).InsertionPoint(0))).ToArray())
+        osv.ToolStripTextBox1.Text = "30"
+        osv.Hide()
+    End Sub
+End Class
