@@ -635,7 +635,8 @@ Partial Public Class Чужая_трасса
                 Else
 
                     Form1.TN = DataGridView1.Item(3, J).Value
-                    TT2 = DataGridView1.Item(3, J + 1).Value
+                    ' A copy: on the last row TT2 is moved 10 units beyond, and it must not move the last pole.
+                    TT2 = DataGridView1.Item(3, J + 1).Value.Clone
 
                     TT2(2) = 0
                     Form1.VIDOP1 = nomerop(J)

@@ -34,6 +34,11 @@ Public Class LightingJobTests
         Return teksty
     End Function
 
+    Private Shared Function Opory(main As TELREVAN.Form1) As Double()()
+        Return CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object).Where(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.Layer = "L7").
+            Select(Function(p) New Double() {Math.Round(CDbl(p.InsertionPoint(0)), 2), Math.Round(CDbl(p.InsertionPoint(1)), 2)}).ToArray
+    End Function
+
     ' J16: points laid out on a street turning 45° at its last-but-one point, all with the straight
     ' pole П1 (no turn allowed): placing the poles warns that the turn is too large for the pole.
     <Fact>
@@ -64,5 +69,22 @@ Public Class LightingJobTests
         Assert.Equal({90.0, 50.0, 10.0, 0.0}, Enumerable.Range(0, osv.DataGridView1.RowCount).Select(Function(i) CDbl(main.Activdoc.HandleToObject(osv.DataGridView1.Item(1, i).Tag).InsertionPoint(0))).ToArray())
         osv.ToolStripTextBox1.Text = "30"
         osv.Hide()
+    End Sub
+
+    ' J16: a line built over the three poles of a foreign route stands on those poles, the last one
+    ' too.
+    <Fact>
+    Public Sub LineOverForeignRouteEndsOnLastPole()
+        Dim main = Glavnoe()
+        Dim f = TELREVAN.My.MyProject.Forms.Чужая_трасса
+        f.Activdoc = main.Activdoc
+        f.Show()
+        f.DataGridView1.Visible = True
+        For Each t In {({"1", 0.0, 0.0}), ({"2", 60.0, 0.0}), ({"3", 70.0, 10.0})}
+            f.DataGridView1.Rows.Add(t(0), "П1", "Опора_чужая", New Double() {t(1), t(2), 0})
+        Next
+        Soobshcheniya(Sub() f.ToolStripButton10.PerformClick())
+        Assert.Equal({"0 0", "60 0", "70 10"}, Opory(main).Select(Function(p) p(0) & " " & p(1)).ToArray())
+        f.Hide()
     End Sub
 End Class
