@@ -219,14 +219,11 @@ ely:
                 Dim mmg2(10, 3) As Object
 
                 Try
-                    ' This writes into mm, replacing the vertical-rod values set above. The
-                    ' rod-count lookup further down reads mm after this point, so for a contour it
-                    ' sees these numbers.
-                    mm(0, 0) = 4 : mm(0, 1) = 0.45 : mm(0, 2) = 0.55 : mm(0, 3) = 0.65
-                    mm(1, 0) = 5 : mm(1, 1) = 0.4 : mm(1, 2) = 0.48 : mm(1, 3) = 0.64
-                    mm(2, 0) = 8 : mm(2, 1) = 0.36 : mm(2, 2) = 0.43 : mm(2, 3) = 0.6
-                    mm(3, 0) = 10 : mm(3, 1) = 0.34 : mm(3, 2) = 0.4 : mm(3, 3) = 0.56
-                    mm(4, 0) = 20 : mm(4, 1) = 0.27 : mm(4, 2) = 0.32 : mm(4, 3) = 0.45
+                    mmg(0, 0) = 4 : mmg(0, 1) = 0.45 : mmg(0, 2) = 0.55 : mmg(0, 3) = 0.65
+                    mmg(1, 0) = 5 : mmg(1, 1) = 0.4 : mmg(1, 2) = 0.48 : mmg(1, 3) = 0.64
+                    mmg(2, 0) = 8 : mmg(2, 1) = 0.36 : mmg(2, 2) = 0.43 : mmg(2, 3) = 0.6
+                    mmg(3, 0) = 10 : mmg(3, 1) = 0.34 : mmg(3, 2) = 0.4 : mmg(3, 3) = 0.56
+                    mmg(4, 0) = 20 : mmg(4, 1) = 0.27 : mmg(4, 2) = 0.32 : mmg(4, 3) = 0.45
 
 
                     mmg2(0, 0) = 4 : mmg2(0, 1) = 0.77 : mmg2(0, 2) = 0.89 : mmg2(0, 3) = 0.92
