@@ -927,7 +927,7 @@ Partial Public Class Form2
         Try
             ' The first index of masdop1 runs from 1 up to the combo box item count. The second
             ' runs from 0 until the first empty slot, at most 101 slots.
-            For RR = 1 To Me.ToolStripComboBox1.Items.Count
+            For RR As Integer = 1 To Me.ToolStripComboBox1.Items.Count
                 For RRR = 0 To 100
                     If masdop1(RR, RRR, 0) <> "" Then
 

@@ -20,4 +20,52 @@ Public Class CalculationsJobTests
             Assert.Equal(": где, nв = 0,55", f.Label249.Text)
         End Using
     End Sub
+
+    ' J3, mechanical calculation after the final specification: the line drawn from the start (one
+    ' wire, СИП-2 3х35+1х54,6), its general specification formed, then "ЗАПОЛНИТЬ" gives the wire's
+    ' parameters in full: 17,5 kN over the 54,6 mm² neutral, 0,4·17500/54,6 = 128,21 MPa. Forming
+    ' the specification leaves the wire row chosen in the list (rr) as it was.
+    <Fact>
+    Public Sub WireParametersFillAfterFinalSpecification()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim papka = Path.GetDirectoryName(GetType(CalculationsJobTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        main.TextBox1.Text = "VL1" : main.ПрефОоры.Text = "N-" : main.НомОпоры.Text = "1"
+        main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+        main.UGOL = 1000 : main.RIS = 0
+        For i As Integer = 0 To 200
+            main.MassivPAM99(i, 0) = "" : main.MassivPAM99(i, 1) = 0
+        Next
+        MainWindowTests.WithPicks({"100,0", "200,0", "300,60", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
+        Dim f = TELREVAN.My.MyProject.Forms.Form2
+        f.Activdoc = main.Activdoc
+        f.Show()
+        Do While f.BackgroundWorker1.IsBusy
+            Application.DoEvents()
+        Loop
+        Application.DoEvents()
+        Dim otvet As New Timer With {.Interval = 300}
+        AddHandler otvet.Tick, Sub()
+                                   For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm").ToList()
+                                       okno.DialogResult = DialogResult.Yes
+                                   Next
+                               End Sub
+        otvet.Start()
+        Dim z As Integer = 0, oshibki As String = ""
+        f.Zapolnenie10("VL1", z, oshibki)
+        f.ToolStripButton33.PerformClick()
+        f.ComboBox9.Text = "VL1" : f.TextBox30.Text = "N-1" : f.TextBox31.Text = "N-2"
+        f.ToolStripButton30.PerformClick()
+        otvet.Stop()
+        Assert.Equal({"СИП-2 3х35+1х54,6", "17,5", "128,21"}, {CStr(f.DataGridView8(0, 0).Value), CStr(f.DataGridView9(1, 9).Value), CStr(f.DataGridView9(1, 10).Value)})
+        f.Hide()
+    End Sub
 End Class
