@@ -2,8 +2,9 @@ Partial Public Class Корректировка_новая
 
     ''' <summary>
     ''' Returns the fields to their empty state before another element is read: texts, lists and
-    ''' grids of the pole pages are cleared, the marks that Proverca sets are taken back and
-    ''' Form1.svoistva is emptied. The selection counters (Form1.KOLObhandle) stay.
+    ''' grids of the pole pages are cleared, the marks that Proverca sets are taken back, what the
+    ''' view of several poles hides or renames is shown again, and Form1.svoistva is emptied. The
+    ''' selection counters (Form1.KOLObhandle) stay.
     ''' </summary>
     Private Sub CHISTKA()
         Try
@@ -27,6 +28,13 @@ Partial Public Class Корректировка_новая
             Label1000.Text = "Провод/Кабель ВЛ:"
             For Each lb As Label In New Label() {Label34, Label5V, Label1000, Label31}
                 lb.ForeColor = Color.Black
+            Next
+            Label7V.Text = "Номер опоры:"
+            TableLayoutPanel53.Visible = True
+            GroupBox2.Visible = True
+            TextBox4V.ReadOnly = False
+            For Each item As ToolStripItem In New ToolStripItem() {ToolStripSeparator1, ToolStripButton25, ToolStripButton24}
+                item.Visible = True
             Next
             Array.Clear(Form1.svoistva, 0, Form1.svoistva.Length)
         Catch ex As Exception
