@@ -3,12 +3,13 @@ Partial Public Class Корректировка_новая
     ''' <summary>
     ''' Returns the fields to their empty state before another element is read: texts, lists and
     ''' grids of the pole pages are cleared, the marks that Proverca sets are taken back, what the
-    ''' view of several poles hides or renames is shown again, and Form1.svoistva is emptied. The
-    ''' selection counters (Form1.KOLObhandle) stay.
+    ''' view of several poles hides or renames is shown again, and Form1.svoistva is emptied, with
+    ''' koff at 1 so that the handlers write nothing into the poles. The selection counters
+    ''' (Form1.KOLObhandle) stay.
     ''' </summary>
     Private Sub CHISTKA()
         Try
-            koff = 0
+            koff = 1
             For Each cb As ComboBox In New ComboBox() {ComboBox1, ComboBox3V, ComboBox4V, ComboBox5V, ComboBox9V, ComboBox10V, ComboBox16V, ComboBox17V, ComboBox18V}
                 cb.Text = Nothing
             Next

@@ -1,5 +1,6 @@
 ' J6: the line properties (Корректировка_новая) show one pole selected after several with the
-' one-pole fields again: its number, its ground mark, its electrics and its specification.
+' one-pole fields again: its number, its ground mark, its electrics and its specification; the
+' fields cleared between the two leave the poles' marks alone.
 Public Class LinePropertiesOnePoleTests
 
     <Fact>
@@ -28,6 +29,8 @@ Public Class LinePropertiesOnePoleTests
         tick.Invoke(k, {k, EventArgs.Empty})
         Assert.Equal({"Номер опоры:", "N-2"}, {k.Label7V.Text, k.TextBox2V.Text})
         Assert.Equal({True, True, True, False}, {k.TableLayoutPanel53.Visible, k.GroupBox2.Visible, k.ToolStripButton24.Available, k.TextBox4V.ReadOnly})
+        ' Reading the pole leaves the poles selected before as they were.
+        Assert.Equal({"{\LN-1}\PП1", "{\LN-2}\PА1"}, {poles(0).GetAttributes()(1).TextString, poles(1).GetAttributes()(1).TextString})
         k.Hide()
         doc.Close(False)
     End Sub
