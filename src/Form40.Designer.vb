@@ -97,8 +97,10 @@ Partial Public Class Form40
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStripButton1.Name = "ToolStripButton1"
         Me.ToolStripButton1.Text = "Листы"
+        Me.ToolStripButton1.Visible = False
         Me.ToolStripButton2.Name = "ToolStripButton2"
         Me.ToolStripButton2.Text = "Вид"
+        Me.ToolStripButton2.Visible = False
         Me.ToolStripButton3.Name = "ToolStripButton3"
         Me.ToolStripButton3.Text = "Нумерация ВКЛ"
         Me.ToolStripButton4.Name = "ToolStripButton4"
@@ -107,6 +109,7 @@ Partial Public Class Form40
         Me.ToolStripButton5.Text = "Печать ВКЛ"
         Me.ToolStripButton6.Name = "ToolStripButton6"
         Me.ToolStripButton6.Text = "Проект"
+        Me.ToolStripButton6.Visible = False
         Me.ToolStripButton7.Name = "ToolStripButton7"
         Me.ToolStripButton7.Text = "Печать в PDF"
         Me.ToolStripButton8.Name = "ToolStripButton8"
@@ -186,8 +189,10 @@ Partial Public Class Form40
         Me.ContextMenuStrip6.Name = "ContextMenuStrip6"
         Me.ToolStripMenuItem5.Name = "ToolStripMenuItem5"
         Me.ToolStripMenuItem5.Text = "Документы"
+        Me.ToolStripMenuItem5.Visible = False
         Me.ToolStripMenuItem6.Name = "ToolStripMenuItem6"
         Me.ToolStripMenuItem6.Text = "Чертежи"
+        Me.ToolStripMenuItem6.Visible = False
         Me.DWGToPDFToolStripMenuItem2.Name = "DWGToPDFToolStripMenuItem2"
         Me.DWGToPDFToolStripMenuItem2.Text = "DWG To PDF (все)"
         Me.ПУСТОToolStripMenuItem.Name = "ПУСТОToolStripMenuItem"
@@ -273,13 +278,10 @@ Partial Public Class Form40
         Me.Приложение.Name = "Приложение"
         Me.Шифр.HeaderText = "Шифр"
         Me.Шифр.Name = "Шифр"
-        Me.Шифр.ContextMenuStrip = Me.ContextMenuStrip1
         Me.Титул.HeaderText = "Титул"
         Me.Титул.Name = "Титул"
-        Me.Титул.ContextMenuStrip = Me.ContextMenuStrip3
         Me.Том.HeaderText = "Книга"
         Me.Том.Name = "Том"
-        Me.Том.ContextMenuStrip = Me.ContextMenuStrip4
         Me.Стадия.HeaderText = "Стадия"
         Me.Стадия.Name = "Стадия"
         Me.Принтер.HeaderText = "Принтер"
@@ -290,7 +292,6 @@ Partial Public Class Form40
         Me.Подпись.ContextMenuStrip = Me.ContextMenuStrip7
         Me.Кол.HeaderText = "Кол."
         Me.Кол.Name = "Кол"
-        Me.Кол.ContextMenuStrip = Me.ContextMenuStrip8
         Me.Монохром.HeaderText = "Монохром"
         Me.Монохром.Name = "Монохром"
         Me.Монохром.ContextMenuStrip = Me.ContextMenuStrip9
