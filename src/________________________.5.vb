@@ -108,7 +108,7 @@ Partial Public Class ПрофильГНБ_корректировка
                             Dim TextBox555 = ""
                             ' The reference level is lowered by the shift in drawing units and
                             ' stored with a dot as the decimal separator.
-                            Activdoc0.SummaryInfo.GetCustomByKey("Точка отсчета", TextBox555) : y0 = CDbl(TextBox555) - sm_up
+                            Activdoc0.SummaryInfo.GetCustomByKey("Точка отсчета", TextBox555) : y0 = CDbl(TextBox555.Replace(".", ",")) - sm_up
                             Activdoc0.SummaryInfo.SetCustomByKey("Точка отсчета", CStr(y0).Replace(",", "."))
                         End If
                         ' A negative shift gets a dry-run pass first. It only computes new Y
