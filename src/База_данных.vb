@@ -1,5 +1,5 @@
 ' The catalogue window: the items of the catalogue (Первоначальная_База.DataGridView2), of one maker
-' when ZAVOD is set; put is the folder of the item pictures.
+' when ZAVOD is set (the picker's "!Все" stands for every maker); put is the folder of the item pictures.
 Public Class База_данных
     Inherits System.Windows.Forms.Form
 
@@ -40,7 +40,7 @@ Public Class База_данных
         DataGridView4.Rows.Clear()
         Dim kat = Первоначальная_База.DataGridView2
         For r As Integer = 0 To kat.Rows.Count - 1
-            If ZAVOD = "" OrElse CStr(If(kat(DISTANCE, r).Value, "")) = ZAVOD Then DataGridView4.Rows.Add(kat(1, r).Value, kat(2, r).Value, kat(DISTANCE, r).Value)
+            If ZAVOD = "" OrElse ZAVOD = "!Все" OrElse CStr(If(kat(DISTANCE, r).Value, "")) = ZAVOD.Replace("!Производитель отсутствует", "") Then DataGridView4.Rows.Add(kat(1, r).Value, kat(2, r).Value, kat(DISTANCE, r).Value)
         Next
     End Sub
 End Class
