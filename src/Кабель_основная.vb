@@ -270,6 +270,11 @@ Partial Public Class Кабель_основная
         TextBox39.Visible = CheckBox21.Checked : Label60.Visible = CheckBox21.Checked
     End Sub
 
+    ''' <summary>The maximum section length shows with its tick.</summary>
+    Private Sub CheckBox7_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox7.CheckedChanged
+        TextBox11.Visible = CheckBox7.Checked
+    End Sub
+
     ''' <summary>The chamber size of a closed crossing (ГШБ) shows with its box.</summary>
     Private Sub CheckBox16_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox16.CheckedChanged
         TextBox36.Visible = CheckBox16.Checked : Label41.Visible = CheckBox16.Checked
