@@ -148,9 +148,10 @@ Partial Public Class Form1
         If ComboBox6.Items.Contains(OLDNameLin) Then ComboBox6.SelectedItem = OLDNameLin
     End Sub
 
-    ''' <summary>One line chosen in the list is the line (Namelinii) that the commands work on; the statements' table of the line before is stale (OKOF = 0).</summary>
+    ''' <summary>One line chosen in the list is the line (Namelinii) that the commands work on. Any change of the choice, here or through Линии, leaves the statements' table stale (OKOF = 0).</summary>
     Private Sub ComboBox6_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox6.SelectedIndexChanged
-        If linii = 0 AndAlso ComboBox6.SelectedIndex >= 0 AndAlso ComboBox6.Text <> "Идет обработка файла...!" Then Namelinii = ComboBox6.Text : OKOF = 0
+        OKOF = 0
+        If linii = 0 AndAlso ComboBox6.SelectedIndex >= 0 AndAlso ComboBox6.Text <> "Идет обработка файла...!" Then Namelinii = ComboBox6.Text
     End Sub
 
     Private Sub ToolStripButton20_Click(sender As Object, e As EventArgs) Handles ToolStripButton20.Click

@@ -1,5 +1,6 @@
-' J18 (issue 52): a statement formed after another line is chosen in the main window's line list
-' lists the poles of the line chosen, and the same line formed again still lists them.
+' J18 (issue 52): a statement formed after another line is chosen in the main window's line list,
+' or after several lines are chosen in the list of lines, lists the poles of the lines chosen, and
+' the same line formed again still lists them.
 Public Class StatementLineChangeTests
     <Fact>
     Public Sub LightingStatementListsChosenLinePoles()
@@ -28,8 +29,17 @@ Public Class StatementLineChangeTests
         main.ComboBox6.Items.Clear()
         main.ComboBox6.Items.AddRange({"LA", "LB"})
         Dim vedomost = TELREVAN.My.MyProject.Forms.Освещение_ведомость
-        For Each vybor In {"LA", "LB", "LB"}
-            main.ComboBox6.SelectedItem = vybor
+        Dim opory As New Dictionary(Of String, String()) From {{"LA", {"LA 1", "LA 2"}}, {"LB", {"LB 5", "LB 6"}}}
+        For Each vybor In {"LA", "LB", "LB", "LA^LB"}
+            If vybor.Contains("^") Then
+                ' Both lines ticked in the list of lines that a right click on the line name opens.
+                main.ComboBox6.GetType().GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.ComboBox6, {New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0)})
+                Dim spisok = TELREVAN.My.MyProject.Forms.Линии
+                spisok.CheckedListBox1.SetItemChecked(0, True) : spisok.CheckedListBox1.SetItemChecked(1, True)
+                spisok.Button1.PerformClick()
+            Else
+                main.ComboBox6.SelectedItem = vybor
+            End If
             ' The user answers Yes and closes the statement's window.
             Using timer As New Timer With {.Interval = 200}
                 AddHandler timer.Tick, Sub()
@@ -41,8 +51,7 @@ Public Class StatementLineChangeTests
                 timer.Start()
                 main.ToolStripMenuItem81.PerformClick()
             End Using
-            Dim opory = vedomost.DataGridView3.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(4).Value & " " & r.Cells(0).Value).ToArray()
-            Assert.Equal(If(vybor = "LA", {"LA 1", "LA 2"}, {"LB 5", "LB 6"}), opory)
+            Assert.Equal(vybor.Split("^"c).SelectMany(Function(l) opory(l)).ToArray(), vedomost.DataGridView3.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(4).Value & " " & r.Cells(0).Value).ToArray())
         Next
         main.Hide()
     End Sub
