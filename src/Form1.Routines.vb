@@ -445,7 +445,8 @@ Partial Public Class Form1
         ZagruzkaOpor(spisok, marka, False)
     End Sub
 
-    ''' <summary>The same, keeping only poles made for the line's wire (catalogue column 17).</summary>
+    ''' <summary>The same, keeping only poles made for the line's wires: each starts with a wire type that the pole's
+    ''' geometry (catalogue column 17, "type*H*S*…^type*H*S…") names.</summary>
     Public Sub OSNOPORIProvod(ByRef spisok As String, ByRef marka As String)
         ZagruzkaOpor(spisok, marka, True)
     End Sub
@@ -465,8 +466,8 @@ Partial Public Class Form1
                 Try
                     If CStr(.Item(11, ss).Value) <> ComboBox1.Text Then Continue For
                     If CStr(.Item(3, ss).Value).Split("+"c)(0) <> CStr(provoda.Length) Then Continue For
-                    Dim provodOpory As String = CStr(If(.Item(17, ss).Value, "")).Trim
-                    If poProvodu AndAlso provodOpory <> "" AndAlso Not provoda.Any(Function(p) p.StartsWith(provodOpory)) Then Continue For
+                    Dim tipy = CStr(If(.Item(17, ss).Value, "")).Split("^"c).SelectMany(Function(s) s.Split("*"c).Where(Function(t, k) k Mod 3 = 0 AndAlso t <> ""))
+                    If poProvodu AndAlso tipy.Any() AndAlso Not provoda.All(Function(p) tipy.Any(Function(t) p.StartsWith(t))) Then Continue For
                     Dim sss As Integer = Array.IndexOf({"ОП", "ОУП", "ОУА", "ОА"}, CStr(.Item(14, ss).Value))
                     If sss < 0 Then sss = N : N += 1
                     МаркаОпоры.Items.Add(.Item(1, ss).Value)
