@@ -160,7 +160,7 @@ Partial Class ПРОЕКТ
         Me.TabPage6.Text = "Опоры"
         Me.TabPage7.Text = "Оборудование"
         Me.GroupBox4.Text = "Опора"
-        Me.Label1.Text = "Имя проекта:"
+        Me.Label1.Text = "Имя линии:"
         Me.Label2.Text = "Типовой проект:"
         Me.Button1.Visible = False
         Me.Label3.Text = "Номер первой опоры:"
