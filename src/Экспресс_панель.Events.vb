@@ -2,10 +2,12 @@ Partial Public Class Экспресс_панель
 
     ''' <summary>
     ''' Takes the main window's lists and values that the panel's boxes hand on to it: pole number,
-    ''' the ComboBox21 and ComboBox7 lists, wire kind and rounding.
+    ''' the ComboBox21 and ComboBox7 lists, wire kind and rounding. The mode (ToolStripComboBox1)
+    ''' starts at "Вся трасса", which "Развернуть трассу" asks for.
     ''' </summary>
     Private Sub Экспресс_панель_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
+            ToolStripComboBox1.SelectedIndex = 0
             ToolStripComboBox3.Items.Clear()
             For Each item In Form1.ComboBox21.Items
                 ToolStripComboBox3.Items.Add(item)
