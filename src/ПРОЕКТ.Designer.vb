@@ -376,6 +376,7 @@ Partial Class ПРОЕКТ
         Me.TextBox107.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ComboBox106.Name = "ComboBox106"
         Me.ComboBox106.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ComboBox106.Items.AddRange(New Object() {"0,1", "0,2", "0,5", "1", "2", "5"})
         Me.Label21.Name = "Label21"
         Me.Label21.AutoSize = True
         Me.TableLayoutPanel25.Name = "TableLayoutPanel25"
