@@ -160,7 +160,7 @@ Partial Class ПРОЕКТ
         Me.TabPage6.Text = "Опоры"
         Me.TabPage7.Text = "Оборудование"
         Me.GroupBox4.Text = "Опора"
-        Me.Label1.Text = "Имя проекта:"
+        Me.Label1.Text = "Имя линии:"
         Me.Label2.Text = "Типовой проект:"
         Me.Button1.Visible = False
         Me.Label3.Text = "Номер первой опоры:"
@@ -376,6 +376,7 @@ Partial Class ПРОЕКТ
         Me.TextBox107.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ComboBox106.Name = "ComboBox106"
         Me.ComboBox106.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ComboBox106.Items.AddRange(New Object() {"0,1", "0,2", "0,5", "1", "2", "5"})
         Me.Label21.Name = "Label21"
         Me.Label21.AutoSize = True
         Me.TableLayoutPanel25.Name = "TableLayoutPanel25"
