@@ -358,9 +358,7 @@ Partial Public Class ПрофильГНБ_корректировка
                                     Try
                                         Dim j11 = modelSpace.Item(i1).getdynamicblockproperties : Dim atr = modelSpace.Item(i1).GetAttributes : pt0 = modelSpace.Item(i1).Insertionpoint
                                         If pt0(0) > 0 Then
-                                            ' Insertion X here is divided by kv, not by kh as for
-                                            ' other blocks.
-                                            pt0(0) = pt0(0) / kv : pt0(1) = pt0(1) / kv + sm_up : pt0(2) = 0
+                                            pt0(0) = pt0(0) / kh : pt0(1) = pt0(1) / kv + sm_up : pt0(2) = 0
                                             modelSpace.Item(i1).Insertionpoint = pt0
                                             j11(2).value = j11(2).value / kh : j11(21).value = j11(21).value / kh
                                             ' With a manual diameter, property 15 is left for the

@@ -1,0 +1,20 @@
+' J13: the closed-crossing profile corrected to a new horizontal scale (1:100 to 1:200): the bore's
+' rods move with the ground, so the entry rod still starts at the entry point (x 15 to 7,5).
+Public Class ProfilesJ13RodRescaleTests
+    <Fact>
+    Public Sub HorizontalRescaleKeepsBoreOnEntryPoint()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(Path.Combine(Path.GetDirectoryName(GetType(ProfilesJ13RodRescaleTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), True)
+        app.ActiveDocument = doc
+        TELREVAN.My.MyProject.Forms.Кабель_основная.progIDstr = "AutoCAD.Application"
+        Using f As New TELREVAN.ПрофильГНБ_корректировка()
+            f.Show()
+            f.ComboBox2.Text = "1:200"
+            ProfilesTests.Answering(Sub() f.Button9.PerformClick())
+        End Using
+        Assert.Equal(7.5, CDbl(doc.HandleToObject("1A").InsertionPoint(0)))
+        Assert.Equal(7.5, CDbl(doc.HandleToObject("21").InsertionPoint(0)))
+        doc.Close(False)
+    End Sub
+End Class
