@@ -58,8 +58,9 @@ Partial Class Профиль_земля
         '
         'ToolStrip1
         '
-        ' Only the marks from the drawing have code; the other buttons stay off the strip.
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton1})
+        ' Only the marks from the drawing and the profile built from them have code; the other
+        ' buttons stay off the strip.
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton1, Me.ToolStripButton7})
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Text = "ToolStrip1"
         Me.ToolStripButton1.Name = "ToolStripButton1"

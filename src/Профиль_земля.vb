@@ -71,6 +71,18 @@ Partial Public Class Профиль_земля
         If VNssilka = "1" Then obj.Close(SaveChanges:=False)
     End Sub
 
+    ''' <summary>
+    ''' "Построить профиль": the linked crossing's profile is created, as ПрофильГНБ_корректировка
+    ''' creates it, from the ground marks of the table (row 2, start and end).
+    ''' </summary>
+    Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
+        ПрофильГНБ_корректировка.TextBox4.Text = CStr(DataGridView3.Item(1, 2).Value)
+        ПрофильГНБ_корректировка.TextBox7.Text = CStr(DataGridView3.Item(2, 2).Value)
+        ПрофильГНБ_корректировка.GNBHandle = ""
+        ПрофильГНБ_корректировка.Show()
+        ПрофильГНБ_корректировка.Button1.PerformClick()
+    End Sub
+
     Private Sub Профиль_земля_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
             If Первоначальная.STILLEPRPO = 1 Then Me.BackColor = Color.FromArgb(64, 64, 64)
