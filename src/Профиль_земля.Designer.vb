@@ -1,7 +1,8 @@
 Partial Class Профиль_земля
 
     ' The ground table DataGridView3 (a row a parameter, a column a point, column 0 the names) in
-    ' the upper panel of SplitContainer2, DataGridView2 in the lower one, the tool strip on top.
+    ' the upper panel of SplitContainer2 with its menu "Вставить отметку", DataGridView2 in the
+    ' lower one, the tool strip on top.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
@@ -148,6 +149,7 @@ Partial Class Профиль_земля
         'DataGridView3
         '
         Me.DataGridView3.AllowUserToAddRows = False
+        Me.DataGridView3.ContextMenuStrip = Me.ContextMenuStrip3
         Me.DataGridView3.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column29, Me.DataGridViewTextBoxColumn29})
         Me.DataGridView3.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridView3.Name = "DataGridView3"

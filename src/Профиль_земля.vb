@@ -26,16 +26,15 @@ Partial Public Class Профиль_земля
     End Sub
 
     ''' <summary>
-    ''' "Отметки земли из чертежа": with the settings of Профиль_отметка, each point of the linked
-    ''' crossing (column 1 its start, column 2 its end) takes the ground mark that OTMETKA reads
-    ''' near it in the plan drawing, or in the external reference picked there.
+    ''' The ends of the crossing linked in the plan drawing (ПрофильГНБ_корректировка.GNBHandle): a
+    ''' "ГНБ" block's insertion point and the end its length and angle give, or a polyline's first
+    ''' and last vertex; Nothing, told to the user, when the drawing or the crossing is gone.
     ''' </summary>
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
-        Dim plan As Object, tochki As New List(Of Double())
+    Private Function Точки() As List(Of Double())
+        Dim tochki As New List(Of Double())
         Try
             AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
-            plan = ПрофильГНБ_корректировка.Activdoc0
-            Dim zp As Object = plan.HandleToObject(ПрофильГНБ_корректировка.GNBHandle)
+            Dim zp As Object = ПрофильГНБ_корректировка.Activdoc0.HandleToObject(ПрофильГНБ_корректировка.GNBHandle)
             If zp.ObjectName = "AcDbBlockReference" Then
                 Dim p As Object = zp.Insertionpoint, props As Object = zp.GetDynamicBlockProperties
                 tochki.Add(New Double() {p(0), p(1), 0})
@@ -47,8 +46,20 @@ Partial Public Class Профиль_земля
             End If
         Catch ex As Exception
             MsgBox("Не запущен AutoCAD или закрыт загруженный файл!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
-            Exit Sub
+            Return Nothing
         End Try
+        Профиль.Activdoc = ПрофильГНБ_корректировка.Activdoc0
+        Return tochki
+    End Function
+
+    ''' <summary>
+    ''' "Отметки земли из чертежа": with the settings of Профиль_отметка, each point of the linked
+    ''' crossing (column 1 its start, column 2 its end) takes the ground mark that OTMETKA reads
+    ''' near it in the plan drawing, or in the external reference picked there.
+    ''' </summary>
+    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
+        Dim plan As Object = ПрофильГНБ_корректировка.Activdoc0, tochki As List(Of Double()) = Точки()
+        If tochki Is Nothing Then Exit Sub
         Dim f5 As New Профиль_отметка With {.VIBOR = 0}
         f5.ShowDialog()
         If DA = "0" Then Exit Sub
@@ -64,11 +75,37 @@ Partial Public Class Профиль_земля
                 Exit Sub
             End Try
         End If
-        Профиль.Activdoc = plan
         For i = 1 To Math.Min(tochki.Count, DataGridView3.ColumnCount - 1)
             OTMETKA(i, obj, massloy, tochki(i - 1))
         Next
         If VNssilka = "1" Then obj.Close(SaveChanges:=False)
+    End Sub
+
+    ''' <summary>
+    ''' "Вставить отметку" (the table's menu): the ground mark of the chosen point of the crossing,
+    ''' from three ground points picked around it in the plan drawing and their heights typed in
+    ''' Отметка, which writes it into the chosen cell (stroka, stolbec).
+    ''' </summary>
+    Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
+        DataGridView3.EndEdit()
+        stroka = DataGridView3.CurrentCell.RowIndex : stolbec = DataGridView3.CurrentCell.ColumnIndex
+        Dim tochki As List(Of Double()) = Точки()
+        If tochki Is Nothing OrElse stolbec < 1 OrElse stolbec > tochki.Count Then Exit Sub
+        Отметка.Mykoff = 7
+        Отметка.T0 = tochki(stolbec - 1)
+        Me.Hide()
+        Try
+            Отметка.T1 = Профиль.Activdoc.Utility.GetPoint(, "Укажите 1-ую точку земли")
+        Catch ex As Exception
+            Me.Show()
+            Exit Sub
+        End Try
+        Отметка.Show()
+        Отметка.kof = 1
+        Отметка.Text = "Отметка земли (заполни Z - 1ой точки)"
+        Отметка.TextBox1.Visible = True : Отметка.Label1.Visible = True
+        Отметка.Height = 95 : Отметка.Button1.Height = 42
+        Отметка.TextBox1.Select()
     End Sub
 
     ''' <summary>
