@@ -364,12 +364,13 @@ Partial Public Class ПрофильГНБ_корректировка
                                             ' With a manual diameter, property 15 is left for the
                                             ' crossing step, which overwrites it from TextBox1.
                                             If CheckBox1.Checked Then Else j11(15).value = j11(15).value / kh
-                                            ' Property 5 is kept 6 units above its own base. The
+                                            ' Property 5, the label's height, is kept 6 units above
+                                            ' the rod's start, which moves by the vertical ratio. The
                                             ' offset is removed before scaling and added back
-                                            ' after. For example, 18 with kh = 2 and no shift
-                                            ' becomes (18 − 6) / 2 + 6 = 12. The crossing analysis
-                                            ' below depends on this gap being 7 or 9.
-                                            j11(5).value = (j11(5).value - 6) / kh + 6 + sm_up
+                                            ' after. For example, 26 over a start at 20 with kv = 2
+                                            ' and no shift becomes (26 − 6) / 2 + 6 = 16 over 10. The
+                                            ' crossing analysis below depends on this gap being 7 or 9.
+                                            j11(5).value = (j11(5).value - 6) / kv + 6 + sm_up
                                             ' Property 17 is cleared while 18 and 0 are rescaled,
                                             ' then set back to 1.
                                             If j11(17).value = 1S Then

@@ -1,5 +1,6 @@
 ' J13: the closed-crossing profile corrected to a new horizontal scale (1:100 to 1:200): the bore's
-' rods move with the ground, so the entry rod still starts at the entry point (x 15 to 7,5).
+' rods move with the ground, so the entry rod still starts at the entry point (x 15 to 7,5), and its
+' label stays 6 above its start (y 20), at 26.
 Public Class ProfilesJ13RodRescaleTests
     <Fact>
     Public Sub HorizontalRescaleKeepsBoreOnEntryPoint()
@@ -7,6 +8,7 @@ Public Class ProfilesJ13RodRescaleTests
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(Path.Combine(Path.GetDirectoryName(GetType(ProfilesJ13RodRescaleTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), True)
         app.ActiveDocument = doc
+        doc.HandleToObject("21").GetDynamicBlockProperties()(5).Value = 26.0
         TELREVAN.My.MyProject.Forms.Кабель_основная.progIDstr = "AutoCAD.Application"
         Using f As New TELREVAN.ПрофильГНБ_корректировка()
             f.Show()
@@ -15,6 +17,7 @@ Public Class ProfilesJ13RodRescaleTests
         End Using
         Assert.Equal(7.5, CDbl(doc.HandleToObject("1A").InsertionPoint(0)))
         Assert.Equal(7.5, CDbl(doc.HandleToObject("21").InsertionPoint(0)))
+        Assert.Equal(26.0, CDbl(doc.HandleToObject("21").GetDynamicBlockProperties()(5).Value))
         doc.Close(False)
     End Sub
 End Class
