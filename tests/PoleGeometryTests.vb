@@ -45,6 +45,8 @@ Public Class PoleGeometryTests
         Assert.Equal({"СИП-2", "7000", "300", "1"}, Enumerable.Range(0, 4).Select(Function(c) CStr(f.DataGridView50(c, 0).Value)).ToArray())
         Assert.Equal(1, f.DataGridView50.RowCount)
         Assert.Equal(0, f.DataGridView51.RowCount)
+        ' The post (9500 mm) stands 7,5 m above the ground, buried gст = 2000 mm.
+        Assert.Equal({"7,5", "2"}, {CStr(f.DataGridView14(1, 10).Value), CStr(f.DataGridView14(1, 11).Value)})
         f.TextBox26.Text = "0" : f.TextBox27.Text = "0"
         f.RadioButton2.Checked = True
         f.TextBox4.Text = "25" : f.TextBox5.Text = "400" : f.TextBox6.Text = "10" : f.ComboBox1.Text = "B"
