@@ -154,7 +154,7 @@ Partial Class Редактор_опоры
         Me.SuspendLayout()
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Text = "Удалить строку"
+        Me.ToolStripMenuItem1.Visible = False
         Me.ContextMenuStrip1.Items.Add(Me.ToolStripMenuItem1)
         Me.ContextMenuStrip2.Name = "ContextMenuStrip2"
         Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
@@ -311,7 +311,7 @@ Partial Class Редактор_опоры
         Me.TableLayoutPanel6.AutoSize = True
         Me.TableLayoutPanel3.Controls.Add(Me.TableLayoutPanel6)
         Me.Button3.Name = "Button3"
-        Me.Button3.Text = "Отмена"
+        Me.Button3.Visible = False
         Me.Button3.AutoSize = True
         Me.TableLayoutPanel6.Controls.Add(Me.Button3)
         Me.Button4.Name = "Button4"
@@ -354,7 +354,7 @@ Partial Class Редактор_опоры
         Me.ToolStripSeparator5.Name = "ToolStripSeparator5"
         Me.ToolStrip1.Items.Add(Me.ToolStripSeparator5)
         Me.ToolStripButton7.Name = "ToolStripButton7"
-        Me.ToolStripButton7.Text = "Обновить"
+        Me.ToolStripButton7.Visible = False
         Me.ToolStripButton7.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.ToolStrip1.Items.Add(Me.ToolStripButton7)
         Me.TabPage2.Name = "TabPage2"
@@ -367,7 +367,7 @@ Partial Class Редактор_опоры
         Me.ToolStrip2.Name = "ToolStrip2"
         Me.TabPage2.Controls.Add(Me.ToolStrip2)
         Me.ToolStripButton3.Name = "ToolStripButton3"
-        Me.ToolStripButton3.Text = "Обновить"
+        Me.ToolStripButton3.Visible = False
         Me.ToolStripButton3.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.ToolStrip2.Items.Add(Me.ToolStripButton3)
         Me.ToolStripComboBox1.Name = "ToolStripComboBox1"
@@ -404,7 +404,7 @@ Partial Class Редактор_опоры
         Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
         Me.ToolStrip4.Items.Add(Me.ToolStripSeparator3)
         Me.Button6.Name = "Button6"
-        Me.Button6.Text = "Применить"
+        Me.Button6.Visible = False
         Me.Button6.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.TabPage4.Controls.Add(Me.Button6)
         Me.Button7.Name = "Button7"
