@@ -574,6 +574,9 @@ Partial Class Редактор_опоры
         Me.ClientSize = New System.Drawing.Size(1000, 700)
         Me.Name = "Редактор_опоры"
         Me.Text = "Редактор опоры"
+        Me.ToolStripComboBox4.Items.AddRange(New Object() {"3-фазное", "1-фазное (фаза №1)", "1-фазное (фаза №2)", "1-фазное (фаза №3)"})
+        Me.ToolStripComboBox4.SelectedIndex = 0
+        Me.DataGridViewTextBoxColumn31.Items.AddRange(New Object() {"3-фазное", "1-фазное (фаза №1)", "1-фазное (фаза №2)", "1-фазное (фаза №3)"})
         Me.ToolStripComboBox5.Items.AddRange(New Object() {"Указать точки", "Автоматически"})
         Me.ToolStripComboBox5.SelectedIndex = 0
         Me.ToolStripComboBox3.Items.AddRange(New Object() {"1", "2", "3", "4", "5", "6", "7", "8", "9", "10"})
