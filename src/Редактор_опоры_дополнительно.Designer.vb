@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Редактор_опоры_дополнительно
     Inherits System.Windows.Forms.Form
 
