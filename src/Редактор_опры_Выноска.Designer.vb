@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Редактор_опры_Выноска
     Inherits System.Windows.Forms.Form
 
