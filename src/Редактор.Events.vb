@@ -54,6 +54,14 @@ Partial Public Class Редактор
         koff = 0
     End Sub
 
+    ''' <summary>
+    ''' A cell the user has edited in the table is compared with the drawing (IZMENENIE), which
+    ''' marks its row as changed, so "2. Только изменения" saves it.
+    ''' </summary>
+    Private Sub DataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
+        IZMENENIE(e.RowIndex)
+    End Sub
+
     ''' <summary>The installed length takes digits, one separator and Backspace only.</summary>
     Private Sub ToolStripTextBox11_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ToolStripTextBox11.KeyPress
         If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = "," Or e.KeyChar = "." Or e.KeyChar = vbBack) Then e.Handled = True

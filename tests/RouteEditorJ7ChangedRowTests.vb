@@ -1,0 +1,39 @@
+Imports System.IO
+
+Public Class RouteEditorJ7ChangedRowTests
+    ' J7, saving changes only: a pole number typed into the route editor's table marks its row as
+    ' changed, and "2. Только изменения" writes it into the pole in the drawing.
+    <Fact>
+    Public Sub TypedNumberIsSavedByChangesOnly()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim papka = Path.GetDirectoryName(GetType(RouteEditorJ7ChangedRowTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        main.TextBox1.Text = "LK3" : main.ПрефОоры.Text = "R-" : main.НомОпоры.Text = "3"
+        main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+        main.UGOL = 1000 : main.RIS = 0
+        For i As Integer = 0 To 200
+            main.MassivPAM99(i, 0) = "" : main.MassivPAM99(i, 1) = 0
+        Next
+        MainWindowTests.WithPicks({"60,0", "120,0", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
+        Dim f = TELREVAN.My.MyProject.Forms.Редактор
+        f.Show()
+        ProfilesTests.Answering(Sub() f.ToolStripButton1.PerformClick())
+        f.DataGridView1.CurrentCell = f.DataGridView1(3, 1)
+        f.DataGridView1.BeginEdit(True)
+        f.DataGridView1.EditingControl.Text = "26"
+        f.DataGridView1.EndEdit()
+        ProfilesTests.Answering(Sub() f.ToolStripMenuItem42.PerformClick())
+        Dim pole As Object = main.Activdoc.HandleToObject(f.DataGridView1(0, 1).Value)
+        Assert.StartsWith("{\LR-26}\P", CStr(pole.GetAttributes()(1).TextString))
+        f.Hide()
+        main.Hide()
+    End Sub
+End Class
