@@ -60,13 +60,15 @@ Partial Public Class Каталог
     ''' <summary>
     ''' Добавляет в DataGridView3 позицию i из Первоначальная_База.DataGridView2: марка, наименование,
     ''' производитель, категория, подкатегория, напряжение, единица и в столбце 7 значок правки по
-    ''' третьей части столбца 21 ("1" - отредактирована, "2" - добавлена пользователем).
+    ''' третьей части столбца 21 ("1" - отредактирована, "2" - добавлена пользователем); при
+    ''' отмеченном "Только позиции пользователя" - лишь такие позиции, как на вкладке стоек.
     ''' </summary>
     Sub FILTRIZM(i As Integer)
         Dim src As DataGridView = Первоначальная_База.DataGridView2
+        Dim metka() As String = src.Item(21, i).Value.ToString.Split("^"c)
+        If ToolStripMenuItem1.Checked AndAlso Not (metka.Length = 3 AndAlso (metka(2) = "1" Or metka(2) = "2")) Then Exit Sub
         Dim r As Integer = DataGridView3.Rows.Add(src.Item(1, i).Value, src.Item(2, i).Value, src.Item(10, i).Value, src.Item(6, i).Value,
                                                   src.Item(23, i).Value, src.Item(15, i).Value, src.Item(13, i).Value)
-        Dim metka() As String = src.Item(21, i).Value.ToString.Split("^"c)
         If metka.Length = 3 AndAlso metka(2) = "1" Then
             DataGridView3.Item(7, r).Value = My.Resources.Неравно
             DataGridView3.Item(7, r).ToolTipText = "Позиция отредактирована пользователем!"
