@@ -570,6 +570,7 @@ Partial Public Class Инфо
                             Первоначальная_База.DataGridView4.Item(20, Каталог.NomKatalog).Value = "" 'Номер паспорта
                             Первоначальная_База.DataGridView4.Item(21, Каталог.NomKatalog).Value = "" 'Номер чертежа
                             Первоначальная_База.DataGridView4.Item(22, Каталог.NomKatalog).Value = "" 'Номер группы сертификации
+                            Первоначальная_База.BindingContext(Первоначальная_База.DataGridView4.DataSource).EndCurrentEdit()
                             Первоначальная.daСтойка.Update(Первоначальная.dsСтойка.Tables(0))
                         Catch ex As Exception
                             MsgBox("Не удалось сохранить, обратитесь к автору!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
@@ -629,6 +630,7 @@ Partial Public Class Инфо
                                     End If
                                 Next
                                 If mf = 1 Then
+                                    Первоначальная_База.BindingContext(Первоначальная_База.DataGridView3.DataSource).EndCurrentEdit()
                                     Первоначальная.daОпора.Update(Первоначальная.dsОпора.Tables(0))
                                 End If
                             Catch ex As Exception
@@ -903,6 +905,7 @@ Partial Public Class Инфо
                         Первоначальная_База.DataGridView2.Item(27, Каталог.NomKatalog).Value = ""
                         Первоначальная_База.DataGridView2.Item(28, Каталог.NomKatalog).Value = ""
                         Первоначальная_База.DataGridView2.Item(29, Каталог.NomKatalog).Value = ""
+                        Первоначальная_База.BindingContext(Первоначальная_База.DataGridView2.DataSource).EndCurrentEdit()
                         Первоначальная.daКаталог.Update(Первоначальная.dsКаталог.Tables(0))
                     Catch ex As Exception
                         MsgBox("Не удалось сохранить, обратитесь к автору!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
@@ -1006,6 +1009,7 @@ Partial Public Class Инфо
                                     End Try
                                 End If
                             Next
+                            Первоначальная_База.BindingContext(Первоначальная_База.DataGridView3.DataSource).EndCurrentEdit()
                             Первоначальная.daОпора.Update(Первоначальная.dsОпора.Tables(0))
                         Catch ex As Exception
 
@@ -1192,6 +1196,7 @@ Partial Public Class Инфо
                             ' daКаталог writes a second time only when some other catalog row was
                             ' rewritten.
                             If mf = 1 Then
+                                Первоначальная_База.BindingContext(Первоначальная_База.DataGridView2.DataSource).EndCurrentEdit()
                                 Первоначальная.daКаталог.Update(Первоначальная.dsКаталог.Tables(0))
 
                             End If
