@@ -31,7 +31,7 @@ Public Class Первоначальная_База
             Dim place As Integer = If(c.Ordinal = 0, 0, grid.Columns(table.Columns(c.Ordinal - 1).ColumnName).Index + 1)
             If col.Index = place Then Continue For
             If col.Index >= 0 Then grid.Columns.Remove(col)
-            grid.Columns.Insert(place, col)
+            grid.Columns.Insert(If(c.Ordinal = 0, 0, grid.Columns(table.Columns(c.Ordinal - 1).ColumnName).Index + 1), col)
         Next
     End Sub
 
