@@ -2,8 +2,8 @@ Partial Public Class Добавить
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' При каждом показе заново собирает категории (столбец 6 арматуры и столбец DISTANCE стоек) и
-    ''' выбирает ту, что вызвавшая форма уже вписала в ComboBox1.
+    ''' При каждом показе заново собирает категории (столбец 6 арматуры и, в режимах со стойками,
+    ''' столбец DISTANCE стоек) и выбирает ту, что вызвавшая форма уже вписала в ComboBox1.
     ''' </summary>
     Private Sub Добавить_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
         If Not Visible Then Exit Sub
@@ -16,10 +16,13 @@ Partial Public Class Добавить
                 Dim kat As String = Первоначальная_База.DataGridView2.Item(6, i).Value.ToString
                 If kat <> "" And Not ComboBox1.Items.Contains(kat) Then ComboBox1.Items.Add(kat)
             Next
-            For i = 0 To Первоначальная_База.DataGridView4.Rows.Count - 1
-                Dim kat As String = Первоначальная_База.DataGridView4.Item(DISTANCE, i).Value.ToString
-                If kat <> "" And Not ComboBox1.Items.Contains(kat) Then ComboBox1.Items.Add(kat)
-            Next
+            'Стойки подбирают только режимы, читающие DataGridView4 (см. ComboBox1_SelectedIndexChanged).
+            If dobavit = 2 Or dobavit = 20 Or dobavit = 130 Or dobavit = 500 Or dobavit = 3 Then
+                For i = 0 To Первоначальная_База.DataGridView4.Rows.Count - 1
+                    Dim kat As String = Первоначальная_База.DataGridView4.Item(DISTANCE, i).Value.ToString
+                    If kat <> "" And Not ComboBox1.Items.Contains(kat) Then ComboBox1.Items.Add(kat)
+                Next
+            End If
             ComboBox1.SelectedIndex = Math.Max(0, ComboBox1.Items.IndexOf(vibor))
         Catch ex As Exception
         End Try
