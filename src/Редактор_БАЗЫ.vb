@@ -18,8 +18,9 @@ Partial Public Class Редактор_БАЗЫ
         End Try
     End Sub
 
-    ' Mono leaves the photo columns out of a loaded table: Первоначальная_База.СтолбцыНаМесто puts them back.
-    Private Sub Фото_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DataGridView20.DataBindingComplete, DataGridView30.DataBindingComplete, DataGridView40.DataBindingComplete, DataGridView50.DataBindingComplete
+    ' Mono leaves the photo columns out of a loaded table, and a grid of the form rebuilt for a second load
+    ' gets its fields' columns only when shown: Первоначальная_База.СтолбцыНаМесто puts them in place.
+    Private Sub Фото_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles DataGridView10.DataBindingComplete, DataGridView20.DataBindingComplete, DataGridView30.DataBindingComplete, DataGridView40.DataBindingComplete, DataGridView50.DataBindingComplete
         Первоначальная_База.СтолбцыНаМесто(CType(sender, DataGridView))
     End Sub
 
