@@ -162,13 +162,13 @@ Partial Public Class Экспресс_панель
                                 Try
                                     ' Only the first base row whose column 1 equals this row's
                                     ' column 10, and whose column 11 equals its column 8, is used.
-                                    ' Column 22 is read only when that grid has more than 23 rows.
-                                    ' Otherwise vol stays empty and only VOLTAG assigns
+                                    ' Column 22 is read only when that grid has more than 23
+                                    ' columns. Otherwise vol stays empty and only VOLTAG assigns
                                     ' categories.
                                     For a2 = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1
                                         If Первоначальная_База.DataGridView3.Item(1, a2).Value = DataGridView10.Item(10, i).Value And
                                             Первоначальная_База.DataGridView3.Item(11, a2).Value = DataGridView10.Item(8, i).Value Then
-                                            If Первоначальная_База.DataGridView3.Rows.Count > 23 Then
+                                            If Первоначальная_База.DataGridView3.Columns.Count > 23 Then
                                                 If Первоначальная_База.DataGridView3.Item(22, a2).Value IsNot DBNull.Value Then
                                                     vol = Первоначальная_База.DataGridView3.Item(22, a2).Value
                                                 End If

@@ -404,7 +404,7 @@ Partial Public Class Form1
                                     ' adds nothing from this source.
                                     For mnm = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1
                                         If Первоначальная_База.DataGridView3.Item(1, mnm).Value = DataGridView10.Item(DISTANCE, i).Value And Первоначальная_База.DataGridView3.Item(11, mnm).Value = DataGridView10.Item(8, i).Value Then
-                                            If Первоначальная_База.DataGridView3.Rows.Count > 23 Then
+                                            If Первоначальная_База.DataGridView3.Columns.Count > 23 Then
                                                 If Первоначальная_База.DataGridView3.Item(22, mnm).Value IsNot DBNull.Value Then nnn = Первоначальная_База.DataGridView3.Item(22, mnm).Value
                                             End If
                                             Exit For
