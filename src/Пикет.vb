@@ -5,7 +5,7 @@ Public Class Пикет
 
     Private ReadOnly CheckBox1 As New CheckBox With {.Text = "Пикеты", .Location = New Point(10, 10), .AutoSize = True}
     Private ReadOnly CheckBox2 As New CheckBox With {.Text = "Пикетаж", .Location = New Point(10, 34), .AutoSize = True}
-    Private ReadOnly TextBox1 As New TextBox With {.Location = New Point(170, 60), .Size = New Size(80, 22)}
+    Private ReadOnly TextBox1 As New TextBox With {.Location = New Point(205, 60), .Size = New Size(80, 22)}
     Private WithEvents Button1 As New Button With {.Text = "ОК", .Location = New Point(94, 92), .DialogResult = DialogResult.OK}
     Private WithEvents Button2 As New Button With {.Text = "Отмена", .Location = New Point(175, 92), .DialogResult = DialogResult.Cancel}
 
@@ -18,7 +18,7 @@ Public Class Пикет
         FormBorderStyle = FormBorderStyle.FixedDialog
         StartPosition = FormStartPosition.CenterScreen
         TopMost = True
-        ClientSize = New Size(260, 126)
+        ClientSize = New Size(295, 126)
         CheckBox1.Checked = Form1.PICKET = "1"
         CheckBox2.Checked = Form1.PICKETAZH = "1"
         TextBox1.Text = Form1.PICKETL
