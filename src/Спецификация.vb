@@ -62,10 +62,15 @@ Public Class Спецификация
     ''' <summary>
     ''' Fills DataGridView5 from a subscriber record in Abonent: the header "Абоненты]*index*count*
     ''' metering unit", then one "#"-joined subscriber a "^" item (columns 0, 1, 6, 7, 10, 11 and the
-    ''' materials in the Tag of column 17). VID becomes 0 for such a record and 1 otherwise.
+    ''' materials in the Tag of column 17). VID becomes 0 for such a record and 1 otherwise. The
+    ''' metering unit is offered from the variants kept by Спецификация_абонент (My.Settings.Абонент).
     ''' </summary>
     Public Sub ABONENTY()
         DataGridView5.Rows.Clear()
+        ToolStripComboBox4.Items.Clear()
+        For Each vid As String In My.Settings.Абонент.Split("^"c)
+            If vid <> "" Then ToolStripComboBox4.Items.Add(vid.Split("*"c)(0))
+        Next
         VID = 1
         If Abonent Is Nothing OrElse Not Abonent.StartsWith("Абоненты]*") Then Exit Sub
         VID = 0
