@@ -81,15 +81,17 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' ToolStripButton270 and 280 carry the handles of the objects linked to the chosen one (its
-    ''' XData "KVL_proekt"); a click shows that object in the drawing and makes it the chosen one.
+    ''' XData "KVL_proekt"); a click shows that object in the drawing and selects it there, as the
+    ''' chosen one that the window shows.
     ''' </summary>
     Private Sub ToolStripButtonSvyaz_Click(sender As Object, e As EventArgs) Handles ToolStripButton270.Click, ToolStripButton280.Click
         Try
             Dim ob = Activdoc.HandleToObject(CStr(CType(sender, ToolStripItem).Tag))
+            Activdoc.SendCommand("_SELECT" & vbCr & "(handent """ & ob.Handle & """)" & vbCr & vbCr)
+            Obhandle = ""
             Dim pmin As Object = Nothing, pmax As Object = Nothing
             ob.GetBoundingBox(pmin, pmax)
             Activdoc.Application.ZoomWindow(pmin, pmax)
-            Obhandle = ob.Handle
         Catch ex As Exception
         End Try
     End Sub
