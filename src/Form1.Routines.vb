@@ -5,11 +5,13 @@ Partial Public Class Form1
 
 #Region "Общие"
     ''' <summary>
-    ''' Shows or hides a tab page; a hidden page stays in its field and can be inserted again.
+    ''' Shows or hides a tab page; a hidden page stays in its field and can be inserted again. A
+    ''' page put back where the selected one stood is shown (Mono leaves it undrawn).
     ''' </summary>
     Sub TabShow(TabControlName As TabControl, TabPageName As Control, ShowHide_True_False As Boolean, Optional Index As Integer = 0)
         If ShowHide_True_False Then
             If Not TabControlName.Contains(TabPageName) Then TabControlName.TabPages.Insert(Index, TabPageName)
+            If TabControlName.SelectedTab Is TabPageName Then TabPageName.Show()
         ElseIf TabControlName.Contains(TabPageName) Then
             TabControlName.TabPages.Remove(TabPageName)
         End If
