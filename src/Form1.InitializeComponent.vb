@@ -1770,12 +1770,12 @@ Partial Public Class Form1
         Me.Label39.Size = New System.Drawing.Size(130, 20)
         Me.TextBox19.Location = New System.Drawing.Point(318, 38)
         Me.TextBox19.Size = New System.Drawing.Size(130, 22)
-        Me.Label41.Location = New System.Drawing.Point(6, 66)
+        Me.Label41.Location = New System.Drawing.Point(454, 38)
         Me.Label41.AutoSize = True
         Me.Label41.Size = New System.Drawing.Size(130, 20)
-        Me.TextBox18.Location = New System.Drawing.Point(142, 66)
+        Me.TextBox18.Location = New System.Drawing.Point(6, 66)
         Me.TextBox18.Size = New System.Drawing.Size(130, 22)
-        Me.Label40.Location = New System.Drawing.Point(278, 66)
+        Me.Label40.Location = New System.Drawing.Point(142, 66)
         Me.Label40.AutoSize = True
         Me.Label40.Size = New System.Drawing.Size(130, 20)
         Me.PictureBox6.Location = New System.Drawing.Point(414, 66)
