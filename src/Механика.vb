@@ -262,7 +262,7 @@ Public Class Механика
 
     ''' <summary>
     ''' Reads the line of layer ComboBox11: a pole column per block in drawing order (number
-    ''' ОПОРА6 as header, handle in the Tag of row 0, type ОПОРА5 in row 2, "А" in row 4 for an
+    ''' ОПОРА6 as header, handle in the Tag of row 0, its catalogue project in row 2 and type ОПОРА5 in row 3, "А" in row 4 for an
     ''' anchor pole), the span between two poles in row 8, and the wires of the first pole (ОПОРА3, "х(марка)") in DataGridView8,
     ''' 8P and 81, with their catalogue data (Первоначальная_База.DataGridView5) in MASPROVODP.
     ''' </summary>
@@ -317,7 +317,8 @@ Public Class Механика
                     grid.Columns(c).HeaderText = nt(0)
                     grid.Item(c, 0).Value = nt(0)
                     grid.Item(c, 0).Tag = b.Handle
-                    grid.Item(c, 2).Value = nt(1)
+                    grid.Item(c, 2).Value = ПРОЕКТ_ОПОРЫ(nt(1))
+                    grid.Item(c, 3).Value = nt(1)
                     grid.Item(c, 4).Value = If(АНКЕРНАЯ(nt(1)), "А", "")
                     If c > 1 Then grid.Item(c - 1, 8).Value = Format(Math.Sqrt((p(0) - p0(0)) ^ 2 + (p(1) - p0(1)) ^ 2), "0.00")
                 Next
@@ -326,6 +327,15 @@ Public Class Механика
         Catch ex As Exception
         End Try
     End Sub
+
+    ''' <summary>The project (column 11) of the catalogue's pole named tip (column 1): the pole and
+    ''' profile editors list the marks of a pole's row 2 (project) and row 3 (name) by it.</summary>
+    Private Shared Function ПРОЕКТ_ОПОРЫ(ByVal tip As String) As String
+        For Each r As DataGridViewRow In Первоначальная_База.DataGridView3.Rows
+            If "" & r.Cells(1).Value = tip Then Return "" & r.Cells(11).Value
+        Next
+        Return ""
+    End Function
 
     ''' <summary>
     ''' An anchor pole, as the catalogue row of the type (Первоначальная_База.DataGridView3, name
@@ -370,7 +380,7 @@ Public Class Механика
             att(10).TextString = otm.Handle
             Dim dyn As Object = b.GetDynamicBlockProperties
             For Each r As DataGridViewRow In Первоначальная_База.DataGridView3.Rows
-                If "" & r.Cells(1).Value <> "" & DataGridView2P.Item(c, 2).Value Then Continue For
+                If "" & r.Cells(1).Value <> "" & DataGridView2P.Item(c, 3).Value Then Continue For
                 dyn(5).Value = ЧИСЛО(("" & r.Cells(7).Value).Split("^"c)(0)) / 1000 / mv
                 dyn(7).Value = ЧИСЛО(("" & r.Cells(6).Value).Split("^"c)(0)) / 1000 / mv
             Next

@@ -72,7 +72,7 @@ Public Class MechanicsTests
             Assert.Equal("VL1", m.ComboBox11.Text)
             Assert.Equal({"N-1", "N-2", "N-3"}, {m.DataGridView1P.Columns(1).HeaderText, m.DataGridView1P.Columns(3).HeaderText, m.DataGridView1P.Columns(5).HeaderText})
             Assert.Equal({"100,00", "60,00"}, {m.DataGridView2P.Item(2, 8).Value, m.DataGridView2P.Item(4, 8).Value})
-            Assert.Equal("П1", m.DataGridView1P.Item(3, 2).Value)
+            Assert.Equal({"ВЛИ 0,4кВ СИП", "П1"}, {m.DataGridView1P.Item(3, 2).Value, m.DataGridView1P.Item(3, 3).Value})
             Assert.Equal("СИП-2 3х35+1х54,6", m.DataGridView81.Item(1, 0).Value)
             Assert.StartsWith("480^26^", m.MASPROVODP(0))
             m.DataGridView1P.Item(3, 5).Tag = "Крюк*8000*0*1^"
