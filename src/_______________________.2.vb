@@ -46,6 +46,8 @@ Partial Public Class Механика_Редактор_опоры
                 ' column 1 and index 2 gives column 5.
                 i = ToolStripComboBox1.SelectedIndex * 2 + 1
                 Механика.stolbec = i
+                ' The wires of the span after the pole, or before it at the last pole, as the profile editor reads them.
+                Dim sp As Integer = If(i + 1 < Механика.DataGridView1P.ColumnCount, i + 1, i - 1)
                 ' A value missing from the catalogue list is still added so it can be shown, and
                 ' its label turns red. For a found value the colour comes from STILLEPRPO 0, 1 or
                 ' 2. Any other value leaves the colour unchanged.
@@ -74,10 +76,10 @@ Partial Public Class Механика_Редактор_опоры
                     ' OTXD is the character count of the span's column-7 text before any "+",
                     ' after spaces and commas are removed. "1, 2, 3+4" gives "123", so the count
                     ' is 3.
-                    If Механика.DataGridView1P.Item(i + 1, 7).Value.ToString.Contains("+") Then
-                        OTXD = Механика.DataGridView1P.Item(i + 1, 7).Value.ToString.Substring(0, Механика.DataGridView1P.Item(i + 1, 7).Value.ToString.IndexOf("+")).Replace(" ", "").Replace(",", "").Length
+                    If Механика.DataGridView1P.Item(sp, 7).Value.ToString.Contains("+") Then
+                        OTXD = Механика.DataGridView1P.Item(sp, 7).Value.ToString.Substring(0, Механика.DataGridView1P.Item(sp, 7).Value.ToString.IndexOf("+")).Replace(" ", "").Replace(",", "").Length
                     Else
-                        OTXD = Механика.DataGridView1P.Item(i + 1, 7).Value.ToString.Replace(" ", "").Replace(",", "").Length
+                        OTXD = Механика.DataGridView1P.Item(sp, 7).Value.ToString.Replace(" ", "").Replace(",", "").Length
                     End If
 
                     For y As Integer = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1
@@ -198,7 +200,7 @@ Partial Public Class Механика_Редактор_опоры
                     For v As Integer = 0 To Механика.DataGridView8P.RowCount - 1
                         ' v + 1 is matched as text anywhere in the span's column-7 value. For
                         ' example, row 0 matches any cell text containing "1".
-                        If Механика.DataGridView1P.Item(i + 1, 7).Value.ToString.Contains(v + 1) = True Then
+                        If Механика.DataGridView1P.Item(sp, 7).Value.ToString.Contains(v + 1) = True Then
                             Механика.DataGridView81.Rows.Add()
                             Механика.DataGridView81.Item(1, Механика.DataGridView81.RowCount - 1).Value = Механика.DataGridView8P.Item(1, v).Value
                             Механика.DataGridView81.Item(4, Механика.DataGridView81.RowCount - 1).Value = Механика.DataGridView8P.Item(4, v).Value
