@@ -396,8 +396,9 @@ Public Class Механика
     ''' <summary>
     ''' The loads per metre that each wire of DataGridView81 brings to the pole in column c, in the
     ''' Tag of row 17 as "ff*fx*k_d*d_otv" records joined by "^" (Механика_нагрузки multiplies them
-    ''' by its wind and weight spans): the weight ff = 9,81·m/1000, no ice fx = 0, k_d = 1, and
-    ''' the wind d_otv = W·d/1000, W the wind pressure (TextBox5, or v²/1,6 from TextBox4, as
+    ''' by its wind and weight spans): the weight ff = 9,81·m/1000, no ice fx = 0, and the wind
+    ''' without ice k_d (its anchor side and loads) and with ice d_otv (its intermediate side), with
+    ''' no ice both W·d/1000, W the wind pressure (TextBox5, or v²/1,6 from TextBox4, as
     ''' Механика_нагрузки takes it). Returns the span of the pole, half the spans beside it.
     ''' </summary>
     Public Function НАГРУЗКИ(ByVal c As Integer) As Double
@@ -408,7 +409,7 @@ Public Class Механика
         Dim rec As New List(Of String)
         For i As Integer = 0 To DataGridView81.RowCount - 1
             Dim f() As String = ("" & MASPROVODP(CInt(DataGridView81.Item(4, i).Value) - 1) & "^^").Split("^"c)
-            rec.Add(Format(9.81 * ЧИСЛО(f(0)) / 1000, "0.000") & "*0*1*" & Format(w * ЧИСЛО(f(1)) / 1000, "0.000"))
+            rec.Add(Format(9.81 * ЧИСЛО(f(0)) / 1000, "0.000") & "*0*" & Format(w * ЧИСЛО(f(1)) / 1000, "0.000") & "*" & Format(w * ЧИСЛО(f(1)) / 1000, "0.000"))
         Next
         DataGridView1P.Item(c, 17).Tag = String.Join("^", rec)
         Return lw

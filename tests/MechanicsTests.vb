@@ -82,7 +82,7 @@ Public Class MechanicsTests
             Dim f = Application.OpenForms.OfType(Of TELREVAN.Механика_нагрузки)().Single()
             Try
                 Assert.Equal("80,00", f.TextBox15.Text)
-                Assert.Equal("4,709*0*1*10,156", m.DataGridView1P.Item(3, 17).Tag)
+                Assert.Equal("4,709*0*10,156*10,156", m.DataGridView1P.Item(3, 17).Tag)
                 Assert.Equal("СИП-2 3х35+1х54,6 - №1", f.DataGridView50.Item(3, 0).Value)
                 For Each box In {f.TextBox1, f.TextBox2, f.TextBox3, f.TextBox4, f.TextBox5, f.TextBox6, f.TextBox7, f.TextBox8, f.TextBox9, f.TextBox10, f.TextBox11, f.TextBox12, f.TextBox13, f.TextBox14}
                     box.Text = "1"
