@@ -119,7 +119,7 @@ Partial Class Механика_Редактор_опоры
         Me.TextBox45.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ComboBox6.Name = "ComboBox6"
         Me.ComboBox6.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ComboBox6.Items.AddRange(New Object() {"Автодорога", "Водное препятствие", "ВЛ", "Линия связи"})
+        Me.ComboBox6.Items.AddRange(New Object() {"Автодорога", "Железная дорога", "Река", "ЛЭП", "Линия связи", "Подземный кабель связи", "Прочее"})
         Me.Button12.Name = "Button12"
         Me.Button12.Text = "Добавить пересечение"
         Me.Button12.Dock = System.Windows.Forms.DockStyle.Fill
