@@ -9,11 +9,11 @@ Partial Public Class Механика_Редактор_опоры
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Must be assigned before any add or delete: every toast reads it, and a failure there is
-    ''' caught only by the inner Try, so the row change itself still stands.
+    ''' Every toast reads it, and a failure there is caught only by the inner Try, so the row
+    ''' change itself still stands.
     ''' </summary>
-    Dim rng As Random
-    Dim Tt As ToolTip
+    Dim rng As New Random
+    Dim Tt As New ToolTip
     ''' <summary>
     ''' Project type 1 to 8; it picks the default clearance put into column 6 of each new crossing.
     ''' Any other value leaves that cell unset.
