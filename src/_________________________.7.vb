@@ -775,16 +775,16 @@ Partial Public Class Механика_редактор_профиля
 
                                     Try
                                         '==========================ищем пикеты проводов опоры 1
-                                        Dim k As String() = Механика.DataGridView2P(kbm, 5).Tag.ToString.Replace("^", "*").Split(CChar("*"))
+                                        Dim k As String() = Механика.DataGridView2P(kbm, 5).Tag.ToString.Trim("^"c).Replace("^", "*").Split(CChar("*"))
 
                                         '==========================ищем пикеты проводов опоры 2
-                                        Dim k2 As String() = Механика.DataGridView2P(kbm + 2, 5).Tag.ToString.Replace("^", "*").Split(CChar("*"))
+                                        Dim k2 As String() = Механика.DataGridView2P(kbm + 2, 5).Tag.ToString.Trim("^"c).Replace("^", "*").Split(CChar("*"))
                                         Dim hpod_pl = 0.0
                                         Dim hpod_tr = 0.0
                                         For jk = 0 To k.Length / 4 - 1
 
-                                            ' Row 5 Tag is a flat list split on both "^" and "*",
-                                            ' read in groups of four. Field 3 is the 1-based wire
+                                            ' Row 5 Tag is a flat list split on both "^" and "*"
+                                            ' (an empty side dropped), read in groups of four. Field 3 is the 1-based wire
                                             ' number, and field 1 is divided by 1000 before being
                                             ' added to the pole height in row 6. The end pole's
                                             ' list is read at the same group index.
