@@ -382,8 +382,9 @@ Partial Public Class Механика_Редактор_опоры
     ''' Writes the pole back to column Механика.stolbec of Механика.DataGridView1P: type, mark,
     ''' anchor mark, height, ground mark, fixing, the wires of both sides ("type*H*S*n" records,
     ''' sides joined by "^") and the crossings (records of "*"-joined fields, joined by "^"),
-    ''' in the layouts that SelectedIndexChanged_Click reads, and the same to the profile grid
-    ''' DataGridView2P, which the profile editor's rebuild and the wire check read.
+    ''' in the layouts that SelectedIndexChanged_Click reads, and the same but the height (row 6,
+    ''' which the profile editor sets) to the profile grid DataGridView2P, which the profile
+    ''' editor's rebuild and the wire check read.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Try
@@ -416,7 +417,7 @@ Partial Public Class Механика_Редактор_опоры
                 crossings = crossings & If(r = 0, "", "^") & rec
             Next
             Механика.DataGridView1P.Item(i, 13).Tag = If(crossings = "", "0", crossings)
-            For Each r As Integer In {2, 3, 4, 5, 6, 12, 13, 14}
+            For Each r As Integer In {2, 3, 4, 5, 12, 13, 14}
                 Механика.DataGridView2P.Item(i, r).Value = Механика.DataGridView1P.Item(i, r).Value
                 If r = 5 Or r = 13 Then Механика.DataGridView2P.Item(i, r).Tag = Механика.DataGridView1P.Item(i, r).Tag
             Next
