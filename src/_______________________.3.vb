@@ -9,11 +9,11 @@ Partial Public Class Механика_Редактор_опоры
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Must be assigned before any add or delete: every toast reads it, and a failure there is
-    ''' caught only by the inner Try, so the row change itself still stands.
+    ''' Every toast reads it, and a failure there is caught only by the inner Try, so the row
+    ''' change itself still stands.
     ''' </summary>
-    Dim rng As Random
-    Dim Tt As ToolTip
+    Dim rng As New Random
+    Dim Tt As New ToolTip
     ''' <summary>
     ''' Project type 1 to 8; it picks the default clearance put into column 6 of each new crossing.
     ''' Any other value leaves that cell unset.
@@ -382,7 +382,9 @@ Partial Public Class Механика_Редактор_опоры
     ''' Writes the pole back to column Механика.stolbec of Механика.DataGridView1P: type, mark,
     ''' anchor mark, height, ground mark, fixing, the wires of both sides ("type*H*S*n" records,
     ''' sides joined by "^") and the crossings (records of "*"-joined fields, joined by "^"),
-    ''' in the layouts that SelectedIndexChanged_Click reads.
+    ''' in the layouts that SelectedIndexChanged_Click reads, and the same but the height (row 6,
+    ''' which the profile editor sets) to the profile grid DataGridView2P, which the profile
+    ''' editor's rebuild and the wire check read.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Try
@@ -415,6 +417,10 @@ Partial Public Class Механика_Редактор_опоры
                 crossings = crossings & If(r = 0, "", "^") & rec
             Next
             Механика.DataGridView1P.Item(i, 13).Tag = If(crossings = "", "0", crossings)
+            For Each r As Integer In {2, 3, 4, 5, 12, 13, 14}
+                Механика.DataGridView2P.Item(i, r).Value = Механика.DataGridView1P.Item(i, r).Value
+                If r = 5 Or r = 13 Then Механика.DataGridView2P.Item(i, r).Tag = Механика.DataGridView1P.Item(i, r).Tag
+            Next
             Me.Close()
         Catch ex As Exception
         End Try

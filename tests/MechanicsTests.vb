@@ -72,7 +72,7 @@ Public Class MechanicsTests
             Assert.Equal("VL1", m.ComboBox11.Text)
             Assert.Equal({"N-1", "N-2", "N-3"}, {m.DataGridView1P.Columns(1).HeaderText, m.DataGridView1P.Columns(3).HeaderText, m.DataGridView1P.Columns(5).HeaderText})
             Assert.Equal({"100,00", "60,00"}, {m.DataGridView2P.Item(2, 8).Value, m.DataGridView2P.Item(4, 8).Value})
-            Assert.Equal("П1", m.DataGridView1P.Item(3, 2).Value)
+            Assert.Equal({"ВЛИ 0,4кВ СИП", "П1"}, {m.DataGridView1P.Item(3, 2).Value, m.DataGridView1P.Item(3, 3).Value})
             Assert.Equal("СИП-2 3х35+1х54,6", m.DataGridView81.Item(1, 0).Value)
             Assert.StartsWith("480^26^", m.MASPROVODP(0))
             m.DataGridView1P.Item(3, 5).Tag = "Крюк*8000*0*1^"
@@ -82,7 +82,7 @@ Public Class MechanicsTests
             Dim f = Application.OpenForms.OfType(Of TELREVAN.Механика_нагрузки)().Single()
             Try
                 Assert.Equal("80,00", f.TextBox15.Text)
-                Assert.Equal("4,709*0*1*10,156", m.DataGridView1P.Item(3, 17).Tag)
+                Assert.Equal("4,709*0*10,156*10,156", m.DataGridView1P.Item(3, 17).Tag)
                 Assert.Equal("СИП-2 3х35+1х54,6 - №1", f.DataGridView50.Item(3, 0).Value)
                 For Each box In {f.TextBox1, f.TextBox2, f.TextBox3, f.TextBox4, f.TextBox5, f.TextBox6, f.TextBox7, f.TextBox8, f.TextBox9, f.TextBox10, f.TextBox11, f.TextBox12, f.TextBox13, f.TextBox14}
                     box.Text = "1"
