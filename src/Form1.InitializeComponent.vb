@@ -923,6 +923,7 @@ Partial Public Class Form1
         Me.ContextMenuStrip101.Name = "ContextMenuStrip101"
         Me.Button3.Name = "Button3"
         Me.Button3.Text = "Обновить"
+        Me.Button3.Visible = False
         Me.ToolStripMenuItem22.Name = "ToolStripMenuItem22"
         Me.ToolStripMenuItem22.Text = "Ведомость координат (Word)"
         Me.ToolStripMenuItem23.Name = "ToolStripMenuItem23"
