@@ -948,9 +948,10 @@ Partial Public Class Редактор_траншеи
         ComboBox1U_SelectedIndexChanged(список, e)
     End Sub
 
-    Private Sub Button13D_Click(sender As Object, e As EventArgs) Handles Button13D.Click, Button13T.Click
-        Dim список As ComboBox = If(sender Is Button13D, ComboBox1D, ComboBox1T)
+    Private Sub Button13D_Click(sender As Object, e As EventArgs) Handles Button13D.Click, Button13T.Click, Button13.Click
+        Dim список As ComboBox = If(sender Is Button13D, ComboBox1D, If(sender Is Button13, ComboBox1, ComboBox1T))
         If список.Text = "" Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+        If список Is ComboBox1 Then ComboBox1_SelectedIndexChanged(список, e) : Exit Sub
         If список Is ComboBox1D Then ComboBox1D_SelectedIndexChanged(список, e) Else ComboBox1T_SelectedIndexChanged(список, e)
     End Sub
 
