@@ -422,32 +422,27 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub Button10D_Click(sender As Object, e As EventArgs) Handles Button10D.Click, Button111.Click
-        Dim d As Boolean = sender Is Button10D
-        If If(d, ComboBox1D, ComboBox100).SelectedItem = Nothing Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
-        If d Then
-            PictureBox1D.Image = Nothing
-            PamkartinkaD = ""
-        Else
-            PictureBox100.Image = Nothing
-            Pamkartinka100 = ""
-        End If
+    ''' <summary>Изображение траншеи или узла: картинка и путь, который пишет сохранение.</summary>
+    Private Sub ЗадатьФото(список As ComboBox, путь As String)
+        Dim img As Image = If(путь = "", Nothing, Image.FromFile(путь))
+        If список Is ComboBox1 Then PictureBox1.Image = img : Pamkartinka = путь
+        If список Is ComboBox1D Then PictureBox1D.Image = img : PamkartinkaD = путь
+        If список Is ComboBox1U Then PictureBox1U.Image = img : PamkartinkaU = путь
+        If список Is ComboBox100 Then PictureBox100.Image = img : Pamkartinka100 = путь
     End Sub
 
-    Private Sub Button11D_Click(sender As Object, e As EventArgs) Handles Button11D.Click, Button110.Click
+    Private Sub Button10D_Click(sender As Object, e As EventArgs) Handles Button10D.Click, Button111.Click, Button10.Click, Button10U.Click
+        Dim список As ComboBox = If(sender Is Button10D, ComboBox1D, If(sender Is Button10, ComboBox1, If(sender Is Button10U, ComboBox1U, ComboBox100)))
+        If список.SelectedItem = Nothing Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+        ЗадатьФото(список, "")
+    End Sub
+
+    Private Sub Button11D_Click(sender As Object, e As EventArgs) Handles Button11D.Click, Button110.Click, Button11.Click, Button11U.Click
         Try
-            Dim d As Boolean = sender Is Button11D
-            If If(d, ComboBox1D, ComboBox100).SelectedItem = Nothing Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
+            Dim список As ComboBox = If(sender Is Button11D, ComboBox1D, If(sender Is Button11, ComboBox1, If(sender Is Button11U, ComboBox1U, ComboBox100)))
+            If список.SelectedItem = Nothing Then MsgBox("Выберите название из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
             Dim dlg As New OpenFileDialog With {.Multiselect = False, .Filter = "Файлы изображения|*.jpg;*.gif;*.png;*.bmp;"}
-            If dlg.ShowDialog() = DialogResult.OK Then
-                If d Then
-                    PictureBox1D.Image = Image.FromFile(dlg.FileName)
-                    PamkartinkaD = dlg.FileName
-                Else
-                    PictureBox100.Image = Image.FromFile(dlg.FileName)
-                    Pamkartinka100 = dlg.FileName
-                End If
-            End If
+            If dlg.ShowDialog() = DialogResult.OK Then ЗадатьФото(список, dlg.FileName)
         Catch ex As Exception
         End Try
     End Sub
