@@ -448,9 +448,11 @@ Partial Public Class Редактор_траншеи
     End Sub
 
     ''' <summary>Сворачивает и разворачивает панель рядом с изображением.</summary>
-    Private Sub Button12D_Click(sender As Object, e As EventArgs) Handles Button12D.Click, Button112.Click
+    Private Sub Button12D_Click(sender As Object, e As EventArgs) Handles Button12D.Click, Button112.Click, Button12.Click
         If sender Is Button12D Then
             SplitContainer3D.Panel2Collapsed = Not SplitContainer3D.Panel2Collapsed
+        ElseIf sender Is Button12 Then
+            SplitContainer3.Panel2Collapsed = Not SplitContainer3.Panel2Collapsed
         Else
             SplitContainer100.Panel1Collapsed = Not SplitContainer100.Panel1Collapsed
         End If
