@@ -916,6 +916,7 @@ Public Class Корректировка_новая_Выбор
                 Catch ex As Exception
                 End Try
                 Form1.Activdoc.SendCommand("_SELECT" & vbCr & stroka & vbCr)
+                Form1.KOLObhandle = 0
             Else
                 MsgBox("Нет таких опор!!!", vbCritical + vbSystemModal, "Ошибка")
             End If
