@@ -281,6 +281,7 @@ Partial Public Class Корректировка_новая
             For Each f In {v.CheckBox1, v.CheckBox2, v.CheckBox3, v.CheckBox4, v.CheckBox5, v.CheckBox6}
                 f.Checked = True
             Next
+            v.koff = 0
             v.Show(Me)
         Catch ex As Exception
         End Try

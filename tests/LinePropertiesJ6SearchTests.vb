@@ -27,7 +27,6 @@ Public Class LinePropertiesJ6SearchTests
         Dim v = TELREVAN.My.MyProject.Forms.Корректировка_новая_Выбор
         v.RadioButton1.Checked = True
         v.ComboBox3.SelectedItem = "А1"
-        v.CheckBox3.Checked = False
         v.Button1.PerformClick()
         tick.Invoke(k, {k, EventArgs.Empty})
         Assert.Equal(poles(1).Handle & "^" & poles(2).Handle, TELREVAN.My.MyProject.Forms.Form1.Obhandle)
