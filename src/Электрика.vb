@@ -398,7 +398,7 @@ Public Class Электрика
     End Sub
 
     ''' <summary>
-    ''' Hands the results of the route, one row a pole or segment, to the results window, as its
+    ''' Hands the results of the route, one row a pole of the drawing, to the results window, as its
     ''' leaders read them: "= value" after the name, and the nominal U from which it takes dU.
     ''' </summary>
     Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click
@@ -407,18 +407,22 @@ Public Class Электрика
             Dim f As New Электрика_Результаты
             f.Text = Text
             For r As Integer = 0 To grid.RowCount - 1
-                f.DataGridView1.Rows.Add()
-                f.DataGridView1.Item(0, r).Value = False
-                f.DataGridView1.Item(1, r).Value = grid.Item(0, r).Value
+                ' Only a pole of the drawing has a handle to put a leader at: an added segment has none.
+                Dim h As String = ""
                 Try
-                    f.DataGridView1.Item(2, r).Value = DataGridView100.Item(0, grid.Item(0, r).Tag).Value
+                    h = "" & DataGridView100.Item(0, grid.Item(0, r).Tag).Value
                 Catch ex As Exception
                 End Try
-                f.DataGridView1.Item(3, r).Value = ""
-                f.DataGridView1.Item(4, r).Value = "= " & grid.Item(11, r).Value
-                f.DataGridView1.Item(5, r).Value = "= " & grid.Item(14, r).Value
-                f.DataGridView1.Item(6, r).Value = "= " & grid.Item(12, r).Value
-                f.DataGridView1.Item(7, r).Value = CStr(НАПРЯЖЕНИЕ())
+                If h = "" Then Continue For
+                Dim k As Integer = f.DataGridView1.Rows.Add()
+                f.DataGridView1.Item(0, k).Value = False
+                f.DataGridView1.Item(1, k).Value = grid.Item(0, r).Value
+                f.DataGridView1.Item(2, k).Value = h
+                f.DataGridView1.Item(3, k).Value = ""
+                f.DataGridView1.Item(4, k).Value = "= " & grid.Item(11, r).Value
+                f.DataGridView1.Item(5, k).Value = "= " & grid.Item(14, r).Value
+                f.DataGridView1.Item(6, k).Value = "= " & grid.Item(12, r).Value
+                f.DataGridView1.Item(7, k).Value = CStr(НАПРЯЖЕНИЕ())
             Next
             f.Show(Me)
         Catch ex As Exception
