@@ -247,6 +247,10 @@ Public Class Электрика
             If n = 0 Then Exit Sub
             Dim un As Double = НАПРЯЖЕНИЕ()
             Dim uf As Double = un / Math.Sqrt(3)
+            ' The line's row shows the nominal voltage the calculation takes.
+            Dim lines = If(grid Is DataGridView1, DataGridView10, DataGridView101)
+            Dim lin As Integer = If(grid Is DataGridView1, LINIA, LINIA1)
+            If lin < lines.RowCount Then lines.Item(2, lin).Value = CStr(un)
 
             Dim I(n - 1, 2) As Double
             Dim cosr(n - 1) As Double
