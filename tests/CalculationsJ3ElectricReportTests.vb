@@ -53,6 +53,8 @@ Public Class CalculationsJ3ElectricReportTests
             Assert.Equal({"Опора", "Нагрузка, кВт", "cos φ", "Длина, м", "Марка", "R0, Ом/км", "X0, Ом/км", "Iдоп, А"}, tables(0)(0))
             Assert.Equal({"2", "10 (3ф.)", "0,9", "30,00", "СИП-2 3х35+1х54,6", "0,868", "0,0802", "160,0"}, tables(0)(2))
             Assert.Equal({({"Участок", "Ток, А"}), ({"1 - 1", "54,87"}), ({"1 - 2", "16,88"})}, tables(1))
+            ' The conductor's section is the catalogue wire's Sжилы (3х35: 35 mm²).
+            Assert.Contains("сечение токоведущей жилы: 35", d.MainDocumentPart.Document.Body.InnerText)
         End Using
     End Sub
 End Class
