@@ -521,7 +521,7 @@ Partial Public Class Form1
         ToolStripButton2.Visible = True
         ToolStripSeparator1.Visible = True
         ToolStripProgressBar1.Visible = False
-        ToolStripProgressBar1.Value = 1
+        ToolStripProgressBar1.Value = 0
     End Sub
 #End Region
 
