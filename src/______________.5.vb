@@ -268,19 +268,39 @@ Partial Public Class Исполнительная
         End Try
     End Sub
     ''' <summary>
-    ''' Marks the equipment of the row just added to DataGridView10 (columns 30 to 37): attribute 9
-    ''' lists it as parts split on "^", and a part holding "N]" ticks column 29+N.
+    ''' Adds one pole's wires to DataGridView201, as Form1.Provod1 does for the main window: each wire
+    ''' of attribute 0 (";"-separated, "2х(name)" counted twice), each wire of attribute 13 ("^"-separated,
+    ''' the name before "*") and the rope of attribute 18 ("Трос name", twice for "X;Y") adds its span
+    ''' (dynamic property 0) at the drawing's scale MASHTAB, none for "2. Только опора". A row's Tag is
+    ''' the pole's state (attribute 19), so a dismantled pole's wires ("2") stay apart.
     ''' </summary>
     Public Sub PROVOD1(ByVal varAttributesBl As Object, ByVal dynprops As Object)
-        Dim r As Integer = DataGridView10.RowCount - 1
-        For k As Integer = 30 To 37
-            DataGridView10.Item(k, r).Value = False
-        Next
         Try
-            For Each s As String In varAttributesBl(9).TextString.ToString.Split("^")
-                For n As Integer = 1 To 8
-                    If s.Contains(n & "]") Then DataGridView10.Item(29 + n, r).Value = True
+            Dim provoda As New List(Of KeyValuePair(Of String, Double))
+            For Each s As String In varAttributesBl(0).TextString.ToString.Split(";"c)
+                Dim kat As Double = 1
+                s = s.Trim
+                If s.Contains("х(") Then kat = s.Split("х"c)(0) : s = s.Remove(0, s.IndexOf("х(") + 2).Replace(")", "")
+                If s <> "" Then provoda.Add(New KeyValuePair(Of String, Double)(s, kat))
+            Next
+            Dim t As String = varAttributesBl(13).TextString
+            If t <> "" And t <> "0" Then
+                For Each s As String In t.Split("^"c)
+                    provoda.Add(New KeyValuePair(Of String, Double)(s.Split("*"c)(0), 1))
                 Next
+            End If
+            t = varAttributesBl(18).TextString
+            If t <> "" And t <> "0" Then provoda.Add(New KeyValuePair(Of String, Double)("Трос " & t.Split(";"c)(0), If(t.Split(";"c).Length = 2, 2, 1)))
+            Dim sost As String = varAttributesBl(19).TextString
+            For Each p In provoda
+                Dim dlina As Double = If(dynprops(23).value = "2. Только опора", 0, dynprops(0).value * p.Value / MASHTAB)
+                Dim r As DataGridViewRow = DataGridView201.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(x) x.Cells(1).Value = p.Key And x.Cells(1).Tag = sost)
+                If r Is Nothing Then
+                    r = DataGridView201.Rows(DataGridView201.Rows.Add())
+                    r.Cells(0).Value = True : r.Cells(1).Value = p.Key : r.Cells(1).Tag = sost : r.Cells(2).Value = Format(dlina, "0.0")
+                Else
+                    r.Cells(2).Value = Format(CDbl(r.Cells(2).Value) + dlina, "0.0")
+                End If
             Next
         Catch ex As Exception
         End Try
