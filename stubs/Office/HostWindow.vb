@@ -1,6 +1,6 @@
 ' Part of the Word and Excel stand-ins: the person at the screen. A Word or Excel that the program
-' makes visible shows this small window; it lists the documents left open and saves the chosen one,
-' as the user does in the host program. Not the host's own window.
+' makes visible shows this small window; it lists the documents left open and saves or closes (unsaved)
+' the chosen one, as the user does in the host program. Not the host's own window.
 Imports System.Windows.Forms
 
 Namespace TELREVAN.OfficeStub
@@ -14,12 +14,15 @@ Namespace TELREVAN.OfficeStub
         Friend Sub New(title As String, documents As Func(Of IEnumerable(Of Object)), save As Action(Of Object))
             _documents = documents
             Text = title
-            Size = New Drawing.Size(360, 160)
             Dim button As New Button With {.Text = "Сохранить", .Dock = DockStyle.Bottom}
             AddHandler button.Click, Sub() If _list.SelectedItem IsNot Nothing Then save(_list.SelectedItem)
+            Dim close As New Button With {.Text = "Закрыть", .Dock = DockStyle.Bottom}
+            AddHandler close.Click, Sub() If _list.SelectedItem IsNot Nothing Then _list.SelectedItem.Close() : Fill()
             AddHandler _timer.Tick, Sub() Fill()
             Controls.Add(_list)
             Controls.Add(button)
+            Controls.Add(close)
+            Size = New Drawing.Size(360, 190)
             Fill()
         End Sub
 
