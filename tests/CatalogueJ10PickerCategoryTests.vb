@@ -31,7 +31,7 @@ Public Class CatalogueJ10PickerCategoryTests
         Dim dob As TELREVAN.Добавить = Форма("Добавить")
         dob.dobavit = 100
         dob.Show()
-        Assert.Equal({"!Все", "Арматура"}, dob.ComboBox1.Items.Cast(Of String).ToArray())
+        Assert.Equal({"!Все", "Линейная арматура"}, dob.ComboBox1.Items.Cast(Of String).ToArray())
         dob.Hide()
         dob.dobavit = 2
         dob.Show()

@@ -14,7 +14,7 @@ Public Class CatalogueSdfMergeTests
         File.Copy(Path.Combine(here, "База", "DatabaseLEPPRO.db"), work)
         File.Copy(Path.Combine(here, "Database1.sdf"), old)
         Try
-            Using connection As New SQLiteConnection("Data Source=" & old), command As New SQLiteCommand("INSERT INTO [Стойка ж/б] VALUES (1, 'СВ110-5', 'Стойка', '11000', '0,43', '1,1', '5', 'F200', '2', NULL, 'СВ', 'Свой', 'ГОСТ 23613'); INSERT INTO Каталог VALUES (1, 'SO 999', 'Зажим', 'Анкерное крепление', '300', '10', 'Арматура', NULL, '', '', 'Свой', '', 'ГОСТ', 'шт', '', '16-95', 'СИП-2', '', '', '', '', 'SO 999^Зажим^2', '')", connection)
+            Using connection As New SQLiteConnection("Data Source=" & old), command As New SQLiteCommand("INSERT INTO [Стойка ж/б] VALUES (1, 'СВ110-5', 'Стойка', '11000', '0,43', '1,1', '5', 'F200', '2', NULL, 'СВ', 'Свой', 'ГОСТ 23613'); INSERT INTO Каталог VALUES (1, 'SO 999', 'Зажим', 'Анкерное крепление', '300', '10', 'Линейная арматура', NULL, '', '', 'Свой', '', 'ГОСТ', 'шт', '', '16-95', 'СИП-2', '', '', '', '', 'SO 999^Зажим^2', '')", connection)
                 connection.Open()
                 command.ExecuteNonQuery()
             End Using

@@ -55,7 +55,7 @@ Public Class CatalogueTests
         kat.PROIZVOD = "НИЛЕД"
         kat.FILTR()
         Assert.Equal(1, kat.DataGridView3.RowCount)
-        Assert.Equal({"SO 158", "НИЛЕД", "Арматура"}, {kat.DataGridView3.Item(0, 0).Value, kat.DataGridView3.Item(2, 0).Value, kat.DataGridView3.Item(3, 0).Value})
+        Assert.Equal({"SO 158", "НИЛЕД", "Линейная арматура"}, {kat.DataGridView3.Item(0, 0).Value, kat.DataGridView3.Item(2, 0).Value, kat.DataGridView3.Item(3, 0).Value})
     End Sub
 
     ' Information: opening an entry fills its card in the rows the save reads back.
@@ -72,7 +72,7 @@ Public Class CatalogueTests
         Assert.Equal("SO 158", info.DataGridView2.Item(1, 0).Value)
         Assert.Equal("НИЛЕД", info.DataGridView2.Item(1, 2).Value)
         Assert.Equal("16-95", info.DataGridView2.Item(1, 6).Value)
-        Assert.Equal("Арматура", info.ComboBox1.Text)
+        Assert.Equal("Линейная арматура", info.ComboBox1.Text)
         Assert.Equal({"Сечение", "16-95"}, {info.DataGridView1.Item(0, 0).Value, info.DataGridView1.Item(1, 0).Value})
         Assert.False(kat.ToolStrip1.Visible)
         info.Close()
@@ -85,7 +85,7 @@ Public Class CatalogueTests
         Dim dob As TELREVAN.Добавить = Форма("Добавить")
         dob.dobavit = 100
         dob.Show()
-        dob.ComboBox1.Text = "Арматура"
+        dob.ComboBox1.Text = "Линейная арматура"
         dob.ComboBox3.Text = "SO 158 НИЛЕД"
         Assert.Equal("Зажим анкерный", dob.TextBox4.Text)
         Assert.Equal("шт", dob.ComboBox6.Text)
@@ -117,7 +117,7 @@ Public Class CatalogueTests
         kat.TabControl1.SelectedIndex = 2
         kat.INFOKATALOG(-1)
         Dim info As TELREVAN.Инфо = Форма("Инфо")
-        info.ComboBox1.Text = "Арматура"
+        info.ComboBox1.Text = "Линейная арматура"
         info.DataGridView2.Item(1, 0).Value = "ПС 70"
         info.DataGridView2.Item(1, 1).Value = "Зажим поддерживающий"
         info.DataGridView2.Item(1, 2).Value = "ЗаводТест"

@@ -33,7 +33,7 @@ Public Class CatalogueWindowMakerTests
         Dim dob As TELREVAN.Добавить = Форма("Добавить")
         dob.dobavit = 100
         dob.Show()
-        dob.ComboBox1.Text = "Арматура"
+        dob.ComboBox1.Text = "Линейная арматура"
         dob.Close()
         Dim baza As TELREVAN.База_данных = Форма("База_данных")
         baza.Show()
