@@ -137,7 +137,7 @@ Partial Class Кабель_каталог
         Me.ComboBox400 = Поместить(New ComboBox(), "ComboBox400", Me.Panel5, 360, 31, 160)
         Me.Label14 = Поместить(New Label(), "Label14", Me.Panel5, 6, 60, 80, "Поиск:")
         Me.TextBox100 = Поместить(New TextBox(), "TextBox100", Me.Panel5, 100, 57, 394)
-        Me.Button1K = Поместить(New Button(), "Button1K", Me.Panel5, 496, 56, 24, "X")
+        Me.Button1K = Поместить(New Button() With {.Visible = False}, "Button1K", Me.Panel5, 496, 56, 24, "X")
         Me.Label60 = Поместить(New Label(), "Label60", Me.Panel5, 530, 60, 100, "")
         Me.Button100 = Поместить(New Button(), "Button100", Me.Panel5, 530, 4, 100, "Добавить")
         Me.DataGridView10 = New DataGridView() With {.Name = "DataGridView10", .Dock = DockStyle.Fill, .AllowUserToAddRows = False, .ReadOnly = True}
@@ -156,7 +156,7 @@ Partial Class Кабель_каталог
         Me.ToolStripButton150 = New ToolStripButton("К списку") With {.Name = "ToolStripButton150"}
         Me.ToolStripButton140 = New ToolStripButton("Добавить позицию") With {.Name = "ToolStripButton140"}
         Me.ToolStripSeparator2 = New ToolStripSeparator() With {.Name = "ToolStripSeparator2"}
-        Me.ToolStripButton10 = New ToolStripButton("Сохранить") With {.Name = "ToolStripButton10"}
+        Me.ToolStripButton10 = New ToolStripButton("Сохранить") With {.Name = "ToolStripButton10", .Visible = False}
         Me.ToolStrip2.Items.AddRange(New ToolStripItem() {Me.ToolStripButton150, Me.ToolStripButton140, Me.ToolStripSeparator2, Me.ToolStripButton10})
         Me.Panel7.Controls.Add(Me.ToolStrip2)
         Me.Panel8 = New Panel() With {.Name = "Panel8", .Dock = DockStyle.Fill, .AutoScroll = True}
@@ -167,7 +167,18 @@ Partial Class Кабель_каталог
         Me.Button20 = Поместить(New Button(), "Button20", Me.Panel8, 286, 312, 75, "Добавить")
         Me.Button30 = Поместить(New Button(), "Button30", Me.Panel8, 366, 312, 75, "Удалить")
         Me.Button40 = Поместить(New Button(), "Button40", Me.Panel8, 446, 312, 80, "Сохранить")
-        Me.Button50 = Поместить(New Button(), "Button50", Me.Panel8, 6, 344, 120, "Применить")
+        Me.Button50 = Поместить(New Button(), "Button50", Me.Panel8, 6, 344, 120, "Найти в интернете")
+        ' Page 5's buttons and menus run the routines written for them.
+        AddHandler Me.Button100.Click, AddressOf Button100_Click
+        AddHandler Me.ToolStripButton140.Click, AddressOf Button100_Click
+        AddHandler Me.ToolStripButton150.Click, AddressOf ToolStripButton150_Click
+        AddHandler Me.Button20.Click, AddressOf Button20_Click
+        AddHandler Me.Button30.Click, AddressOf Button30_Click
+        AddHandler Me.Button40.Click, AddressOf Button40_Click
+        AddHandler Me.Button50.Click, AddressOf Button50_Click
+        AddHandler Me.ComboBox50.SelectedIndexChanged, AddressOf ComboBox50_SelectedIndexChanged
+        AddHandler Me.DataGridView20.CellMouseDown, AddressOf DataGridView20_CellMouseDown
+        AddHandler Me.ContextMenuStrip4.ItemClicked, AddressOf ContextMenuStrip4_Click
         '
         'Кабель_каталог
         '
