@@ -187,7 +187,7 @@ Partial Public Class Кабель_каталог
         Try
 
             ' Column 1 is fixed: the menu only ever opens for column 1.
-            DataGridView20(1, stroka20).Value = e.ClickedItem
+            DataGridView20(1, stroka20).Value = e.ClickedItem.Text
 
         Catch ex As Exception
 

@@ -23,6 +23,14 @@ Public Class Пикет
         CheckBox2.Checked = Form1.PICKETAZH = "1"
         TextBox1.Text = Form1.PICKETL
         Form1.MOZHNO = 0
+        Кабели("0")
+    End Sub
+
+    ''' <summary>The cable window reads the same choice under its own names.</summary>
+    Private Shared Sub Кабели(ByVal можно As String)
+        For Each k In Application.OpenForms.OfType(Of Кабель_основная)()
+            k.PICKET = Form1.PICKET : k.PICKETAZH = Form1.PICKETAZH : k.PICKETL = Form1.PICKETL : k.MOZHNO = можно
+        Next
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
@@ -30,9 +38,11 @@ Public Class Пикет
         Form1.PICKETAZH = If(CheckBox2.Checked, "1", "0")
         Form1.PICKETL = TextBox1.Text.Replace(".", ",")
         Form1.MOZHNO = 1
+        Кабели("1")
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Form1.MOZHNO = 0
+        Кабели("0")
     End Sub
 End Class
