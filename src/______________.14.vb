@@ -680,7 +680,11 @@ m10:
             End Try
 
             ' The overwrites inside the loops are not followed by an Update. These calls, made
-            ' only for flagged tables, are what save them.
+            ' only for flagged tables, are what save them. A value set in a grid's current row stays
+            ' a pending edit, which Update skips, until the edit is ended.
+            For Each grid As DataGridView In {Первоначальная_База.DataGridView1, Первоначальная_База.DataGridView2, Первоначальная_База.DataGridView3, Первоначальная_База.DataGridView4, Первоначальная_База.DataGridView5}
+                Первоначальная_База.BindingContext(grid.DataSource).EndCurrentEdit()
+            Next
             If m_fPR_1 = 1 Then
                 Первоначальная.daПроект.Update(Первоначальная.dsПроект.Tables(0))
             End If

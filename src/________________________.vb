@@ -706,6 +706,11 @@ i3:             Next n
             '--------------закончили  c стойками
 
             '--------------Оперегаем изменения
+            ' A value set in a grid's current row stays a pending edit, which Update skips, until
+            ' the edit is ended.
+            For Each grid As DataGridView In {Первоначальная_База.DataGridView1, Первоначальная_База.DataGridView2, Первоначальная_База.DataGridView3, Первоначальная_База.DataGridView4, Первоначальная_База.DataGridView5}
+                Первоначальная_База.BindingContext(grid.DataSource).EndCurrentEdit()
+            Next
             If a = 1 Then Первоначальная.daПроект.Update(Первоначальная.dsПроект.Tables(0))
             ' Matched rows were edited only in the grid cells. They are written here, and only for
             ' sections whose flag is 1; added rows were saved when they were added. The wire flag

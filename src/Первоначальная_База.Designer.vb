@@ -267,7 +267,6 @@ Partial Class Первоначальная_База
         '
         'DataGridView51
         '
-        Me.DataGridView51.AllowUserToAddRows = False
         Me.DataGridView51.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridView51.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridView51.Location = New System.Drawing.Point(0, 0)

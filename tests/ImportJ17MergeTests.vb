@@ -1,0 +1,66 @@
+Imports System.Data.SQLite
+
+' J17: what the settings window's merge of an older .db catalogue writes into the current file.
+Public Class ImportJ17MergeTests
+
+    ' An older catalogue's changed values of a wire the current one holds (its first row, the
+    ' grid's current row) are saved.
+    <Fact>
+    Public Sub MatchedFirstWireIsSaved()
+        Assert.Equal("18", Merge("UPDATE Провод SET Прочность = '18'", "SELECT Прочность FROM Провод WHERE Номер = 1"))
+    End Sub
+
+    ' A project the older catalogue adds gives each wire the entry that the wire's project list
+    ' there holds for it, the last wire of the older catalogue too.
+    <Fact>
+    Public Sub AddedProjectTakesLastWiresEntry()
+        Assert.Equal("1^1^1", Merge("INSERT INTO Проект (Номер, Шифр, Статус) VALUES (2, 'ВЛ 10кВ', '2'); UPDATE Провод SET [Марка провода] = '3х70+1х95', Проект = '1^1', Статус = '2'",
+                                    "SELECT Проект FROM Провод WHERE [Марка провода] = '3х70+1х95'"))
+    End Sub
+
+    ''' <summary>Makes an older catalogue from the shipped one changed by <paramref name="change"/>,
+    ''' merges it through the settings window's button as the program loads it, and returns what
+    ''' <paramref name="query"/> reads from the current file.</summary>
+    Private Shared Function Merge(change As String, query As String) As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "telrevan_j17_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim work As String = Path.Combine(folder, "DatabaseLEPPRO.db")
+        Dim old As String = Path.Combine(folder, "old.db")
+        Dim shipped As String = Path.Combine(Path.GetDirectoryName(GetType(ImportJ17MergeTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
+        File.Copy(shipped, work)
+        File.Copy(shipped, old)
+        Try
+            Using connection As New SQLiteConnection("Data Source=" & old), command As New SQLiteCommand(change, connection)
+                connection.Open()
+                command.ExecuteNonQuery()
+            End Using
+            Dim start = TELREVAN.My.MyProject.Forms.Первоначальная
+            start.PUTBAZASQLite = folder
+            start.SQLite_DB = "Data Source=" & work
+            start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+            Using settings = TELREVAN.My.MyProject.Forms.Первоначальная_настройки, answer As New Timer() With {.Interval = 300}
+                ' Yes to the question, OK to the closing message, and the old file typed into the file dialog.
+                AddHandler answer.Tick, Sub()
+                                            For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
+                                                If dialog.GetType().Name = "MessageBoxForm" Then
+                                                    dialog.DialogResult = DialogResult.Yes
+                                                Else
+                                                    dialog.Controls.OfType(Of ComboBox).First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = old
+                                                    dialog.Controls.OfType(Of Button).First(Function(button) button.Text = "Open").PerformClick()
+                                                End If
+                                            Next
+                                        End Sub
+                answer.Start()
+                settings.Show()
+                settings.Button8.PerformClick()
+            End Using
+            Using connection As New SQLiteConnection("Data Source=" & work), command As New SQLiteCommand(query, connection)
+                connection.Open()
+                Return Convert.ToString(command.ExecuteScalar())
+            End Using
+        Finally
+            SQLiteConnection.ClearAllPools()
+            Directory.Delete(folder, True)
+        End Try
+    End Function
+End Class
