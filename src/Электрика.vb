@@ -289,15 +289,13 @@ Public Class Электрика
                 Dim l As Double = ЧИСЛО(grid.Item(3, r).Value) / 1000
                 Dim ro As Double = ЧИСЛО(grid.Item(5, r).Value)
                 Dim xo As Double = ЧИСЛО(grid.Item(6, r).Value)
-                Dim ro0 As Double = ЧИСЛО(grid.Item(9, r).Value)
-                Dim xo0 As Double = ЧИСЛО(grid.Item(10, r).Value)
-                If ro0 = 0 Then ro0 = ro
-                If xo0 = 0 Then xo0 = xo
                 Dim ip As Double = Math.Max(I(r, 0), Math.Max(I(r, 1), I(r, 2)))
                 Dim c As Double = cosr(r)
                 du += Math.Sqrt(3) * ip * l * (ro * c + xo * Math.Sqrt(1 - c * c))
-                zr += l * (ro + ro0)
-                zx += l * (xo + xo0)
+                ' The phase-neutral loop at the phase's Ro and Xo: columns 9 and 10 hold the catalogue's
+                ' numbers of main and connecting wires (as Form2 names them), not resistances.
+                zr += 2 * l * ro
+                zx += 2 * l * xo
                 Dim zp As Double = Math.Sqrt(zr * zr + zx * zx)
                 Dim duP As Double = du / un * 100
 
