@@ -105,6 +105,7 @@ Public Class Электрика
             Form4.Close()
             Dim poles = Экспресс_панель.DataGridView10
             Dim m = Form1.masBLOCK2023
+            Dim prev As Integer = -1
             For p As Integer = 0 To poles.RowCount - 1
                 If "" & poles(0, p).Tag = "Блок_Опора_Нилед" Then
                     ' An older pole as MASSIVPAM read it takes the fields of a 2023 record: number,
@@ -124,9 +125,13 @@ Public Class Электрика
                 grid.Item(0, r).Tag = ii
                 grid.Item(1, r).Value = m(501, 14).Split("^"c)(0).Split(";"c)(0)
                 grid.Item(2, r).Value = m(501, 15).Split("^"c)(0)
-                grid.Item(3, r).Value = If(p = 0, "0", poles(16, p - 1).Value)
+                ' A subscriber branch (Tag 1, as Электрика_нагрузки takes it) is a side row of its own span;
+                ' a pole of the line takes the span of the line's pole before it.
+                Dim otv As Boolean = m(501, 6) = "Ответвительная линия"
+                grid.Item(3, r).Value = If(otv, poles(16, p).Value, If(prev < 0, "0", poles(16, prev).Value))
+                If Not otv Then prev = p
                 grid.Item(8, r).Value = m(501, 3)
-                grid.Item(8, r).Tag = 0
+                grid.Item(8, r).Tag = If(otv, 1, 0)
                 ПРОВОД(grid, r, m(501, 5).Split(";"c)(0).Trim)
                 grid.Item(20, r).Value = My.Resources.delete
                 grid.Item(20, r).ToolTipText = "Удалить участок..."
@@ -280,6 +285,13 @@ Public Class Электрика
                 I(r, 0) = p1 * ko * 1000 / (uf * c)
                 I(r, 1) = p2 * ko * 1000 / (uf * c)
                 I(r, 2) = p3 * ko * 1000 / (uf * c)
+                If grid.Item(8, r).Tag = 1 Then
+                    ' A subscriber branch carries its own load alone, which the line's rows before it add.
+                    For k As Integer = 0 To 2
+                        I(r, k) = If(faza = 0 Or faza = k + 1, If(faza = 0, p / 3, p) * 1000 / (uf * cosf), 0)
+                    Next
+                    cosr(r) = cosf
+                End If
             Next
 
             Dim du As Double = 0
@@ -291,6 +303,7 @@ Public Class Электрика
                 Dim xo As Double = ЧИСЛО(grid.Item(6, r).Value)
                 Dim ip As Double = Math.Max(I(r, 0), Math.Max(I(r, 1), I(r, 2)))
                 Dim c As Double = cosr(r)
+                Dim du0 As Double = du, zr0 As Double = zr, zx0 As Double = zx
                 du += Math.Sqrt(3) * ip * l * (ro * c + xo * Math.Sqrt(1 - c * c))
                 ' The phase-neutral loop at the phase's Ro and Xo: columns 9 and 10 hold the catalogue's
                 ' numbers of main and connecting wires (as Form2 names them), not resistances.
@@ -311,6 +324,8 @@ Public Class Электрика
                 grid.Item(11, r).ToolTipText = "Iдоп должно быть > Iрасч"
                 grid.Item(14, r).Style.BackColor = If(duP > DUNORM, Color.Red, grid.Item(10, r).Style.BackColor)
                 grid.Item(14, r).ToolTipText = "ΔU должно быть < " & DUNORM & " %"
+                ' The line goes on from its pole before a subscriber branch.
+                If grid.Item(8, r).Tag = 1 Then du = du0 : zr = zr0 : zx = zx0
             Next
         Catch ex As Exception
         End Try
