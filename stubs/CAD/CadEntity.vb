@@ -405,8 +405,8 @@ Namespace TELREVAN.CadStub
             Return Math.Sqrt((b(0) - a(0)) ^ 2 + (b(1) - a(1)) ^ 2)
         End Function
 
-        ' The listing: one ENTITY line of name=value fields, then ATTRIB, DYNPROP, XDATA, CELL lines
-        ' and the XRECORD lines of its extension dictionary (line breaks as ⏎).
+        ' The listing: one ENTITY line of name=value fields (line breaks as ⏎), then ATTRIB, DYNPROP,
+        ' XDATA, CELL lines and the XRECORD lines of its extension dictionary (line breaks as ⏎).
         Private Shared ReadOnly Fields As String() = {"Layer", "Color", "Linetype", "Lineweight", "Name", "TextString", "TagString",
             "InsertionPoint", "TextAlignmentPoint", "Height", "Width", "Rotation", "Alignment", "StyleName", "Coordinates",
             "Closed", "Center", "Radius", "StartAngle", "EndAngle", "MajorRadius", "MinorRadius", "ImageFile", "ImageHeight",
@@ -418,7 +418,7 @@ Namespace TELREVAN.CadStub
             Dim f As New List(Of String) From {"ENTITY", Handle, ObjectName, If(Space Is Nothing, "", Space.Name)}
             For Each p In Fields
                 Dim v = CadDocument.ValueText(CallByName(Me, p, CallType.Get))
-                If p = "Layer" OrElse v <> CadDocument.ValueText(CallByName(blank, p, CallType.Get)) Then f.Add(p & "=" & v)
+                If p = "Layer" OrElse v <> CadDocument.ValueText(CallByName(blank, p, CallType.Get)) Then f.Add(p & "=" & v.Replace(vbCrLf, "⏎").Replace(vbLf, "⏎"))
             Next
             lines.Add(String.Join(vbTab, f))
             For Each a In Attributes
@@ -446,7 +446,7 @@ Namespace TELREVAN.CadStub
             Dim ent As New CadEntity(doc, f(2))
             For Each field In f.Skip(4)
                 Dim i = field.IndexOf("="c)
-                Dim name = field.Substring(0, i), value = field.Substring(i + 1)
+                Dim name = field.Substring(0, i), value = field.Substring(i + 1).Replace("⏎", vbCrLf)
                 Select Case name
                     Case "InsertionPoint", "TextAlignmentPoint", "Center", "Coordinates"
                         CallByName(ent, name, CallType.Let, If(value = "", New Double() {}, CadDocument.Point(value)))
