@@ -17,7 +17,7 @@ Public Class ContentsTemplateTests
         s.DataGridView2.Rows.Add("ТЛ-01.ЭС", "Схема электрическая", "2 л.", "Приложение А")
         s.ToolStripButton6.PerformClick()
         Dim word As Form = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Text = "Word")
-        word.Controls.OfType(Of Button).Single().PerformClick()
+        word.Controls.OfType(Of Button).Single(Function(b) b.Text = "Сохранить").PerformClick()
         word.Close()
         Using d = WordprocessingDocument.Open(doc, False)
             Dim rows = d.MainDocumentPart.Document.Body.Elements(Of W.Table).First().Elements(Of W.TableRow).Select(Function(r) r.Elements(Of W.TableCell).Select(Function(c) String.Join("|", c.Elements(Of W.Paragraph).Select(Function(p) p.InnerText))).ToArray).ToList
