@@ -157,8 +157,8 @@ Partial Class ПРОЕКТ
         Me.ToolStripButton3.Text = "Отменить"
         Me.TabPage1.Text = "Линия"
         Me.TabPage2.Text = "Оформление"
-        Me.TabPage6.Text = "Опоры"
-        Me.TabPage7.Text = "Оборудование"
+        Me.TabPage6.Text = "Провод/Кабель"
+        Me.TabPage7.Text = "Добавить"
         Me.GroupBox4.Text = "Опора"
         Me.Label1.Text = "Имя линии:"
         Me.Label2.Text = "Типовой проект:"
@@ -712,12 +712,11 @@ Partial Class ПРОЕКТ
         Me.Column2.HeaderText = "Проект"
         Me.Column2.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         Me.DataGridView2.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewComboBoxColumn2, Me.DataGridViewComboBoxColumn1, Me.DataGridViewImageColumn2, Me.DataGridViewTextBoxColumn2, Me.Column4, Me.Column5})
-        Me.DataGridViewComboBoxColumn2.HeaderText = "Тип"
-        Me.DataGridViewComboBoxColumn1.HeaderText = "Марка"
-        Me.DataGridViewTextBoxColumn2.HeaderText = "Количество"
+        Me.DataGridViewComboBoxColumn2.HeaderText = "Провод/Кабель"
+        Me.DataGridViewComboBoxColumn1.HeaderText = "Кол-во"
+        Me.DataGridViewComboBoxColumn1.Visible = False
         Me.DataGridView22.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewComboBoxColumn4, Me.DataGridViewImageColumn5, Me.DataGridViewTextBoxColumn4, Me.DataGridViewImageColumn1, Me.Column7})
-        Me.DataGridViewComboBoxColumn4.HeaderText = "Оборудование"
-        Me.DataGridViewTextBoxColumn4.HeaderText = "Количество"
+        Me.DataGridViewComboBoxColumn4.HeaderText = "Линия"
         Me.DataGridView1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.RowHeadersVisible = False
