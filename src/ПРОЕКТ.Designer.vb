@@ -715,8 +715,16 @@ Partial Class ПРОЕКТ
         Me.DataGridViewComboBoxColumn2.HeaderText = "Провод/Кабель"
         Me.DataGridViewComboBoxColumn1.HeaderText = "Кол-во"
         Me.DataGridViewComboBoxColumn1.Visible = False
+        Me.DataGridViewImageColumn2.HeaderText = ""
+        Me.DataGridViewTextBoxColumn2.HeaderText = ""
+        Me.Column4.HeaderText = ""
+        Me.Column5.HeaderText = ""
         Me.DataGridView22.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewComboBoxColumn4, Me.DataGridViewImageColumn5, Me.DataGridViewTextBoxColumn4, Me.DataGridViewImageColumn1, Me.Column7})
         Me.DataGridViewComboBoxColumn4.HeaderText = "Линия"
+        Me.DataGridViewImageColumn5.HeaderText = ""
+        Me.DataGridViewTextBoxColumn4.HeaderText = ""
+        Me.DataGridViewImageColumn1.HeaderText = ""
+        Me.Column7.HeaderText = ""
         Me.DataGridView1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridView1.AllowUserToAddRows = False
         Me.DataGridView1.RowHeadersVisible = False
