@@ -305,6 +305,9 @@ Partial Public Class Form1
         Try
             din(0).value = Math.Sqrt((T1(0) - T2(0)) ^ 2 + (T1(1) - T2(1)) ^ 2)
             din(1).value = If(T1(0) = T2(0) And T1(1) = T2(1), UGOL, Math.Atan2(T1(1) - T2(1), T1(0) - T2(0)))
+            ' The cross-arm's direction, as the protection zone reads it: the span's at the first pole,
+            ' across the bisector of the spans in and out at the others.
+            din(17).value = If(UGOL = 1000, din(1).value, Math.Atan2(Math.Sin(UGOL) + Math.Sin(din(1).value), Math.Cos(UGOL) + Math.Cos(din(1).value)) + Math.PI / 2)
             din(23).value = If(T1(0) = T2(0) And T1(1) = T2(1), "2. Только опора", "1. Основной")
             VINOSKA(T1, T2, din)
         Catch ex As Exception
