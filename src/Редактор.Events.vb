@@ -62,6 +62,14 @@ Partial Public Class Редактор
         IZMENENIE(e.RowIndex)
     End Sub
 
+    ''' <summary>
+    ''' A pole's specification, branches or extra lines (columns 18, 19, 21) that the specification
+    ''' window or "Применить к опорам" writes into a row mark it as changed in the same way.
+    ''' </summary>
+    Private Sub DataGridView1_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
+        If koff = 0 And e.RowIndex >= 0 And (e.ColumnIndex = 18 Or e.ColumnIndex = 19 Or e.ColumnIndex = 21) Then IZMENENIE(e.RowIndex)
+    End Sub
+
     ''' <summary>The installed length takes digits, one separator and Backspace only.</summary>
     Private Sub ToolStripTextBox11_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ToolStripTextBox11.KeyPress
         If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = "," Or e.KeyChar = "." Or e.KeyChar = vbBack) Then e.Handled = True

@@ -1,0 +1,42 @@
+Imports System.IO
+
+Public Class RouteEditorJ7bSpecificationTests
+    ' J7, a pole's specification: a count changed in the specification window of a route editor
+    ' row marks the row as changed, so "2. Только изменения" writes it into the pole in the drawing.
+    <Fact>
+    Public Sub SpecificationSavedInWindowIsSavedByChangesOnly()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim papka = Path.GetDirectoryName(GetType(RouteEditorJ7bSpecificationTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        main.TextBox1.Text = "LS1" : main.ПрефОоры.Text = "S-" : main.НомОпоры.Text = "1"
+        main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+        main.UGOL = 1000 : main.RIS = 0
+        For i As Integer = 0 To 200
+            main.MassivPAM99(i, 0) = "" : main.MassivPAM99(i, 1) = 0
+        Next
+        MainWindowTests.WithPicks({"60,0", "120,0", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
+        Dim f = TELREVAN.My.MyProject.Forms.Редактор
+        f.Show()
+        ProfilesTests.Answering(Sub() f.ToolStripButton1.PerformClick())
+        Dim spec = TELREVAN.My.MyProject.Forms.Спецификация
+        spec.DataGridView1.Rows.Clear()
+        spec.DataGridView1.Rows.Add("СВ95-3 НИЛЕД", "1", "шт.")
+        spec.DataGridView1.Rows.Add("SO 158 НИЛЕД", "3", "шт.")
+        spec.forma = 1
+        f.stroka = 1
+        spec.ToolStripButton1.PerformClick()
+        ProfilesTests.Answering(Sub() f.ToolStripMenuItem42.PerformClick())
+        Dim pole As Object = main.Activdoc.HandleToObject(f.DataGridView1(0, 1).Value)
+        Assert.Equal("СВ95-3*НИЛЕД*1*шт.*SO 158 НИЛЕД*3*шт.", CStr(pole.GetAttributes()(7).TextString))
+        f.Hide()
+        main.Hide()
+    End Sub
+End Class
