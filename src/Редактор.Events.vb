@@ -70,6 +70,15 @@ Partial Public Class Редактор
         If koff = 0 And e.RowIndex >= 0 And (e.ColumnIndex = 18 Or e.ColumnIndex = 19 Or e.ColumnIndex = 21) Then IZMENENIE(e.RowIndex)
     End Sub
 
+    ''' <summary>
+    ''' A right click opens the menu of the cell's column (marking rows, the installed length,
+    ''' removing equipment); the grid under Mono doesn't show it itself.
+    ''' </summary>
+    Private Sub DataGridView1_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseClick
+        If e.Button <> MouseButtons.Right Or e.RowIndex < 0 Or e.ColumnIndex < 0 Or Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        DataGridView1.Columns(e.ColumnIndex).ContextMenuStrip?.Show(Cursor.Position)
+    End Sub
+
     ''' <summary>The installed length takes digits, one separator and Backspace only.</summary>
     Private Sub ToolStripTextBox11_KeyPress(sender As Object, e As KeyPressEventArgs) Handles ToolStripTextBox11.KeyPress
         If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = "," Or e.KeyChar = "." Or e.KeyChar = vbBack) Then e.Handled = True
