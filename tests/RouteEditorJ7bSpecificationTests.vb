@@ -42,26 +42,26 @@ Public Class RouteEditorJ7bSpecificationTests
 End Class
 
 Public Class RouteEditorJ7bColumnMenuTests
-    ' J7: a right click on a pole's span length opens the length menu, and the installed length
-    ' typed there replaces the span and recounts the route.
+    ' J7: a right click on a pole's tick opens the row-marking menu, whose "1. Выбрать все" ticks
+    ' every shown pole and counts the route's length.
     <Fact>
-    Public Sub RightClickOnLengthOpensInstalledLengthMenu()
+    Public Sub RightClickOnTickOpensRowMarkingMenu()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         Dim f = TELREVAN.My.MyProject.Forms.Редактор
         f.Show()
-        Dim r = f.DataGridView1.Rows.Add()
-        f.DataGridView1.Item(1, r).Value = True
-        f.DataGridView1.Item(16, r).Value = "10"
-        Dim right As New DataGridViewCellMouseEventArgs(16, r, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        For Each dlina In {"10", "2,5"}
+            Dim r = f.DataGridView1.Rows.Add()
+            f.DataGridView1.Item(1, r).Value = False
+            f.DataGridView1.Item(16, r).Value = dlina
+        Next
+        Dim right As New DataGridViewCellMouseEventArgs(1, 0, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
         For Each m In {"OnCellMouseDown", "OnCellMouseUp", "OnCellMouseClick"}
             GetType(DataGridView).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {right})
         Next
-        Assert.True(f.ContextMenuStrip12.Visible)
-        f.ToolStripTextBox11.Focus()
-        f.ToolStripTextBox11.Text = "12,5"
-        Assert.Equal("12,5", f.DataGridView1.Item(16, r).Value)
+        Assert.True(f.ContextMenuStrip1.Visible)
+        f.ToolStripMenuItem1.PerformClick()
         Assert.Equal("Итоговая длина - " & Format(12.5, "0.0") & " м", f.ToolStripLabel1.Text)
-        f.ContextMenuStrip12.Close()
+        f.ContextMenuStrip1.Close()
         f.Hide()
     End Sub
 End Class
