@@ -65,3 +65,39 @@ Public Class RouteEditorJ7bColumnMenuTests
         f.Hide()
     End Sub
 End Class
+
+Public Class RouteEditorJ7bBranchLoadTests
+    ' J7, a subscriber branch added from the pole editor (ДОБАВИТЬ) on a drawn pole: its row shows
+    ' the branch's load and cos φ, which the command writes into columns 6 and 7, under their own
+    ' headings.
+    <Fact>
+    Public Sub AddedBranchRowShowsItsLoad()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim papka = IO.Path.GetDirectoryName(GetType(RouteEditorJ7bBranchLoadTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(IO.Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        main.TextBox1.Text = "LB1" : main.ПрефОоры.Text = "B-" : main.НомОпоры.Text = "1"
+        main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+        main.UGOL = 1000 : main.RIS = 0
+        For i As Integer = 0 To 200
+            main.MassivPAM99(i, 0) = "" : main.MassivPAM99(i, 1) = 0
+        Next
+        MainWindowTests.WithPicks({"100,0", "200,0", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
+        Dim pole = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object)().First(Function(b) b.ObjectName = "AcDbBlockReference" AndAlso CStr(b.GetAttributes()(1).TextString).StartsWith("{\LB-2}"))
+        main.Activdoc.PickfirstSelectionSet.AddItems(New Object() {pole})
+        Using editor As New TELREVAN.Редактор_опоры()
+            editor.Show()
+            MainWindowTests.WithPicks({"100,40"}, Sub() ProfilesTests.Answering(Sub() editor.ToolStripButton1.PerformClick()))
+            Dim row = editor.DataGridView5.Rows(0)
+            Assert.Equal({"P, кВт", "15", "Cosφ"}, {editor.DataGridView5.Columns(6).HeaderText, CStr(row.Cells(6).Value), editor.DataGridView5.Columns(7).HeaderText})
+        End Using
+        main.Hide()
+    End Sub
+End Class
