@@ -120,34 +120,51 @@ Partial Public Class Редактор_опоры
     ''' Fills the span table DataGridView3 with the open pole's line in route order, in the layout
     ''' that Button4 and ToolStripButton6 read: for each pole a column headed by its number, with
     ''' its brand in row 0 and its block in row 1 (handle in Tag), then a "Длина, м" column with the
-    ''' span to the next pole. Fields 21 and 22 of a pole's record hold the previous and next pole.
+    ''' span to the next pole. Fields 21 and 22 of a 2023 pole's record hold the previous and next
+    ''' pole; an older pole's neighbours are found along its span (SosedNiled).
     ''' </summary>
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
         Try
             Dim PD As Integer = 0
             FunCADprov(PD)
-            If PD = 1 Or ImaBlocka <> "Блок_ЛЭП_ПРО_Опора2023" Then Exit Sub
+            Dim niled As Boolean = ImaBlocka = "Блок_Опора_Нилед"
+            If PD = 1 Or (Not niled And ImaBlocka <> "Блок_ЛЭП_ПРО_Опора2023") Then Exit Sub
             Dim opora As Object = BlockPAM
-            Form1.InfoBLOCK2023(opora, 300)
-            Do While Form1.masBLOCK2023(300, 21) <> "" And Form1.masBLOCK2023(300, 21) <> "0"
-                opora = Activdoc.HandleToObject(Form1.masBLOCK2023(300, 21))
-                Form1.InfoBLOCK2023(opora, 300)
-            Loop
+            For n = 1 To 1000
+                Dim pred As Object = If(niled, SosedNiled(opora, False), Nothing)
+                If Not niled Then
+                    Form1.InfoBLOCK2023(opora, 300)
+                    If Form1.masBLOCK2023(300, 21) <> "" And Form1.masBLOCK2023(300, 21) <> "0" Then pred = Activdoc.HandleToObject(Form1.masBLOCK2023(300, 21))
+                End If
+                If pred Is Nothing Then Exit For
+                opora = pred
+            Next
             DataGridView3.Columns.Clear()
-            Do
-                Dim j As Integer = DataGridView3.Columns.Add("", Form1.masBLOCK2023(300, 0) & Form1.masBLOCK2023(300, 1))
+            For n = 1 To 1000
+                Dim nomer As String, marka As String, sled As Object = Nothing
+                If niled Then
+                    ' "{\LN-2}\PП1": the number before \P, the brand after it.
+                    Dim t As String = opora.GetAttributes()(1).TextString
+                    nomer = t.Substring(0, Math.Max(t.IndexOf("\P"), 0)).Replace("{\L", "").Replace("}", "")
+                    marka = t.Substring(t.IndexOf("\P") + 2)
+                    sled = SosedNiled(opora, True)
+                Else
+                    Form1.InfoBLOCK2023(opora, 300)
+                    nomer = Form1.masBLOCK2023(300, 0) & Form1.masBLOCK2023(300, 1)
+                    marka = Form1.masBLOCK2023(300, 2)
+                    If Form1.masBLOCK2023(300, 22) <> "" And Form1.masBLOCK2023(300, 22) <> "0" Then sled = Activdoc.HandleToObject(Form1.masBLOCK2023(300, 22))
+                End If
+                Dim j As Integer = DataGridView3.Columns.Add("", nomer)
                 If j = 0 Then DataGridView3.RowCount = 2
-                DataGridView3(j, 0).Value = Form1.masBLOCK2023(300, 2)
+                DataGridView3(j, 0).Value = marka
                 DataGridView3(j, 1).Value = opora
                 DataGridView3(j, 1).Tag = opora.Handle
-                Dim sled As String = Form1.masBLOCK2023(300, 22)
-                If sled = "" Or sled = "0" Then Exit Do
+                If sled Is Nothing Then Exit For
                 Dim p1() As Double = opora.InsertionPoint
-                opora = Activdoc.HandleToObject(sled)
+                opora = sled
                 Dim p2() As Double = opora.InsertionPoint
                 DataGridView3(DataGridView3.Columns.Add("", "Длина, м"), 0).Value = Format(Math.Sqrt((p2(0) - p1(0)) ^ 2 + (p2(1) - p1(1)) ^ 2), "0.00")
-                Form1.InfoBLOCK2023(opora, 300)
-            Loop
+            Next
             ToolStripComboBox6.Items.Clear()
             ToolStripComboBox7.Items.Clear()
             For j = 0 To DataGridView3.ColumnCount - 1 Step 2
@@ -159,4 +176,22 @@ Partial Public Class Редактор_опоры
         Catch ex As Exception
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The next (sled) or previous older pole of the line: an older pole's span runs from it by
+    ''' property 0 along the angle in property 1 to the next pole on the line's layer; branch blocks
+    ''' (attribute 6 "Ответвительная линия") don't count. Nothing at the line's ends.
+    ''' </summary>
+    Private Function SosedNiled(opora As Object, sled As Boolean) As Object
+        For Each b As Object In Activdoc.ModelSpace
+            If b.ObjectName <> "AcDbBlockReference" OrElse b.Handle = opora.Handle Then Continue For
+            If b.EffectiveName <> "Блок_Опора_Нилед" OrElse b.Layer <> opora.Layer OrElse b.GetAttributes()(6).TextString = "Ответвительная линия" Then Continue For
+            Dim ot As Object = If(sled, opora, b), k As Object = If(sled, b, opora)
+            Dim d = ot.GetDynamicBlockProperties
+            Dim a() As Double = ot.InsertionPoint, c() As Double = k.InsertionPoint
+            Dim l As Double = CDbl(d(0).Value), u As Double = CDbl(d(1).Value)
+            If l > 0.001 AndAlso Math.Abs(a(0) + l * Math.Cos(u) - c(0)) < 0.01 AndAlso Math.Abs(a(1) + l * Math.Sin(u) - c(1)) < 0.01 Then Return b
+        Next
+        Return Nothing
+    End Function
 End Class

@@ -101,3 +101,44 @@ Public Class RouteEditorJ7bBranchLoadTests
         main.Hide()
     End Sub
 End Class
+
+Public Class RouteEditorJ7bOlderSpansTests
+    ' J7, the spans of a line of older poles (as "Нарисовать ВЛ" draws it) in the pole editor:
+    ' "Загрузить пролёты" lists the line from its first pole, each next pole found along the
+    ' pole's own span, and "Расставить равномерно" from N-1 to N-3 puts N-2 halfway.
+    <Fact>
+    Public Sub OlderLineSpansAreListedAndEvened()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim papka = IO.Path.GetDirectoryName(GetType(RouteEditorJ7bOlderSpansTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(IO.Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        main.TextBox1.Text = "VL1" : main.ПрефОоры.Text = "N-" : main.НомОпоры.Text = "1"
+        main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+        main.UGOL = 1000 : main.RIS = 0
+        For i As Integer = 0 To 200
+            main.MassivPAM99(i, 0) = "" : main.MassivPAM99(i, 1) = 0
+        Next
+        MainWindowTests.WithPicks({"60,0", "200,0", "300,0", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
+        Dim poles = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(b) b.ObjectName = "AcDbBlockReference" AndAlso b.Layer = "VL1").ToList()
+        main.Activdoc.PickfirstSelectionSet.AddItems(New Object() {poles(1)})
+        Using editor As New TELREVAN.Редактор_опоры()
+            editor.Show()
+            editor.ToolStripButton5.PerformClick()
+            Assert.Equal({"N-1", "N-2", "N-3", "N-4"}, editor.ToolStripComboBox6.Items.Cast(Of String).ToArray)
+            Assert.Equal({"60,00", "140,00", "100,00"}, {editor.DataGridView3(1, 0).Value, editor.DataGridView3(3, 0).Value, editor.DataGridView3(5, 0).Value})
+            editor.ToolStripComboBox6.SelectedIndex = 0
+            editor.ToolStripComboBox7.SelectedIndex = 2
+            ProfilesTests.Answering(Sub() editor.ToolStripButton6.PerformClick())
+            Assert.Equal({100.0, 0.0}, {Math.Round(CDbl(poles(1).InsertionPoint(0)), 2), Math.Round(CDbl(poles(1).InsertionPoint(1)), 2)})
+            Assert.Equal({"100,00", "100,00"}, {editor.DataGridView3(1, 0).Value, editor.DataGridView3(3, 0).Value})
+        End Using
+        main.Hide()
+    End Sub
+End Class
