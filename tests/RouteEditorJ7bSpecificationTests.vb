@@ -1,0 +1,144 @@
+Imports System.IO
+
+Public Class RouteEditorJ7bSpecificationTests
+    ' J7, a pole's specification: a count changed in the specification window of a route editor
+    ' row marks the row as changed, so "2. Только изменения" writes it into the pole in the drawing.
+    <Fact>
+    Public Sub SpecificationSavedInWindowIsSavedByChangesOnly()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim papka = Path.GetDirectoryName(GetType(RouteEditorJ7bSpecificationTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        main.TextBox1.Text = "LS1" : main.ПрефОоры.Text = "S-" : main.НомОпоры.Text = "1"
+        main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+        main.UGOL = 1000 : main.RIS = 0
+        For i As Integer = 0 To 200
+            main.MassivPAM99(i, 0) = "" : main.MassivPAM99(i, 1) = 0
+        Next
+        MainWindowTests.WithPicks({"60,0", "120,0", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
+        Dim f = TELREVAN.My.MyProject.Forms.Редактор
+        f.Show()
+        ProfilesTests.Answering(Sub() f.ToolStripButton1.PerformClick())
+        Dim spec = TELREVAN.My.MyProject.Forms.Спецификация
+        spec.DataGridView1.Rows.Clear()
+        spec.DataGridView1.Rows.Add("СВ95-3 НИЛЕД", "1", "шт.")
+        spec.DataGridView1.Rows.Add("SO 158 НИЛЕД", "3", "шт.")
+        spec.forma = 1
+        f.stroka = 1
+        spec.ToolStripButton1.PerformClick()
+        ProfilesTests.Answering(Sub() f.ToolStripMenuItem42.PerformClick())
+        Dim pole As Object = main.Activdoc.HandleToObject(f.DataGridView1(0, 1).Value)
+        Assert.Equal("СВ95-3*НИЛЕД*1*шт.*SO 158 НИЛЕД*3*шт.", CStr(pole.GetAttributes()(7).TextString))
+        f.Hide()
+        main.Hide()
+    End Sub
+End Class
+
+Public Class RouteEditorJ7bColumnMenuTests
+    ' J7: a right click on a pole's tick opens the row-marking menu, whose "1. Выбрать все" ticks
+    ' every shown pole and counts the route's length.
+    <Fact>
+    Public Sub RightClickOnTickOpensRowMarkingMenu()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim f = TELREVAN.My.MyProject.Forms.Редактор
+        f.Show()
+        For Each dlina In {"10", "2,5"}
+            Dim r = f.DataGridView1.Rows.Add()
+            f.DataGridView1.Item(1, r).Value = False
+            f.DataGridView1.Item(16, r).Value = dlina
+        Next
+        Dim right As New DataGridViewCellMouseEventArgs(1, 0, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+        For Each m In {"OnCellMouseDown", "OnCellMouseUp", "OnCellMouseClick"}
+            GetType(DataGridView).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {right})
+        Next
+        Assert.True(f.ContextMenuStrip1.Visible)
+        f.ToolStripMenuItem1.PerformClick()
+        Assert.Equal("Итоговая длина - " & Format(12.5, "0.0") & " м", f.ToolStripLabel1.Text)
+        f.ContextMenuStrip1.Close()
+        f.Hide()
+    End Sub
+End Class
+
+Public Class RouteEditorJ7bBranchLoadTests
+    ' J7, a subscriber branch added from the pole editor (ДОБАВИТЬ) on a drawn pole: its row shows
+    ' the branch's load and cos φ, which the command writes into columns 6 and 7, under their own
+    ' headings.
+    <Fact>
+    Public Sub AddedBranchRowShowsItsLoad()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim papka = IO.Path.GetDirectoryName(GetType(RouteEditorJ7bBranchLoadTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(IO.Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        main.TextBox1.Text = "LB1" : main.ПрефОоры.Text = "B-" : main.НомОпоры.Text = "1"
+        main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+        main.UGOL = 1000 : main.RIS = 0
+        For i As Integer = 0 To 200
+            main.MassivPAM99(i, 0) = "" : main.MassivPAM99(i, 1) = 0
+        Next
+        MainWindowTests.WithPicks({"100,0", "200,0", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
+        Dim pole = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object)().First(Function(b) b.ObjectName = "AcDbBlockReference" AndAlso CStr(b.GetAttributes()(1).TextString).StartsWith("{\LB-2}"))
+        main.Activdoc.PickfirstSelectionSet.AddItems(New Object() {pole})
+        Using editor As New TELREVAN.Редактор_опоры()
+            editor.Show()
+            MainWindowTests.WithPicks({"100,40"}, Sub() ProfilesTests.Answering(Sub() editor.ToolStripButton1.PerformClick()))
+            Dim row = editor.DataGridView5.Rows(0)
+            Assert.Equal({"P, кВт", "15", "Cosφ"}, {editor.DataGridView5.Columns(6).HeaderText, CStr(row.Cells(6).Value), editor.DataGridView5.Columns(7).HeaderText})
+        End Using
+        main.Hide()
+    End Sub
+End Class
+
+Public Class RouteEditorJ7bOlderSpansTests
+    ' J7, the spans of a line of older poles (as "Нарисовать ВЛ" draws it) in the pole editor:
+    ' "Загрузить пролёты" lists the line from its first pole, each next pole found along the
+    ' pole's own span, and "Расставить равномерно" from N-1 to N-3 puts N-2 halfway.
+    <Fact>
+    Public Sub OlderLineSpansAreListedAndEvened()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim papka = IO.Path.GetDirectoryName(GetType(RouteEditorJ7bOlderSpansTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(IO.Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        main.TextBox1.Text = "VL1" : main.ПрефОоры.Text = "N-" : main.НомОпоры.Text = "1"
+        main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+        main.UGOL = 1000 : main.RIS = 0
+        For i As Integer = 0 To 200
+            main.MassivPAM99(i, 0) = "" : main.MassivPAM99(i, 1) = 0
+        Next
+        MainWindowTests.WithPicks({"60,0", "200,0", "300,0", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
+        Dim poles = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(b) b.ObjectName = "AcDbBlockReference" AndAlso b.Layer = "VL1").ToList()
+        main.Activdoc.PickfirstSelectionSet.AddItems(New Object() {poles(1)})
+        Using editor As New TELREVAN.Редактор_опоры()
+            editor.Show()
+            editor.ToolStripButton5.PerformClick()
+            Assert.Equal({"N-1", "N-2", "N-3", "N-4"}, editor.ToolStripComboBox6.Items.Cast(Of String).ToArray)
+            Assert.Equal({"60,00", "140,00", "100,00"}, {editor.DataGridView3(1, 0).Value, editor.DataGridView3(3, 0).Value, editor.DataGridView3(5, 0).Value})
+            editor.ToolStripComboBox6.SelectedIndex = 0
+            editor.ToolStripComboBox7.SelectedIndex = 2
+            ProfilesTests.Answering(Sub() editor.ToolStripButton6.PerformClick())
+            Assert.Equal({100.0, 0.0}, {Math.Round(CDbl(poles(1).InsertionPoint(0)), 2), Math.Round(CDbl(poles(1).InsertionPoint(1)), 2)})
+            Assert.Equal({"100,00", "100,00"}, {editor.DataGridView3(1, 0).Value, editor.DataGridView3(3, 0).Value})
+        End Using
+        main.Hide()
+    End Sub
+End Class
