@@ -1,11 +1,13 @@
-Partial Public Class Инфо
+﻿Partial Public Class Инфо
     Inherits System.Windows.Forms.Form
 
     Private Const TopMostMsg As Integer = 4096
     Dim rng As New Random
-    'Папка фотографий каталога (та же, что у База_данных); имя файла из столбца 11 дописывается к ней.
+    'Папка фотографий каталога (та же, что у База_данных), создаётся при первом обращении; имя
+    'файла из столбца 11 дописывается к ней.
     Public ReadOnly Property put As String
         Get
+            IO.Directory.CreateDirectory(База_данных.put)
             Return База_данных.put
         End Get
     End Property

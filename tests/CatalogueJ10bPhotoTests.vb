@@ -1,0 +1,59 @@
+Imports System.Reflection
+
+' J10: a photo loaded into a new entry's card is copied into the catalogue's photo folder beside
+' the program and named in the entry's column 11, even where that folder does not exist yet.
+Public Class CatalogueJ10bPhotoTests
+    Private Shared Function Форма(name As String) As Object
+        Dim my As Type = GetType(TELREVAN.Каталог).Assembly.GetType("TELREVAN.My.MyProject")
+        Dim forms As Object = my.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return forms.GetType().GetProperty(name).GetValue(forms)
+    End Function
+
+    <Fact>
+    Public Sub NewEntryKeepsItsPhoto()
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_photo_" & Guid.NewGuid().ToString("N") & ".db")
+        Dim photo As String = Path.Combine(Path.GetTempPath(), "telrevan_" & Guid.NewGuid().ToString("N") & ".png")
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueJ10bPhotoTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        Using b As New System.Drawing.Bitmap(4, 4)
+            b.Save(photo)
+        End Using
+        Dim folder As String = Path.Combine(Application.StartupPath, "База", "Фото")
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Dim start As TELREVAN.Первоначальная = Форма("Первоначальная")
+        start.SQLite_DB = "Data Source=" & work
+        start.Загрузка(Форма("Первоначальная_База"))
+        Dim kat As TELREVAN.Каталог = Форма("Каталог")
+        kat.Show()
+        kat.TabControl1.SelectedIndex = 2
+        kat.INFOKATALOG(-1)
+        Dim info As TELREVAN.Инфо = Форма("Инфо")
+        info.ComboBox1.Text = "Линейная арматура"
+        info.DataGridView2.Item(1, 0).Value = "PA-2000"
+        info.DataGridView2.Item(1, 2).Value = "ZAVOD2"
+        info.DataGridView2.Item(1, 8).Value = "шт."
+        info.kartinka = photo
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm").ToList()
+                                   t.Stop()
+                                   f.DialogResult = DialogResult.Yes
+                               Next
+                           End Sub
+        t.Start()
+        info.ToolStripButton2.PerformClick()
+        Try
+            Dim name As String = Path.GetFileName(photo)
+            Using c As New System.Data.SQLite.SQLiteConnection("Data Source=" & work), q As New System.Data.SQLite.SQLiteCommand("SELECT Файл FROM Каталог WHERE Позиция = 'PA-2000'", c)
+                c.Open()
+                Assert.Equal(name, q.ExecuteScalar())
+            End Using
+            Assert.True(File.Exists(Path.Combine(folder, name)))
+        Finally
+            kat.Dispose()
+            System.Data.SQLite.SQLiteConnection.ClearAllPools()
+            File.Delete(work)
+            File.Delete(photo)
+            If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        End Try
+    End Sub
+End Class
