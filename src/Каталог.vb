@@ -169,8 +169,9 @@ Partial Public Class Каталог
                         If p.Length = 3 Then .DataGridView3.Rows.Add(p(0), p(1), p(2))
                     Next
                 End If
+                'Фото читается байтами через файловую систему, как прочие файлы программы, чтобы путь с "\" открывался и под Mono.
                 If v(11) <> "" AndAlso IO.File.Exists(.put & v(11)) Then
-                    .PictureBox1.Image = Image.FromFile(.put & v(11))
+                    .PictureBox1.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(.put & v(11))))
                     .FOTO = 1
                 End If
             End If

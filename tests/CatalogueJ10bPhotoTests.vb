@@ -57,3 +57,38 @@ Public Class CatalogueJ10bPhotoTests
         End Try
     End Sub
 End Class
+
+' J10: opening an entry whose photo lies in the catalogue's photo folder shows the photo on its card.
+Public Class CatalogueJ10bPhotoCardTests
+    <Fact>
+    Public Sub OpenedEntryShowsItsPhoto()
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_photo_" & Guid.NewGuid().ToString("N") & ".db")
+        Dim name As String = "telrevan_" & Guid.NewGuid().ToString("N") & ".png"
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueJ10bPhotoCardTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        Using c As New System.Data.SQLite.SQLiteConnection("Data Source=" & work), q As New System.Data.SQLite.SQLiteCommand("UPDATE Каталог SET Файл = @f WHERE Позиция = 'SO 158'", c)
+            q.Parameters.AddWithValue("@f", name)
+            c.Open()
+            q.ExecuteNonQuery()
+        End Using
+        Dim folder As String = Path.Combine(Application.StartupPath, "База", "Фото")
+        Directory.CreateDirectory(folder)
+        Using b As New System.Drawing.Bitmap(4, 4)
+            b.Save(Path.Combine(folder, name))
+        End Using
+        Try
+            Dim start As New TELREVAN.Первоначальная With {.SQLite_DB = "Data Source=" & work}
+            start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+            Dim kat = TELREVAN.My.MyProject.Forms.Каталог
+            kat.Show()
+            kat.TabControl1.SelectedIndex = 0
+            kat.INFOKATALOG(kat.NomIstochnika(0))
+            Dim info = TELREVAN.My.MyProject.Forms.Инфо
+            Assert.Equal({1, 4}, {info.FOTO, info.PictureBox1.Image.Width})
+            kat.Dispose()
+        Finally
+            System.Data.SQLite.SQLiteConnection.ClearAllPools()
+            File.Delete(work)
+            File.Delete(Path.Combine(folder, name))
+        End Try
+    End Sub
+End Class
