@@ -173,6 +173,8 @@ Partial Public Class Каталог
                 If v(11) <> "" AndAlso IO.File.Exists(.put & v(11)) Then
                     .PictureBox1.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(.put & v(11))))
                     .FOTO = 1
+                    'Сохранение Инфо пишет столбец 11 заново из kartinka: фото позиции остаётся при правке.
+                    .kartinka = .put & v(11)
                 End If
             End If
             .SplitContainer10.Panel2Collapsed = stoika

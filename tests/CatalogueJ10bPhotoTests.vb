@@ -92,3 +92,58 @@ Public Class CatalogueJ10bPhotoCardTests
         End Try
     End Sub
 End Class
+
+' J10: an entry with a photo, opened from the catalogue and saved again, keeps a photo.
+Public Class CatalogueJ10bPhotoEditTests
+    <Fact>
+    Public Sub EditedEntryKeepsItsPhoto()
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_photo_" & Guid.NewGuid().ToString("N") & ".db")
+        Dim name As String = "telrevan_" & Guid.NewGuid().ToString("N") & ".png"
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueJ10bPhotoEditTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        Using c As New System.Data.SQLite.SQLiteConnection("Data Source=" & work), q As New System.Data.SQLite.SQLiteCommand("UPDATE Каталог SET Файл = @f, Производитель = 'ZAVOD2' WHERE Позиция = 'SO 158'", c)
+            q.Parameters.AddWithValue("@f", name)
+            c.Open()
+            q.ExecuteNonQuery()
+        End Using
+        Dim folder As String = Path.Combine(Application.StartupPath, "База", "Фото")
+        Directory.CreateDirectory(folder)
+        Using b As New System.Drawing.Bitmap(4, 4)
+            b.Save(Path.Combine(folder, name))
+        End Using
+        Try
+            TELREVAN.My.MyProject.Forms.Первоначальная.SQLite_DB = "Data Source=" & work
+            TELREVAN.My.MyProject.Forms.Первоначальная.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+            Dim kat = TELREVAN.My.MyProject.Forms.Каталог
+            kat.Show()
+            kat.TabControl1.SelectedIndex = 2
+            kat.PROIZVOD = "ZAVOD2"
+            kat.FILTR()
+            kat.NomDGV = 0
+            kat.NomKatalog = kat.NomIstochnika(0)
+            kat.INFOKATALOG(kat.NomKatalog)
+            Dim info = TELREVAN.My.MyProject.Forms.Инфо
+            info.DataGridView2.Item(1, 8).Value = "шт."
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm").ToList()
+                                       f.DialogResult = DialogResult.Yes
+                                   Next
+                               End Sub
+            t.Start()
+            info.ToolStripButton2.PerformClick()
+            t.Stop()
+            Using c As New System.Data.SQLite.SQLiteConnection("Data Source=" & work), q As New System.Data.SQLite.SQLiteCommand("SELECT Файл FROM Каталог WHERE Позиция = 'SO 158'", c)
+                c.Open()
+                Dim kept As String = Convert.ToString(q.ExecuteScalar())
+                Assert.True(kept <> "" AndAlso File.Exists(Path.Combine(folder, kept)), kept)
+            End Using
+            kat.Dispose()
+        Finally
+            System.Data.SQLite.SQLiteConnection.ClearAllPools()
+            File.Delete(work)
+            For Each f In Directory.GetFiles(folder, "*" & name)
+                File.Delete(f)
+            Next
+        End Try
+    End Sub
+End Class
