@@ -513,10 +513,12 @@ Partial Public Class Form1
         End Try
     End Sub
 
-    ''' <summary>The first wire name with the line's name in front unless it is there already.</summary>
+    ''' <summary>
+    ''' The wire label of a pole (attribute 0) from its wires as OBRVIN lists them for the pole's
+    ''' project (imya, attribute 2): the wires alone, as VINOSKAOB writes them when the pole is drawn.
+    ''' </summary>
     Public Sub VINOSKAOB1(ByVal pervyi As String, ByRef itog As String, ByVal imya As String)
         itog = pervyi
-        If imya <> "" AndAlso Not pervyi.StartsWith(imya) Then itog = imya & " " & pervyi
     End Sub
 
     ''' <summary>

@@ -36,6 +36,8 @@ Public Class RouteEditorJ7bSpecificationTests
         ProfilesTests.Answering(Sub() f.ToolStripMenuItem42.PerformClick())
         Dim pole As Object = main.Activdoc.HandleToObject(f.DataGridView1(0, 1).Value)
         Assert.Equal("СВ95-3*НИЛЕД*1*шт.*SO 158 НИЛЕД*3*шт.", CStr(pole.GetAttributes()(7).TextString))
+        ' The wire label stays as the line was drawn (no project name put in front of it).
+        Assert.Equal("СИП-2 3х35+1х54,6", CStr(pole.GetAttributes()(0).TextString))
         f.Hide()
         main.Hide()
     End Sub
