@@ -54,5 +54,7 @@ Public Class Пересечение
     Private Sub Пересечение_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         DataGridView1.Rows.Clear()
         VID = 0
+        ' The main window, disabled while this window is open, is given back.
+        Form1.Enabled = True
     End Sub
 End Class
