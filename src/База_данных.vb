@@ -4,7 +4,7 @@ Public Class База_данных
     Inherits System.Windows.Forms.Form
 
     Private Const DISTANCE As Integer = 10
-    Public put As String = Application.StartupPath & "\База\Фото\"
+    Public put As String = IO.Path.Combine(Application.StartupPath, "База", "Фото") & IO.Path.DirectorySeparatorChar
     Public ZAVOD As String = ""
     ''' <summary>0 while the window only shows the catalogue; the callers check it before a choice.</summary>
     Public ZAC As Integer = 0
