@@ -93,7 +93,7 @@ Partial Class Form10
         '
         'Form10
         '
-        Me.ClientSize = New System.Drawing.Size(508, 448)
+        Me.ClientSize = New System.Drawing.Size(640, 448)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.WebBrowser1, Me.ComboBox23, Me.Label4, Me.RichTextBox3, Me.Label3, Me.RichTextBox2, Me.Label2, Me.TextBox39, Me.Label1, Me.ToolStrip1})
         Me.Name = "Form10"
         Me.Text = "Проект"
