@@ -173,227 +173,227 @@ Partial Public Class Редактирование_штампа
         Me.ToolStripMenuItem14.Name = "ToolStripMenuItem14"
         Me.ToolStripMenuItem14.Text = "Очистить"
         '
-        'Строки изменений: кол.уч., лист, изм., № док., подпись, дата
+        'Строки изменений: изм., кол.уч., лист, № док., подпись, дата
         '
         Me.TextBox2.Name = "TextBox2"
-        Me.TextBox2.Location = New System.Drawing.Point(8, 34)
+        Me.TextBox2.Location = New System.Drawing.Point(8, 50)
         Me.TextBox2.Size = New System.Drawing.Size(40, 20)
         Me.TextBox14.Name = "TextBox14"
-        Me.TextBox14.Location = New System.Drawing.Point(50, 34)
+        Me.TextBox14.Location = New System.Drawing.Point(50, 50)
         Me.TextBox14.Size = New System.Drawing.Size(40, 20)
         Me.TextBox21.Name = "TextBox21"
-        Me.TextBox21.Location = New System.Drawing.Point(92, 34)
+        Me.TextBox21.Location = New System.Drawing.Point(92, 50)
         Me.TextBox21.Size = New System.Drawing.Size(50, 20)
         Me.TextBox21.ContextMenuStrip = Me.ContextMenuStrip2
         Me.TextBox10.Name = "TextBox10"
-        Me.TextBox10.Location = New System.Drawing.Point(144, 34)
+        Me.TextBox10.Location = New System.Drawing.Point(144, 50)
         Me.TextBox10.Size = New System.Drawing.Size(60, 20)
         Me.ComboBox8.Name = "ComboBox8"
-        Me.ComboBox8.Location = New System.Drawing.Point(206, 34)
+        Me.ComboBox8.Location = New System.Drawing.Point(206, 50)
         Me.ComboBox8.Size = New System.Drawing.Size(50, 20)
         Me.ComboBox8.Items.AddRange(New Object() {"", "Да"})
         Me.TextBox25.Name = "TextBox25"
-        Me.TextBox25.Location = New System.Drawing.Point(258, 34)
+        Me.TextBox25.Location = New System.Drawing.Point(258, 50)
         Me.TextBox25.Size = New System.Drawing.Size(50, 20)
         Me.Button37.Name = "Button37"
-        Me.Button37.Location = New System.Drawing.Point(310, 34)
+        Me.Button37.Location = New System.Drawing.Point(310, 50)
         Me.Button37.Size = New System.Drawing.Size(24, 20)
         Me.Button37.Text = "X"
         Me.TextBox3.Name = "TextBox3"
-        Me.TextBox3.Location = New System.Drawing.Point(8, 58)
+        Me.TextBox3.Location = New System.Drawing.Point(8, 74)
         Me.TextBox3.Size = New System.Drawing.Size(40, 20)
         Me.TextBox15.Name = "TextBox15"
-        Me.TextBox15.Location = New System.Drawing.Point(50, 58)
+        Me.TextBox15.Location = New System.Drawing.Point(50, 74)
         Me.TextBox15.Size = New System.Drawing.Size(40, 20)
         Me.TextBox20.Name = "TextBox20"
-        Me.TextBox20.Location = New System.Drawing.Point(92, 58)
+        Me.TextBox20.Location = New System.Drawing.Point(92, 74)
         Me.TextBox20.Size = New System.Drawing.Size(50, 20)
         Me.TextBox20.ContextMenuStrip = Me.ContextMenuStrip2
         Me.TextBox9.Name = "TextBox9"
-        Me.TextBox9.Location = New System.Drawing.Point(144, 58)
+        Me.TextBox9.Location = New System.Drawing.Point(144, 74)
         Me.TextBox9.Size = New System.Drawing.Size(60, 20)
         Me.ComboBox9.Name = "ComboBox9"
-        Me.ComboBox9.Location = New System.Drawing.Point(206, 58)
+        Me.ComboBox9.Location = New System.Drawing.Point(206, 74)
         Me.ComboBox9.Size = New System.Drawing.Size(50, 20)
         Me.ComboBox9.Items.AddRange(New Object() {"", "Да"})
         Me.TextBox24.Name = "TextBox24"
-        Me.TextBox24.Location = New System.Drawing.Point(258, 58)
+        Me.TextBox24.Location = New System.Drawing.Point(258, 74)
         Me.TextBox24.Size = New System.Drawing.Size(50, 20)
         Me.Button38.Name = "Button38"
-        Me.Button38.Location = New System.Drawing.Point(310, 58)
+        Me.Button38.Location = New System.Drawing.Point(310, 74)
         Me.Button38.Size = New System.Drawing.Size(24, 20)
         Me.Button38.Text = "X"
         Me.TextBox4.Name = "TextBox4"
-        Me.TextBox4.Location = New System.Drawing.Point(8, 82)
+        Me.TextBox4.Location = New System.Drawing.Point(8, 98)
         Me.TextBox4.Size = New System.Drawing.Size(40, 20)
         Me.TextBox16.Name = "TextBox16"
-        Me.TextBox16.Location = New System.Drawing.Point(50, 82)
+        Me.TextBox16.Location = New System.Drawing.Point(50, 98)
         Me.TextBox16.Size = New System.Drawing.Size(40, 20)
         Me.TextBox19.Name = "TextBox19"
-        Me.TextBox19.Location = New System.Drawing.Point(92, 82)
+        Me.TextBox19.Location = New System.Drawing.Point(92, 98)
         Me.TextBox19.Size = New System.Drawing.Size(50, 20)
         Me.TextBox19.ContextMenuStrip = Me.ContextMenuStrip2
         Me.TextBox8.Name = "TextBox8"
-        Me.TextBox8.Location = New System.Drawing.Point(144, 82)
+        Me.TextBox8.Location = New System.Drawing.Point(144, 98)
         Me.TextBox8.Size = New System.Drawing.Size(60, 20)
         Me.ComboBox10.Name = "ComboBox10"
-        Me.ComboBox10.Location = New System.Drawing.Point(206, 82)
+        Me.ComboBox10.Location = New System.Drawing.Point(206, 98)
         Me.ComboBox10.Size = New System.Drawing.Size(50, 20)
         Me.ComboBox10.Items.AddRange(New Object() {"", "Да"})
         Me.TextBox23.Name = "TextBox23"
-        Me.TextBox23.Location = New System.Drawing.Point(258, 82)
+        Me.TextBox23.Location = New System.Drawing.Point(258, 98)
         Me.TextBox23.Size = New System.Drawing.Size(50, 20)
         Me.Button39.Name = "Button39"
-        Me.Button39.Location = New System.Drawing.Point(310, 82)
+        Me.Button39.Location = New System.Drawing.Point(310, 98)
         Me.Button39.Size = New System.Drawing.Size(24, 20)
         Me.Button39.Text = "X"
         Me.TextBox5.Name = "TextBox5"
-        Me.TextBox5.Location = New System.Drawing.Point(8, 106)
+        Me.TextBox5.Location = New System.Drawing.Point(8, 122)
         Me.TextBox5.Size = New System.Drawing.Size(40, 20)
         Me.TextBox17.Name = "TextBox17"
-        Me.TextBox17.Location = New System.Drawing.Point(50, 106)
+        Me.TextBox17.Location = New System.Drawing.Point(50, 122)
         Me.TextBox17.Size = New System.Drawing.Size(40, 20)
         Me.TextBox18.Name = "TextBox18"
-        Me.TextBox18.Location = New System.Drawing.Point(92, 106)
+        Me.TextBox18.Location = New System.Drawing.Point(92, 122)
         Me.TextBox18.Size = New System.Drawing.Size(50, 20)
         Me.TextBox18.ContextMenuStrip = Me.ContextMenuStrip2
         Me.TextBox6.Name = "TextBox6"
-        Me.TextBox6.Location = New System.Drawing.Point(144, 106)
+        Me.TextBox6.Location = New System.Drawing.Point(144, 122)
         Me.TextBox6.Size = New System.Drawing.Size(60, 20)
         Me.ComboBox11.Name = "ComboBox11"
-        Me.ComboBox11.Location = New System.Drawing.Point(206, 106)
+        Me.ComboBox11.Location = New System.Drawing.Point(206, 122)
         Me.ComboBox11.Size = New System.Drawing.Size(50, 20)
         Me.ComboBox11.Items.AddRange(New Object() {"", "Да"})
         Me.TextBox22.Name = "TextBox22"
-        Me.TextBox22.Location = New System.Drawing.Point(258, 106)
+        Me.TextBox22.Location = New System.Drawing.Point(258, 122)
         Me.TextBox22.Size = New System.Drawing.Size(50, 20)
         Me.Button40.Name = "Button40"
-        Me.Button40.Location = New System.Drawing.Point(310, 106)
+        Me.Button40.Location = New System.Drawing.Point(310, 122)
         Me.Button40.Size = New System.Drawing.Size(24, 20)
         Me.Button40.Text = "X"
         '
         'Строки подписей: должность, фамилия, подпись, дата
         '
         Me.ComboBox1.Name = "ComboBox1"
-        Me.ComboBox1.Location = New System.Drawing.Point(8, 138)
+        Me.ComboBox1.Location = New System.Drawing.Point(8, 168)
         Me.ComboBox1.Size = New System.Drawing.Size(90, 20)
         Me.ComboBox1.Items.AddRange(New Object() {"Разраб.", "Пров.", "Т.контр.", "Н.контр.", "Утв.", "ГИП"})
         Me.ComboBox22.Name = "ComboBox22"
-        Me.ComboBox22.Location = New System.Drawing.Point(100, 138)
+        Me.ComboBox22.Location = New System.Drawing.Point(100, 168)
         Me.ComboBox22.Size = New System.Drawing.Size(104, 20)
         Me.ComboBox22.Items.AddRange(famil.Split(" "c))
         Me.ComboBox7.Name = "ComboBox7"
-        Me.ComboBox7.Location = New System.Drawing.Point(206, 138)
+        Me.ComboBox7.Location = New System.Drawing.Point(206, 168)
         Me.ComboBox7.Size = New System.Drawing.Size(50, 20)
         Me.ComboBox7.Items.AddRange(New Object() {"", "Да"})
         Me.TextBox31.Name = "TextBox31"
-        Me.TextBox31.Location = New System.Drawing.Point(258, 138)
+        Me.TextBox31.Location = New System.Drawing.Point(258, 168)
         Me.TextBox31.Size = New System.Drawing.Size(50, 20)
         Me.Button42.Name = "Button42"
-        Me.Button42.Location = New System.Drawing.Point(310, 138)
+        Me.Button42.Location = New System.Drawing.Point(310, 168)
         Me.Button42.Size = New System.Drawing.Size(24, 20)
         Me.Button42.Text = "X"
         Me.ComboBox2.Name = "ComboBox2"
-        Me.ComboBox2.Location = New System.Drawing.Point(8, 162)
+        Me.ComboBox2.Location = New System.Drawing.Point(8, 192)
         Me.ComboBox2.Size = New System.Drawing.Size(90, 20)
         Me.ComboBox2.Items.AddRange(New Object() {"Разраб.", "Пров.", "Т.контр.", "Н.контр.", "Утв.", "ГИП"})
         Me.ComboBox21.Name = "ComboBox21"
-        Me.ComboBox21.Location = New System.Drawing.Point(100, 162)
+        Me.ComboBox21.Location = New System.Drawing.Point(100, 192)
         Me.ComboBox21.Size = New System.Drawing.Size(104, 20)
         Me.ComboBox21.Items.AddRange(famil.Split(" "c))
         Me.ComboBox12.Name = "ComboBox12"
-        Me.ComboBox12.Location = New System.Drawing.Point(206, 162)
+        Me.ComboBox12.Location = New System.Drawing.Point(206, 192)
         Me.ComboBox12.Size = New System.Drawing.Size(50, 20)
         Me.ComboBox12.Items.AddRange(New Object() {"", "Да"})
         Me.TextBox30.Name = "TextBox30"
-        Me.TextBox30.Location = New System.Drawing.Point(258, 162)
+        Me.TextBox30.Location = New System.Drawing.Point(258, 192)
         Me.TextBox30.Size = New System.Drawing.Size(50, 20)
         Me.Button43.Name = "Button43"
-        Me.Button43.Location = New System.Drawing.Point(310, 162)
+        Me.Button43.Location = New System.Drawing.Point(310, 192)
         Me.Button43.Size = New System.Drawing.Size(24, 20)
         Me.Button43.Text = "X"
         Me.ComboBox3.Name = "ComboBox3"
-        Me.ComboBox3.Location = New System.Drawing.Point(8, 186)
+        Me.ComboBox3.Location = New System.Drawing.Point(8, 216)
         Me.ComboBox3.Size = New System.Drawing.Size(90, 20)
         Me.ComboBox3.Items.AddRange(New Object() {"Разраб.", "Пров.", "Т.контр.", "Н.контр.", "Утв.", "ГИП"})
         Me.ComboBox20.Name = "ComboBox20"
-        Me.ComboBox20.Location = New System.Drawing.Point(100, 186)
+        Me.ComboBox20.Location = New System.Drawing.Point(100, 216)
         Me.ComboBox20.Size = New System.Drawing.Size(104, 20)
         Me.ComboBox20.Items.AddRange(famil.Split(" "c))
         Me.ComboBox13.Name = "ComboBox13"
-        Me.ComboBox13.Location = New System.Drawing.Point(206, 186)
+        Me.ComboBox13.Location = New System.Drawing.Point(206, 216)
         Me.ComboBox13.Size = New System.Drawing.Size(50, 20)
         Me.ComboBox13.Items.AddRange(New Object() {"", "Да"})
         Me.TextBox29.Name = "TextBox29"
-        Me.TextBox29.Location = New System.Drawing.Point(258, 186)
+        Me.TextBox29.Location = New System.Drawing.Point(258, 216)
         Me.TextBox29.Size = New System.Drawing.Size(50, 20)
         Me.Button44.Name = "Button44"
-        Me.Button44.Location = New System.Drawing.Point(310, 186)
+        Me.Button44.Location = New System.Drawing.Point(310, 216)
         Me.Button44.Size = New System.Drawing.Size(24, 20)
         Me.Button44.Text = "X"
         Me.ComboBox4.Name = "ComboBox4"
-        Me.ComboBox4.Location = New System.Drawing.Point(8, 210)
+        Me.ComboBox4.Location = New System.Drawing.Point(8, 240)
         Me.ComboBox4.Size = New System.Drawing.Size(90, 20)
         Me.ComboBox4.Items.AddRange(New Object() {"Разраб.", "Пров.", "Т.контр.", "Н.контр.", "Утв.", "ГИП"})
         Me.ComboBox19.Name = "ComboBox19"
-        Me.ComboBox19.Location = New System.Drawing.Point(100, 210)
+        Me.ComboBox19.Location = New System.Drawing.Point(100, 240)
         Me.ComboBox19.Size = New System.Drawing.Size(104, 20)
         Me.ComboBox19.Items.AddRange(famil.Split(" "c))
         Me.ComboBox14.Name = "ComboBox14"
-        Me.ComboBox14.Location = New System.Drawing.Point(206, 210)
+        Me.ComboBox14.Location = New System.Drawing.Point(206, 240)
         Me.ComboBox14.Size = New System.Drawing.Size(50, 20)
         Me.ComboBox14.Items.AddRange(New Object() {"", "Да"})
         Me.TextBox28.Name = "TextBox28"
-        Me.TextBox28.Location = New System.Drawing.Point(258, 210)
+        Me.TextBox28.Location = New System.Drawing.Point(258, 240)
         Me.TextBox28.Size = New System.Drawing.Size(50, 20)
         Me.Button45.Name = "Button45"
-        Me.Button45.Location = New System.Drawing.Point(310, 210)
+        Me.Button45.Location = New System.Drawing.Point(310, 240)
         Me.Button45.Size = New System.Drawing.Size(24, 20)
         Me.Button45.Text = "X"
         Me.ComboBox5.Name = "ComboBox5"
-        Me.ComboBox5.Location = New System.Drawing.Point(8, 234)
+        Me.ComboBox5.Location = New System.Drawing.Point(8, 264)
         Me.ComboBox5.Size = New System.Drawing.Size(90, 20)
         Me.ComboBox5.Items.AddRange(New Object() {"Разраб.", "Пров.", "Т.контр.", "Н.контр.", "Утв.", "ГИП"})
         Me.ComboBox18.Name = "ComboBox18"
-        Me.ComboBox18.Location = New System.Drawing.Point(100, 234)
+        Me.ComboBox18.Location = New System.Drawing.Point(100, 264)
         Me.ComboBox18.Size = New System.Drawing.Size(104, 20)
         Me.ComboBox18.Items.AddRange(famil.Split(" "c))
         Me.ComboBox15.Name = "ComboBox15"
-        Me.ComboBox15.Location = New System.Drawing.Point(206, 234)
+        Me.ComboBox15.Location = New System.Drawing.Point(206, 264)
         Me.ComboBox15.Size = New System.Drawing.Size(50, 20)
         Me.ComboBox15.Items.AddRange(New Object() {"", "Да"})
         Me.TextBox33.Name = "TextBox33"
-        Me.TextBox33.Location = New System.Drawing.Point(258, 234)
+        Me.TextBox33.Location = New System.Drawing.Point(258, 264)
         Me.TextBox33.Size = New System.Drawing.Size(50, 20)
         Me.Button46.Name = "Button46"
-        Me.Button46.Location = New System.Drawing.Point(310, 234)
+        Me.Button46.Location = New System.Drawing.Point(310, 264)
         Me.Button46.Size = New System.Drawing.Size(24, 20)
         Me.Button46.Text = "X"
         Me.ComboBox6.Name = "ComboBox6"
-        Me.ComboBox6.Location = New System.Drawing.Point(8, 258)
+        Me.ComboBox6.Location = New System.Drawing.Point(8, 288)
         Me.ComboBox6.Size = New System.Drawing.Size(90, 20)
         Me.ComboBox6.Items.AddRange(New Object() {"Разраб.", "Пров.", "Т.контр.", "Н.контр.", "Утв.", "ГИП"})
         Me.ComboBox17.Name = "ComboBox17"
-        Me.ComboBox17.Location = New System.Drawing.Point(100, 258)
+        Me.ComboBox17.Location = New System.Drawing.Point(100, 288)
         Me.ComboBox17.Size = New System.Drawing.Size(104, 20)
         Me.ComboBox17.Items.AddRange(famil.Split(" "c))
         Me.ComboBox16.Name = "ComboBox16"
-        Me.ComboBox16.Location = New System.Drawing.Point(206, 258)
+        Me.ComboBox16.Location = New System.Drawing.Point(206, 288)
         Me.ComboBox16.Size = New System.Drawing.Size(50, 20)
         Me.ComboBox16.Items.AddRange(New Object() {"", "Да"})
         Me.TextBox32.Name = "TextBox32"
-        Me.TextBox32.Location = New System.Drawing.Point(258, 258)
+        Me.TextBox32.Location = New System.Drawing.Point(258, 288)
         Me.TextBox32.Size = New System.Drawing.Size(50, 20)
         Me.Button47.Name = "Button47"
-        Me.Button47.Location = New System.Drawing.Point(310, 258)
+        Me.Button47.Location = New System.Drawing.Point(310, 288)
         Me.Button47.Size = New System.Drawing.Size(24, 20)
         Me.Button47.Text = "X"
         Me.Button8.Name = "Button8"
-        Me.Button8.Location = New System.Drawing.Point(8, 286)
+        Me.Button8.Location = New System.Drawing.Point(8, 316)
         Me.Button8.Size = New System.Drawing.Size(160, 24)
         Me.Button8.Text = "Подписи Да/нет"
         Me.Button2.Name = "Button2"
-        Me.Button2.Location = New System.Drawing.Point(170, 286)
+        Me.Button2.Location = New System.Drawing.Point(170, 316)
         Me.Button2.Size = New System.Drawing.Size(164, 24)
         Me.Button2.Text = "Проставить даты"
         Me.Button41.Name = "Button41"
@@ -404,73 +404,82 @@ Partial Public Class Редактирование_штампа
         'Основная надпись
         '
         Me.TextBox39.Name = "TextBox39"
-        Me.TextBox39.Location = New System.Drawing.Point(346, 34)
+        Me.TextBox39.Location = New System.Drawing.Point(456, 34)
         Me.TextBox39.Size = New System.Drawing.Size(250, 20)
         Me.TextBox39.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         Me.TextBox59.Name = "TextBox59"
-        Me.TextBox59.Location = New System.Drawing.Point(598, 34)
+        Me.TextBox59.Location = New System.Drawing.Point(708, 34)
         Me.TextBox59.Size = New System.Drawing.Size(48, 20)
         Me.TextBox59.Visible = False
         Me.RichTextBox2.Name = "RichTextBox2"
-        Me.RichTextBox2.Location = New System.Drawing.Point(346, 58)
+        Me.RichTextBox2.Location = New System.Drawing.Point(456, 58)
         Me.RichTextBox2.Size = New System.Drawing.Size(250, 44)
         Me.RichTextBox3.Name = "RichTextBox3"
-        Me.RichTextBox3.Location = New System.Drawing.Point(346, 106)
+        Me.RichTextBox3.Location = New System.Drawing.Point(456, 106)
         Me.RichTextBox3.Size = New System.Drawing.Size(250, 44)
         Me.RichTextBox4.Name = "RichTextBox4"
-        Me.RichTextBox4.Location = New System.Drawing.Point(346, 154)
+        Me.RichTextBox4.Location = New System.Drawing.Point(456, 154)
         Me.RichTextBox4.Size = New System.Drawing.Size(250, 44)
         Me.ComboBox23.Name = "ComboBox23"
-        Me.ComboBox23.Location = New System.Drawing.Point(600, 106)
+        Me.ComboBox23.Location = New System.Drawing.Point(710, 106)
         Me.ComboBox23.Size = New System.Drawing.Size(50, 20)
         Me.ComboBox23.Items.AddRange(New Object() {"П", "Р", "РД"})
         Me.TextBox37.Name = "TextBox37"
-        Me.TextBox37.Location = New System.Drawing.Point(652, 106)
-        Me.TextBox37.Size = New System.Drawing.Size(40, 20)
+        Me.TextBox37.Location = New System.Drawing.Point(762, 106)
+        Me.TextBox37.Size = New System.Drawing.Size(100, 20)
         Me.TextBox38.Name = "TextBox38"
-        Me.TextBox38.Location = New System.Drawing.Point(694, 106)
-        Me.TextBox38.Size = New System.Drawing.Size(40, 20)
+        Me.TextBox38.Location = New System.Drawing.Point(864, 106)
+        Me.TextBox38.Size = New System.Drawing.Size(110, 20)
         Me.TextBox34.Name = "TextBox34"
-        Me.TextBox34.Location = New System.Drawing.Point(600, 130)
+        Me.TextBox34.Location = New System.Drawing.Point(710, 130)
         Me.TextBox34.Size = New System.Drawing.Size(50, 20)
         Me.TextBox35.Name = "TextBox35"
-        Me.TextBox35.Location = New System.Drawing.Point(652, 130)
-        Me.TextBox35.Size = New System.Drawing.Size(40, 20)
+        Me.TextBox35.Location = New System.Drawing.Point(762, 130)
+        Me.TextBox35.Size = New System.Drawing.Size(100, 20)
         Me.TextBox36.Name = "TextBox36"
-        Me.TextBox36.Location = New System.Drawing.Point(694, 130)
-        Me.TextBox36.Size = New System.Drawing.Size(40, 20)
+        Me.TextBox36.Location = New System.Drawing.Point(864, 130)
+        Me.TextBox36.Size = New System.Drawing.Size(110, 20)
         Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Location = New System.Drawing.Point(600, 154)
+        Me.TextBox1.Location = New System.Drawing.Point(710, 170)
         Me.TextBox1.Size = New System.Drawing.Size(50, 20)
         Me.TextBox27.Name = "TextBox27"
-        Me.TextBox27.Location = New System.Drawing.Point(652, 154)
-        Me.TextBox27.Size = New System.Drawing.Size(40, 20)
+        Me.TextBox27.Location = New System.Drawing.Point(762, 170)
+        Me.TextBox27.Size = New System.Drawing.Size(48, 20)
         Me.TextBox42.Name = "TextBox42"
-        Me.TextBox42.Location = New System.Drawing.Point(694, 154)
-        Me.TextBox42.Size = New System.Drawing.Size(40, 20)
+        Me.TextBox42.Location = New System.Drawing.Point(812, 170)
+        Me.TextBox42.Size = New System.Drawing.Size(50, 20)
         Me.TextBox26.Name = "TextBox26"
-        Me.TextBox26.Location = New System.Drawing.Point(600, 178)
+        Me.TextBox26.Location = New System.Drawing.Point(710, 194)
         Me.TextBox26.Size = New System.Drawing.Size(136, 20)
         Me.PictureBox1.Name = "PictureBox1"
-        Me.PictureBox1.Location = New System.Drawing.Point(346, 202)
+        Me.PictureBox1.Location = New System.Drawing.Point(456, 218)
         Me.PictureBox1.Size = New System.Drawing.Size(120, 50)
         Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
         Me.TextBox7.Name = "TextBox7"
-        Me.TextBox7.Location = New System.Drawing.Point(470, 202)
+        Me.TextBox7.Location = New System.Drawing.Point(580, 218)
         Me.TextBox7.Size = New System.Drawing.Size(126, 20)
         Me.TextBox11.Name = "TextBox11"
-        Me.TextBox11.Location = New System.Drawing.Point(470, 226)
+        Me.TextBox11.Location = New System.Drawing.Point(580, 242)
         Me.TextBox11.Size = New System.Drawing.Size(126, 20)
         Me.TextBox12.Name = "TextBox12"
-        Me.TextBox12.Location = New System.Drawing.Point(600, 202)
+        Me.TextBox12.Location = New System.Drawing.Point(710, 218)
         Me.TextBox12.Size = New System.Drawing.Size(136, 20)
         Me.TextBox13.Name = "TextBox13"
-        Me.TextBox13.Location = New System.Drawing.Point(600, 226)
+        Me.TextBox13.Location = New System.Drawing.Point(710, 242)
         Me.TextBox13.Size = New System.Drawing.Size(136, 20)
+        '
+        'Подписи полей: атрибут рамки (графа таблицы изменений), куда "Записать в рамку" пишет поле
+        '
+        For Each p As Object() In New Object()() {New Object() {"Изм.", 8, 34, 40}, New Object() {"Кол.уч.", 50, 34, 40}, New Object() {"Лист", 92, 34, 50}, New Object() {"№ док.", 144, 34, 60}, New Object() {"Подп.", 206, 34, 50}, New Object() {"Дата", 258, 34, 50},
+                New Object() {"ДОЛЖНОСТЬ", 8, 150, 90}, New Object() {"ФАМИЛИЯ", 100, 150, 104}, New Object() {"Подп.", 206, 150, 50}, New Object() {"ДАТА", 258, 150, 50},
+                New Object() {"НАИМЕНОВАНИЕ", 346, 34, 108}, New Object() {"ДИСЦИПЛИНА", 346, 58, 108}, New Object() {"ОБЪЕКТ", 346, 106, 108}, New Object() {"СТАДИЯ_НАИМ", 346, 154, 108},
+                New Object() {"СТАДИЯ", 710, 90, 50}, New Object() {"ОБОЗНАЧЕНИЕ", 762, 90, 100}, New Object() {"ЛИСТ_СКВОЗНОЙ", 864, 90, 110}, New Object() {"ЛИСТ", 710, 154, 50}, New Object() {"ЛИСТОВ", 762, 154, 100}}
+            Me.Controls.Add(New System.Windows.Forms.Label() With {.Text = p(0), .Location = New System.Drawing.Point(p(1), p(2)), .Size = New System.Drawing.Size(p(3), 16)})
+        Next
         '
         'Редактирование_штампа
         '
-        Me.ClientSize = New System.Drawing.Size(748, 400)
+        Me.ClientSize = New System.Drawing.Size(984, 400)
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Button8, Me.Button2, Me.TextBox39, Me.PictureBox1, Me.TextBox38, Me.TextBox37, Me.RichTextBox4, Me.ComboBox23, Me.TextBox36, Me.TextBox35, Me.TextBox34, Me.RichTextBox3, Me.RichTextBox2, Me.ComboBox17, Me.ComboBox18, Me.ComboBox19, Me.ComboBox20, Me.ComboBox21, Me.ComboBox22, Me.TextBox32, Me.TextBox33, Me.TextBox28, Me.TextBox29, Me.TextBox30, Me.TextBox31, Me.ComboBox16, Me.ComboBox15, Me.ComboBox14, Me.ComboBox13, Me.ComboBox12, Me.ComboBox11, Me.ComboBox10, Me.ComboBox9, Me.ComboBox8, Me.ComboBox7, Me.TextBox22, Me.TextBox23, Me.TextBox24, Me.TextBox25, Me.TextBox6, Me.TextBox8, Me.TextBox9, Me.TextBox10, Me.TextBox11, Me.TextBox12, Me.TextBox18, Me.TextBox19, Me.TextBox20, Me.TextBox21, Me.ComboBox6, Me.ComboBox5, Me.ComboBox4, Me.ComboBox3, Me.ComboBox2, Me.ComboBox1, Me.TextBox17, Me.TextBox16, Me.TextBox15, Me.TextBox14, Me.TextBox13, Me.TextBox7, Me.TextBox5, Me.TextBox4, Me.TextBox3, Me.TextBox2, Me.TextBox42, Me.TextBox27, Me.TextBox1, Me.TextBox26, Me.TextBox59, Me.Button37, Me.Button38, Me.Button39, Me.Button40, Me.Button41, Me.Button42, Me.Button43, Me.Button44, Me.Button45, Me.Button46, Me.Button47, Me.ToolStrip2, Me.ToolStrip1})
         Me.Name = "Редактирование_штампа"
         Me.Text = "Редактирование штампа"
