@@ -171,6 +171,9 @@ Public Class Form10
         f.TextBox37.Text = a(5).TextString
         f.TextBox38.Text = a(6).TextString
         f.TextBox1.Text = a(26).TextString
+        ' The sheet count "3 12" as the editor writes it from its two boxes.
+        Dim listov() As String = (a(27).TextString & " ").Split({" "c}, 2)
+        f.TextBox27.Text = listov(0) : f.TextBox42.Text = listov(1).Trim()
         Dim fam() As ComboBox = {f.ComboBox22, f.ComboBox21, f.ComboBox20, f.ComboBox19, f.ComboBox18, f.ComboBox17}
         Dim dol() As ComboBox = {f.ComboBox1, f.ComboBox2, f.ComboBox3, f.ComboBox4, f.ComboBox5, f.ComboBox6}
         Dim dat() As TextBox = {f.TextBox31, f.TextBox30, f.TextBox29, f.TextBox28, f.TextBox33, f.TextBox32}

@@ -82,10 +82,12 @@ Public Class PrintingTests
     End Sub
 
     ' Title block: the frame picked in the CAD fills the stamp editor (Form10, "Штамп"); what the
-    ' user types there goes back into the frame, the name and the code each into two attributes.
+    ' user types there goes back into the frame, the name and the code each into two attributes; the
+    ' sheet count the user leaves stays.
     <Fact>
     Public Sub StampEditsPickedFrame()
         Dim doc As Object = Чертеж("1C0", "Старое", "ТЛ-01.06", "2")
+        doc.HandleToObject("1C0").GetAttributes()(27).TextString = "3 12"
         Dim picks As String = Path.Combine(project, "picks.txt")
         File.WriteAllText(picks, "1C0")
         Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", picks)
@@ -103,7 +105,7 @@ Public Class PrintingTests
             Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", Nothing)
         End Try
         Dim a As Object = doc.HandleToObject("1C0").GetAttributes()
-        Assert.Equal({"План трассы", "ТЛ-01.06", "Иванов", "План трассы", "ТЛ-01.06"}, {a(0).TextString, a(5).TextString, a(7).TextString, a(28).TextString, a(29).TextString})
+        Assert.Equal({"План трассы", "ТЛ-01.06", "Иванов", "План трассы", "ТЛ-01.06", "3 12"}, {a(0).TextString, a(5).TextString, a(7).TextString, a(28).TextString, a(29).TextString, a(27).TextString})
         doc.Close(False)
     End Sub
 
