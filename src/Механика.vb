@@ -462,6 +462,26 @@ Public Class Механика
                     If s = 0 Then f.DataGridView50.Rows.Add(v(k), v(k + 1), v(k + 2), name) Else f.DataGridView51.Rows.Add(name, v(k), v(k + 1), v(k + 2))
                 Next
             Next
+            ' What its labels take from the catalogue, as the calculations window reads a post
+            ' (Form2.83): the posts of the pole type ("mark*code" in column 4, counts in 5, depths
+            ' in 7, mm) with their length (3, mm), mass (5, t) and moment (6, t·m) in
+            ' Первоначальная_База.DataGridView4; the first post gives the boxes, all the pole's mass.
+            For Each r As DataGridViewRow In Первоначальная_База.DataGridView3.Rows
+                If "" & r.Cells(1).Value <> "" & DataGridView1P.Item(f.NOMER, 3).Value Then Continue For
+                Dim posts() As String = ("" & r.Cells(4).Value).Split("^"c), n() As String = ("" & r.Cells(5).Value & "^").Split("^"c), g() As String = ("" & r.Cells(7).Value).Split("^"c)
+                For k As Integer = 0 To posts.Length - 1
+                    For Each s As DataGridViewRow In Первоначальная_База.DataGridView4.Rows
+                        If s.Cells(1).Value & " " & s.Cells(11).Value <> posts(k).Replace("*", " ") Then Continue For
+                        Dim l As Double = ЧИСЛО(s.Cells(3).Value), d As Double = ЧИСЛО(g(Math.Min(k, g.Length - 1)))
+                        f.MasOP += ЧИСЛО(s.Cells(5).Value) * 1000 * Math.Max(ЧИСЛО(n(Math.Min(k, n.Length - 1))), 1)
+                        If k > 0 Or l <= 0 Then Continue For
+                        f.TextBox1.Text = Format(ЧИСЛО(s.Cells(5).Value) * (l - d) / l * 1000, "0")
+                        f.TextBox3.Text = Format(ЧИСЛО(s.Cells(6).Value) * 9.81, "0.00")
+                        f.TextBox4.Text = Format((l - d) / 1000, "0.00")
+                        f.TextBox5.Text = Format(d / 1000, "0.00")
+                    Next
+                Next
+            Next
             f.MOZHNO = 0
             f.Show(Me)
             f.RASCHET()
@@ -478,13 +498,45 @@ Public Class Механика
         End Try
     End Sub
 
+    ''' <summary>
+    ''' "Отметка": with the settings of Профиль_отметка, each pole of the line takes as its mark
+    ''' (row 12) the ground mark that the ground profile's OTMETKA reads near its block in the
+    ''' drawing, or in the external reference picked there (a nearest label or three around it).
+    ''' </summary>
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
+        Dim keep As Object = My.Forms.Профиль.Activdoc
         Try
             Dim f As New Профиль_отметка
             f.VIBOR = 1
             f.ShowDialog(Me)
+            If DA = "0" Then Exit Sub
+            Dim obj As Object = Activdoc
+            If VNssilka = "1" Then
+                Try
+                    Dim ssylka As Object = Nothing, tochka As Object = Nothing
+                    Activdoc.Utility.GetEntity(ssylka, tochka, "Выберите внешнюю ссылку с координатами Z!")
+                    obj = Activdoc.Application.Documents.Open(ssylka.Path)
+                Catch ex As Exception
+                    MsgBox("Выберите внешнюю ссылку!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                    Exit Sub
+                End Try
+            End If
+            My.Forms.Профиль.Activdoc = obj
+            Using z As New Профиль_земля With {.TriTochki = TriTochki, .Filtr = Filtr, .VNssilka = VNssilka}
+                z.DataGridView3.Rows.Add(3)
+                For c As Integer = 1 To DataGridView1P.ColumnCount - 1 Step 2
+                    If "" & DataGridView1P.Item(c, 0).Tag = "" Then Continue For
+                    z.DataGridView3.Item(1, 2).Value = ""
+                    z.OTMETKA(1, obj, Sloy.Replace(vbLf, "").Split(vbCr), Activdoc.HandleToObject(DataGridView1P.Item(c, 0).Tag).InsertionPoint)
+                    If "" & z.DataGridView3.Item(1, 2).Value = "" Then Continue For
+                    DataGridView1P.Item(c, 12).Value = z.DataGridView3.Item(1, 2).Value
+                    DataGridView2P.Item(c, 12).Value = z.DataGridView3.Item(1, 2).Value
+                Next
+            End Using
+            If VNssilka = "1" Then obj.Close(SaveChanges:=False)
         Catch ex As Exception
         End Try
+        My.Forms.Профиль.Activdoc = keep
     End Sub
 
     ''' <summary>Checks the wires of the whole line at the sags they hold under the climate of the
