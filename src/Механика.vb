@@ -431,6 +431,10 @@ Public Class Механика
             For c As Integer = 1 To DataGridView1P.ColumnCount - 1 Step 2
                 f.ToolStripComboBox1.Items.Add(DataGridView1P.Columns(c).HeaderText)
             Next
+            ' The catalogue's projects (column 11 of its poles), the list the editor checks a pole's project against.
+            For Each r As DataGridViewRow In Первоначальная_База.DataGridView3.Rows
+                If Not f.ComboBox1.Items.Contains("" & r.Cells(11).Value) Then f.ComboBox1.Items.Add("" & r.Cells(11).Value)
+            Next
             f.Show(Me)
             f.ToolStripComboBox1.SelectedIndex = (stolbec - 1) \ 2
         Catch ex As Exception

@@ -62,3 +62,21 @@ Public Class MechanicsJ11bPoleWeightTests
         End Try
     End Sub
 End Class
+
+Public Class MechanicsJ11bPoleProjectTests
+    ' J11: the pole editor lists the catalogue's projects, so a drawn pole of the shipped project
+    ' ВЛИ 0,4кВ СИП is not marked red as a project missing from the catalogue.
+    <Fact>
+    Public Sub PoleEditorListsCatalogueProjects()
+        Dim work As String = Nothing
+        Try
+            Using p = MechanicsJ11PoleMarkTests.Редактор(2, work)
+                Assert.Equal({"ВЛИ 0,4кВ СИП"}, p.ComboBox1.Items.Cast(Of String)().ToArray())
+                Assert.NotEqual(System.Drawing.Color.Red, p.Label1.BackColor)
+            End Using
+        Finally
+            TELREVAN.My.MyProject.Forms.Механика.Dispose()
+            IO.File.Delete(work)
+        End Try
+    End Sub
+End Class
