@@ -87,7 +87,6 @@ Partial Public Class Механика_редактор_профиля
                 Try
                     If OTMY = 1 Then
                         Dim InsertionPointSotm As Double() = New Double(2) {}
-                        InsertionPointSotm = Block1.InsertionPoint
                         InsertionPointS = OTM.InsertionPoint
 
                         Dim vardynamicblockpropertiesOTM = OTM.GetDynamicBlockProperties

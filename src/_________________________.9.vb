@@ -66,7 +66,6 @@ Partial Public Class Механика_редактор_профиля
                 Try
                     If OTMY = 1 Then 'друга моя, подвинем мзшку, а заодно и маркеры
                         Dim varPickPointBlockPAM1 As Double() = New Double(2) {}
-                        varPickPointBlockPAM1 = Block1.InsertionPoint 'точка вставки мз
 
                         Dim NormToRel As Object
                         p1 = OTM.InsertionPoint 'старая точка вставки нормы

@@ -80,3 +80,31 @@ Public Class MechanicsJ11bPoleProjectTests
         End Try
     End Sub
 End Class
+
+Public Class MechanicsJ11bFirstPoleMarkTests
+    ' J11: raising the first pole in the profile editor by 1 m takes its ground mark (a mark
+    ' "1). Без бордюра") to the pole's new point, as at every other pole.
+    <Fact>
+    Public Sub GroundMarkFollowsFirstPole()
+        Dim work As String = Nothing
+        Dim m = TELREVAN.My.MyProject.Forms.Механика
+        Try
+            Using p = MechanicsJ11PoleMarkTests.Редактор(1, work)
+            End Using
+            Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsJ11bFirstPoleMarkTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            m.ToolStripButton4.PerformClick()
+            Using pr = Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single()
+                pr.ToolStripComboBox2.Text = "1"
+                pr.Button3.PerformClick()
+            End Using
+            Dim pole As Object = m.Activdoc99.HandleToObject(m.DataGridView2P.Item(1, 0).Tag)
+            Dim mark As Object = m.Activdoc99.HandleToObject(pole.GetAttributes()(10).TextString)
+            Assert.Equal(CDbl(pole.InsertionPoint(1)), CDbl(mark.InsertionPoint(1)))
+        Finally
+            m.Dispose()
+            IO.File.Delete(work)
+        End Try
+    End Sub
+End Class
