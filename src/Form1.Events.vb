@@ -156,6 +156,11 @@ Partial Public Class Form1
         If linii = 0 AndAlso ComboBox6.SelectedIndex >= 0 AndAlso ComboBox6.Text <> "Идет обработка файла...!" Then Namelinii = ComboBox6.Text
     End Sub
 
+    ''' <summary>A mark chosen for the pole shown makes it that pole of the project: IZMVARCIOPORI rewrites its label, specification and sizes, keeping its stand (marcaOPOR, zavodOPOR, read from attribute 7) where the new mark offers it.</summary>
+    Private Sub ComboBox4_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox4.SelectedIndexChanged
+        If koff = 0 And kolBLOK = 1 Then IZMVARCIOPORI(marcaOPOR & " " & zavodOPOR)
+    End Sub
+
     Private Sub ToolStripButton20_Click(sender As Object, e As EventArgs) Handles ToolStripButton20.Click
         Экспресс_панель.Show()
     End Sub

@@ -1,0 +1,34 @@
+' J2/J6: on the main window's "Корректировка" tab, another mark chosen for the pole shown is taken
+' into the drawing (attribute 1 "{\L<number>}\P<mark>"); the next tick no longer puts the old one back.
+Public Class CorrectionTabJ2MarkTests
+
+    <Fact>
+    Public Sub MarkChosenForThePoleShownLandsInTheDrawing()
+        Dim papka As String = Path.GetDirectoryName(GetType(CorrectionTabJ2MarkTests).Assembly.Location)
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        main.TextBox1.Text = "VL1" : main.ПрефОоры.Text = "N-" : main.НомОпоры.Text = "1"
+        main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+        main.UGOL = 1000 : main.RIS = 0
+        MainWindowTests.WithPicks({"100,0", "200,0", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
+        Dim opora As Object = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object).Single(Function(o) o.ObjectName = "AcDbBlockReference" AndAlso CStr(o.GetAttributes()(1).TextString).StartsWith("{\LN-2}"))
+        Assert.Equal("{\LN-2}\PП1", opora.GetAttributes()(1).TextString)
+
+        main.TabControl1.SelectedIndex = 1
+        Dim tick = Sub() GetType(TELREVAN.Form1).GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {Nothing, EventArgs.Empty})
+        MainWindowTests.WithPicks({"PICKFIRST " & opora.Handle}, tick)
+        Assert.Equal("П1", main.ComboBox4.Text)
+        main.ComboBox4.SelectedItem = "УП1"
+        tick()
+        Assert.Equal("УП1", main.ComboBox4.Text)
+        Assert.Equal("{\LN-2}\PУП1", opora.GetAttributes()(1).TextString)
+    End Sub
+End Class
