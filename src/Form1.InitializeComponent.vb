@@ -497,7 +497,7 @@ Partial Public Class Form1
         Me.Label9.Text = "Консоль, мм"
         Me.TextBox3.Name = "TextBox3"
         Me.Label8.Name = "Label8"
-        Me.Label8.Text = "Провод:"
+        Me.Label8.Text = "Отметка земли, м:"
         Me.TextBox2.Name = "TextBox2"
         Me.Label7.Name = "Label7"
         Me.Label7.Text = "Номер опоры:"
