@@ -158,7 +158,7 @@ Partial Public Class Form1
 
     ''' <summary>A mark chosen for the pole shown makes it that pole of the project: IZMVARCIOPORI rewrites its label, specification and sizes, keeping its stand (marcaOPOR, zavodOPOR, read from attribute 7) where the new mark offers it.</summary>
     Private Sub ComboBox4_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox4.SelectedIndexChanged
-        If koff = 0 And kolBLOK = 1 Then IZMVARCIOPORI(marcaOPOR & " " & zavodOPOR)
+        If koff = 0 And kolBLOK = 1 And ComboBox4.SelectedIndex >= 0 Then IZMVARCIOPORI(marcaOPOR & " " & zavodOPOR)
     End Sub
 
     Private Sub ToolStripButton20_Click(sender As Object, e As EventArgs) Handles ToolStripButton20.Click
