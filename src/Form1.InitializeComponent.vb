@@ -759,6 +759,7 @@ Partial Public Class Form1
         Me.Label33.Name = "Label33"
         Me.Label33.Text = "Размер, м"
         Me.ComboBox12.Name = "ComboBox12"
+        Me.ComboBox12.Items.AddRange(New Object() {"Квадратная", "Круглая"})
         Me.Label32.Name = "Label32"
         Me.Label32.Text = "Вид опоры:"
         Me.ToolStripButton25.Name = "ToolStripButton25"

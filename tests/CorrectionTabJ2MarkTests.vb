@@ -1,9 +1,10 @@
 ' J2/J6: on the main window's "Корректировка" tab, another mark chosen for the pole shown is taken
 ' into the drawing (attribute 1 "{\L<number>}\P<mark>"); the next tick no longer puts the old one back.
+' Its "Вид опоры" list offers the pole shapes.
 Public Class CorrectionTabJ2MarkTests
 
-    <Fact>
-    Public Sub MarkChosenForThePoleShownLandsInTheDrawing()
+    ' The README line drawn from the start and its pole N-2 (П1) shown on the tab by a tick.
+    Private Shared Function Shown(ByRef opora As Object, ByRef tick As Action) As TELREVAN.Form1
         Dim papka As String = Path.GetDirectoryName(GetType(CorrectionTabJ2MarkTests).Assembly.Location)
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
@@ -19,16 +20,31 @@ Public Class CorrectionTabJ2MarkTests
         main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
         main.UGOL = 1000 : main.RIS = 0
         MainWindowTests.WithPicks({"100,0", "200,0", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
-        Dim opora As Object = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object).Single(Function(o) o.ObjectName = "AcDbBlockReference" AndAlso CStr(o.GetAttributes()(1).TextString).StartsWith("{\LN-2}"))
-        Assert.Equal("{\LN-2}\PП1", opora.GetAttributes()(1).TextString)
-
-        main.TabControl1.SelectedIndex = 1
-        Dim tick = Sub() GetType(TELREVAN.Form1).GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {Nothing, EventArgs.Empty})
+        opora = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object).Single(Function(o) o.ObjectName = "AcDbBlockReference" AndAlso CStr(o.GetAttributes()(1).TextString).StartsWith("{\LN-2}"))
+        main.TabControl1.SelectedIndex = 1 : main.Obhandle = ""
+        tick = Sub() GetType(TELREVAN.Form1).GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {Nothing, EventArgs.Empty})
         MainWindowTests.WithPicks({"PICKFIRST " & opora.Handle}, tick)
+        Return main
+    End Function
+
+    <Fact>
+    Public Sub MarkChosenForThePoleShownLandsInTheDrawing()
+        Dim opora As Object = Nothing, tick As Action = Nothing
+        Dim main = Shown(opora, tick)
         Assert.Equal("П1", main.ComboBox4.Text)
         main.ComboBox4.SelectedItem = "УП1"
         tick()
         Assert.Equal("УП1", main.ComboBox4.Text)
         Assert.Equal("{\LN-2}\PУП1", opora.GetAttributes()(1).TextString)
+    End Sub
+
+    ' "Вид опоры" offers the shapes that the first commit's ComboBox12 handler writes: square puts half the size in property 33.
+    <Fact>
+    Public Sub PoleShapeChosenLandsInTheDrawing()
+        Dim opora As Object = Nothing, tick As Action = Nothing
+        Dim main = Shown(opora, tick)
+        main.TextBox15.Text = "1"
+        main.ComboBox12.SelectedIndex = 0
+        Assert.Equal(main.MASHTAB / 2, CDbl(opora.GetDynamicBlockProperties()(33).Value))
     End Sub
 End Class
