@@ -497,7 +497,7 @@ Partial Public Class Form1
         Me.Label9.Text = "Консоль, мм"
         Me.TextBox3.Name = "TextBox3"
         Me.Label8.Name = "Label8"
-        Me.Label8.Text = "Провод:"
+        Me.Label8.Text = "Отметка земли, м:"
         Me.TextBox2.Name = "TextBox2"
         Me.Label7.Name = "Label7"
         Me.Label7.Text = "Номер опоры:"
@@ -759,6 +759,7 @@ Partial Public Class Form1
         Me.Label33.Name = "Label33"
         Me.Label33.Text = "Размер, м"
         Me.ComboBox12.Name = "ComboBox12"
+        Me.ComboBox12.Items.AddRange(New Object() {"Квадратная", "Круглая"})
         Me.Label32.Name = "Label32"
         Me.Label32.Text = "Вид опоры:"
         Me.ToolStripButton25.Name = "ToolStripButton25"
