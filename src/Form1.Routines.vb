@@ -1,4 +1,4 @@
-' Routines of the main window that its pieces and the other forms call and that no piece held:
+﻿' Routines of the main window that its pieces and the other forms call and that no piece held:
 ' written from their callers. Where the same routine stands in another form, it is called there.
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
@@ -356,9 +356,10 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' A stretch of the polyline from T2 to the point: on an older line (BLOCK2023 0) the older pole at
-    ''' T2 (RISOVANIE10); else the wire is drawn on the line's layer, its handle and ends kept in
-    ''' MassivStar1 row star. T2 moves to the point.
+    ''' A stretch of the polyline from T2 to the point: the pole at T2, as a line from a list of points
+    ''' puts it: on an older line (BLOCK2023 0) the older pole (RISOVANIE10), else the 2023 pole
+    ''' (RISOVANIEpol2023) of the row its turn asks for, the last vertex (VIDOP2 5) the end pole. T2
+    ''' moves to the point.
     ''' </summary>
     Public Sub RISOVANIE1(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String,
                           ByRef starBlock As Object, ByRef Point() As Double, ByRef MassivStar1 As Object(,), ByRef star As Integer)
@@ -384,19 +385,16 @@ Partial Public Class Form1
             RISOVANIE10(Activdoc, T2, Gold, opora, starBlock, Point, Nothing, 0)
             Return Nothing
         End If
-        Try
-            Dim liniya = Activdoc.ModelSpace.AddLine(T2, Point)
-            Try
-                liniya.Layer = TextBox1.Text
-            Catch ex As Exception
-            End Try
-            Gold = Math.Atan2(Point(1) - T2(1), Point(0) - T2(0))
-            If Gold < 0 Then Gold += 2 * Math.PI
-            T2 = New Double() {Point(0), Point(1), 0}
-            Return liniya
-        Catch ex As Exception
-            Return Nothing
-        End Try
+        Dim tip As String = opora, poly As Integer = POSTRPOLY
+        If UGOL <> 1000 Then
+            If tip = "" Then tip = MassivOpor(If(VIDOP2 = 5, 3, KLASSOPORI(Gold, Math.Atan2(Point(1) - T2(1), Point(0) - T2(0)))), 0)
+            POSTRPOLY = 1
+        End If
+        If VIDOP2 = 5 Then Konc = 1
+        RISOVANIEpol2023(Activdoc, T2, Gold, tip, starBlock, If(VIDOP2 = 5, New Double() {T2(0), T2(1), 0}, Point), Nothing, 0)
+        POSTRPOLY = poly
+        Konc = 0
+        Return Nothing
     End Function
 #End Region
 

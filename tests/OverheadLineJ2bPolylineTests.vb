@@ -1,0 +1,36 @@
+' J2: "ВЛ по полилинии" on a line that draws the 2023 pole (BLOCK2023 1, as a saved line's record
+' sets it) puts a 2023 pole on each vertex of the polyline picked, numbered on from the window's
+' number, as it puts the older pole on an older line.
+Public Class OverheadLineJ2bPolylineTests
+
+    <Fact>
+    Public Sub PolylineLineDraws2023Poles()
+        Dim baza As String = Path.GetDirectoryName(GetType(OverheadLineJ2bPolylineTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
+        Using start As New TELREVAN.Первоначальная()
+            start.Show()
+            Application.DoEvents()
+            Dim doc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(baza, "Файлы", "Шаблон файла ВЛ.dwg"))
+            Dim polyline = doc.ModelSpace.AddLightWeightPolyline(New Double() {0, 0, 100, 0, 200, 60, 300, 60})
+            Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+            main.BLOCK2023 = 1
+            main.nastrBLOCK2023 = String.Join("^", Enumerable.Repeat("1", 30))
+            main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+            main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+            main.TextBox1.Text = "VL7" : main.ПрефОоры.Text = "P-" : main.НомОпоры.Text = "1"
+            Dim otvet As New Timer With {.Interval = 200}
+            AddHandler otvet.Tick, Sub()
+                                       For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm").ToList()
+                                           okno.DialogResult = DialogResult.Yes
+                                       Next
+                                   End Sub
+            otvet.Start()
+            MainWindowTests.WithPicks({CStr(polyline.Handle)}, Sub() main.ToolStripButton15.PerformClick())
+            otvet.Stop()
+            Dim opory = CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.Name = "Блок_ЛЭП_ПРО_Опора2023").
+                Select(Function(p) CStr(p.GetAttributes()(6).TextString) & " " & CDbl(p.InsertionPoint(0)) & "," & CDbl(p.InsertionPoint(1))).OrderBy(Function(t) t, StringComparer.Ordinal).ToList()
+            Assert.Equal({"P-1 0,0", "P-2 100,0", "P-3 200,60", "P-4 300,60"}, opory)
+            main.Hide()
+        End Using
+    End Sub
+End Class
