@@ -543,7 +543,7 @@ Partial Public Class Form1
         Me.ToolStripButton8.Text = "Расчёты"
         Me.ToolStripButton8.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.CheckBox3.Name = "CheckBox3"
-        Me.CheckBox3.Text = "Заземление"
+        Me.CheckBox3.Text = "Перенос подписей"
         Me.ToolStripButton9.Name = "ToolStripButton9"
         Me.ToolStripButton9.Text = "Оформить трассу"
         Me.ToolStripButton9.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
@@ -561,11 +561,11 @@ Partial Public Class Form1
         Me.GroupBox3.Name = "GroupBox3"
         Me.GroupBox3.Text = "Параметры трассы"
         Me.CheckBox5.Name = "CheckBox5"
-        Me.CheckBox5.Text = "Марка"
+        Me.CheckBox5.Text = "Углы поворота"
         Me.CheckBox4.Name = "CheckBox4"
-        Me.CheckBox4.Text = "Номер"
+        Me.CheckBox4.Text = "Подписи пролётов"
         Me.CheckBox6.Name = "CheckBox6"
-        Me.CheckBox6.Text = "Провод"
+        Me.CheckBox6.Text = "Видимость подписей"
         Me.ToolStripButton11.Name = "ToolStripButton11"
         Me.ToolStripButton11.Text = "База данных"
         Me.ToolStripButton11.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
@@ -683,9 +683,9 @@ Partial Public Class Form1
         Me.CheckBox9.Name = "CheckBox9"
         Me.CheckBox9.Text = "Длина"
         Me.CheckBox8.Name = "CheckBox8"
-        Me.CheckBox8.Text = "Пролёт"
+        Me.CheckBox8.Text = "Провод"
         Me.CheckBox2.Name = "CheckBox2"
-        Me.CheckBox2.Text = "Подписи"
+        Me.CheckBox2.Text = "Номер и марка"
         Me.ToolStripMenuItem15.Name = "ToolStripMenuItem15"
         Me.ToolStripMenuItem15.Text = "Ведомость опор (Word)"
         Me.ToolStripMenuItem16.Name = "ToolStripMenuItem16"
@@ -1684,7 +1684,7 @@ Partial Public Class Form1
         Me.CheckBox3.Location = New System.Drawing.Point(210, 34)
         Me.CheckBox3.AutoSize = True
         Me.CheckBox3.Size = New System.Drawing.Size(170, 22)
-        Me.RadioButton4.Location = New System.Drawing.Point(340, 34)
+        Me.RadioButton4.Location = New System.Drawing.Point(370, 34)
         Me.RadioButton4.AutoSize = True
         Me.RadioButton4.Size = New System.Drawing.Size(150, 22)
         Me.RadioButton2.Location = New System.Drawing.Point(6, 62)
