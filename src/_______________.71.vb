@@ -128,6 +128,8 @@ Public Class Профиль_отметка
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Try
 
+        ' The readers split Sloy on CR LF; under Mono, Enter ends a line in LF alone.
+        TextBox1.Text = TextBox1.Text.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
        
         If VIBOR = 0 Then
             Профиль_земля.Sloy = TextBox1.Text
