@@ -187,7 +187,8 @@ Partial Class ПрофильГНБ_корректировка
         '
         'ComboBox1
         '
-        Me.ComboBox1.Items.AddRange(New Object() {"1:50", "1:100", "1:200", "1:500", "1:1000"})
+        ' The two vertical scales whose bore diameter Button9 sets (item 0 mm/1000, item 1 mm/2000).
+        Me.ComboBox1.Items.AddRange(New Object() {"1:100", "1:200"})
         Me.ComboBox1.Text = "1:100"
         Me.ComboBox1.Location = New System.Drawing.Point(580, 10)
         Me.ComboBox1.Name = "ComboBox1"
