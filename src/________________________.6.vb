@@ -207,7 +207,7 @@ Partial Public Class ПрофильГНБ_корректировка
                         If vvv = itemArray(0) Then
                             Dim itemArray2 = itemArray(1).Split("*")
                             For i2 = 0 To itemArray2.Length / 6 - 1
-                                If itemArray2(i2) = nomeraa Then
+                                If itemArray2(i2 * 6) = nomeraa Then
                                 Else
                                     Continue For
                                 End If

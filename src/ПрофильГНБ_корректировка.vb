@@ -18,6 +18,14 @@ Partial Public Class ПрофильГНБ_корректировка
     ''' not a profile, which Button9 refuses.
     ''' </summary>
     Private Sub ПрофильГНБ_корректировка_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ' The bore variants are the closed crossings of the trench catalogue, the names a crossing's
+        ' variant (field 5 of the drawing's project) is looked up among when it is linked.
+        Try
+            For Each row As DataRow In Кабель_основная.Database1DataSet1.Траншея.Rows
+                If row(2) = "Закрытый переход" Then ComboBox3.Items.Add(row(1))
+            Next
+        Catch ex As Exception
+        End Try
         Try
             AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
             Activdoc0 = AcadApp.ActiveDocument
