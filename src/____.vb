@@ -754,9 +754,9 @@ Partial Public Class Инфо
 
                     End Try
                     ' Both old keys are read before the row is overwritten. pozcod joins mark and
-                    ' row-2 value with "*" ("A*B") and is looked up in
-                    ' Первоначальная_База.DataGridView3. pozvv joins them with a space ("A B") and
-                    ' is looked up in columns 14 and 20 of the catalog rows.
+                    ' row-2 value with "*" ("A*B") and tells whether the key changed. pozvv joins
+                    ' them with a space ("A B"), as the poles' specifications (Первоначальная_База.DataGridView3)
+                    ' and columns 14 and 20 of the catalog rows name the item, and is looked up there.
                     Dim pozcod As String = "", pozvv As String = ""
                     Try
                         pozcod = Первоначальная_База.DataGridView2.Item(1, Каталог.NomKatalog).Value + "*" + Первоначальная_База.DataGridView2.Item(10, Каталог.NomKatalog).Value
@@ -921,7 +921,7 @@ Partial Public Class Инфо
                                 ' Column 12 holds "^" parts, each split further on "*". Once a row
                                 ' passes the Contains test, column 25 is set to "1" when it is
                                 ' empty or DBNull; a non-empty column 25 is kept.
-                                If Первоначальная_База.DataGridView3.Item(12, i).Value.Contains(pozcod) Then
+                                If Первоначальная_База.DataGridView3.Item(12, i).Value.Contains(pozvv) Then
                                     Try
                                         Dim pozza() As String = CType(Первоначальная_База.DataGridView3.Item(12, i).Value, String).Split("^")
                                         For j = 0 To pozza.Length - 1
@@ -929,14 +929,14 @@ Partial Public Class Инфо
                                             Dim pozi = ""
                                             For k = 0 To pozz.Length - 1
                                                 If k = 0 Then
-                                                    If pozz(k) = pozcod Then
+                                                    If pozz(k) = pozvv Then
                                                         pozi = DataGridView2.Rows(0).Cells(1).Value + " " + DataGridView2.Rows(2).Cells(1).Value
                                                     Else
                                                         pozi = pozz(k)
                                                     End If
 
                                                 Else
-                                                    If pozz(k) = pozcod Then
+                                                    If pozz(k) = pozvv Then
                                                         pozi = pozi + "*" + DataGridView2.Rows(0).Cells(1).Value + " " + DataGridView2.Rows(2).Cells(1).Value
                                                     Else
                                                         pozi = pozi + "*" + pozz(k)
@@ -969,20 +969,20 @@ Partial Public Class Инфо
                                 ' the whole result is written to column 16 and column 24 is
                                 ' emptied.
                                 Dim ch As String = Первоначальная_База.DataGridView3.Item(16, i).Value + Первоначальная_База.DataGridView3.Item(24, i).Value
-                                If ch.Contains(pozcod) Then
+                                If ch.Contains(pozvv) Then
                                     Try
                                         Dim pozz() As String = ch.Split("*")
                                         Dim pozi = ""
                                         For k = 0 To pozz.Length - 1
                                             If k = 0 Then
-                                                If pozz(k) = pozcod Then
+                                                If pozz(k) = pozvv Then
                                                     pozi = DataGridView2.Rows(0).Cells(1).Value + " " + DataGridView2.Rows(2).Cells(1).Value
                                                 Else
                                                     pozi = pozz(k)
                                                 End If
 
                                             Else
-                                                If pozz(k) = pozcod Then
+                                                If pozz(k) = pozvv Then
                                                     pozi = pozi + "*" + DataGridView2.Rows(0).Cells(1).Value + " " + DataGridView2.Rows(2).Cells(1).Value
                                                 Else
                                                     pozi = pozi + "*" + pozz(k)
