@@ -42,10 +42,10 @@ Public Class CatalogueTests
         kat.ToolStripTextBox1.Text = "нет такой позиции"
         Assert.Equal(0, kat.DataGridView1.RowCount)
         kat.ToolStripTextBox1.Text = ""
-        kat.ToolStripComboBox1.Text = "35"
+        kat.ToolStripComboBox1.Text = "0,4"
         kat.FILTR()
         Assert.Equal(1, kat.DataGridView1.RowCount)
-        kat.ToolStripComboBox1.Text = "120"
+        kat.ToolStripComboBox1.Text = "110"
         kat.FILTR()
         Assert.Equal(0, kat.DataGridView1.RowCount)
         ' The catalogue tab leaves НИЛЕД to its own tab unless that maker is chosen.
@@ -71,7 +71,7 @@ Public Class CatalogueTests
         Assert.Equal(14, info.DataGridView2.RowCount)
         Assert.Equal("SO 158", info.DataGridView2.Item(1, 0).Value)
         Assert.Equal("НИЛЕД", info.DataGridView2.Item(1, 2).Value)
-        Assert.Equal("16-95", info.DataGridView2.Item(1, 6).Value)
+        Assert.Equal("0,4", info.DataGridView2.Item(1, 6).Value)
         Assert.Equal("Линейная арматура", info.ComboBox1.Text)
         Assert.Equal({"Сечение", "16-95"}, {info.DataGridView1.Item(0, 0).Value, info.DataGridView1.Item(1, 0).Value})
         Assert.False(kat.ToolStrip1.Visible)
