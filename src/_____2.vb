@@ -32,9 +32,9 @@ Partial Public Class Кабель_редактор
                     DataGridView1.Rows(i).Visible = True
 
                     If ComboBox3.SelectedIndex = 2 Then
-                        Dim i_km As String = DataGridView1.Item(15, i).Value
+                        Dim i_km As String = DataGridView1.Item(14, i).Value
                         If i_km <> "" Then
-                            ' PartyNames(0) is the first digit run in column 15, for example "12"
+                            ' PartyNames(0) is the first digit run in column 14, for example "12"
                             ' from "12+300". It is compared as text, so "012" would not match
                             ' "12".
                             Dim ms = From M As Match In Regex.Matches(i_km, "[0-9]+(\[0-9]+)?") Select M

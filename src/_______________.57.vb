@@ -23,7 +23,7 @@ Partial Public Class Кабель_редактор
                     DataGridView1.Rows(i).Visible = True
 
                     If ComboBox3.SelectedIndex = 2 Then 'работа с диапазоном по номерам опор
-                        Dim dds As String = CType(DataGridView1.Item(15, i).Value, String) 'ячейка таблицы в строке
+                        Dim dds As String = CType(DataGridView1.Item(14, i).Value, String) 'ячейка таблицы в строке
                         If dds <> "" Then
                             ' Only the first run of digits is used. Matching is by string
                             ' equality, so "05" does not match "5". When several rows match, the

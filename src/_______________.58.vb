@@ -18,9 +18,9 @@ Partial Public Class Кабель_редактор
                     DataGridView1.Rows(i).Visible = True
                     Dim y As String
                     If ComboBox3.SelectedIndex = 2 Then
-                        y = DataGridView1.Item(15, i).Value
+                        y = DataGridView1.Item(14, i).Value
                         If y <> "" Then
-                            ' w(0) is the first run of digits in column 15. The match against the
+                            ' w(0) is the first run of digits in column 14. The match against the
                             ' text boxes is by text, so "05" does not match "5". If several rows
                             ' match, the last one wins.
                             Dim w() As String = (From M As Match In Regex.Matches(y, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value).ToArray

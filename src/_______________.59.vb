@@ -20,7 +20,7 @@ Partial Public Class Кабель_редактор
                     DataGridView1.Rows(s).Visible = True
                     '----------------------------------------------СОЕДИНЕНИЕ--------------------------
                     If ComboBox3.SelectedIndex = 2 Then
-                        Dim jjj12 As String = DataGridView1.Item(15, s).Value
+                        Dim jjj12 As String = DataGridView1.Item(14, s).Value
                         If jjj12 <> "" Then
                             ' val(0) is the first run of digits in the cell. A value with no
                             ' digits throws here, and the outer Catch then ends the pass for all

@@ -25,7 +25,7 @@ Partial Public Class Кабель_редактор
                         Dim rak As String = ""
 
                         ' In VB a Nothing string compares equal to "", so empty cells are skipped.
-                        rak = CType(Me.DataGridView1(15, i).Value, String)
+                        rak = CType(Me.DataGridView1(14, i).Value, String)
 
                         If rak <> "" Then
                             ' Only the first match is used, so "12/3" gives "12".

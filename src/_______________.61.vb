@@ -22,9 +22,9 @@ Partial Public Class Кабель_редактор
 
 
                     If ComboBox3.SelectedIndex = 2 Then
-                        Dim s As String = DataGridView1.Item(15, i).Value
+                        Dim s As String = DataGridView1.Item(14, i).Value
                         If s <> "" Then
-                            ' FR(0) is the first run of digits in column 15; for example, "12-А"
+                            ' FR(0) is the first run of digits in column 14; for example, "12-А"
                             ' gives "12". A cell with no digits throws here, and the outer Catch
                             ' ends the whole pass.
                             Dim FR As String() = Regex.Matches(s, "[0-9]+(\[0-9]+)?").Cast(Of Match).Select(Function(M) M.Groups(0).Value).ToArray()

@@ -21,7 +21,7 @@ Partial Public Class Кабель_редактор
                     ' last one wins.
                     If ComboBox3.SelectedIndex = 2 Then
                         'Создаем массив номера трубопровода
-                        Dim supD As String = DataGridView1.Item(15, i).Value
+                        Dim supD As String = DataGridView1.Item(14, i).Value
                         If supD <> "" Then
                             Dim strArr = (From M As Match In Regex.Matches(supD, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value).ToArray
                             If TextBox1.Text <> "" Then

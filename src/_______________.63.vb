@@ -24,7 +24,7 @@ Partial Public Class Кабель_редактор
                     ' shown only if it passes all of them.
                     DataGridView1.Rows(i).Visible = True
                     If ComboBox3.SelectedIndex = 2 Then
-                        Dim st = CStr(DataGridView1(15, i).Value)
+                        Dim st = CStr(DataGridView1(14, i).Value)
                         If st <> "" Then
                             ' str(0) is the first run of digits, e.g. "ПК12+50" gives "12". It is
                             ' compared as text, so "012" does not match "12".

@@ -25,6 +25,15 @@ Partial Public Class Кабель_редактор
         If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then DataGridView1(e.ColumnIndex, e.RowIndex).ContextMenuStrip?.Show(Cursor.Position)
     End Sub
 
+    ''' <summary>
+    ''' "4. Фильтрация номеров": a number filter shows its range boxes ("От точки №", "До точки №"),
+    ''' which the filters read, and the table is filtered again.
+    ''' </summary>
+    Private Sub ComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox3.SelectedIndexChanged
+        GroupBox2.Visible = ComboBox3.SelectedIndex > 0
+        ComboBox1_SelectedIndexChanged(sender, e)
+    End Sub
+
     ''' <summary>True when point P lies inside triangle ABC or on its edge (plan X and Y only).</summary>
     Public Shared Function IsPointInABC(A As Double(), B As Double(), C As Double(), P As Double()) As Boolean
         Dim d1 As Double = (P(0) - B(0)) * (A(1) - B(1)) - (A(0) - B(0)) * (P(1) - B(1))
