@@ -28,9 +28,9 @@ Partial Public Class Form2
                 Стоимость.DataGridView1.RowCount = 0
                 Стоимость.DataGridView1.Visible = False
                 For i As Integer = 0 To DataGridView130.RowCount - 1
-                    ' Only fittings whose brand in column 3 is "TALRIVIO" or "ВК" are costed. All
+                    ' Only fittings whose brand in column 3 is "НИЛЕД" or "ВК" are costed. All
                     ' other rows are left out of the table and the totals.
-                    If DataGridView130(3, i).Value = "TALRIVIO" Or DataGridView130(3, i).Value = "ВК" Then
+                    If DataGridView130(3, i).Value = "НИЛЕД" Or DataGridView130(3, i).Value = "ВК" Then
                         Dim sd As Integer = 0
                         For j As Integer = 0 To Стоимость.DataGridView1.RowCount - 1
                             ' Rows are merged on brand plus name. Two spec rows for the same
@@ -162,7 +162,7 @@ Partial Public Class Form2
                 Стоимость.DataGridView1.RowCount = 0
                 Стоимость.DataGridView1.Visible = False
                 For i As Integer = 0 To DataGridView13.RowCount - 1
-                    If DataGridView13(3, i).Value = "TALRIVIO" Or DataGridView13(3, i).Value = "ВК" Then
+                    If DataGridView13(3, i).Value = "НИЛЕД" Or DataGridView13(3, i).Value = "ВК" Then
                         Dim sd As Integer = 0
                         For j As Integer = 0 To Стоимость.DataGridView1.RowCount - 1
                             If DataGridView13(3, i).Value = Стоимость.DataGridView1(2, j).Value And DataGridView13(2, i).Value = Стоимость.DataGridView1(1, j).Value Then

@@ -1,0 +1,52 @@
+Public Class CalculationsJ3cTests
+    ' J3, final specification, "Стоимость" (the НИЛЕД fittings' cost, as on the preliminary
+    ' specification): the general specification's НИЛЕД rows are priced from the catalogue's
+    ' "Стоимость, руб.": 4 x SO 158 at 100,5 give 402,00 and, with VAT, 4 x 120,60 = 482,40.
+    <Fact>
+    Public Sub FinalSpecificationCostListsTheNiledFittings()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim baza As DataGridView = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView2
+        baza.ColumnCount = 11
+        baza.Rows.Add("", "SO 158", "", "", "", "", "", "", "Сечение^Стоимость, руб.", "16-95^100.5", "НИЛЕД")
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.VidSPEC = 1
+            f.DataGridView13.Rows.Add("3.1", "Зажим анкерный", "SO 158", "НИЛЕД", "шт", "4")
+            f.ToolStripButton39.PerformClick()
+            Dim cena As DataGridView = TELREVAN.My.MyProject.Forms.Стоимость.DataGridView1
+            Assert.Equal({"SO 158", "НИЛЕД", "4", "100,5", "120,60"}, Enumerable.Range(1, 5).Select(Function(c) CStr(cena(c, 0).Value)).ToArray())
+            Assert.Equal({"ИТОГО", "402,00", "482,40"}, {CStr(cena(1, 1).Value), CStr(cena(4, 1).Value), CStr(cena(5, 1).Value)})
+            TELREVAN.My.MyProject.Forms.Стоимость.Close()
+        End Using
+    End Sub
+
+    ' J3, final specification "Сохранить в DWG": the template's table takes the specification's
+    ' rows under its header row (Поз., Наименование, Тип/марка, Код, Завод, Ед. изм., Кол., ...).
+    <Fact>
+    Public Sub SpecificationSavedToDwgFillsTheTemplateTable()
+        Dim papka = Path.GetDirectoryName(GetType(CalculationsJ3cTests).Assembly.Location)
+        Dim file = Path.Combine(Path.GetTempPath(), "telrevan_spec_" & Guid.NewGuid().ToString("N") & ".dwg")
+        TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
+        Using f As New TELREVAN.Form2(), answer As New Timer With {.Interval = 300}
+            f.Show()
+            f.put = Path.Combine(papka, "Файлы") & Path.DirectorySeparatorChar
+            f.VidSPEC = 1
+            f.DataGridView13.Rows.Add("3.1", "Зажим анкерный", "SO 158", "НИЛЕД", "шт", "4")
+            AddHandler answer.Tick, Sub()
+                                        For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal).ToList()
+                                            If dialog.GetType().Name = "MessageBoxForm" Then
+                                                dialog.DialogResult = DialogResult.Yes
+                                            ElseIf dialog.Controls.OfType(Of Button).Any(Function(b) b.Text = "Save") Then
+                                                dialog.Controls.OfType(Of ComboBox).First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                                dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                                            End If
+                                        Next
+                                    End Sub
+            answer.Start()
+            f.ToolStripButton20.PerformClick()
+        End Using
+        Dim cells = IO.File.ReadAllLines(file).Where(Function(l) l.StartsWith(vbTab & "CELL")).Select(Function(l) l.Substring(6)).ToList()
+        Assert.Contains("0,1" & vbTab & "Наименование и техническая характеристика", cells)
+        Assert.Equal({"3.1", "Зажим анкерный", "SO 158", "НИЛЕД", "шт", "4"}, {"1,0", "1,1", "1,2", "1,4", "1,5", "1,6"}.Select(Function(k) cells.First(Function(c) c.StartsWith(k & vbTab)).Substring(k.Length + 1)).ToArray())
+    End Sub
+End Class
