@@ -132,7 +132,7 @@ Partial Public Class Form2
                             ' Grid column order differs from the template's: cell 4 takes grid
                             ' column 9, and cell 9 takes column 13 when that column is visible,
                             ' otherwise column 7.
-                            For rr = 0 To DataGridView13.Rows.Count - 1
+                            For rr As Integer = 0 To DataGridView13.Rows.Count - 1
 
                                 oTable.Cell(rr + 1, 1).Range.Text = DataGridView13.Item(0, rr).Value()
                                 oTable.Cell(rr + 1, 2).Range.Text = DataGridView13.Item(1, rr).Value()

@@ -27,11 +27,46 @@ Public Class CalculationsJ3cTests
         Dim papka = Path.GetDirectoryName(GetType(CalculationsJ3cTests).Assembly.Location)
         Dim file = Path.Combine(Path.GetTempPath(), "telrevan_spec_" & Guid.NewGuid().ToString("N") & ".dwg")
         TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
-        Using f As New TELREVAN.Form2(), answer As New Timer With {.Interval = 300}
+        Using f As New TELREVAN.Form2()
             f.Show()
             f.put = Path.Combine(papka, "Файлы") & Path.DirectorySeparatorChar
             f.VidSPEC = 1
             f.DataGridView13.Rows.Add("3.1", "Зажим анкерный", "SO 158", "НИЛЕД", "шт", "4")
+            Answering(file, Sub() f.ToolStripButton20.PerformClick())
+        End Using
+        Dim cells = IO.File.ReadAllLines(file).Where(Function(l) l.StartsWith(vbTab & "CELL")).Select(Function(l) l.Substring(6)).ToList()
+        Assert.Contains("0,1" & vbTab & "Наименование и техническая характеристика", cells)
+        Assert.Equal({"3.1", "Зажим анкерный", "SO 158", "НИЛЕД", "шт", "4"}, {"1,0", "1,1", "1,2", "1,4", "1,5", "1,6"}.Select(Function(k) cells.First(Function(c) c.StartsWith(k & vbTab)).Substring(k.Length + 1)).ToArray())
+    End Sub
+
+    ' J3: saving the general specification to Word leaves the wire row chosen in the list (rr) as
+    ' it was, so a wire picked afterwards is still taken and ticked (the save counted its table
+    ' rows in rr and left it past the wire list).
+    <Fact>
+    Public Sub WirePickedAfterSpecificationSavedToWordIsTaken()
+        Dim papka = Path.GetDirectoryName(GetType(CalculationsJ3cTests).Assembly.Location)
+        Dim file = Path.Combine(Path.GetTempPath(), "telrevan_spec_" & Guid.NewGuid().ToString("N") & ".docx")
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.put = Path.Combine(papka, "Файлы") & Path.DirectorySeparatorChar
+            f.VidSPEC = 1
+            f.DataGridView13.Rows.Add("1", "Линейная арматура") : f.DataGridView13.Rows.Add("1.1", "Зажим анкерный", "SO 158", "НИЛЕД", "шт", "4")
+            f.DataGridView8.RowCount = 1
+            CType(f.DataGridView8(0, 0), DataGridViewComboBoxCell).Items.Add("СИП-2 3х35+1х54,6")
+            f.rr = 0 : f.colum = 0
+            Answering(file, Sub() f.ToolStripButton18.PerformClick())
+            f.DataGridView8.CurrentCell = f.DataGridView8(0, 0)
+            f.DataGridView8.BeginEdit(True)
+            CType(f.DataGridView8.EditingControl, ComboBox).SelectedIndex = 0
+            f.DataGridView8.EndEdit()
+            Assert.True(IO.File.Exists(file))
+            Assert.Equal(True, f.DataGridView8(2, 0).Value)
+        End Using
+    End Sub
+
+    ' Runs the action, answering its message boxes Yes and its save dialog with the file.
+    Private Shared Sub Answering(file As String, action As Action)
+        Using answer As New Timer With {.Interval = 300}
             AddHandler answer.Tick, Sub()
                                         For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal).ToList()
                                             If dialog.GetType().Name = "MessageBoxForm" Then
@@ -43,10 +78,7 @@ Public Class CalculationsJ3cTests
                                         Next
                                     End Sub
             answer.Start()
-            f.ToolStripButton20.PerformClick()
+            action()
         End Using
-        Dim cells = IO.File.ReadAllLines(file).Where(Function(l) l.StartsWith(vbTab & "CELL")).Select(Function(l) l.Substring(6)).ToList()
-        Assert.Contains("0,1" & vbTab & "Наименование и техническая характеристика", cells)
-        Assert.Equal({"3.1", "Зажим анкерный", "SO 158", "НИЛЕД", "шт", "4"}, {"1,0", "1,1", "1,2", "1,4", "1,5", "1,6"}.Select(Function(k) cells.First(Function(c) c.StartsWith(k & vbTab)).Substring(k.Length + 1)).ToArray())
     End Sub
 End Class
