@@ -251,7 +251,7 @@ Partial Public Class Form2
 
     ''' <summary>
     ''' A click on the wire opens its list at once, as in the crossings grid; "info" shows the
-    ''' chosen wire in the catalogue.
+    ''' chosen wire's catalogue card, as the final specification's wire list does.
     ''' </summary>
     Private Sub DataGridView8_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView8.CellClick
         Try
@@ -262,7 +262,7 @@ Partial Public Class Form2
                     SendKeys.Send("{F4}")
                 End If
             End If
-            If e.ColumnIndex = 1 And DataGridView8(0, e.RowIndex).Value <> "" Then Form1.INFOKATALOG(DataGridView8(0, e.RowIndex).Value)
+            If e.ColumnIndex = 1 And DataGridView8(0, e.RowIndex).Value <> "" Then Form1.INFOKATALOGPR(DataGridView8(0, e.RowIndex).Value, "", 2, "", DataGridView8)
         Catch ex As Exception
         End Try
     End Sub

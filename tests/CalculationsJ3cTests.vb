@@ -64,6 +64,27 @@ Public Class CalculationsJ3cTests
         End Using
     End Sub
 
+    ' J3, mechanical calculation: "info" beside the wire in the list opens the wire's catalogue
+    ' card (Информация1, as the final specification's wire list does), with its mass 480 kg/km; it
+    ' looked the wire up among the fittings and showed nothing.
+    <Fact>
+    Public Sub WireInfoOpensTheWireCard()
+        Dim provoda As DataGridView = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView5
+        provoda.ColumnCount = 25
+        provoda.Rows.Add(Enumerable.Range(0, 25).Select(Function(c) CObj(If(c = 1, "СИП-2", If(c = 2, "3х35+1х54,6", If(c = 4, "480", ""))))).ToArray())
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.DataGridView8.RowCount = 1
+            CType(f.DataGridView8(0, 0), DataGridViewComboBoxCell).Items.Add("СИП-2 3х35+1х54,6")
+            f.DataGridView8(0, 0).Value = "СИП-2 3х35+1х54,6"
+            f.GetType().GetMethod("DataGridView8_CellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.DataGridView8, New DataGridViewCellEventArgs(1, 0)})
+            Dim karta = TELREVAN.My.MyProject.Forms.Информация1
+            Assert.True(karta.Visible)
+            Assert.Equal("480", karta.DataGridView1(1, 0).Value)
+            karta.Close()
+        End Using
+    End Sub
+
     ' Runs the action, answering its message boxes Yes and its save dialog with the file.
     Private Shared Sub Answering(file As String, action As Action)
         Using answer As New Timer With {.Interval = 300}
