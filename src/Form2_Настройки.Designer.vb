@@ -116,7 +116,7 @@ Partial Class Form2_Настройки
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(900, 450)
+        Me.ClientSize = New System.Drawing.Size(1000, 450)
         Me.Controls.Add(Me.SplitContainer1)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Name = "Form2_Настройки"

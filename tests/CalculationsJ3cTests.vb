@@ -85,6 +85,19 @@ Public Class CalculationsJ3cTests
         End Using
     End Sub
 
+    ' J3, the specification's settings: the window opens wide enough for its tool strip, so
+    ' "Сохранить", which writes the sections, categories and sort choices back, is not put away in
+    ' the overflow.
+    <Fact>
+    Public Sub SpecificationSettingsShowSaveOnTheToolStrip()
+        Using f As New TELREVAN.Form2(), okno As New TELREVAN.Form2_Настройки()
+            okno.VID = 3
+            okno.Show(f)
+            Application.DoEvents()
+            Assert.False(okno.ToolStripButton3.IsOnOverflow)
+        End Using
+    End Sub
+
     ' Runs the action, answering its message boxes Yes and its save dialog with the file.
     Private Shared Sub Answering(file As String, action As Action)
         Using answer As New Timer With {.Interval = 300}
