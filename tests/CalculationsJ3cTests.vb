@@ -1,0 +1,118 @@
+Public Class CalculationsJ3cTests
+    ' J3, final specification, "Стоимость" (the НИЛЕД fittings' cost, as on the preliminary
+    ' specification): the general specification's НИЛЕД rows are priced from the catalogue's
+    ' "Стоимость, руб.": 4 x SO 158 at 100,5 give 402,00 and, with VAT, 4 x 120,60 = 482,40.
+    <Fact>
+    Public Sub FinalSpecificationCostListsTheNiledFittings()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim baza As DataGridView = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView2
+        baza.ColumnCount = 11
+        baza.Rows.Add("", "SO 158", "", "", "", "", "", "", "Сечение^Стоимость, руб.", "16-95^100.5", "НИЛЕД")
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.VidSPEC = 1
+            f.DataGridView13.Rows.Add("3.1", "Зажим анкерный", "SO 158", "НИЛЕД", "шт", "4")
+            f.ToolStripButton39.PerformClick()
+            Dim cena As DataGridView = TELREVAN.My.MyProject.Forms.Стоимость.DataGridView1
+            Assert.Equal({"SO 158", "НИЛЕД", "4", "100,5", "120,60"}, Enumerable.Range(1, 5).Select(Function(c) CStr(cena(c, 0).Value)).ToArray())
+            Assert.Equal({"ИТОГО", "402,00", "482,40"}, {CStr(cena(1, 1).Value), CStr(cena(4, 1).Value), CStr(cena(5, 1).Value)})
+            TELREVAN.My.MyProject.Forms.Стоимость.Close()
+        End Using
+    End Sub
+
+    ' J3, final specification "Сохранить в DWG": the template's table takes the specification's
+    ' rows under its header row (Поз., Наименование, Тип/марка, Код, Завод, Ед. изм., Кол., ...).
+    <Fact>
+    Public Sub SpecificationSavedToDwgFillsTheTemplateTable()
+        Dim papka = Path.GetDirectoryName(GetType(CalculationsJ3cTests).Assembly.Location)
+        Dim file = Path.Combine(Path.GetTempPath(), "telrevan_spec_" & Guid.NewGuid().ToString("N") & ".dwg")
+        TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.put = Path.Combine(papka, "Файлы") & Path.DirectorySeparatorChar
+            f.VidSPEC = 1
+            f.DataGridView13.Rows.Add("3.1", "Зажим анкерный", "SO 158", "НИЛЕД", "шт", "4")
+            Answering(file, Sub() f.ToolStripButton20.PerformClick())
+        End Using
+        Dim cells = IO.File.ReadAllLines(file).Where(Function(l) l.StartsWith(vbTab & "CELL")).Select(Function(l) l.Substring(6)).ToList()
+        Assert.Contains("0,1" & vbTab & "Наименование и техническая характеристика", cells)
+        Assert.Equal({"3.1", "Зажим анкерный", "SO 158", "НИЛЕД", "шт", "4"}, {"1,0", "1,1", "1,2", "1,4", "1,5", "1,6"}.Select(Function(k) cells.First(Function(c) c.StartsWith(k & vbTab)).Substring(k.Length + 1)).ToArray())
+    End Sub
+
+    ' J3: saving the general specification to Word leaves the wire row chosen in the list (rr) as
+    ' it was, so a wire picked afterwards is still taken and ticked (the save counted its table
+    ' rows in rr and left it past the wire list).
+    <Fact>
+    Public Sub WirePickedAfterSpecificationSavedToWordIsTaken()
+        Dim papka = Path.GetDirectoryName(GetType(CalculationsJ3cTests).Assembly.Location)
+        Dim file = Path.Combine(Path.GetTempPath(), "telrevan_spec_" & Guid.NewGuid().ToString("N") & ".docx")
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.put = Path.Combine(papka, "Файлы") & Path.DirectorySeparatorChar
+            f.VidSPEC = 1
+            f.DataGridView13.Rows.Add("1", "Линейная арматура") : f.DataGridView13.Rows.Add("1.1", "Зажим анкерный", "SO 158", "НИЛЕД", "шт", "4")
+            f.DataGridView8.RowCount = 1
+            CType(f.DataGridView8(0, 0), DataGridViewComboBoxCell).Items.Add("СИП-2 3х35+1х54,6")
+            f.rr = 0 : f.colum = 0
+            Answering(file, Sub() f.ToolStripButton18.PerformClick())
+            f.DataGridView8.CurrentCell = f.DataGridView8(0, 0)
+            f.DataGridView8.BeginEdit(True)
+            CType(f.DataGridView8.EditingControl, ComboBox).SelectedIndex = 0
+            f.DataGridView8.EndEdit()
+            Assert.True(IO.File.Exists(file))
+            Assert.Equal(True, f.DataGridView8(2, 0).Value)
+        End Using
+    End Sub
+
+    ' J3, mechanical calculation: "info" beside the wire in the list opens the wire's catalogue
+    ' card (Информация1, as the final specification's wire list does), with its mass 480 kg/km; it
+    ' looked the wire up among the fittings and showed nothing.
+    <Fact>
+    Public Sub WireInfoOpensTheWireCard()
+        Dim provoda As DataGridView = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView5
+        provoda.ColumnCount = 25
+        provoda.Rows.Add(Enumerable.Range(0, 25).Select(Function(c) CObj(If(c = 1, "СИП-2", If(c = 2, "3х35+1х54,6", If(c = 4, "480", ""))))).ToArray())
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.DataGridView8.RowCount = 1
+            CType(f.DataGridView8(0, 0), DataGridViewComboBoxCell).Items.Add("СИП-2 3х35+1х54,6")
+            f.DataGridView8(0, 0).Value = "СИП-2 3х35+1х54,6"
+            f.GetType().GetMethod("DataGridView8_CellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.DataGridView8, New DataGridViewCellEventArgs(1, 0)})
+            Dim karta = TELREVAN.My.MyProject.Forms.Информация1
+            Assert.True(karta.Visible)
+            Assert.Equal("480", karta.DataGridView1(1, 0).Value)
+            karta.Close()
+        End Using
+    End Sub
+
+    ' J3, the specification's settings: the window opens wide enough for its tool strip, so
+    ' "Сохранить", which writes the sections, categories and sort choices back, is not put away in
+    ' the overflow.
+    <Fact>
+    Public Sub SpecificationSettingsShowSaveOnTheToolStrip()
+        Using f As New TELREVAN.Form2(), okno As New TELREVAN.Form2_Настройки()
+            okno.VID = 3
+            okno.Show(f)
+            Application.DoEvents()
+            Assert.False(okno.ToolStripButton3.IsOnOverflow)
+        End Using
+    End Sub
+
+    ' Runs the action, answering its message boxes Yes and its save dialog with the file.
+    Private Shared Sub Answering(file As String, action As Action)
+        Using answer As New Timer With {.Interval = 300}
+            AddHandler answer.Tick, Sub()
+                                        For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal).ToList()
+                                            If dialog.GetType().Name = "MessageBoxForm" Then
+                                                dialog.DialogResult = DialogResult.Yes
+                                            ElseIf dialog.Controls.OfType(Of Button).Any(Function(b) b.Text = "Save") Then
+                                                dialog.Controls.OfType(Of ComboBox).First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                                dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                                            End If
+                                        Next
+                                    End Sub
+            answer.Start()
+            action()
+        End Using
+    End Sub
+End Class
