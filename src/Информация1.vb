@@ -19,12 +19,14 @@ Public Class Информация1
         {"Модуль упругости, Н/мм²:", 23}, {"Температурный коэффициент линейного расширения, гр.-1:", 24},
         {"ГОСТ:", 16}}
 
-    ' The wire is found by its catalogue name, columns 1 and 2 joined by one space.
+    ' The wire is found by its catalogue name, columns 1 and 2 joined by one space, alone or
+    ' followed by its maker (column 7), as the final specification's wire list names it.
     Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged, ComboBox2.TextChanged
         Try
             Dim baza As DataGridView = Первоначальная_База.DataGridView5
             For i As Integer = 0 To baza.Rows.Count - 1
-                If baza.Item(1, i).Value.ToString + " " + baza.Item(2, i).Value.ToString = ComboBox2.Text Then
+                Dim imya As String = baza.Item(1, i).Value.ToString + " " + baza.Item(2, i).Value.ToString
+                If imya = ComboBox2.Text Or imya + " " + baza.Item(7, i).Value.ToString = ComboBox2.Text Then
                     RichTextBox1.Text = baza.Item(5, i).Value.ToString
                     DataGridView1.Rows.Clear()
                     DataGridView1.RowCount = 16

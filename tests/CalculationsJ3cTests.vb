@@ -98,6 +98,25 @@ Public Class CalculationsJ3cTests
         End Using
     End Sub
 
+    ' J3, final specification: "info" beside a wire of the line opens its catalogue card, named as
+    ' the list names it, wire and maker ("СИП-2 3х35+1х54,6 НИЛЕД"): mass 480 kg/km.
+    <Fact>
+    Public Sub LineWireInfoOpensTheWireCard()
+        Dim provoda As DataGridView = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView5
+        provoda.ColumnCount = 25
+        provoda.Rows.Add(Enumerable.Range(0, 25).Select(Function(c) CObj(If(c = 1, "СИП-2", If(c = 2, "3х35+1х54,6", If(c = 4, "480", If(c = 7, "НИЛЕД", "")))))).ToArray())
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.DataGridView101.Rows.Add(True, "СИП-2 3х35+1х54,6", "316,6")
+            f.DataGridView101(4, 0).Value = "НИЛЕД"
+            f.DataGridView101.CurrentCell = f.DataGridView101(3, 0)
+            f.GetType().GetMethod("DataGridView101_CellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.DataGridView101, New DataGridViewCellEventArgs(3, 0)})
+            Dim karta = TELREVAN.My.MyProject.Forms.Информация1
+            Assert.Equal("480", karta.DataGridView1(1, 0).Value)
+            karta.Close()
+        End Using
+    End Sub
+
     ' Runs the action, answering its message boxes Yes and its save dialog with the file.
     Private Shared Sub Answering(file As String, action As Action)
         Using answer As New Timer With {.Interval = 300}
