@@ -99,6 +99,8 @@ Public Class Электрика
             For Each g As DataGridView In {DataGridView1, DataGridView11, DataGridView10, DataGridView101, DataGridView100}
                 g.Rows.Clear()
             Next
+            ' The voltages applied were those of the lines cleared: the chosen line takes its tab's nominal one.
+            NAPRAIZH = ""
             lines.Rows.Add("1", name)
             ' MASSIVPAM shows its progress window, which its callers close.
             Экспресс_панель.MASSIVPAM(name)
