@@ -216,20 +216,19 @@ Public Class Электрика
         Return ЧИСЛО(text)
     End Function
 
-    ''' <summary>Ko for N loads: the row of the table with the largest N not above it; 1 if none.</summary>
+    ''' <summary>
+    ''' Ko for N loads, read from the table as Form2 reads the same table: a row's Ko up to its N, the
+    ''' last row's beyond it, linear between two rows; 1 with no table.
+    ''' </summary>
     Public Function КО(ByVal n As Integer, ByVal un As Double) As Double
-        Dim ko As Double = 1
-        Dim best As Double = -1
-        For i As Integer = 0 To 100
-            Dim nn As String = If(un < 1000, MASKO(i, 0), MASKO10(i, 0))
-            Dim kk As String = If(un < 1000, MASKO(i, 1), MASKO10(i, 1))
-            If nn = "" Or kk = "" Then Exit For
-            If ЧИСЛО(nn) <= n And ЧИСЛО(nn) > best Then
-                best = ЧИСЛО(nn)
-                ko = ЧИСЛО(kk)
-            End If
+        Dim t(,) As String = If(un < 1000, MASKO, MASKO10)
+        For i As Integer = 0 To 99
+            If t(i, 0) = "" Or t(i, 1) = "" Then Exit For
+            Dim n0 As Double = ЧИСЛО(t(i, 0)), k0 As Double = ЧИСЛО(t(i, 1))
+            If n <= n0 Or t(i + 1, 0) = "" Then Return k0
+            If n < ЧИСЛО(t(i + 1, 0)) Then Return k0 + (ЧИСЛО(t(i + 1, 1)) - k0) * (n - n0) / (ЧИСЛО(t(i + 1, 0)) - n0)
         Next
-        Return ko
+        Return 1
     End Function
 
     ''' <summary>The nominal voltage of the current line, from NAPRAIZH; 380 V, or 10 kV on tab 1, when unset.</summary>
