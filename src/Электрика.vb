@@ -241,8 +241,8 @@ Public Class Электрика
 
     ''' <summary>
     ''' Calculates the route of the active tab, source first. Going from the far end, the loads
-    ''' downstream of each segment give its phase currents (Ko applied by the number of loads); the
-    ''' drop √3·I·L·(Ro·cos φ + Xo·sin φ) adds up from the source; the one-phase short-circuit
+    ''' downstream of each segment give its phase currents (Ko applied by the number of loads on the
+    ''' phase); the drop √3·I·L·(Ro·cos φ + Xo·sin φ) adds up from the source; the one-phase short-circuit
     ''' current at the segment's end is Uф over the loop impedance of the line to it.
     ''' Results: 11 Iрасч, 12 Iкз, 13 Sэк, 14 dU %, 16 cos φ, 17 phase currents, 19 U at the end.
     ''' </summary>
@@ -261,13 +261,16 @@ Public Class Электрика
             Dim I(n - 1, 2) As Double
             Dim cosr(n - 1) As Double
             Dim p1, p2, p3, pc, ps As Double
-            Dim count As Integer = 0
+            ' Loads on each phase, a three-phase load on all three, as Form2 counts them for Ko.
+            Dim count(2) As Integer
             For r As Integer = n - 1 To 0 Step -1
                 Dim faza As Integer
                 Dim cosf As Double
                 Dim p As Double = НАГРУЗКА(r, faza, cosf)
                 If p > 0 Then
-                    count += 1
+                    For k As Integer = 0 To 2
+                        If faza = 0 Or faza = k + 1 Then count(k) += 1
+                    Next
                     pc += p * cosf
                     ps += p
                     If faza = 0 Then
@@ -281,11 +284,10 @@ Public Class Электрика
                     End If
                 End If
                 Dim c As Double = If(ps > 0, pc / ps, 1)
-                Dim ko As Double = КО(count, un)
                 cosr(r) = c
-                I(r, 0) = p1 * ko * 1000 / (uf * c)
-                I(r, 1) = p2 * ko * 1000 / (uf * c)
-                I(r, 2) = p3 * ko * 1000 / (uf * c)
+                I(r, 0) = p1 * КО(count(0), un) * 1000 / (uf * c)
+                I(r, 1) = p2 * КО(count(1), un) * 1000 / (uf * c)
+                I(r, 2) = p3 * КО(count(2), un) * 1000 / (uf * c)
                 If grid.Item(8, r).Tag = 1 Then
                     ' A subscriber branch carries its own load alone, which the line's rows before it add.
                     For k As Integer = 0 To 2

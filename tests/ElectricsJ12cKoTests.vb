@@ -25,3 +25,25 @@ Public Class ElectricsJ12cKoTests
         End Try
     End Sub
 End Class
+
+' J12: Ko is taken by the number of loads on each phase, a three-phase load counting on all three,
+' as Form2 counts them; three one-phase loads, one a phase, took the Ko of three loads on each.
+Public Class ElectricsJ12cKoPerPhaseTests
+
+    <Fact>
+    Public Sub KoCountsTheLoadsOfEachPhase()
+        Using el As New TELREVAN.Электрика()
+            For Each faza As String In {"1", "2", "3"}
+                Dim ii = el.DataGridView100.Rows.Add()
+                el.DataGridView100.Item(18, ii).Value = "2 (1ф.№" & faza & ");1"
+                el.DataGridView100.Item(20, ii).Value = "1"
+                el.DataGridView1.Item(0, el.DataGridView1.Rows.Add()).Tag = ii
+            Next
+            el.MASKO(0, 0) = "1" : el.MASKO(0, 1) = "1"
+            el.MASKO(1, 0) = "3" : el.MASKO(1, 1) = "0,5"
+            el.ELRASCHET()
+            ' One load on each phase: Ko 1, Iр = 2 kW / (380 V / √3) = 9,12 A.
+            Assert.Equal(Format(2000 / (380 / Math.Sqrt(3)), "0.00"), el.DataGridView1.Item(11, 0).Value)
+        End Using
+    End Sub
+End Class
