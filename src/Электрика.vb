@@ -99,6 +99,8 @@ Public Class Электрика
             For Each g As DataGridView In {DataGridView1, DataGridView11, DataGridView10, DataGridView101, DataGridView100}
                 g.Rows.Clear()
             Next
+            ' The voltages applied were those of the lines cleared: the chosen line takes its tab's nominal one.
+            NAPRAIZH = ""
             lines.Rows.Add("1", name)
             ' MASSIVPAM shows its progress window, which its callers close.
             Экспресс_панель.MASSIVPAM(name)
@@ -214,20 +216,19 @@ Public Class Электрика
         Return ЧИСЛО(text)
     End Function
 
-    ''' <summary>Ko for N loads: the row of the table with the largest N not above it; 1 if none.</summary>
+    ''' <summary>
+    ''' Ko for N loads, read from the table as Form2 reads the same table: a row's Ko up to its N, the
+    ''' last row's beyond it, linear between two rows; 1 with no table.
+    ''' </summary>
     Public Function КО(ByVal n As Integer, ByVal un As Double) As Double
-        Dim ko As Double = 1
-        Dim best As Double = -1
-        For i As Integer = 0 To 100
-            Dim nn As String = If(un < 1000, MASKO(i, 0), MASKO10(i, 0))
-            Dim kk As String = If(un < 1000, MASKO(i, 1), MASKO10(i, 1))
-            If nn = "" Or kk = "" Then Exit For
-            If ЧИСЛО(nn) <= n And ЧИСЛО(nn) > best Then
-                best = ЧИСЛО(nn)
-                ko = ЧИСЛО(kk)
-            End If
+        Dim t(,) As String = If(un < 1000, MASKO, MASKO10)
+        For i As Integer = 0 To 99
+            If t(i, 0) = "" Or t(i, 1) = "" Then Exit For
+            Dim n0 As Double = ЧИСЛО(t(i, 0)), k0 As Double = ЧИСЛО(t(i, 1))
+            If n <= n0 Or t(i + 1, 0) = "" Then Return k0
+            If n < ЧИСЛО(t(i + 1, 0)) Then Return k0 + (ЧИСЛО(t(i + 1, 1)) - k0) * (n - n0) / (ЧИСЛО(t(i + 1, 0)) - n0)
         Next
-        Return ko
+        Return 1
     End Function
 
     ''' <summary>The nominal voltage of the current line, from NAPRAIZH; 380 V, or 10 kV on tab 1, when unset.</summary>
@@ -240,8 +241,8 @@ Public Class Электрика
 
     ''' <summary>
     ''' Calculates the route of the active tab, source first. Going from the far end, the loads
-    ''' downstream of each segment give its phase currents (Ko applied by the number of loads); the
-    ''' drop √3·I·L·(Ro·cos φ + Xo·sin φ) adds up from the source; the one-phase short-circuit
+    ''' downstream of each segment give its phase currents (Ko applied by the number of loads on the
+    ''' phase); the drop √3·I·L·(Ro·cos φ + Xo·sin φ) adds up from the source; the one-phase short-circuit
     ''' current at the segment's end is Uф over the loop impedance of the line to it.
     ''' Results: 11 Iрасч, 12 Iкз, 13 Sэк, 14 dU %, 16 cos φ, 17 phase currents, 19 U at the end.
     ''' </summary>
@@ -260,13 +261,16 @@ Public Class Электрика
             Dim I(n - 1, 2) As Double
             Dim cosr(n - 1) As Double
             Dim p1, p2, p3, pc, ps As Double
-            Dim count As Integer = 0
+            ' Loads on each phase, a three-phase load on all three, as Form2 counts them for Ko.
+            Dim count(2) As Integer
             For r As Integer = n - 1 To 0 Step -1
                 Dim faza As Integer
                 Dim cosf As Double
                 Dim p As Double = НАГРУЗКА(r, faza, cosf)
                 If p > 0 Then
-                    count += 1
+                    For k As Integer = 0 To 2
+                        If faza = 0 Or faza = k + 1 Then count(k) += 1
+                    Next
                     pc += p * cosf
                     ps += p
                     If faza = 0 Then
@@ -280,11 +284,10 @@ Public Class Электрика
                     End If
                 End If
                 Dim c As Double = If(ps > 0, pc / ps, 1)
-                Dim ko As Double = КО(count, un)
                 cosr(r) = c
-                I(r, 0) = p1 * ko * 1000 / (uf * c)
-                I(r, 1) = p2 * ko * 1000 / (uf * c)
-                I(r, 2) = p3 * ko * 1000 / (uf * c)
+                I(r, 0) = p1 * КО(count(0), un) * 1000 / (uf * c)
+                I(r, 1) = p2 * КО(count(1), un) * 1000 / (uf * c)
+                I(r, 2) = p3 * КО(count(2), un) * 1000 / (uf * c)
                 If grid.Item(8, r).Tag = 1 Then
                     ' A subscriber branch carries its own load alone, which the line's rows before it add.
                     For k As Integer = 0 To 2
