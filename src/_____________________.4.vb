@@ -245,7 +245,7 @@ Partial Public Class Исполнительная_список
                         Dim F3 As String = ""
 
                         ' Each row's title in column 1 is turned back into the code the display
-                        ' uses for it. Only the titles listed here are turned back.
+                        ' uses for it.
                         If DataGridView1.Item(1, j).Value = "Обложка" Then
                             F3 = "ИД00"
                         End If
@@ -281,6 +281,29 @@ Partial Public Class Исполнительная_список
                         If DataGridView1.Item(1, j).Value = "Ведомость электромонтажных недоделок" Then
                             F3 = "ИД7"
                         End If
+                        If DataGridView1.Item(1, j).Value = "Ведомость пользовательская" Then F3 = "ИД8"
+                        If DataGridView1.Item(1, j).Value = "Акт скрытых работ" Then F3 = "ИД9"
+                        If DataGridView1.Item(1, j).Value = "Акт технической готовности" Then F3 = "ИД10"
+                        If DataGridView1.Item(1, j).Value = "Паспорт заземляющего устройства" Then F3 = "ИД11"
+                        If DataGridView1.Item(1, j).Value = "Паспорт ТП" Then F3 = "ИД12"
+                        If DataGridView1.Item(1, j).Value = "Паспорт заземляющего контура ТП" Then F3 = "ИД13"
+                        If DataGridView1.Item(1, j).Value = "Акт разбивки траншеи" Then F3 = "ИД14"
+                        If DataGridView1.Item(1, j).Value = "Акт приёмки траншеи" Then F3 = "ИД15"
+                        If DataGridView1.Item(1, j).Value = "Акт осмотра траншеи" Then F3 = "ИД16"
+                        If DataGridView1.Item(1, j).Value = "Акт надзора за прокладкой и монтажом" Then F3 = "ИД17"
+                        If DataGridView1.Item(1, j).Value = "Акт осмотра кабелей перед прокладкой" Then F3 = "ИД18"
+                        If DataGridView1.Item(1, j).Value = "Кабельный журнал" Then F3 = "ИД19"
+                        If DataGridView1.Item(1, j).Value = "Журнал разделки кабельных муфт" Then F3 = "ИД20"
+                        If DataGridView1.Item(1, j).Value = "Ведомость координат КЛ" Then F3 = "ИД21"
+                        If DataGridView1.Item(1, j).Value = "Протокол проверки сопротивления изоляции" Then F3 = "ИД22"
+                        If DataGridView1.Item(1, j).Value = "Протокол проверки цепи фаза-ноль" Then F3 = "ИД23"
+                        If DataGridView1.Item(1, j).Value = "Протокол проверки наличия цепи" Then F3 = "ИД24"
+                        If DataGridView1.Item(1, j).Value = "Протокол проверки сопротивлений" Then F3 = "ИД25"
+                        If DataGridView1.Item(1, j).Value = "Протокол испытания силового трансформатора" Then F3 = "ИД26"
+                        If DataGridView1.Item(1, j).Value = "Протокол фазировки кабелей КВЛ" Then F3 = "ИД27"
+                        If DataGridView1.Item(1, j).Value = "Протокол испытания кабеля напряжением" Then F3 = "ИД28"
+                        If DataGridView1.Item(1, j).Value = "Протокол проверки сопротивлений КТП" Then F3 = "ИД29"
+                        If DataGridView1.Item(1, j).Value = "Заключение" Then F3 = "ИД30"
                         ' The first row starts the entry with the set name. Each row adds one "*"
                         ' and its code, so row order becomes the stored order. For example, name
                         ' "Set A" with the rows "Обложка" and "Ведомость опор ВЛ" gives "Set

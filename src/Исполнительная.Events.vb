@@ -206,4 +206,13 @@ Partial Public Class Исполнительная
             If v > 0 Then TabControl3.SelectedIndex = v - 1
         End If
     End Sub
+
+    ''' <summary>
+    ''' Правый щелчок по ячейке открывает меню ее столбца (Выделить всё / Снять выделение / Выделить ИД);
+    ''' таблица под Mono сама его не показывает.
+    ''' </summary>
+    Private Sub DataGridView1_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseClick
+        If e.Button <> MouseButtons.Right Or e.ColumnIndex < 0 Or Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        DataGridView1.Columns(e.ColumnIndex).ContextMenuStrip?.Show(Cursor.Position)
+    End Sub
 End Class

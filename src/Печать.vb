@@ -62,4 +62,13 @@ Partial Public Class Печать
             If Not errors.Contains(sLayout) Then errors = errors + sLayout + vbLf
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Правый щелчок по ячейке открывает меню ее столбца (отметка, принтер, подписи, количество);
+    ''' таблица под Mono сама его не показывает.
+    ''' </summary>
+    Private Sub DataGridView2_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView2.CellMouseClick
+        If e.Button <> MouseButtons.Right Or e.ColumnIndex < 0 Or Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        DataGridView2.Columns(e.ColumnIndex).ContextMenuStrip?.Show(Cursor.Position)
+    End Sub
 End Class

@@ -123,6 +123,7 @@ Partial Public Class Редактирование_штампа
         Me.ToolStripButton2.Text = "Закрыть"
         Me.ToolStripButton4.Name = "ToolStripButton4"
         Me.ToolStripButton4.Text = "Даты"
+        Me.ToolStripButton4.Visible = False
         Me.ToolStripSplitButton1.Name = "ToolStripSplitButton1"
         Me.ToolStripSplitButton1.Text = "Высота текста"
         Me.ToolStripButton3.Name = "ToolStripButton3"
