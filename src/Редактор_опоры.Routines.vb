@@ -51,6 +51,8 @@ Partial Public Class Редактор_опоры
                 Next
                 If ComboBox1.Items.Contains(Form1.masBLOCK2023(500, 2)) Then ComboBox1.Text = Form1.masBLOCK2023(500, 2)
                 LabelMarka1.Text = Form1.masBLOCK2023(500, 2)
+                ' The pole's wire, which a mark change reads: none makes it "только опора".
+                LabelMarka2.Text = Form1.masBLOCK2023(500, 4)
                 ' Field 23 lists the branch blocks joined by "^".
                 For Each otv In If(Form1.masBLOCK2023(500, 23), "").Split("^"c)
                     If otv <> "" And otv <> "0" Then
