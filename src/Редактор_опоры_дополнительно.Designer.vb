@@ -73,9 +73,10 @@ Partial Class Редактор_опоры_дополнительно
         Me.TableLayoutPanel2.AutoSize = True
         Me.TableLayoutPanel1.Controls.Add(Me.TableLayoutPanel2)
         Me.CheckBox1.Name = "CheckBox1"
-        Me.CheckBox1.Text = "Выноска провода"
+        Me.CheckBox1.Text = ""
         Me.CheckBox1.AutoSize = True
         Me.CheckBox1.Checked = True
+        Me.CheckBox1.Visible = False
         Me.TableLayoutPanel2.Controls.Add(Me.CheckBox1)
         Me.Button1.Name = "Button1"
         Me.Button1.Text = "ДОБАВИТЬ"
