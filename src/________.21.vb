@@ -7,7 +7,7 @@ Partial Public Class Редактор
     ''' Builds the specification dialog from the ticked visible rows. It makes one ten-row block per
     ''' distinct order number, then shows the dialog modally.
     ''' </summary>
-    Private Sub ToolStripButton23_Click(sender As Object, e As EventArgs) Handles ToolStripButton23.Click
+    Private Sub ToolStripButton23_Click(sender As Object, e As EventArgs) Handles ToolStripButton23.Click, ToolStripMenuItem33.Click, ToolStripMenuItem35.Click, ToolStripMenuItem36.Click, ToolStripMenuItem37.Click
         Try
             ' The Try around this check means an exception here is ignored, and the handler
             ' carries on.
@@ -20,7 +20,8 @@ Partial Public Class Редактор
         ' When "!Все" is selected, the handler only continues if the list holds exactly two items.
         If ComboBox1.Text = "!Все" And ComboBox1.Items.Count <> 2 Then MsgBox("Выберите линию!!!", vbCritical + vbSystemModal, "Ошибка") : Exit Sub
         Редактор_спецификация.Close()
-        REDSPEC = 5
+        ' An equipment column's menu marks its poles by rule: 1 all, 2 and 3 every 100 and 200 m, 4 the ends.
+        REDSPEC = If(sender Is ToolStripMenuItem33, 1, If(sender Is ToolStripMenuItem35, 2, If(sender Is ToolStripMenuItem36, 3, If(sender Is ToolStripMenuItem37, 4, 5))))
         Try
             ' Holds up to 501 order numbers (indices 0 to 500). O1 counts how many are filled.
             Dim ORD1 As String() = New String(500) {}
