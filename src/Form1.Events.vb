@@ -228,7 +228,9 @@ Partial Public Class Form1
     ''' The wire grid of the line (DataGridView2) is laid out as the grid of added lines
     ''' (DataGridView22_CellClick): its first row lists the catalogue's wires, which the saved-line
     ''' loading (Form1_Load, ContextMenuStrip100) chooses from. A wire chosen loads the project's poles
-    ''' made for the line's wires (OSNOPORIProvod), as that loading does.
+    ''' made for the line's wires (OSNOPORIProvod), as that loading does. The catalogue's ropes (type
+    ''' "Трос") fill the rope mark list (ComboBox19), as the shown pole's list (ComboBox18), so the
+    ''' loading can choose a saved line's rope.
     ''' </summary>
     Private Sub DataGridView2_HandleCreated(sender As Object, e As EventArgs) Handles DataGridView2.HandleCreated
         If DataGridView2.RowCount > 0 Then Exit Sub
@@ -236,6 +238,7 @@ Partial Public Class Form1
         Dim cb As DataGridViewComboBoxCell = DataGridView2(0, 0)
         For v = 0 To Первоначальная_База.DataGridView5.Rows.Count - 1
             cb.Items.Add(Convert.ToString(Первоначальная_База.DataGridView5(1, v).Value) & " " & Convert.ToString(Первоначальная_База.DataGridView5(2, v).Value))
+            If Convert.ToString(Первоначальная_База.DataGridView5(1, v).Value) = "Трос" Then ComboBox19.Items.Add(Первоначальная_База.DataGridView5(2, v).Value)
         Next v
     End Sub
 
