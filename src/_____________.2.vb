@@ -1151,7 +1151,7 @@ Public Class Охранная_зона
                             chertez1111(koll22 + i * 3 + 1) = chertez22(koll22 - i * 3 - 2)
                             chertez1111(koll22 + i * 3 + 2) = 0
                         Next
-                        ReDim Preserve chertez1111(2 * koll11 - 1 + 1)
+                        ReDim Preserve chertez1111(2 * koll11 - 1)
                     End If
                     polik11 = Form1.Activdoc.ModelSpace.AddPolyline(chertez1111)
                     Try
