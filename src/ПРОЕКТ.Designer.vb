@@ -709,7 +709,9 @@ Partial Class ПРОЕКТ
         Me.TabControl1.Controls.Add(Me.TabPage2)
         Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.DataGridView1.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column6, Me.Column2, Me.DataGridViewTextBoxColumn50})
+        Me.Column6.HeaderText = ""
         Me.Column2.HeaderText = "Проект"
+        Me.DataGridViewTextBoxColumn50.HeaderText = ""
         Me.Column2.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
         Me.DataGridView2.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DataGridViewComboBoxColumn2, Me.DataGridViewComboBoxColumn1, Me.DataGridViewImageColumn2, Me.DataGridViewTextBoxColumn2, Me.Column4, Me.Column5})
         Me.DataGridViewComboBoxColumn2.HeaderText = "Провод/Кабель"
