@@ -154,7 +154,7 @@ Partial Public Class Экспресс_панель
                         For J As Integer = 0 To DataGridView10.RowCount - 2
                             ' Pole numbers in column 3 that repeat further down the grid are
                             ' collected into a space-padded list so the user can be warned.
-                            If Not fullprovstr.Contains(" " + DataGridView10.Item(2, J).Value + " ") Then
+                            If Not fullprovstr.Contains(" " + DataGridView10.Item(3, J).Value + " ") Then
                                 For U As Integer = J + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, J).Value = DataGridView10.Item(3, U).Value Then
                                         fullprovstr = fullprovstr + " " + DataGridView10.Item(3, J).Value + " "
