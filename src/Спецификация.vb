@@ -23,7 +23,9 @@ Public Class Спецификация
 
     ''' <summary>
     ''' Readies the form for the next filling: empties the grids, drops the extra-line columns of
-    ''' DataGridView4 (from 5 on) and the fields, so that edits left unsaved are gone.
+    ''' DataGridView4 (from 5 on) and the fields, so that edits left unsaved are gone. The pole
+    ''' brand that the callers set to fill the grids ("mark maker") is dropped too, so that the next
+    ''' SPEC takes the brand and maker from the specification it rewrites.
     ''' </summary>
     Public Sub BAZADAN()
         Try
@@ -44,6 +46,7 @@ Public Class Спецификация
         KofDOP = 0
         KofOB = 0
         VID = 1
+        Form1.marcaOPOR = ""
         ToolStripComboBox1.Text = ""
         ToolStripTextBox1.Text = ""
         ToolStrip5.Visible = False

@@ -1,0 +1,40 @@
+' J6: a pole of a line drawn from the start, corrected in the line properties after its
+' specification (".СО") was opened: made existing and projected again, it takes its catalogue
+' specification back with its own stand, as drawn.
+Public Class LinePropsJ6cSpecificationTests
+    Private Shared ReadOnly Papka As String = Path.GetDirectoryName(GetType(LinePropsJ6cSpecificationTests).Assembly.Location)
+
+    <Fact>
+    Public Sub ProjectedAgainAfterSpecificationKeepsTheStand()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(Papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        main.TextBox1.Text = "VL1" : main.ПрефОоры.Text = "N-" : main.НомОпоры.Text = "1"
+        main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+        main.UGOL = 1000 : main.RIS = 0
+        MainWindowTests.WithPicks({"100,0", "200,0", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
+        Dim opora As Object = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object).First(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.EffectiveName = "Блок_Опора_Нилед" AndAlso e.InsertionPoint(0) = 100)
+        Dim narisovano As String = opora.GetAttributes()(7).TextString
+        Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+        k.Show()
+        main.Activdoc.SendCommand("_SELECT" & vbCr & "(handent """ & opora.Handle & """)" & vbCr)
+        main.Obhandle = ""
+        k.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k, {k, EventArgs.Empty})
+        Dim zakryt As New Timer With {.Interval = 300}
+        AddHandler zakryt.Tick, Sub() If TELREVAN.My.MyProject.Forms.Спецификация.Visible Then TELREVAN.My.MyProject.Forms.Спецификация.Close()
+        zakryt.Start()
+        k.ToolStripButton24.PerformClick()
+        zakryt.Stop()
+        k.ComboBox5V.SelectedIndex = 1
+        k.ComboBox5V.SelectedIndex = 0
+        Assert.Equal(narisovano, opora.GetAttributes()(7).TextString)
+        k.Hide()
+    End Sub
+End Class
