@@ -109,13 +109,14 @@ Partial Class Спецификация
         Me.DataGridView1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TabPage1.Controls.Add(Me.DataGridView1)
         '
-        'DataGridView2: the branches, with the phase strip and the "branches differ" strip
+        'DataGridView2: the branches, with the phase strip and the "branches differ" strip; a
+        'branch record is "kind*P (phase);line*cos*...", as the branch drawing writes it
         '
         Me.DataGridView2.Columns.Add("Column2_0", "Ответвление")
-        Me.DataGridView2.Columns.Add("Column2_1", "Провод")
-        Me.DataGridView2.Columns.Add("Column2_2", "Длина, м")
+        Me.DataGridView2.Columns.Add("Column2_1", "Мощность, кВт")
+        Me.DataGridView2.Columns.Add("Column2_2", "Cosφ")
         Me.DataGridView2.Columns.Add("Column2_3", "")
-        Me.DataGridView2.Columns.Add("Column2_4", "Кол-во")
+        Me.DataGridView2.Columns.Add("Column2_4", "Номер линии")
         Me.DataGridView2.Columns(0).Width = 260
         Me.DataGridView2.Columns(1).Width = 200
         Me.DataGridView2.Columns(3).Visible = False
@@ -128,7 +129,7 @@ Partial Class Спецификация
         Me.ToolStripComboBox1.Name = "ToolStripComboBox1"
         Me.ToolStripComboBox1.Items.AddRange(New Object() {"1-фазное (фаза №1)", "1-фазное (фаза №2)", "1-фазное (фаза №3)", "3-фазное"})
         Me.ToolStripComboBox1.Size = New System.Drawing.Size(160, 25)
-        Me.ToolStripLabel2.Text = "Кол-во:"
+        Me.ToolStripLabel2.Text = "Номер линии:"
         Me.ToolStripTextBox1.Name = "ToolStripTextBox1"
         Me.ToolStripTextBox1.Size = New System.Drawing.Size(40, 25)
         Me.ToolStrip5.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden

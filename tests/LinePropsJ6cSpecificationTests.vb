@@ -1,21 +1,27 @@
-' J6: a pole of a line drawn from the start, corrected in the line properties after its
-' specification (".СО") was opened: made existing and projected again, it takes its catalogue
-' specification back with its own stand, as drawn.
+' J6: the specification (".СО") of the poles corrected in the line properties.
 Public Class LinePropsJ6cSpecificationTests
     Private Shared ReadOnly Papka As String = Path.GetDirectoryName(GetType(LinePropsJ6cSpecificationTests).Assembly.Location)
 
-    <Fact>
-    Public Sub ProjectedAgainAfterSpecificationKeepsTheStand()
+    ' The start: settings and catalogue loaded, the main window open on the line template.
+    Private Shared Function Nachat() As TELREVAN.Form1
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
         Application.DoEvents()
         Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
-        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
-        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
         main.progIDstr = "AutoCAD.Application"
         main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(Papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        Return main
+    End Function
+
+    ' A pole of a line drawn from the start, its specification opened, then made existing and
+    ' projected again: it takes its catalogue specification back with its own stand, as drawn.
+    <Fact>
+    Public Sub ProjectedAgainAfterSpecificationKeepsTheStand()
+        Dim main = Nachat()
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
         main.TextBox1.Text = "VL1" : main.ПрефОоры.Text = "N-" : main.НомОпоры.Text = "1"
         main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
         main.UGOL = 1000 : main.RIS = 0
@@ -36,5 +42,35 @@ Public Class LinePropsJ6cSpecificationTests
         k.ComboBox5V.SelectedIndex = 0
         Assert.Equal(narisovano, opora.GetAttributes()(7).TextString)
         k.Hide()
+    End Sub
+
+    ' J6: ".СО" of a subscriber branch pole lists its branch record (power, line and cos, as the
+    ' branch drawing writes it) under the columns that name them.
+    <Fact>
+    Public Sub BranchColumnsNameWhatTheRecordHolds()
+        Nachat()
+        Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+        TELREVAN.My.MyProject.Forms.Form1.kolBLOK = 1
+        k.Kolvl = 1
+        k.koff = 1
+        k.ComboBox3V.Items.Add("ВЛИ 0,4кВ СИП")
+        k.ComboBox3V.SelectedItem = "ВЛИ 0,4кВ СИП"
+        k.ComboBox4V.Items.Add("П1")
+        k.ComboBox4V.SelectedItem = "П1"
+        k.masBLOCK2023(1, 40) = "3ф*15 (3ф.);1*0,9*Зажим ответвительный*4*шт."
+        Dim stolbcy As New Dictionary(Of String, String)
+        Dim zakryt As New Timer With {.Interval = 300}
+        AddHandler zakryt.Tick, Sub()
+                                    Dim s = TELREVAN.My.MyProject.Forms.Спецификация
+                                    If Not s.Visible Then Exit Sub
+                                    For c As Integer = 1 To 4
+                                        stolbcy(s.DataGridView2.Columns(c).HeaderText) = CStr(s.DataGridView2(c, 0).Value)
+                                    Next
+                                    s.Close()
+                                End Sub
+        zakryt.Start()
+        k.ToolStripButton24.PerformClick()
+        zakryt.Stop()
+        Assert.Equal({"15", "0,9", "1"}, {stolbcy("Мощность, кВт"), stolbcy("Cosφ"), stolbcy("Номер линии")})
     End Sub
 End Class
