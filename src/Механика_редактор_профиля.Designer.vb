@@ -100,7 +100,7 @@ Partial Class Механика_редактор_профиля
             New System.Windows.Forms.Control() {Me.Label9, Me.TextBox5, Me.Label10},
             New System.Windows.Forms.Control() {Me.TextBox6, Me.TextBox7, Me.TrackBar1},
             New System.Windows.Forms.Control() {Me.Button1, Me.Button2, Me.Button3, Me.Button4, Me.Button5}}
-        Dim ТЕКСТЫ As String() = {"Тип опоры:", "Марка:", "Вид:", "Пролёт слева, м:", "Пролёт справа, м:", "Номер:", "Вынос, м:", "Анкерная (А):", "Отметка, м:", "ΔH"}
+        Dim ТЕКСТЫ As String() = {"Тип опоры:", "Марка:", "Закрепление:", "Пролёт слева, м:", "Пролёт справа, м:", "Номер:", "Вынос, м:", "Анкерная (А):", "Отметка, м:", "ΔH"}
         Dim ЛЕЙБЛЫ As System.Windows.Forms.Label() = {Me.Label1, Me.Label2, Me.Label3, Me.Label4, Me.Label7, Me.Label5, Me.Label6, Me.Label8, Me.Label9, Me.Label10}
         For k As Integer = 0 To ЛЕЙБЛЫ.Length - 1
             ЛЕЙБЛЫ(k).Text = ТЕКСТЫ(k)
