@@ -5,7 +5,7 @@
 ''' of the line and MASPROVODP holds their data, "^"-joined: 0 mass kg/km, 1 diameter, 2 section,
 ''' 3 neutral section, 4-6 temperatures, 7 modulus, 8 expansion, 9 strength kN, 10 Gmax MPa,
 ''' 11 G at mean temperature, 14 kind, 15 mark, 16 sag in m. PROVOD1 and PROVOD2 hold the wires
-''' on the two sides of the pole in column stolbec, "type*H*S*n" records, sides joined by "^".
+''' of the pole in column stolbec and of the next pole, "type*H*S*n" records, sides joined by "^".
 ''' </summary>
 Public Class Механика
     Public Activdoc As Object
@@ -559,10 +559,12 @@ Public Class Механика
         If vozvrat = 1 Then MsgBox("Напряжение в проводе превышает допустимое!!!", 16 + 4096, "Сообщение")
     End Sub
 
-    ''' <summary>Sets the wires of side 1 (PictureBox1/10) or 2 (PictureBox2/20) of the pole.</summary>
+    ''' <summary>Sets the wires of the pole (PictureBox1/10) or of the next one (PictureBox2/20);
+    ''' the pole not set keeps its wires (PROVOD1 starts as the pole's own, PROVOD2 empty).</summary>
     Private Sub PictureBox_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click, PictureBox10.Click, PictureBox2.Click, PictureBox20.Click
         Try
             stolbec = ОПОРА()
+            PROVOD1 = "" & DataGridView1P.Item(stolbec, 5).Tag : PROVOD2 = ""
             Dim f As New Механика_провода
             f.PROV = If(sender Is PictureBox1 Or sender Is PictureBox10, 1, 2)
             For jj As Integer = 0 To DataGridView8.RowCount - 1

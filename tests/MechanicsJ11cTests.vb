@@ -21,3 +21,35 @@ Public Class MechanicsJ11cFixingLabelTests
         End Try
     End Sub
 End Class
+
+Public Class MechanicsJ11cNextPoleWiresTests
+    ' J11: wires set for the next pole ("Провода на опоре 2") reach that pole and leave the
+    ' selected pole's own wires as they are.
+    <Fact>
+    Public Sub NextPoleWiresKeepThisPole()
+        Dim work As String = Nothing
+        Dim m = TELREVAN.My.MyProject.Forms.Механика
+        Try
+            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            m.DataGridView1P.Item(1, 5).Tag = "Крюк*7000*300*1^"
+            Using timer As New Timer With {.Interval = 300}
+                AddHandler timer.Tick, Sub()
+                                           For Each d In Application.OpenForms.OfType(Of TELREVAN.Механика_провода)().ToList()
+                                               timer.Stop()
+                                               d.ToolStripButton1.PerformClick()
+                                               d.DataGridView50.Item(1, 0).Value = "8000"
+                                               d.DataGridView50.Item(3, 0).Value = "СИП-2 3х35+1х54,6 - №1"
+                                               d.Button1.PerformClick()
+                                           Next
+                                       End Sub
+                timer.Start()
+                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m.PictureBox2, {EventArgs.Empty})
+            End Using
+            Assert.Equal("*8000*0*1^", m.DataGridView1P.Item(3, 5).Tag)
+            Assert.Equal("Крюк*7000*300*1^", m.DataGridView1P.Item(1, 5).Tag)
+        Finally
+            m.Dispose()
+            IO.File.Delete(work)
+        End Try
+    End Sub
+End Class
