@@ -498,6 +498,12 @@ Public Class Механика
             If Activdoc99 Is Nothing Then ПРОФИЛЬ()
             Dim f As New Механика_редактор_профиля
             f.Show(Me)
+            ' Its pole types are the catalogue's projects (column 11), as the pole editor's; its load
+            ' copies the list of ComboBox11, which holds the drawing's lines here.
+            Dim tip As String = f.ComboBox1.Text
+            f.ComboBox1.Items.Clear()
+            f.ComboBox1.Items.AddRange(Первоначальная_База.DataGridView3.Rows.Cast(Of DataGridViewRow).Select(Function(r) "" & r.Cells(11).Value).Distinct.ToArray)
+            f.ComboBox1.Text = tip
         Catch ex As Exception
         End Try
     End Sub

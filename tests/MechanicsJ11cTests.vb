@@ -53,3 +53,27 @@ Public Class MechanicsJ11cNextPoleWiresTests
         End Try
     End Sub
 End Class
+
+Public Class MechanicsJ11cProfileTypesTests
+    ' J11: the profile editor offers the catalogue's projects as the pole's type (as the pole
+    ' editor does), not the drawing's line VL1.
+    <Fact>
+    Public Sub ProfileEditorListsProjects()
+        Dim work As String = Nothing
+        Dim m = TELREVAN.My.MyProject.Forms.Механика
+        Try
+            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsJ11cProfileTypesTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            m.ToolStripButton4.PerformClick()
+            Using pr = Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single()
+                Assert.Equal({"ВЛИ 0,4кВ СИП"}, pr.ComboBox1.Items.Cast(Of String)().ToArray())
+                Assert.Equal("ВЛИ 0,4кВ СИП", pr.ComboBox1.Text)
+            End Using
+        Finally
+            m.Dispose()
+            IO.File.Delete(work)
+        End Try
+    End Sub
+End Class
