@@ -5,7 +5,7 @@
 ''' of the line and MASPROVODP holds their data, "^"-joined: 0 mass kg/km, 1 diameter, 2 section,
 ''' 3 neutral section, 4-6 temperatures, 7 modulus, 8 expansion, 9 strength kN, 10 Gmax MPa,
 ''' 11 G at mean temperature, 14 kind, 15 mark, 16 sag in m. PROVOD1 and PROVOD2 hold the wires
-''' on the two sides of the pole in column stolbec, "type*H*S*n" records, sides joined by "^".
+''' of the pole in column stolbec and of the next pole, "type*H*S*n" records, sides joined by "^".
 ''' </summary>
 Public Class Механика
     Public Activdoc As Object
@@ -498,6 +498,12 @@ Public Class Механика
             If Activdoc99 Is Nothing Then ПРОФИЛЬ()
             Dim f As New Механика_редактор_профиля
             f.Show(Me)
+            ' Its pole types are the catalogue's projects (column 11), as the pole editor's; its load
+            ' copies the list of ComboBox11, which holds the drawing's lines here.
+            Dim tip As String = f.ComboBox1.Text
+            f.ComboBox1.Items.Clear()
+            f.ComboBox1.Items.AddRange(Первоначальная_База.DataGridView3.Rows.Cast(Of DataGridViewRow).Select(Function(r) "" & r.Cells(11).Value).Distinct.ToArray)
+            f.ComboBox1.Text = tip
         Catch ex As Exception
         End Try
     End Sub
@@ -559,10 +565,12 @@ Public Class Механика
         If vozvrat = 1 Then MsgBox("Напряжение в проводе превышает допустимое!!!", 16 + 4096, "Сообщение")
     End Sub
 
-    ''' <summary>Sets the wires of side 1 (PictureBox1/10) or 2 (PictureBox2/20) of the pole.</summary>
+    ''' <summary>Sets the wires of the pole (PictureBox1/10) or of the next one (PictureBox2/20);
+    ''' the pole not set keeps its wires (PROVOD1 starts as the pole's own, PROVOD2 empty).</summary>
     Private Sub PictureBox_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click, PictureBox10.Click, PictureBox2.Click, PictureBox20.Click
         Try
             stolbec = ОПОРА()
+            PROVOD1 = "" & DataGridView1P.Item(stolbec, 5).Tag : PROVOD2 = ""
             Dim f As New Механика_провода
             f.PROV = If(sender Is PictureBox1 Or sender Is PictureBox10, 1, 2)
             For jj As Integer = 0 To DataGridView8.RowCount - 1
