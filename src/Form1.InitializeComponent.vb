@@ -1206,14 +1206,14 @@ Partial Public Class Form1
         Me.ComboBox14.Items.AddRange(New Object() {"1:10000", "1:5000", "1:2000", "1:1000", "1:500", "1:200"})
         Me.ComboBox14.Text = "1:1000"
         Me.CheckBox12.Name = "CheckBox12"
-        Me.CheckBox12.Text = "Фундамент"
+        Me.CheckBox12.Text = "Условное обозначение"
         Me.TableLayoutPanel31.Name = "TableLayoutPanel31"
         Me.Label45.Name = "Label45"
         Me.Label45.Text = "Угол установки:"
         Me.Button15.Name = "Button15"
         Me.Button15.Text = "Применить"
         Me.ComboBox21.Name = "ComboBox21"
-        Me.ComboBox21.Items.AddRange(New Object() {"По биссектрисе", "По линии", "Поперёк линии"})
+        Me.ComboBox21.Items.AddRange(New Object() {"По умолчанию", "Влево", "Вправо", "По оси дороги"})
         Me.TableLayoutPanel30.Name = "TableLayoutPanel30"
         Me.ComboBox8.Name = "ComboBox8"
         Me.ComboBox8.Items.AddRange(New Object() {"Влево", "Вправо", "По оси"})
