@@ -110,9 +110,11 @@ Partial Public Class Профиль_земля
 
     ''' <summary>
     ''' "Построить профиль": the linked crossing's profile is created, as ПрофильГНБ_корректировка
-    ''' creates it, from the ground marks of the table (row 2, start and end).
+    ''' creates it, from the ground marks of the table (row 2, start and end), a mark still being
+    ''' typed among them.
     ''' </summary>
     Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
+        DataGridView3.EndEdit()
         ПрофильГНБ_корректировка.TextBox4.Text = CStr(DataGridView3.Item(1, 2).Value)
         ПрофильГНБ_корректировка.TextBox7.Text = CStr(DataGridView3.Item(2, 2).Value)
         ПрофильГНБ_корректировка.GNBHandle = ""
