@@ -63,6 +63,8 @@ Namespace TELREVAN.CadStub
 
         ' Block references
         Public Property Name As String = ""
+        ''' <summary>An external reference's drawing file (a block reference that shows another drawing).</summary>
+        Public Property Path As String = ""
 
         ' Arcs, ellipses, polylines, dimensions, rasters, tables
         Public Property Center As Object = New Double() {0, 0, 0}
@@ -410,7 +412,7 @@ Namespace TELREVAN.CadStub
         Private Shared ReadOnly Fields As String() = {"Layer", "Color", "Linetype", "Lineweight", "Name", "TextString", "TagString",
             "InsertionPoint", "TextAlignmentPoint", "Height", "Width", "Rotation", "Alignment", "StyleName", "Coordinates",
             "Closed", "Center", "Radius", "StartAngle", "EndAngle", "MajorRadius", "MinorRadius", "ImageFile", "ImageHeight",
-            "TextOverride", "Rows", "Columns", "Invisible", "Visible"}
+            "TextOverride", "Rows", "Columns", "Invisible", "Visible", "Path"}
 
         Friend Function Listing() As List(Of String)
             Dim lines As New List(Of String)
