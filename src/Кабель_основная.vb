@@ -275,6 +275,11 @@ Partial Public Class Кабель_основная
         TextBox11.Visible = CheckBox7.Checked
     End Sub
 
+    ''' <summary>The line's radius shows while a smoothing by radius is chosen.</summary>
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
+        TextBox9.Visible = ComboBox1.SelectedIndex > 0 : Label6.Visible = TextBox9.Visible
+    End Sub
+
     ''' <summary>The chamber size of a closed crossing (ГШБ) shows with its box.</summary>
     Private Sub CheckBox16_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox16.CheckedChanged
         TextBox36.Visible = CheckBox16.Checked : Label41.Visible = CheckBox16.Checked
