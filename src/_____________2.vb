@@ -4,7 +4,7 @@ Imports System.Drawing.Printing
 Partial Public Class Кабель_проект2
     Inherits System.Windows.Forms.Form
 
-    Private rng As Random
+    Private rng As New Random
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents ComboBox1 As System.Windows.Forms.ComboBox
     Friend WithEvents DataGridView4 As System.Windows.Forms.DataGridView
