@@ -116,7 +116,7 @@ Partial Public Class Кабель_каталог
     Friend WithEvents DataGridViewTextBoxColumn14 As DataGridViewTextBoxColumn
 
     Const TopMostMsg = &H1000
-    Private rng As Random
+    Private rng As New Random
     ''' <summary>
     ''' Dim at class level declares Private fields. Each name in the list is an Integer field that
     ''' starts at 0 until assigned.
