@@ -4,7 +4,8 @@
 ' distance property (DYNPROP<tab>Параметр0<tab>0<tab>Параметр61<tab>Параметр62): its value is the
 ' distance from the insertion point to that grip, as a CAD derives it.
 ' ANGLE after the two grip names declares the angle property of the same polar parameter: the
-' direction to the grip in radians.
+' direction to the grip in radians. POINT after the names of a length and an angle property declares a
+' point property: the point that length along that angle from the insertion point.
 Imports System.Globalization
 Imports System.IO
 Imports System.Runtime.InteropServices
@@ -311,10 +312,11 @@ Namespace TELREVAN.CadStub
             Return Convert.ToString(value, CultureInfo.InvariantCulture)
         End Function
 
-        ''' <summary>A value read from the file: a number where the text is one, else the text.</summary>
+        ''' <summary>A value read from the file: a number where the text is one, a point where it is numbers x,y,z, else the text.</summary>
         Friend Shared Function ValueOf(text As String) As Object
             Dim d As Double
             If Double.TryParse(text, NumberStyles.Float, CultureInfo.InvariantCulture, d) Then Return d
+            If text.Contains(",") AndAlso text.Split(","c).All(Function(t) Double.TryParse(t, NumberStyles.Float, CultureInfo.InvariantCulture, d)) Then Return Point(text)
             Return text
         End Function
 

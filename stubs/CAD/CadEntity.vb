@@ -513,17 +513,21 @@ Namespace TELREVAN.CadStub
     ''' Y properties of its end grip (GripNames), as a CAD derives it: its value is the distance from
     ''' the insertion point to the grip, e.g. grip (60, 80) gives 100. An angle property (ANGLE after
     ''' the grip names) is the direction to the grip in radians, 0 to 2π, as a CAD's polar parameter.
+    ''' A point property (POINT after the names of a length and an angle property) is the point that
+    ''' length along that angle from the insertion point, e.g. length 100 at π/2 gives (0, 100, 0).
     ''' </summary>
     Public Class CadDynamicProperty
         Public ReadOnly Property PropertyName As String
         Private _value As Object
         Friend GripNames As String()
         Friend IsAngle As Boolean
+        Friend IsPoint As Boolean
         Private _grips As CadDynamicProperty()
 
         Public Property Value As Object
             Get
                 If _grips Is Nothing Then Return _value
+                If IsPoint Then Return {CDbl(_grips(0).Value) * Math.Cos(CDbl(_grips(1).Value)), CDbl(_grips(0).Value) * Math.Sin(CDbl(_grips(1).Value)), 0.0}
                 If IsAngle Then
                     Dim a = Math.Atan2(CDbl(_grips(1).Value), CDbl(_grips(0).Value))
                     Return If(a < 0, a + 2 * Math.PI, a)
@@ -542,16 +546,16 @@ Namespace TELREVAN.CadStub
 
         ''' <summary>A DYNPROP line: name, value, and a distance property's two grip names.</summary>
         Friend Shared Function FromListing(f As String()) As CadDynamicProperty
-            Return New CadDynamicProperty(f(2), CadDocument.ValueOf(If(f.Length > 3, f(3), ""))) With {.GripNames = If(f.Length > 5, {f(4), f(5)}, Nothing), .IsAngle = f.Length > 6 AndAlso f(6) = "ANGLE"}
+            Return New CadDynamicProperty(f(2), CadDocument.ValueOf(If(f.Length > 3, f(3), ""))) With {.GripNames = If(f.Length > 5, {f(4), f(5)}, Nothing), .IsAngle = f.Length > 6 AndAlso f(6) = "ANGLE", .IsPoint = f.Length > 6 AndAlso f(6) = "POINT"}
         End Function
 
         Friend Function ListingLine() As String
-            Return vbTab & "DYNPROP" & vbTab & PropertyName & vbTab & CadDocument.ValueText(Value) & If(GripNames Is Nothing, "", vbTab & String.Join(vbTab, GripNames)) & If(IsAngle, vbTab & "ANGLE", "")
+            Return vbTab & "DYNPROP" & vbTab & PropertyName & vbTab & CadDocument.ValueText(Value) & If(GripNames Is Nothing, "", vbTab & String.Join(vbTab, GripNames)) & If(IsAngle, vbTab & "ANGLE", "") & If(IsPoint, vbTab & "POINT", "")
         End Function
 
         ''' <summary>The properties of a new block reference or copy: distance properties follow the copies of their grips.</summary>
         Friend Shared Function Copies(list As List(Of CadDynamicProperty)) As List(Of CadDynamicProperty)
-            Dim c = list.Select(Function(p) New CadDynamicProperty(p.PropertyName, p.Value) With {.GripNames = p.GripNames, .IsAngle = p.IsAngle}).ToList
+            Dim c = list.Select(Function(p) New CadDynamicProperty(p.PropertyName, p.Value) With {.GripNames = p.GripNames, .IsAngle = p.IsAngle, .IsPoint = p.IsPoint}).ToList
             For Each p In c.Where(Function(x) x.GripNames IsNot Nothing)
                 p._grips = p.GripNames.Select(Function(n) c.First(Function(g) g.PropertyName = n)).ToArray
             Next
