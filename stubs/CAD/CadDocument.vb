@@ -312,11 +312,11 @@ Namespace TELREVAN.CadStub
             Return Convert.ToString(value, CultureInfo.InvariantCulture)
         End Function
 
-        ''' <summary>A value read from the file: a number where the text is one, a point where it is numbers x,y,z, else the text.</summary>
+        ''' <summary>A value read from the file: a number where the text is one, a point where it is three numbers x,y,z, else the text.</summary>
         Friend Shared Function ValueOf(text As String) As Object
             Dim d As Double
             If Double.TryParse(text, NumberStyles.Float, CultureInfo.InvariantCulture, d) Then Return d
-            If text.Contains(",") AndAlso text.Split(","c).All(Function(t) Double.TryParse(t, NumberStyles.Float, CultureInfo.InvariantCulture, d)) Then Return Point(text)
+            If text.Split(","c).Length = 3 AndAlso text.Split(","c).All(Function(t) Double.TryParse(t, NumberStyles.Float, CultureInfo.InvariantCulture, d)) Then Return Point(text)
             Return text
         End Function
 
