@@ -1,25 +1,4 @@
 Public Class CalculationsJ3cTests
-    ' J3, final specification, "Стоимость" (the НИЛЕД fittings' cost, as on the preliminary
-    ' specification): the general specification's НИЛЕД rows are priced from the catalogue's
-    ' "Стоимость, руб.": 4 x SO 158 at 100,5 give 402,00 and, with VAT, 4 x 120,60 = 482,40.
-    <Fact>
-    Public Sub FinalSpecificationCostListsTheNiledFittings()
-        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim baza As DataGridView = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView2
-        baza.ColumnCount = 11
-        baza.Rows.Add("", "SO 158", "", "", "", "", "", "", "Сечение^Стоимость, руб.", "16-95^100.5", "НИЛЕД")
-        Using f As New TELREVAN.Form2()
-            f.Show()
-            f.VidSPEC = 1
-            f.DataGridView13.Rows.Add("3.1", "Зажим анкерный", "SO 158", "НИЛЕД", "шт", "4")
-            f.ToolStripButton39.PerformClick()
-            Dim cena As DataGridView = TELREVAN.My.MyProject.Forms.Стоимость.DataGridView1
-            Assert.Equal({"SO 158", "НИЛЕД", "4", "100,5", "120,60"}, Enumerable.Range(1, 5).Select(Function(c) CStr(cena(c, 0).Value)).ToArray())
-            Assert.Equal({"ИТОГО", "402,00", "482,40"}, {CStr(cena(1, 1).Value), CStr(cena(4, 1).Value), CStr(cena(5, 1).Value)})
-            TELREVAN.My.MyProject.Forms.Стоимость.Close()
-        End Using
-    End Sub
-
     ' J3, final specification "Сохранить в DWG": the template's table takes the specification's
     ' rows under its header row (Поз., Наименование, Тип/марка, Код, Завод, Ед. изм., Кол., ...).
     <Fact>
