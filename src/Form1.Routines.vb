@@ -313,7 +313,10 @@ Partial Public Class Form1
         Catch ex As Exception
         End Try
         starBlock = blok
-        НомОпоры.Text = CStr(CInt(НомОпоры.Text) + 1)
+        Try
+            НомОпоры.Text = CStr(CInt(НомОпоры.Text) + 1)
+        Catch ex As Exception
+        End Try
     End Sub
 
     ' The older pole blocks are drawn by the same routine on every CAD program.
