@@ -452,6 +452,8 @@ Namespace TELREVAN.CadStub
                 Select Case name
                     Case "InsertionPoint", "TextAlignmentPoint", "Center", "Coordinates"
                         CallByName(ent, name, CallType.Let, If(value = "", New Double() {}, CadDocument.Point(value)))
+                    Case "Height", "Width", "Rotation", "Radius", "StartAngle", "EndAngle", "MajorRadius", "MinorRadius", "ImageHeight"
+                        CallByName(ent, name, CallType.Let, Double.Parse(value, CultureInfo.InvariantCulture))
                     Case Else
                         CallByName(ent, name, CallType.Let, value)
                 End Select
