@@ -111,15 +111,17 @@ Partial Public Class Профиль_земля
     ''' <summary>
     ''' "Построить профиль": the linked crossing's profile is created, as ПрофильГНБ_корректировка
     ''' creates it, from the ground marks of the table (row 2, start and end), a mark still being
-    ''' typed among them.
+    ''' typed among them; when nothing is built, the crossing stays linked.
     ''' </summary>
     Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
         DataGridView3.EndEdit()
+        Dim gnb As ПрофильГНБ_корректировка = ПрофильГНБ_корректировка, link As String = gnb.GNBHandle
         ПрофильГНБ_корректировка.TextBox4.Text = CStr(DataGridView3.Item(1, 2).Value)
         ПрофильГНБ_корректировка.TextBox7.Text = CStr(DataGridView3.Item(2, 2).Value)
         ПрофильГНБ_корректировка.GNBHandle = ""
         ПрофильГНБ_корректировка.Show()
         ПрофильГНБ_корректировка.Button1.PerformClick()
+        If Not gnb.IsDisposed Then gnb.GNBHandle = link
     End Sub
 
     Private Sub Профиль_земля_Load(sender As Object, e As EventArgs) Handles Me.Load
