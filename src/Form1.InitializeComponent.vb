@@ -1212,6 +1212,7 @@ Partial Public Class Form1
         Me.Label45.Text = "Угол установки:"
         Me.Button15.Name = "Button15"
         Me.Button15.Text = "Применить"
+        Me.Button15.Visible = False
         Me.ComboBox21.Name = "ComboBox21"
         Me.ComboBox21.Items.AddRange(New Object() {"По умолчанию", "Влево", "Вправо", "По оси дороги"})
         Me.TableLayoutPanel30.Name = "TableLayoutPanel30"
