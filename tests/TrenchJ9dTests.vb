@@ -1,18 +1,23 @@
 ' J9: the trench editor on the shipped older catalogue (Database1.sdf): its positions read as the
-' editor's readers expect them.
+' editor's readers expect them, and its grids take what the user types as their siblings do.
 Public Class TrenchJ9dTests
-    <Fact>
-    Public Sub ShippedCouplingPositionShowsItsInformation()
+    Private Shared Function Редактор() As TELREVAN.Редактор_траншеи
         Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_j9d_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(work)
         File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchJ9dTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
         AppDomain.CurrentDomain.SetData("DataDirectory", work)
         TELREVAN.My.MyProject.Forms.Кабель_основная = Nothing
         Dim ds = TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1
+        Call New TELREVAN.Database1DataSet1TableAdapters.КабельTableAdapter().Fill(ds.Кабель)
         Call New TELREVAN.Database1DataSet1TableAdapters.Каталог_для_КЛTableAdapter().Fill(ds.Каталог_для_КЛ)
         Call New TELREVAN.Database1DataSet1TableAdapters.ТраншеяTableAdapter().Fill(ds.Траншея)
+        TELREVAN.My.MyProject.Forms.Редактор_траншеи = Nothing
+        Return TELREVAN.My.MyProject.Forms.Редактор_траншеи
+    End Function
 
-        Dim f = TELREVAN.My.MyProject.Forms.Редактор_траншеи
+    <Fact>
+    Public Sub ShippedCouplingPositionShowsItsInformation()
+        Dim f = Редактор()
         Try
             f.Show()
             f.TabControl1.SelectedIndex = 3
@@ -23,6 +28,31 @@ Public Class TrenchJ9dTests
             Assert.True(info.Visible)
             Assert.Equal({"Песок", "Слой"}, {info.DataGridView1.Item(1, 0).Value, info.DataGridView1.Item(1, 2).Value})
             info.Close()
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CrossingGridTakesOnlyNumbers()
+        Dim f = Редактор()
+        Dim ds = TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1
+        Dim t = ds.Tables("Траншея").NewRow()
+        t(0) = 20 : t(1) = "К-1" : t(2) = "Коммуникация" : t(3) = "" : t(5) = ""
+        ds.Tables("Траншея").Rows.Add(t)
+        Try
+            f.Show()
+            f.TabControl1.SelectedIndex = 1
+            f.ComboBox1T.SelectedItem = "К-1"
+            f.Button5T.PerformClick()
+            f.ComboBox4T.SelectedItem = "АПвБП 4х120 ЗаводКаб"
+            f.TextBox4T.Text = "2"
+            f.Button7T.PerformClick()
+            ' The cable count typed with a letter in the communications crossing's section grid.
+            f.DataGridView1T.CurrentCell = f.DataGridView1T.Item(3, 0)
+            f.DataGridView1T.BeginEdit(True)
+            f.DataGridView1T.EditingControl.Text = "3x"
+            Assert.Equal("3", f.DataGridView1T.EditingControl.Text)
         Finally
             f.Close()
         End Try
