@@ -257,6 +257,29 @@ Partial Public Class Редактор_траншеи
         ПоказатьДобавить(1)
     End Sub
 
+    ''' <summary>
+    ''' Флажки (столбцы 2 и 8) и раздел (столбец 12) итоговой спецификации - в поля 1, 7 и 9 записи
+    ''' позиции ее участка (столбец 0), как у пересечений; эти поля правка участка сохраняет.
+    ''' </summary>
+    Private Sub DataGridView2_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellValueChanged
+        If MOZHNOIZM <> 1 Or e.RowIndex < 0 Or (e.ColumnIndex <> 2 And e.ColumnIndex <> 8 And e.ColumnIndex <> 12) Then Exit Sub
+        Try
+            Dim участок As String = CStr(DataGridView2.Item(0, e.RowIndex).Value)
+            Dim поз As Integer = 0
+            For i = 0 To e.RowIndex - 1
+                If CStr(DataGridView2.Item(0, i).Value) = участок Then поз += 1
+            Next
+            Dim записи() As String = CStr(Baza(CInt(участок) - 1, 6)).Split("^"c)
+            Dim п() As String = записи(поз).Split("*"c)
+            п(1) = If(CBool(DataGridView2.Item(2, e.RowIndex).Value), "1", "0")
+            п(7) = If(CBool(DataGridView2.Item(8, e.RowIndex).Value), "1", "0")
+            п(9) = CStr(DataGridView2.Item(12, e.RowIndex).Value)
+            записи(поз) = String.Join("*", п)
+            Baza(CInt(участок) - 1, 6) = String.Join("^", записи)
+        Catch ex As Exception
+        End Try
+    End Sub
+
     ''' <summary>Окно выбора позиции каталога; эта форма ждет его закрытия.</summary>
     Private Sub ПоказатьДобавить(вариант As Integer)
         Добавить_КЛ.Show()

@@ -57,4 +57,23 @@ Public Class TrenchJ9dTests
             f.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub OpenTrenchPositionLeftOutOfProjectIsSavedSo()
+        Dim f = Редактор()
+        Dim t = TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1.Tables("Траншея").NewRow()
+        t(0) = 21 : t(1) = "Т-1" : t(2) = "Открытая траншея" : t(5) = ""
+        t(3) = "0@1@1@0@@АПвБП 4х120 ЗаводКаб*1*0,001*1*шт.**Прокладка кабеля в траншее*1*Кабель*"
+        t.Table.Rows.Add(t)
+        Try
+            f.Show()
+            f.ComboBox1.SelectedItem = "Т-1"
+            ' "в проект" of the cable unticked in the trench's final specification, then saved.
+            f.DataGridView2.Item(2, 0).Value = False
+            f.Button2.PerformClick()
+            Assert.Equal("АПвБП 4х120 ЗаводКаб*0*0,001*1*шт.**Прокладка кабеля в траншее*1*Кабель*", t(3).ToString.Split("@"c)(5))
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
