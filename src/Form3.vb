@@ -7,7 +7,7 @@ Partial Public Class Редактор_БАЗЫ
     Inherits System.Windows.Forms.Form
 
     Private Const TopMostMsg As Integer = &H1000&
-    Dim rng As Random
+    Dim rng As New Random
 
     Friend WithEvents ComboBox24 As System.Windows.Forms.ComboBox
     Friend WithEvents ToolStripTextBox1 As System.Windows.Forms.ToolStripTextBox
