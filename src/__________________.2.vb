@@ -263,7 +263,7 @@ Public Class Электрика_добавить
             ' The placeholder "Участок №1" goes before (ComboBox2 = 0) or after the chosen item.
             ' The real number is set by the renumbering at the end.
             Try
-                If Электрика.DataGridView10.RowCount = 0 Then
+                If If(Электрика.TabControl1.SelectedIndex = 0, Электрика.DataGridView10, Электрика.DataGridView101).RowCount = 0 Then
                     ' это определено как удобно для нас, первый сегмент начинается с нуля
                     If Электрика.DataGridView1.RowCount = 0 Then
                         ' First segment of an empty design: it becomes row 0 whatever was
@@ -298,11 +298,11 @@ Public Class Электрика_добавить
             Catch ex As Exception
             End Try
 
-            ' The route grid is DataGridView1 when DataGridView10 is empty (tab 0 is forced) or
+            ' The route grid is DataGridView1 when the active tab lists no line (tab 0 is forced) or
             ' tab 0 is active; otherwise it is DataGridView11. Each DataGridView100 insert mirrors
             ' the route-grid insert on the same side.
             Try
-                If Электрика.DataGridView10.RowCount = 0 Then
+                If If(Электрика.TabControl1.SelectedIndex = 0, Электрика.DataGridView10, Электрика.DataGridView101).RowCount = 0 Then
                     Электрика.TabControl1.SelectedIndex = 0
                     If Электрика.DataGridView1.RowCount = 0 Then
                         linia = 0
@@ -570,8 +570,8 @@ Public Class Электрика_добавить
                     Электрика.DataGridView11.Item(0, IND).Tag = LINIA100
                     Try
                         Dim STROKA As Integer = LINIA100 + 1
-                        For f As Integer = LINIA100 + 1 To Электрика.DataGridView1.RowCount - 1
-                            Электрика.DataGridView1.Item(0, f).Tag = STROKA
+                        For f As Integer = LINIA100 + 1 To Электрика.DataGridView11.RowCount - 1
+                            Электрика.DataGridView11.Item(0, f).Tag = STROKA
                             STROKA = STROKA + 1
                         Next
                     Catch ex As Exception
