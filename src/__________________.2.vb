@@ -287,10 +287,10 @@ Public Class Электрика_добавить
             Catch ex As Exception
             End Try
 
-            ' For a new design the route grid starts hidden. It is shown here, and the line name
-            ' "Новая линия!" is added to Электрика.ComboBox1.
+            ' For a new design (the active tab lists no line) the route grid starts hidden. It is shown
+            ' here, and the line name "Новая линия!" is added to Электрика.ComboBox1.
             Try
-                If Электрика.DataGridView1.Visible = False Then
+                If Электрика.DataGridView1.Visible = False And If(Электрика.TabControl1.SelectedIndex = 0, Электрика.DataGridView10, Электрика.DataGridView101).RowCount = 0 Then
                     Электрика.ComboBox1.Items.Add("Новая линия!")
                     Электрика.ComboBox1.Text = "Новая линия!"
                     Электрика.DataGridView1.Visible = True

@@ -47,6 +47,7 @@ Public Class ElectricsJ12dTests
                 d.Button2.PerformClick()
             End Using
             Assert.Equal(1, el.TabControl1.SelectedIndex)
+            Assert.DoesNotContain("Новая линия!", el.ComboBox1.Items.Cast(Of String))
             Assert.Equal({"N-1", "Участок №1", "N-2", "N-3"}, Enumerable.Range(0, el.DataGridView11.RowCount).Select(Function(r) CStr(el.DataGridView11.Item(0, r).Value)).ToArray)
             ' At the source: (50 + 10) kW / (√3 · 10 kV) = 3,46 A.
             Assert.Equal(Format(3.46, "0.00"), el.DataGridView11.Item(11, 0).Value)
