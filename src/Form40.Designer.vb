@@ -114,6 +114,7 @@ Partial Public Class Form40
         Me.ToolStripButton7.Text = "Печать в PDF"
         Me.ToolStripButton8.Name = "ToolStripButton8"
         Me.ToolStripButton8.Text = "Стоп"
+        Me.ToolStripButton8.Visible = False
         Me.ToolStripButton9.Name = "ToolStripButton9"
         Me.ToolStripButton9.Text = "Штамп листа"
         Me.ToolStripButton10.Name = "ToolStripButton10"

@@ -410,9 +410,9 @@ Partial Public Class Печать
                                                     ' frame width and item 2 its height. For a "3.
                                                     ' Спецификация" frame the sheet number is in
                                                     ' attribute 29; for every other frame it is in
-                                                    ' attribute 5.
+                                                    ' attribute 26, where the stamp editor writes it.
                                                     If defineps(4).value <> "3. Спецификация" Then
-                                                        ProjAtribut = sArray(5).Textstring
+                                                        ProjAtribut = sArray(26).Textstring
                                                     Else
                                                         ProjAtribut = sArray(29).Textstring
                                                     End If
