@@ -83,9 +83,9 @@ Partial Class Первоначальная_настройки
                                 Else
                                     Первоначальная_База.DataGridView5.Item(27, j).Value = "1"
                                 End If
-                                Первоначальная_База.DataGridView5.Item(28, j).Value = Первоначальная_База.DataGridView51.Item(28, n).Value
-                                Первоначальная_База.DataGridView5.Item(29, j).Value = Первоначальная_База.DataGridView51.Item(29, n).Value
-                                Первоначальная_База.DataGridView5.Item(30, j).Value = Первоначальная_База.DataGridView51.Item(30, n).Value
+                                Первоначальная_База.DataGridView5.Item(28, j).Value = ""
+                                Первоначальная_База.DataGridView5.Item(29, j).Value = ""
+                                Первоначальная_База.DataGridView5.Item(30, j).Value = ""
                                 Первоначальная_База.DataGridView5.Item(31, j).Value = ""
                                 Первоначальная_База.DataGridView5.Item(32, j).Value = ""
                                 Первоначальная_База.DataGridView5.Item(33, j).Value = ""
@@ -114,8 +114,8 @@ Partial Class Первоначальная_настройки
                             row(3) = Первоначальная_База.DataGridView51.Item(3, n).Value
                             row(4) = Первоначальная_База.DataGridView51.Item(4, n).Value
                             row(5) = Первоначальная_База.DataGridView51.Item(5, n).Value
-                            ' Column 6 and columns 31 to 34 are left empty on both updated and
-                            ' added wires.
+                            ' Column 6 and columns 28 to 34, which an .sdf wire table doesn't
+                            ' hold, are left empty on both updated and added wires.
                             row(6) = ""
                             row(7) = Первоначальная_База.DataGridView51.Item(7, n).Value
                             row(8) = Первоначальная_База.DataGridView51.Item(8, n).Value
@@ -139,9 +139,9 @@ Partial Class Первоначальная_настройки
                             row(26) = Первоначальная_База.DataGridView51.Item(26, n).Value
                             ' An added wire gets status "2", whatever the working-copy status was.
                             row(27) = "2"
-                            row(28) = Первоначальная_База.DataGridView51.Item(28, n).Value
-                            row(29) = Первоначальная_База.DataGridView51.Item(29, n).Value
-                            row(30) = Первоначальная_База.DataGridView51.Item(30, n).Value
+                            row(28) = ""
+                            row(29) = ""
+                            row(30) = ""
                             row(31) = ""
                             row(32) = ""
                             row(33) = ""
@@ -188,9 +188,9 @@ Partial Class Первоначальная_настройки
                                 End If
                                 Первоначальная_База.DataGridView1.Item(6, j).Value = Первоначальная_База.DataGridView11.Item(6, n).Value
                                 Первоначальная_База.DataGridView1.Item(7, j).Value = Первоначальная_База.DataGridView11.Item(7, n).Value
-                                Первоначальная_База.DataGridView1.Item(8, j).Value = Первоначальная_База.DataGridView11.Item(8, n).Value
-                                Первоначальная_База.DataGridView1.Item(9, j).Value = Первоначальная_База.DataGridView11.Item(9, n).Value
-                                Первоначальная_База.DataGridView1.Item(DISTANCE, j).Value = Первоначальная_База.DataGridView11.Item(DISTANCE, n).Value
+                                Первоначальная_База.DataGridView1.Item(8, j).Value = ""
+                                Первоначальная_База.DataGridView1.Item(9, j).Value = ""
+                                Первоначальная_База.DataGridView1.Item(DISTANCE, j).Value = ""
                                 Первоначальная_База.DataGridView1.Item(11, j).Value = Первоначальная_База.DataGridView11.Item(1, n).Value
                                 Первоначальная_База.DataGridView1.Item(12, j).Value = ""
                                 Первоначальная_База.DataGridView1.Item(13, j).Value = ""
@@ -279,10 +279,10 @@ Partial Class Первоначальная_настройки
                             row(5) = "2"
                             row(6) = Первоначальная_База.DataGridView11.Item(6, n).Value
                             row(7) = Первоначальная_База.DataGridView11.Item(7, n).Value
-                            row(8) = Первоначальная_База.DataGridView11.Item(8, n).Value
-                            row(9) = Первоначальная_База.DataGridView11.Item(9, n).Value
-                            row(DISTANCE) = Первоначальная_База.DataGridView11.Item(DISTANCE, n).Value
-                            row(11) = Первоначальная_База.DataGridView11.Item(11, n).Value
+                            row(8) = ""
+                            row(9) = ""
+                            row(DISTANCE) = ""
+                            row(11) = ""
                             row(12) = ""
                             row(13) = ""
                             row(14) = ""
@@ -383,11 +383,11 @@ Partial Class Первоначальная_настройки
                                 Else
                                     Первоначальная_База.DataGridView3.Item(25, j).Value = "1"
                                 End If
-                                Первоначальная_База.DataGridView3.Item(26, j).Value = Первоначальная_База.DataGridView31.Item(26, n).Value
-                                Первоначальная_База.DataGridView3.Item(27, j).Value = Первоначальная_База.DataGridView31.Item(27, n).Value
-                                Первоначальная_База.DataGridView3.Item(28, j).Value = Первоначальная_База.DataGridView31.Item(28, n).Value
-                                Первоначальная_База.DataGridView3.Item(29, j).Value = Первоначальная_База.DataGridView31.Item(29, n).Value
-                                Первоначальная_База.DataGridView3.Item(30, j).Value = Первоначальная_База.DataGridView31.Item(30, n).Value
+                                Первоначальная_База.DataGridView3.Item(26, j).Value = ""
+                                Первоначальная_База.DataGridView3.Item(27, j).Value = ""
+                                Первоначальная_База.DataGridView3.Item(28, j).Value = ""
+                                Первоначальная_База.DataGridView3.Item(29, j).Value = ""
+                                Первоначальная_База.DataGridView3.Item(30, j).Value = ""
                                 Первоначальная_База.DataGridView3.Item(31, j).Value = ""
                                 Первоначальная_База.DataGridView3.Item(32, j).Value = ""
                                 IME = 1
@@ -429,11 +429,11 @@ Partial Class Первоначальная_настройки
                             row(24) = Первоначальная_База.DataGridView31.Item(24, n).Value
                             ' An added standard support always gets status "2".
                             row(25) = "2"
-                            row(26) = Первоначальная_База.DataGridView31.Item(26, n).Value
-                            row(27) = Первоначальная_База.DataGridView31.Item(27, n).Value
-                            row(28) = Первоначальная_База.DataGridView31.Item(28, n).Value
-                            row(29) = Первоначальная_База.DataGridView31.Item(29, n).Value
-                            row(30) = Первоначальная_База.DataGridView31.Item(30, n).Value
+                            row(26) = ""
+                            row(27) = ""
+                            row(28) = ""
+                            row(29) = ""
+                            row(30) = ""
                             row(31) = ""
                             row(32) = ""
                             ds.Rows.Add(row)
