@@ -10,7 +10,9 @@ Public Class Первоначальная_База
     ''' table, and builds them again when the grid is shown, so every later column would move left
     ''' by one while the code reads these grids by index: each field without a column gets one
     ''' after the field that comes before it in the table, as .NET makes it. A photo column left
-    ''' from a table bound before, whose field this table lacks or holds as text, goes.
+    ''' from a table bound before, whose field this table lacks or holds as text, goes; a column made
+    ''' here for a table bound before, which Mono keeps in front of the next table's, goes back after
+    ''' the field before it.
     ''' </summary>
     Friend Shared Sub СтолбцыНаМесто(grid As DataGridView)
         Dim table As DataTable = If(TryCast(grid.DataSource, DataTable), TryCast(grid.DataSource, DataView)?.Table)
@@ -25,7 +27,7 @@ Public Class Первоначальная_База
                 col.Name = c.ColumnName
                 col.DataPropertyName = c.ColumnName
                 col.HeaderText = c.ColumnName
-            ElseIf c.DataType IsNot GetType(Byte()) Then
+            ElseIf c.DataType IsNot GetType(Byte()) AndAlso (c.Ordinal = 0 OrElse col.Index > grid.Columns(table.Columns(c.Ordinal - 1).ColumnName).Index) Then
                 Continue For
             End If
             Dim place As Integer = If(c.Ordinal = 0, 0, grid.Columns(table.Columns(c.Ordinal - 1).ColumnName).Index + 1)

@@ -13,6 +13,20 @@ Public Class ImportJ17dSdfTests
                                                                   "SELECT (SELECT group_concat(Шифр || ' ' || Статус) FROM Проект WHERE Номер > 1) || ' | ' || (SELECT group_concat(TELREVAN || ' ' || [Марка провода] || ' ' || Статус) FROM Провод WHERE Номер > 1) || ' | ' || (SELECT group_concat(Имя || ' ' || Доп3) FROM Опора WHERE Номер > 4)"))
     End Sub
 
+    ' After an .sdf (with photo fields) and a .db, a third merge still finds each field of the
+    ' loaded grids at its index: a fitting marked new in that .db is added.
+    <Fact>
+    Public Sub ThirdMergeAfterSdfAndDbAddsNewFitting()
+        Assert.Equal("SO 999", Merge({"Database1.sdf", Path.Combine("База", "DatabaseLEPPRO.db"), Path.Combine("База", "DatabaseLEPPRO.db")}, "INSERT INTO Каталог (Номер, Позиция, Имя, ДОП2) VALUES (2, 'SO 999', 'Зажим', 'SO 999^Зажим^2')", "SELECT group_concat(Позиция) FROM Каталог WHERE Номер > 1"))
+    End Sub
+
+    ' A project the current catalogue holds, changed in an .sdf whose fields it leaves empty (NULL)
+    ' hold, is saved with the others.
+    <Fact>
+    Public Sub MatchedProjectWithEmptySdfFieldsIsSaved()
+        Assert.Equal("5", Merge({"Database1.sdf"}, "INSERT INTO Проект (Номер, Шифр, Тип, Напряжение, Тяжение, Доп1) VALUES (1, 'ВЛИ 0,4кВ СИП', 'СИП', 'ВЛ 0,4кВ', '5', '1')", "SELECT Тяжение FROM Проект WHERE Номер = 1"))
+    End Sub
+
     ''' <summary>Loads a copy of the shipped catalogue as the program's start does, then merges
     ''' copies of the shipped files <paramref name="files"/> one after another through the settings
     ''' window's button, the last one changed by <paramref name="change"/>, and returns what
