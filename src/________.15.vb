@@ -264,6 +264,7 @@ Partial Public Class Редактор
                     xdata = block.GetDynamicBlockProperties()
 
                     Try
+                        If DataGridView1.Item(0, j11).Tag = "Блок_ЛЭП_ПРО_Опора2023" Then SOHRANENIE2023(j11, block) : Exit Try
                         Dim IZGEO As Integer = 0
 
 

@@ -265,6 +265,7 @@ Partial Public Class Редактор
                         Dim atributesnn = nn.GetAttributes
                         Dim dynam = nn.GetDynamicBlockProperties
                         Try
+                            If DataGridView1.Item(0, i).Tag = "Блок_ЛЭП_ПРО_Опора2023" Then SOHRANENIE2023(i, nn) : Exit Try
                             Dim iz As Integer = 0
                             Dim qzf As String = ""
                             Try

@@ -196,4 +196,32 @@ Partial Public Class Редактор
             End If
         Next
     End Sub
+
+    ''' <summary>
+    ''' Writes row i into a 2023 pole (Блок_ЛЭП_ПРО_Опора2023) as the load reads it back: its record
+    ''' (slot 501, as the specification window writes it) takes the prefix and number (fields 0 and 1,
+    ''' the prefix kept on a branch row "Отв. №"), the mark (2), the project (3), the line (10),
+    ''' columns 13, 18, 19, 21, 24 (fields 24, 7, 40, 16, 37) and the tags of columns 11, 13, 19
+    ''' (19, 18, 17); its labels the number (attributes 1 and 6) and the mark (0 and 5).
+    ''' </summary>
+    Public Sub SOHRANENIE2023(ByVal i As Integer, ByVal block As Object)
+        Dim g = DataGridView1
+        Form1.InfoBLOCK2023(block, 501)
+        If g(2, i).Value <> "Отв. №" Then Form1.masBLOCK2023(501, 0) = g(2, i).Value
+        Dim pola(,) As Integer = {{1, 3}, {2, 10}, {3, 8}, {10, 4}, {24, 13}, {7, 18}, {40, 19}, {16, 21}, {37, 24}}
+        For k = 0 To pola.GetUpperBound(0)
+            Form1.masBLOCK2023(501, pola(k, 0)) = CStr(g(pola(k, 1), i).Value)
+        Next
+        Form1.masBLOCK2023(501, 19) = g(11, i).Tag
+        Form1.masBLOCK2023(501, 18) = g(13, i).Tag
+        Form1.masBLOCK2023(501, 17) = g(19, i).Tag
+        Form1.SOHRAN2023(block, 501)
+        Dim attr = block.GetAttributes()
+        attr(1).TextString = Form1.masBLOCK2023(501, 0) & Form1.masBLOCK2023(501, 1)
+        attr(6).TextString = attr(1).TextString
+        attr(0).TextString = Form1.masBLOCK2023(501, 2)
+        attr(5).TextString = Form1.masBLOCK2023(501, 2)
+        Form1.VINOSKAOP(attr, block.GetDynamicBlockProperties())
+        block.Update()
+    End Sub
 End Class
