@@ -59,7 +59,19 @@ Partial Public Class Редактор
     ''' marks its row as changed, so "2. Только изменения" saves it.
     ''' </summary>
     Private Sub DataGridView1_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
-        IZMENENIE(e.RowIndex)
+        IZMENENO(e.RowIndex)
+    End Sub
+
+    ''' <summary>
+    ''' IZMENENIE reads an older pole's labels; a 2023 pole (Блок_ЛЭП_ПРО_Опора2023), whose data
+    ''' stands in its record, is marked changed (column 3 yellow, a green one stays) as it is edited.
+    ''' </summary>
+    Private Sub IZMENENO(ByVal i As Integer)
+        If DataGridView1(0, i).Tag <> "Блок_ЛЭП_ПРО_Опора2023" Then
+            IZMENENIE(i)
+        ElseIf DataGridView1(3, i).Style.BackColor <> Color.Green Then
+            DataGridView1(3, i).Style.BackColor = Color.Yellow
+        End If
     End Sub
 
     ''' <summary>
@@ -67,7 +79,7 @@ Partial Public Class Редактор
     ''' window or "Применить к опорам" writes into a row mark it as changed in the same way.
     ''' </summary>
     Private Sub DataGridView1_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
-        If koff = 0 And e.RowIndex >= 0 And (e.ColumnIndex = 18 Or e.ColumnIndex = 19 Or e.ColumnIndex = 21) Then IZMENENIE(e.RowIndex)
+        If koff = 0 And e.RowIndex >= 0 And (e.ColumnIndex = 18 Or e.ColumnIndex = 19 Or e.ColumnIndex = 21) Then IZMENENO(e.RowIndex)
     End Sub
 
     ''' <summary>
