@@ -40,7 +40,7 @@ Partial Public Class Form1
             FilterType(0) = 0
             FilterData(0) = "insert"
             FilterType(1) = 2
-            FilterData(1) = "Блок_Опора_Talrivio,`*U*"
+            FilterData(1) = "Блок_Опора_Talrivio,Блок_Опора_Нилед,`*U*"
 
             ssobj = Activdoc.SelectionSets.Add("Sokol750")
 
@@ -60,7 +60,7 @@ Partial Public Class Form1
             Else
                 For Each v In ssobj
                     If v.ObjectName = "AcDbBlockReference" Then
-                        If v.EffectiveName = "Блок_Опора_Talrivio" Then
+                        If v.EffectiveName = "Блок_Опора_Talrivio" Or v.EffectiveName = "Блок_Опора_Нилед" Then
                             ' Skip the chosen pole itself.
                             If BlockPAM.Handle <> v.Handle Then
                                 Dim ATR = v.GetAttributes
