@@ -152,6 +152,23 @@ Public Class Освещение_ведомость
     End Sub
 
     ''' <summary>
+    ''' Totals one pole's matches: a fitting found again adds its count to the first entry of its
+    ''' name, so it is written once as "name - N шт.". Returns the number of entries left.
+    ''' </summary>
+    Private Shared Function Итог(spisok(,) As Object, ijk As Integer) As Integer
+        Dim n = 0
+        For p = 0 To ijk - 1
+            Dim imya = spisok(p, 0), k = spisok(p, 1), q = 0
+            Do While q < n AndAlso spisok(q, 0) <> imya
+                q = q + 1
+            Loop
+            If q = n Then spisok(n, 0) = imya : spisok(n, 1) = 0 : n = n + 1
+            spisok(q, 1) = spisok(q, 1) + k
+        Next
+        Return n
+    End Function
+
+    ''' <summary>
     ''' Builds the Word schedule. OSVFUN 2 uses the pole and foundation layout template with one
     ''' fittings column; OSVFUN 1 uses the lighting template with four. Any other value does nothing
     ''' after the confirmation. Exceptions not caught inside end in the outer Catch without a
@@ -250,7 +267,7 @@ Public Class Освещение_ведомость
                         vWrdTable.Cell(i + index, 5).Range.Text = DataGridView3.Item(9, i).Value
                         Try
                             ' There is room for 101 matches in this cell. Each match takes a new
-                            ' row, so a fitting found twice is listed on two lines. Any exception
+                            ' row; Итог then totals a fitting found twice into one line. Any exception
                             ' in this block, including more than 101 matches, leaves this cell of
                             ' the Word row as the template had it.
                             Dim spisok(100, 1)
@@ -315,6 +332,7 @@ Public Class Освещение_ведомость
                                 End If
                             Next
                             ' When no ticked fitting is found on this pole, the cell gets "-".
+                            ijk = Итог(spisok, ijk)
                             If ijk = 0 Then
                                 vWrdTable.Cell(i + index, 6).Range.Text = "-"
                             Else
@@ -496,6 +514,7 @@ Public Class Освещение_ведомость
                                     End If
                                 End If
                             Next
+                            ijk = Итог(spisok3, ijk)
                             If ijk = 0 Then
                                 vWrdTable.Cell(i + index, 2).Range.Text = "-"
                             Else
@@ -568,6 +587,7 @@ Public Class Освещение_ведомость
                                     End If
                                 End If
                             Next
+                            ijk = Итог(spisok2, ijk)
                             If ijk = 0 Then
                                 vWrdTable.Cell(i + index, 3).Range.Text = "-"
                             Else
@@ -640,6 +660,7 @@ Public Class Освещение_ведомость
                                     End If
                                 End If
                             Next
+                            ijk = Итог(spisok1, ijk)
                             If ijk = 0 Then
                                 vWrdTable.Cell(i + index, 4).Range.Text = "-"
                             Else
@@ -712,6 +733,7 @@ Public Class Освещение_ведомость
                                     End If
                                 End If
                             Next
+                            ijk = Итог(spisok4, ijk)
                             If ijk = 0 Then
                                 vWrdTable.Cell(i + index, 5).Range.Text = "-"
                             Else
