@@ -623,8 +623,12 @@ Partial Public Class Form1
 #End Region
 
 #Region "Выбор"
-    ''' <summary>Chooses the line by name: its layer goes to TextBox6 and its name to ComboBox6.</summary>
+    ''' <summary>
+    ''' Chooses the line by name: its saved parameters are loaded into the window as the line name
+    ''' box's menu loads them; its layer goes to TextBox6 and its name to ComboBox6.
+    ''' </summary>
     Public Sub LINVIBOR(ByVal imya As String)
+        ContextMenuStrip100_Click(ContextMenuStrip100, New ToolStripItemClickedEventArgs(New ToolStripMenuItem(imya)))
         Try
             TextBox6.Text = imya
             If ComboBox6.Items.Contains(imya) Then ComboBox6.Text = imya

@@ -43,9 +43,9 @@ Public Class LineBranchTests
     End Sub
 
     ' "Продолжить ВЛ", on a line of each generation: Esc at the pole pick gives the window back
-    ' with the drawing unchanged; the line saved (its record, as "Сохранить" writes it) and its
-    ' last pole picked, the line goes on from it to the points picked, numbered after it, with no
-    ' second pole on the picked one.
+    ' with the drawing unchanged; the line saved (its record as "Сохранить" writes it, with the
+    ' pole kind in a tenth field) and its last pole picked, the line goes on from it to the points
+    ' picked, numbered after it, with no second pole on the picked one.
     <Fact>
     Public Sub LineContinuesFromItsLastPole()
         For Each block2023 In {0, 1}
@@ -56,7 +56,7 @@ Public Class LineBranchTests
                     MainWindowTests.WithPicks({""}, Sub() knopka.PerformClick())
                     Assert.True(main.Visible)
                     Assert.Equal(3, Poles(doc).Count)
-                    doc.SummaryInfo.AddCustomInfo("Построение_TALRIVIO", "ВЛИ 0,4кВ СИП^VL1^^N-^СИП-2 3х35+1х54,6^0*40*40*40*40*40*40*40*40*40*40*40*20*0*40^П1@0@0@ОП@@@@ВЛИ 0,4кВ СИП#УП1@30@0@ОУП@@@@ВЛИ 0,4кВ СИП#УА1@90@0@ОУА@@@@ВЛИ 0,4кВ СИП#А1@0@0@ОА@@@@ВЛИ 0,4кВ СИП^0*0*0**00*трос^" & block2023 & "*****")
+                    doc.SummaryInfo.AddCustomInfo("Построение_TALRIVIO", "ВЛИ 0,4кВ СИП^VL1^^N-^СИП-2 3х35+1х54,6^0*40*40*40*40*40*40*40*40*40*40*40*20*0*40^П1@0@0@ОП@@@@ВЛИ 0,4кВ СИП#УП1@30@0@ОУП@@@@ВЛИ 0,4кВ СИП#УА1@90@0@ОУА@@@@ВЛИ 0,4кВ СИП#А1@0@0@ОА@@@@ВЛИ 0,4кВ СИП^0*0*0**00*трос^2*****^" & block2023)
                     MainWindowTests.WithPicks({last.Handle, "300,150", "400,150", ""}, Sub() knopka.PerformClick())
                     Assert.Equal({"N-1 0,0", "N-2 100,0", "N-3 200,100", "N-4 300,150", "N-5 400,150"}, Opory(Poles(doc)))
                 End Sub)
