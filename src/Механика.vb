@@ -263,7 +263,7 @@ Public Class Механика
     ''' <summary>
     ''' Reads the line of layer ComboBox11: a pole column per block in drawing order (number
     ''' ОПОРА6 as header, handle in the Tag of row 0, its catalogue project in row 2 and type ОПОРА5 in row 3, "А" in row 4 for an
-    ''' anchor pole), the span between two poles in row 8, and the wires of the first pole (ОПОРА3, "х(марка)") in DataGridView8,
+    ''' anchor pole, its first post in row 14 and that post's height (Hст, m) in row 6), the span between two poles in row 8, and the wires of the first pole (ОПОРА3, "х(марка)") in DataGridView8,
     ''' 8P and 81, with their catalogue data (Первоначальная_База.DataGridView5) in MASPROVODP.
     ''' </summary>
     Private Sub ComboBox11_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox11.SelectedIndexChanged
@@ -320,6 +320,12 @@ Public Class Механика
                     grid.Item(c, 2).Value = ПРОЕКТ_ОПОРЫ(nt(1))
                     grid.Item(c, 3).Value = nt(1)
                     grid.Item(c, 4).Value = If(АНКЕРНАЯ(nt(1)), "А", "")
+                    For Each r As DataGridViewRow In Первоначальная_База.DataGridView3.Rows
+                        If "" & r.Cells(1).Value <> nt(1) Then Continue For
+                        grid.Item(c, 14).Value = ("" & r.Cells(4).Value).Split("^"c)(0).Replace("*", " ")
+                        grid.Item(c, 6).Value = CStr(ЧИСЛО(("" & r.Cells(6).Value).Split("^"c)(0)) / 1000)
+                        Exit For
+                    Next
                     If c > 1 Then grid.Item(c - 1, 8).Value = Format(Math.Sqrt((p(0) - p0(0)) ^ 2 + (p(1) - p0(1)) ^ 2), "0.00")
                 Next
                 p0 = p
@@ -573,11 +579,6 @@ Public Class Механика
             PROVOD1 = "" & DataGridView1P.Item(stolbec, 5).Tag : PROVOD2 = ""
             Dim f As New Механика_провода
             f.PROV = If(sender Is PictureBox1 Or sender Is PictureBox10, 1, 2)
-            For jj As Integer = 0 To DataGridView8.RowCount - 1
-                Dim name As String = DataGridView8(1, jj).Value + " - №" + CStr(jj + 1)
-                CType(f.DataGridView50.Columns(3), DataGridViewComboBoxColumn).Items.Add(name)
-                CType(f.DataGridView51.Columns(0), DataGridViewComboBoxColumn).Items.Add(name)
-            Next
             f.ShowDialog(Me)
         Catch ex As Exception
         End Try
