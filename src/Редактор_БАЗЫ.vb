@@ -26,6 +26,24 @@ Partial Public Class Редактор_БАЗЫ
 
     Private Shared ReadOnly ПустоеИзображение As New Bitmap(1, 1)
 
+    ' A second load clears the form and builds it again; the grids it drops no longer have the
+    ' formatting below, and Mono would still paint them, fail on their DBNull marks and end the program.
+    Private Sub Редактор_ControlRemoved(sender As Object, e As ControlEventArgs) Handles Me.ControlRemoved
+        e.Control.Dispose()
+    End Sub
+
+    ' Under Mono the working grids of the rebuilt form show their rows with empty fields, which the
+    ' comparison then reads, until they are bound again as the form is shown, before they are filled.
+    Private Sub Редактор_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Not Visible Then Exit Sub
+        For Each grid In {DataGridView1, DataGridView2, DataGridView3, DataGridView4, DataGridView5}
+            Dim bs As BindingSource = grid.DataSource
+            If bs.Count > 0 Then Continue For
+            grid.DataSource = Nothing
+            grid.DataSource = bs
+        Next
+    End Sub
+
     ''' <summary>
     ''' An image cell holding DBNull (an empty photo, or the add mark the comparison hides) shows
     ''' nothing: Mono would convert DBNull to an image, fail and stop painting the window.
