@@ -18,11 +18,12 @@ Partial Public Class Кабель_редактор
     End Sub
 
     ''' <summary>
-    ''' A right click opens the menu that CellMouseDown gave the cell, as the Windows grid does;
-    ''' Mono's grid never opens a cell's own menu.
+    ''' A right click opens the menu that CellMouseDown gave the cell, or else its column's (the
+    ''' tick column's row marking, the installed length's clearing), as the Windows grid does;
+    ''' Mono's grid opens neither.
     ''' </summary>
     Private Sub DataGridView1_CellMouseUp(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseUp
-        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then DataGridView1(e.ColumnIndex, e.RowIndex).ContextMenuStrip?.Show(Cursor.Position)
+        If e.Button = MouseButtons.Right AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then DataGridView1(e.ColumnIndex, e.RowIndex).GetInheritedContextMenuStrip(e.RowIndex)?.Show(Cursor.Position)
     End Sub
 
     ''' <summary>

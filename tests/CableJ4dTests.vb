@@ -1,0 +1,25 @@
+Imports System.Reflection
+
+' J5, the cable route editor's table: a right click on the tick column opens that column's menu
+' (its own, as the first commit gives it), whose "1. Выбрать ВСЕ" ticks every row shown.
+Public Class CableJ4dEditorColumnMenuTests
+    <Fact>
+    Public Sub TickColumnMenuTicksAllRows()
+        Dim ed = TELREVAN.My.MyProject.Forms.Кабель_редактор
+        Try
+            ed.Show()
+            Dim g As DataGridView = ed.DataGridView1
+            g.RowCount = 2
+            g(6, 0).Value = "Кабельная линия" : g(6, 1).Value = "Муфта"
+            Dim right As New DataGridViewCellMouseEventArgs(1, 1, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+            For Each m In {"OnCellMouseDown", "OnCellMouseUp"}
+                GetType(DataGridView).GetMethod(m, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {right})
+            Next
+            Assert.True(ed.ContextMenuStrip7.Visible)
+            ed.ToolStripMenuItem7.PerformClick()
+            Assert.Equal({True, True}, {CBool(g(1, 0).Value), CBool(g(1, 1).Value)})
+        Finally
+            ed.Dispose()
+        End Try
+    End Sub
+End Class
