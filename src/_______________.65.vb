@@ -144,7 +144,7 @@ Partial Public Class Кабель_редактор
             Dim RowNum As Integer = grid.SelectedCells(0).OwningRow.Index
             Dim RowNumAdd As Integer = 1
             If RowNum = RowCount - 1 Then
-                Exit Sub
+                GoTo 101
             End If
             Dim ColNum As Integer = grid.SelectedCells(0).OwningColumn.Index
 
@@ -155,7 +155,7 @@ Partial Public Class Кабель_редактор
             While grid.Rows(RowNum + RowNumAdd).Visible = False Or grid.Rows(RowNum + RowNumAdd).Cells(1).Value = False
                 RowNumAdd = RowNumAdd + 1
                 If RowNum + RowNumAdd = RowCount - 1 Then
-                    Exit Sub
+                    GoTo 101
                 End If
             End While
 
@@ -191,7 +191,7 @@ Partial Public Class Кабель_редактор
             Dim RowNum As Integer = grid.SelectedCells(0).OwningRow.Index
             Dim RowNumAdd As Integer = 1
             If RowNum = 0 Then
-                Exit Sub
+                GoTo 101
             End If
             Dim ColNum As Integer = grid.SelectedCells(0).OwningColumn.Index
 
@@ -202,7 +202,7 @@ Partial Public Class Кабель_редактор
             While grid.Rows(RowNum - RowNumAdd).Visible = False Or grid.Rows(RowNum - RowNumAdd).Cells(1).Value = False
                 RowNumAdd = RowNumAdd + 1
                 If RowNum - RowNumAdd = 0 Then
-                    Exit Sub
+                    GoTo 101
                 End If
             End While
 

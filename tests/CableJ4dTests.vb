@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ' J5, the cable route editor's table: a right click on the tick column opens that column's menu
 ' (its own, as the first commit gives it), whose "1. Выбрать ВСЕ" ticks every row shown.
-Public Class CableJ4dEditorColumnMenuTests
+Public Class CableJ4dEditorTableTests
     <Fact>
     Public Sub TickColumnMenuTicksAllRows()
         Dim ed = TELREVAN.My.MyProject.Forms.Кабель_редактор
@@ -18,6 +18,29 @@ Public Class CableJ4dEditorColumnMenuTests
             Assert.True(ed.ContextMenuStrip7.Visible)
             ed.ToolStripMenuItem7.PerformClick()
             Assert.Equal({True, True}, {CBool(g(1, 0).Value), CBool(g(1, 1).Value)})
+        Finally
+            ed.Dispose()
+        End Try
+    End Sub
+
+    ' "Переместить строку ВНИЗ" on the last row has nowhere to move it; a value typed into the table
+    ' afterwards still marks its row changed (column 3 yellow), so "2. Только изменения" saves it.
+    <Fact>
+    Public Sub MoveDownOnLastRowStillMarksEdits()
+        Dim ed = TELREVAN.My.MyProject.Forms.Кабель_редактор
+        Try
+            ed.Show()
+            Dim g As DataGridView = ed.DataGridView1
+            ed.koff = 1
+            g.RowCount = 2
+            For r = 0 To 1
+                g(1, r).Value = True : g(6, r).Value = "Кабельная линия"
+            Next
+            ed.koff = 0
+            g.CurrentCell = g(2, 1)
+            ed.ToolStripButton9.PerformClick()
+            g(2, 1).Value = "Т"
+            Assert.Equal(System.Drawing.Color.Yellow, g(3, 1).Style.BackColor)
         Finally
             ed.Dispose()
         End Try
