@@ -238,11 +238,12 @@ Partial Public Class Корректировка_новая
     End Sub
 
     ''' <summary>
-    ''' The loads of the 2023 pole back into its record, as FunctionVOZDUH23 reads them: field 14
+    ''' The loads of the pole back into its record, as FunctionVOZDUH23 reads them: field 14
     ''' "P (phase);line" a row, field 15 the cos f, "^" between rows; rows without P are left out.
+    ''' The older pole keeps them in attributes 10 and 12, where the window reads them.
     ''' </summary>
     Private Sub DataGridView4_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView4.CellValueChanged
-        If koff <> 0 Or Form1.kolBLOK <> 1 Or Form1.koffBL <> 50 Then Exit Sub
+        If koff <> 0 Or Form1.kolBLOK <> 1 Or (Form1.koffBL <> 50 And Form1.koffBL <> 5) Then Exit Sub
         Try
             Dim moshnost As New List(Of String), kosinus As New List(Of String)
             For r As Integer = 0 To DataGridView4.RowCount - 1
@@ -253,6 +254,7 @@ Partial Public Class Корректировка_новая
             Next
             masBLOCK2023(Form1.kolBLOK, 14) = String.Join("^", moshnost)
             masBLOCK2023(Form1.kolBLOK, 15) = String.Join("^", kosinus)
+            If Form1.koffBL = 5 Then Form1.varAttributesBlPAM(DISTANCE).TextString = masBLOCK2023(Form1.kolBLOK, 14) : Form1.varAttributesBlPAM(12).TextString = masBLOCK2023(Form1.kolBLOK, 15) : Exit Sub
             SOHRAN2023(Form1.BlockPAM, Form1.kolBLOK)
         Catch ex As Exception
         End Try

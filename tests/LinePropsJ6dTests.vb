@@ -1,0 +1,35 @@
+' J6: the line properties of a pole of a line drawn from the start (the older pole, Блок_Опора_Нилед).
+Public Class LinePropsJ6dTests
+    Private Shared ReadOnly Papka As String = Path.GetDirectoryName(GetType(LinePropsJ6dTests).Assembly.Location)
+
+    ' A load typed in "Электрические параметры" reaches the pole's attributes 10 and 12, which the
+    ' window reads back ("P (phase);row" and the cos).
+    <Fact>
+    Public Sub LoadTypedReachesTheOlderPole()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(Papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.TextBox1.Text = "VL1" : main.ПрефОоры.Text = "N-" : main.НомОпоры.Text = "1"
+        main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+        main.UGOL = 1000 : main.RIS = 0
+        MainWindowTests.WithPicks({"100,0", "200,0", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
+        Dim opora As Object = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object).First(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.EffectiveName = "Блок_Опора_Нилед" AndAlso e.InsertionPoint(0) = 100)
+        Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+        k.Show()
+        main.Activdoc.SendCommand("_SELECT" & vbCr & "(handent """ & opora.Handle & """)" & vbCr)
+        main.Obhandle = ""
+        k.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k, {k, EventArgs.Empty})
+        k.DataGridView4(1, 0).Value = "3-ф."
+        k.DataGridView4(3, 0).Value = "0,9"
+        k.DataGridView4(2, 0).Value = "5"
+        Assert.Equal({"5 (3ф.);1", "0,9"}, {opora.GetAttributes()(10).TextString, opora.GetAttributes()(12).TextString})
+        k.Hide()
+    End Sub
+End Class
