@@ -244,6 +244,15 @@ Public Class Спецификация
                     Form1.svoistva(15) = oa
                 End If
                 If KofOB = 0 Then Form1.svoistva(25) = pr
+                If forma = 2 And Form1.koffBL = 5 Then
+                    ' The main window's older poles (Obhandle, "^" between them) keep them in their attributes too.
+                    For Each h As String In Form1.Obhandle.Split({"^"c}, StringSplitOptions.RemoveEmptyEntries)
+                        Dim a = Form1.Activdoc.HandleToObject(h).GetAttributes
+                        a(7).TextString = mp : a(17).TextString = mpg : a(16).TextString = mvn
+                        If KofDOP = 0 Then a(8).TextString = otv : a(9).TextString = oa
+                        If KofOB = 0 Then a(13).TextString = pr
+                    Next
+                End If
                 If forma = 20 Then
                     ' Each selected pole gets the specification, and its block keeps it.
                     Dim kn = Корректировка_новая

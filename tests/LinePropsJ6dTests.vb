@@ -1,11 +1,10 @@
-' J6: the line properties of a pole of a line drawn from the start (the older pole, Блок_Опора_Нилед).
+' J6: the line properties and the main window's "Корректировка" tab for a pole of a line drawn from
+' the start (the older pole, Блок_Опора_Нилед).
 Public Class LinePropsJ6dTests
     Private Shared ReadOnly Papka As String = Path.GetDirectoryName(GetType(LinePropsJ6dTests).Assembly.Location)
 
-    ' A load typed in "Электрические параметры" reaches the pole's attributes 10 and 12, which the
-    ' window reads back ("P (phase);row" and the cos).
-    <Fact>
-    Public Sub LoadTypedReachesTheOlderPole()
+    ' The start, the line 0,0 - 100,0 - 200,0 drawn, and its pole at 100,0 (N-2, П1).
+    Private Shared Function Narisovat(ByRef opora As Object) As TELREVAN.Form1
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Papka, "База")
         Dim start As New TELREVAN.Первоначальная()
@@ -20,7 +19,16 @@ Public Class LinePropsJ6dTests
         main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
         main.UGOL = 1000 : main.RIS = 0
         MainWindowTests.WithPicks({"100,0", "200,0", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
-        Dim opora As Object = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object).First(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.EffectiveName = "Блок_Опора_Нилед" AndAlso e.InsertionPoint(0) = 100)
+        opora = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object).First(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.EffectiveName = "Блок_Опора_Нилед" AndAlso e.InsertionPoint(0) = 100)
+        Return main
+    End Function
+
+    ' A load typed in "Электрические параметры" reaches the pole's attributes 10 and 12, which the
+    ' window reads back ("P (phase);row" and the cos).
+    <Fact>
+    Public Sub LoadTypedReachesTheOlderPole()
+        Dim opora As Object = Nothing
+        Dim main = Narisovat(opora)
         Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
         k.Show()
         main.Activdoc.SendCommand("_SELECT" & vbCr & "(handent """ & opora.Handle & """)" & vbCr)
@@ -31,5 +39,26 @@ Public Class LinePropsJ6dTests
         k.DataGridView4(2, 0).Value = "5"
         Assert.Equal({"5 (3ф.);1", "0,9"}, {opora.GetAttributes()(10).TextString, opora.GetAttributes()(12).TextString})
         k.Hide()
+    End Sub
+
+    ' The main window's "Спецификация" (.СО) for the pole shown on its "Корректировка" tab: a count
+    ' changed and saved reaches the pole's attribute 7.
+    <Fact>
+    Public Sub MainWindowSpecificationReachesThePole()
+        Dim opora As Object = Nothing
+        Dim main = Narisovat(opora)
+        main.TabControl1.SelectedIndex = 1 : main.Obhandle = ""
+        MainWindowTests.WithPicks({"PICKFIRST " & opora.Handle}, Sub() GetType(TELREVAN.Form1).GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {Nothing, EventArgs.Empty}))
+        Dim sohranit As New Timer With {.Interval = 300}
+        AddHandler sohranit.Tick, Sub()
+                                      Dim s = TELREVAN.My.MyProject.Forms.Спецификация
+                                      If Not s.Visible Then Exit Sub
+                                      sohranit.Stop()
+                                      s.DataGridView1(1, 1).Value = "3"
+                                      s.ToolStripButton1.PerformClick()
+                                  End Sub
+        sohranit.Start()
+        main.ToolStripButton24.PerformClick()
+        Assert.Equal("СВ95-3*НИЛЕД*1*шт.*SO 158 НИЛЕД*3*шт.", opora.GetAttributes()(7).TextString)
     End Sub
 End Class
