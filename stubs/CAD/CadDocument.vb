@@ -138,7 +138,7 @@ Namespace TELREVAN.CadStub
         ''' </summary>
         Public Sub SendCommand(command As String)
             Commands.Add(command.Replace(vbCr, "⏎").Replace(ChrW(27), "⎋"))
-            If command.StartsWith("_.MEASURE", StringComparison.OrdinalIgnoreCase) Then Measure(command.Split(vbCr(0)))
+            If command.StartsWith("_.MEASURE", StringComparison.OrdinalIgnoreCase) Then Measure(command)
             If command.StartsWith("_REVERSE", StringComparison.OrdinalIgnoreCase) Then Reverse(command)
             If Not command.StartsWith("_SELECT", StringComparison.OrdinalIgnoreCase) Then Return
             Dim picked = Text.RegularExpressions.Regex.Matches(command, "\(handent\s+""([^""]+)""\)").Cast(Of Text.RegularExpressions.Match).Select(Function(m) HandleToObject(m.Groups(1).Value)).ToArray
@@ -146,11 +146,13 @@ Namespace TELREVAN.CadStub
             _pickfirst.AddItems(picked)
         End Sub
 
-        ' _.MEASURE⏎(handent "h")⏎interval: a point object on the current layer at every interval along
-        ' the polyline from its start, its end left out, as the CAD command does.
-        Private Sub Measure(f As String())
-            Dim line As CadEntity = HandleToObject(Text.RegularExpressions.Regex.Match(f(1), "handent\s+""([^""]+)""").Groups(1).Value)
-            Dim pitch = Double.Parse(f(2), Globalization.CultureInfo.InvariantCulture)
+        ' _.MEASURE⏎(handent "h")⏎interval, or _.measure (handent "h")⏎_Y⏎interval⏎ (an answer that is no
+        ' length is asked again): a point object on the current layer at every interval along the
+        ' polyline from its start, its end left out, as the CAD command does.
+        Private Sub Measure(command As String)
+            Dim line As CadEntity = HandleToObject(Text.RegularExpressions.Regex.Match(command, "handent\s+""([^""]+)""").Groups(1).Value)
+            Dim pitch As Double
+            command.Split(vbCr(0)).First(Function(f) Double.TryParse(f, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, pitch))
             Dim count = CType(line.Coordinates, Double()).Length \ If(line.ObjectName = "AcDbPolyline", 2, 3)
             Dim walked = 0.0, nextAt = pitch
             For i = 1 To count - 1
