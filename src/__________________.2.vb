@@ -263,7 +263,7 @@ Public Class Электрика_добавить
             ' The placeholder "Участок №1" goes before (ComboBox2 = 0) or after the chosen item.
             ' The real number is set by the renumbering at the end.
             Try
-                If If(Электрика.TabControl1.SelectedIndex = 0, Электрика.DataGridView10, Электрика.DataGridView101).RowCount = 0 Then
+                If Электрика.DataGridView10.RowCount = 0 And (Электрика.TabControl1.SelectedIndex = 0 Or Электрика.DataGridView101.RowCount = 0) Then
                     ' это определено как удобно для нас, первый сегмент начинается с нуля
                     If Электрика.DataGridView1.RowCount = 0 Then
                         ' First segment of an empty design: it becomes row 0 whatever was
@@ -287,10 +287,10 @@ Public Class Электрика_добавить
             Catch ex As Exception
             End Try
 
-            ' For a new design (the active tab lists no line) the route grid starts hidden. It is shown
-            ' here, and the line name "Новая линия!" is added to Электрика.ComboBox1.
+            ' For a new design (the 0,4 kV tab lists no line, nor the active tab) the route grid starts
+            ' hidden. It is shown here, and the line name "Новая линия!" is added to Электрика.ComboBox1.
             Try
-                If Электрика.DataGridView1.Visible = False And If(Электрика.TabControl1.SelectedIndex = 0, Электрика.DataGridView10, Электрика.DataGridView101).RowCount = 0 Then
+                If Электрика.DataGridView1.Visible = False And Электрика.DataGridView10.RowCount = 0 And (Электрика.TabControl1.SelectedIndex = 0 Or Электрика.DataGridView101.RowCount = 0) Then
                     Электрика.ComboBox1.Items.Add("Новая линия!")
                     Электрика.ComboBox1.Text = "Новая линия!"
                     Электрика.DataGridView1.Visible = True
@@ -298,11 +298,11 @@ Public Class Электрика_добавить
             Catch ex As Exception
             End Try
 
-            ' The route grid is DataGridView1 when the active tab lists no line (tab 0 is forced) or
+            ' The route grid is DataGridView1 for a new design, as above (tab 0 is forced), or
             ' tab 0 is active; otherwise it is DataGridView11. Each DataGridView100 insert mirrors
             ' the route-grid insert on the same side.
             Try
-                If If(Электрика.TabControl1.SelectedIndex = 0, Электрика.DataGridView10, Электрика.DataGridView101).RowCount = 0 Then
+                If Электрика.DataGridView10.RowCount = 0 And (Электрика.TabControl1.SelectedIndex = 0 Or Электрика.DataGridView101.RowCount = 0) Then
                     Электрика.TabControl1.SelectedIndex = 0
                     If Электрика.DataGridView1.RowCount = 0 Then
                         linia = 0
