@@ -55,4 +55,33 @@ Public Class Issue68ElectricsTests
             el.Dispose()
         End Try
     End Sub
+
+    ' "Добавить участок" there, then "РАСЧЁТ" on the 0,4 kV tab: the line's poles keep their loads (the
+    ' dialog wrote its segment's record over N-2's, 60 kW in place of 10).
+    <Fact>
+    Public Sub AddOnTheEmptyOtherTabKeepsTheLoadsOfTheLoadedLine()
+        Dim el = ЗагрузитьЛинию()
+        Dim t As New Timer With {.Interval = 200}
+        Try
+            Dim current As Object = el.DataGridView1.Item(11, 0).Value
+            AddHandler t.Tick, Sub()
+                                   Dim d = Application.OpenForms.OfType(Of TELREVAN.Электрика_добавить)().FirstOrDefault()
+                                   If d Is Nothing Then Exit Sub
+                                   t.Stop()
+                                   d.ComboBox3.SelectedIndex = d.ComboBox3.Items.Add("СИП")
+                                   d.TextBox1.Text = "450"
+                                   d.DataGridView4.Rows(0).SetValues("1", "3-ф.", "60", "0,92", "+")
+                                   d.Button2.PerformClick()
+                                   d.Close()
+                               End Sub
+            t.Start()
+            el.ToolStripButton1.PerformClick()
+            el.TabControl1.SelectedIndex = 0
+            el.ToolStripButton5.PerformClick()
+            Assert.Equal(current, el.DataGridView1.Item(11, 0).Value)
+        Finally
+            t.Stop()
+            el.Dispose()
+        End Try
+    End Sub
 End Class
