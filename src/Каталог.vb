@@ -106,7 +106,9 @@ Partial Public Class Каталог
         If NomKatalog >= 0 Then INFOKATALOG(NomKatalog)
     End Sub
 
+    ''' <summary>Новая позиция: сохранение Инфо дописывает ее строку в сетку вкладки "Каталог" (или стоек), туда и переходим.</summary>
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
+        If TabControl1.SelectedIndex < 2 Then TabControl1.SelectedIndex = 2
         NomKatalog = -1
         NomDGV = -1
         INFOKATALOG(-1)
