@@ -677,6 +677,16 @@ Partial Public Class Редактор_траншеи
         ширина2.BackColor = If(трапеция, Color.White, Color.Green)
     End Sub
 
+    ''' <summary>
+    ''' Правый щелчок открывает меню столбца ячейки (объемы работ и единицы позиции, трубный блок);
+    ''' сетка под Mono сама его не показывает.
+    ''' </summary>
+    Private Sub Сетка_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseClick, DataGridView1T.CellMouseClick,
+            DataGridView1D.CellMouseClick, DataGridView2U.CellMouseClick, DataGridView2G.CellMouseClick, DataGridView100.CellMouseClick
+        If e.Button <> MouseButtons.Right Or e.RowIndex < 0 Or e.ColumnIndex < 0 Or Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        CType(sender, DataGridView).Columns(e.ColumnIndex).ContextMenuStrip?.Show(Cursor.Position)
+    End Sub
+
     ' ---- Сетки позиций участков пересечений (как у открытой траншеи) ----
 
     Private Sub DataGridView1T_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1T.CellMouseDown, DataGridView1D.CellMouseDown
