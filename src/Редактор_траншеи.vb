@@ -1168,10 +1168,13 @@ Partial Public Class Редактор_траншеи
             Else
                 stroka100 = e.RowIndex
                 stroka110 = e.ColumnIndex
-                ' Объемы работ позиции узла (столбец 11, через "^") - на выбор для столбца 5.
-                ContextMenuStrip14.Items.Clear()
+            End If
+            ' Объемы работ позиции (столбец 11, через "^") - на выбор: у муфты для столбца 6, у узла для столбца 5.
+            If g IsNot DataGridView2G Then
+                Dim меню As ContextMenuStrip = If(g Is DataGridView2U, ContextMenuStrip6, ContextMenuStrip14)
+                меню.Items.Clear()
                 For Each v As String In CStr(g.Item(11, e.RowIndex).Value).Split("^"c)
-                    ContextMenuStrip14.Items.Add(v)
+                    меню.Items.Add(v)
                 Next
             End If
         Catch ex As Exception
@@ -1190,9 +1193,10 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub ContextMenuStrip8_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip8.ItemClicked, ContextMenuStrip14.ItemClicked, ContextMenuStrip15.ItemClicked
+    Private Sub ContextMenuStrip8_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip8.ItemClicked, ContextMenuStrip14.ItemClicked, ContextMenuStrip15.ItemClicked, ContextMenuStrip6.ItemClicked
         Try
             If sender Is ContextMenuStrip8 Then DataGridView2G.Item(6, stroka10G).Value = e.ClickedItem.Text
+            If sender Is ContextMenuStrip6 Then DataGridView2U.Item(6, stroka10U).Value = e.ClickedItem.Text
             If sender Is ContextMenuStrip14 Then DataGridView100.Item(5, stroka100).Value = e.ClickedItem.Text
             If sender Is ContextMenuStrip15 Then DataGridView100.Item(8, stroka100).Value = e.ClickedItem.Text
         Catch ex As Exception
