@@ -44,7 +44,7 @@ Partial Public Class База_данных_поиск
                 For n = gruppa(0) To gruppa(1)
                     If flazhki(n).Checked Then
                         otmecheno = True
-                        If op.Cells(2).Value.ToString.Contains(Флажки(n)) Or op.Cells(11).Value.ToString.Contains(Флажки(n)) Then est = True
+                        If op.Cells(2).Value.ToString.ToLower.Contains(Флажки(n).ToLower) Or op.Cells(11).Value.ToString.Contains(Флажки(n)) Then est = True
                     End If
                 Next
                 If otmecheno And Not est Then podhodit = False
