@@ -133,7 +133,8 @@ Public Class CatalogueTests
         Assert.EndsWith("^2", CStr(baza.DataGridView2.Item(21, 1).Value))
     End Sub
     ' Search: the catalogue window opens the pole search, which keeps the poles whose mark holds the
-    ' text and that have one of the ticked kinds and one of the ticked voltages.
+    ' text and that have one of the ticked kinds and one of the ticked voltages (П1 and the angle
+    ' intermediate УП1).
     <Fact>
     Public Sub PoleSearchFiltersByMarkKindAndVoltage()
         Dim baza As TELREVAN.База_данных = Форма("База_данных")
@@ -148,7 +149,7 @@ Public Class CatalogueTests
         poisk.CheckBox11.Checked = True
         Assert.Equal(0, poisk.DataGridView1.RowCount)
         poisk.CheckBox8.Checked = True
-        Assert.Equal(1, poisk.DataGridView1.RowCount)
+        Assert.Equal(2, poisk.DataGridView1.RowCount)
         poisk.TextBox1.Text = "П2"
         Assert.Equal(0, poisk.DataGridView1.RowCount)
     End Sub
