@@ -677,6 +677,16 @@ Partial Public Class Редактор_траншеи
         ширина2.BackColor = If(трапеция, Color.White, Color.Green)
     End Sub
 
+    ''' <summary>
+    ''' Правый щелчок открывает меню столбца ячейки (объемы работ и единицы позиции, трубный блок);
+    ''' сетка под Mono сама его не показывает.
+    ''' </summary>
+    Private Sub Сетка_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseClick, DataGridView1T.CellMouseClick,
+            DataGridView1D.CellMouseClick, DataGridView2U.CellMouseClick, DataGridView2G.CellMouseClick, DataGridView100.CellMouseClick
+        If e.Button <> MouseButtons.Right Or e.RowIndex < 0 Or e.ColumnIndex < 0 Or Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        CType(sender, DataGridView).Columns(e.ColumnIndex).ContextMenuStrip?.Show(Cursor.Position)
+    End Sub
+
     ' ---- Сетки позиций участков пересечений (как у открытой траншеи) ----
 
     Private Sub DataGridView1T_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1T.CellMouseDown, DataGridView1D.CellMouseDown
@@ -1158,10 +1168,13 @@ Partial Public Class Редактор_траншеи
             Else
                 stroka100 = e.RowIndex
                 stroka110 = e.ColumnIndex
-                ' Объемы работ позиции узла (столбец 11, через "^") - на выбор для столбца 5.
-                ContextMenuStrip14.Items.Clear()
+            End If
+            ' Объемы работ позиции (столбец 11, через "^") - на выбор: у муфты для столбца 6, у узла для столбца 5.
+            If g IsNot DataGridView2G Then
+                Dim меню As ContextMenuStrip = If(g Is DataGridView2U, ContextMenuStrip6, ContextMenuStrip14)
+                меню.Items.Clear()
                 For Each v As String In CStr(g.Item(11, e.RowIndex).Value).Split("^"c)
-                    ContextMenuStrip14.Items.Add(v)
+                    меню.Items.Add(v)
                 Next
             End If
         Catch ex As Exception
@@ -1180,9 +1193,10 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
-    Private Sub ContextMenuStrip8_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip8.ItemClicked, ContextMenuStrip14.ItemClicked, ContextMenuStrip15.ItemClicked
+    Private Sub ContextMenuStrip8_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip8.ItemClicked, ContextMenuStrip14.ItemClicked, ContextMenuStrip15.ItemClicked, ContextMenuStrip6.ItemClicked
         Try
             If sender Is ContextMenuStrip8 Then DataGridView2G.Item(6, stroka10G).Value = e.ClickedItem.Text
+            If sender Is ContextMenuStrip6 Then DataGridView2U.Item(6, stroka10U).Value = e.ClickedItem.Text
             If sender Is ContextMenuStrip14 Then DataGridView100.Item(5, stroka100).Value = e.ClickedItem.Text
             If sender Is ContextMenuStrip15 Then DataGridView100.Item(8, stroka100).Value = e.ClickedItem.Text
         Catch ex As Exception
