@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Handlers of the route editor that its pieces leave unwritten: closing, keys, window place,
-''' the specification and symbol modes, the two sorts and the installed span length.
+''' the specification and symbol modes, the two sorts, the installed span length and the pole
+''' number range.
 ''' </summary>
 Partial Public Class Редактор
     Inherits System.Windows.Forms.Form
@@ -109,5 +110,29 @@ Partial Public Class Редактор
             DLINA()
         Catch ex As Exception
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' "5. Номер опоры:" shows the range boxes "От опоры №" / "До опоры №" and filters the table
+    ''' again, as its boxes change; SORTNOM keeps the rows numbered between min100 (MINMAS) and
+    ''' max100 (MAXMAS).
+    ''' </summary>
+    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged, TextBox1.TextChanged, TextBox2.TextChanged
+        GroupBox2.Visible = CheckBox1.Checked
+        MINMAS(min100)
+        MAXMAS(max100)
+        ComboBox2_SelectedIndexChanged(sender, e)
+    End Sub
+
+    ''' <summary>"До опоры №" (TextBox2) weighted as MINMAS weights "От опоры №"; empty, no bound.</summary>
+    Sub MAXMAS(ByRef max100 As Double)
+        max100 = 100000000
+        Dim n() As String = System.Text.RegularExpressions.Regex.Split(TextBox2.Text, "[^0-9]+").Where(Function(t) t <> "").ToArray
+        If n.Length = 1 Then max100 = CDbl(n(0)) * 100000
+        If n.Length = 2 Then max100 = CDbl(n(0)) * 100000 + CDbl(n(1))
+        If n.Length = 3 Then max100 = CDbl(n(0)) * 100000 + CDbl(n(1)) * 1000 + CDbl(n(2))
+        If n.Length = 4 Then max100 = CDbl(n(0)) * 100000 + CDbl(n(1)) * 1000 + CDbl(n(2)) + CDbl(n(3)) / 1000
+        If n.Length = 5 Then max100 = CDbl(n(0)) * 100000 + CDbl(n(1)) * 1000 + CDbl(n(2)) + CDbl(n(3)) / 1000 + CDbl(n(4)) / 100000
+        If n.Length = 6 Then max100 = CDbl(n(0)) * 100000 + CDbl(n(1)) * 1000 + CDbl(n(2)) + CDbl(n(3)) / 1000 + CDbl(n(4)) / 100000 + CDbl(n(5)) / 10000000
     End Sub
 End Class
