@@ -135,4 +135,15 @@ Partial Public Class Редактор
         If n.Length = 5 Then max100 = CDbl(n(0)) * 100000 + CDbl(n(1)) * 1000 + CDbl(n(2)) + CDbl(n(3)) / 1000 + CDbl(n(4)) / 100000
         If n.Length = 6 Then max100 = CDbl(n(0)) * 100000 + CDbl(n(1)) * 1000 + CDbl(n(2)) + CDbl(n(3)) / 1000 + CDbl(n(4)) / 100000 + CDbl(n(5)) / 10000000
     End Sub
+
+    ''' <summary>
+    ''' "Фильтр столбцов": a "Столбец-…" item ticked or cleared shows or hides the table column of
+    ''' that heading.
+    ''' </summary>
+    Private Sub ToolStripMenuItem18_CheckedChanged(sender As Object, e As EventArgs) Handles ToolStripMenuItem18.CheckedChanged, ToolStripMenuItem19.CheckedChanged, ToolStripMenuItem20.CheckedChanged, ToolStripMenuItem21.CheckedChanged, ToolStripMenuItem23.CheckedChanged, ToolStripMenuItem24.CheckedChanged, ToolStripMenuItem25.CheckedChanged, ToolStripMenuItem26.CheckedChanged, ToolStripMenuItem27.CheckedChanged, ToolStripMenuItem28.CheckedChanged, ToolStripMenuItem29.CheckedChanged, ToolStripMenuItem30.CheckedChanged, ToolStripMenuItem31.CheckedChanged, ToolStripMenuItem32.CheckedChanged, ToolStripMenuItem43.CheckedChanged, ToolStripMenuItem44.CheckedChanged, ToolStripMenuItem47.CheckedChanged, ToolStripMenuItem48.CheckedChanged, ToolStripMenuItem49.CheckedChanged, ToolStripMenuItem50.CheckedChanged, ToolStripMenuItem51.CheckedChanged, ToolStripMenuItem52.CheckedChanged
+        Dim punkt = CType(sender, ToolStripMenuItem)
+        For Each c As DataGridViewColumn In DataGridView1.Columns
+            If "Столбец-" & c.HeaderText = punkt.Text Then c.Visible = punkt.Checked
+        Next
+    End Sub
 End Class
