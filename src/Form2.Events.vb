@@ -689,4 +689,24 @@ Partial Public Class Form2
         DataGridView5.CellFormatting, DataGridView13.CellFormatting, DataGridView130.CellFormatting, DataGridView500.CellFormatting
         If e.Value Is DBNull.Value Then e.Value = TryCast(e.CellStyle.NullValue, Image) : e.FormattingApplied = True
     End Sub
+
+    ''' <summary>
+    ''' A wind region (ПУЭ) gives its wind speed and pressure (vetr), an ice region its ice wall
+    ''' (gololed), a city both regions (gorod); "Особый" leaves them to be typed.
+    ''' </summary>
+    Private Sub ComboBox4_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox4.SelectedIndexChanged
+        If ComboBox4.SelectedIndex < 0 Or ComboBox4.SelectedIndex > vetr.GetUpperBound(0) Then Exit Sub
+        TextBox4.Text = vetr(ComboBox4.SelectedIndex, 1)
+        TextBox5.Text = vetr(ComboBox4.SelectedIndex, 2)
+    End Sub
+
+    Private Sub ComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox3.SelectedIndexChanged
+        If ComboBox3.SelectedIndex >= 0 And ComboBox3.SelectedIndex <= gololed.GetUpperBound(0) Then TextBox6.Text = gololed(ComboBox3.SelectedIndex, 1)
+    End Sub
+
+    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
+        For i = 0 To gorod.GetUpperBound(0)
+            If gorod(i, 0) = ComboBox2.Text Then ComboBox4.SelectedIndex = gorod(i, 1) - 1 : ComboBox3.SelectedIndex = gorod(i, 2) - 1
+        Next
+    End Sub
 End Class
