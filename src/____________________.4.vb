@@ -143,6 +143,15 @@ Public Class Электрика_Результаты
 
         End Try
     End Sub
+
+    ''' <summary>
+    ''' A right click on the tick column opens its menu (all poles / none); the grid under Mono
+    ''' doesn't show a column's menu itself.
+    ''' </summary>
+    Private Sub DataGridView1_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseClick
+        If e.Button <> MouseButtons.Right Or e.ColumnIndex < 0 Or Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        DataGridView1.Columns(e.ColumnIndex).ContextMenuStrip?.Show(Cursor.Position)
+    End Sub
 #End Region
 
 #Region "РАССТАНОВКА ТЕКСТА ПО ТРАССЕ"
