@@ -227,7 +227,7 @@ Public Class Электрика_Ко
                 ' Electrical values are recalculated at once only when koff = 0 and there are rows
                 ' to calculate.
                 If Электрика.koff = 0 Then
-                    If Электрика.DataGridView1.RowCount <> 0 Then
+                    If Электрика.ТРАССА().RowCount <> 0 Then
                         Электрика.ELRASCHET()
                     End If
                 End If
