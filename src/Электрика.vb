@@ -121,6 +121,8 @@ Public Class Электрика
                 Else
                     Form1.InfoBLOCK2023(Activdoc.HandleToObject(poles(0, p).Value), 501)
                 End If
+                ' A pole with no load keeps "0" (so Электрика_нагрузка writes a load deleted): no entry.
+                If m(501, 14) = "0" Then m(501, 14) = "" : m(501, 15) = ""
                 Dim r As Integer = grid.Rows.Add()
                 Dim ii As Integer = DataGridView100.Rows.Add()
                 grid.Item(0, r).Value = m(501, 0) & m(501, 1)
