@@ -335,6 +335,35 @@ Partial Public Class Корректировка_новая
         Next
     End Sub
 
+    ''' <summary>
+    ''' "Префикс:" with several poles selected: Enter puts the prefix typed before each pole's number,
+    ''' as the main window's TextBox2_KeyDown does (the number is the old label from its first digit);
+    ''' a 2023 pole keeps prefix, number and tail in fields 0, 1 and 43 of its record and attributes 1 and 6.
+    ''' </summary>
+    Private Sub TextBox2V_KeyDown(sender As Object, e As KeyEventArgs) Handles TextBox2V.KeyDown
+        If e.KeyCode <> Keys.Enter Or koff <> 0 Or Form1.kolBLOK = 1 Then Exit Sub
+        For b As Integer = 1 To Kolvl
+            Try
+                Dim a = Blok(b, 52)
+                If Form1.koffBL = 50 Then
+                    masBLOCK2023(b, 0) = TextBox2V.Text
+                    Form1.Activdoc.Layers.Item("Блок_атрибут").Lock = False
+                    a(1).TextString = TextBox2V.Text & masBLOCK2023(b, 1) & masBLOCK2023(b, 43)
+                    a(6).TextString = a(1).TextString
+                    SOHRAN2023(Blok(b, 51), b)
+                Else
+                    Dim nadpis As String = a(1).TextString
+                    Dim nomer As String = nadpis.Substring(0, nadpis.IndexOf("\P")).Replace("{\L", "").Replace("}", "").Replace("%%U", "")
+                    Dim cifry = System.Text.RegularExpressions.Regex.Matches(nomer, "[0-9]+")
+                    nomer = If(cifry.Count = 1, cifry(0).Value, nomer.Substring(cifry(0).Index))
+                    a(1).TextString = "{\L" & TextBox2V.Text & nomer & "}\P" & nadpis.Substring(nadpis.IndexOf("\P") + 2)
+                End If
+                Blok(b, 51).Update()
+            Catch ex As Exception
+            End Try
+        Next
+    End Sub
+
     ''' <summary>"Открыть БД" under the typical project and the pole grade: the catalogue editor.</summary>
     Private Sub ToolStripMenuItem21_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem21.Click, ToolStripMenuItem22.Click
         Редактор_БАЗЫ.Show()
