@@ -300,6 +300,8 @@ Partial Public Class Form1
             atr(17).TextString = MassivOpor(r, 20)
             atr(19).TextString = CStr(ComboBox20.SelectedIndex)
             atr(1).Height = CDbl(RAZopora)
+            ' Its links (XData "KVL_proekt"), as SUCHOTVETV starts them: ABOTVETV adds a branch to item 3.
+            blok.SetXData(New Short() {1001, 1000, 1000, 1000, 1000, 1000}, New Object() {"KVL_proekt", "0", "0", "0", "", "0"})
         Catch ex As Exception
         End Try
         Try
