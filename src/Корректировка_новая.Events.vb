@@ -362,6 +362,10 @@ Partial Public Class Корректировка_новая
             Catch ex As Exception
             End Try
         Next
+        Try
+            If Form1.koffBL = 50 Then Form1.Activdoc.Layers.Item("Блок_атрибут").Lock = True
+        Catch ex As Exception
+        End Try
     End Sub
 
     ''' <summary>"Открыть БД" under the typical project and the pole grade: the catalogue editor.</summary>
