@@ -802,6 +802,11 @@ Partial Public Class Кабель_основная
         TextBox1m_MouseDown(sender, e)
     End Sub
 
+    ''' <summary>A line chosen in the line name menu goes into the box the menu was opened on.</summary>
+    Private Sub ContextMenuStrip2_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip2.ItemClicked
+        ContextMenuStrip2.SourceControl.Text = e.ClickedItem.Text
+    End Sub
+
     ''' <summary>The route variants of the cable page (ComboBox4) are the variants of its line in the project; the first is chosen.</summary>
     Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
         ВариантыЛинии(ComboBox4, TextBox1.Text)
