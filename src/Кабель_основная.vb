@@ -227,7 +227,9 @@ Partial Public Class Кабель_основная
             TextBox28L11.TextChanged, TextBox28L111.TextChanged, TextBox28L21.TextChanged, TextBox28L211.TextChanged,
             TextBox28P11.TextChanged, TextBox28P111.TextChanged, TextBox28P21.TextChanged, TextBox28P211.TextChanged,
             TextBox40.TextChanged, TextBox43.TextChanged, TextBox45.TextChanged, TextBox46.TextChanged, TextBox4GS.TextChanged,
-            TextBox5GS.TextChanged, TextBox6GS.TextChanged, TextBox7GS.TextChanged, TextBox8GS.TextChanged
+            TextBox5GS.TextChanged, TextBox6GS.TextChanged, TextBox7GS.TextChanged, TextBox8GS.TextChanged, TextBox14.TextChanged,
+            TextBox15.TextChanged, TextBox16.TextChanged, TextBox17.TextChanged, TextBox18.TextChanged, TextBox19.TextChanged,
+            TextBox20.TextChanged, TextBox21.TextChanged
         Try
             CSIFRA(sender)
             If SvoistvIZM = 0 Then Proverca()
@@ -239,7 +241,7 @@ Partial Public Class Кабель_основная
     Private Sub Поле_Changed(sender As Object, e As EventArgs) Handles TextBox10G.TextChanged, TextBox10T.TextChanged,
             TextBox12T.TextChanged, TextBox28L1.TextChanged, TextBox28L12.TextChanged, TextBox28L2.TextChanged,
             TextBox28L22.TextChanged, TextBox28P1.TextChanged, TextBox28P12.TextChanged, TextBox28P2.TextChanged,
-            TextBox28P22.TextChanged, TextBox31.TextChanged, TextBox44.TextChanged, CheckBox15.CheckedChanged,
+            TextBox28P22.TextChanged, TextBox31.TextChanged, TextBox44.TextChanged, TextBox10.TextChanged, TextBox12.TextChanged, CheckBox15.CheckedChanged,
             CheckBox22.CheckedChanged, CheckBox23.CheckedChanged, CheckBox25.CheckedChanged, CheckBox26.CheckedChanged
         Try
             If SvoistvIZM = 0 Then Proverca()

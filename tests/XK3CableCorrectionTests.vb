@@ -1,0 +1,45 @@
+' J4, the cable window's correction page: the installed length and the ground marks typed for a
+' cable section selected in the CAD show the apply button, which writes them into the block's
+' attributes 1, 3 and 4.
+Public Class XK3CableCorrectionTests
+    <Fact>
+    Public Sub TypedLengthAndMarksAreApplied()
+        Dim папка = Path.GetDirectoryName(GetType(XK3CableCorrectionTests).Assembly.Location)
+        AppDomain.CurrentDomain.SetData("DataDirectory", папка)
+        Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(Path.Combine(папка, "Файлы", "Шаблон_кабель.dwg"), True)
+        app.ActiveDocument = doc
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Dim picks As String = Path.Combine(Path.GetTempPath(), "telrevan_picks_" & Guid.NewGuid().ToString("N") & ".txt")
+        Try
+            Dim b = doc.ModelSpace.InsertBlock(New Double() {0, 0, 0}, "Кабельная линия", 1, 1, 1, 0)
+            b.Layer = "KL1"
+            b.GetDynamicBlockProperties()(3).Value = 40.0
+            b.GetDynamicBlockProperties()(8).Value = "1) 1 Линия"
+            k.Show()
+            k.progIDstr = "AutoCAD.Application"
+            k.TabControl1.SelectedIndex = 1
+            IO.File.WriteAllLines(picks, {"PICKFIRST " & CStr(b.Handle)})
+            Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", picks)
+            Dim limit = DateTime.Now.AddSeconds(10)
+            While k.TextBox10.Text <> "KL1" AndAlso DateTime.Now < limit
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+            ' Nothing changed yet: "Отменить" leaves the apply button hidden.
+            k.Button7.PerformClick()
+            Assert.False(k.Button8.Visible)
+            k.TextBox14.Text = "42"
+            k.TextBox15.Text = "100.5"
+            k.TextBox16.Text = "101"
+            Assert.True(k.Button8.Visible)
+            k.Button8.PerformClick()
+            Dim a = b.GetAttributes()
+            Assert.Equal({"42", "100,5", "101"}, {CStr(a(1).TextString), CStr(a(3).TextString), CStr(a(4).TextString)})
+        Finally
+            Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", Nothing)
+            IO.File.Delete(picks)
+            k.Dispose()
+        End Try
+    End Sub
+End Class
