@@ -18,7 +18,11 @@ Partial Public Class Кабель_основная
     ''' </summary>
     Private Sub Proverca()
         Dim izm As Boolean
-        If koffBL = 3 Then
+        ' While the fields are filled from the block (SvoistvIZM = 1) they are its values, and
+        ' svoistva may still hold the element shown before.
+        If SvoistvIZM = 1 Then
+            Button8.Visible = False : Button12.Visible = False : Button16.Visible = False : Button21.Visible = False
+        ElseIf koffBL = 3 Then
             Button16.Visible = TextBox10G.Text <> svoistva(0) Or TextBox12G.Text <> svoistva(1) Or TextBox13G.Text <> svoistva(2) Or
                 TextBox14G.Text <> svoistva(3) Or TextBox15G.Text <> svoistva(4) Or TextBox16G.Text <> svoistva(5) Or
                 TextBox44.Text <> svoistva(6) Or Флаг(CheckBox1GS) <> svoistva(7) Or Флаг(CheckBox2GS) <> svoistva(8) Or
@@ -153,6 +157,10 @@ Partial Public Class Кабель_основная
         ' Mono gives a text box its own edit menu, which would stand before the menu strip.
         For Each box In {TextBox1, TextBox1T, TextBox1M, TextBox1G, TextBox10, TextBox10T, TextBox10G, TextBox26, TextBox27, TextBox28, TextBox44}
             box.ContextMenu = Nothing
+        Next
+        ' The correction pages' apply buttons, shown while a field is changed, lie under their "Отменить".
+        For Each b In {Button8, Button12, Button16, Button21}
+            b.BringToFront()
         Next
         Try
             Каталог_для_КЛTableAdapter1.Fill(Database1DataSet1.Каталог_для_КЛ)

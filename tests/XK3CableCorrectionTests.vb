@@ -1,11 +1,16 @@
-' J4, the cable window's correction page: the installed length and the ground marks typed for a
-' cable section selected in the CAD show the apply button, which writes them into the block's
-' attributes 1, 3 and 4.
+' J4, the cable window's correction page: a cable section selected in the CAD offers no apply
+' button until a field is changed; the installed length and the ground marks typed for it show the
+' button, which writes them into the block's attributes 1, 3 and 4.
 Public Class XK3CableCorrectionTests
+    Private Shared ReadOnly папка As String = Path.GetDirectoryName(GetType(XK3CableCorrectionTests).Assembly.Location)
+
+    ' The cable window reads its catalogue from the program's Database1.sdf.
+    Public Sub New()
+        AppDomain.CurrentDomain.SetData("DataDirectory", папка)
+    End Sub
+
     <Fact>
     Public Sub TypedLengthAndMarksAreApplied()
-        Dim папка = Path.GetDirectoryName(GetType(XK3CableCorrectionTests).Assembly.Location)
-        AppDomain.CurrentDomain.SetData("DataDirectory", папка)
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(Path.Combine(папка, "Файлы", "Шаблон_кабель.dwg"), True)
         app.ActiveDocument = doc
@@ -26,8 +31,7 @@ Public Class XK3CableCorrectionTests
                 Application.DoEvents()
                 Threading.Thread.Sleep(20)
             End While
-            ' Nothing changed yet: "Отменить" leaves the apply button hidden.
-            k.Button7.PerformClick()
+            ' Nothing changed yet.
             Assert.False(k.Button8.Visible)
             k.TextBox14.Text = "42"
             k.TextBox15.Text = "100.5"
@@ -39,6 +43,22 @@ Public Class XK3CableCorrectionTests
         Finally
             Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", Nothing)
             IO.File.Delete(picks)
+            k.Dispose()
+        End Try
+    End Sub
+
+    ' Each correction page's apply button stands in front of its "Отменить", which it overlaps, so
+    ' the user can press it once it shows.
+    <Fact>
+    Public Sub ApplyButtonsStandInFrontOfCancel()
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Try
+            k.Show()
+            For Each pair In {({k.Button8, k.Button7}), ({k.Button12, k.Button11}), ({k.Button16, k.Button15}), ({k.Button21, k.Button20})}
+                Dim page = pair(0).Parent
+                Assert.True(page.Controls.GetChildIndex(pair(0)) < page.Controls.GetChildIndex(pair(1)), pair(0).Name)
+            Next
+        Finally
             k.Dispose()
         End Try
     End Sub
