@@ -18,7 +18,11 @@ Partial Public Class Кабель_основная
     ''' </summary>
     Private Sub Proverca()
         Dim izm As Boolean
-        If koffBL = 3 Then
+        ' While the fields are filled from the block (SvoistvIZM = 1) they are its values, and
+        ' svoistva may still hold the element shown before.
+        If SvoistvIZM = 1 Then
+            Button8.Visible = False : Button12.Visible = False : Button16.Visible = False : Button21.Visible = False
+        ElseIf koffBL = 3 Then
             Button16.Visible = TextBox10G.Text <> svoistva(0) Or TextBox12G.Text <> svoistva(1) Or TextBox13G.Text <> svoistva(2) Or
                 TextBox14G.Text <> svoistva(3) Or TextBox15G.Text <> svoistva(4) Or TextBox16G.Text <> svoistva(5) Or
                 TextBox44.Text <> svoistva(6) Or Флаг(CheckBox1GS) <> svoistva(7) Or Флаг(CheckBox2GS) <> svoistva(8) Or
@@ -154,6 +158,10 @@ Partial Public Class Кабель_основная
         For Each box In {TextBox1, TextBox1T, TextBox1M, TextBox1G, TextBox10, TextBox10T, TextBox10G, TextBox26, TextBox27, TextBox28, TextBox44}
             box.ContextMenu = Nothing
         Next
+        ' The correction pages' apply buttons, shown while a field is changed, lie under their "Отменить".
+        For Each b In {Button8, Button12, Button16, Button21}
+            b.BringToFront()
+        Next
         Try
             Каталог_для_КЛTableAdapter1.Fill(Database1DataSet1.Каталог_для_КЛ)
             ТраншеяTableAdapter1.Fill(Database1DataSet1.Траншея)
@@ -227,7 +235,9 @@ Partial Public Class Кабель_основная
             TextBox28L11.TextChanged, TextBox28L111.TextChanged, TextBox28L21.TextChanged, TextBox28L211.TextChanged,
             TextBox28P11.TextChanged, TextBox28P111.TextChanged, TextBox28P21.TextChanged, TextBox28P211.TextChanged,
             TextBox40.TextChanged, TextBox43.TextChanged, TextBox45.TextChanged, TextBox46.TextChanged, TextBox4GS.TextChanged,
-            TextBox5GS.TextChanged, TextBox6GS.TextChanged, TextBox7GS.TextChanged, TextBox8GS.TextChanged
+            TextBox5GS.TextChanged, TextBox6GS.TextChanged, TextBox7GS.TextChanged, TextBox8GS.TextChanged, TextBox14.TextChanged,
+            TextBox15.TextChanged, TextBox16.TextChanged, TextBox17.TextChanged, TextBox18.TextChanged, TextBox19.TextChanged,
+            TextBox20.TextChanged, TextBox21.TextChanged
         Try
             CSIFRA(sender)
             If SvoistvIZM = 0 Then Proverca()
@@ -239,7 +249,7 @@ Partial Public Class Кабель_основная
     Private Sub Поле_Changed(sender As Object, e As EventArgs) Handles TextBox10G.TextChanged, TextBox10T.TextChanged,
             TextBox12T.TextChanged, TextBox28L1.TextChanged, TextBox28L12.TextChanged, TextBox28L2.TextChanged,
             TextBox28L22.TextChanged, TextBox28P1.TextChanged, TextBox28P12.TextChanged, TextBox28P2.TextChanged,
-            TextBox28P22.TextChanged, TextBox31.TextChanged, TextBox44.TextChanged, CheckBox15.CheckedChanged,
+            TextBox28P22.TextChanged, TextBox31.TextChanged, TextBox44.TextChanged, TextBox10.TextChanged, TextBox12.TextChanged, CheckBox15.CheckedChanged,
             CheckBox22.CheckedChanged, CheckBox23.CheckedChanged, CheckBox25.CheckedChanged, CheckBox26.CheckedChanged
         Try
             If SvoistvIZM = 0 Then Proverca()
@@ -800,6 +810,11 @@ Partial Public Class Кабель_основная
     ''' <summary>A click into the line name of the cable page reads the drawing's project, as the other pages' names do.</summary>
     Private Sub TextBox1_MouseDown(sender As Object, e As MouseEventArgs) Handles TextBox1.MouseDown
         TextBox1m_MouseDown(sender, e)
+    End Sub
+
+    ''' <summary>A line chosen in the line name menu goes into the box the menu was opened on.</summary>
+    Private Sub ContextMenuStrip2_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip2.ItemClicked
+        ContextMenuStrip2.SourceControl.Text = e.ClickedItem.Text
     End Sub
 
     ''' <summary>The route variants of the cable page (ComboBox4) are the variants of its line in the project; the first is chosen.</summary>
