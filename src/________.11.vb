@@ -328,10 +328,10 @@ Partial Public Class Редактор
                     'ПОМЕЩАЕМ НА СЛОЙ
                     Try
                         ' The layer named in column 5 is created with commas turned into points,
-                        ' but the block is put on the layer from TextBox1. If either step throws,
-                        ' the block goes onto the column 5 layer instead.
+                        ' and the block is put on it. If either step throws, the block goes onto
+                        ' the column 5 layer instead.
                         Dim LayerAdd = Activdoc.Layers.Add(DataGridView1.Item(5, i).Value.ToString.Replace(",", "."))
-                        q.Layer = TextBox1.Text
+                        q.Layer = LayerAdd.Name
                     Catch EX As Exception
                         Try
                             q.Layer = DataGridView1.Item(5, i).Value.ToString.Replace(",", ".")

@@ -397,11 +397,10 @@ Partial Public Class Редактор
                         End Try
                         attr(4).TextString = DataGridView1.Item(4, j11).Value
                         Try
-                            ' If the layer is added, the block goes to the layer named in
-                            ' TextBox1. Only when adding or assigning fails is the column 5 name
-                            ' used, with commas turned into dots.
+                            ' The block goes to the layer named in column 5, with commas
+                            ' turned into dots, added if the drawing lacks it.
                             Dim laerdoc12 As Object = Activdoc.Layers.Add(DataGridView1.Item(5, j11).Value.ToString.Replace(",", "."))
-                            block.Layer = TextBox1.Text
+                            block.Layer = laerdoc12.Name
 
                         Catch ex As Exception
                             Try

@@ -387,10 +387,10 @@ Partial Public Class Редактор
                             Try
 
                                 ' Layers.Add makes sure the column-5 layer exists, with commas
-                                ' replaced by points. If this or setting TextBox1's layer throws,
-                                ' the block is moved to the column-5 layer instead.
+                                ' replaced by points, and the block is moved to it (TextBox1 is
+                                ' the number filter's "От опоры №").
                                 Dim sloy = Activdoc.Layers.Add(DataGridView1.Item(5, i).Value.ToString.Replace(",", "."))
-                                nn.Layer = TextBox1.Text
+                                nn.Layer = sloy.Name
 
                             Catch ex As Exception
                                 Try
