@@ -5,7 +5,8 @@
 ''' row: column 19 says so and its tooltip holds the plan distance from the start of the row,
 ''' which "Вставить муфту в файл" (Кабель_редактор8) reads. A point that falls in a crossing or
 ''' a pipe moves to the start of the next cable line. A row takes one coupling: where a row
-''' holds more, insert the first (it splits the row) and place them again.
+''' holds more, insert the first (it splits the row) and place them again. Each line (column 4)
+''' is counted from its own start.
 ''' </summary>
 Public Class Кабель_редактор7
     ''' <summary>The coupling named in column 19 and in its tooltip.</summary>
@@ -21,8 +22,14 @@ Public Class Кабель_редактор7
         Dim g As DataGridView = Кабель_редактор.DataGridView1
         Dim put As Double = 0
         Dim sled As Double = dlina
+        Dim liniya As Object = Nothing
         For i = 0 To g.Rows.Count - 1
             If Not (g(1, i).Value = True And g.Rows(i).Visible) Then Continue For
+            If Not Equals(g(4, i).Value, liniya) Then
+                liniya = g(4, i).Value
+                put = 0
+                sled = dlina
+            End If
             Dim plan As Double = Chislo(g(8, i).Value)
             Dim L As Double = Chislo(g(9, i).Value)
             If L = 0 Then L = plan
