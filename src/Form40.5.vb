@@ -516,7 +516,7 @@ Partial Public Class Form40
                                         If Monohrom = 1 Then lay.StyleSheet = "monochrome.ctb"
                                         lay.SetWindowToPlot(p1, p2)
                                         lay.PlotType = 4
-                                        target = путь_сохранения + "\" + name + "_л." + n.ToString + ".pdf"
+                                        target = путь_сохранения + "\" + name + "_л." + it.GetAttributes()(26).TextString + ".pdf"
                                         doc.Plot.PlotToFile(target, "DWG To PDF")
                                         file_Mass_Sborki(num_str_Sborki) = target
                                         num_str_Sborki = num_str_Sborki + 1
