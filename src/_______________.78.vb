@@ -70,7 +70,7 @@ Partial Class Экспресс_панель
                     ' is only a comparison target. For example, numbers 1, 2, 2, 3 give " 2 ".
                     Dim predposl = DataGridView10.RowCount - 2
                     For i = 0 To predposl
-                        If proverka1.Contains(" " + DataGridView10(2, i).Value + " ") Then
+                        If proverka1.Contains(" " + DataGridView10(3, i).Value + " ") Then
                             Continue For
                         End If
                         Dim posl = DataGridView10.RowCount - 1

@@ -87,7 +87,7 @@ Partial Class Экспресс_панель
                     For x = 0 To DataGridView10.RowCount - 2
                         ' prov keeps numbers wrapped in spaces so Contains matches whole entries
                         ' only; " 1 " is not found in " 11 ".
-                        If prov.Contains(" " + DataGridView10(2, x).Value + " ") = False Then
+                        If prov.Contains(" " + DataGridView10(3, x).Value + " ") = False Then
                             Dim y1 As Integer = x + 1
                             Dim y2 As Integer = DataGridView10.RowCount - 1
                             For y = y1 To y2

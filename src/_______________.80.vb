@@ -73,7 +73,7 @@ Partial Public Class Экспресс_панель
                     ' into a space-separated list. Any error in this scan is ignored, so it
                     ' never blocks the command.
                     For iDATA = 0 To DataGridView10.RowCount - 2
-                        If iOpora2.Contains(" " + DataGridView10.Item(2, iDATA).Value + " ") = False Then
+                        If iOpora2.Contains(" " + DataGridView10.Item(3, iDATA).Value + " ") = False Then
                             For j = iDATA + 1 To DataGridView10.RowCount - 1
                                 If DataGridView10.Item(3, iDATA).Value = DataGridView10.Item(3, j).Value Then
                                     iOpora2 = iOpora2 + " " + DataGridView10.Item(3, iDATA).Value + " "

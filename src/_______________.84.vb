@@ -80,7 +80,7 @@ Partial Public Class Экспресс_панель
                         ' early because the last row has no later row to compare with. Any error
                         ' here is swallowed and the check is simply skipped.
                         For i4 As Integer = 0 To DataGridView10.RowCount - 2
-                            If Not SCETCHIK.Contains(" " + DataGridView10.Item(2, i4).Value + " ") Then
+                            If Not SCETCHIK.Contains(" " + DataGridView10.Item(3, i4).Value + " ") Then
                                 For j4 As Integer = i4 + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, i4).Value = DataGridView10.Item(3, j4).Value Then
                                         SCETCHIK = SCETCHIK + " " + DataGridView10.Item(3, i4).Value + " "

@@ -62,7 +62,7 @@ Partial Public Class Экспресс_панель
                             ' whether to go on, and a refusal skips this whole line through
                             ' NextLine.
                             For i1 = 0 To DataGridView10.RowCount - 2
-                                If Not (SPSNO_IDS.Contains(" " + DataGridView10.Item(2, i1).Value + " ")) Then
+                                If Not (SPSNO_IDS.Contains(" " + DataGridView10.Item(3, i1).Value + " ")) Then
                                     For i2 = i1 + 1 To DataGridView10.RowCount - 1
                                         If DataGridView10.Item(3, i1).Value = DataGridView10.Item(3, i2).Value Then
                                             SPSNO_IDS = SPSNO_IDS + " " + DataGridView10.Item(3, i1).Value + " "

@@ -75,7 +75,7 @@ Partial Public Class Экспресс_панель
                         ' last row is only ever compared against. A match appends the number
                         ' padded with spaces and stops that inner scan.
                         For j = 0 To DataGridView10.RowCount - 2
-                            If Repis.Contains(" " + DataGridView10.Item(2, j).Value + " ") Then
+                            If Repis.Contains(" " + DataGridView10.Item(3, j).Value + " ") Then
                             Else
                                 For k = j + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, j).Value = DataGridView10.Item(3, k).Value Then

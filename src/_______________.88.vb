@@ -90,7 +90,7 @@ Partial Public Class Экспресс_панель
                     ' Each row's column 3 number is compared with every later row. Every number
                     ' found again is appended, padded with spaces, to the warning text.
                     For vl5I = 0 To DataGridView10.RowCount - 2
-                        If Not vl156.Contains(" " + DataGridView10.Item(2, vl5I).Value + " ") Then
+                        If Not vl156.Contains(" " + DataGridView10.Item(3, vl5I).Value + " ") Then
                             For vl5I_2 = vl5I + 1 To DataGridView10.RowCount - 1
                                 If DataGridView10.Item(3, vl5I).Value = DataGridView10.Item(3, vl5I_2).Value Then
                                     vl156 = vl156 + " " + DataGridView10.Item(3, vl5I).Value + " "
