@@ -49,13 +49,55 @@ Namespace TELREVAN.CadStub
         Public Property TextString As String = ""
         Public Property TagString As String = ""
         Public Property Invisible As Boolean
-        Public Property TextAlignmentPoint As Object = New Double() {0, 0, 0}
+        Private _alignmentPoint As Double() = {0, 0, 0}
+        Private _alignment, _horizontalAlignment, _verticalAlignment As Integer
+
+        ''' <summary>A text's alignment point: 0,0,0 for a new text, as the CAD gives it.</summary>
+        Public Property TextAlignmentPoint As Object
+            Get
+                Return _alignmentPoint.Clone
+            End Get
+            Set(value As Object)
+                _alignmentPoint = Point3(value)
+            End Set
+        End Property
+
         Public Property Height As Double
         Public Property Width As Double
         Public Property Rotation As Double
+
+        ''' <summary>A text aligned other than left (Alignment, HorizontalAlignment or VerticalAlignment not 0) stands at its alignment point, as the CAD places it.</summary>
         Public Property Alignment As Integer
+            Get
+                Return _alignment
+            End Get
+            Set(value As Integer)
+                _alignment = Aligned(value)
+            End Set
+        End Property
+
         Public Property HorizontalAlignment As Integer
+            Get
+                Return _horizontalAlignment
+            End Get
+            Set(value As Integer)
+                _horizontalAlignment = Aligned(value)
+            End Set
+        End Property
+
         Public Property VerticalAlignment As Integer
+            Get
+                Return _verticalAlignment
+            End Get
+            Set(value As Integer)
+                _verticalAlignment = Aligned(value)
+            End Set
+        End Property
+
+        Private Function Aligned(value As Integer) As Integer
+            If value <> 0 Then _point = CType(_alignmentPoint.Clone, Double())
+            Return value
+        End Function
         Public Property AttachmentPoint As Integer = 1
         Public Property ScaleFactor As Double = 1
         Public Property StyleName As String = "Standard"
@@ -82,12 +124,17 @@ Namespace TELREVAN.CadStub
         Public Property Columns As Integer
         Public Property RegenerateTableSuppressed As Boolean
 
+        ''' <summary>The entity's point; a block reference's attributes go with it, as the CAD moves them.</summary>
         Public Property InsertionPoint As Object
             Get
                 Return _point.Clone
             End Get
             Set(value As Object)
-                _point = Point3(value)
+                Dim p = Point3(value)
+                For Each a In Attributes
+                    a.Move(_point, p)
+                Next
+                _point = p
             End Set
         End Property
 
@@ -414,17 +461,15 @@ Namespace TELREVAN.CadStub
             "Closed", "Center", "Radius", "StartAngle", "EndAngle", "MajorRadius", "MinorRadius", "ImageFile", "ImageHeight",
             "TextOverride", "Rows", "Columns", "Invisible", "Visible", "Path"}
 
+        ' An attribute's line keeps, after its tag, text and visibility, the fields a drawing opened again needs.
+        Private Shared ReadOnly AttributeFields As String() = {"Layer", "InsertionPoint", "TextAlignmentPoint", "Height", "Rotation"}
+
         Friend Function Listing() As List(Of String)
             Dim lines As New List(Of String)
-            Dim blank As New CadEntity(_doc, ObjectName)
             Dim f As New List(Of String) From {"ENTITY", Handle, ObjectName, If(Space Is Nothing, "", Space.Name)}
-            For Each p In Fields
-                Dim v = CadDocument.ValueText(CallByName(Me, p, CallType.Get))
-                If p = "Layer" OrElse v <> CadDocument.ValueText(CallByName(blank, p, CallType.Get)) Then f.Add(p & "=" & v.Replace(vbCrLf, "⏎").Replace(vbLf, "⏎"))
-            Next
-            lines.Add(String.Join(vbTab, f))
+            lines.Add(String.Join(vbTab, f.Concat(FieldTexts(Fields))))
             For Each a In Attributes
-                lines.Add(vbTab & "ATTRIB" & vbTab & a.TagString & vbTab & a.TextString & vbTab & If(a.Invisible, "invisible", ""))
+                lines.Add(String.Join(vbTab, {"", "ATTRIB", a.TagString, a.TextString, If(a.Invisible, "invisible", "")}.Concat(a.FieldTexts(AttributeFields))))
             Next
             For Each p In DynamicProperties
                 lines.Add(p.ListingLine)
@@ -444,20 +489,35 @@ Namespace TELREVAN.CadStub
             Return lines
         End Function
 
-        Friend Shared Function FromListing(doc As CadDocument, f As String()) As CadEntity
-            Dim ent As New CadEntity(doc, f(2))
-            For Each field In f.Skip(4)
+        ' The name=value fields of the given properties: the layer, and each that differs from a new entity's.
+        Private Function FieldTexts(names As String()) As List(Of String)
+            Dim blank As New CadEntity(_doc, ObjectName)
+            Dim f As New List(Of String)
+            For Each p In names
+                Dim v = CadDocument.ValueText(CallByName(Me, p, CallType.Get))
+                If p = "Layer" OrElse v <> CadDocument.ValueText(CallByName(blank, p, CallType.Get)) Then f.Add(p & "=" & v.Replace(vbCrLf, "⏎").Replace(vbLf, "⏎"))
+            Next
+            Return f
+        End Function
+
+        Private Sub ReadFields(fields As IEnumerable(Of String))
+            For Each field In fields
                 Dim i = field.IndexOf("="c)
                 Dim name = field.Substring(0, i), value = field.Substring(i + 1).Replace("⏎", vbCrLf)
                 Select Case name
                     Case "InsertionPoint", "TextAlignmentPoint", "Center", "Coordinates"
-                        CallByName(ent, name, CallType.Let, If(value = "", New Double() {}, CadDocument.Point(value)))
+                        CallByName(Me, name, CallType.Let, If(value = "", New Double() {}, CadDocument.Point(value)))
                     Case "Height", "Width", "Rotation", "Radius", "StartAngle", "EndAngle", "MajorRadius", "MinorRadius", "ImageHeight"
-                        CallByName(ent, name, CallType.Let, Double.Parse(value, CultureInfo.InvariantCulture))
+                        CallByName(Me, name, CallType.Let, Double.Parse(value, CultureInfo.InvariantCulture))
                     Case Else
-                        CallByName(ent, name, CallType.Let, value)
+                        CallByName(Me, name, CallType.Let, value)
                 End Select
             Next
+        End Sub
+
+        Friend Shared Function FromListing(doc As CadDocument, f As String()) As CadEntity
+            Dim ent As New CadEntity(doc, f(2))
+            ent.ReadFields(f.Skip(4))
             Dim space = If(f(3) = "*Paper_Space", doc.PaperSpace, doc.ModelSpace)
             space.Entities.Add(ent)
             ent.Space = space
@@ -468,7 +528,9 @@ Namespace TELREVAN.CadStub
         Friend Sub ReadDetail(f As String())
             Select Case f(1)
                 Case "ATTRIB"
-                    Attributes.Add(New CadEntity(_doc, "AcDbAttribute") With {.TagString = f(2), .TextString = f(3), .Invisible = f.Length > 4 AndAlso f(4) = "invisible", .Layer = Layer})
+                    Dim a As New CadEntity(_doc, "AcDbAttribute") With {.TagString = f(2), .TextString = f(3), .Invisible = f.Length > 4 AndAlso f(4) = "invisible", .Layer = Layer}
+                    a.ReadFields(f.Skip(5))
+                    Attributes.Add(a)
                 Case "DYNPROP"
                     DynamicProperties.Add(CadDynamicProperty.FromListing(f))
                 Case "XDATA"

@@ -62,7 +62,6 @@ Namespace TELREVAN.CadStub
             Dim e = NewEntity("AcDbText")
             e.TextString = textString
             e.InsertionPoint = insertionPoint
-            e.TextAlignmentPoint = insertionPoint
             e.Height = height
             Return Append(e)
         End Function
