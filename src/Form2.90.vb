@@ -589,10 +589,10 @@ Partial Public Class Form2
                             End If
                             ' Wind on the iced wire: ice adds SIGMA on both sides, so lpr 12 with
                             ' SIGMA 10 becomes 32. The ice-case pressure Hn is used, not WIND_Q.
-                            F = Konel * GAM * K1 * KF * Hn * (lpr + 2 * ZpF * ZpP * SIGMA) * KOEF1 * KOEF2 * GAMS * 0.001
+                            F = Konel * GAM * K1 * KF * Hn * (lpr + 2 * ZpF * ZpP * SIGMA) * KOEF1 * KOEF2 * DIP * 0.001
                             '------------------------------------------------------------
                             Dim PROLET As Double = TextBox32.Text.Replace(".", ",")
-                            masgor(globprohgol1, 0) = " = " & Konel & " · " & GAM & " · " & K1 & " · " & KF & " · " & Hn & " · (" & lpr & " + 2 · " & ZpF & " · " & ZpP & " · " & SIGMA & ") · " & KOEF1 & " · " & KOEF2 & " · " & GAMS & " · " & PROLET & " · " & 0.001 & " = " & Format(F * PROLET, "0,00") & " Н"
+                            masgor(globprohgol1, 0) = " = " & Konel & " · " & GAM & " · " & K1 & " · " & KF & " · " & Hn & " · (" & lpr & " + 2 · " & ZpF & " · " & ZpP & " · " & SIGMA & ") · " & KOEF1 & " · " & KOEF2 & " · " & DIP & " · " & PROLET & " · " & 0.001 & " = " & Format(F * PROLET, "0,00") & " Н"
                             masver(globprohgol1, 0) = " = (0,0009 · 9,81 · 3,14 · " & SIGMA & " · " & ZpF & " · " & ZpP & " · (" & lpr & " + " & ZpF & " · " & ZpP & " · " & SIGMA & ") · " & N & " · " & G & " · " & PLOTN & " · " & KUSL & " + 9,81 · " & Format(MASSA / 1000, "0.000") & ") · " & PROLET & " = " & Format(GPROV * PROLET, "0,00") & " Н"
                             ' Column 1 keeps the numeric vertical load for the deflection moment;
                             ' column 0 is display text.
@@ -799,9 +799,9 @@ Partial Public Class Form2
                             KOEF1 = DataGridView14.Item(1, 1).Value.ToString.Replace(".", ",")
                             ' QT uses the KF chosen just above, which depends on lpr when PROEKT
                             ' is 2.
-                            QT = Konel * GAM * K1 * KF * WIND_Q * lpr * KOEF1 * KOEF2 * GAMS * 0.001
+                            QT = Konel * GAM * K1 * KF * WIND_Q * lpr * KOEF1 * KOEF2 * DIP * 0.001
                             Dim PROLET As Double = TextBox32.Text.Replace(".", ",")
-                            masgor1(globprohgol1, 0) = " = " & Konel & " · " & GAM & " · " & K1 & " · " & KF & " · " & WIND_Q & " · " & lpr & " · " & KOEF1 & " · " & KOEF2 & " · " & GAMS & " · " & PROLET & " · " & 0.001 & " = " & Format(QT * PROLET, "0,00") & " Н"
+                            masgor1(globprohgol1, 0) = " = " & Konel & " · " & GAM & " · " & K1 & " · " & KF & " · " & WIND_Q & " · " & lpr & " · " & KOEF1 & " · " & KOEF2 & " · " & DIP & " · " & PROLET & " · " & 0.001 & " = " & Format(QT * PROLET, "0,00") & " Н"
                             masver1(globprohgol1, 0) = " = 9,81 · " & Format(MASSA / 1000, "0.000") & " · " & PROLET & " = " & Format(Qp * PROLET, "0,00") & " Н"
                             masver1(globprohgol1, 1) = Qp * PROLET
                             MGOR += QT * PROLET * ZO
