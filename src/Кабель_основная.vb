@@ -895,8 +895,8 @@ Partial Public Class Кабель_основная
     ' ---- The points of a line ----
 
     ''' <summary>
-    ''' "Нумерация точек КЛ": the points of the chosen line, the starts of its "Кабельная линия"
-    ''' and "Муфта" blocks, are numbered again along the route from 1, with the building page's
+    ''' "Нумерация точек КЛ": the points of the chosen line, the starts of its "Кабельная линия",
+    ''' "Муфта" and "ГНБ" blocks, are numbered again along the route from 1, with the building page's
     ''' prefix, into attribute 0 as the building writes them (one sequence, as the route editor
     ''' sorts its rows). The route is followed from the block that starts at no other's end, each
     ''' next block being the one that starts nearest the last one's end.
@@ -917,11 +917,12 @@ Partial Public Class Кабель_основная
         Dim bloki As New List(Of Object), nachala As New List(Of Double()), konzy As New List(Of Double())
         For Each ent In Activdoc.ModelSpace
             Try
-                If ent.ObjectName = "AcDbBlockReference" AndAlso (ent.EffectiveName = "Кабельная линия" OrElse ent.EffectiveName = "Муфта") AndAlso ent.Layer = ComboBox6.Text AndAlso ent.Visible Then
-                    Dim p As Double() = ent.InsertionPoint, d = ent.GetDynamicBlockProperties
+                If ent.ObjectName = "AcDbBlockReference" AndAlso (ent.EffectiveName = "Кабельная линия" OrElse ent.EffectiveName = "Муфта" OrElse ent.EffectiveName = "ГНБ") AndAlso ent.Layer = ComboBox6.Text AndAlso ent.Visible Then
+                    ' A closed crossing (ГНБ) keeps its length and angle one property later, as the line's readers take them.
+                    Dim p As Double() = ent.InsertionPoint, d = ent.GetDynamicBlockProperties, g As Integer = If(ent.EffectiveName = "ГНБ", 1, 0)
                     bloki.Add(ent)
                     nachala.Add(p)
-                    konzy.Add({p(0) + d(3).Value * Math.Cos(d(4).Value), p(1) + d(3).Value * Math.Sin(d(4).Value)})
+                    konzy.Add({p(0) + d(3 + g).Value * Math.Cos(d(4 + g).Value), p(1) + d(3 + g).Value * Math.Sin(d(4 + g).Value)})
                 End If
             Catch ex As Exception
             End Try
