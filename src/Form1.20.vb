@@ -509,6 +509,7 @@ Partial Public Class Form1
 
 
                                         myattrAP(5).value = type38
+                                        masBLOCK2023(vA, 26) = type38
 
                                     Catch ex As Exception
 
