@@ -170,6 +170,9 @@ Partial Public Class Form1
         Dim prodol As Boolean = UGOL <> 1000
         Dim svoya As Boolean = SvoyaOpora(T2, starBlock)
         Konc = 0
+        ' No span of an earlier run lets RISOVANIEpol2023 copy this run's first pole from starBlock,
+        ' as Освещение and Чужая_трасса start their runs.
+        param199 = 0 : param299 = 0 : opora99 = ""
         Do
             Dim T1() As Double
             Try
