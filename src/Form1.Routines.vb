@@ -314,6 +314,11 @@ Partial Public Class Form1
             ' across the bisector of the spans in and out at the others.
             din(17).value = If(UGOL = 1000, din(1).value, Math.Atan2(Math.Sin(UGOL) + Math.Sin(din(1).value), Math.Cos(UGOL) + Math.Cos(din(1).value)) + Math.PI / 2)
             din(23).value = If(T1(0) = T2(0) And T1(1) = T2(1), "2. Только опора", "1. Основной")
+            ' The pole's outline from the pole book (ComboBox2 "по книге опор"), scaled, as MAGOTVETV draws it.
+            If ComboBox2.SelectedIndex = 2 Then VIDOPORI(MassivOpor(r, 12), din)
+            For Each p As Integer In {31, 33, 35, 44, 46, 48}
+                If din(p).value > 0.01 Then din(p).value = din(p).value * MASHTAB
+            Next
             VINOSKA(T1, T2, din)
         Catch ex As Exception
         End Try
