@@ -122,6 +122,7 @@ Partial Public Class Редактор_БАЗЫ
 #Region "Table_Опора"
         'ПРОВЕРКА ПРОВОДОВ ИЗ Table_1 В Table_2
         Try
+            TabControl2.SelectedIndex = 2
             ' A pole belongs to a project row when pole column 12 equals project column 2. The
             ' pole's column 2 values are gathered into the project's column 1 Tag, joined by "^".
             ' This runs before DataGridView3 is sorted, so the names follow load order.
