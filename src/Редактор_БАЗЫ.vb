@@ -9,10 +9,15 @@ Partial Public Class Редактор_БАЗЫ
     Private Sub ФильтрТаблицы(grid As DataGridView, stolbec As Integer, rezhim As Integer)
         Try
             grid.CurrentCell = Nothing
+            Dim vidny As New List(Of Boolean)
             For Each r As DataGridViewRow In grid.Rows
-                If r.IsNewRow Then Continue For
                 Dim tag As String = CStr(r.Cells(stolbec).Tag)
-                r.Visible = rezhim = 0 Or (rezhim = 1 And tag <> "1") Or (rezhim = 2 And tag = "2") Or (rezhim = 3 And tag = "0")
+                vidny.Add(rezhim = 0 Or (rezhim = 1 And tag <> "1") Or (rezhim = 2 And tag = "2") Or (rezhim = 3 And tag = "0"))
+            Next
+            ' The row at the binding's position can't be hidden: the position goes to a row that stays.
+            If vidny.Contains(True) Then CType(grid.BindingContext(grid.DataSource), CurrencyManager).Position = vidny.IndexOf(True)
+            For i = 0 To vidny.Count - 1
+                If grid.Rows(i).Visible <> vidny(i) Then grid.Rows(i).Visible = vidny(i)
             Next
         Catch ex As Exception
         End Try
