@@ -120,7 +120,9 @@ Partial Class Первоначальная_настройки
                             row(7) = Первоначальная_База.DataGridView51.Item(7, n).Value
                             row(8) = Первоначальная_База.DataGridView51.Item(8, n).Value
                             row(9) = Первоначальная_База.DataGridView51.Item(9, n).Value
-                            row(DISTANCE) = Первоначальная_База.DataGridView51.Item(DISTANCE, n).Value
+                            ' Its projects' flags start at "0" for each current project; the projects' merge below
+                            ' sets or appends its flag for each project of the merged file.
+                            row(DISTANCE) = String.Join("^", Enumerable.Repeat("0", Первоначальная_База.DataGridView1.Rows.Count))
                             row(11) = Первоначальная_База.DataGridView51.Item(11, n).Value
                             row(12) = Первоначальная_База.DataGridView51.Item(12, n).Value
                             row(13) = Первоначальная_База.DataGridView51.Item(13, n).Value
