@@ -103,7 +103,9 @@ Public Class Первоначальная
                 sets(i).Clear()
                 adapters(i) = New SQLiteDataAdapter("SELECT * FROM " & tables(i), connect)
                 ' Команда обновления нужна, чтобы правки в сетках записывались обратно в базу.
-                Dim commandBuilder As New SQLiteCommandBuilder(adapters(i))
+                ' A row is found by its number: the catalogue keeps an empty field as '', never as the
+                ' NULL that a row filled from an older catalogue holds, so a match on every field fails.
+                Dim commandBuilder As New SQLiteCommandBuilder(adapters(i)) With {.ConflictOption = ConflictOption.OverwriteChanges}
                 adapters(i).UpdateCommand = commandBuilder.GetUpdateCommand
                 adapters(i).Fill(sets(i))
                 grids(i).DataSource = sets(i).Tables(0).DefaultView

@@ -8,6 +8,19 @@ Public Class XN8CatalogueSdfWireProjectsTests
 
     <Fact>
     Public Sub NewWireIsListedForItsNewProject()
+        Assert.Equal("СИП-2 1^0 | АС 0^1", Merge("INSERT INTO [Провода Zalnonix] VALUES (1, 'АС', '50/8', '9,6', '195', '', NULL, 'Завод', '17', '0,59', '1', '50', '0,59', '0,4', '210', '', '', '', '', '', '', '3', '0', '', '', '', '', '2')"))
+    End Sub
+
+    ' A new wire with empty (NULL) fields, as the database editor leaves its 'Сопротивление жилы', is
+    ' saved with its flags too.
+    <Fact>
+    Public Sub NewWireWithEmptyFieldsKeepsItsProjects()
+        Assert.Equal("СИП-2 1^0 | АС 0^1", Merge("INSERT INTO [Провода Zalnonix] (Номер, TELREVAN, [Марка провода], Изготовитель, Проект, Доп3) VALUES (1, 'АС', '50/8', 'Завод', '1', '2')"))
+    End Sub
+
+    ''' <summary>Merges a copy of the shipped Database1.sdf holding a new project ВЛ 6кВ, its pole and
+    ''' the wire <paramref name="wire"/> into a copy of the shipped catalogue; returns its wires' flags.</summary>
+    Private Shared Function Merge(wire As String) As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "telrevan_xn8sdf_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim work As String = Path.Combine(folder, "DatabaseLEPPRO.db")
@@ -15,7 +28,7 @@ Public Class XN8CatalogueSdfWireProjectsTests
         File.Copy(Path.Combine(Here, "База", "DatabaseLEPPRO.db"), work)
         File.Copy(Path.Combine(Here, "Database1.sdf"), old)
         Try
-            Using connection As New SQLiteConnection("Data Source=" & old), command As New SQLiteCommand("INSERT INTO Проект (Номер, Шифр, Тип, Напряжение, Доп1) VALUES (1, 'ВЛ 6кВ', 'Проект', 'ВЛ 6кВ', '2'); INSERT INTO [Провода Zalnonix] VALUES (1, 'АС', '50/8', '9,6', '195', '', NULL, 'Завод', '17', '0,59', '1', '50', '0,59', '0,4', '210', '', '', '', '', '', '', '3', '0', '', '', '', '', '2'); INSERT INTO Опора (Номер, Имя, Тип, Проект, Доп3) VALUES (1, 'П6', 'Промежуточная', 'ВЛ 6кВ', '2')", connection)
+            Using connection As New SQLiteConnection("Data Source=" & old), command As New SQLiteCommand("INSERT INTO Проект (Номер, Шифр, Тип, Напряжение, Доп1) VALUES (1, 'ВЛ 6кВ', 'Проект', 'ВЛ 6кВ', '2'); " & wire & "; INSERT INTO Опора (Номер, Имя, Тип, Проект, Доп3) VALUES (1, 'П6', 'Промежуточная', 'ВЛ 6кВ', '2')", connection)
                 connection.Open()
                 command.ExecuteNonQuery()
             End Using
@@ -40,11 +53,11 @@ Public Class XN8CatalogueSdfWireProjectsTests
             End Using
             Using connection As New SQLiteConnection("Data Source=" & work), command As New SQLiteCommand("SELECT group_concat(TELREVAN || ' ' || Проект, ' | ') FROM Провод", connection)
                 connection.Open()
-                Assert.Equal("СИП-2 1^0 | АС 0^1", Convert.ToString(command.ExecuteScalar()))
+                Return Convert.ToString(command.ExecuteScalar())
             End Using
         Finally
             SQLiteConnection.ClearAllPools()
             Directory.Delete(folder, True)
         End Try
-    End Sub
+    End Function
 End Class
