@@ -220,8 +220,10 @@ Public Class Механика
     End Function
 
     ''' <summary>Adds a pole column, and before it the span from the last pole (50 m). The Tag of row 2,
-    ''' the height factor of the wind pressure on the pole (qn of Механика_нагрузки), starts at 1.</summary>
+    ''' the height factor of the wind pressure on the pole (qn of Механика_нагрузки), starts at 1.
+    ''' The profile built before lacks the pole: "Профиль..." builds it again.</summary>
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
+        Activdoc99 = Nothing
         Try
             Dim n As Integer = DataGridView2P.ColumnCount \ 2 + 1
             For Each grid As DataGridView In {DataGridView2P, DataGridView1P}

@@ -1,0 +1,28 @@
+Public Class XN9MechanicsAddedPoleProfileTests
+    ' J11: a pole added with "Добавить опору" after the profile was built is in the profile that
+    ' "Профиль..." opens next, so the profile editor shows and moves that pole: 50 m after N-3
+    ' (it opened the older profile again, took another pole's block for the new one and wrote a
+    ' wrong length over its span, 116,62 m in a run).
+    <Fact>
+    Public Sub ProfileHoldsAddedPole()
+        Dim work As String = Nothing
+        Dim m = TELREVAN.My.MyProject.Forms.Механика
+        Try
+            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(XN9MechanicsAddedPoleProfileTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            m.ToolStripButton4.PerformClick()
+            Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single().Dispose()
+            m.ToolStripButton1.PerformClick()
+            m.ToolStripButton4.PerformClick()
+            Using pr = Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single()
+                pr.ToolStripComboBox1.SelectedIndex = 3
+                Assert.Equal({"50,00", "50,00"}, {pr.TextBox1.Text, CStr(m.DataGridView2P.Item(6, 8).Value)})
+            End Using
+        Finally
+            m.Dispose()
+            IO.File.Delete(work)
+        End Try
+    End Sub
+End Class
