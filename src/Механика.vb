@@ -252,6 +252,12 @@ Public Class Механика
         End Try
     End Sub
 
+    ''' <summary>The profile is drawn at the window's scales above its ground mark (TextBox18), and the
+    ''' profile editor reads it at those it finds: with others set, "Профиль..." builds it again.</summary>
+    Private Sub Масштаб_Changed(sender As Object, e As EventArgs) Handles ComboBox7.SelectedIndexChanged, ComboBox8.SelectedIndexChanged, TextBox18.TextChanged
+        Activdoc99 = Nothing
+    End Sub
+
     Const БЛОК As String = "Блок_ЛЭП_ПРО_Опора2023"
     Const НИЛЕД As String = "Блок_Опора_Нилед"
 

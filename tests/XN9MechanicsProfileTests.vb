@@ -26,3 +26,30 @@ Public Class XN9MechanicsAddedPoleProfileTests
         End Try
     End Sub
 End Class
+
+Public Class XN9MechanicsProfileScaleTests
+    ' J11: with the horizontal scale set to 1:2000 after the profile was built at 1:1000,
+    ' "Профиль..." builds it again, so the profile editor reads the 100 m span as 100 m (it read
+    ' the older profile at 1:2000: 200 m, written over the span).
+    <Fact>
+    Public Sub ProfileFollowsScale()
+        Dim work As String = Nothing
+        Dim m = TELREVAN.My.MyProject.Forms.Механика
+        Try
+            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(XN9MechanicsProfileScaleTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            m.ToolStripButton4.PerformClick()
+            Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single().Dispose()
+            m.ComboBox7.SelectedIndex = 1
+            m.ToolStripButton4.PerformClick()
+            Using pr = Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single()
+                Assert.Equal({"100,00", "100,00"}, {pr.TextBox4.Text, CStr(m.DataGridView2P.Item(2, 8).Value)})
+            End Using
+        Finally
+            m.Dispose()
+            IO.File.Delete(work)
+        End Try
+    End Sub
+End Class
