@@ -535,7 +535,8 @@ Public Class Механика
     ''' <summary>
     ''' "Отметка": with the settings of Профиль_отметка, each pole of the line takes as its mark
     ''' (row 12) the ground mark that the ground profile's OTMETKA reads near its block in the
-    ''' drawing, or in the external reference picked there (a nearest label or three around it).
+    ''' drawing, or in the external reference picked there (a nearest label or three around it);
+    ''' "Профиль..." then builds the profile at these marks.
     ''' </summary>
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
         Dim keep As Object = My.Forms.Профиль.Activdoc
@@ -567,6 +568,7 @@ Public Class Механика
                     DataGridView2P.Item(c, 12).Value = z.DataGridView3.Item(1, 2).Value
                 Next
             End Using
+            Activdoc99 = Nothing
             If VNssilka = "1" Then obj.Close(SaveChanges:=False)
         Catch ex As Exception
         End Try

@@ -53,3 +53,45 @@ Public Class XN9MechanicsProfileScaleTests
         End Try
     End Sub
 End Class
+
+Public Class XN9MechanicsProfileMarkTests
+    ' J11: ground marks that "Отметка" gives the poles after the profile was built are those of
+    ' the profile that "Профиль..." opens next (it opened the older one, at 0, and its editor
+    ' wrote 0,00 back over the first pole's 152,3).
+    <Fact>
+    Public Sub ProfileTakesGroundMarks()
+        Dim block As New System.Text.StringBuilder("BLOCK" & vbTab & "Блок_ЛЭП_ПРО_Опора2023" & vbLf)
+        For i As Integer = 0 To 20
+            block.Append(vbTab & "ATTDEF" & vbTab & "ОПОРА" & i & vbTab & vbTab & vbLf)
+        Next
+        block.Append("ENTITY" & vbTab & "5A" & vbTab & "AcDbText" & vbTab & "*Model_Space" & vbTab & "Layer=Горизонтали" & vbTab & "InsertionPoint=3,2,0" & vbTab & "TextString=152.3" & vbLf)
+        Dim doc As Object = ProfilesTests.OpenDrawing(block.ToString())
+        For Each x In {0.0, 100.0}
+            doc.ModelSpace.InsertBlock(New Double() {x, 0, 0}, "Блок_ЛЭП_ПРО_Опора2023", 1, 1, 1, 0).Layer = "VL1"
+        Next
+        TELREVAN.My.MyProject.Forms.Form1.Activdoc = doc
+        Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
+        IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(XN9MechanicsProfileMarkTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+        Dim m = TELREVAN.My.MyProject.Forms.Механика
+        Try
+            m.Show()
+            m.ToolStripButton4.PerformClick()
+            Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single().Dispose()
+            Using timer As New Timer With {.Interval = 300}
+                AddHandler timer.Tick, Sub()
+                                           For Each d In Application.OpenForms.OfType(Of TELREVAN.Профиль_отметка)().ToList()
+                                               d.Button1.PerformClick()
+                                           Next
+                                       End Sub
+                timer.Start()
+                m.ToolStripButton5.PerformClick()
+            End Using
+            m.ToolStripButton4.PerformClick()
+            Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single().Dispose()
+            Assert.Equal("152,30", m.DataGridView2P.Item(1, 12).Value)
+        Finally
+            m.Dispose()
+        End Try
+    End Sub
+End Class
