@@ -95,3 +95,32 @@ Public Class XN9MechanicsProfileMarkTests
         End Try
     End Sub
 End Class
+
+Public Class XN9MechanicsPoleEditorMarkTests
+    ' J11: a ground mark set in the pole editor after the profile was built is the one in the
+    ' profile that "Профиль..." opens next (its editor wrote the older profile's 0,00 back).
+    <Fact>
+    Public Sub ProfileTakesPoleEditorMark()
+        Dim work As String = Nothing
+        Dim m = TELREVAN.My.MyProject.Forms.Механика
+        Try
+            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(XN9MechanicsPoleEditorMarkTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            m.ToolStripButton4.PerformClick()
+            Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single().Dispose()
+            m.ToolStripButton2.PerformClick()
+            Using p = Application.OpenForms.OfType(Of TELREVAN.Механика_Редактор_опоры)().Single()
+                p.TextBox2.Text = "5"
+                p.Button2.PerformClick()
+            End Using
+            m.ToolStripButton4.PerformClick()
+            Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single().Dispose()
+            Assert.Equal("5,00", m.DataGridView2P.Item(1, 12).Value)
+        Finally
+            m.Dispose()
+            IO.File.Delete(work)
+        End Try
+    End Sub
+End Class
