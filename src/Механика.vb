@@ -220,8 +220,10 @@ Public Class Механика
     End Function
 
     ''' <summary>Adds a pole column, and before it the span from the last pole (50 m). The Tag of row 2,
-    ''' the height factor of the wind pressure on the pole (qn of Механика_нагрузки), starts at 1.</summary>
+    ''' the height factor of the wind pressure on the pole (qn of Механика_нагрузки), starts at 1.
+    ''' The profile built before lacks the pole: "Профиль..." builds it again.</summary>
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
+        Activdoc99 = Nothing
         Try
             Dim n As Integer = DataGridView2P.ColumnCount \ 2 + 1
             For Each grid As DataGridView In {DataGridView2P, DataGridView1P}
@@ -248,6 +250,12 @@ Public Class Механика
             Next
         Catch ex As Exception
         End Try
+    End Sub
+
+    ''' <summary>The profile is drawn at the window's scales above its ground mark (TextBox18), and the
+    ''' profile editor reads it at those it finds: with others set, "Профиль..." builds it again.</summary>
+    Private Sub Масштаб_Changed(sender As Object, e As EventArgs) Handles ComboBox7.SelectedIndexChanged, ComboBox8.SelectedIndexChanged, TextBox18.TextChanged
+        Activdoc99 = Nothing
     End Sub
 
     Const БЛОК As String = "Блок_ЛЭП_ПРО_Опора2023"
@@ -527,7 +535,8 @@ Public Class Механика
     ''' <summary>
     ''' "Отметка": with the settings of Профиль_отметка, each pole of the line takes as its mark
     ''' (row 12) the ground mark that the ground profile's OTMETKA reads near its block in the
-    ''' drawing, or in the external reference picked there (a nearest label or three around it).
+    ''' drawing, or in the external reference picked there (a nearest label or three around it);
+    ''' "Профиль..." then builds the profile at these marks.
     ''' </summary>
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
         Dim keep As Object = My.Forms.Профиль.Activdoc
@@ -559,6 +568,7 @@ Public Class Механика
                     DataGridView2P.Item(c, 12).Value = z.DataGridView3.Item(1, 2).Value
                 Next
             End Using
+            Activdoc99 = Nothing
             If VNssilka = "1" Then obj.Close(SaveChanges:=False)
         Catch ex As Exception
         End Try
