@@ -42,6 +42,7 @@ Partial Public Class Освещение
         Me.ToolStripButton15.Text = "Поделить ещё"
         Me.ToolStripButton16.Text = "Перерисовать опоры"
         Me.ToolStrip1.Items.AddRange(New ToolStripItem() {Me.ToolStripComboBox1, Me.ToolStripTextBox1, Me.ToolStripButton1, Me.ToolStripButton2, Me.ToolStripButton15, Me.ToolStripButton3, Me.ToolStripButton16, Me.ToolStripButton10, Me.ToolStripButton13})
+        Me.ToolStripButton15.Overflow = ToolStripItemOverflow.Always
         Me.ToolStrip1.Name = "ToolStrip1"
         '
         'DataGridView1
