@@ -1029,6 +1029,7 @@ Partial Public Class Form1
         Me.Button14.Text = "Нумеровать"
         Me.ToolStripMenuItem59.Name = "ToolStripMenuItem59"
         Me.ToolStripMenuItem59.Text = "Все опоры"
+        Me.ToolStripMenuItem59.CheckOnClick = True
         Me.TabPage14.Name = "TabPage14"
         Me.TabPage14.Text = "Трос"
         Me.ComboBox19.Name = "ComboBox19"
