@@ -34,6 +34,11 @@ Public Class Электрика
         Next
         ComboBox5.Text = "25"
         DataGridView1.Visible = False
+        ' The Ko table below 1000 V starts as Form2 fills the same table when it opens.
+        Dim ko() As String = "1 1 5 1 6 0,51 9 0,38 12 0,32 15 0,29 18 0,26 24 0,24 40 0,2 60 0,18 100 0,16 200 0,14 400 0,13 600 0,11".Split(" "c)
+        For k As Integer = 0 To ko.Length \ 2 - 1
+            MASKO(k, 0) = ko(2 * k) : MASKO(k, 1) = ko(2 * k + 1)
+        Next
     End Sub
 
     Private Sub Электрика_Load(sender As Object, e As EventArgs) Handles Me.Load

@@ -77,7 +77,7 @@ Public Class ElectricsJobTests
         End Try
     End Sub
 
-    ' "Таблица Ко" with no table yet opens with a row to edit, whose applied Ko the calculation takes.
+    ' "Таблица Ко" with no table yet (6-10 kV) opens with a row to edit, whose applied Ko the calculation takes.
     <Fact>
     Public Sub EmptyKoTableOpensWithARowToEdit()
         Dim el = TELREVAN.My.MyProject.Forms.Электрика
@@ -94,10 +94,11 @@ Public Class ElectricsJobTests
                                    If Not ko.IsDisposed Then ko.Close()
                                End Sub
             t.Start()
+            el.TabControl1.SelectedIndex = 1
             el.ToolStripButton4.PerformClick()
             Assert.Equal(1, rows)
-            Assert.Equal("0,5", el.MASKO(0, 1))
-            Assert.Equal(0.5, el.КО(3, 380))
+            Assert.Equal("0,5", el.MASKO10(0, 1))
+            Assert.Equal(0.5, el.КО(3, 10000))
         Finally
             el.Dispose()
         End Try
