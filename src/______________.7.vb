@@ -819,6 +819,7 @@ lmpf:
                                                         If jhgh = 0 Then
                                                             massiv3(ishp, 0) = DataGridView201.Item(1, x1).Value
                                                             massiv3(ishp, 1) = DataGridView201.Item(2, x1).Value
+                                                            ishp = ishp + 1
                                                         End If
                                                     End If
                                                 End If

@@ -114,6 +114,7 @@ Partial Public Class Исполнительная
         If put = "" Or put = Nothing Then MsgBox("НЕ открыт ПРОЕКТ!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
         Dim imya As String = DirectCast(sender, ToolStripMenuItem).Text
         imya = imya.Substring(imya.IndexOf(". ") + 2).Trim
+        If imya = "Ведомость демонтажа ВЛ" Then imya = "Ведомость демонтированного оборудования ВЛ" ' так его называют список документов и страница редактора (TabControl3)
         If Not Исполнительная_список.DOKUMENT(imya, DataGridView1.RowCount) Then MsgBox("Нет шаблона: " & imya, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
         ZAPOLNITPROEKT()
     End Sub
