@@ -2,14 +2,14 @@ Partial Public Class Исполнительная_список
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' СФОРМИРОВАТЬ: каждый документ списка по порядку становится файлом проекта (DOKUMENT); документы
-    ''' без шаблона называются в сообщении; список проекта обновляется.
+    ''' СФОРМИРОВАТЬ: каждый документ списка по порядку становится файлом проекта (DOKUMENT) со следующим
+    ''' за документами проекта номером; документы без шаблона называются в сообщении; список проекта обновляется.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         If Исполнительная.put = "" Or Исполнительная.put = Nothing Then MsgBox("НЕ открыт ПРОЕКТ!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
         Dim net As String = ""
         For j As Integer = 0 To DataGridView1.RowCount - 1
-            If Not DOKUMENT(DataGridView1.Item(1, j).Value, j) Then net = net & DataGridView1.Item(1, j).Value & vbLf
+            If Not DOKUMENT(DataGridView1.Item(1, j).Value, Исполнительная.DataGridView1.RowCount + j) Then net = net & DataGridView1.Item(1, j).Value & vbLf
         Next
         Исполнительная.ZAPOLNITPROEKT()
         If net <> "" Then MsgBox("Нет шаблонов:" & vbLf & net, MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
