@@ -114,7 +114,9 @@ Partial Public Class Исполнительная
         If put = "" Or put = Nothing Then MsgBox("НЕ открыт ПРОЕКТ!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
         Dim imya As String = DirectCast(sender, ToolStripMenuItem).Text
         imya = imya.Substring(imya.IndexOf(". ") + 2).Trim
-        If imya = "Ведомость демонтажа ВЛ" Then imya = "Ведомость демонтированного оборудования ВЛ" ' так его называют список документов и страница редактора (TabControl3)
+        ' Так их называют список документов и страницы редактора (TabControl3).
+        If imya = "Ведомость демонтажа ВЛ" Then imya = "Ведомость демонтированного оборудования ВЛ"
+        If imya = "Ведомость документации" Then imya = "Ведомость технической документации"
         If Not Исполнительная_список.DOKUMENT(imya, DataGridView1.RowCount) Then MsgBox("Нет шаблона: " & imya, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Exit Sub
         ZAPOLNITPROEKT()
     End Sub
@@ -190,7 +192,8 @@ Partial Public Class Исполнительная
 
     ''' <summary>
     ''' Раз в секунду: активный документ Word - WordDocPAM; VIBORdoc - номер вкладки его редактора
-    ''' (TabControl3, самое длинное название вкладки в имени файла), видной, пока он открыт; 0 - нет документа.
+    ''' (TabControl3, самое длинное название вкладки в имени файла; "Содержание" - у ведомости технической
+    ''' документации), видной, пока он открыт; 0 - нет документа.
     ''' </summary>
     Private Sub Timer3_Tick(sender As Object, e As EventArgs) Handles Timer3.Tick
         Dim v As Integer = 0, dlina As Integer = 0
@@ -199,6 +202,7 @@ Partial Public Class Исполнительная
             For Each t As TabPage In TabControl3.TabPages
                 If WordDocPAM.Name.Contains(t.Text) And t.Text.Length > dlina Then v = TabControl3.TabPages.IndexOf(t) + 1 : dlina = t.Text.Length
             Next
+            If WordDocPAM.Name.Contains("Ведомость технической документации") Then v = TabControl3.TabPages.IndexOf(TabPage12) + 1
         Catch ex As Exception
         End Try
         If v <> VIBORdoc Then
