@@ -39,14 +39,14 @@ Public Class Кабель_редактор1
         End Try
     End Sub
 
-    ''' <summary>The column 18 text: rows with a name, fields as the visible columns show them.</summary>
+    ''' <summary>The column 18 text: rows with a name, each name*length (a coupling's
+    ''' name*length*coupling), as the cable window's correction writes them, shown columns or not.</summary>
     Public Function NAIMENOVANIE() As String
         Dim list As New List(Of String)
         For Each r As DataGridViewRow In DataGridView100.Rows
             If r.IsNewRow OrElse CStr(r.Cells(1).Value) = "" Then Continue For
-            Dim s As String = CStr(r.Cells(1).Value)
-            If DataGridView100.Columns(2).Visible Then s += "*" + CStr(r.Cells(2).Value).Replace(".", ",")
-            If DataGridView100.Columns(3).Visible Then s += "*" + CStr(r.Cells(3).Value)
+            Dim s As String = CStr(r.Cells(1).Value) + "*" + Replace(CStr(r.Cells(2).Value), ".", ",")
+            If Кабель_редактор.DataGridView1(6, Кабель_редактор.DataGridView1.CurrentCell.RowIndex).Value = "Муфта" Then s += "*" + CStr(r.Cells(3).Value)
             list.Add(s)
         Next
         Return String.Join("^", list)
