@@ -3,10 +3,10 @@
 ''' one construction length apart, counted on the installed length (column 9, else the plan
 ''' length of column 8, plus the extra length of column 16). A coupling goes into a cable line
 ''' row: column 19 says so and its tooltip holds the plan distance from the start of the row,
-''' which "Вставить муфту в файл" (Кабель_редактор8) reads. A point that falls in a crossing or
-''' a pipe moves to the start of the next cable line. A row takes one coupling: where a row
-''' holds more, insert the first (it splits the row) and place them again. Each line (column 4)
-''' is counted from its own start.
+''' which "Вставить муфту в файл" (Кабель_редактор8) reads, shorter than the row. A point that
+''' falls in a crossing or a pipe, or at a row's end, moves to the start of the next cable line.
+''' A row takes one coupling: where a row holds more, insert the first (it splits the row) and
+''' place them again. Each line (column 4) is counted from its own start.
 ''' </summary>
 Public Class Кабель_редактор7
     ''' <summary>The coupling named in column 19 and in its tooltip.</summary>
@@ -39,7 +39,7 @@ Public Class Кабель_редактор7
                     g(19, i).Value = ""
                     g(19, i).ToolTipText = ""
                 End If
-                If sled <= put + L And L > 0 Then
+                If sled < put + L And L > 0 Then
                     Dim d As Double = (sled - put) * plan / L
                     g(19, i).Value = "Муфта " + Mufta
                     If Mufta = "транспозиции" Then
@@ -47,7 +47,7 @@ Public Class Кабель_редактор7
                     Else
                         g(19, i).ToolTipText = "Муфту соединительную ставим на расстоянии, м - " + Format(d, "0.0") + " от начала участка!"
                     End If
-                    While sled <= put + L
+                    While sled < put + L
                         sled += dlina
                     End While
                 End If
