@@ -192,6 +192,7 @@ Partial Public Class Редактор_опоры
                                     If Form1.DLINAPROLET(11) <> 0 Then
                                         If Form1.DLINAPROLET(11) * Form1.MASHTAB < Mashtab Then
                                             Mashtab = Form1.DLINAPROLET(11) * Form1.MASHTAB
+                                            Poin1 = {Poin2(0) + Mashtab * Math.Cos(Napravl), Poin2(1) + Mashtab * Math.Sin(Napravl), 0}
                                         End If
                                     End If
 
@@ -941,6 +942,7 @@ Line0:
                                         If Form1.DLINAPROLET(11) <> 0 Then
                                             If Form1.DLINAPROLET(11) * Form1.MASHTAB < Mashtab Then
                                                 Mashtab = Form1.DLINAPROLET(11) * Form1.MASHTAB
+                                                Poin1 = {Poin2(0) + Mashtab * Math.Cos(Napravl), Poin2(1) + Mashtab * Math.Sin(Napravl), 0}
                                             End If
                                         End If
 
