@@ -200,10 +200,12 @@ Public Class Механика
 
     ''' <summary>The profile grid and the poles grid hold the same line: a value set in one (typed, or
     ''' by the profile editor, which writes DataGridView2P) is set in the other, whose marks, spans and
-    ''' heights the pole editor and the loads read (DataGridView1P).</summary>
+    ''' heights the pole editor and the loads read (DataGridView1P). A value typed in (its cell in
+    ''' edit mode) makes "Профиль..." build the profile again; the profile editor's do not.</summary>
     Private Sub DataGridView_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2P.CellValueChanged, DataGridView1P.CellValueChanged
         Dim other As DataGridView = If(sender Is DataGridView2P, DataGridView1P, DataGridView2P)
         If e.ColumnIndex < 1 Or e.RowIndex < 0 Or e.ColumnIndex >= other.ColumnCount Or e.RowIndex >= other.RowCount Then Exit Sub
+        If CType(sender, DataGridView).Item(e.ColumnIndex, e.RowIndex).IsInEditMode Then Activdoc99 = Nothing
         Dim v As Object = CType(sender, DataGridView).Item(e.ColumnIndex, e.RowIndex).Value
         If Not Equals(other.Item(e.ColumnIndex, e.RowIndex).Value, v) Then other.Item(e.ColumnIndex, e.RowIndex).Value = v
     End Sub
