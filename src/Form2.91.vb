@@ -1073,7 +1073,7 @@ fff:
                                             Next
 
                                             For i01 = 0 To DataGridView17.Rows.Count - 1
-                                                grpi1.SetText(i01 + 2, 1, CStr(i01 + 1))
+                                                grpi1.SetText(i01 + 2, 0, CStr(i01 + 1))
                                                 grpi1.SetText(i01 + 2, 1, CStr(DataGridView17.Item(0, i01).Value))
                                                 grpi1.SetText(i01 + 2, 2, CStr(DataGridView17.Item(3, i01).Value))
                                                 ' Column 3 always comes from column 6, whichever
