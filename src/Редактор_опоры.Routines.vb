@@ -61,7 +61,17 @@ Partial Public Class Редактор_опоры
                             DataGridView5.Rows.Add()
                             Dim r = DataGridView5.Rows(DataGridView5.RowCount - 1)
                             r.Cells(2).Value = otv
-                            r.Cells(3).Value = b.GetAttributes()(1).TextString
+                            ' The row as ДОБАВИТЬ fills it, from the branch's record: its number, its
+                            ' power "P (phase);line" split into phase and P, its cos φ and its length.
+                            Form1.InfoBLOCK2023(b, 200)
+                            Dim moshch As String = Form1.masBLOCK2023(200, 14).Split(";"c)(0)
+                            If moshch.Contains("(3ф.)") Then r.Cells(1).Value = "3-фазное"
+                            If moshch.Contains("(1ф.№") Then r.Cells(1).Value = "1-фазное (фаза №" & moshch.Chars(moshch.IndexOf("№") + 1) & ")"
+                            r.Cells(3).Value = Form1.masBLOCK2023(200, 1)
+                            r.Cells(6).Value = moshch.Split(" "c)(0)
+                            r.Cells(7).Value = Form1.masBLOCK2023(200, 15)
+                            Dim d = b.GetDynamicBlockProperties
+                            r.Cells(8).Value = Format(Math.Sqrt(d(61).value ^ 2 + d(62).value ^ 2), "0.00")
                             r.Cells(13).Value = "Редактирование"
                             r.Cells(14).ToolTipText = "Удалить абонента!"
                         Catch ex As Exception
@@ -82,6 +92,16 @@ Partial Public Class Редактор_опоры
         Catch ex As Exception
         End Try
         koff = 0
+    End Sub
+
+    ' ДОБАВИТЬ writes the phase of a 1-phase branch as Form1.Faza + 1: the list's phase №1 (index 1)
+    ' is Faza 0. The main window's branches take phase №1 again once the editor is closed.
+    Private Sub ToolStripComboBox4_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ToolStripComboBox4.SelectedIndexChanged
+        Form1.Faza = Math.Max(0, ToolStripComboBox4.SelectedIndex - 1)
+    End Sub
+
+    Private Sub Редактор_опоры_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Form1.Faza = 0
     End Sub
 
     Private Sub DataGridView50_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles DataGridView50.CurrentCellDirtyStateChanged
