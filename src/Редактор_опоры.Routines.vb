@@ -62,7 +62,8 @@ Partial Public Class Редактор_опоры
                             Dim r = DataGridView5.Rows(DataGridView5.RowCount - 1)
                             r.Cells(2).Value = otv
                             ' The row as ДОБАВИТЬ fills it, from the branch's record: its number, its
-                            ' power "P (phase);line" split into phase and P, its cos φ and its length.
+                            ' power "P (phase);line" split into phase and P, its cos φ, its length, the
+                            ' pole's brand, its wire (read by the extra poles' editor) and main line.
                             Form1.InfoBLOCK2023(b, 200)
                             Dim moshch As String = Form1.masBLOCK2023(200, 14).Split(";"c)(0)
                             If moshch.Contains("(3ф.)") Then r.Cells(1).Value = "3-фазное"
@@ -72,6 +73,10 @@ Partial Public Class Редактор_опоры
                             r.Cells(7).Value = Form1.masBLOCK2023(200, 15)
                             Dim d = b.GetDynamicBlockProperties
                             r.Cells(8).Value = Format(Math.Sqrt(d(61).value ^ 2 + d(62).value ^ 2), "0.00")
+                            r.Cells(9).Value = Form1.masBLOCK2023(200, 2)
+                            CType(r.Cells(11), DataGridViewComboBoxCell).Items.Add(Form1.masBLOCK2023(200, 4))
+                            r.Cells(11).Value = Form1.masBLOCK2023(200, 4)
+                            r.Cells(12).Value = Form1.masBLOCK2023(200, 37)
                             r.Cells(13).Value = "Редактирование"
                             r.Cells(14).ToolTipText = "Удалить абонента!"
                         Catch ex As Exception

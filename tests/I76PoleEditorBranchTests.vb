@@ -27,9 +27,9 @@ Public Class I76PoleEditorBranchTests
         Return pole
     End Function
 
-    ' Each branch row's handle, phase, number, P, cos φ and length.
+    ' Each branch row's handle, phase, number, P, cos φ, length, pole brand, wire and main line.
     Private Shared Function Ryady(editor As TELREVAN.Редактор_опоры) As String()
-        Return editor.DataGridView5.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", {2, 1, 3, 6, 7, 8}.Select(Function(c) CStr(r.Cells(c).Value)))).ToArray()
+        Return editor.DataGridView5.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join("|", {2, 1, 3, 6, 7, 8, 9, 11, 12}.Select(Function(c) CStr(r.Cells(c).Value)))).ToArray()
     End Function
 
     Private Shared Function Start() As TELREVAN.Form1
