@@ -302,7 +302,7 @@ Partial Public Class Form1
             masBLOCK2023(201, 5) = Marca
             masBLOCK2023(201, 6) = "Ответвительная линия"
             masBLOCK2023(201, 7) = ""
-            masBLOCK2023(201, 8) = Obhandle
+            masBLOCK2023(201, 8) = bk.Handle
             masBLOCK2023(201, 9) = VIDPROVO
             masBLOCK2023(201, DISTANCE) = masBLOCK2023(200, DISTANCE)
             masBLOCK2023(201, 11) = "Нет"

@@ -330,7 +330,7 @@ LaLa1:
 
             masBLOCK2023(201, 6) = "Ответвительная линия"
             masBLOCK2023(201, 7) = ""
-            masBLOCK2023(201, 8) = Obhandle
+            masBLOCK2023(201, 8) = tempBlock.Handle
             masBLOCK2023(201, 9) = VIDPROVO
             masBLOCK2023(201, DISTANCE) = masBLOCK2023(200, DISTANCE)
             masBLOCK2023(201, 11) = "Нет"
