@@ -132,14 +132,14 @@ Partial Public Class Корректировка_новая
         End Try
     End Sub
 
-    ''' <summary>The wire kind (field 9: default, low or high voltage) of each selected pole; the older block with more than 60 dynamic properties keeps it in property 64.</summary>
+    ''' <summary>The wire kind (field 9: default, low or high voltage) of each selected pole; the older block with more than 60 dynamic properties keeps it in property 64, the 2023 block in property 51.</summary>
     Private Sub ComboBox10V_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox10V.SelectedIndexChanged
         If koff <> 0 Or ComboBox10V.Text = "*РАЗНЫЕ*" Then Exit Sub
         Try
             For b As Integer = 1 To Kolvl
                 masBLOCK2023(b, 9) = ComboBox10V.Text
                 If Form1.koffBL = 5 AndAlso Blok(b, 53).Length > 60 Then Blok(b, 53)(64).value = ComboBox10V.Text
-                If Form1.koffBL = 50 Then SOHRAN2023(Blok(b, 51), b)
+                If Form1.koffBL = 50 Then Blok(b, 53)(51).value = ComboBox10V.Text : SOHRAN2023(Blok(b, 51), b)
                 Blok(b, 51).Update()
             Next
         Catch ex As Exception

@@ -1,0 +1,55 @@
+' J6: the line properties (Корректировка_новая) of a 2023 pole drawn from the start and chosen in
+' the drawing.
+Public Class E21LineProperties2023Tests
+
+    Private Shared Sub Pokazat(action As Action(Of TELREVAN.Корректировка_новая, Object))
+        Dim baza As String = Path.GetDirectoryName(GetType(E21LineProperties2023Tests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
+        Using start As New TELREVAN.Первоначальная()
+            start.Show()
+            Application.DoEvents()
+            Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(baza, "Файлы", "Шаблон файла ВЛ.dwg"))
+            Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+            main.BLOCK2023 = 1
+            main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+            main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+            main.TextBox1.Text = "VL1"
+            main.ПрефОоры.Text = "N-"
+            main.НомОпоры.Text = "1"
+            main.ComboBox19.Text = "трос"
+            MainWindowTests.WithPicks({"0,0", "100,0", ""}, Sub() main.ToolStripButton4.PerformClick())
+            TELREVAN.My.MyProject.Forms.Меню.Hide()
+            Dim opora = CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().First(Function(e) e.ObjectName = "AcDbBlockReference")
+            doc.SendCommand("_SELECT" & vbCr & "(handent """ & opora.Handle & """)" & vbCr)
+            Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+            k.Show()
+            k.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k, {k, EventArgs.Empty})
+            action(k, opora)
+            k.Hide()
+            main.Hide()
+        End Using
+    End Sub
+
+    ' "H" beside the number shows and sets the height of the number the pole shows (attribute 6,
+    ' kept in the hidden attribute 1 as well); it showed 0 and set only the hidden one.
+    <Fact>
+    Public Sub NumberHeightIsTheShownLabels()
+        Pokazat(Sub(k, opora)
+                    k.ButtonHV.PerformClick()
+                    Assert.Equal("2,5", k.ToolStripTextBoxV1.Text)
+                    k.ToolStripTextBoxV1.Text = "5"
+                    Assert.Equal(5.0, CDbl(opora.GetAttributes()(6).Height))
+                    k.ContextMenuStripV1.Hide()
+                End Sub)
+    End Sub
+
+    ' "Вид линии" reaches the block's property 51 as well as the record: the pole editor takes an
+    ' added pole's wire kind from that property, as the first commit's routines set it.
+    <Fact>
+    Public Sub WireKindReachesTheBlock()
+        Pokazat(Sub(k, opora)
+                    k.ComboBox10V.SelectedItem = "Высокое напряжение"
+                    Assert.Equal("Высокое напряжение", CStr(opora.GetDynamicBlockProperties()(51).value))
+                End Sub)
+    End Sub
+End Class
