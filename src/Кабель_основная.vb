@@ -845,9 +845,26 @@ Partial Public Class Кабель_основная
         If ComboBox10.Text <> svoistva(38) Then Button12.Visible = True
     End Sub
 
-    ''' <summary>The coupling's variant of the building page, written into attribute 20 as it is built.</summary>
+    ''' <summary>
+    ''' The coupling's variant of the building page, written into attribute 20 as it is built: its
+    ''' record (Траншея, "Муфта") gives the length and width, the transposition well, the callout
+    ''' prefix and the count of its "Муфта" positions (3 without), as the route editor's coupling
+    ''' dialog (Кабель_редактор8) takes them.
+    ''' </summary>
     Private Sub ComboBox9_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox9.SelectedIndexChanged
         GroupBox20.Text = If(ComboBox9.SelectedIndex < 0, "Не выбран вариант!!!", "Выбор варианта исполнения муфты:")
+        For Each r As DataRow In Database1DataSet1.Траншея.Rows
+            If r.RowState = DataRowState.Deleted OrElse r(1).ToString <> ComboBox9.Text OrElse r(2).ToString <> "Муфта" Then Continue For
+            Dim p() As String = r(5).ToString.Split("^"c)
+            If p.Length > 4 Then TextBox25.Text = p(0) : TextBox24.Text = p(1) : CheckBox14.Checked = (p(3) = "1") : TextBox22.Text = p(4)
+            Kolmuf = 0
+            For Each poz As String In r(3).ToString.Split("^"c)
+                Dim f() As String = poz.Split("*"c)
+                If f.Length > 7 AndAlso f(7) = "Муфта" Then Kolmuf += CInt(f(2))
+            Next
+            If Kolmuf = 0 Then Kolmuf = 3
+            Exit For
+        Next
     End Sub
 
     ''' <summary>The list of lines: its tip names the line or lines chosen, as the main window's does.</summary>
