@@ -47,13 +47,17 @@ Partial Public Class Form2
     End Sub
 
     ''' <summary>
-    ''' Кп of the chosen pole kind, the same values ToolStripButton8 takes from the list.
+    ''' Кп of the chosen pole kind, the same values ToolStripButton8 takes from the list. It reads
+    ''' ComboBox14 for both checks; the page of the check without ice shows it again in ComboBox20,
+    ''' so the two lists are kept equal.
     ''' </summary>
     Private Sub ComboBox14_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox14.SelectedIndexChanged, ComboBox20.SelectedIndexChanged
         Try
             Dim K() As String = {"0,8", "0,5", "0,6", "0,5", "0,6", "0"}
             Dim lbl As Label = If(sender Is ComboBox14, Label94, Label152)
             lbl.Text = "где: Кп - коэффициент, равный " & K(sender.SelectedIndex)
+            Dim para As ComboBox = If(sender Is ComboBox14, ComboBox20, ComboBox14)
+            If para.SelectedIndex <> sender.SelectedIndex Then para.SelectedIndex = sender.SelectedIndex
         Catch ex As Exception
         End Try
     End Sub
