@@ -606,6 +606,8 @@ Public Class Механика
         End Try
     End Sub
 
+    ''' <summary>The colour of the wires drawn in the mode of ComboBox29P, kept as text (ARGB), as the
+    ''' profile editor's rebuild compares it with "" before it paints a wire.</summary>
     Private Sub Button16_Click(sender As Object, e As EventArgs) Handles Button16.Click
         Using d As New ColorDialog
             d.Color = Button16.ForeColor
@@ -613,7 +615,7 @@ Public Class Механика
                 Dim sel As Integer = Math.Max(ComboBox29P.SelectedIndex, 0)
                 If sel >= 2 Then sel -= 1
                 MAScolor(sel, 0) = ComboBox29P.Text
-                MAScolor(sel, 1) = d.Color.ToArgb
+                MAScolor(sel, 1) = CStr(d.Color.ToArgb)
                 Button16.ForeColor = d.Color
             End If
         End Using

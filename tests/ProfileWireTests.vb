@@ -2,7 +2,7 @@ Public Class ProfileWireTests
     ' A drawn line of poles (x, type, number) carrying СИП-2 3х35+1х54,6 at 9 m on every pole (the
     ' wires dialog's record, stored by OBNOVITRASCHET), with the catalogue and the profile template
     ' in place; the mechanics window is shown on it.
-    Private Shared Function Линия(poles As Object()(), ByRef work As String) As TELREVAN.Механика
+    Friend Shared Function Линия(poles As Object()(), ByRef work As String) As TELREVAN.Механика
         Dim block As New System.Text.StringBuilder("BLOCK" & vbTab & "Блок_ЛЭП_ПРО_Опора2023" & vbLf)
         For i As Integer = 0 To 20
             block.Append(vbTab & "ATTDEF" & vbTab & "ОПОРА" & i & vbTab & vbTab & vbLf)
@@ -37,7 +37,7 @@ Public Class ProfileWireTests
     End Function
 
     ' Rebuilds the anchor sections of the poles chosen in the profile editor, answering Yes.
-    Private Shared Sub Перестроить(m As TELREVAN.Механика, ParamArray poles As Integer())
+    Friend Shared Sub Перестроить(m As TELREVAN.Механика, ParamArray poles As Integer())
         Dim otvet As New Timer With {.Interval = 300}
         AddHandler otvet.Tick, Sub()
                                    For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm").ToList()
