@@ -17,7 +17,7 @@ Public Class Механика
     Public PROEKTP As Integer = 7
     Public PROVOD1 As String = ""
     Public PROVOD2 As String = ""
-    ''' <summary>Row of DataGridView5R and column of DataGridView1P of the pole being edited.</summary>
+    ''' <summary>Row of DataGridView5R and column of DataGridView1P of the pole whose wires are set.</summary>
     Public rr As Integer = 0
     Public stolbec As Integer = 1
     ''' <summary>Layer list and flags of the ground-mark dialog (Профиль_отметка).</summary>
@@ -594,10 +594,14 @@ Public Class Механика
     End Sub
 
     ''' <summary>Sets the wires of the pole (PictureBox1/10) or of the next one (PictureBox2/20);
-    ''' the pole not set keeps its wires (PROVOD1 starts as the pole's own, PROVOD2 empty).</summary>
+    ''' the pole not set keeps its wires (PROVOD1 starts as the pole's own, PROVOD2 empty). The
+    ''' pole's row of the results (rr), which the wires dialog clears, is the check of the span it
+    ''' begins, or its own row, or a new one.</summary>
     Private Sub PictureBox_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click, PictureBox10.Click, PictureBox2.Click, PictureBox20.Click
         Try
             stolbec = ОПОРА()
+            Dim h As String = DataGridView1P.Columns(stolbec).HeaderText
+            rr = DataGridView5R.Rows.Cast(Of DataGridViewRow).Where(Function(r) "" & r.Cells(0).Value = h Or ("" & r.Cells(0).Value).StartsWith(h & " - ")).Select(Function(r) r.Index).DefaultIfEmpty(DataGridView5R.RowCount).First
             PROVOD1 = "" & DataGridView1P.Item(stolbec, 5).Tag : PROVOD2 = ""
             Dim f As New Механика_провода
             f.PROV = If(sender Is PictureBox1 Or sender Is PictureBox10, 1, 2)
