@@ -461,6 +461,11 @@ Public Class Механика
             For Each r As DataGridViewRow In Первоначальная_База.DataGridView3.Rows
                 If Not f.ComboBox1.Items.Contains("" & r.Cells(11).Value) Then f.ComboBox1.Items.Add("" & r.Cells(11).Value)
             Next
+            ' The voltage class of the pole's project (column 3 of the catalogue's projects), by which a
+            ' crossing added there takes its permissible clearance, as the main window's crossings do.
+            For Each r As DataGridViewRow In Первоначальная_База.DataGridView1.Rows
+                If "" & r.Cells(1).Value = "" & DataGridView1P.Item(stolbec, 2).Value Then f.PROEKT = Array.IndexOf({"ВЛ 0,4кВ", "ВЛ 6-20кВ", "Совместная", "ВЛ 35кВ", "ВЛ 110кВ", "ВЛ 220кВ", "ВЛ 330кВ", "ВЛ 500кВ"}, "" & r.Cells(3).Value) + 1
+            Next
             f.Show(Me)
             f.ToolStripComboBox1.SelectedIndex = (stolbec - 1) \ 2
         Catch ex As Exception

@@ -127,7 +127,7 @@ Partial Class Механика_Редактор_опоры
         Me.TableLayoutPanel5.Controls.Add(Me.ComboBox6)
         Me.TableLayoutPanel5.Controls.Add(Me.Button12)
         Dim КОЛ(10) As System.Windows.Forms.DataGridViewColumn
-        Dim ШАПКА As String() = {"Объект", "1", "2", "Пикет", "Угол", "Высота, м", "Расстояние, м", "7", "Вид", "9", ""}
+        Dim ШАПКА As String() = {"Объект", "1", "2", "Пикет", "Угол", "Высота, м", "Допустимый габарит, м", "7", "Вид", "9", ""}
         For k As Integer = 0 To 10
             КОЛ(k) = If(k = 10, CType(New System.Windows.Forms.DataGridViewImageColumn(), System.Windows.Forms.DataGridViewColumn), New System.Windows.Forms.DataGridViewTextBoxColumn())
             КОЛ(k).HeaderText = ШАПКА(k)
