@@ -17,7 +17,7 @@ Public Class Механика
     Public PROEKTP As Integer = 7
     Public PROVOD1 As String = ""
     Public PROVOD2 As String = ""
-    ''' <summary>Row of DataGridView5R and column of DataGridView1P of the pole being edited.</summary>
+    ''' <summary>Row of DataGridView5R and column of DataGridView1P of the pole whose wires are set.</summary>
     Public rr As Integer = 0
     Public stolbec As Integer = 1
     ''' <summary>Layer list and flags of the ground-mark dialog (Профиль_отметка).</summary>
@@ -461,6 +461,11 @@ Public Class Механика
             For Each r As DataGridViewRow In Первоначальная_База.DataGridView3.Rows
                 If Not f.ComboBox1.Items.Contains("" & r.Cells(11).Value) Then f.ComboBox1.Items.Add("" & r.Cells(11).Value)
             Next
+            ' The voltage class of the pole's project (column 3 of the catalogue's projects), by which a
+            ' crossing added there takes its permissible clearance, as the main window's crossings do.
+            For Each r As DataGridViewRow In Первоначальная_База.DataGridView1.Rows
+                If "" & r.Cells(1).Value = "" & DataGridView1P.Item(stolbec, 2).Value Then f.PROEKT = Array.IndexOf({"ВЛ 0,4кВ", "ВЛ 6-20кВ", "Совместная", "ВЛ 35кВ", "ВЛ 110кВ", "ВЛ 220кВ", "ВЛ 330кВ", "ВЛ 500кВ"}, "" & r.Cells(3).Value) + 1
+            Next
             f.Show(Me)
             f.ToolStripComboBox1.SelectedIndex = (stolbec - 1) \ 2
         Catch ex As Exception
@@ -594,10 +599,14 @@ Public Class Механика
     End Sub
 
     ''' <summary>Sets the wires of the pole (PictureBox1/10) or of the next one (PictureBox2/20);
-    ''' the pole not set keeps its wires (PROVOD1 starts as the pole's own, PROVOD2 empty).</summary>
+    ''' the pole not set keeps its wires (PROVOD1 starts as the pole's own, PROVOD2 empty). The
+    ''' pole's row of the results (rr), which the wires dialog clears, is the check of the span it
+    ''' begins, or its own row, or a new one.</summary>
     Private Sub PictureBox_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click, PictureBox10.Click, PictureBox2.Click, PictureBox20.Click
         Try
             stolbec = ОПОРА()
+            Dim h As String = DataGridView1P.Columns(stolbec).HeaderText
+            rr = DataGridView5R.Rows.Cast(Of DataGridViewRow).Where(Function(r) "" & r.Cells(0).Value = h Or ("" & r.Cells(0).Value).StartsWith(h & " - ")).Select(Function(r) r.Index).DefaultIfEmpty(DataGridView5R.RowCount).First
             PROVOD1 = "" & DataGridView1P.Item(stolbec, 5).Tag : PROVOD2 = ""
             Dim f As New Механика_провода
             f.PROV = If(sender Is PictureBox1 Or sender Is PictureBox10, 1, 2)
@@ -606,6 +615,8 @@ Public Class Механика
         End Try
     End Sub
 
+    ''' <summary>The colour of the wires drawn in the mode of ComboBox29P, kept as text (ARGB), as the
+    ''' profile editor's rebuild compares it with "" before it paints a wire.</summary>
     Private Sub Button16_Click(sender As Object, e As EventArgs) Handles Button16.Click
         Using d As New ColorDialog
             d.Color = Button16.ForeColor
@@ -613,7 +624,7 @@ Public Class Механика
                 Dim sel As Integer = Math.Max(ComboBox29P.SelectedIndex, 0)
                 If sel >= 2 Then sel -= 1
                 MAScolor(sel, 0) = ComboBox29P.Text
-                MAScolor(sel, 1) = d.Color.ToArgb
+                MAScolor(sel, 1) = CStr(d.Color.ToArgb)
                 Button16.ForeColor = d.Color
             End If
         End Using
