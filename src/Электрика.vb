@@ -137,6 +137,9 @@ Public Class Электрика
                 ' A subscriber branch (Tag 1, as Электрика_нагрузки takes it) is a side row of its own span;
                 ' a pole of the line takes the span of the line's pole before it.
                 Dim otv As Boolean = m(501, 6) = "Ответвительная линия"
+                ' It shows "--/--" as Электрика_нагрузка shows a subscriber's own load, which the load
+                ' distribution then leaves as it is.
+                If otv Then grid.Item(1, r).Value = "--/--" : grid.Item(2, r).Value = "--/--"
                 grid.Item(3, r).Value = If(otv, poles(16, p).Value, If(prev < 0, "0", poles(16, prev).Value))
                 If Not otv Then prev = p
                 grid.Item(8, r).Value = m(501, 3)
