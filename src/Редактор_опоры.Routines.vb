@@ -58,27 +58,10 @@ Partial Public Class Редактор_опоры
                     If otv <> "" And otv <> "0" Then
                         Try
                             Dim b = Activdoc.HandleToObject(otv)
-                            DataGridView5.Rows.Add()
-                            Dim r = DataGridView5.Rows(DataGridView5.RowCount - 1)
-                            r.Cells(2).Value = otv
-                            ' The row as ДОБАВИТЬ fills it, from the branch's record: its number, its
-                            ' power "P (phase);line" split into phase and P, its cos φ, its length, the
-                            ' pole's brand, its wire (read by the extra poles' editor) and main line.
+                            ' The row from the branch's record (the extra poles' editor reads its wire).
                             Form1.InfoBLOCK2023(b, 200)
-                            Dim moshch As String = Form1.masBLOCK2023(200, 14).Split(";"c)(0)
-                            If moshch.Contains("(3ф.)") Then r.Cells(1).Value = "3-фазное"
-                            If moshch.Contains("(1ф.№") Then r.Cells(1).Value = "1-фазное (фаза №" & moshch.Chars(moshch.IndexOf("№") + 1) & ")"
-                            r.Cells(3).Value = Form1.masBLOCK2023(200, 1)
-                            r.Cells(6).Value = moshch.Split(" "c)(0)
-                            r.Cells(7).Value = Form1.masBLOCK2023(200, 15)
                             Dim d = b.GetDynamicBlockProperties
-                            r.Cells(8).Value = Format(Math.Sqrt(d(61).value ^ 2 + d(62).value ^ 2), "0.00")
-                            r.Cells(9).Value = Form1.masBLOCK2023(200, 2)
-                            CType(r.Cells(11), DataGridViewComboBoxCell).Items.Add(Form1.masBLOCK2023(200, 4))
-                            r.Cells(11).Value = Form1.masBLOCK2023(200, 4)
-                            r.Cells(12).Value = Form1.masBLOCK2023(200, 37)
-                            r.Cells(13).Value = "Редактирование"
-                            r.Cells(14).ToolTipText = "Удалить абонента!"
+                            StrokaOtpaiki(otv, Form1.masBLOCK2023(200, 1), Form1.masBLOCK2023(200, 14), Form1.masBLOCK2023(200, 15), Math.Sqrt(d(61).value ^ 2 + d(62).value ^ 2), Form1.masBLOCK2023(200, 2), Form1.masBLOCK2023(200, 4), Form1.masBLOCK2023(200, 37))
                         Catch ex As Exception
                         End Try
                     End If
@@ -89,6 +72,23 @@ Partial Public Class Редактор_опоры
                 Dim p As Integer = s.IndexOf("\P")
                 TextBox1.Text = If(p < 0, s, s.Substring(0, p)).Replace("{\L", "").Replace("}", "")
                 LabelMarka1.Text = If(p < 0, "", s.Substring(p + 2))
+                ' XData "KVL_proekt" field 3 lists the branch blocks joined by "^", as ДОБАВИТЬ writes
+                ' it from this grid; a row from each branch's attributes: 1 "{\LОтв. №2-1}\Pмарка"
+                ' (number, pole's brand), 10 power, 12 cos φ, 0 wire, 11 main line; property 0 its length.
+                Dim kod As Object = Nothing, dannye As Object = Nothing
+                Try
+                    BlockPAM.GetXData("KVL_proekt", kod, dannye)
+                    For Each otv In CStr(dannye(3)).Split("^"c)
+                        If otv <> "" And otv <> "0" Then
+                            Dim b = Activdoc.HandleToObject(otv)
+                            Dim a = b.GetAttributes
+                            Dim t As String = a(1).TextString
+                            Dim n As Integer = t.IndexOf("№") + 1
+                            StrokaOtpaiki(otv, t.Substring(n, t.IndexOf("}") - n), a(10).TextString, a(12).TextString, b.GetDynamicBlockProperties()(0).value / Form1.MASHTAB, t.Substring(t.IndexOf("\P") + 2), a(0).TextString, a(11).TextString)
+                        End If
+                    Next
+                Catch ex As Exception
+                End Try
             End If
             Panel2.Visible = False
             Panel3.Visible = False
@@ -97,6 +97,29 @@ Partial Public Class Редактор_опоры
         Catch ex As Exception
         End Try
         koff = 0
+    End Sub
+
+    ''' <summary>
+    ''' Adds a branch's row to the grid as ДОБАВИТЬ fills it: handle, number, power "P (phase);line"
+    ''' split into phase and P, cos φ, length, the pole's brand, wire and main line.
+    ''' </summary>
+    Private Sub StrokaOtpaiki(otv As String, nomer As String, moshch As String, cosf As String, dlina As Double, marka As String, provod As String, magis As String)
+        DataGridView5.Rows.Add()
+        Dim r = DataGridView5.Rows(DataGridView5.RowCount - 1)
+        r.Cells(2).Value = otv
+        moshch = moshch.Split(";"c)(0)
+        If moshch.Contains("(3ф.)") Then r.Cells(1).Value = "3-фазное"
+        If moshch.Contains("(1ф.№") Then r.Cells(1).Value = "1-фазное (фаза №" & moshch.Chars(moshch.IndexOf("№") + 1) & ")"
+        r.Cells(3).Value = nomer
+        r.Cells(6).Value = moshch.Split(" "c)(0)
+        r.Cells(7).Value = cosf
+        r.Cells(8).Value = Format(dlina, "0.00")
+        r.Cells(9).Value = marka
+        CType(r.Cells(11), DataGridViewComboBoxCell).Items.Add(provod)
+        r.Cells(11).Value = provod
+        r.Cells(12).Value = magis
+        r.Cells(13).Value = "Редактирование"
+        r.Cells(14).ToolTipText = "Удалить абонента!"
     End Sub
 
     ' ДОБАВИТЬ writes the phase of a 1-phase branch as Form1.Faza + 1: the list's phase №1 (index 1)
