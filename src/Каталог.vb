@@ -36,6 +36,17 @@ Partial Public Class Каталог
         FILTR()
     End Sub
 
+    ''' <summary>
+    ''' Открытая карточка позиции (Инфо) закрывается вместе с окном, как окна-владельцы закрывает
+    ''' Windows: Mono оставляла ее открытой без окна, и в каталоге, открытом снова, карточка не
+    ''' появлялась, а панель инструментов пряталась.
+    ''' </summary>
+    Private Sub Каталог_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        For Each f As Form In OwnedForms
+            f.Close()
+        Next
+    End Sub
+
     Private Sub TabControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl1.SelectedIndexChanged
         DGV = {DataGridView1, DataGridView2, DataGridView3, DataGridView4}(TabControl1.SelectedIndex)
         FILTR()
