@@ -336,7 +336,7 @@ Partial Public Class Form1
                         ' Collects support numbers that occur more than once, so the user can stop
                         ' before they are counted twice.
                         For i = 0 To DataGridView10.RowCount - 2
-                            If ProverkaOgl.Contains(" " & DataGridView10.Item(2, i).Value & " ") = False Then
+                            If ProverkaOgl.Contains(" " & DataGridView10.Item(3, i).Value & " ") = False Then
                                 For ii = i + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, i).Value = DataGridView10.Item(3, ii).Value Then
                                         ProverkaOgl = ProverkaOgl & " " & DataGridView10.Item(3, i).Value & " "

@@ -289,7 +289,7 @@ Partial Public Class Form1
                         ' Collects pole numbers that occur again lower in the table. The last row
                         ' is skipped because it has no later row to compare with.
                         For i2 As Integer = 0 To DataGridView10.RowCount - 2
-                            If strpovt.Contains((" " + DataGridView10.Item(2, i2).Value + " ")) = False Then
+                            If strpovt.Contains((" " + DataGridView10.Item(3, i2).Value + " ")) = False Then
                                 'строка уже записана и определеять больше не надо
                                 For i3 As Integer = i2 + 1 To DataGridView10.RowCount - 1
                                     'сравниваем до конца таблицы

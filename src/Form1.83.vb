@@ -257,7 +257,7 @@ Partial Public Class Form1
                         ' once. If any are found, the user may skip this line or go on with the
                         ' duplicates.
                         For i1 As Integer = 0 To DataGridView10.RowCount - 2
-                            If pukp.Contains(" " + DataGridView10.Item(2, i1).Value + " ") = False Then
+                            If pukp.Contains(" " + DataGridView10.Item(3, i1).Value + " ") = False Then
                                 For j1 As Integer = i1 + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, i1).Value = DataGridView10.Item(3, j1).Value Then
                                         pukp = pukp + " " + DataGridView10.Item(3, i1).Value + " "

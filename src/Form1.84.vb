@@ -342,7 +342,7 @@ Partial Public Class Form1
                     Try
                         '***********************************ВКЛЮЧАЕМ запрет рисования ВЫНОСКИ ТОЛЬКО ДЛЯ ПЕРВОЙ ЛИНИИ
                         For ppp1 = 0 To DataGridView10.RowCount - 2
-                            If ibllnn.Contains(" " & DataGridView10.Item(2, ppp1).Value & " ") = False Then
+                            If ibllnn.Contains(" " & DataGridView10.Item(3, ppp1).Value & " ") = False Then
                                 For ppp2 = ppp1 + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, ppp1).Value = DataGridView10.Item(3, ppp2).Value Then
                                         ibllnn = ibllnn & " " & DataGridView10.Item(3, ppp1).Value & " "

@@ -334,7 +334,7 @@ met5:
                         ' on the line. If the user declines, the line adds no rows and the loop
                         ' goes on to the next line.
                         For ghj = 0 To DataGridView10.RowCount - 2
-                            If Not stroka1.Contains(" " + DataGridView10.Item(2, ghj).Value + " ") Then
+                            If Not stroka1.Contains(" " + DataGridView10.Item(3, ghj).Value + " ") Then
                                 For kji = ghj + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, ghj).Value = DataGridView10.Item(3, kji).Value Then
                                         stroka1 = stroka1 + " " + DataGridView10.Item(3, ghj).Value + " "

@@ -311,7 +311,7 @@ Partial Public Class Form1
                         ' Collects pole numbers (column 3) that occur more than once on this line
                         ' and asks whether to go on. Only Yes continues.
                         For ts = 0 To DataGridView10.RowCount - 2
-                            If text00.Contains(" " + DataGridView10(2, ts).Value + " ") = False Then
+                            If text00.Contains(" " + DataGridView10(3, ts).Value + " ") = False Then
                                 For ts1 = ts + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10(3, ts).Value = DataGridView10(3, ts1).Value Then
                                         text00 = text00 + " " + DataGridView10(3, ts).Value + " "

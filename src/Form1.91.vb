@@ -298,7 +298,7 @@ Partial Public Class Form1
                         ' Pole numbers that occur more than once on the line are gathered,
                         ' space-padded, and shown. Any answer but Yes skips counting this line.
                         For i = 0 To DataGridView10.RowCount - 2
-                            If stroka1.Contains(" " + DataGridView10.Rows(i).Cells(2).Value + " ") = False Then
+                            If stroka1.Contains(" " + DataGridView10.Rows(i).Cells(3).Value + " ") = False Then
                                 For ii = i + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Rows(i).Cells(3).Value = DataGridView10.Rows(ii).Cells(3).Value Then
                                         stroka1 = stroka1 + " " + DataGridView10.Rows(i).Cells(3).Value + " "

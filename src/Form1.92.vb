@@ -330,7 +330,7 @@ Partial Public Class Form1
                         ' at ria + 1. Column 3 values that occur more than once are gathered into
                         ' odinakovye between spaces.
                         For ria = 0 To DataGridView10.RowCount - 2
-                            If odinakovye.Contains(" " + DataGridView10.Item(2, ria).Value + " ") = False Then
+                            If odinakovye.Contains(" " + DataGridView10.Item(3, ria).Value + " ") = False Then
                                 For ria2 = ria + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, ria).Value = DataGridView10.Item(3, ria2).Value Then
                                         odinakovye = odinakovye + " " + DataGridView10.Item(3, ria).Value + " "

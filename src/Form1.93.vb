@@ -315,7 +315,7 @@ Partial Public Class Form1
                         ' Collects pole numbers from column 3 that occur more than once. Answering
                         ' No or Cancel skips this line but still runs the reset at SLED_LINIYA.
                         For i As Integer = 0 To DataGridView10.RowCount - 2
-                            If str_1.Contains(" " + DataGridView10(2, i).Value + " ") = False Then
+                            If str_1.Contains(" " + DataGridView10(3, i).Value + " ") = False Then
                                 For i1 As Integer = i + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10(3, i).Value = DataGridView10(3, i1).Value Then
                                         str_1 = str_1 + " " + DataGridView10(3, i).Value + " "

@@ -342,7 +342,7 @@ Partial Public Class Form1
                         ' Each pair of rows is compared, so this check grows with the square of
                         ' the row count.
                         For j As Integer = 0 To DataGridView10.RowCount - 2
-                            If stroka.Contains(" " + DataGridView10(2, j).Value + " ") = False Then
+                            If stroka.Contains(" " + DataGridView10(3, j).Value + " ") = False Then
                                 For jj As Integer = j + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10(3, j).Value = DataGridView10(3, jj).Value Then
                                         stroka = stroka + " " + DataGridView10(3, j).Value + " "

@@ -367,7 +367,7 @@ Partial Public Class Form1
                         For I As Integer = 0 To DataGridView10.RowCount - 2
                             'формируем строку номеров опор. Исключаем дублирующиеся номера.
                             'Сюда закладываем только уникальные номера опор
-                            If comment1.Contains(" " + DataGridView10.Item(2, I).Value + " ") = False Then
+                            If comment1.Contains(" " + DataGridView10.Item(3, I).Value + " ") = False Then
                                 For I1 As Integer = I + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, I).Value = DataGridView10.Item(3, I1).Value Then
                                         comment1 = comment1 + " " + DataGridView10.Item(3, I).Value + " "

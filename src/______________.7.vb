@@ -405,7 +405,7 @@ lmpf:
                                     For i = 0 To DataGridView10.RowCount - 2 Step 1
                                         ' Poles are compared by column 3, and the message lists
                                         ' column-3 values with spaces on both sides.
-                                        If chas.Contains(" " + DataGridView10.Item(2, i).Value + " ") = False Then
+                                        If chas.Contains(" " + DataGridView10.Item(3, i).Value + " ") = False Then
                                             For i2 = i + 1 To DataGridView10.RowCount - 1 Step 1
                                                 If DataGridView10.Item(3, i).Value = DataGridView10.Item(3, i2).Value Then
                                                     chas = chas + " " + DataGridView10.Item(3, i).Value + " "
