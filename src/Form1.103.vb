@@ -351,7 +351,7 @@ Partial Public Class Form1
                         ' Pairwise scan of column 3 for pole numbers that occur more than once on
                         ' the line. Cost grows with the square of the row count.
                         For iop As Integer = 0 To DataGridView10.RowCount - 2
-                            If PREDEL.Contains(" " + DataGridView10.Item(2, iop).Value + " ") = False Then
+                            If PREDEL.Contains(" " + DataGridView10.Item(3, iop).Value + " ") = False Then
                                 For j As Integer = iop + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, iop).Value = DataGridView10.Item(3, j).Value Then
                                         PREDEL = PREDEL + " " + DataGridView10.Item(3, iop).Value + " "
