@@ -182,7 +182,7 @@ Partial Public Class Исполнительная
                                     ' The outer loop stops one row early because each row is
                                     ' compared only with the rows after it, so every pair is
                                     ' checked once.
-                                    For i = 0 To DataGridView2.RowCount - 2 Step 1
+                                    For i = 0 To DataGridView20.RowCount - 2 Step 1
                                         ' SelectedIndex is -1 when nothing is selected and 0 for
                                         ' the first item. In both cases every row is checked
                                         ' without filtering.
@@ -191,13 +191,13 @@ Partial Public Class Исполнительная
                                             ' That way Contains(" 12 ") matches a whole entry and
                                             ' does not match inside " 112 ", and each duplicate is
                                             ' listed only once.
-                                            If chas.Contains(" " + DataGridView2.Item(2, i).Value + " ") = False Then
-                                                For i2 = i + 1 To DataGridView2.RowCount - 1 Step 1
+                                            If chas.Contains(" " + DataGridView20.Item(2, i).Value + " ") = False Then
+                                                For i2 = i + 1 To DataGridView20.RowCount - 1 Step 1
                                                     ' Sections are compared by column 3, while the
                                                     ' message lists the column-2 value of the earlier
                                                     ' row of each matching pair.
-                                                    If DataGridView2.Item(3, i).Value = DataGridView2.Item(3, i2).Value Then
-                                                        chas = chas + " " + DataGridView2.Item(2, i).Value + " "
+                                                    If DataGridView20.Item(3, i).Value = DataGridView20.Item(3, i2).Value Then
+                                                        chas = chas + " " + DataGridView20.Item(2, i).Value + " "
                                                         Exit For
                                                     End If
                                                 Next
@@ -208,14 +208,14 @@ Partial Public Class Исполнительная
                                             ' only if some record's first field equals the
                                             ' selected filter text. Exit For ensures the row is
                                             ' checked once even if several records match.
-                                            Dim spt1 As String() = DataGridView2.Item(18, i).Value.ToString.Split("^")
+                                            Dim spt1 As String() = DataGridView20.Item(18, i).Value.ToString.Split("^")
                                             For i2 = 0 To (spt1.Length - 1) Step 1
                                                 Dim spt2 As String() = spt1(i2).Split("*")
                                                 If spt2(0) = ToolStripComboBox4.Text Then
-                                                    If chas.Contains(" " + DataGridView2.Item(2, i).Value + " ") = False Then
-                                                        For i3 = i + 1 To DataGridView2.RowCount - 1 Step 1
-                                                            If DataGridView2.Item(3, i).Value = DataGridView2.Item(3, i3).Value Then
-                                                                chas = chas + " " + DataGridView2.Item(2, i).Value + " "
+                                                    If chas.Contains(" " + DataGridView20.Item(2, i).Value + " ") = False Then
+                                                        For i3 = i + 1 To DataGridView20.RowCount - 1 Step 1
+                                                            If DataGridView20.Item(3, i).Value = DataGridView20.Item(3, i3).Value Then
+                                                                chas = chas + " " + DataGridView20.Item(2, i).Value + " "
                                                                 Exit For
                                                             End If
                                                         Next

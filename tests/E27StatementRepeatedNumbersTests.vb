@@ -1,6 +1,7 @@
 ' J18, the main window's "Ведомости" → "Ведомость опор №3 (Word)", and J14, the as-built pole sheet's
 ' "ЗАПОЛНИТЬ", on a line whose poles repeat their numbers: the question each asks names each repeated
-' number once (the menu's other statements share the same guard).
+' number once (the menu's other statements share the same guard); the as-built cable coordinates
+' sheet's "ЗАПОЛНИТЬ" names a cable line's repeated section.
 Public Class E27StatementRepeatedNumbersTests
     <Fact>
     Public Sub StatementNamesRepeatedNumbersOnce()
@@ -41,22 +42,10 @@ Public Class E27StatementRepeatedNumbersTests
         Assert.Equal("На трассе: SV3-одинаковые опоры №: 1  2 " & vbCr & "Продолжить???", soobshcheniya.Single(Function(s) s.Contains("одинаковые")))
     End Sub
 
-    <Fact>
-    Public Sub AsBuiltFillNamesRepeatedNumbersOnce()
-        Dim papka = Path.GetDirectoryName(GetType(E27StatementRepeatedNumbersTests).Assembly.Location)
-        Dim project As String = Path.Combine(Path.GetTempPath(), "telrevan_e27_" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(project)
-        File.Copy(Path.Combine(papka, "Файлы", "Ведомость опор ВЛ.docx"), Path.Combine(project, "05 Ведомость опор ВЛ.docx"))
-        Dim dwg As String = Path.Combine(project, "Линия.dwg")
-        ' Three older poles of line VL1, each numbered N-1.
-        File.WriteAllText(dwg, "TELREVAN CAD stand-in drawing" & vbLf & String.Concat(Enumerable.Range(1, 3).Select(Function(h) "ENTITY" & vbTab & "A" & h & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=VL1" & vbTab & "Name=Блок_Опора_Нилед" & vbTab & "InsertionPoint=" & h * 100 & ",0,0" & vbLf &
-            String.Concat(Enumerable.Range(0, 21).Select(Function(i) vbTab & "ATTRIB" & vbTab & "A" & i & vbTab & If(i = 1, "{\LN-1}\PА1", "") & vbTab & vbLf)) &
-            String.Concat(Enumerable.Range(0, 24).Select(Function(i) vbTab & "DYNPROP" & vbTab & "P" & i & vbTab & "0" & vbLf)))))
-        TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(dwg)
-        TELREVAN.My.MyProject.Forms.Первоначальная.SQLite_DB = "Data Source=" & Path.Combine(papka, "База", "DatabaseLEPPRO.db")
-        TELREVAN.My.MyProject.Forms.Первоначальная.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+    ' Answers the program's questions (No to the one on repeated numbers) while action runs; returns them.
+    Private Shared Function Вопросы(action As Action) As List(Of String)
         Dim soobshcheniya As New List(Of String)
-        Using f As New TELREVAN.Исполнительная(), otvet As New Timer With {.Interval = 100}
+        Using otvet As New Timer With {.Interval = 100}
             AddHandler otvet.Tick, Sub()
                                        For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
                                            Dim tekst As String = okno.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(okno)
@@ -65,15 +54,52 @@ Public Class E27StatementRepeatedNumbersTests
                                        Next
                                    End Sub
             otvet.Start()
-            f.Show()
-            f.progIDstr = "AutoCAD.Application"
-            f.put = project
-            f.ZAPOLNITPROEKT()
-            GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(3, 0)})
-            f.DataGridView5.Rows.Add(True, "VL1")
-            f.ToolStripButton7.PerformClick()
-            f.MSWordPAM.Quit()
+            action()
         End Using
+        Return soobshcheniya
+    End Function
+
+    ' Fills the as-built document (a template copied into a new project) from the drawing's blocks,
+    ' each a line of attributes, on the line ticked in the grid of its kind.
+    Private Shared Function Заполнить(template As String, blocks As String(), kabel As Boolean) As List(Of String)
+        Dim papka = Path.GetDirectoryName(GetType(E27StatementRepeatedNumbersTests).Assembly.Location)
+        Dim project As String = Path.Combine(Path.GetTempPath(), "telrevan_e27_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(project)
+        File.Copy(Path.Combine(papka, "Файлы", template), Path.Combine(project, "05 " & template))
+        Dim dwg As String = Path.Combine(project, "Линия.dwg")
+        File.WriteAllText(dwg, "TELREVAN CAD stand-in drawing" & vbLf & String.Concat(blocks.Select(Function(b, h) "ENTITY" & vbTab & "A" & h + 1 & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & b.Split("|"c)(0) & vbTab & "InsertionPoint=" & h * 100 & ",0,0" & vbLf &
+            String.Concat(b.Split("|"c).Skip(1).Select(Function(v, i) vbTab & "ATTRIB" & vbTab & "A" & i & vbTab & v & vbTab & vbLf)) &
+            String.Concat(Enumerable.Range(0, 60).Select(Function(i) vbTab & "DYNPROP" & vbTab & "P" & i & vbTab & If(i = 8, "1) Линия", "0") & vbLf)))))
+        TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(dwg)
+        TELREVAN.My.MyProject.Forms.Первоначальная.SQLite_DB = "Data Source=" & Path.Combine(papka, "База", "DatabaseLEPPRO.db")
+        TELREVAN.My.MyProject.Forms.Первоначальная.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+        Using f As New TELREVAN.Исполнительная()
+            Return Вопросы(Sub()
+                               f.Show()
+                               f.progIDstr = "AutoCAD.Application"
+                               f.put = project
+                               f.ZAPOLNITPROEKT()
+                               GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(3, 0)})
+                               If kabel Then f.DataGridView50.Rows.Add(True, "KL1") Else f.DataGridView5.Rows.Add(True, "VL1")
+                               f.ToolStripButton7.PerformClick()
+                               f.MSWordPAM.Quit()
+                           End Sub)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub AsBuiltFillNamesRepeatedNumbersOnce()
+        ' Three older poles of line VL1, each numbered N-1.
+        Dim opora As String = "Layer=VL1" & vbTab & "Name=Блок_Опора_Нилед||{\LN-1}\PА1" & String.Concat(Enumerable.Repeat("|", 19))
+        Dim soobshcheniya = Заполнить("Ведомость опор ВЛ.docx", {opora, opora, opora}, False)
         Assert.Equal("На трассе: VL1-одинаковые опоры №: 1 " & vbCr & "Продолжить???", soobshcheniya.Single(Function(s) s.Contains("одинаковые")))
+    End Sub
+
+    <Fact>
+    Public Sub AsBuiltCableFillNamesRepeatedSection()
+        ' Two sections of cable line KL1, both named "Участок 1".
+        Dim uchastok As String = "Layer=KL1" & vbTab & "Name=Кабельная линия|Участок 1|||||#" & String.Concat(Enumerable.Repeat("|", 15))
+        Dim soobshcheniya = Заполнить("Ведомость координат КЛ.docx", {uchastok, uchastok}, True)
+        Assert.Equal("На трассе: KL1-одинаковые участки №: Участок 1 " & vbCr & "Продолжить???", soobshcheniya.Single(Function(s) s.Contains("одинаковые")))
     End Sub
 End Class
