@@ -323,7 +323,7 @@ Partial Public Class Form1
                         ' Collects the column 3 values that occur in more than one row, each
                         ' wrapped in spaces. Each value is recorded at most once.
                         For pik As Integer = 0 To DataGridView10.RowCount - 2
-                            If PIKETOODINAKOVIE.Contains(" " + DataGridView10.Item(2, pik).Value + " ") = False Then
+                            If PIKETOODINAKOVIE.Contains(" " + DataGridView10.Item(3, pik).Value + " ") = False Then
                                 For pik1 As Integer = pik + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, pik).Value = DataGridView10.Item(3, pik1).Value Then
                                         PIKETOODINAKOVIE = PIKETOODINAKOVIE + " " + DataGridView10.Item(3, pik).Value + " "

@@ -377,7 +377,7 @@ Partial Public Class Form1
                         ' outer row. Every pole number in column 3 that repeats later is added to
                         ' da as " n ".
                         For k As Integer = 0 To DataGridView10.RowCount - 2
-                            If Not da.Contains(" " + DataGridView10.Item(2, k).Value + " ") Then
+                            If Not da.Contains(" " + DataGridView10.Item(3, k).Value + " ") Then
                                 For k1 As Integer = k + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, k).Value = DataGridView10.Item(3, k1).Value Then
                                         da = da + " " + DataGridView10.Item(3, k).Value + " "

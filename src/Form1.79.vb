@@ -253,7 +253,7 @@ Partial Public Class Form1
                         ' the check grows with the square of the row count. A number found
                         ' again is added to the warning.
                         For kk = 0 To DataGridView10.RowCount - 2
-                            If Not Uzel11.Contains(" " + DataGridView10.Item(2, kk).Value + " ") Then
+                            If Not Uzel11.Contains(" " + DataGridView10.Item(3, kk).Value + " ") Then
                                 For kk1 = kk + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, kk).Value = DataGridView10.Item(3, kk1).Value Then
                                         Uzel11 = Uzel11 + " " + DataGridView10.Item(3, kk).Value + " "

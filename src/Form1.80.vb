@@ -338,7 +338,7 @@ Partial Public Class Form1
                         'проверка на одинаковые номера опор
                         Try
                             For i1 As Integer = 0 To DataGridView10.RowCount - 2
-                                If Not OPORPOVTOR.Contains(" " + DataGridView10(2, i1).Value + " ") Then
+                                If Not OPORPOVTOR.Contains(" " + DataGridView10(3, i1).Value + " ") Then
                                     For i2 As Integer = i1 + 1 To DataGridView10.RowCount - 1
                                         If DataGridView10(3, i1).Value = DataGridView10(3, i2).Value Then
                                             OPORPOVTOR = OPORPOVTOR + " " + DataGridView10(3, i1).Value + " "

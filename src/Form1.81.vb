@@ -335,7 +335,7 @@ Partial Public Class Form1
                         ' Rows are compared pairwise on column 3. The last row has nothing after
                         ' it, so the scan stops one row early.
                         For i = 0 To DataGridView10.RowCount - 2
-                            If Not (FG.Contains(" " + DataGridView10.Item(2, i).Value + " ")) Then
+                            If Not (FG.Contains(" " + DataGridView10.Item(3, i).Value + " ")) Then
                                 For K = i + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, i).Value = DataGridView10.Item(3, K).Value Then
                                         FG = FG + " " + DataGridView10.Item(3, i).Value + " "

@@ -316,7 +316,7 @@ Partial Public Class Form1
                         ' the grid, each wrapped in spaces. The pairwise scan costs O(n²) on the
                         ' row count.
                         For vi = 0 To DataGridView10.RowCount - 2
-                            If Not poseti.Contains(" " & DataGridView10(2, vi).Value & " ") Then
+                            If Not poseti.Contains(" " & DataGridView10(3, vi).Value & " ") Then
                                 For vi2 = vi + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10(3, vi).Value = DataGridView10(3, vi2).Value Then
                                         poseti += " " & DataGridView10(3, vi).Value & " "

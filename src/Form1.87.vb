@@ -364,7 +364,7 @@ Partial Public Class Form1
                         ' loop stops one row early because each row is only compared with later
                         ' rows.
                         For biuu = 0 To DataGridView10.RowCount - 2
-                            If vselinio.Contains(" " + DataGridView10.Item(2, biuu).Value + " ") = False Then
+                            If vselinio.Contains(" " + DataGridView10.Item(3, biuu).Value + " ") = False Then
                                 For biuuu = biuu + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, biuu).Value = DataGridView10.Item(3, biuuu).Value Then
                                         vselinio = vselinio + " " + DataGridView10.Item(3, biuu).Value + " "

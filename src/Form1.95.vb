@@ -296,7 +296,7 @@ Partial Public Class Form1
                         For iitt = 0 To DataGridView10.RowCount - 2
                             ' Compares every row with each later row on column 3 (O(n²) in the row
                             ' count). Each equal pair is listed in the warning.
-                            If finde.Contains(" " + DataGridView10.Item(2, iitt).Value + " ") = False Then
+                            If finde.Contains(" " + DataGridView10.Item(3, iitt).Value + " ") = False Then
                                 For iitt1 = iitt + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, iitt).Value = DataGridView10.Item(3, iitt1).Value Then
                                         finde = finde + " " + DataGridView10.Item(3, iitt).Value + " "

@@ -366,7 +366,7 @@ Partial Public Class Form1
                             ' outer loop stops one row early because the last row has no later
                             ' row.
                             For ripka12 As Integer = 0 To DataGridView10.RowCount - 2
-                                If stroka0.Contains(" " + DataGridView10.Item(2, ripka12).Value + " ") = False Then
+                                If stroka0.Contains(" " + DataGridView10.Item(3, ripka12).Value + " ") = False Then
                                     For ripka13 As Integer = ripka12 + 1 To DataGridView10.RowCount - 1
                                         If DataGridView10.Item(3, ripka12).Value = DataGridView10.Item(3, ripka13).Value Then
                                             stroka0 = stroka0 + " " + DataGridView10.Item(3, ripka12).Value + " "

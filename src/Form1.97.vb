@@ -309,7 +309,7 @@ Partial Public Class Form1
                         ' outer one. Duplicates are collected between spaces for the message.
                         For kk = 0 To DataGridView10.RowCount - 2
                             'проверяем нет ли в трассе одинаковых опор
-                            If nameiiline.Contains(" " + DataGridView10.Item(2, kk).Value + " ") = False Then
+                            If nameiiline.Contains(" " + DataGridView10.Item(3, kk).Value + " ") = False Then
                                 For k1 = kk + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, kk).Value = DataGridView10.Item(3, k1).Value Then
                                         nameiiline = nameiiline + " " + DataGridView10.Item(3, kk).Value + " "

@@ -213,7 +213,7 @@ Partial Public Class Form1
                         ' number is added once, padded with spaces. Exit For stops at the first
                         ' later match.
                         For R = 0 To DataGridView10.RowCount - 2
-                            If Not ERRR.Contains(" " + DataGridView10(2, R).Value + " ") Then
+                            If Not ERRR.Contains(" " + DataGridView10(3, R).Value + " ") Then
                                 For KR = R + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10(3, R).Value = DataGridView10(3, KR).Value Then
                                         ERRR = ERRR + " " + DataGridView10(3, R).Value + " "
