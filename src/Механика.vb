@@ -9,7 +9,18 @@
 ''' </summary>
 Public Class Механика
     Public Activdoc As Object
-    Public Activdoc99 As Object
+    ''' <summary>The profile the profile editor works on. Dropped (Nothing), the editor left open on it
+    ''' closes, so that "Профиль..." starts it again on the profile built anew.</summary>
+    Public Property Activdoc99 As Object
+        Get
+            Return _Activdoc99
+        End Get
+        Set(value As Object)
+            _Activdoc99 = value
+            If value Is Nothing Then Array.ForEach(OwnedForms.OfType(Of Механика_редактор_профиля).ToArray, Sub(f) f.Close())
+        End Set
+    End Property
+    Private _Activdoc99 As Object
     Public MASPROVODP(100) As String
     Public MAScolor(5, 1)
     Public MOZHNO As Integer = 0
