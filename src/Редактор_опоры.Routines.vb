@@ -72,6 +72,9 @@ Partial Public Class Редактор_опоры
                 Dim p As Integer = s.IndexOf("\P")
                 TextBox1.Text = If(p < 0, s, s.Substring(0, p)).Replace("{\L", "").Replace("}", "")
                 LabelMarka1.Text = If(p < 0, "", s.Substring(p + 2))
+                ' Its own brand only: ДОБАВИТЬ finds its catalogue row by it; a brand change rewrites a 2023 pole.
+                ComboBox1.Items.Add(LabelMarka1.Text)
+                ComboBox1.SelectedIndex = 0
                 ' XData "KVL_proekt" field 3 lists the branch blocks joined by "^", as ДОБАВИТЬ writes
                 ' it from this grid; a row from each branch's attributes: 1 "{\LОтв. №2-1}\Pмарка"
                 ' (number, pole's brand), 10 power, 12 cos φ, 0 wire, 11 main line; property 0 its length.
