@@ -605,7 +605,7 @@ Partial Public Class Редактор_траншеи
             End If
             If п(8) = "Слой" Then сетка.Item(3, n).ReadOnly = True
             сетка.Item(4, n).ReadOnly = (п(8) <> "Плита")
-            сетка.Item(5, n).ReadOnly = (п(8) = "Слой" Or п(4) = "шт.")
+            сетка.Item(5, n).ReadOnly = If(п(8) = "Плита", п(4).Contains("/тр.бл."), п(8) = "Слой" Or п(4) = "шт.")
         Next
         сетка.CurrentCell = Nothing
         сетка.ClearSelection()
