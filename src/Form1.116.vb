@@ -616,7 +616,8 @@ Partial Public Class Чужая_трасса
                 If J = DataGridView1.RowCount - 1 Then
 
                     TEXT98 = Form1.MassivOpor(3, 0)
-                    Form1.TN = DataGridView1.Item(3, J).Value
+                    ' A copy: the 2023 drawing routine moves TN on to the next point, and the table's points must stay.
+                    Form1.TN = DataGridView1.Item(3, J).Value.Clone
                     TN2 = DataGridView1.Item(3, J - 1).Value
                     TK2 = DataGridView1.Item(3, J).Value
                     ' The end point of the last span is placed 10 units past the last pole along
@@ -634,7 +635,7 @@ Partial Public Class Чужая_трасса
 
                 Else
 
-                    Form1.TN = DataGridView1.Item(3, J).Value
+                    Form1.TN = DataGridView1.Item(3, J).Value.Clone
                     ' A copy: on the last row TT2 is moved 10 units beyond, and it must not move the last pole.
                     TT2 = DataGridView1.Item(3, J + 1).Value.Clone
 
@@ -719,6 +720,8 @@ Partial Public Class Чужая_трасса
                     If Form1.progIDstr = "AutoCAD.Application" Then
                         Form1.RISOVANIEpol2023(Form1.Activdoc, Form1.TN, Form1.UGOL, TEXT98, Form1.starBlock, TT2, length, kolkab)
                     End If
+                    ' The point 10 beyond the last only turns the end pole; it has no span.
+                    If Form1.Konc = 1 Then Form1.KONEC(TK2, TK2, Form1.starBlock.GetDynamicBlockProperties)
 
                 End If
             Next
