@@ -23,8 +23,8 @@ Partial Public Class Исполнительная
             Dim name As String = IO.Path.GetFileName(f)
             Dim i As Integer = DataGridView1.Rows.Add(False, name)
             DataGridView1(1, i).Tag = f
-            Dim parts() As String = IO.Path.GetFileNameWithoutExtension(f).Split(New Char() {" "c}, 2)
-            If parts.Length = 2 AndAlso IsNumeric(parts(0)) Then DataGridView1(5, i).Value = parts(0) : DataGridView1(6, i).Value = parts(1) Else DataGridView1(6, i).Value = parts(0)
+            Dim parts() As String = IO.Path.GetFileNameWithoutExtension(f).Split(New Char() {"_"c}, 2)
+            If parts.Length = 2 AndAlso IsNumeric(parts(0)) Then DataGridView1(5, i).Value = parts(0) : DataGridView1(6, i).Value = parts(1) Else DataGridView1(6, i).Value = IO.Path.GetFileNameWithoutExtension(f)
             Dim wrd As Object = CreateObject("Word.Application")
             Try
                 Dim oDoc As Object = wrd.Documents.Open(f, , True)
@@ -61,7 +61,7 @@ Partial Public Class Исполнительная
     End Sub
 
     ''' <summary>
-    ''' Применить / Сохранить: файлы проекта получают номера по порядку строк ("00 Имя.docx", "01 ...")
+    ''' Применить / Сохранить: файлы проекта получают номера по порядку строк ("00_Имя.docx", "01_...")
     ''' и редактор закрывается.
     ''' </summary>
     Private Sub ToolStripButton52_Click(sender As Object, e As EventArgs) Handles ToolStripButton52.Click
@@ -72,7 +72,7 @@ Partial Public Class Исполнительная
             IO.File.Move(DataGridView1(1, i).Tag, vremya(i))
         Next
         For i As Integer = 0 To n - 1
-            IO.File.Move(vremya(i), put & "\" & Format(i, "00") & " " & DataGridView1(6, i).Value & IO.Path.GetExtension(DataGridView1(1, i).Tag))
+            IO.File.Move(vremya(i), put & "\" & Format(i, "00") & "_" & DataGridView1(6, i).Value & IO.Path.GetExtension(DataGridView1(1, i).Tag))
         Next
         REDAKTORFAILOV(False)
         ZAPOLNITPROEKT()

@@ -17,7 +17,7 @@ Partial Public Class Исполнительная_список
     End Sub
 
     ''' <summary>
-    ''' Документ imya становится файлом "NN imya.docx" (NN - nomer, с 00) в папке проекта
+    ''' Документ imya становится файлом "NN_imya.docx" (NN - nomer, с 00) в папке проекта
     ''' Исполнительная.put: копией шаблона Файлы\*.docx, чье имя дольше всех входит в imya, с ключевым
     ''' словом "Исполнительная документация №NN". False, если шаблона нет.
     ''' </summary>
@@ -28,7 +28,7 @@ Partial Public Class Исполнительная_список
             If imya.Contains(n) And n.Length > IO.Path.GetFileNameWithoutExtension(shablon).Length Then shablon = s
         Next
         If shablon = "" Then Return False
-        Dim fail As String = Исполнительная.put & "\" & Format(nomer, "00") & " " & imya & ".docx"
+        Dim fail As String = Исполнительная.put & "\" & Format(nomer, "00") & "_" & imya & ".docx"
         IO.File.Copy(shablon, fail, True)
         Dim wrd As Object = CreateObject("Word.Application")
         Try

@@ -27,14 +27,14 @@ Public Class AsBuiltJ14CableCoordinatesTests
             f.put = project
             f.ToolStripMenuItem52.PerformClick()
             File.Delete(template)
-            Assert.Equal("00 Ведомость координат КЛ.docx", f.DataGridView1(1, 0).Value)
+            Assert.Equal("00_Ведомость координат КЛ.docx", f.DataGridView1(1, 0).Value)
             GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(3, 0)})
             f.DataGridView50.Rows.Add(True, "KL1")
             f.ToolStripButton7.PerformClick()
             f.WordDocPAM.Save()
             f.MSWordPAM.Quit()
         End Using
-        Using doc = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(Path.Combine(project, "00 Ведомость координат КЛ.docx"), False)
+        Using doc = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(Path.Combine(project, "00_Ведомость координат КЛ.docx"), False)
             Dim rows = doc.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableRow).Select(Function(r) r.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableCell).Select(Function(c) c.InnerText).ToArray).ToList
             Assert.Equal(5, rows(0).Length)
             Assert.Equal({"", "KL1"}, rows(3).Take(2))

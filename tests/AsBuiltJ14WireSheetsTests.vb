@@ -15,8 +15,8 @@ Public Class AsBuiltJ14WireSheetsTests
     ' The equipment sheet (VIBORdoc 1) writes the wire into its only table; the project passport
     ' (VIBORdoc 6) into its second, after the poles by type.
     <Theory>
-    <InlineData(37, "00 Ведомость оборудования ВЛ.docx", 1)>
-    <InlineData(41, "00 Паспорт проекта ВЛ.docx", 2)>
+    <InlineData(37, "00_Ведомость оборудования ВЛ.docx", 1)>
+    <InlineData(41, "00_Паспорт проекта ВЛ.docx", 2)>
     Public Sub FillSumsWiresOfTickedLine(item As Integer, name As String, tables As Integer)
         Dim bin As String = Path.GetDirectoryName(GetType(AsBuiltJ14WireSheetsTests).Assembly.Location)
         Dim project As String = Path.Combine(Path.GetTempPath(), "telrevan_ab_" & Guid.NewGuid().ToString("N"))

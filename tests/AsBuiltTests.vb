@@ -77,10 +77,10 @@ Public Class AsBuiltTests
                 Next
                 list.Button1.PerformClick()
             End Using
-            Assert.Equal({"00 " & kind & " ВЛ.docx", "02 " & kind & " КЛ.docx"}, Файлы(project))
+            Assert.Equal({"00_" & kind & " ВЛ.docx", "02_" & kind & " КЛ.docx"}, Файлы(project))
             Assert.Equal({"ИД", "ИД"}, ab.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(2).Value).ToArray)
             Assert.Equal({"02", kind & " КЛ"}, {ab.DataGridView1(5, 1).Value, ab.DataGridView1(6, 1).Value})
-            Using d = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(Path.Combine(project, "02 " & kind & " КЛ.docx"), False)
+            Using d = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(Path.Combine(project, "02_" & kind & " КЛ.docx"), False)
                 Assert.Equal("Исполнительная документация №02", d.PackageProperties.Keywords)
             End Using
         Finally
@@ -93,8 +93,8 @@ Public Class AsBuiltTests
     <Fact>
     Public Sub FileEditorRenumbersFilesInListOrder()
         Dim project As String = Папка()
-        Docx(Path.Combine(project, "00 Обложка.docx"), "Исполнительная документация №00")
-        Docx(Path.Combine(project, "01 Акт.docx"), "Исполнительная документация №01")
+        Docx(Path.Combine(project, "00_Обложка.docx"), "Исполнительная документация №00")
+        Docx(Path.Combine(project, "01_Акт.docx"), "Исполнительная документация №01")
         Using f As New TELREVAN.Исполнительная()
             f.put = project
             f.ZAPOLNITPROEKT()
@@ -102,8 +102,8 @@ Public Class AsBuiltTests
             f.DataGridView1.Rows(1).Cells(1).Selected = True
             f.ToolStripButton51.PerformClick()
             f.ToolStripButton52.PerformClick()
-            Assert.Equal({"00 Акт.docx", "01 Обложка.docx"}, Файлы(project))
-            Assert.Equal("00 Акт.docx", f.DataGridView1(1, 0).Value)
+            Assert.Equal({"00_Акт.docx", "01_Обложка.docx"}, Файлы(project))
+            Assert.Equal("00_Акт.docx", f.DataGridView1(1, 0).Value)
             Assert.False(f.ToolStripButton52.Available)
         End Using
     End Sub

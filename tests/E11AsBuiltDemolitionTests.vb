@@ -32,7 +32,7 @@ Public Class E11AsBuiltDemolitionTests
             f.ZAPOLNITPROEKT()
             f.ToolStripMenuItem40.PerformClick()
             File.Delete(template)
-            Assert.Equal("00 " & name, f.DataGridView1(1, 0).Value)
+            Assert.Equal("00_" & name, f.DataGridView1(1, 0).Value)
             GetType(DataGridView).GetMethod("OnCellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.DataGridView1, {New DataGridViewCellEventArgs(3, 0)})
             Assert.Equal(4, f.VIBORdoc)
             f.DataGridView5.Rows.Clear()
@@ -41,7 +41,7 @@ Public Class E11AsBuiltDemolitionTests
             f.WordDocPAM.Save()
             f.MSWordPAM.Quit()
         End Using
-        Using doc = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(Path.Combine(project, "00 " & name), False)
+        Using doc = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(Path.Combine(project, "00_" & name), False)
             Dim rows = doc.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableRow).Select(Function(r) r.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableCell).Select(Function(c) c.InnerText).ToArray).ToList
             Assert.Equal({"СИП-2 3х35+1х54,6", "Трос ТК-9"}, rows.Skip(2).Select(Function(r) r(2)))
         End Using

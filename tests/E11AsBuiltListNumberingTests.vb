@@ -6,7 +6,7 @@ Public Class E11AsBuiltListNumberingTests
         Dim bin As String = Path.GetDirectoryName(GetType(E11AsBuiltListNumberingTests).Assembly.Location)
         Dim project As String = Path.Combine(Path.GetTempPath(), "telrevan_ab_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(project)
-        File.Copy(Path.Combine(bin, "Файлы", "Ведомость опор ВЛ.docx"), Path.Combine(project, "00 Обложка.docx"))
+        File.Copy(Path.Combine(bin, "Файлы", "Ведомость опор ВЛ.docx"), Path.Combine(project, "00_Обложка.docx"))
         ' The program looks up its templates beside the running program (here the test runner).
         Dim template As String = Path.Combine(Application.StartupPath, "Файлы", "Ведомость опор ВЛ.docx")
         Directory.CreateDirectory(Path.GetDirectoryName(template))
@@ -22,6 +22,6 @@ Public Class E11AsBuiltListNumberingTests
             list.Button1.PerformClick()
         End Using
         File.Delete(template)
-        Assert.Equal({"00 Обложка.docx", "01 Ведомость опор ВЛ.docx"}, Directory.GetFiles(project).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
+        Assert.Equal({"00_Обложка.docx", "01_Ведомость опор ВЛ.docx"}, Directory.GetFiles(project).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
     End Sub
 End Class
