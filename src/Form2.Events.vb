@@ -713,4 +713,22 @@ Partial Public Class Form2
             If gorod(i, 0) = ComboBox2.Text Then ComboBox4.SelectedIndex = gorod(i, 1) - 1 : ComboBox3.SelectedIndex = gorod(i, 2) - 1
         Next
     End Sub
+
+    ''' <summary>
+    ''' The old electric calculation's column groups: "Параметры сети" (load, cos φ, length, wire),
+    ''' "Параметры провода" (Ro, Xo, Iдоп, as the Word report takes them) and "Результат" (Iрасч, Iкз,
+    ''' Sэк, dU). A green button shows its columns and a pink one hides them, as "Свернуть таблицу"
+    ''' keeps its state and as РАСЧЕТ turns "Результат" green when it shows columns 11 to 14.
+    ''' </summary>
+    Private Sub ToolStripButton6_Click(sender As Object, e As EventArgs) Handles ToolStripButton6.Click, ToolStripButton2.Click, ToolStripButton3.Click
+        Dim b As ToolStripButton = sender
+        Dim cols As Integer() = {11, 12, 13, 14}
+        If b Is ToolStripButton6 Then cols = {1, 2, 3, 4}
+        If b Is ToolStripButton2 Then cols = {5, 6, 7}
+        Dim show As Boolean = b.BackColor <> Color.FromArgb(192, 255, 192)
+        b.BackColor = If(show, Color.FromArgb(192, 255, 192), Color.FromArgb(255, 192, 192))
+        For Each c As Integer In cols
+            DataGridView1.Columns(c).Visible = show
+        Next
+    End Sub
 End Class
