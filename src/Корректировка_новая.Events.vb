@@ -307,7 +307,8 @@ Partial Public Class Корректировка_новая
     ''' "Список линий!": the drawing's lines (the main window's ComboBox6) in the list of lines, as the
     ''' main window's right click opens it, with the pole's line (TextBox6V) checked; one line
     ''' checked when its OK hides the list becomes the line of the selected poles: their layer and
-    ''' field 10, which the 2023 pole keeps in its record.
+    ''' field 10, which the 2023 pole keeps in its record and the older pole in its attribute 4 (the
+    ''' line name that the express panel's check and "Продолжить ВЛ" read).
     ''' </summary>
     Private Sub Button3V_Click(sender As Object, e As EventArgs) Handles Button3V.Click
         Линии.CheckedListBox1.Items.Clear()
@@ -329,6 +330,7 @@ Partial Public Class Корректировка_новая
             Try
                 masBLOCK2023(b, 10) = TextBox6V.Text
                 Blok(b, 51).Layer = TextBox6V.Text
+                If Form1.koffBL = 5 Then Blok(b, 52)(4).TextString = TextBox6V.Text
                 If Form1.koffBL = 50 Then SOHRAN2023(Blok(b, 51), b)
             Catch ex As Exception
             End Try
