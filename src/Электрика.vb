@@ -345,13 +345,13 @@ Public Class Электрика
     End Sub
 
     ''' <summary>
-    ''' Lists the route rows, wires and lines in the add-segment dialog and shows it: not on the 6-10 kV
-    ''' tab with no route while the 0,4 kV tab holds one, where the dialog has no pole to add next to.
+    ''' Lists the route rows, wires and lines in the add-segment dialog and shows it: not on a tab with
+    ''' no route while the other tab holds one, where the dialog has no pole to add next to.
     ''' </summary>
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Try
             Dim grid = ТРАССА()
-            If grid.RowCount = 0 And DataGridView1.RowCount > 0 Then Exit Sub
+            If grid.RowCount = 0 And DataGridView1.RowCount + DataGridView11.RowCount > 0 Then Exit Sub
             Dim f As New Электрика_добавить
             For r As Integer = 0 To grid.RowCount - 1
                 f.ComboBox1.Items.Add(grid.Item(0, r).Value)
