@@ -454,6 +454,8 @@ Partial Public Class Кабель_основная
 
     ''' <summary>One line chosen: it is Namelinii, and its circuits fill the circuit filter (ComboBox3), as Линии does.</summary>
     Private Sub ComboBox6_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox6.SelectedIndexChanged
+        ' The route table of the statements is read again: Mono raises no TextChanged for a choice in the list.
+        OKOF = 0
         If ComboBox6.SelectedIndex < 0 OrElse ComboBox6.Text = "Идет обработка файла...!" Then Exit Sub
         Namelinii = ComboBox6.Text
         linii = 0
