@@ -25,7 +25,7 @@ Public Class Пересечение
         ClientSize = New Size(900, 300)
     End Sub
 
-    ''' <summary>The rows as the block keeps them: record 23 of the pole's properties.</summary>
+    ''' <summary>The rows as the block keeps them: the main window's svoistva(23), a 2023 pole's record field 41 ("Пересечения").</summary>
     Public Function Zapis() As String
         Dim zapisi As New List(Of String)
         For r As Integer = 0 To DataGridView1.RowCount - 1
@@ -40,10 +40,10 @@ Public Class Пересечение
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Try
-            Form1.masBLOCK2023(200, 23) = Zapis()
+            Form1.masBLOCK2023(200, 41) = Zapis()
             Dim blok = Form1.Activdoc.HandleToObject(Form1.Obhandle1)
             Form1.InfoBLOCK2023(blok, 200)
-            Form1.masBLOCK2023(200, 23) = Zapis()
+            Form1.masBLOCK2023(200, 41) = Zapis()
             Form1.SOHRAN2023(blok, 200)
         Catch ex As Exception
         End Try
