@@ -1,7 +1,7 @@
 Partial Public Class База_данных_поиск
     Inherits System.Windows.Forms.Form
 
-    'Флажки 1-7 - тип опоры, 8-13 - напряжение линии (столбец Проект).
+    'Флажки 1-7 - тип опоры, 8-13 - напряжение линии (столбец Проект; перед ним не цифра, чтобы "10кВ" не находил "110кВ").
     Private Shared ReadOnly Флажки() As String = {"Промежуточная", "Анкерная", "Угловая", "Концевая", "Ответвительная", "Переходная",
         "Кабельная", "0,4кВ", "6кВ", "10кВ", "20кВ", "35кВ", "110кВ"}
     'Столбцы опоры (Первоначальная_База.DataGridView3), по которым отбирают ComboBox1..5.
@@ -44,7 +44,7 @@ Partial Public Class База_данных_поиск
                 For n = gruppa(0) To gruppa(1)
                     If flazhki(n).Checked Then
                         otmecheno = True
-                        If op.Cells(2).Value.ToString.ToLower.Contains(Флажки(n).ToLower) Or op.Cells(11).Value.ToString.Contains(Флажки(n)) Then est = True
+                        If op.Cells(2).Value.ToString.ToLower.Contains(Флажки(n).ToLower) Or System.Text.RegularExpressions.Regex.IsMatch(op.Cells(11).Value.ToString, "(?<![0-9,])" & Флажки(n)) Then est = True
                     End If
                 Next
                 If otmecheno And Not est Then podhodit = False
