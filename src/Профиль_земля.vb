@@ -110,14 +110,19 @@ Partial Public Class Профиль_земля
 
     ''' <summary>
     ''' "Построить профиль": the linked crossing's profile is created, as ПрофильГНБ_корректировка
-    ''' creates it, from the ground marks of the table (row 2, start and end), a mark still being
-    ''' typed among them; when nothing is built, the crossing stays linked.
+    ''' creates it, from the table: the ground marks (row 2, start and end), a mark still being
+    ''' typed among them, the length (row 1) and the points' numbers (the headers), so a profile
+    ''' built again, after the linking window closed, takes them too; when nothing is built, the
+    ''' crossing stays linked.
     ''' </summary>
     Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
         DataGridView3.EndEdit()
         Dim gnb As ПрофильГНБ_корректировка = ПрофильГНБ_корректировка, link As String = gnb.GNBHandle
         ПрофильГНБ_корректировка.TextBox4.Text = CStr(DataGridView3.Item(1, 2).Value)
         ПрофильГНБ_корректировка.TextBox7.Text = CStr(DataGridView3.Item(2, 2).Value)
+        ПрофильГНБ_корректировка.TextBox8.Text = CStr(DataGridView3.Item(1, 1).Value)
+        ПрофильГНБ_корректировка.TextBox2.Text = DataGridView3.Columns(1).HeaderText
+        ПрофильГНБ_корректировка.TextBox3.Text = DataGridView3.Columns(2).HeaderText
         ПрофильГНБ_корректировка.GNBHandle = ""
         ПрофильГНБ_корректировка.Show()
         ПрофильГНБ_корректировка.Button1.PerformClick()

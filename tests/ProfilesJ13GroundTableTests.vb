@@ -2,7 +2,7 @@
 ' 112,4 and 108,7 in it, "Построить профиль" creates the crossing's profile from the template: the
 ' ground runs from (15; 20,4) to (65; 16,7) above the reference level 92.
 Public Class ProfilesJ13GroundTableTests
-    Private Shared Function Всё(c As Control) As IEnumerable(Of Control)
+    Friend Shared Function Всё(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Всё(x)))
     End Function
 
