@@ -26,6 +26,12 @@ Partial Public Class Профиль_земля
     End Sub
 
     ''' <summary>
+    ''' The plan drawing and the handle of the crossing linked, taken from ПрофильГНБ_корректировка
+    ''' while it holds the link and kept when it closes, as it does once a profile is built.
+    ''' </summary>
+    Private planZP As Object, handleZP As String = ""
+
+    ''' <summary>
     ''' The ends of the crossing linked in the plan drawing (ПрофильГНБ_корректировка.GNBHandle): a
     ''' "ГНБ" block's insertion point and the end its length and angle give, or a polyline's first
     ''' and last vertex; Nothing, told to the user, when the drawing or the crossing is gone.
@@ -34,7 +40,8 @@ Partial Public Class Профиль_земля
         Dim tochki As New List(Of Double())
         Try
             AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
-            Dim zp As Object = ПрофильГНБ_корректировка.Activdoc0.HandleToObject(ПрофильГНБ_корректировка.GNBHandle)
+            If ПрофильГНБ_корректировка.GNBHandle <> "" Then planZP = ПрофильГНБ_корректировка.Activdoc0 : handleZP = ПрофильГНБ_корректировка.GNBHandle
+            Dim zp As Object = planZP.HandleToObject(handleZP)
             If zp.ObjectName = "AcDbBlockReference" Then
                 Dim p As Object = zp.Insertionpoint, props As Object = zp.GetDynamicBlockProperties
                 tochki.Add(New Double() {p(0), p(1), 0})
@@ -48,7 +55,7 @@ Partial Public Class Профиль_земля
             MsgBox("Не запущен AutoCAD или закрыт загруженный файл!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
             Return Nothing
         End Try
-        Профиль.Activdoc = ПрофильГНБ_корректировка.Activdoc0
+        Профиль.Activdoc = planZP
         Return tochki
     End Function
 
@@ -58,7 +65,7 @@ Partial Public Class Профиль_земля
     ''' near it in the plan drawing, or in the external reference picked there.
     ''' </summary>
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
-        Dim plan As Object = ПрофильГНБ_корректировка.Activdoc0, tochki As List(Of Double()) = Точки()
+        Dim tochki As List(Of Double()) = Точки(), plan As Object = planZP
         If tochki Is Nothing Then Exit Sub
         Dim f5 As New Профиль_отметка With {.VIBOR = 0}
         f5.ShowDialog()
@@ -118,6 +125,7 @@ Partial Public Class Профиль_земля
     Private Sub ToolStripButton7_Click(sender As Object, e As EventArgs) Handles ToolStripButton7.Click
         DataGridView3.EndEdit()
         Dim gnb As ПрофильГНБ_корректировка = ПрофильГНБ_корректировка, link As String = gnb.GNBHandle
+        If link <> "" Then planZP = gnb.Activdoc0 : handleZP = link
         ПрофильГНБ_корректировка.TextBox4.Text = CStr(DataGridView3.Item(1, 2).Value)
         ПрофильГНБ_корректировка.TextBox7.Text = CStr(DataGridView3.Item(2, 2).Value)
         ПрофильГНБ_корректировка.TextBox8.Text = CStr(DataGridView3.Item(1, 1).Value)

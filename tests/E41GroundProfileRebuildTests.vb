@@ -1,13 +1,14 @@
-' J13: the crossing's profile built again from the ground table after the linking window closed (it
-' closes once a profile is built): the table's length (60) and point numbers (5, 6) are taken, so
-' the exit point stands at 15 + 60 with its number; the new linking window refused ("Заполните
-' значения отметок земли и длину ЗП!!!!!!") and built nothing.
+' J13: the ground table of a crossing linked in the plan (a polyline 60 long, points 5 and 6) after a
+' profile was built from it, which closes the linking window: building again with the end mark
+' corrected (121) takes the table's length and numbers (the exit point at 15 + 60, numbered 6; the
+' new linking window refused "Заполните значения отметок земли и длину ЗП!!!!!!"), and "Вставить
+' отметку" still finds the crossing (it answered "Не запущен AutoCAD или закрыт загруженный файл!!!").
 Public Class E41GroundProfileRebuildTests
     <Fact>
-    Public Sub RebuildTakesLengthAndNumbersFromTable()
+    Public Sub TableKeepsCrossingAfterProfileBuilt()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         TELREVAN.My.MyProject.Forms.Кабель_основная.progIDstr = "AutoCAD.Application"
-        Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_rebuild_" & Guid.NewGuid().ToString("N") & ".dwg")
+        Dim files = {1, 2}.Select(Function(i) Path.Combine(Path.GetTempPath(), "telrevan_rebuild_" & Guid.NewGuid().ToString("N") & ".dwg")).ToArray()
         Dim template As String = Path.Combine(Application.StartupPath, "Файлы", "Профиль ГНБ.dwg")
         Directory.CreateDirectory(Path.GetDirectoryName(template))
         IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(E41GroundProfileRebuildTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), template, True)
@@ -18,7 +19,6 @@ Public Class E41GroundProfileRebuildTests
         link.GNBHandle = "3A"
         link.TextBox2.Text = "5" : link.TextBox3.Text = "6" : link.TextBox8.Text = "60"
         link.Button1.PerformClick()
-        link.Close()
         Dim ground = TELREVAN.My.MyProject.Forms.Профиль_земля
         ground.DataGridView3.Item(1, 2).Value = "125,5"
         ground.DataGridView3.Item(2, 2).Value = "123"
@@ -28,18 +28,30 @@ Public Class E41GroundProfileRebuildTests
                                            If box.GetType().Name = "MessageBoxForm" Then box.DialogResult = DialogResult.Yes
                                            If box.GetType().Name = "DialogForm" Then
                                                Dim all = ProfilesJ13GroundTableTests.Всё(box)
-                                               all.OfType(Of ComboBox).First(Function(c) c.Text = "Профиль закрытого перехода").Text = file
+                                               all.OfType(Of ComboBox).First(Function(c) c.Text = "Профиль закрытого перехода").Text = files.First(Function(f) Not IO.File.Exists(f))
                                                all.OfType(Of Button).First(Function(b) b.Text.Contains("Save")).PerformClick()
                                            End If
                                        Next
                                    End Sub
             timer.Start()
             ground.ToolStripButton7.PerformClick()
+            ground.DataGridView3.Item(2, 2).Value = "121"
+            ground.ToolStripButton7.PerformClick()
         End Using
-        Dim lines = IO.File.ReadAllLines(file)
-        Assert.Contains(lines, Function(l) l.Contains("Layer=Профиль_Черные отметки") AndAlso l.EndsWith("Coordinates=15,19.5,0,75,17,0"))
-        Dim exitPoint = Array.FindIndex(lines, Function(l) l.Contains("Name=точка ГНБ") AndAlso l.Contains("InsertionPoint=75,17,0"))
+        Dim lines = IO.File.ReadAllLines(files(1))
+        Assert.Contains(lines, Function(l) l.Contains("Layer=Профиль_Черные отметки") AndAlso l.EndsWith("Coordinates=15,19.5,0,75,15,0"))
+        Dim exitPoint = Array.FindIndex(lines, Function(l) l.Contains("Name=точка ГНБ") AndAlso l.Contains("InsertionPoint=75,15,0"))
         Assert.StartsWith(vbTab & "ATTRIB" & vbTab & "НОМЕР" & vbTab & "6" & vbTab, lines(exitPoint + 1))
+        ' The end's mark from three ground points picked around (60;0): 95, 96 and 97 give 96.
+        ground.DataGridView3.CurrentCell = ground.DataGridView3.Item(2, 2)
+        ProfilesTests.Picks("50,-5", "70,-5", "60,10")
+        ProfilesTests.Answering(Sub() ground.ToolStripMenuItem2.PerformClick())
+        Dim mark = TELREVAN.My.MyProject.Forms.Отметка
+        mark.TextBox1.Text = "95" : mark.Button1.PerformClick()
+        mark.TextBox2.Text = "96" : mark.Button1.PerformClick()
+        mark.TextBox3.Text = "97" : mark.Button1.PerformClick()
+        mark.Button1.PerformClick()
+        Assert.Equal(Format(96.0, "0.00"), ground.DataGridView3.Item(2, 2).Value)
         ground.Close()
         TELREVAN.My.MyProject.Forms.Профиль.Close()
         plan.Close(False)
