@@ -301,9 +301,8 @@ Partial Public Class ПрофильГНБ_корректировка
 
                     Next
                     If findhandle = 0 Then
-                        ' With no neighbour found, TextBox3 still holds the default 2, so it
-                        ' becomes 3.
-                        TextBox3.Text = Val(TextBox3.Text) + 1
+                        ' With no neighbour found, the end takes the number after the crossing's.
+                        TextBox3.Text = Val(TextBox2.Text) + 1
                     End If
                 Catch ex As Exception
                 End Try

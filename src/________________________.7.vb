@@ -235,7 +235,7 @@ Partial Public Class ПрофильГНБ_корректировка
                             End If
                         End If
                     Next
-                    If FlagC = 0 Then TextBox3.Text = Val(TextBox3.Text) + 1
+                    If FlagC = 0 Then TextBox3.Text = Val(TextBox2.Text) + 1
                 Catch ex As Exception
                 End Try
             Else
