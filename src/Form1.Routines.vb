@@ -224,7 +224,7 @@ Partial Public Class Form1
     ''' (KLASSOPORI), unless opora names the type. Each pole holds what the older pole's readers read
     ''' (MAGOTVETV writes the same places): attribute 0 the wires, 1 "{\L number}\P type", 2 the
     ''' project, 4 the line, 6 the line kind, 7 the posts, 9, 13, 16, 17 the pole book's columns 9,
-    ''' 13, 19, 20, 19 the status; property 0 the span, 1 its direction, 23 the pole's kind.
+    ''' 13, 19, 20, 18 the rope, 19 the status; property 0 the span, 1 its direction, 23 the pole's kind.
     ''' </summary>
     Public Sub RISOVANIE(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
         Dim kolOPORI As Integer = 0
@@ -302,6 +302,9 @@ Partial Public Class Form1
             atr(16).TextString = MassivOpor(r, 19)
             atr(17).TextString = MassivOpor(r, 20)
             atr(19).TextString = CStr(ComboBox20.SelectedIndex)
+            ' The rope (ComboBox19), as MAGOTVETV writes it: once where the pole's circuit holds "+1", twice where "+2".
+            If ComboBox19.Text <> "" And InStr(MassivOpor(r, 2), "+1") > 0 Then atr(18).TextString = ComboBox19.Text
+            If ComboBox19.Text <> "" And InStr(MassivOpor(r, 2), "+2") > 0 Then atr(18).TextString = ComboBox19.Text & ";" & ComboBox19.Text
             atr(1).Height = CDbl(RAZopora)
             ' Its links (XData "KVL_proekt"), as SUCHOTVETV starts them: ABOTVETV adds a branch to item 3.
             blok.SetXData(New Short() {1001, 1000, 1000, 1000, 1000, 1000}, New Object() {"KVL_proekt", "0", "0", "0", "", "0"})
