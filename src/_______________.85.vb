@@ -76,7 +76,7 @@ Partial Public Class Экспресс_панель
                         ' Each pole number in column 3 is compared with every later row. A number
                         ' is added to the report once, at its first repeat, padded with spaces.
                         For n_str_table As Integer = 0 To DataGridView10.RowCount - 2
-                            If oldstr.Contains(CStr(" " + DataGridView10.Item(2, n_str_table).Value + " ")) = False Then
+                            If oldstr.Contains(CStr(" " + DataGridView10.Item(3, n_str_table).Value + " ")) = False Then
                                 For nnn_str_table As Integer = n_str_table + 1 To DataGridView10.RowCount - 1
                                     If DataGridView10.Item(3, n_str_table).Value = DataGridView10.Item(3, nnn_str_table).Value Then
                                         oldstr = CStr(oldstr + " " + DataGridView10.Item(3, n_str_table).Value + " ")
