@@ -301,8 +301,9 @@ Partial Public Class ПрофильГНБ_корректировка
 
                     Next
                     If findhandle = 0 Then
-                        ' With no neighbour found, the end takes the number after the crossing's.
-                        TextBox3.Text = Val(TextBox2.Text) + 1
+                        ' With no neighbour found, the end takes the crossing's number with its last
+                        ' number part plus one, the rest kept: Г-21 gives Г-22, 7 gives 8.
+                        TextBox3.Text = System.Text.RegularExpressions.Regex.Replace(TextBox2.Text, "[0-9]+(?=[^0-9]*$)", Function(m) CStr(CInt(m.Value) + 1))
                     End If
                 Catch ex As Exception
                 End Try

@@ -235,7 +235,7 @@ Partial Public Class ПрофильГНБ_корректировка
                             End If
                         End If
                     Next
-                    If FlagC = 0 Then TextBox3.Text = Val(TextBox2.Text) + 1
+                    If FlagC = 0 Then TextBox3.Text = System.Text.RegularExpressions.Regex.Replace(TextBox2.Text, "[0-9]+(?=[^0-9]*$)", Function(m) CStr(CInt(m.Value) + 1))
                 Catch ex As Exception
                 End Try
             Else
