@@ -6,7 +6,8 @@
 ''' which "Вставить муфту в файл" (Кабель_редактор8) reads, shorter than the row. A point that
 ''' falls in a crossing or a pipe, or at a row's end, moves to the start of the next cable line.
 ''' A row takes one coupling: where a row holds more, insert the first (it splits the row) and
-''' place them again. Each line (column 4) is counted from its own start.
+''' place them again. Each line (column 4) is counted from its own start, and again from each
+''' coupling row (a cable line that starts at a coupling).
 ''' </summary>
 Public Class Кабель_редактор7
     ''' <summary>The coupling named in column 19 and in its tooltip.</summary>
@@ -25,7 +26,7 @@ Public Class Кабель_редактор7
         Dim liniya As Object = Nothing
         For i = 0 To g.Rows.Count - 1
             If Not (g(1, i).Value = True And g.Rows(i).Visible) Then Continue For
-            If Not Equals(g(4, i).Value, liniya) Then
+            If Not Equals(g(4, i).Value, liniya) Or g(6, i).Value = "Муфта" Then
                 liniya = g(4, i).Value
                 put = 0
                 sled = dlina
@@ -34,7 +35,7 @@ Public Class Кабель_редактор7
             Dim L As Double = Chislo(g(9, i).Value)
             If L = 0 Then L = plan
             L += Chislo(g(16, i).Value)
-            If g(6, i).Value = "Кабельная линия" Then
+            If g(6, i).Value = "Кабельная линия" Or g(6, i).Value = "Муфта" Then
                 If g(19, i).ToolTipText.StartsWith("Муфту") Then
                     g(19, i).Value = ""
                     g(19, i).ToolTipText = ""
