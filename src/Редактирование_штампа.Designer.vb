@@ -275,6 +275,8 @@ Partial Public Class Редактирование_штампа
         '
         'Строки подписей: должность, фамилия, подпись, дата
         '
+        ' Список фамилий: инициал ("Ветров Д.") остается при своей фамилии.
+        Dim fio() As String = System.Text.RegularExpressions.Regex.Split(famil, " (?!\S\.)")
         Me.ComboBox1.Name = "ComboBox1"
         Me.ComboBox1.Location = New System.Drawing.Point(8, 168)
         Me.ComboBox1.Size = New System.Drawing.Size(90, 20)
@@ -282,7 +284,7 @@ Partial Public Class Редактирование_штампа
         Me.ComboBox22.Name = "ComboBox22"
         Me.ComboBox22.Location = New System.Drawing.Point(100, 168)
         Me.ComboBox22.Size = New System.Drawing.Size(104, 20)
-        Me.ComboBox22.Items.AddRange(famil.Split(" "c))
+        Me.ComboBox22.Items.AddRange(fio)
         Me.ComboBox7.Name = "ComboBox7"
         Me.ComboBox7.Location = New System.Drawing.Point(206, 168)
         Me.ComboBox7.Size = New System.Drawing.Size(50, 20)
@@ -301,7 +303,7 @@ Partial Public Class Редактирование_штампа
         Me.ComboBox21.Name = "ComboBox21"
         Me.ComboBox21.Location = New System.Drawing.Point(100, 192)
         Me.ComboBox21.Size = New System.Drawing.Size(104, 20)
-        Me.ComboBox21.Items.AddRange(famil.Split(" "c))
+        Me.ComboBox21.Items.AddRange(fio)
         Me.ComboBox12.Name = "ComboBox12"
         Me.ComboBox12.Location = New System.Drawing.Point(206, 192)
         Me.ComboBox12.Size = New System.Drawing.Size(50, 20)
@@ -320,7 +322,7 @@ Partial Public Class Редактирование_штампа
         Me.ComboBox20.Name = "ComboBox20"
         Me.ComboBox20.Location = New System.Drawing.Point(100, 216)
         Me.ComboBox20.Size = New System.Drawing.Size(104, 20)
-        Me.ComboBox20.Items.AddRange(famil.Split(" "c))
+        Me.ComboBox20.Items.AddRange(fio)
         Me.ComboBox13.Name = "ComboBox13"
         Me.ComboBox13.Location = New System.Drawing.Point(206, 216)
         Me.ComboBox13.Size = New System.Drawing.Size(50, 20)
@@ -339,7 +341,7 @@ Partial Public Class Редактирование_штампа
         Me.ComboBox19.Name = "ComboBox19"
         Me.ComboBox19.Location = New System.Drawing.Point(100, 240)
         Me.ComboBox19.Size = New System.Drawing.Size(104, 20)
-        Me.ComboBox19.Items.AddRange(famil.Split(" "c))
+        Me.ComboBox19.Items.AddRange(fio)
         Me.ComboBox14.Name = "ComboBox14"
         Me.ComboBox14.Location = New System.Drawing.Point(206, 240)
         Me.ComboBox14.Size = New System.Drawing.Size(50, 20)
@@ -358,7 +360,7 @@ Partial Public Class Редактирование_штампа
         Me.ComboBox18.Name = "ComboBox18"
         Me.ComboBox18.Location = New System.Drawing.Point(100, 264)
         Me.ComboBox18.Size = New System.Drawing.Size(104, 20)
-        Me.ComboBox18.Items.AddRange(famil.Split(" "c))
+        Me.ComboBox18.Items.AddRange(fio)
         Me.ComboBox15.Name = "ComboBox15"
         Me.ComboBox15.Location = New System.Drawing.Point(206, 264)
         Me.ComboBox15.Size = New System.Drawing.Size(50, 20)
@@ -377,7 +379,7 @@ Partial Public Class Редактирование_штампа
         Me.ComboBox17.Name = "ComboBox17"
         Me.ComboBox17.Location = New System.Drawing.Point(100, 288)
         Me.ComboBox17.Size = New System.Drawing.Size(104, 20)
-        Me.ComboBox17.Items.AddRange(famil.Split(" "c))
+        Me.ComboBox17.Items.AddRange(fio)
         Me.ComboBox16.Name = "ComboBox16"
         Me.ComboBox16.Location = New System.Drawing.Point(206, 288)
         Me.ComboBox16.Size = New System.Drawing.Size(50, 20)
