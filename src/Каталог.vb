@@ -179,6 +179,8 @@ Partial Public Class Каталог
                 If v(20) <> "" Then
                     For Each poz As String In v(20).Split("^"c)
                         Dim p() As String = poz.Split("*"c)
+                        'Позиция без количества и единицы - 1 шт., как состав читает Form1.INFOKATALOG.
+                        If p.Length = 1 Then .DataGridView3.Rows.Add(p(0), "1", "шт.")
                         If p.Length = 3 Then .DataGridView3.Rows.Add(p(0), p(1), p(2))
                     Next
                 End If
