@@ -222,17 +222,17 @@ Partial Class Редактор_опоры
         Me.SplitContainer3.Panel1.Controls.Add(Me.Panel2)
         Me.TableLayoutPanel2.Name = "TableLayoutPanel2"
         Me.TableLayoutPanel2.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.TableLayoutPanel2.ColumnCount = 2
+        Me.TableLayoutPanel2.ColumnCount = 1
         Me.TableLayoutPanel2.AutoScroll = True
         Me.Panel2.Controls.Add(Me.TableLayoutPanel2)
         Me.Label8.Name = "Label8"
         Me.Label8.Text = "Пролёт до опоры №:"
         Me.Label8.AutoSize = True
-        Me.TableLayoutPanel2.Controls.Add(Me.Label8)
+        Me.TableLayoutPanel3.Controls.Add(Me.Label8)
         Me.Label9.Name = "Label9"
         Me.Label9.Text = ""
         Me.Label9.AutoSize = True
-        Me.TableLayoutPanel2.Controls.Add(Me.Label9)
+        Me.TableLayoutPanel3.Controls.Add(Me.Label9)
         Me.LabelMarka2.Name = "LabelMarka2"
         Me.LabelMarka2.Text = ""
         Me.LabelMarka2.AutoSize = True

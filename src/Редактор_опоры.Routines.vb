@@ -23,7 +23,7 @@ Partial Public Class Редактор_опоры
     ''' <summary>
     ''' Reads the pole selected in the drawing, or else the one chosen in the main window
     ''' (Form1.Obhandle): its block, attributes and properties, its number and brand, the brands
-    ''' of its line from the catalogue and the branches stored with it.
+    ''' of its line from the catalogue, the branches stored with it and its neighbours on the line.
     ''' </summary>
     Private Sub Редактор_опоры_Load(sender As Object, e As EventArgs) Handles Me.Load
         koff = 1
@@ -93,8 +93,45 @@ Partial Public Class Редактор_опоры
                 Catch ex As Exception
                 End Try
             End If
-            Panel2.Visible = False
-            Panel3.Visible = False
+            ' The span part: the previous pole in BlockPAM1, the next in BlockPAM2 (a 2023 pole's in row
+            ' 501, which "Добавить опору в пролёт" links), found as "Загрузить пролёты" finds them, the
+            ' spans to them in L12 and L23 (drawing units), the next span's direction in param1.
+            BlockPAM1 = Nothing : BlockPAM2 = Nothing : L12 = 0 : L23 = 0
+            Dim p0() As Double = BlockPAM.InsertionPoint
+            For Each sled In {False, True}
+                Dim b As Object = Nothing, sosed As String = Form1.masBLOCK2023(500, If(sled, 22, 21))
+                If ImaBlocka <> "Блок_ЛЭП_ПРО_Опора2023" Then
+                    b = SosedNiled(BlockPAM, sled)
+                ElseIf sosed <> "" And sosed <> "0" Then
+                    b = Activdoc.HandleToObject(sosed)
+                End If
+                If b Is Nothing Then Continue For
+                Dim p1() As Double = b.InsertionPoint
+                Dim l As Double = Math.Sqrt((p1(0) - p0(0)) ^ 2 + (p1(1) - p0(1)) ^ 2)
+                If sled Then
+                    BlockPAM2 = b : L23 = l : param1 = Activdoc.Utility.AngleFromXAxis(p0, p1)
+                    varAttributesBlPAM2 = b.GetAttributes : vardynamicblockpropertiesBlPAM2 = b.GetDynamicBlockProperties
+                    If ImaBlocka = "Блок_ЛЭП_ПРО_Опора2023" Then
+                        Form1.InfoBLOCK2023(b, 501)
+                        Label9.Text = Form1.masBLOCK2023(501, 0) & Form1.masBLOCK2023(501, 1)
+                    Else
+                        Dim t As String = varAttributesBlPAM2(1).TextString
+                        Label9.Text = If(t.Contains("\P"), t.Substring(0, t.IndexOf("\P")), t).Replace("{\L", "").Replace("}", "")
+                    End If
+                Else
+                    BlockPAM1 = b : L12 = l
+                    varAttributesBlPAM1 = b.GetAttributes : vardynamicblockpropertiesBlPAM1 = b.GetDynamicBlockProperties
+                End If
+            Next
+            ' The pole's line (its layer), which ДОБАВИТЬ and Button4 give back to the main window.
+            Label10.Text = BlockPAM.Layer
+            Label11.Text = BlockPAM.Layer
+            Panel2.Visible = BlockPAM1 IsNot Nothing
+            Panel3.Visible = BlockPAM2 IsNot Nothing
+            TrackBar1.Maximum = CInt((L12 + L23) / Form1.MASHTAB)
+            TrackBar1.Value = CInt(L12 / Form1.MASHTAB)
+            TextBoxLL.Text = Format(L12 / Form1.MASHTAB, "0.00")
+            TextBoxLR.Text = Format(L23 / Form1.MASHTAB, "0.00")
             TabControl1.SelectedIndex = 0
             DataGridView5.CurrentCell = Nothing
         Catch ex As Exception

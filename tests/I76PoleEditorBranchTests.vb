@@ -12,6 +12,8 @@ Public Class I76PoleEditorBranchTests
         main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
         main.UGOL = 1000 : main.RIS = 0
         main.nastrBLOCK2023 = String.Join("^", Enumerable.Repeat("1", 30))
+        ' As "Нарисовать ВЛ": no pole remembered from the last test's drawing to copy.
+        Array.Clear(main.MassivPAM99, 0, main.MassivPAM99.Length)
         MainWindowTests.WithPicks({"70,0", "140,0", ""}, Sub() main.RISOVANIE2023(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
         main.DLINAPROLET(11) = 20
         Dim pole = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object)().First(Function(b) b.ObjectName = "AcDbBlockReference" AndAlso CDbl(b.InsertionPoint(0)) = 70)
