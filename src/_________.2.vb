@@ -517,6 +517,8 @@ Partial Public Class Освещение
 
 
             Me.Hide()
+            ' New poles make the statements' table stale, as after the main window's drawing.
+            Form1.OKOF = 0
             Form4.Show()
 
             Try
