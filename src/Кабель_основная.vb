@@ -814,8 +814,9 @@ Partial Public Class Кабель_основная
         TextBox1m_MouseDown(sender, e)
     End Sub
 
-    ''' <summary>A line chosen in the line name menu goes into the box the menu was opened on.</summary>
+    ''' <summary>A line chosen in the line name menu goes into the box the menu was opened on; the same line chosen again lists its variants again.</summary>
     Private Sub ContextMenuStrip2_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip2.ItemClicked
+        If ContextMenuStrip2.SourceControl.Text = e.ClickedItem.Text Then ContextMenuStrip2.SourceControl.Text = ""
         ContextMenuStrip2.SourceControl.Text = e.ClickedItem.Text
     End Sub
 
