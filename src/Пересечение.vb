@@ -25,7 +25,7 @@ Public Class Пересечение
         ClientSize = New Size(900, 300)
     End Sub
 
-    ''' <summary>The rows as the block keeps them: the main window's svoistva(23), a 2023 pole's record field 41 ("Пересечения").</summary>
+    ''' <summary>The rows as the block keeps them: its attribute 14 (the main window's svoistva(23)), a 2023 pole's record field 41 ("Пересечения", also the line properties' copy).</summary>
     Public Function Zapis() As String
         Dim zapisi As New List(Of String)
         For r As Integer = 0 To DataGridView1.RowCount - 1
@@ -40,8 +40,11 @@ Public Class Пересечение
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Try
-            Form1.masBLOCK2023(200, 41) = Zapis()
+            Form1.svoistva(23) = Zapis()
+            Корректировка_новая.masBLOCK2023(Form1.kolBLOK, 41) = Zapis()
             Dim blok = Form1.Activdoc.HandleToObject(Form1.Obhandle1)
+            blok.GetAttributes()(14).TextString = Zapis()
+            If blok.EffectiveName <> "Блок_ЛЭП_ПРО_Опора2023" Then Exit Try
             Form1.InfoBLOCK2023(blok, 200)
             Form1.masBLOCK2023(200, 41) = Zapis()
             Form1.SOHRAN2023(blok, 200)
