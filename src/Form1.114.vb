@@ -286,7 +286,7 @@ Partial Public Class Редактор
                 Dim Count As Integer = .Rows.Count
                 Dim RowIndex = .SelectedCells(0).OwningRow.Index
                 Dim i As Integer = 1
-                If RowIndex = Count - 1 Then Exit Sub
+                If RowIndex = Count - 1 Then GoTo 1
                 Dim ColumnIndex = .SelectedCells(0).OwningColumn.Index
                 Dim row As DataGridViewRow = .Rows(RowIndex)
                 ' Hidden rows and rows whose column 1 is False are skipped, so the row only trades
@@ -294,7 +294,7 @@ Partial Public Class Редактор
                 ' nothing moves.
                 Do While .Rows(RowIndex + i).Visible = False Or .Rows(RowIndex + i).Cells(1).Value = False
                     i += 1
-                    If RowIndex + i = Count - 1 Then Exit Sub
+                    If RowIndex + i = Count - 1 Then GoTo 1
                 Loop
                 .Rows.Remove(row)
                 ' Removing the row first shifts every later row up by one, so inserting at
@@ -332,14 +332,14 @@ Partial Public Class Редактор
                 Dim Count As Integer = .Rows.Count
                 Dim RowIndex = .SelectedCells(0).OwningRow.Index
                 Dim i As Integer = 1
-                If RowIndex = 0 Then Exit Sub
+                If RowIndex = 0 Then GoTo 1
                 Dim ColumnIndex = .SelectedCells(0).OwningColumn.Index
                 Dim row As DataGridViewRow = .Rows(RowIndex)
 
                 ' Same skip rule going up. If the scan reaches row 0, nothing moves.
                 Do While .Rows(RowIndex - i).Visible = False Or .Rows(RowIndex - i).Cells(1).Value = False
                     i += 1
-                    If RowIndex - i = 0 Then Exit Sub
+                    If RowIndex - i = 0 Then GoTo 1
                 Loop
 
                 .Rows.Remove(row)
