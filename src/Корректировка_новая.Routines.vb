@@ -163,12 +163,13 @@ End Class
 Partial Public Class Корректировка_новая
 
     ' "H" beside the pole number (attribute 1 of the block; the 2023 pole shows it in attribute 6
-    ' and keeps it in 1 as well) and beside the ground mark (attribute 3): the menu with the text
-    ' height of that label.
+    ' and keeps it in 1 as well) and in the wire leader's parameters (the wire and length labels:
+    ' attributes 0 and 5 of the older block, 2, 3, 4 and 7 of the 2023 one, as the main window
+    ' sizes them): the menu with the text height of that label.
     Private Sub ButtonHV_Click(sender As Object, e As EventArgs) Handles ButtonHV.Click, ButtonHV2.Click
         Dim knopka As Control = sender
         Dim menu As ContextMenuStrip = If(sender Is ButtonHV, ContextMenuStripV1, ContextMenuStripV2)
-        Dim nomer As Integer = If(sender Is ButtonHV, If(Form1.koffBL = 50, 6, 1), 3)
+        Dim nomer As Integer = If(sender Is ButtonHV, If(Form1.koffBL = 50, 6, 1), If(Form1.koffBL = 50, 3, 0))
         Dim pole As ToolStripTextBox = menu.Items(1)
         Try
             pole.Text = CStr(Form1.varAttributesBlPAM(nomer).Height).Replace(".", ",")
@@ -182,8 +183,9 @@ Partial Public Class Корректировка_новая
         If Form1.kolBLOK <> 1 Or Not IsNumeric(pole.Text) Then Exit Sub
         Try
             If CDbl(pole.Text) > 0 Then
-                Form1.varAttributesBlPAM(If(sender Is ToolStripTextBoxV1, 1, 3)).Height = CDbl(pole.Text)
-                If sender Is ToolStripTextBoxV1 And Form1.koffBL = 50 Then Form1.varAttributesBlPAM(6).Height = CDbl(pole.Text)
+                For Each n As Integer In If(sender Is ToolStripTextBoxV1, If(Form1.koffBL = 50, {1, 6}, {1}), If(Form1.koffBL = 50, {2, 3, 4, 7}, {0, 5}))
+                    Form1.varAttributesBlPAM(n).Height = CDbl(pole.Text)
+                Next
                 Form1.BlockPAM.Update()
             End If
         Catch ex As Exception
