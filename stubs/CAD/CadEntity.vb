@@ -381,6 +381,13 @@ Namespace TELREVAN.CadStub
             End If
         End Sub
 
+        ''' <summary>The drawing the entity belongs to, which stands for its database here.</summary>
+        Public ReadOnly Property Database As CadDocument
+            Get
+                Return _doc
+            End Get
+        End Property
+
         Public Function GetExtensionDictionary() As CadDictionary
             If _dictionary Is Nothing Then _dictionary = New CadDictionary("")
             Return _dictionary
