@@ -306,10 +306,10 @@ Partial Public Class Form1
             If ComboBox19.Text <> "" And InStr(MassivOpor(r, 2), "+1") > 0 Then atr(18).TextString = ComboBox19.Text
             If ComboBox19.Text <> "" And InStr(MassivOpor(r, 2), "+2") > 0 Then atr(18).TextString = ComboBox19.Text & ";" & ComboBox19.Text
             atr(1).Height = CDbl(RAZopora)
-            ' The wire and span labels take the wire label height, as MAGOTVETV and "Оформить трассу" set them.
-            atr(0).Height = CDbl(RAZprovod) : atr(5).Height = CDbl(RAZprovod)
             ' Its links (XData "KVL_proekt"), as SUCHOTVETV starts them: ABOTVETV adds a branch to item 3.
             blok.SetXData(New Short() {1001, 1000, 1000, 1000, 1000, 1000}, New Object() {"KVL_proekt", "0", "0", "0", "", "0"})
+            ' The wire and span labels take the wire label height, as MAGOTVETV and "Оформить трассу" set them.
+            atr(0).Height = CDbl(RAZprovod) : atr(5).Height = CDbl(RAZprovod)
         Catch ex As Exception
         End Try
         Try
