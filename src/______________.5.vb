@@ -39,15 +39,14 @@ Partial Public Class Исполнительная
             Catch ex As Exception
             End Try
             Try
-                ' Each pass selects row i in DataGridView20 and moves the row selected in
-                ' DataGridView2 up one place. The moved row's cell is reselected so that the next
-                ' pass moves it again.
+                ' Each pass selects row i in DataGridView20 and moves it up one place. The moved
+                ' row's cell is reselected so that the next pass moves it again.
                 For i = kid To 0 Step -1
                     DataGridView20.ClearSelection()
                     DataGridView20.CurrentCell = DataGridView20.Item(3, i)
                     DataGridView20.Item(3, i).Selected = True
                     Try
-                        With DataGridView2
+                        With DataGridView20
                             Dim rowsTotal, rowIndex, colIndex As Integer
                             Dim swap As Integer = 1
                             rowsTotal = .Rows.Count
@@ -97,7 +96,7 @@ Partial Public Class Исполнительная
                                             DataGridView20.CurrentCell = DataGridView20.Item(3, i)
                                             DataGridView20.Item(3, i).Selected = True
                                             Try
-                                                With DataGridView2
+                                                With DataGridView20
                                                     Dim rowsTotal, rowIndex, colIndex As Integer
                                                     Dim swap As Integer = 1
                                                     rowsTotal = .Rows.Count

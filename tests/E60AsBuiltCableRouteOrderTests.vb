@@ -1,0 +1,23 @@
+' J14: the cable line's rows for the as-built coordinate sheet (MASSIVtab, then SORTIROVCAKL) follow the
+' route: a section that starts where another ends comes right after it, whatever its number.
+Public Class E60AsBuiltCableRouteOrderTests
+    <Fact>
+    Public Sub SectionsFollowTheRoute()
+        Dim dwg As String = Path.Combine(Path.GetTempPath(), "telrevan_e60_" & Guid.NewGuid().ToString("N") & ".dwg")
+        Dim text As String = "TELREVAN CAD stand-in drawing" & vbLf
+        For Each s In {"1 0", "2 200", "3 100"}
+            Dim a As String() = Enumerable.Repeat("", 21).ToArray
+            a(0) = "Участок " & s.Split(" "c)(0) : a(5) = "#"
+            Dim d As String() = Enumerable.Repeat("0", 60).ToArray
+            d(3) = "100" : d(8) = "1) Линия"
+            text &= "ENTITY" & vbTab & "B" & s.Split(" "c)(0) & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=KL1" & vbTab & "Name=Кабельная линия" & vbTab & "InsertionPoint=" & s.Split(" "c)(1) & ",0,0" & vbLf &
+                String.Concat(a.Select(Function(v, i) vbTab & "ATTRIB" & vbTab & "A" & i & vbTab & v & vbTab & vbLf)) &
+                String.Concat(d.Select(Function(v, i) vbTab & "DYNPROP" & vbTab & "P" & i & vbTab & v & vbLf))
+        Next
+        File.WriteAllText(dwg, text)
+        Dim f As TELREVAN.Исполнительная = TELREVAN.My.MyProject.Forms.Исполнительная
+        f.Activdoc = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(dwg)
+        f.MASSIVtab("KL1")
+        Assert.Equal({"Участок 1", "Участок 3", "Участок 2"}, Enumerable.Range(0, f.DataGridView20.RowCount).Select(Function(i) CStr(f.DataGridView20(2, i).Value)))
+    End Sub
+End Class
