@@ -540,6 +540,8 @@ Partial Public Class Чужая_трасса
             ' This window stays hidden while Form4 shows progress and is shown again at the end,
             ' even after an error.
             Me.Hide()
+            ' New poles make the statements' table stale, as after the main window's drawing.
+            Form1.OKOF = 0
             Form4.Show()
             Try
                 TN2(0) = 0
