@@ -407,6 +407,8 @@ Partial Public Class ПрофильГНБ_корректировка
                 .DefaultCellStyle.ForeColor = Color.White
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
             End With
+            ' A table still open from an earlier crossing keeps only its start column before the end's is added.
+            Профиль_земля.DataGridView3.ColumnCount = 2
             Профиль_земля.DataGridView3.Columns.Add(column)
 
             For i = 3 To 5
