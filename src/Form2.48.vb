@@ -157,9 +157,11 @@ Partial Public Class Form2
                         ' Looks up the support by typical project (column 11) and grade (column
                         ' 1). The first match wins. Only the part before "+" is kept as the line
                         ' count, e.g. "2+1" gives "2".
+                        Dim poleRow As Integer = -1
                         For i = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1
                             If Первоначальная_База.DataGridView3(11, i).Value = poor(1) Then
                                 If Первоначальная_База.DataGridView3(1, i).Value = poor(0) Then
+                                    poleRow = i
                                     poor(2) = Первоначальная_База.DataGridView3(2, i).Value
                                     poor(3) = DataGridView100.Item(2, hh).Value
                                     If Not Первоначальная_База.DataGridView3(3, i).Value.ToString.Contains("+") Then
@@ -240,9 +242,9 @@ Partial Public Class Form2
                         poor(9) = "0"
                         Try
                             ' A value of the form "x*y" gives x. Any other layout keeps "0".
-                            If Первоначальная_База.DataGridView3(15, hh).Value = "" Then
+                            If Первоначальная_База.DataGridView3(15, poleRow).Value = "" Then
                             Else
-                                Dim Masiv() As String = Первоначальная_База.DataGridView3(15, hh).Value.ToString.Split("*")
+                                Dim Masiv() As String = Первоначальная_База.DataGridView3(15, poleRow).Value.ToString.Split("*")
                                 If Masiv.Length = 2 Then poor(9) = Masiv(0)
                             End If
                         Catch ex As Exception
