@@ -50,6 +50,11 @@ Partial Public Class Кабель_каталог
         KOLICHESTVO()
     End Sub
 
+    ''' <summary>"К списку" gives the list its whole page again: the card's side of the split closes, as before it was opened.</summary>
+    Private Sub КСписку_Click(sender As Object, e As EventArgs) Handles ToolStripButton15.Click, ToolStripButton150.Click
+        If sender Is ToolStripButton15 Then SplitContainer1.Panel2Collapsed = True Else SplitContainer10.Panel2Collapsed = True
+    End Sub
+
     ''' <summary>Shows how many positions the list holds.</summary>
     Public Sub KOLICHESTVO()
         Label6.Text = "Позиций: " & DataGridView1.RowCount
