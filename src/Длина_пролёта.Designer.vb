@@ -77,7 +77,7 @@ Partial Class Длина_пролёта
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "Длина_пролёта"
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Длины пролётов"
         Me.TableLayoutPanel1.ResumeLayout(False)
         Me.TableLayoutPanel1.PerformLayout()
