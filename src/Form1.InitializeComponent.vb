@@ -1237,9 +1237,9 @@ Partial Public Class Form1
         Me.Button10.Name = "Button10"
         Me.Button10.Text = "L="
         Me.ComboBox7.Name = "ComboBox7"
-        Me.ComboBox7.Items.AddRange(New Object() {"Бетон", "Дерево", "Металл", "Композит"})
+        Me.ComboBox7.Items.AddRange(New Object() {"Без ограничения", "Ограничение", "Равномерно", "Ограничение (строго)"})
         Me.Label21.Name = "Label21"
-        Me.Label21.Text = "Материал:"
+        Me.Label21.Text = "Длина пролёта:"
         Me.TableLayoutPanel7.Name = "TableLayoutPanel7"
         Me.PictureBox3.Name = "PictureBox3"
         Me.ComboBox2.Name = "ComboBox2"
