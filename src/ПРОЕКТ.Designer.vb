@@ -169,7 +169,7 @@ Partial Class ПРОЕКТ
         Me.Label5.Text = "Район:"
         Me.Label6.Text = "Марка опоры:"
         Me.Button2.Visible = False
-        Me.Label7.Text = "Материал опор:"
+        Me.Label7.Text = "Длина пролёта:"
         Me.Button10.Text = "L="
         Me.CheckBox1.Text = "Ответвление"
         Me.Label8.Text = "Вид выноски:"
