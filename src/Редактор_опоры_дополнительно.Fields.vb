@@ -18,15 +18,15 @@ Partial Public Class Редактор_опоры_дополнительно
     Private Const TopMostMsg As Integer = &H1000
 
     ''' <summary>
-    ''' Checked, the added pole is a branch that carries the wire ("3. Ответвление"); cleared,
+    ''' Checked, the added pole carries the wire ("1. Основной", as ДОБАВИТЬ sets it); cleared,
     ''' it is a pole only ("2. Только опора"), the two states the pole editor reads from
-    ''' property 23.
+    ''' property 23 (which passes over "Ответвление" blocks when it lists the added poles).
     ''' </summary>
     Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox2.CheckedChanged
         If koff = 1 Or DataGridView1.RowCount = 0 Then Exit Sub
         Try
             Dim props = DataGridView1.Item(3, DataGridView1.RowCount - 1).Value
-            props(23).value = If(CheckBox2.Checked, "3. Ответвление", "2. Только опора")
+            props(23).value = If(CheckBox2.Checked, "1. Основной", "2. Только опора")
             DataGridView1.Item(4, DataGridView1.RowCount - 1).Value.Update()
         Catch ex As Exception
         End Try
