@@ -560,7 +560,7 @@ Partial Public Class Form2
                     SendKeys.Send("{F4}")
                 End If
             End If
-            If e.ColumnIndex = 1 And DataGridView3(0, e.RowIndex).Value <> "" Then Form1.INFOKATALOG(DataGridView3(0, e.RowIndex).Value)
+            If e.ColumnIndex = 1 And DataGridView3(0, e.RowIndex).Value <> "" Then Form1.INFOKATALOGPR(DataGridView3(0, e.RowIndex).Value, "", 2, "", DataGridView3)
             If e.ColumnIndex = 3 Then UDALITPROVOD(e.RowIndex)
         Catch ex As Exception
         End Try
