@@ -162,7 +162,8 @@ Partial Public Class Form1
     ''' pole at the last point. T2, Gold and starBlock come back as the last point, angle and block.
     ''' A pole with no type given takes the project's pole for its turn (KLASSOPORI), the end pole
     ''' MassivOpor row 3, and the specification of its catalogue row (POSTRPOLY), as a line laid along
-    ''' a polyline or a foreign route does.
+    ''' a polyline or a foreign route does. A pole continued from takes the first span, with its wire
+    ''' labels and span leader, as a pole drawn takes its own.
     ''' </summary>
     Public Sub RISOVANIE2023(ByVal Activdoc As Object, ByRef T2() As Double, ByRef Gold As Object, ByRef opora As String, ByRef starBlock As Object)
         Dim kolOPORI As Integer = 0
@@ -183,7 +184,9 @@ Partial Public Class Form1
             End Try
             If svoya Then
                 KONEC(T1, T2, starBlock.GetDynamicBlockProperties)
+                VINOSKA2023(T1, T2, starBlock.GetDynamicBlockProperties)
                 Gold = Activdoc.Utility.AngleFromXAxis(T2, T1)
+                POVOROTPROV(CDbl(Gold), starBlock.GetAttributes)
                 T2 = T1 : svoya = False : kolOPORI += 1
                 Continue Do
             End If
