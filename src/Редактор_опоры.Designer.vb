@@ -226,7 +226,7 @@ Partial Class Редактор_опоры
         Me.TableLayoutPanel2.AutoScroll = True
         Me.Panel2.Controls.Add(Me.TableLayoutPanel2)
         Me.Label8.Name = "Label8"
-        Me.Label8.Text = "Пролёт до опоры №:"
+        Me.Label8.Text = ""
         Me.Label8.AutoSize = True
         Me.TableLayoutPanel3.Controls.Add(Me.Label8)
         Me.Label9.Name = "Label9"

@@ -10,12 +10,18 @@ Partial Public Class Редактор_опоры
         Form1.FunCAD(PD, AcadApp, Activdoc)
     End Sub
 
-    ''' <summary>Makes the block the drawing's current selection.</summary>
+    ''' <summary>
+    ''' Makes the block the drawing's current selection and opens the editor on it (the tab kept):
+    ''' Button4 then adds the new pole to the span table as the editor's pole after its previous one.
+    ''' </summary>
     Sub VIBOR(ByVal obj As Object)
         Try
             Dim ss = Activdoc.PickfirstSelectionSet
             ss.Clear()
             ss.AddItems(New Object() {obj})
+            Dim vkladka As Integer = TabControl1.SelectedIndex
+            Редактор_опоры_Load(Me, EventArgs.Empty)
+            TabControl1.SelectedIndex = vkladka
         Catch ex As Exception
         End Try
     End Sub
@@ -123,7 +129,9 @@ Partial Public Class Редактор_опоры
                     varAttributesBlPAM1 = b.GetAttributes : vardynamicblockpropertiesBlPAM1 = b.GetDynamicBlockProperties
                 End If
             Next
-            ' The pole's line (its layer), which ДОБАВИТЬ and Button4 give back to the main window.
+            ' The pole's number, which Button4 heads its column in the span table with; the pole's line
+            ' (its layer), which ДОБАВИТЬ and Button4 give back to the main window.
+            Label8.Text = TextBox1.Text
             Label10.Text = BlockPAM.Layer
             Label11.Text = BlockPAM.Layer
             Panel2.Visible = BlockPAM1 IsNot Nothing
