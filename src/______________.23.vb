@@ -103,7 +103,7 @@ Partial Public Class Редактор_опоры
                                 Poin00(0) = vardynamicblockpropertiesBlPAM1(61).value + Poin0(0)
                                 Poin00(1) = vardynamicblockpropertiesBlPAM1(62).value + Poin0(1)
                                 Poin00(2) = 0
-                                Dim Napravl0 As Integer = 0
+                                Dim Napravl0 As Double = 0
                                 ' NanoCAD takes the angle from a temporary line, which is deleted
                                 ' at once so the drawing is left unchanged. Other hosts use
                                 ' Utility.AngleFromXAxis. If AddLine fails, the angle stays 0.
@@ -119,7 +119,7 @@ Partial Public Class Редактор_опоры
                                 End If
                                 ' The span is seen from the other pole, so the stored direction is
                                 ' turned by π to point back along it. The result stays in [0, 2π).
-                                ' Example: 4.0 becomes 0.86 and 0.5 becomes 3.64.
+                                ' Example: 3.64 becomes 0.50 and 0.50 becomes 3.64.
                                 If Napravl0 > Math.PI Then
                                     massvstavOPORA(vibor2) = Napravl0 - Math.PI
                                 Else
@@ -862,7 +862,7 @@ Line0:
                                 Poin00(0) = vardynamicblockpropertiesBlPAM1(61).value + Poin0(0)
                                 Poin00(1) = vardynamicblockpropertiesBlPAM1(62).value + Poin0(1)
                                 Poin00(2) = 0
-                                Dim Napravl0 As Integer = 0
+                                Dim Napravl0 As Double = 0
                                 If Form1.progIDstr = "NanoCAD.Application" Then
                                     Try
                                         Dim atr0 = Activdoc.ModelSpace.AddLine(Poin0, Poin00)
