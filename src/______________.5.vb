@@ -9,13 +9,13 @@ Partial Public Class Исполнительная
         Try
             Dim kid As Integer = 0
             Try
-                ' Finds the first visible row whose column 11 point is not the column 13 end point
+                ' Finds the first visible row whose column 12 point is not the column 13 end point
                 ' of any other visible row, i.e. the head of the chain. Exact Double equality is
                 ' used here. If no row qualifies, kid stays 0.
                 For i = 0 To DataGridView20.RowCount - 1
                     If DataGridView20.Rows(i).Visible = True Then
                         Dim schet As Integer = 0
-                        Dim tmp As Double() = DataGridView20(11, i).Value
+                        Dim tmp As Double() = DataGridView20(12, i).Value
                         Dim x03 As Double = tmp(0)
                         Dim y03 As Double = tmp(1)
 

@@ -3,9 +3,20 @@
 Public Class E60AsBuiltCableRouteOrderTests
     <Fact>
     Public Sub SectionsFollowTheRoute()
+        Assert.Equal({"Участок 1", "Участок 3", "Участок 2"}, RouteRows({"1 0", "2 200", "3 100"}))
+    End Sub
+
+    ' Issue 88: the route starts at a section numbered after others (7, 8, then 1, 2): the start goes on top.
+    <Fact>
+    Public Sub RouteStartNotTheLowestNumberGoesFirst()
+        Assert.Equal({"Участок 7", "Участок 8", "Участок 1", "Участок 2"}, RouteRows({"1 200", "2 300", "7 0", "8 100"}))
+    End Sub
+
+    ' Sections "number x" 100 long along X on layer KL1; the rows MASSIVtab leaves in DataGridView20.
+    Private Shared Function RouteRows(sections As String()) As String()
         Dim dwg As String = Path.Combine(Path.GetTempPath(), "telrevan_e60_" & Guid.NewGuid().ToString("N") & ".dwg")
         Dim text As String = "TELREVAN CAD stand-in drawing" & vbLf
-        For Each s In {"1 0", "2 200", "3 100"}
+        For Each s In sections
             Dim a As String() = Enumerable.Repeat("", 21).ToArray
             a(0) = "Участок " & s.Split(" "c)(0) : a(5) = "#"
             Dim d As String() = Enumerable.Repeat("0", 60).ToArray
@@ -18,6 +29,6 @@ Public Class E60AsBuiltCableRouteOrderTests
         Dim f As TELREVAN.Исполнительная = TELREVAN.My.MyProject.Forms.Исполнительная
         f.Activdoc = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(dwg)
         f.MASSIVtab("KL1")
-        Assert.Equal({"Участок 1", "Участок 3", "Участок 2"}, Enumerable.Range(0, f.DataGridView20.RowCount).Select(Function(i) CStr(f.DataGridView20(2, i).Value)))
-    End Sub
+        Return Enumerable.Range(0, f.DataGridView20.RowCount).Select(Function(i) CStr(f.DataGridView20(2, i).Value)).ToArray
+    End Function
 End Class
