@@ -52,7 +52,7 @@ Partial Class Добавить_КЛ
         Me.Label2.AutoSize = True
         Me.Label2.Location = New System.Drawing.Point(8, 44)
         Me.Label2.Name = "Label2"
-        Me.Label2.Text = "Тип:"
+        Me.Label2.Text = "Изготовитель:"
         '
         'ComboBox2
         '
