@@ -2,7 +2,7 @@ Partial Public Class ПРОЕКТ
 
     ' As with the controls of the second page (REDAC3), a change made by the user (MOZHNO = 0)
     ' marks its part of the project as edited: REDAC1 the line data, REDAC2 the tables.
-    Private Sub Линия_Changed(sender As Object, e As EventArgs) Handles TextBox1.TextChanged, ПрефОоры.TextChanged, НомОпоры.TextChanged, ComboBox1.SelectedIndexChanged, ComboBox2.SelectedIndexChanged, ComboBox7.SelectedIndexChanged, ComboBox8.SelectedIndexChanged, ComboBox10.SelectedIndexChanged, ComboBox11.SelectedIndexChanged, ComboBox19.SelectedIndexChanged, ComboBox20.SelectedIndexChanged, ComboBox21.SelectedIndexChanged, ComboBox40.SelectedIndexChanged, ComboBox200.SelectedIndexChanged, CheckBox1.CheckedChanged, CheckBox2.CheckedChanged, CheckBox7.Click
+    Private Sub Линия_Changed(sender As Object, e As EventArgs) Handles TextBox1.TextChanged, ПрефОоры.TextChanged, НомОпоры.TextChanged, ComboBox1.SelectedIndexChanged, ComboBox2.SelectedIndexChanged, ComboBox7.SelectedIndexChanged, ComboBox8.SelectedIndexChanged, ComboBox10.SelectedIndexChanged, ComboBox11.SelectedIndexChanged, ComboBox19.SelectedIndexChanged, ComboBox20.SelectedIndexChanged, ComboBox21.SelectedIndexChanged, ComboBox40.SelectedIndexChanged, ComboBox200.SelectedIndexChanged, CheckBox1.CheckedChanged, CheckBox2.CheckedChanged, CheckBox13.CheckedChanged, CheckBox7.Click
         If MOZHNO = 0 Then REDAC1 = 1
     End Sub
 
