@@ -162,6 +162,15 @@ Public Class Электрика
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Under Mono a line chosen with the arrow keys in the closed list raises no SelectionChangeCommitted:
+    ''' a key that leaves another line chosen than the tab's route reads that line the same way.
+    ''' </summary>
+    Private Sub ComboBox1_KeyUp(sender As Object, e As KeyEventArgs) Handles ComboBox1.KeyUp, ComboBox11.KeyUp
+        Dim lines = If(sender Is ComboBox1, DataGridView10, DataGridView101)
+        If sender.SelectedIndex >= 0 AndAlso Not sender.DroppedDown AndAlso (lines.RowCount = 0 OrElse "" & lines.Item(1, 0).Value <> sender.SelectedItem) Then ComboBox1_SelectionChangeCommitted(sender, e)
+    End Sub
+
     ''' <summary>A wire and its data from the catalogue into a route row, as Электрика_добавить takes them.</summary>
     Private Sub ПРОВОД(ByVal grid As DataGridView, ByVal r As Integer, ByVal wire As String)
         grid.Item(4, r).Value = wire
