@@ -9,13 +9,13 @@ Partial Public Class Кабель_основная
 
     ''' <summary>
     ''' Orders the rows into a chain: the first pass finds a head row, the second lifts it to the
-    ''' top, and the third pulls each row's successor directly under it. Cells 11, 12 and 13 must
+    ''' top, and the third pulls each row's successor directly under it. Cells 12 and 13 must
     ''' hold Double arrays of at least two elements, or the current pass ends silently.
     ''' </summary>
     Sub SORTIROVCA()
         Try
 
-            ' Stays 0 when every visible row's column 11 point matches another row's column 13
+            ' Stays 0 when every visible row's column 12 point matches another row's column 13
             ' point, so the top row then stays the head.
             Dim ns As Integer = 0
 
@@ -24,7 +24,7 @@ Partial Public Class Кабель_основная
                 For i = 0 To DataGridView2.RowCount - 1
                     If DataGridView2.Rows(i).Visible = True Then
                         Dim est1 As Integer = 0
-                        Dim dalinaXY() As Double = DataGridView2.Item(11, i).Value
+                        Dim dalinaXY() As Double = DataGridView2.Item(12, i).Value
                         Dim dalinaX As Double = dalinaXY(0)
                         Dim dalinaY As Double = dalinaXY(1)
                         For j = 0 To DataGridView2.RowCount - 1
