@@ -529,10 +529,17 @@ Partial Public Class Form2
 
     ''' <summary>
     ''' A change of the additional specifications' counts or of a wire voids the computed
-    ''' specifications, as a change of the pole counts does.
+    ''' specifications, as a change of the pole counts does; a wire chosen goes into the equipment
+    ''' page's wire list ("Выбор провод"), as PROVODA lists the wires.
     ''' </summary>
     Private Sub DataGridView6_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView6.CellValueChanged, DataGridView3.CellValueChanged
-        If e.RowIndex <> -1 And pred = 0 Then SbrosSPEC()
+        If e.RowIndex = -1 Or pred <> 0 Then Exit Sub
+        SbrosSPEC()
+        If sender IsNot DataGridView3 Then Exit Sub
+        ToolStripComboBox2.Items.Clear()
+        For i = 0 To DataGridView3.RowCount - 1
+            If DataGridView3.Item(0, i).Value <> "" Then ToolStripComboBox2.Items.Add(DataGridView3.Item(0, i).Value)
+        Next
     End Sub
 
     ''' <summary>
