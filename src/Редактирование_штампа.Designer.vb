@@ -258,6 +258,8 @@ Partial Public Class Редактирование_штампа
         Me.TextBox18.Location = New System.Drawing.Point(92, 122)
         Me.TextBox18.Size = New System.Drawing.Size(50, 20)
         Me.TextBox18.ContextMenuStrip = Me.ContextMenuStrip2
+        ' Mono gives a text box its own edit menu, which would stand before the menu strip.
+        For Each box In {TextBox18, TextBox19, TextBox20, TextBox21} : box.ContextMenu = Nothing : Next
         Me.TextBox6.Name = "TextBox6"
         Me.TextBox6.Location = New System.Drawing.Point(144, 122)
         Me.TextBox6.Size = New System.Drawing.Size(60, 20)
