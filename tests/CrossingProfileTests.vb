@@ -33,8 +33,8 @@ Public Class CrossingProfileTests
             f.Button1.PerformClick()
         End Using
         Dim lines = IO.File.ReadAllLines(file)
-        Assert.Contains(lines, Function(l) l.Contains("Layer=Профиль_Черные отметки") AndAlso l.EndsWith("Coordinates=15,15.6,0,60,20.2,0"))
-        Assert.Contains(lines, Function(l) l.Contains("Name=Скважина ГНБ") AndAlso l.EndsWith("InsertionPoint=15,15.6,0"))
+        Assert.Contains(lines, Function(l) l.Contains("Layer=Профиль_Черные отметки") AndAlso l.EndsWith("Coordinates=15,15.599999999999994,0,60,20.200000000000003,0"))
+        Assert.Contains(lines, Function(l) l.Contains("Name=Скважина ГНБ") AndAlso l.EndsWith("InsertionPoint=15,15.599999999999994,0"))
         TELREVAN.My.MyProject.Forms.Профиль.Close()
     End Sub
 End Class

@@ -40,7 +40,7 @@ Public Class ProfilesJ13GroundTableTests
         End Using
         Dim lines = IO.File.ReadAllLines(file)
         Assert.Contains(lines, Function(l) l = "SUMMARY" & vbTab & "Точка отсчета" & vbTab & " 92")
-        Assert.Contains(lines, Function(l) l.Contains("Layer=Профиль_Черные отметки") AndAlso l.EndsWith("Coordinates=15,20.4,0,65,16.7,0"))
+        Assert.Contains(lines, Function(l) l.Contains("Layer=Профиль_Черные отметки") AndAlso l.EndsWith("Coordinates=15,20.400000000000006,0,65,16.700000000000003,0"))
         ground.Close()
         TELREVAN.My.MyProject.Forms.Профиль.Close()
         plan.Close(False)

@@ -311,6 +311,7 @@ Namespace TELREVAN.CadStub
             If TypeOf value Is Array Then
                 Return String.Join(",", DirectCast(value, Array).Cast(Of Object).Select(Function(v) ValueText(v)))
             End If
+            If TypeOf value Is Double Then Return DirectCast(value, Double).ToString("R", CultureInfo.InvariantCulture)
             Return Convert.ToString(value, CultureInfo.InvariantCulture)
         End Function
 
