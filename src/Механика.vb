@@ -31,8 +31,9 @@ Public Class Механика
     ''' <summary>Row of DataGridView5R and column of DataGridView1P of the pole whose wires are set.</summary>
     Public rr As Integer = 0
     Public stolbec As Integer = 1
-    ''' <summary>Layer list and flags of the ground-mark dialog (Профиль_отметка).</summary>
-    Public Sloy As String = "Горизонтали" & vbCrLf & "Колодцы" & vbCrLf & "Фонтаны"
+    ''' <summary>Layer list and flags of the ground-mark dialog (Профиль_отметка). The list is the one
+    ''' the dialog saved last (Профильслой); at that setting's default, the same three layers.</summary>
+    Public Sloy As String = If(My.Settings.Профильслой = CStr(My.Settings.Properties("Профильслой").DefaultValue), "Горизонтали" & vbCrLf & "Колодцы" & vbCrLf & "Фонтаны", My.Settings.Профильслой)
     Public DA As String = "0"
     Public VNssilka As String = "0"
     Public TriTochki As String = "0"
