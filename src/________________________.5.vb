@@ -37,7 +37,7 @@ Partial Public Class ПрофильГНБ_корректировка
         If c = vbNo Or c = vbCancel Or c = vbAbort Or c = vbIgnore Then
         Else
             ' A manual diameter requires TextBox1 to be non-empty and nonzero.
-            If CheckBox1.Checked Then If TextBox1.Text = "" Or TextBox1.Text = "0" Then MsgBox("Установите диаметр скважины!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Close()
+            If CheckBox1.Checked Then If TextBox1.Text = "" Or TextBox1.Text = "0" Then MsgBox("Установите диаметр скважины!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : Close() : GoTo 10
             '      **************************** КОРРЕКТИРУЕМ ВСЮ ИНФОРМАЦИЮ **********************************
             Dim p1(2) As Double, p2(2) As Double, lin_gab(1000, 8) As Object, ik As Integer = 0
             Try
