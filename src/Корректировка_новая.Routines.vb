@@ -180,13 +180,16 @@ Partial Public Class Корректировка_новая
 
     Private Sub ToolStripTextBoxV_TextChanged(sender As Object, e As EventArgs) Handles ToolStripTextBoxV1.TextChanged, ToolStripTextBoxV2.TextChanged
         Dim pole As ToolStripTextBox = sender
-        If Form1.kolBLOK <> 1 Or Not IsNumeric(pole.Text) Then Exit Sub
+        If Not IsNumeric(pole.Text) Then Exit Sub
         Try
             If CDbl(pole.Text) > 0 Then
-                For Each n As Integer In If(sender Is ToolStripTextBoxV1, If(Form1.koffBL = 50, {1, 6}, {1}), If(Form1.koffBL = 50, {2, 3, 4, 7}, {0, 5}))
-                    Form1.varAttributesBlPAM(n).Height = CDbl(pole.Text)
+                ' Each selected pole, as the main window's height box does for several poles.
+                For b As Integer = 1 To Kolvl
+                    For Each n As Integer In If(sender Is ToolStripTextBoxV1, If(Form1.koffBL = 50, {1, 6}, {1}), If(Form1.koffBL = 50, {2, 3, 4, 7}, {0, 5}))
+                        Blok(b, 52)(n).Height = CDbl(pole.Text)
+                    Next
+                    Blok(b, 51).Update()
                 Next
-                Form1.BlockPAM.Update()
             End If
         Catch ex As Exception
         End Try
