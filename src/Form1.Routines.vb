@@ -681,13 +681,8 @@ Partial Public Class Form1
 
     ''' <summary>The template folder chosen in the settings, else the program's Файлы folder.</summary>
     Public Sub VIBORshablon(ByRef put As String, ByVal imya As String)
-        Try
-            Dim SETT As String() = My.Settings.Общиенастройки.Split("^"c)
-            put = SETT(15)
-        Catch ex As Exception
-            put = ""
-        End Try
-        If put = "" OrElse Not IO.Directory.Exists(put) Then put = Application.StartupPath & "\Файлы\"
+        put = Первоначальная.SHABLON
+        If put = "0" OrElse Not IO.Directory.Exists(put) Then put = Application.StartupPath & "\Файлы\"
         If Not put.EndsWith("\") Then put &= "\"
     End Sub
 
