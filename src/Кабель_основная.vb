@@ -682,6 +682,7 @@ Partial Public Class Кабель_основная
             If CheckBox20.Checked And TextBox32.Text <> "0" Then
                 Dim hDX As Double = TextBox32.Text.Replace(".", ",")
                 pt0 = {pt0(0) - hDX * Math.Cos(ugol), pt0(1) - hDX * Math.Sin(ugol), 0}
+                pt00 = {pt00(0) + hDX * Math.Cos(ugol), pt00(1) + hDX * Math.Sin(ugol), 0}
                 dl += 2 * hDX
             End If
             Dim newblc As Object
