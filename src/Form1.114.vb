@@ -290,11 +290,11 @@ Partial Public Class Редактор
                 Dim ColumnIndex = .SelectedCells(0).OwningColumn.Index
                 Dim row As DataGridViewRow = .Rows(RowIndex)
                 ' Hidden rows and rows whose column 1 is False are skipped, so the row only trades
-                ' places with a visible active neighbour. If the scan reaches the last row,
+                ' places with a visible active neighbour. If the scan passes the last row,
                 ' nothing moves.
                 Do While .Rows(RowIndex + i).Visible = False Or .Rows(RowIndex + i).Cells(1).Value = False
                     i += 1
-                    If RowIndex + i = Count - 1 Then GoTo 1
+                    If RowIndex + i = Count Then GoTo 1
                 Loop
                 .Rows.Remove(row)
                 ' Removing the row first shifts every later row up by one, so inserting at
@@ -336,10 +336,10 @@ Partial Public Class Редактор
                 Dim ColumnIndex = .SelectedCells(0).OwningColumn.Index
                 Dim row As DataGridViewRow = .Rows(RowIndex)
 
-                ' Same skip rule going up. If the scan reaches row 0, nothing moves.
+                ' Same skip rule going up. If the scan passes row 0, nothing moves.
                 Do While .Rows(RowIndex - i).Visible = False Or .Rows(RowIndex - i).Cells(1).Value = False
                     i += 1
-                    If RowIndex - i = 0 Then GoTo 1
+                    If RowIndex - i = -1 Then GoTo 1
                 Loop
 
                 .Rows.Remove(row)
