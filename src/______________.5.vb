@@ -271,28 +271,34 @@ Partial Public Class Исполнительная
     ''' of attribute 0 (";"-separated, "2х(name)" counted twice), each wire of attribute 13 ("^"-separated,
     ''' the name before "*") and the rope of attribute 18 ("Трос name", twice for "X;Y") adds its span
     ''' (dynamic property 0) at the drawing's scale MASHTAB, none for "2. Только опора". A row's Tag is
-    ''' the pole's state (attribute 19), so a dismantled pole's wires ("2") stay apart.
+    ''' the pole's state (attribute 19), so a dismantled pole's wires ("2") stay apart. A 2023 pole (the
+    ''' row MASSIVPAM fills) keeps its wires, state and kind in its record (fields 5, 13) and dynamic
+    ''' property 5, as Form2.Provod2 reads them.
     ''' </summary>
     Public Sub PROVOD1(ByVal varAttributesBl As Object, ByVal dynprops As Object)
         Try
             Dim provoda As New List(Of KeyValuePair(Of String, Double))
-            For Each s As String In varAttributesBl(0).TextString.ToString.Split(";"c)
+            Dim blok As Object = Activdoc.HandleToObject(DataGridView10(0, DataGridView10.RowCount - 1).Value)
+            Dim nov As Boolean = blok.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023"
+            If nov Then Form1.InfoBLOCK2023(blok, 501)
+            For Each s As String In If(nov, Form1.masBLOCK2023(501, 5), varAttributesBl(0).TextString).ToString.Split(";"c)
                 Dim kat As Double = 1
                 s = s.Trim
                 If s.Contains("х(") Then kat = s.Split("х"c)(0) : s = s.Remove(0, s.IndexOf("х(") + 2).Replace(")", "")
                 If s <> "" Then provoda.Add(New KeyValuePair(Of String, Double)(s, kat))
             Next
-            Dim t As String = varAttributesBl(13).TextString
+            Dim t As String = If(nov, "", varAttributesBl(13).TextString)
             If t <> "" And t <> "0" Then
                 For Each s As String In t.Split("^"c)
                     provoda.Add(New KeyValuePair(Of String, Double)(s.Split("*"c)(0), 1))
                 Next
             End If
-            t = varAttributesBl(18).TextString
+            t = If(nov, "", varAttributesBl(18).TextString)
             If t <> "" And t <> "0" Then provoda.Add(New KeyValuePair(Of String, Double)("Трос " & t.Split(";"c)(0), If(t.Split(";"c).Length = 2, 2, 1)))
-            Dim sost As String = varAttributesBl(19).TextString
+            Dim sost As String = If(nov, Form1.masBLOCK2023(501, 13), varAttributesBl(19).TextString)
+            Dim vid As String = If(nov, dynprops(5).value, dynprops(23).value)
             For Each p In provoda
-                Dim dlina As Double = If(dynprops(23).value = "2. Только опора", 0, dynprops(0).value * p.Value / MASHTAB)
+                Dim dlina As Double = If(vid = "2. Только опора" Or vid.Contains("(только опора)"), 0, dynprops(0).value * p.Value / MASHTAB)
                 Dim r As DataGridViewRow = DataGridView201.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(x) x.Cells(1).Value = p.Key And x.Cells(1).Tag = sost)
                 If r Is Nothing Then
                     r = DataGridView201.Rows(DataGridView201.Rows.Add())
