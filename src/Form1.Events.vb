@@ -248,4 +248,9 @@ Partial Public Class Form1
         Dim marka As String = ""
         If spisok <> "" Then OSNOPORIProvod(spisok, marka)
     End Sub
+
+    ''' <summary>Another project chosen takes its own poles for the line's wires, as a wire chosen does.</summary>
+    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
+        DataGridView2_CellValueChanged(sender, New DataGridViewCellEventArgs(0, 0))
+    End Sub
 End Class
