@@ -1,6 +1,8 @@
 ''' <summary>
 ''' Puts one load on every pole row of Form2's DataGridView1 that has none (column 1); the
-''' yellow rows are circuit headers and are left alone. Form2 is disabled while this is open.
+''' yellow rows are circuit headers and are left alone. Each cell is made current first, so Form2's
+''' edit handler takes the load as a typed one (cos φ from "Установить Cos φ", colours). Form2 is
+''' disabled while this is open.
 ''' </summary>
 Public Class Нагрузка
 
@@ -9,6 +11,7 @@ Public Class Нагрузка
             Dim p As Double = CDbl(TextBox1.Text.Replace(".", ","))
             For i As Integer = 0 To Form2.DataGridView1.Rows.Count - 1
                 If Form2.DataGridView1.Rows(i).Cells(0).Style.BackColor <> Color.Yellow And CStr(Form2.DataGridView1.Rows(i).Cells(1).Value) = "" Then
+                    Form2.DataGridView1.CurrentCell = Form2.DataGridView1.Rows(i).Cells(1)
                     Form2.DataGridView1.Rows(i).Cells(1).Value = CStr(p)
                 End If
             Next
