@@ -678,9 +678,15 @@ Partial Public Class Кабель_основная
             Dim dl As Double = Math.Sqrt((pt00(0) - pt0(0)) ^ 2 + (pt00(1) - pt0(1)) ^ 2)
             If dl = 0 Then Exit Do
             Dim ugol As Double = Math.Atan2(pt00(1) - pt0(1), pt00(0) - pt0(0))
-            ' The ends lengthened by TextBox32 each, along the pipe, as with a binding.
+            ' The ends lengthened by TextBox32 each, along the pipe, as with a binding; a length that is
+            ' no number draws no pipe, as there.
             If CheckBox20.Checked And TextBox32.Text <> "0" Then
-                Dim hDX As Double = TextBox32.Text.Replace(".", ",")
+                Dim hDX As Double
+                Try
+                    hDX = TextBox32.Text.Replace(".", ",")
+                Catch ex As Exception
+                    Exit Do
+                End Try
                 pt0 = {pt0(0) - hDX * Math.Cos(ugol), pt0(1) - hDX * Math.Sin(ugol), 0}
                 pt00 = {pt00(0) + hDX * Math.Cos(ugol), pt00(1) + hDX * Math.Sin(ugol), 0}
                 dl += 2 * hDX
