@@ -75,6 +75,14 @@
         ToolStripMenuItem10.Enabled = stroka3 >= 0 And stroka3 < DataGridView3.RowCount
     End Sub
 
+    ''' <summary>
+    ''' Mono begins editing the current cell on a right click too; the edit ends here, so the unit the
+    ''' menu writes into the cell is not put back by that edit when it ends.
+    ''' </summary>
+    Private Sub ContextMenuStrip3_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip3.Opening
+        DataGridView2.EndEdit()
+    End Sub
+
     Private Sub ContextMenuStrip5_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip5.ItemClicked
         If e.ClickedItem Is ToolStripMenuItem9 Then ToolStripMenuItem9_Click(sender, e)
         If e.ClickedItem Is ToolStripMenuItem10 Then ToolStripMenuItem10_Click(sender, e)
