@@ -1,0 +1,28 @@
+' J8, "Разбить профиль ВЛ" on a line profile made from the shipped template: every block it
+' breaks gives its first attribute, so the sheet border no longer ends the command, and a pole's
+' label (its "Опора" attribute, as the profile build writes it) is left as text.
+Public Class H4ExpressPanelProfileExplodeTests
+    <Fact>
+    Public Sub ProfileBlocksAreBrokenIntoTexts()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim papka = Path.GetDirectoryName(GetType(H4ExpressPanelProfileExplodeTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.progIDstr = "AutoCAD.Application"
+        Dim app As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(Path.Combine(papka, "Файлы", "Профиль ВЛ.dwg"))
+        app.ActiveDocument = doc
+        Dim pole As Object = doc.ModelSpace.InsertBlock(New Double() {5, 10, 0}, "Опора ВЛ", 1, 1, 1, 0)
+        pole.GetAttributes()(1).TextString = "{\LОпора №1}\PП1"
+        Dim panel = TELREVAN.My.MyProject.Forms.Экспресс_панель
+        Using user As New Ответчик(DialogResult.Yes)
+            panel.GetType().GetMethod("ToolStripMenuItem75_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(panel, {panel, EventArgs.Empty})
+        End Using
+        Dim items = CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().ToList()
+        Assert.DoesNotContain(items, Function(e) e.ObjectName = "AcDbBlockReference")
+        Assert.Contains(items, Function(e) e.ObjectName = "AcDbMText" AndAlso CStr(e.TextString).Contains("Опора №1"))
+    End Sub
+End Class
