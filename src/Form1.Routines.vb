@@ -317,7 +317,8 @@ Partial Public Class Form1
         End Try
         Try
             din(0).value = Math.Sqrt((T1(0) - T2(0)) ^ 2 + (T1(1) - T2(1)) ^ 2)
-            din(1).value = If(T1(0) = T2(0) And T1(1) = T2(1), UGOL, Math.Atan2(T1(1) - T2(1), T1(0) - T2(0)))
+            Dim u As Double = Math.Atan2(T1(1) - T2(1), T1(0) - T2(0))
+            din(1).value = If(T1(0) = T2(0) And T1(1) = T2(1), UGOL, If(u < 0, u + 2 * Math.PI, u))
             ' The cross-arm's direction, as the protection zone reads it: the span's at the first pole,
             ' across the bisector of the spans in and out at the others.
             din(17).value = If(UGOL = 1000, din(1).value, Math.Atan2(Math.Sin(UGOL) + Math.Sin(din(1).value), Math.Cos(UGOL) + Math.Cos(din(1).value)) + Math.PI / 2)
