@@ -3,9 +3,13 @@
 ' the control is. Under Mono the items aligned to the strip's far end also cover ToolStrip2's overflow
 ' button, save for a sliver, so the older electric calculation's 'Дополнительные функции' that the
 ' strip puts in its overflow can hardly be opened; the strip keeps room for the button at its end.
+' The two functions' icons are blank placeholders, so they show their names instead.
 Partial Public Class Form2
     Private Sub Form2_Load_Переполнение(sender As Object, e As EventArgs) Handles MyBase.Load
-        If Type.GetType("Mono.Runtime") IsNot Nothing Then ToolStrip2.Padding = New Padding(0, 0, 16, 0)
+        If Type.GetType("Mono.Runtime") Is Nothing Then Return
+        ToolStrip2.Padding = New Padding(0, 0, 16, 0)
+        ToolStripButton27.DisplayStyle = ToolStripItemDisplayStyle.Text
+        ToolStripButton9.DisplayStyle = ToolStripItemDisplayStyle.Text
     End Sub
 
     Private Sub TabControl4_VisibleChanged_Показать(sender As Object, e As EventArgs) Handles TabControl4.VisibleChanged
