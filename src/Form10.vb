@@ -153,8 +153,9 @@ Public Class Form10
     ''' </summary>
     Private Sub ToolStripButton5_Click(sender As Object, e As EventArgs) Handles ToolStripButton5.Click
         Dim pt As Object = Nothing
+        Dim doc As Object = Nothing
         Try
-            Dim doc As Object = CreateObject(progIDstr).ActiveDocument
+            doc = CreateObject(progIDstr).ActiveDocument
             doc.Utility.GetEntity(ramka, pt, "Выбери рамку: ")
         Catch ex As Exception
             Ошибка.Show()
@@ -181,6 +182,24 @@ Public Class Form10
             fam(k).Text = a(7 + k).TextString
             dol(k).Text = a(13 + k).TextString
             dat(k).Text = a(19 + k).TextString
+        Next
+        ' The change rows from the table that "Записать в рамку" fills (the first table on the frame's
+        ' layers; a two-row table holds the last two rows), so writing the stamp again keeps them.
+        Dim izm(,) As TextBox = {{f.TextBox2, f.TextBox14, f.TextBox21, f.TextBox10, Nothing, f.TextBox25}, {f.TextBox3, f.TextBox15, f.TextBox20, f.TextBox9, Nothing, f.TextBox24},
+            {f.TextBox4, f.TextBox16, f.TextBox19, f.TextBox8, Nothing, f.TextBox23}, {f.TextBox5, f.TextBox17, f.TextBox18, f.TextBox6, Nothing, f.TextBox22}}
+        Dim ms As Object = If(doc.ActiveSpace = 1, doc.ModelSpace, doc.PaperSpace)
+        For ii = 0 To ms.Count - 1
+            Dim t As Object = ms.Item(ii)
+            If t.ObjectName = "AcDbTable" AndAlso (t.Layer = "ОКЛ_Рамка" Or t.Layer = "ОКЛ_Надписи" Or t.Layer = "0") Then
+                If t.Columns = 6 And (t.Rows = 4 Or t.Rows = 2) Then
+                    For r = 0 To t.Rows - 1
+                        For c = 0 To 5
+                            If izm(r + 4 - t.Rows, c) IsNot Nothing Then izm(r + 4 - t.Rows, c).Text = t.GetText(r, c)
+                        Next
+                    Next
+                End If
+                Exit For
+            End If
         Next
         Me.Hide()
         f.Show()
