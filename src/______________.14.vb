@@ -540,9 +540,9 @@ Partial Public Class Первоначальная_настройки
                                 row1(18) = Первоначальная_База.DataGridView21.Item(18, i).Value
                                 row1(19) = Первоначальная_База.DataGridView21.Item(19, i).Value
                                 row1(20) = Первоначальная_База.DataGridView21.Item(20, i).Value
-                                ' For an imported "1", column 21 of the new row is not taken from
-                                ' the import. row1(21) holds only the table's default for that
-                                ' column here, and the result always ends in status "2".
+                                ' Column 21 is taken from the import; an imported "1" keeps its
+                                ' code and article (the first two parts) and ends in status "2".
+                                row1(21) = Первоначальная_База.DataGridView21.Item(21, i).Value
                                 If m_d(2) <> "2" Then
                                     Try
                                         Dim m_f11 As Integer = 0
@@ -550,21 +550,21 @@ Partial Public Class Первоначальная_настройки
                                             If row1(21) <> "" Then
                                                 Dim m_d22() As String = row1(21).Split("^")
                                                 m_f11 = 1
-                                                ' A one-part default "x" becomes "x^^2".
+                                                ' A one-part value "x" becomes "x^^2".
                                                 If m_d22.Length = 1 Then
                                                     row1(21) = m_d22(0) + "^" + "^2"
                                                 End If
-                                                ' A two- or three-part default keeps its first two
+                                                ' A two- or three-part value keeps its first two
                                                 ' parts, e.g. "a^b^1" becomes "a^b^2". Four or more
-                                                ' parts leave the default as it is.
+                                                ' parts leave the value as it is.
                                                 If m_d22.Length = 2 Or m_d22.Length = 3 Then
                                                     row1(21) = m_d22(0) + "^" + m_d22(1) + "^2"
                                                 End If
                                             End If
                                         End If
                                         If m_f11 = 0 Then
-                                            ' With no default the value is "^^2": two empty parts
-                                            ' and status "2".
+                                            ' With no value it is "^^2": two empty parts and
+                                            ' status "2".
                                             row1(21) = "^^2"
                                         End If
                                     Catch ex As Exception

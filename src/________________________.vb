@@ -556,22 +556,21 @@ i1:             Next n
                                 row(19) = Первоначальная_База.DataGridView21.Item(19, n).Value
                                 row(20) = Первоначальная_База.DataGridView21.Item(20, n).Value
                                 ' For source status "1", the new row's status becomes "2", and the
-                                ' first two parts come from row(21) itself, not from the working
-                                ' copy. row(21) comes straight from NewRow, so it holds the column
-                                ' default, which is DBNull unless the table defines one. In that
-                                ' case it becomes "^^2".
+                                ' first two parts (code and article) are the merged file's; with
+                                ' none it becomes "^^2".
+                                row(21) = Первоначальная_База.DataGridView21.Item(21, n).Value
                                 If stroka1(2) <> "2" Then
-                                    ' If this fails, row(21) stays as NewRow set it, and the row
-                                    ' is still added.
+                                    ' If this fails, row(21) keeps the merged file's value, and the
+                                    ' row is still added.
                                     Try
                                         Dim isize As Integer = 0
                                         If row(21) IsNot DBNull.Value Then
                                             If row(21) <> "" Then
                                                 Dim stroka3 As String() = row(21).Split("^")
                                                 isize = 1
-                                                ' A one-part default "a" becomes "a^^2". Two or
+                                                ' A one-part value "a" becomes "a^^2". Two or
                                                 ' three parts keep the first two, so "a^b^1" becomes
-                                                ' "a^b^2". With more than three parts the default is
+                                                ' "a^b^2". With more than three parts the value is
                                                 ' left unchanged.
                                                 If stroka3.Length = 1 Then
                                                     row(21) = stroka3(0) + "^" + "^2"

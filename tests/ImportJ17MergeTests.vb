@@ -18,6 +18,14 @@ Public Class ImportJ17MergeTests
                                     "SELECT Проект FROM Провод WHERE [Марка провода] = '3х70+1х95'"))
     End Sub
 
+    ' A fitting the older catalogue holds as its own ("1") and the current one lacks is added with
+    ' its code and article (ДОП2 "code^article^status"), marked new.
+    <Fact>
+    Public Sub AddedFittingKeepsCodeAndArticle()
+        Assert.Equal("12345^A-7^2", Merge("INSERT INTO Каталог (Номер, Позиция, Имя, Производитель, ДОП2) VALUES (2, 'SOT 29', 'Зажим ответвительный', 'НИЛЕД', '12345^A-7^1')",
+                                          "SELECT ДОП2 FROM Каталог WHERE Позиция = 'SOT 29'"))
+    End Sub
+
     ''' <summary>Makes an older catalogue from the shipped one changed by <paramref name="change"/>,
     ''' merges it through the settings window's button as the program loads it, and returns what
     ''' <paramref name="query"/> reads from the current file.</summary>

@@ -27,6 +27,13 @@ Public Class ImportJ17dSdfTests
         Assert.Equal("5", Merge({"Database1.sdf"}, "INSERT INTO Проект (Номер, Шифр, Тип, Напряжение, Тяжение, Доп1) VALUES (1, 'ВЛИ 0,4кВ СИП', 'СИП', 'ВЛ 0,4кВ', '5', '1')", "SELECT Тяжение FROM Проект WHERE Номер = 1"))
     End Sub
 
+    ' A fitting of an .sdf marked as the user's own ("1"), new to the current catalogue, is added
+    ' with its code and article.
+    <Fact>
+    Public Sub AddedSdfFittingKeepsCodeAndArticle()
+        Assert.Equal("12345^A-7^2", Merge({"Database1.sdf"}, "INSERT INTO Каталог (Номер, Позиция, Имя, Производитель, ДОП2) VALUES (1, 'SOT 29', 'Зажим ответвительный', 'НИЛЕД', '12345^A-7^1')", "SELECT ДОП2 FROM Каталог WHERE Позиция = 'SOT 29'"))
+    End Sub
+
     ''' <summary>Loads a copy of the shipped catalogue as the program's start does, then merges
     ''' copies of the shipped files <paramref name="files"/> one after another through the settings
     ''' window's button, the last one changed by <paramref name="change"/>, and returns what
