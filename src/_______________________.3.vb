@@ -389,12 +389,12 @@ Partial Public Class Механика_Редактор_опоры
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Try
             Dim i As Integer = Механика.stolbec
+            ' A new ground mark, type or kind (anchor or not) is not in the profile built before: "Профиль..." builds it again.
+            If "" & Механика.DataGridView1P.Item(i, 12).Value <> TextBox2.Text Or "" & Механика.DataGridView1P.Item(i, 3).Value <> ComboBox2.Text Or "" & Механика.DataGridView1P.Item(i, 4).Value <> If(ComboBox3.Text = "Анкерная", "А", "") Then Механика.Activdoc99 = Nothing
             Механика.DataGridView1P.Item(i, 2).Value = ComboBox1.Text
             Механика.DataGridView1P.Item(i, 3).Value = ComboBox2.Text
             Механика.DataGridView1P.Item(i, 4).Value = If(ComboBox3.Text = "Анкерная", "А", "")
             Механика.DataGridView1P.Item(i, 6).Value = TextBox1.Text
-            ' A new ground mark is not in the profile built before: "Профиль..." builds it again.
-            If "" & Механика.DataGridView1P.Item(i, 12).Value <> TextBox2.Text Then Механика.Activdoc99 = Nothing
             Механика.DataGridView1P.Item(i, 12).Value = TextBox2.Text
             Механика.DataGridView1P.Item(i, 14).Value = ComboBox4.Text
             Dim sides(1) As String

@@ -123,4 +123,31 @@ Public Class XN9MechanicsPoleEditorMarkTests
             IO.File.Delete(work)
         End Try
     End Sub
+
+    ' J11: so is a pole made anchor in the pole editor: the profile shows N-2 as an anchor
+    ' ("2. Угловая"; the older profile kept "1. Промежуточная").
+    <Fact>
+    Public Sub ProfileTakesPoleEditorKind()
+        Dim work As String = Nothing
+        Dim m = TELREVAN.My.MyProject.Forms.Механика
+        Try
+            MechanicsJ11PoleMarkTests.Редактор(2, work).Dispose()
+            Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(XN9MechanicsPoleEditorMarkTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            m.ToolStripButton4.PerformClick()
+            Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single().Dispose()
+            m.ToolStripButton2.PerformClick()
+            Using p = Application.OpenForms.OfType(Of TELREVAN.Механика_Редактор_опоры)().Single()
+                p.ComboBox3.Text = "Анкерная"
+                p.Button2.PerformClick()
+            End Using
+            m.ToolStripButton4.PerformClick()
+            Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single().Dispose()
+            Assert.Equal("2. Угловая", m.Activdoc99.HandleToObject(m.DataGridView2P.Item(3, 0).Tag).GetDynamicBlockProperties()(9).Value)
+        Finally
+            m.Dispose()
+            IO.File.Delete(work)
+        End Try
+    End Sub
 End Class
