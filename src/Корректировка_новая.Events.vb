@@ -262,7 +262,9 @@ Partial Public Class Корректировка_новая
 
     ''' <summary>
     ''' "Выбор / поиск опоры!": the search window, its lists made of the selected poles' line names,
-    ''' typical projects, grades, kinds, wires and ropes; each list starts at "- все!".
+    ''' typical projects, grades, kinds, wires and ropes; each list starts at "- все!". A wire is listed
+    ''' as the pole holds it ("A; B" on a pole with two wires), as the search compares it; a rope by
+    ''' the first part of its record, as the search compares that.
     ''' </summary>
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         Try
@@ -276,7 +278,8 @@ Partial Public Class Корректировка_новая
             v.ComboBox4.Items.AddRange({"Проектируемая опора", "Существующая опора", "Демонтируемая опора", "Замена опоры"})
             For k As Integer = 1 To Kolvl
                 For n As Integer = 0 To spiski.Length - 1
-                    Dim znach As String = CStr(masBLOCK2023(k, kolonki(n)) & "").Split(";"c)(0)
+                    Dim znach As String = CStr(masBLOCK2023(k, kolonki(n)) & "")
+                    If kolonki(n) = 12 Then znach = znach.Split(";"c)(0)
                     If znach <> "" And znach <> "0" And Not spiski(n).Items.Contains(znach) Then spiski(n).Items.Add(znach)
                 Next
             Next
