@@ -1349,7 +1349,7 @@ lmpt:
                         Dim tabl = New Object
                         tabl = WordDocPAM.Tables(1)
 
-                        For i = tabl.Rows.Count To 5 Step -1
+                        For i = tabl.Rows.Count To 4 Step -1
                             tabl.Rows(i).Delete()
                         Next
 
