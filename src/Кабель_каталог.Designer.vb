@@ -31,6 +31,7 @@ Partial Class Кабель_каталог
         Me.components = New System.ComponentModel.Container()
         Me.SuspendLayout()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.Tt = New System.Windows.Forms.ToolTip(Me.components)
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ContextMenuStrip2 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ContextMenuStrip3 = New System.Windows.Forms.ContextMenuStrip(Me.components)
@@ -168,7 +169,7 @@ Partial Class Кабель_каталог
         Me.Button30 = Поместить(New Button(), "Button30", Me.Panel8, 366, 312, 75, "Удалить")
         Me.Button40 = Поместить(New Button(), "Button40", Me.Panel8, 446, 312, 80, "Сохранить")
         Me.Button50 = Поместить(New Button(), "Button50", Me.Panel8, 6, 344, 120, "Найти в интернете")
-        ' Page 5's buttons and menus run the routines written for them.
+        ' Page 5's buttons, menus and card number checks run the routines written for them.
         AddHandler Me.Button100.Click, AddressOf Button100_Click
         AddHandler Me.ToolStripButton140.Click, AddressOf Button100_Click
         AddHandler Me.ToolStripButton150.Click, AddressOf ToolStripButton150_Click
@@ -179,6 +180,8 @@ Partial Class Кабель_каталог
         AddHandler Me.ComboBox50.SelectedIndexChanged, AddressOf ComboBox50_SelectedIndexChanged
         AddHandler Me.DataGridView20.CellMouseDown, AddressOf DataGridView20_CellMouseDown
         AddHandler Me.ContextMenuStrip4.ItemClicked, AddressOf ContextMenuStrip4_Click
+        AddHandler Me.DataGridView20.EditingControlShowing, AddressOf editStart3
+        AddHandler Me.DataGridView20.EditingControlShowing, AddressOf editStart4
         '
         'Кабель_каталог
         '

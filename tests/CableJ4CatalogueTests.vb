@@ -1,5 +1,6 @@
 ' J4: the cable line catalogue's second page ("Каталог"): its buttons run the routines written for
-' them, so "Добавить" opens a new cable's card and "К списку" returns to the list.
+' them, so "Добавить" opens a new cable's card, its number rows take digits only, and "К списку"
+' returns to the list.
 Public Class CableJ4CatalogueTests
 
     <Fact>
@@ -26,6 +27,14 @@ Public Class CableJ4CatalogueTests
             Assert.Equal("Марка кабеля", kat.DataGridView20.Item(0, 0).Value)
             Assert.False(kat.SplitContainer20.Panel2Collapsed)
             Assert.True(kat.SplitContainer10.Panel1Collapsed)
+            ' The card's number rows take digits only: the cross-section a decimal, the core count a whole number.
+            For Each проба In {New With {.Строка = 5, .Ввод = "2a5,5", .Итог = "25,5"}, New With {.Строка = 6, .Ввод = "3,5", .Итог = "35"}}
+                kat.DataGridView20.CurrentCell = kat.DataGridView20(1, проба.Строка)
+                kat.DataGridView20.BeginEdit(True)
+                kat.DataGridView20.EditingControl.Text = проба.Ввод
+                Assert.Equal(проба.Итог, kat.DataGridView20.EditingControl.Text)
+                kat.DataGridView20.EndEdit()
+            Next
             kat.ToolStripButton150.PerformClick()
             Assert.True(kat.SplitContainer20.Panel2Collapsed)
             Assert.False(kat.SplitContainer10.Panel1Collapsed)
