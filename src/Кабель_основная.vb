@@ -268,9 +268,9 @@ Partial Public Class Кабель_основная
 
     ''' <summary>The same on the building page of a closed crossing.</summary>
     Private Sub CheckBox1G_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1G.CheckedChanged, CheckBox3G.CheckedChanged
-        Label37.Visible = CheckBox1G.Checked : Label40.Visible = CheckBox1G.Checked
+        Label35.Visible = CheckBox1G.Checked : Label38.Visible = CheckBox1G.Checked
         TextBox6G.Visible = CheckBox1G.Checked : TextBox4G.Visible = CheckBox1G.Checked
-        Label35.Visible = CheckBox3G.Checked : Label38.Visible = CheckBox3G.Checked
+        Label37.Visible = CheckBox3G.Checked : Label40.Visible = CheckBox3G.Checked
         TextBox8G.Visible = CheckBox3G.Checked : TextBox5G.Visible = CheckBox3G.Checked
     End Sub
 

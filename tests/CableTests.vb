@@ -226,6 +226,26 @@ Public Class CableTests
         End Try
     End Sub
 
+    ' The closed crossing's side bores: a tick shows the "d=" and "мм." of its own side's boxes.
+    <Fact>
+    Public Sub CrossingSideBoreShowsItsOwnLabels()
+        Dim k As New TELREVAN.Кабель_основная()
+        Try
+            k.Show()
+            Dim c As Control = k.CheckBox1G
+            While c IsNot Nothing
+                If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = c
+                c = c.Parent
+            End While
+            k.CheckBox1G.Checked = False : k.CheckBox3G.Checked = False
+            k.CheckBox1G.Checked = True
+            Application.DoEvents()
+            Assert.Equal({True, True, True, False, False, False}, {k.Label35.Visible, k.Label38.Visible, k.TextBox6G.Visible, k.Label37.Visible, k.Label40.Visible, k.TextBox8G.Visible})
+        Finally
+            k.Dispose()
+        End Try
+    End Sub
+
     ' A direction button of the coupling page turns over at each click.
     <Fact>
     Public Sub CouplingDirectionButtonTurnsOver()
