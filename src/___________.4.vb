@@ -30,10 +30,9 @@ Partial Public Class Добавить_КЛ
                 ' For catalogue entries whose column 3 is "Слой", the unit "м2" puts the quantity
                 ' in column 2 and locks column 3 empty. Any other unit puts it in column 3 and
                 ' locks column 2 empty. All other entries put the quantity in column 3 and lock
-                ' neither. NomPoz is read here as a row of Каталог_для_КЛ whichever list ComboBox1
-                ' shows, so it has to be in range for that table. Otherwise the click ends in the
-                ' outer Catch after the row was added.
-                If Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(NomPoz)(3) = "Слой" Then
+                ' neither. For cable products NomPoz is a row of the Кабель table, so they are
+                ' not tested against the catalogue.
+                If ComboBox1.SelectedItem <> "!Кабельная продукция" AndAlso Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(NomPoz)(3) = "Слой" Then
                     If ComboBox6.Text = "м2" Then
                         Редактор_траншеи.DataGridView1.Item(2, Редактор_траншеи.DataGridView1.RowCount - 1).Value = TextBox5.Text
                         Редактор_траншеи.DataGridView1.Item(3, Редактор_траншеи.DataGridView1.RowCount - 1).Value = ""
@@ -157,9 +156,8 @@ Partial Public Class Добавить_КЛ
                 Редактор_траншеи.DataGridView1T.Item(1, Редактор_траншеи.DataGridView1T.RowCount - 1).Value = ComboBox3.Text
                 Редактор_траншеи.DataGridView1T.Item(1, Редактор_траншеи.DataGridView1T.RowCount - 1).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 Редактор_траншеи.DataGridView1T.Item(6, Редактор_траншеи.DataGridView1T.RowCount - 1).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
-                ' Same "Слой" layout rule as in Varint 1, including the need for NomPoz to be in
-                ' range for Каталог_для_КЛ.
-                If Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(NomPoz)(3) = "Слой" Then
+                ' Same "Слой" layout rule as in Varint 1.
+                If ComboBox1.SelectedItem <> "!Кабельная продукция" AndAlso Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(NomPoz)(3) = "Слой" Then
                     If ComboBox6.Text = "м2" Then
                         Редактор_траншеи.DataGridView1T.Item(2, Редактор_траншеи.DataGridView1T.RowCount - 1).Value = TextBox5.Text
                         Редактор_траншеи.DataGridView1T.Item(3, Редактор_траншеи.DataGridView1T.RowCount - 1).Value = ""
@@ -261,7 +259,7 @@ Partial Public Class Добавить_КЛ
                 Редактор_траншеи.DataGridView1D.Item(1, Редактор_траншеи.DataGridView1D.RowCount - 1).Value = ComboBox3.Text
                 Редактор_траншеи.DataGridView1D.Item(1, Редактор_траншеи.DataGridView1D.RowCount - 1).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
                 Редактор_траншеи.DataGridView1D.Item(6, Редактор_траншеи.DataGridView1D.RowCount - 1).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
-                If Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(NomPoz)(3) = "Слой" Then
+                If ComboBox1.SelectedItem <> "!Кабельная продукция" AndAlso Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(NomPoz)(3) = "Слой" Then
                     If ComboBox6.Text = "м2" Then
                         Редактор_траншеи.DataGridView1D.Item(2, Редактор_траншеи.DataGridView1D.RowCount - 1).Value = TextBox5.Text
                         Редактор_траншеи.DataGridView1D.Item(3, Редактор_траншеи.DataGridView1D.RowCount - 1).Value = ""
