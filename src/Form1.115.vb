@@ -638,7 +638,7 @@ Partial Public Class Редактор
                                         ' where "-1" or an empty value means none. If the XData is
                                         ' missing, the error is swallowed and L12 stays empty, so
                                         ' the computed length is used.
-                                        Obj.GetXData(("TALLEVO_proekt"), n, v)
+                                        Obj.GetXData(("KVL_proekt"), n, v)
                                         If v(4) = "-1" Or v(4) = "" Then
                                         Else
                                             L12 = v(4)
