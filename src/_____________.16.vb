@@ -150,13 +150,13 @@ Partial Public Class Редактор_БАЗЫ
                                     ' entry: "1" when the project's wire list contains this wire,
                                     ' "0" otherwise. For example, "1^0" becomes "1^0^1" when the
                                     ' new project uses the wire.
-                                    Me.Database1DataSet1.Провода_Zalnonix.Rows(i3).Item(10) += "^1"
+                                    Me.Database1DataSet1.Провода_Zalnonix.Rows(i3).Item(10) = (Me.Database1DataSet1.Провода_Zalnonix.Rows(i3).Item(10) & "^1").TrimStart("^"c)
                                     matchProv = 1
                                     Exit For
                                 End If
                             Next
                             If matchProv = 0 Then
-                                Me.Database1DataSet1.Провода_Zalnonix.Rows(i3).Item(10) += "^0"
+                                Me.Database1DataSet1.Провода_Zalnonix.Rows(i3).Item(10) = (Me.Database1DataSet1.Провода_Zalnonix.Rows(i3).Item(10) & "^0").TrimStart("^"c)
                             End If
                         Next
                         For j1 = 0 To s1.Length - 1 'проход по массиву проводов из DataGridView10 чтобы найти новые пров. которые нужно записать в базу

@@ -234,7 +234,7 @@ Partial Public Class Редактор_БАЗЫ
                                     ' Try below.
                                     If (razbivka2(0) + razbivka2(1) + razbivka2(2)) = Database1DataSet1.Провода_Zalnonix.Rows(n).Item(1) + Database1DataSet1.Провода_Zalnonix.Rows(n).Item(2) + Database1DataSet1.Провода_Zalnonix.Rows(n).Item(7) Then
 
-                                        Database1DataSet1.Провода_Zalnonix.Rows(n).Item(10) += "^" + "1"
+                                        Database1DataSet1.Провода_Zalnonix.Rows(n).Item(10) = (Database1DataSet1.Провода_Zalnonix.Rows(n).Item(10) & "^" + "1").TrimStart("^"c)
 
                                         proverka = 1
                                         Exit For
@@ -242,7 +242,7 @@ Partial Public Class Редактор_БАЗЫ
                                 Next
                                 If proverka = 0 Then
 
-                                    Database1DataSet1.Провода_Zalnonix.Rows(n).Item(10) += "^" + "0"
+                                    Database1DataSet1.Провода_Zalnonix.Rows(n).Item(10) = (Database1DataSet1.Провода_Zalnonix.Rows(n).Item(10) & "^" + "0").TrimStart("^"c)
 
                                 End If
                             Next

@@ -311,13 +311,13 @@ Partial Public Class Редактор_БАЗЫ
                             For L = 0 To razbPr.Length - 1
                                 Dim razbPr2() As String = razbPr(L).Split("#")
                                 If razbPr2(0) + razbPr2(1) + razbPr2(2) = Database1DataSet1.Провода_Zalnonix.Rows(I).Item(1) + Database1DataSet1.Провода_Zalnonix.Rows(I).Item(2) + Database1DataSet1.Провода_Zalnonix.Rows(I).Item(7) Then
-                                    Database1DataSet1.Провода_Zalnonix.Rows(I).Item(10) += "^" & "1"
+                                    Database1DataSet1.Провода_Zalnonix.Rows(I).Item(10) = (Database1DataSet1.Провода_Zalnonix.Rows(I).Item(10) & "^" & "1").TrimStart("^"c)
                                     n = 1
                                     Exit For
                                 End If
                             Next
                             If n = 0 Then
-                                Database1DataSet1.Провода_Zalnonix.Rows(I).Item(10) += "^" & "0"
+                                Database1DataSet1.Провода_Zalnonix.Rows(I).Item(10) = (Database1DataSet1.Провода_Zalnonix.Rows(I).Item(10) & "^" & "0").TrimStart("^"c)
                             End If
 
                         Next
