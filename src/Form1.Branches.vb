@@ -60,6 +60,8 @@ Partial Public Class Form1
                 End If
             Case MsgBoxResult.No
                 MagKof = 0
+                ' Both draw a main line, as "Нарисовать ВЛ" starts one (a continued branch left 1).
+                OTVETVLEN = 0
                 If MsgBox("Магистральное ответвление - новая линия " & TextBox1.Text & "?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + TopMostMsg, "Ответвление") = MsgBoxResult.Yes Then
                     If nov Then MAGOTVETV2023(Block, ko, T1, T2) Else MAGOTVETV(Block, ko, T1, T2)
                 ElseIf nov Or BLOCK2023 = 1 Then
