@@ -979,8 +979,8 @@ Partial Public Class Form1
                                         ' On the first pass dveugl and dveugls are still all zero.
                                         ' The distance above is then 0 and the division gives NaN
                                         ' without throwing. This test keeps that pass from drawing
-                                        ' anything.
-                                        If dveugl(0) <> 0 And dveugls(0) <> 0 Then
+                                        ' anything, also when a pole stands at X = 0.
+                                        If Not Double.IsNaN(dveugloos(0)) Then
 
 
                                             ' The vertex is the current span's start. The two arms
