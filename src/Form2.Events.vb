@@ -543,14 +543,19 @@ Partial Public Class Form2
     End Sub
 
     ''' <summary>
-    ''' The cable margin, %, enters every cable length of the specifications, so they are voided too.
+    ''' The final specification's wire margin, %, enters every wire length of the final
+    ''' specifications, so they are voided, as a pole ticked or unticked voids them; the preliminary
+    ''' ones keep theirs (their margin is TextBox106).
     ''' </summary>
     Private Sub TextBox19_TextChanged(sender As Object, e As EventArgs) Handles TextBox19.TextChanged
         If TextBox19.Text.Contains(".") Then
             TextBox19.Text = TextBox19.Text.Replace(".", ",")
             TextBox19.SelectionStart = TextBox19.TextLength
         End If
-        SbrosSPEC()
+        RAZDEL = "" : RAZDELV = "" : SORT2 = "0" : SORTV2 = "0"
+        For Each setka As DataGridView In {DataGridView13, DataGridView130, DataGridView33}
+            setka.Rows.Clear() : setka.Visible = False
+        Next
     End Sub
 
     ''' <summary>
