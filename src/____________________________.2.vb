@@ -1630,8 +1630,8 @@ Partial Public Class Редактор_опоры_дополнительно
                                         Trrrr8(5) = 1000
                                         Dim Trrrr As Object = Nothing
                                         Dim Trrrr2 As Object = Nothing
-                                        Block10.GetXData("TALLEVO_proekt", Trrrr2, Trrrr)
-                                        Trrrr7(0) = "TALLEVO_proekt"
+                                        Block10.GetXData("KVL_proekt", Trrrr2, Trrrr)
+                                        Trrrr7(0) = "KVL_proekt"
                                         Trrrr7(1) = Trrrr(1)
                                         Trrrr7(2) = BlockPAM.Handle
                                         Trrrr7(3) = Trrrr(3)
@@ -1649,7 +1649,7 @@ Partial Public Class Редактор_опоры_дополнительно
                                         ' The new block gets its parent's handle as item 1 and "0"
                                         ' for items 2, 3 and 5. Item 4 is "0" only when the
                                         ' parent's item 4 is "0".
-                                        Trrrr7(0) = "TALLEVO_proekt"
+                                        Trrrr7(0) = "KVL_proekt"
                                         Trrrr7(1) = Block10.Handle
                                         Trrrr7(2) = "0"
                                         Trrrr7(3) = "0"
