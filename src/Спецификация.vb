@@ -252,6 +252,9 @@ Public Class Спецификация
                         Dim a = Form1.Activdoc.HandleToObject(h).GetAttributes
                         a(7).TextString = mp : a(17).TextString = mpg : a(16).TextString = mvn
                         If KofDOP = 0 Then a(8).TextString = otv : a(9).TextString = oa
+                        ' A subscriber branch keeps its power, phase and line in attribute 10 and its cos φ in 12 too, which its editor and the route labels read.
+                        Dim otvf() As String = otv.Split("*"c)
+                        If KofDOP = 0 And a(1).TextString.Contains("Отв.") And (otvf(0) = "1ф" Or otvf(0) = "3ф") Then a(10).TextString = otvf(1) : a(12).TextString = otvf(2)
                         If KofOB = 0 Then a(13).TextString = pr
                     Next
                 End If
