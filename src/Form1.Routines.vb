@@ -321,7 +321,7 @@ Partial Public Class Form1
             din(1).value = If(T1(0) = T2(0) And T1(1) = T2(1), UGOL, If(u < 0, u + 2 * Math.PI, u))
             ' The cross-arm's direction, as the protection zone reads it: the span's at the first pole,
             ' across the bisector of the spans in and out at the others.
-            din(17).value = If(UGOL = 1000, din(1).value, Math.Atan2(Math.Sin(UGOL) + Math.Sin(din(1).value), Math.Cos(UGOL) + Math.Cos(din(1).value)) + Math.PI / 2)
+            din(17).value = If(UGOL = 1000, din(1).value, (Math.Atan2(Math.Sin(UGOL) + Math.Sin(din(1).value), Math.Cos(UGOL) + Math.Cos(din(1).value)) + 2.5 * Math.PI) Mod (2 * Math.PI))
             din(23).value = If(T1(0) = T2(0) And T1(1) = T2(1), "2. Только опора", "1. Основной")
             ' The pole's outline from the pole book (ComboBox2 "по книге опор"), scaled, as MAGOTVETV draws it.
             If ComboBox2.SelectedIndex = 2 Then VIDOPORI(MassivOpor(r, 12), din)
