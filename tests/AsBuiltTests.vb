@@ -88,6 +88,33 @@ Public Class AsBuiltTests
         End Try
     End Sub
 
+    ' The list window's first set, "Пример проекта" (the setting's default), names 31 documents: each
+    ' has its template in Файлы, so СФОРМИРОВАТЬ forms all of them.
+    <Fact>
+    Public Sub DefaultSetFormsEveryDocument()
+        Dim bin As String = Path.GetDirectoryName(GetType(AsBuiltTests).Assembly.Location)
+        Dim dir As String = Path.Combine(Application.StartupPath, "Файлы")
+        Directory.CreateDirectory(dir)
+        Dim templates = Directory.GetFiles(Path.Combine(bin, "Файлы"), "*.docx").Select(Function(f) Path.Combine(dir, Path.GetFileName(f))).Where(Function(f) Not File.Exists(f)).ToList
+        templates.ForEach(Sub(f) File.Copy(Path.Combine(bin, "Файлы", Path.GetFileName(f)), f))
+        Dim project As String = Папка()
+        Try
+            Dim ab As TELREVAN.Исполнительная = TELREVAN.My.MyProject.Forms.Исполнительная
+            ab.put = project
+            ab.ZAPOLNITPROEKT()
+            Using list As New TELREVAN.Исполнительная_список(), user As New Ответчик(DialogResult.OK)
+                list.Show()
+                list.ToolStripComboBox1.SelectedIndex = 0
+                list.Button1.PerformClick()
+            End Using
+            Assert.Equal(31, Файлы(project).Length)
+            Assert.Contains("30_Акт скрытых работ.docx", Файлы(project))
+        Finally
+            TELREVAN.My.MyProject.Forms.Исполнительная.DataGridView1.Rows.Clear()
+            templates.ForEach(Sub(f) File.Delete(f))
+        End Try
+    End Sub
+
     ' The file editor: a document moved up and applied takes the lower number; the files are renamed
     ' and the editor's buttons go away.
     <Fact>
