@@ -107,7 +107,9 @@ Partial Public Class Первоначальная_настройки
                             row1(7) = Первоначальная_База.DataGridView51.Item(7, i).Value
                             row1(8) = Первоначальная_База.DataGridView51.Item(8, i).Value
                             row1(9) = Первоначальная_База.DataGridView51.Item(9, i).Value
-                            row1(DISTANCE) = Первоначальная_База.DataGridView51.Item(DISTANCE, i).Value
+                            ' Its projects' flags start at "0" for each current project; the projects' merge below
+                            ' sets or appends its flag for each project of the merged file.
+                            row1(DISTANCE) = String.Join("^", Enumerable.Repeat("0", Первоначальная_База.DataGridView1.Rows.Count))
                             row1(11) = Первоначальная_База.DataGridView51.Item(11, i).Value
                             row1(12) = Первоначальная_База.DataGridView51.Item(12, i).Value
                             row1(13) = Первоначальная_База.DataGridView51.Item(13, i).Value

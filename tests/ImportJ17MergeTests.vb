@@ -14,8 +14,8 @@ Public Class ImportJ17MergeTests
     ' there holds for it, the last wire of the older catalogue too.
     <Fact>
     Public Sub AddedProjectTakesLastWiresEntry()
-        Assert.Equal("1^1^1", Merge("INSERT INTO Проект (Номер, Шифр, Статус) VALUES (2, 'ВЛ 10кВ', '2'); UPDATE Провод SET [Марка провода] = '3х70+1х95', Проект = '1^1', Статус = '2'",
-                                    "SELECT Проект FROM Провод WHERE [Марка провода] = '3х70+1х95'"))
+        Assert.Equal("1^1", Merge("INSERT INTO Проект (Номер, Шифр, Статус) VALUES (2, 'ВЛ 10кВ', '2'); UPDATE Провод SET [Марка провода] = '3х70+1х95', Проект = '1^1', Статус = '2'",
+                                  "SELECT Проект FROM Провод WHERE [Марка провода] = '3х70+1х95'"))
     End Sub
 
     ' A fitting the older catalogue holds as its own ("1") and the current one lacks is added with
@@ -29,7 +29,7 @@ Public Class ImportJ17MergeTests
     ''' <summary>Makes an older catalogue from the shipped one changed by <paramref name="change"/>,
     ''' merges it through the settings window's button as the program loads it, and returns what
     ''' <paramref name="query"/> reads from the current file.</summary>
-    Private Shared Function Merge(change As String, query As String) As String
+    Friend Shared Function Merge(change As String, query As String) As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "telrevan_j17_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim work As String = Path.Combine(folder, "DatabaseLEPPRO.db")
