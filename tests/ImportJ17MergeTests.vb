@@ -26,10 +26,18 @@ Public Class ImportJ17MergeTests
                                           "SELECT ДОП2 FROM Каталог WHERE Позиция = 'SOT 29'"))
     End Sub
 
+    ' A wire new to the current catalogue, of a project the older catalogue adds, is listed for that
+    ' project, at the project's place in the current catalogue, and for no other.
+    <Fact>
+    Public Sub NewWireIsListedOnlyForItsNewProject()
+        Assert.Equal("СИП-2 1^0 | АС 0^1", Merge("DELETE FROM Проект; INSERT INTO Проект (Номер, Шифр, Статус) VALUES (1, 'ВЛ 10кВ АС', '2'); UPDATE Провод SET TELREVAN = 'АС', [Марка провода] = '50/8', Проект = '1', Статус = '2'",
+                                               "SELECT group_concat(TELREVAN || ' ' || Проект, ' | ') FROM Провод"))
+    End Sub
+
     ''' <summary>Makes an older catalogue from the shipped one changed by <paramref name="change"/>,
     ''' merges it through the settings window's button as the program loads it, and returns what
     ''' <paramref name="query"/> reads from the current file.</summary>
-    Friend Shared Function Merge(change As String, query As String) As String
+    Private Shared Function Merge(change As String, query As String) As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "telrevan_j17_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim work As String = Path.Combine(folder, "DatabaseLEPPRO.db")
