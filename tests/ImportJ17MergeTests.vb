@@ -14,8 +14,8 @@ Public Class ImportJ17MergeTests
     ' there holds for it, the last wire of the older catalogue too.
     <Fact>
     Public Sub AddedProjectTakesLastWiresEntry()
-        Assert.Equal("1^1^1", Merge("INSERT INTO Проект (Номер, Шифр, Статус) VALUES (2, 'ВЛ 10кВ', '2'); UPDATE Провод SET [Марка провода] = '3х70+1х95', Проект = '1^1', Статус = '2'",
-                                    "SELECT Проект FROM Провод WHERE [Марка провода] = '3х70+1х95'"))
+        Assert.Equal("1^1", Merge("INSERT INTO Проект (Номер, Шифр, Статус) VALUES (2, 'ВЛ 10кВ', '2'); UPDATE Провод SET [Марка провода] = '3х70+1х95', Проект = '1^1', Статус = '2'",
+                                  "SELECT Проект FROM Провод WHERE [Марка провода] = '3х70+1х95'"))
     End Sub
 
     ' A fitting the older catalogue holds as its own ("1") and the current one lacks is added with
@@ -24,6 +24,14 @@ Public Class ImportJ17MergeTests
     Public Sub AddedFittingKeepsCodeAndArticle()
         Assert.Equal("12345^A-7^2", Merge("INSERT INTO Каталог (Номер, Позиция, Имя, Производитель, ДОП2) VALUES (2, 'SOT 29', 'Зажим ответвительный', 'НИЛЕД', '12345^A-7^1')",
                                           "SELECT ДОП2 FROM Каталог WHERE Позиция = 'SOT 29'"))
+    End Sub
+
+    ' A wire new to the current catalogue, of a project the older catalogue adds, is listed for that
+    ' project, at the project's place in the current catalogue, and for no other.
+    <Fact>
+    Public Sub NewWireIsListedOnlyForItsNewProject()
+        Assert.Equal("СИП-2 1^0 | АС 0^1", Merge("DELETE FROM Проект; INSERT INTO Проект (Номер, Шифр, Статус) VALUES (1, 'ВЛ 10кВ АС', '2'); UPDATE Провод SET TELREVAN = 'АС', [Марка провода] = '50/8', Проект = '1', Статус = '2'",
+                                               "SELECT group_concat(TELREVAN || ' ' || Проект, ' | ') FROM Провод"))
     End Sub
 
     ''' <summary>Makes an older catalogue from the shipped one changed by <paramref name="change"/>,
