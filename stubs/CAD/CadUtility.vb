@@ -65,6 +65,8 @@ Namespace TELREVAN.CadStub
             If text Is Nothing Then Throw Cancelled()
             Dim parts = text.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
             Dim ent = _doc.HandleToObject(parts(0))
+            ' The object is picked where it stands, so its space (a frame on the layout) becomes the current one.
+            If ent IsNot Nothing AndAlso ent.Space IsNot Nothing Then _doc.ActiveSpace = If(ent.Space Is _doc.PaperSpace, 0, 1)
             pickedObject = ent
             pickedPoint = If(parts.Length > 1, CadEntity.Point3(CadDocument.Point(parts(1))), ent.InsertionPoint)
         End Sub
