@@ -421,7 +421,7 @@ SledTochka:
                                             Dim nomerL, nomerC As Integer
                                             nomerL = 1
                                             nomerC = 1
-                                            Do While dlinproletR < dddCCC And dlinproletL < dddCCC
+                                            Do While dlinproletR < dddCCC Or dlinproletL < dddCCC
                                                 nomerL = nomerL + 1
                                                 dddCCC = dlinstolba / nomerL
                                             Loop
