@@ -638,9 +638,9 @@ Partial Public Class Экспресс_панель
                                         dlina = Math.Sqrt((point21(0) - point55(0)) * (point21(0) - point55(0)) + (point21(1) - point55(1)) * (point21(1) - point55(1)))
                                         point21(0) = point55(0) + (point21(0) - point55(0)) * 15 / dlina
                                         point21(1) = point55(1) + (point21(1) - point55(1)) * 15 / dlina
-                                        ' A previous span whose x coordinates are exactly 0 also
-                                        ' fails this test, so no dimension is drawn against it.
-                                        If point1(0) <> 0 And point2(0) <> 0 Then
+                                        ' The first pass's text point is NaN, so this test skips
+                                        ' that pass, also when a pole stands at X = 0.
+                                        If Not Double.IsNaN(point21(0)) Then
                                             ' The vertex is the current span start. One arm points
                                             ' toward the current span end and the other toward the
                                             ' previous span start.
