@@ -133,7 +133,8 @@ Public Class Спецификация
     ''' <summary>
     ''' Редактор only: saves the pole, then lets the user pick the other poles of the route that
     ''' get the same specification (Редактор_Список_опор, the current pole ticked): the rows the
-    ''' editor shows and works on (visible, ticked), each item mapped to its row by MASOP.
+    ''' editor shows and works on (visible, ticked), each item named by its number and line (Mono ticks
+    ''' every item of the same text) and mapped to its row by MASOP.
     ''' </summary>
     Private Sub ToolStripButton15_Click(sender As Object, e As EventArgs) Handles ToolStripButton15.Click
         SOHRSPEC()
@@ -141,7 +142,7 @@ Public Class Спецификация
         For r = 0 To Редактор.DataGridView1.Rows.Count - 1
             If Not Редактор.DataGridView1.Rows(r).Visible Or Редактор.DataGridView1(1, r).Value <> True Then Continue For
             Редактор_Список_опор.MASOP(Редактор_Список_опор.CheckedListBox1.Items.Count) = r
-            Редактор_Список_опор.CheckedListBox1.Items.Add(Редактор.DataGridView1(2, r).Value & Редактор.DataGridView1(3, r).Value, r = Редактор.stroka)
+            Редактор_Список_опор.CheckedListBox1.Items.Add(Редактор.DataGridView1(2, r).Value & Редактор.DataGridView1(3, r).Value & " (" & Редактор.DataGridView1(4, r).Value & ")", r = Редактор.stroka)
         Next
         Редактор_Список_опор.ShowDialog(Me)
         Close()

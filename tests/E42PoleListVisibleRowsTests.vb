@@ -11,6 +11,7 @@ Public Class E42PoleListVisibleRowsTests
             editor.DataGridView1.Item(1, r).Value = True
             editor.DataGridView1.Item(2, r).Value = "N-"
             editor.DataGridView1.Item(3, r).Value = n
+            editor.DataGridView1.Item(4, r).Value = "VL1"
         Next
         editor.DataGridView1.Rows(0).Visible = False
         editor.DataGridView1.Item(1, 3).Value = False
@@ -26,7 +27,7 @@ Public Class E42PoleListVisibleRowsTests
             timer.Start()
             TELREVAN.My.MyProject.Forms.Спецификация.ToolStripButton15.PerformClick()
         End Using
-        Assert.Equal("N-1+>1 N-2>2", seen)
+        Assert.Equal("N-1 (VL1)+>1 N-2 (VL1)>2", seen)
         editor.DataGridView1.Rows.Clear()
     End Sub
 End Class
