@@ -1371,9 +1371,9 @@ Partial Public Class Form1
         Me.TabPage4.Controls.Add(Me.Button8)
         Me.GroupBox2.Controls.Add(Me.Label18)
         Me.TabPage4.Controls.Add(Me.Button7)
-        Me.GroupBox2.Controls.Add(Me.CheckBox9)
-        Me.GroupBox2.Controls.Add(Me.CheckBox8)
-        Me.GroupBox2.Controls.Add(Me.CheckBox2)
+        Me.GroupBox3.Controls.Add(Me.CheckBox9)
+        Me.GroupBox3.Controls.Add(Me.CheckBox8)
+        Me.GroupBox3.Controls.Add(Me.CheckBox2)
         Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem15)
         Me.ToolStripSplitButton3.DropDownItems.Add(Me.ToolStripMenuItem16)
         Me.ToolStripSplitButton6.DropDownItems.Add(Me.ToolStripMenuItem17)
@@ -1827,13 +1827,16 @@ Partial Public Class Form1
         Me.Label18.Size = New System.Drawing.Size(130, 20)
         Me.Button7.Location = New System.Drawing.Point(6, 144)
         Me.Button7.Size = New System.Drawing.Size(110, 26)
-        Me.CheckBox9.Location = New System.Drawing.Point(6, 286)
+        Me.CheckBox9.Location = New System.Drawing.Point(6, 92)
+        Me.CheckBox9.Visible = False
         Me.CheckBox9.AutoSize = True
         Me.CheckBox9.Size = New System.Drawing.Size(170, 22)
-        Me.CheckBox8.Location = New System.Drawing.Point(182, 286)
+        Me.CheckBox8.Location = New System.Drawing.Point(182, 92)
+        Me.CheckBox8.Visible = False
         Me.CheckBox8.AutoSize = True
         Me.CheckBox8.Size = New System.Drawing.Size(170, 22)
-        Me.CheckBox2.Location = New System.Drawing.Point(358, 286)
+        Me.CheckBox2.Location = New System.Drawing.Point(358, 92)
+        Me.CheckBox2.Visible = False
         Me.CheckBox2.AutoSize = True
         Me.CheckBox2.Size = New System.Drawing.Size(170, 22)
         Me.PictureBox2.Location = New System.Drawing.Point(6, 314)
