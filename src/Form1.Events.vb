@@ -249,6 +249,17 @@ Partial Public Class Form1
         If spisok <> "" Then OSNOPORIProvod(spisok, marka)
     End Sub
 
+    ''' <summary>
+    ''' A wire chosen in the added lines' grid marks no cell dirty under Mono: the choice goes on to
+    ''' CurrentCellDirtyStateChanged, as on Windows, whose handler puts it on the poles (MassivOpor 13).
+    ''' </summary>
+    Private Sub DataGridView22_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView22.EditingControlShowing
+        Dim cb = TryCast(e.Control, ComboBox)
+        If cb Is Nothing Then Exit Sub
+        RemoveHandler cb.SelectionChangeCommitted, AddressOf DataGridView22_CurrentCellDirtyStateChanged
+        AddHandler cb.SelectionChangeCommitted, AddressOf DataGridView22_CurrentCellDirtyStateChanged
+    End Sub
+
     ''' <summary>Another project chosen takes its own poles for the line's wires, as a wire chosen does.</summary>
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         DataGridView2_CellValueChanged(sender, New DataGridViewCellEventArgs(0, 0))
