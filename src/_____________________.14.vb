@@ -596,9 +596,8 @@ Partial Public Class Экспресс_панель
                     Else
                         iy = 1
                         Form1.AcadApp.Update()
-                        ' Spans are only stored when CheckBox10 is checked. With CheckBox7 alone,
-                        ' p5 stays 0 and this loop body never runs.
-                        If Оформление_настройки.CheckBox7.Checked = True Then
+                        ' Spans are only stored when CheckBox10 is checked, so it tells this pass too.
+                        If Оформление_настройки.CheckBox10.Checked = True Then
                             Try
                                 Dim a As Integer = 0
                                 ' The loop runs for a = 0 to p5 - 1, where p5 is the highest row

@@ -1,6 +1,6 @@
-' J8: the express panel's "Оформить трассу..." with the turn angles of the main line, on a line drawn
-' from the origin (as the README's example is), dimensions the turn at the second pole too: the
-' first pass was told from a pole whose X is 0, so that turn lost its angle.
+' J8: the express panel's "Оформить трассу..." with only the turn angles of the main line ticked, on a
+' line drawn from the origin (as the README's example is), dimensions each turn: the first pass was
+' told from a pole whose X is 0, and the angle pass was told by the span leaders' box.
 Public Class Y3ExpressPanelTurnAnglesTests
     <Fact>
     Public Sub TurnAfterPoleAtOriginIsDimensioned()
@@ -27,7 +27,7 @@ Public Class Y3ExpressPanelTurnAnglesTests
                                        If okno.GetType().Name = "MessageBoxForm" Then okno.DialogResult = DialogResult.Yes
                                        Dim nastroiki = TryCast(okno, TELREVAN.Оформление_настройки)
                                        If nastroiki IsNot Nothing Then
-                                           nastroiki.CheckBox7.Checked = True
+                                           nastroiki.CheckBox7.Checked = False
                                            nastroiki.CheckBox10.Checked = True
                                            nastroiki.Button1.PerformClick()
                                        End If
