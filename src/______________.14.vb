@@ -49,7 +49,7 @@ Partial Public Class Первоначальная_настройки
                                 Первоначальная_База.DataGridView5.Item(7, j).Value = Первоначальная_База.DataGridView51.Item(7, i).Value
                                 Первоначальная_База.DataGridView5.Item(8, j).Value = Первоначальная_База.DataGridView51.Item(8, i).Value
                                 Первоначальная_База.DataGridView5.Item(9, j).Value = Первоначальная_База.DataGridView51.Item(9, i).Value
-                                Первоначальная_База.DataGridView5.Item(DISTANCE, j).Value = Первоначальная_База.DataGridView51.Item(DISTANCE, i).Value
+                                ' Column DISTANCE, the wire's flags for the current projects, stays: the projects' merge below sets them.
                                 Первоначальная_База.DataGridView5.Item(11, j).Value = Первоначальная_База.DataGridView51.Item(11, i).Value
                                 Первоначальная_База.DataGridView5.Item(12, j).Value = Первоначальная_База.DataGridView51.Item(12, i).Value
                                 Первоначальная_База.DataGridView5.Item(13, j).Value = Первоначальная_База.DataGridView51.Item(13, i).Value

@@ -57,7 +57,7 @@ Partial Class Первоначальная_настройки
                                 Первоначальная_База.DataGridView5.Item(7, j).Value = Первоначальная_База.DataGridView51.Item(7, n).Value
                                 Первоначальная_База.DataGridView5.Item(8, j).Value = Первоначальная_База.DataGridView51.Item(8, n).Value
                                 Первоначальная_База.DataGridView5.Item(9, j).Value = Первоначальная_База.DataGridView51.Item(9, n).Value
-                                Первоначальная_База.DataGridView5.Item(DISTANCE, j).Value = Первоначальная_База.DataGridView51.Item(DISTANCE, n).Value
+                                ' Column DISTANCE, the wire's flags for the current projects, stays: the projects' merge below sets them.
 
                                 Первоначальная_База.DataGridView5.Item(11, j).Value = Первоначальная_База.DataGridView51.Item(11, n).Value
                                 Первоначальная_База.DataGridView5.Item(12, j).Value = Первоначальная_База.DataGridView51.Item(12, n).Value

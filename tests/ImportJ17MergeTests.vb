@@ -34,6 +34,13 @@ Public Class ImportJ17MergeTests
                                                "SELECT group_concat(TELREVAN || ' ' || Проект, ' | ') FROM Провод"))
     End Sub
 
+    ' A wire both catalogues hold keeps its current projects' flags: an older catalogue whose only
+    ' project is another one, the wire not listed there, leaves it listed for the shipped project.
+    <Fact>
+    Public Sub SharedWireKeepsItsCurrentProjectsFlags()
+        Assert.Equal("1^0", Merge("UPDATE Проект SET Шифр = 'ВЛЗ 10кВ Н4-Заречная'; UPDATE Провод SET Проект = '0'", "SELECT Проект FROM Провод"))
+    End Sub
+
     ''' <summary>Makes an older catalogue from the shipped one changed by <paramref name="change"/>,
     ''' merges it through the settings window's button as the program loads it, and returns what
     ''' <paramref name="query"/> reads from the current file.</summary>
