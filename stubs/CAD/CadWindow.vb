@@ -2,7 +2,8 @@
 ' this small window; it lists the open drawings (a click makes one active), opens a drawing file
 ' and makes it the active one (the file chosen in a dialog, or the next line of the picks file),
 ' saves the chosen one (CadDocument.Save) and selects in it (its pickfirst set, answered as a pick:
-' handles, an empty answer clears), as the user does in the CAD. Not the CAD's own window.
+' handles, an empty answer clears), as the user does in the CAD. It shows the active drawing's current
+' space, and "Модель" makes model space current, as the CAD's Model tab does. Not the CAD's own window.
 Imports System.Windows.Forms
 
 Namespace TELREVAN.CadStub
@@ -11,24 +12,29 @@ Namespace TELREVAN.CadStub
         Inherits Form
         Private ReadOnly _app As CadApplication
         Private ReadOnly _list As New ListBox With {.Dock = DockStyle.Fill, .DisplayMember = "Name"}
+        Private ReadOnly _space As New Label With {.Dock = DockStyle.Top, .Height = 18}
         Private ReadOnly _timer As New Timer With {.Interval = 1000, .Enabled = True}
 
         Friend Sub New(app As CadApplication)
             _app = app
             Text = "CAD"
-            Size = New Drawing.Size(360, 160)
+            Size = New Drawing.Size(360, 205)
             Dim button As New Button With {.Text = "Сохранить", .Dock = DockStyle.Bottom}
             AddHandler button.Click, Sub() If _list.SelectedItem IsNot Nothing Then CType(_list.SelectedItem, CadDocument).Save()
             Dim open As New Button With {.Text = "Открыть", .Dock = DockStyle.Bottom}
             AddHandler open.Click, Sub() OpenDrawing()
             Dim pick As New Button With {.Text = "Выбрать", .Dock = DockStyle.Bottom}
             AddHandler pick.Click, Sub() If _list.SelectedItem IsNot Nothing Then [Select](CType(_list.SelectedItem, CadDocument).PickfirstSelectionSet)
+            Dim model As New Button With {.Text = "Модель", .Dock = DockStyle.Bottom}
+            AddHandler model.Click, Sub() If _app.Documents.Active IsNot Nothing Then _app.Documents.Active.ActiveSpace = 1 : Fill()
             AddHandler _list.Click, Sub() If _list.SelectedItem IsNot Nothing Then CType(_list.SelectedItem, CadDocument).Activate()
             AddHandler _timer.Tick, Sub() Fill()
             Controls.Add(_list)
             Controls.Add(button)
             Controls.Add(pick)
             Controls.Add(open)
+            Controls.Add(model)
+            Controls.Add(_space)
             Fill()
         End Sub
 
@@ -56,6 +62,7 @@ Namespace TELREVAN.CadStub
         End Sub
 
         Private Sub Fill()
+            _space.Text = "Пространство: " & If(_app.Documents.Active Is Nothing OrElse _app.Documents.Active.ActiveSpace = 1, "модель", "лист")
             Dim docs = _app.Documents.Cast(Of Object).ToList()
             If docs.SequenceEqual(_list.Items.Cast(Of Object)) Then Exit Sub
             _list.Items.Clear()
