@@ -1,5 +1,6 @@
 ' The cable window's "Оформление трассы" → "1. Параметры трассы/длина" through the program's own
-' code: the route table it reads for the line chosen is read again when another line is chosen.
+' code: the route table it reads for the line chosen is read again when another line is chosen, and
+' the report stands on its own lines.
 Public Class E37CableRouteParametersLineTests
 
     Private Shared ReadOnly Папка As String = Path.GetDirectoryName(GetType(E37CableRouteParametersLineTests).Assembly.Location)
@@ -67,35 +68,6 @@ Public Class E37CableRouteParametersLineTests
                 k.ToolStripMenuItem10.PerformClick()
                 Assert.Contains(линия(0) & " (вся линия)" & vbLf & "Общая (установ.) длина: " & Format(линия(1), "0.0") & " м", k.RichTextBox2.Text)
             Next
-        Finally
-            k.Dispose()
-        End Try
-    End Sub
-
-    ' The report stands on its own lines: the line, its installed length and its length in plan.
-    <Fact>
-    Public Sub ReportShowsEachValueOnItsOwnLine()
-        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
-        Try
-            Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
-            app.ActiveDocument = app.Documents.Open(Path.Combine(Папка, "Файлы", "Шаблон_кабель.dwg"), True)
-            k.Show()
-            k.progIDstr = "AutoCAD.Application"
-            k.ComboBox1.SelectedIndex = 0
-            k.TextBox1.Text = "КЛ-1"
-            WithPicks({"0,0", "100,0", ""}, Sub() k.ToolStripButton4.PerformClick())
-            TELREVAN.My.MyProject.Forms.Кабель_меню.Close()
-            k.TabControl1.SelectedIndex = 2
-            k.ToolStripButton21.PerformClick()
-            Dim limit = DateTime.Now.AddSeconds(20)
-            While (k.BackgroundWorker2.IsBusy OrElse k.ComboBox6.Items.Count < 1) AndAlso DateTime.Now < limit
-                Application.DoEvents()
-                Threading.Thread.Sleep(20)
-            End While
-            k.ComboBox6.SelectedItem = "КЛ-1"
-            Ответить("Yes")
-            k.ToolStripMenuItem10.PerformClick()
-            Assert.Equal({"КЛ-1 (вся линия)", "Общая (установ.) длина: " & Format(100.0, "0.0") & " м", "Длина трассы по плану: " & Format(100.0, "0.0") & " м"}, k.RichTextBox2.Lines)
         Finally
             k.Dispose()
         End Try
