@@ -1,5 +1,6 @@
 ' The cable window's "Оформление трассы" → "1. Параметры трассы/длина" through the program's own
-' code: the route table it reads for the line chosen is read again when another line is chosen.
+' code: the route table it reads for the line chosen is read again when another line is chosen, and
+' the report stands on its own lines.
 Public Class E37CableRouteParametersLineTests
 
     Private Shared ReadOnly Папка As String = Path.GetDirectoryName(GetType(E37CableRouteParametersLineTests).Assembly.Location)
@@ -65,7 +66,7 @@ Public Class E37CableRouteParametersLineTests
                 k.ComboBox6.SelectedItem = линия(0)
                 Ответить("Yes")
                 k.ToolStripMenuItem10.PerformClick()
-                Assert.Contains(линия(0) & " (вся линия)" & vbCr & "Общая (установ.) длина: " & Format(линия(1), "0.0") & " м", k.RichTextBox2.Text)
+                Assert.Contains(линия(0) & " (вся линия)" & vbLf & "Общая (установ.) длина: " & Format(линия(1), "0.0") & " м", k.RichTextBox2.Text)
             Next
         Finally
             k.Dispose()
