@@ -144,6 +144,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        ' A refresh started without the placeholder (the express panel's) keeps the line chosen now.
+        If ComboBox6.Text <> "Идет обработка файла...!" Then OLDNameLin = ComboBox6.Text
         ComboBox6.Items.Clear()
         ComboBox6.Text = ""
         If e.Error Is Nothing AndAlso Not e.Cancelled Then ComboBox6.Items.AddRange(DirectCast(e.Result, List(Of String)).ToArray)

@@ -155,6 +155,34 @@ Public Class ExpressPanelTests
         panel.ToolStripDropDownButton3.DropDownItems(1).PerformClick()
         Assert.Equal("ВЛ-2", panel.Namelinii)
     End Sub
+    ' J8: opening the panel refills the main window's line list and keeps the line chosen there.
+    <Fact>
+    Public Sub OpeningThePanelKeepsTheChosenLine()
+        Dim drawing = Path.Combine(Path.GetTempPath(), "telrevan_ep_" & Guid.NewGuid().ToString("N") & ".dwg")
+        File.WriteAllText(drawing, "TELREVAN CAD stand-in drawing" & vbLf & "BLOCK" & vbTab & "Блок_ЛЭП_ПРО_Опора2023" & vbLf)
+        Dim doc As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(drawing)
+        File.Delete(drawing)
+        For Each pole In {"ВЛ-1", "ВЛ-2"}
+            doc.ModelSpace.InsertBlock(New Double() {0, 0, 0}, "Блок_ЛЭП_ПРО_Опора2023", 1, 1, 1, 0).Layer = pole
+        Next
+        Dim main = TELREVAN.My.MyProject.Forms.Form1
+        main.progIDstr = "AutoCAD.Application"
+        main.ComboBox6.Items.Clear()
+        main.ComboBox6.Items.AddRange({"ВЛ-1", "ВЛ-2"})
+        main.ComboBox6.SelectedIndex = 1
+        TELREVAN.My.MyProject.Forms.Экспресс_панель = Nothing
+        Dim panel = TELREVAN.My.MyProject.Forms.Экспресс_панель
+        panel.Show()
+        Dim until = Date.Now.AddSeconds(10)
+        Do While main.BackgroundWorker1.IsBusy AndAlso Date.Now < until
+            Application.DoEvents()
+        Loop
+        Application.DoEvents()
+        panel.Close()
+        Assert.Equal({"ВЛ-1", "ВЛ-2"}, main.ComboBox6.Items.Cast(Of Object).Select(Function(o) CStr(o)).ToArray())
+        Assert.Equal("ВЛ-2", main.ComboBox6.Text)
+        Assert.Equal("ВЛ-2", main.Namelinii)
+    End Sub
     ' J8, the project's data: the panel's "ПРОЕКТ" opens it, and it opens again at the size it was
     ' closed at.
     <Fact>
