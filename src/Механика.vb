@@ -328,7 +328,7 @@ Public Class Механика
                     If b.EffectiveName = НИЛЕД Then names = wires.Split(";"c).Select(Function(w) w.Trim).Where(Function(w) w <> "").Distinct
                     For Each name As String In names
                         Dim n As Integer = DataGridView8.Rows.Add(CStr(DataGridView8.RowCount + 1), name)
-                        DataGridView8P.Rows.Add(True, "Провод", name, True, CStr(n + 1))
+                        DataGridView8P.Rows.Add(True, name, name, True, CStr(n + 1))
                         DataGridView81.Rows.Add(CStr(n + 1), name, name, "", CStr(n + 1))
                         For Each r As DataGridViewRow In Первоначальная_База.DataGridView5.Rows
                             If r.Cells(1).Value & " " & r.Cells(2).Value <> name Then Continue For

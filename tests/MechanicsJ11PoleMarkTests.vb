@@ -30,7 +30,8 @@ Public Class MechanicsJ11PoleMarkTests
 
     ' J11: a pole of the drawn line holds its catalogue project in row 2 and its type in row 3, as
     ' the pole editor reads them, so the editor lists the marks of the project for one wire and
-    ' the chosen pole's fixing (catalogue column "Стойка").
+    ' the chosen pole's fixing (catalogue column "Стойка"); the wires it hands to the loads window
+    ' keep their mark.
     <Fact>
     Public Sub PoleEditorListsMarksOfDrawnPole()
         Dim work As String = Nothing
@@ -39,6 +40,7 @@ Public Class MechanicsJ11PoleMarkTests
                 Assert.Equal({"ВЛИ 0,4кВ СИП", "П1"}, {p.ComboBox1.Text, p.ComboBox2.Text})
                 Assert.Equal({"П1", "УП1", "УА1", "А1"}, p.ComboBox2.Items.Cast(Of String)().ToArray())
                 Assert.Contains("СВ95-3 НИЛЕД", p.ComboBox4.Items.Cast(Of String)())
+                Assert.Equal("СИП-2 3х35+1х54,6", TELREVAN.My.MyProject.Forms.Механика.DataGridView81.Item(1, 0).Value)
             End Using
         Finally
             TELREVAN.My.MyProject.Forms.Механика.Dispose()
