@@ -35,6 +35,14 @@ Partial Public Class Кабель_редактор
         ComboBox1_SelectedIndexChanged(sender, e)
     End Sub
 
+    ''' <summary>
+    ''' "Фильтр столбцов": a "Столбец-…" item ticked or cleared shows or hides its column, the items
+    ''' standing in the table's order from "Префикс" (column 2) to "Колодец" (15).
+    ''' </summary>
+    Private Sub ToolStripMenuItem18_CheckedChanged(sender As Object, e As EventArgs) Handles ToolStripMenuItem18.CheckedChanged, ToolStripMenuItem19.CheckedChanged, ToolStripMenuItem20.CheckedChanged, ToolStripMenuItem21.CheckedChanged, ToolStripMenuItem22.CheckedChanged, ToolStripMenuItem23.CheckedChanged, ToolStripMenuItem24.CheckedChanged, ToolStripMenuItem25.CheckedChanged, ToolStripMenuItem26.CheckedChanged, ToolStripMenuItem27.CheckedChanged, ToolStripMenuItem28.CheckedChanged, ToolStripMenuItem29.CheckedChanged, ToolStripMenuItem30.CheckedChanged, ToolStripMenuItem31.CheckedChanged
+        DataGridView1.Columns(ToolStripSplitButton1.DropDownItems.IndexOf(sender) + 2).Visible = CType(sender, ToolStripMenuItem).Checked
+    End Sub
+
     ''' <summary>True when point P lies inside triangle ABC or on its edge (plan X and Y only).</summary>
     Public Shared Function IsPointInABC(A As Double(), B As Double(), C As Double(), P As Double()) As Boolean
         Dim d1 As Double = (P(0) - B(0)) * (A(1) - B(1)) - (A(0) - B(0)) * (P(1) - B(1))

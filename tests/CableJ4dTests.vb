@@ -45,4 +45,21 @@ Public Class CableJ4dEditorTableTests
             ed.Dispose()
         End Try
     End Sub
+
+    ' "Фильтр столбцов": clearing "Столбец-Выноска" hides the table's Выноска column; ticking it again shows it.
+    <Fact>
+    Public Sub ColumnFilterItemHidesItsColumn()
+        Dim ed = TELREVAN.My.MyProject.Forms.Кабель_редактор
+        Try
+            ed.Show()
+            Dim column = ed.DataGridView1.Columns(14)
+            Assert.Equal("Выноска", column.HeaderText)
+            ed.ToolStripMenuItem30.PerformClick()
+            Assert.False(column.Visible)
+            ed.ToolStripMenuItem30.PerformClick()
+            Assert.True(column.Visible)
+        Finally
+            ed.Dispose()
+        End Try
+    End Sub
 End Class
