@@ -81,6 +81,22 @@ Public Class PrintingTests
         reader.Close()
     End Sub
 
+    ' Assembly opened again from the print hub ("Сборка PDF") after another project was opened there
+    ' lists that project's sheets, not the ones of the project it was first opened on.
+    <Fact>
+    Public Sub AssemblyOpenedAgainListsProjectOpenedSince()
+        Dim f10 As TELREVAN.Form10 = Форма("Form10")
+        Dim f40 As TELREVAN.Form40 = Форма("Form40")
+        f10.ToolStripButton2.PerformClick()
+        Assert.Equal(2, f40.DataGridView1.RowCount)
+        Dim other As String = project & "_2"
+        Directory.CreateDirectory(other)
+        File.Copy(Path.Combine(project, "01 Записка.docx"), Path.Combine(other, "07 Записка.docx"))
+        f10.put = other
+        f10.ToolStripButton2.PerformClick()
+        Assert.Equal({"07 Записка.docx"}, f40.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value).ToArray)
+    End Sub
+
     ' Title block: the frame picked in the CAD fills the stamp editor (Form10, "Штамп"); what the
     ' user types there goes back into the frame, the name and the code each into two attributes; the
     ' sheet count the user leaves stays.
