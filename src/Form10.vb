@@ -130,7 +130,7 @@ Public Class Form10
         WebBrowser1.Navigate(put)
     End Sub
 
-    ''' <summary>Сборка PDF: окно, построенное по другой папке (ее показывает ToolStripLabel2), строит список открытого проекта.</summary>
+    ''' <summary>Сборка PDF: a window whose list was built from another folder (ToolStripLabel2) lists the project opened now.</summary>
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
         Form40.Show()
         If Form40.ToolStripLabel2.Text <> put Then Form40.ZAPOLNIT()
