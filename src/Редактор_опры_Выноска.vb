@@ -66,17 +66,19 @@ Public Class Редактор_опры_Выноска
 
     ''' <summary>
     ''' Switches the leader of a 2023 pole: the stand type in field 26 takes or drops its
-    ''' "(выноска)" variant, as the line drawing does for outrigger poles.
+    ''' "(выноска)" variant (a branch's "4. Ответвление" / "11. Ответвление (выноска)", as the
+    ''' branch drawing sets them), and the block's visibility (property 5) takes it.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Try
             If Not Opora2023() Then Exit Sub
-            Dim pary(,) As String = {{"1. Стойка", "8. Стойка (выноска)"}, {"2. Стойка + 1 подкос", "9. Стойка + 1 подкос (выноска)"}, {"3. Стойка + 2 подкоса", "10. Стойка + 2 подкоса (выноска)"}}
+            Dim pary(,) As String = {{"1. Стойка", "8. Стойка (выноска)"}, {"2. Стойка + 1 подкос", "9. Стойка + 1 подкос (выноска)"}, {"3. Стойка + 2 подкоса", "10. Стойка + 2 подкоса (выноска)"}, {"4. Ответвление", "11. Ответвление (выноска)"}}
             Dim tip As String = Form1.masBLOCK2023(NOPop, 26)
             Dim vkl As Boolean = tip.Contains("выноска")
-            For k = 0 To 2
+            For k = 0 To pary.GetUpperBound(0)
                 If tip = pary(k, If(vkl, 1, 0)) Then Form1.masBLOCK2023(NOPop, 26) = pary(k, If(vkl, 0, 1))
             Next
+            vardynamicblockpropertiesBlPAM(5).value = Form1.masBLOCK2023(NOPop, 26)
             Sohranit()
             koff = 1
             Button1.Text = If(Form1.masBLOCK2023(NOPop, 26).Contains("выноска"), "Выноска ВКЛ!", "Выноска ВЫКЛ!")
