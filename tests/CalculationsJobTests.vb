@@ -24,7 +24,9 @@ Public Class CalculationsJobTests
     ' J3, mechanical calculation after the final specification: the line drawn from the start (one
     ' wire, СИП-2 3х35+1х54,6), its general specification formed, then "ЗАПОЛНИТЬ" gives the wire's
     ' parameters in full: 17,5 kN over the 54,6 mm² neutral, 0,4·17500/54,6 = 128,21 MPa. Forming
-    ' the specification leaves the wire row chosen in the list (rr) as it was.
+    ' the specification leaves the wire row chosen in the list (rr) as it was. The drawn poles
+    ' carry their ground mark 0, so "РАСЧЕТ" (Москва, terrain B) goes on to the sag over the
+    ' 100 m span: 13,58 N/m with ice at 124,80 MPa on 54,6 mm², 2,49 m.
     <Fact>
     Public Sub WireParametersFillAfterFinalSpecification()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
@@ -64,8 +66,12 @@ Public Class CalculationsJobTests
         f.ToolStripButton33.PerformClick()
         f.ComboBox9.Text = "VL1" : f.TextBox30.Text = "N-1" : f.TextBox31.Text = "N-2"
         f.ToolStripButton30.PerformClick()
+        Assert.Equal({"0", "0"}, {f.TextBox26.Text, f.TextBox27.Text})
+        f.ComboBox1.Text = "B" : f.ComboBox2.SelectedIndex = f.ComboBox2.Items.IndexOf("Москва")
+        f.ToolStripButton28.PerformClick()
         otvet.Stop()
         Assert.Equal({"СИП-2 3х35+1х54,6", "17,5", "128,21"}, {CStr(f.DataGridView8(0, 0).Value), CStr(f.DataGridView9(1, 9).Value), CStr(f.DataGridView9(1, 10).Value)})
+        Assert.Contains(f.DataGridView11.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(0).Value) = "Максимальная стрела провеса, м" And CStr(r.Cells(1).Value) = "2,49")
         f.Hide()
     End Sub
 End Class
