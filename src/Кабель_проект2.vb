@@ -146,7 +146,8 @@ Partial Public Class Кабель_проект2
         If e.RowIndex >= 0 Then ComboBox1.SelectedIndex = e.RowIndex
     End Sub
 
-    Private Sub DataGridView2_CurrentCellChanged(sender As Object, e As EventArgs) Handles DataGridView2.CurrentCellChanged
+    ''' <summary>Another variant, or another page turned to: the variant shown again, its lists read from the Траншея rows saved meanwhile.</summary>
+    Private Sub DataGridView2_CurrentCellChanged(sender As Object, e As EventArgs) Handles DataGridView2.CurrentCellChanged, TabControl1.SelectedIndexChanged
         If Not заполнение Then ПоказатьВариант()
     End Sub
 

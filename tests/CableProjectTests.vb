@@ -102,4 +102,31 @@ Public Class CableProjectTests
             k.Dispose()
         End Try
     End Sub
+
+    ' A trench saved in the trench editor while the project window is open is offered on its
+    ' specifications page once the user turns to that page again.
+    <Fact>
+    Public Sub TrenchSavedMeanwhileIsOfferedOnTheSpecificationsPage()
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Dim p = TELREVAN.My.MyProject.Forms.Кабель_проект2
+        Try
+            Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+            app.ActiveDocument = app.Documents.Open(Path.Combine(Папка, "Файлы", "Шаблон_кабель.dwg"), True)
+            k.Show()
+            k.progIDstr = "AutoCAD.Application"
+            p.Show()
+            Добавить(p, 0, "КЛ-1")
+            Добавить(p, 1, "В1")
+            p.TabControl1.SelectedIndex = 3
+            Dim trench = k.Database1DataSet1.Tables("Траншея").NewRow()
+            trench(0) = 98 : trench(1) = "Т-2" : trench(2) = "Открытая траншея"
+            k.Database1DataSet1.Tables("Траншея").Rows.Add(trench)
+            p.TabControl1.SelectedIndex = 1
+            p.TabControl1.SelectedIndex = 3
+            Assert.Contains("Т-2", CType(p.DataGridView4(1, 0), DataGridViewComboBoxCell).Items.Cast(Of String)())
+        Finally
+            p.Dispose()
+            k.Dispose()
+        End Try
+    End Sub
 End Class
