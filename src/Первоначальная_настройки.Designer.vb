@@ -75,7 +75,6 @@ Partial Class Первоначальная_настройки
         '
         Me.ToolStripSplitButton2.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
         Me.ToolStripSplitButton2.Name = "ToolStripSplitButton2"
-        Me.ToolStripSplitButton2.Text = "Справка"
         '
         'ToolStripProgressBar1
         '
