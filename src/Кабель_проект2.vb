@@ -151,8 +151,15 @@ Partial Public Class Кабель_проект2
         If Not заполнение Then ПоказатьВариант()
     End Sub
 
-    Private Sub Сетка_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles DataGridView3.CurrentCellDirtyStateChanged, DataGridView4.CurrentCellDirtyStateChanged
+    ''' <summary>A specification chosen, a chain ticked: committed at once (under Mono by the list's committed choice and the box's click), so that CellValueChanged writes it.</summary>
+    Private Sub Сетка_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles DataGridView3.CurrentCellDirtyStateChanged, DataGridView4.CurrentCellDirtyStateChanged, DataGridView3.CellContentClick
+        If TypeOf sender Is ComboBox Then sender = DataGridView4
         sender.CommitEdit(DataGridViewDataErrorContexts.Commit)
+    End Sub
+
+    Private Sub DataGridView4_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView4.EditingControlShowing
+        RemoveHandler CType(e.Control, ComboBox).SelectionChangeCommitted, AddressOf Сетка_CurrentCellDirtyStateChanged
+        AddHandler CType(e.Control, ComboBox).SelectionChangeCommitted, AddressOf Сетка_CurrentCellDirtyStateChanged
     End Sub
 
     ''' <summary>A chain ticked in or out of the chosen variant, a specification chosen for a laying method: into "ПРОЕКТ".</summary>

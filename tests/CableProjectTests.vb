@@ -129,4 +129,41 @@ Public Class CableProjectTests
             k.Dispose()
         End Try
     End Sub
+
+    ' A specification picked in a laying method's list and a chain ticked are written while the cell is still edited.
+    <Fact>
+    Public Sub ChoiceIsWrittenBeforeTheCellIsLeft()
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Dim p = TELREVAN.My.MyProject.Forms.Кабель_проект2
+        Try
+            Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+            Dim doc As Object = app.Documents.Open(Path.Combine(Папка, "Файлы", "Шаблон_кабель.dwg"), True)
+            app.ActiveDocument = doc
+            k.Show()
+            k.progIDstr = "AutoCAD.Application"
+            Dim trench = k.Database1DataSet1.Tables("Траншея").NewRow()
+            trench(0) = 97 : trench(1) = "Т-3" : trench(2) = "Открытая траншея"
+            k.Database1DataSet1.Tables("Траншея").Rows.Add(trench)
+            p.Show()
+            Добавить(p, 0, "КЛ-1")
+            Добавить(p, 1, "В1")
+            Добавить(p, 2, "Ц1")
+            p.TabControl1.SelectedIndex = 2
+            p.DataGridView3.CurrentCell = p.DataGridView3(2, 0)
+            Dim r = p.DataGridView3.GetCellDisplayRectangle(2, 0, False)
+            GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(p.DataGridView3, {New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)})
+            p.TabControl1.SelectedIndex = 3
+            p.DataGridView4.CurrentCell = p.DataGridView4(1, 0)
+            p.DataGridView4.BeginEdit(True)
+            Dim список = CType(p.DataGridView4.EditingControl, ComboBox)
+            список.SelectedItem = "Т-3"
+            GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(список, {EventArgs.Empty})
+            Dim proekt As String = ""
+            doc.SummaryInfo.GetCustomByKey("ПРОЕКТ", proekt)
+            Assert.Equal("КЛ-1^В1*Т-3****^Ц1*1", proekt)
+        Finally
+            p.Dispose()
+            k.Dispose()
+        End Try
+    End Sub
 End Class
