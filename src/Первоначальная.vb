@@ -103,11 +103,13 @@ Public Class Первоначальная
                 sets(i).Clear()
                 adapters(i) = New SQLiteDataAdapter("SELECT * FROM " & tables(i), connect)
                 ' Команда обновления нужна, чтобы правки в сетках записывались обратно в базу.
-                ' A row is found by its number: the catalogue keeps an empty field as '', never as the
-                ' NULL that a row filled from an older catalogue holds, so a match on every field fails.
+                ' A row is found by its number. The catalogue keeps an empty field as '', and so do these
+                ' rows (not the NULL of a row filled from an older catalogue), so the builders that
+                ' "Обновить базу данных" makes, which find a row by every field, find it too.
                 Dim commandBuilder As New SQLiteCommandBuilder(adapters(i)) With {.ConflictOption = ConflictOption.OverwriteChanges}
                 adapters(i).UpdateCommand = commandBuilder.GetUpdateCommand
                 adapters(i).Fill(sets(i))
+                AddHandler sets(i).Tables(0).ColumnChanging, AddressOf ПустоеПоле
                 grids(i).DataSource = sets(i).Tables(0).DefaultView
                 ProgressBar1.Value = i + 1
             Next
@@ -119,5 +121,9 @@ Public Class Первоначальная
         Finally
             connect.Close()
         End Try
+    End Sub
+
+    Private Sub ПустоеПоле(sender As Object, e As DataColumnChangeEventArgs)
+        If (e.ProposedValue Is Nothing OrElse e.ProposedValue Is DBNull.Value) AndAlso e.Column.DataType Is GetType(String) Then e.ProposedValue = ""
     End Sub
 End Class

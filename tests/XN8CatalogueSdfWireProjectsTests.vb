@@ -18,15 +18,26 @@ Public Class XN8CatalogueSdfWireProjectsTests
         Assert.Equal("СИП-2 1^0 | АС 0^1", Merge("INSERT INTO [Провода Zalnonix] (Номер, TELREVAN, [Марка провода], Изготовитель, Проект, Доп3) VALUES (1, 'АС', '50/8', 'Завод', '1', '2')"))
     End Sub
 
+    ' The same after "Обновить базу данных до версии программы", which loads the catalogue again.
+    <Fact>
+    Public Sub NewWireWithEmptyFieldsKeepsItsProjectsAfterUpdate()
+        Assert.Equal("СИП-2 1^0 | АС 0^1", Merge("INSERT INTO [Провода Zalnonix] (Номер, TELREVAN, [Марка провода], Изготовитель, Проект, Доп3) VALUES (1, 'АС', '50/8', 'Завод', '1', '2')", True))
+    End Sub
+
     ''' <summary>Merges a copy of the shipped Database1.sdf holding a new project ВЛ 6кВ, its pole and
-    ''' the wire <paramref name="wire"/> into a copy of the shipped catalogue; returns its wires' flags.</summary>
-    Private Shared Function Merge(wire As String) As String
+    ''' the wire <paramref name="wire"/> into a copy of the shipped catalogue, first updated from the
+    ''' program's catalogue if <paramref name="update"/>; returns its wires' flags.</summary>
+    Private Shared Function Merge(wire As String, Optional update As Boolean = False) As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "telrevan_xn8sdf_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim work As String = Path.Combine(folder, "DatabaseLEPPRO.db")
         Dim old As String = Path.Combine(folder, "old.sdf")
         File.Copy(Path.Combine(Here, "База", "DatabaseLEPPRO.db"), work)
         File.Copy(Path.Combine(Here, "Database1.sdf"), old)
+        Dim shipped As String = Path.Combine(Application.StartupPath, "База")
+        Dim made As Boolean = update AndAlso Not Directory.Exists(shipped)
+        If made Then Directory.CreateDirectory(shipped)
+        If update Then File.Copy(work, Path.Combine(shipped, "DatabaseLEPPRO.db"), True)
         Try
             Using connection As New SQLiteConnection("Data Source=" & old), command As New SQLiteCommand("INSERT INTO Проект (Номер, Шифр, Тип, Напряжение, Доп1) VALUES (1, 'ВЛ 6кВ', 'Проект', 'ВЛ 6кВ', '2'); " & wire & "; INSERT INTO Опора (Номер, Имя, Тип, Проект, Доп3) VALUES (1, 'П6', 'Промежуточная', 'ВЛ 6кВ', '2')", connection)
                 connection.Open()
@@ -49,6 +60,7 @@ Public Class XN8CatalogueSdfWireProjectsTests
                                         End Sub
                 answer.Start()
                 settings.Show()
+                If update Then settings.Button5.PerformClick()
                 settings.Button8.PerformClick()
             End Using
             Using connection As New SQLiteConnection("Data Source=" & work), command As New SQLiteCommand("SELECT group_concat(TELREVAN || ' ' || Проект, ' | ') FROM Провод", connection)
@@ -58,6 +70,7 @@ Public Class XN8CatalogueSdfWireProjectsTests
         Finally
             SQLiteConnection.ClearAllPools()
             Directory.Delete(folder, True)
+            If made Then Directory.Delete(shipped, True)
         End Try
     End Function
 End Class
