@@ -109,6 +109,7 @@ Public Class Первоначальная
                 Dim commandBuilder As New SQLiteCommandBuilder(adapters(i)) With {.ConflictOption = ConflictOption.OverwriteChanges}
                 adapters(i).UpdateCommand = commandBuilder.GetUpdateCommand
                 adapters(i).Fill(sets(i))
+                RemoveHandler sets(i).Tables(0).ColumnChanging, AddressOf ПустоеПоле
                 AddHandler sets(i).Tables(0).ColumnChanging, AddressOf ПустоеПоле
                 grids(i).DataSource = sets(i).Tables(0).DefaultView
                 ProgressBar1.Value = i + 1
@@ -123,6 +124,7 @@ Public Class Первоначальная
         End Try
     End Sub
 
+    ''' <summary>An empty value written into a text field of a loaded table is kept as '', as the catalogue file keeps it.</summary>
     Private Sub ПустоеПоле(sender As Object, e As DataColumnChangeEventArgs)
         If (e.ProposedValue Is Nothing OrElse e.ProposedValue Is DBNull.Value) AndAlso e.Column.DataType Is GetType(String) Then e.ProposedValue = ""
     End Sub
