@@ -55,6 +55,21 @@ Public Class AsBuiltJ14WireSheetsTests
             Assert.Equal(3, rows.Count)
             Assert.Contains("СИП-2 3х35+1х54,6", rows(2))
             Assert.Contains("100,0", rows(2))
+            ' The sheet leaves its № to the numbered first column of its template; the passport writes its own.
+            Assert.Equal("1.", Номер(d, t.Last.Elements(Of DocumentFormat.OpenXml.Wordprocessing.TableRow).ElementAt(2)))
         End Using
     End Sub
+
+    ''' <summary>The № that Word shows in a row's first cell: the number of its list ("%1." counted over
+    ''' the list's paragraphs), if it is in one, before its text.</summary>
+    Friend Shared Function Номер(d As DocumentFormat.OpenXml.Packaging.WordprocessingDocument, row As DocumentFormat.OpenXml.Wordprocessing.TableRow) As String
+        Dim p = row.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.Paragraph).First
+        Dim Список = Function(x As DocumentFormat.OpenXml.Wordprocessing.Paragraph) If(x.ParagraphProperties?.NumberingProperties?.NumberingId?.Val?.Value, 0)
+        If Список(p) = 0 Then Return p.InnerText
+        Dim n = d.MainDocumentPart.NumberingDefinitionsPart.Numbering
+        Dim a = n.Elements(Of DocumentFormat.OpenXml.Wordprocessing.NumberingInstance).First(Function(x) x.NumberID.Value = Список(p)).AbstractNumId.Val.Value
+        Dim level = n.Elements(Of DocumentFormat.OpenXml.Wordprocessing.AbstractNum).First(Function(x) x.AbstractNumberId.Value = a).Elements(Of DocumentFormat.OpenXml.Wordprocessing.Level).First
+        Dim place = d.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.Paragraph).Where(Function(x) Список(x) = Список(p)).ToList.IndexOf(p)
+        Return level.LevelText.Val.Value.Replace("%1", (place + 1).ToString) & p.InnerText
+    End Function
 End Class
