@@ -42,8 +42,8 @@ Partial Public Class Кабель_основная
         Obhandle2 = ObhandleKL
         Try
             ' With an empty handle, no zoom happens and Отметка.T0 keeps its earlier value. A
-            ' handle that no longer resolves is swallowed the same way, after the handle copy
-            ' above has already been overwritten.
+            ' handle that no longer resolves shows an error and ends the handler, after the
+            ' handle copy above has already been overwritten.
             If ObhandleKL <> "" Then
                 Dim attrs, propty, InsPt, objblk As Object
                 Dim mypoint, mypoint2 As Double()
@@ -71,6 +71,8 @@ Partial Public Class Кабель_основная
                 Activdoc.Application.ZoomWindow(mypoint, mypoint2)
             End If
         Catch ex As System.Exception
+            MsgBox("Блок не найден в чертеже!!!", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
         End Try
 
         ' The form is hidden before the pick so it does not cover the drawing. On success it stays
@@ -180,6 +182,8 @@ Partial Public Class Кабель_основная
                 Activdoc.Application.ZoomWindow(mypoint, mypoint2)
             End If
         Catch ex As System.Exception
+            MsgBox("Блок не найден в чертеже!!!", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
         End Try
 
         Me.Hide()
@@ -272,6 +276,8 @@ Partial Public Class Кабель_основная
                 Activdoc.Application.ZoomWindow(mypoint, mypoint2)
             End If
         Catch ex As System.Exception
+            MsgBox("Блок не найден в чертеже!!!", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
         End Try
 
         Me.Hide()
