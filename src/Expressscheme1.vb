@@ -276,13 +276,14 @@ Partial Public Class Экспресс_панель
                                     Dim s As String = VarNewText
                                     Try
                                         ' Strips "\W" formatting codes from attribute 1. Each code
-                                        ' ends at the first ";" anywhere in the text, or else at
-                                        ' the first "}". When that gives no valid range, Remove
-                                        ' throws and the catch keeps the text stripped so far.
+                                        ' ends at the first ";" after it, or else at the first "}"
+                                        ' after it. When neither follows, the loop stops and keeps
+                                        ' the text stripped so far.
                                         Do While VarNewText.Contains("\W")
                                             Dim ii As Integer = VarNewText.IndexOf("\W")
                                             Dim jj As Integer
-                                            If VarNewText.Contains(";") Then jj = VarNewText.IndexOf(";") Else jj = VarNewText.IndexOf("}")
+                                            If VarNewText.IndexOf(";", ii) >= 0 Then jj = VarNewText.IndexOf(";", ii) Else jj = VarNewText.IndexOf("}", ii)
+                                            If jj < ii Then Exit Do
                                             VarNewText = VarNewText.Remove(ii, jj - ii + 1)
                                         Loop
                                     Catch ex As Exception
