@@ -26,7 +26,8 @@ Partial Public Class Form1
                             ' Only one leading space is dropped, as left by "; " separators. The
                             ' name must then exactly equal catalog columns 1 and 2 joined by a
                             ' space.
-                            If str.Substring(0, 1) = " " Then str = str.Remove(0, 1)
+                            If str.StartsWith(" ") Then str = str.Remove(0, 1)
+                            If str = "" Then Continue For
                             If str.Contains("х(") Then
                                 Dim k As Integer = str.IndexOf("х(")
                                 ' For "3х(Clamp A)", k is 1, the name is "Clamp A" and the count
@@ -34,7 +35,7 @@ Partial Public Class Form1
                                 ' bracket. The marker must match the character in this literal,
                                 ' not a lookalike letter.
                                 exmpl(er, 0) = str.Remove(0, k).Replace("х(", "").Replace(")", "")
-                                exmpl(er, 1) = CInt(str.Substring(0, k))
+                                exmpl(er, 1) = If(IsNumeric(str.Substring(0, k)), CInt(str.Substring(0, k)), 0)
                                 exmpl(er, 2) = 1
                                 exmpl(er, 3) = 0
                             Else
@@ -174,11 +175,12 @@ Partial Public Class Form1
                     If separators.Length > 0 Then
                         For i As Integer = 0 To separators.Length - 1
                             str = separators(i)
-                            If str.Substring(0, 1) = " " Then str = str.Remove(0, 1)
+                            If str.StartsWith(" ") Then str = str.Remove(0, 1)
+                            If str = "" Then Continue For
                             If str.Contains("х(") Then
                                 Dim k As Integer = str.IndexOf("х(")
                                 exmpl(er, 0) = str.Remove(0, k).Replace("х(", "").Replace(")", "")
-                                exmpl(er, 1) = CInt(str.Substring(0, k))
+                                exmpl(er, 1) = If(IsNumeric(str.Substring(0, k)), CInt(str.Substring(0, k)), 0)
                                 exmpl(er, 2) = 1
                                 exmpl(er, 3) = 0
                             Else
