@@ -530,6 +530,8 @@ Partial Public Class Form1
                                                         Dim rgst As Double = razb - rg
                                                         Dim rgm As Double = Int(rgst * 60)
                                                         Dim rgsec As Double = Math.Round(((rgst * 60) - rgm) * 60)
+                                                        If rgsec >= 60 Then rgsec -= 60 : rgm += 1
+                                                        If rgm >= 60 Then rgm -= 60 : rg += 1
                                                         Освещение_ведомость.DataGridView3.Item(9, Освещение_ведомость.DataGridView3.RowCount - 1).Value = rg & "° " & rgm & "' " & rgsec & "ʺ"
                                                     End If
                                                 End If
