@@ -43,7 +43,7 @@ Partial Public Class Form1
               Dim DYNROT
               ' The same handle as last pass means the same block is still being dragged. Any
               ' other block is first recorded in the Else branch, with no neighbour moved.
-              If ObhandlePRI = irl.Handle Then
+              If ObhandlePRI = irl.Handle AndAlso irl.ObjectName = "AcDbBlockReference" AndAlso irl.EffectiveName = "Блок_Опора_Нилед" Then
                 Try
                   If progIDstr = "AutoCAD.Application" Then If AcadApp.GetAcadState.IsQuiescent = False Then GoTo 10
                   If progIDstr = "NanoCAD.Application" Then If AcadApp.GetState.IsQuiescent = False Then GoTo 10
@@ -142,8 +142,22 @@ Partial Public Class Form1
                                   End If
                                 Catch ex As Exception
                                 End Try
-                                DYNROT10(0).value = lm
-                                DYNROT10(1).value = ABB
+                                Dim lm0 = DYNROT10(0).value
+                                Dim ABB0 = DYNROT10(1).value
+                                Try
+                                  DYNROT10(0).value = lm
+                                  DYNROT10(1).value = ABB
+                                Catch ex As Exception
+                                  Try
+                                    irl1.Insertionpoint = pt
+                                    DYNROT10(0).value = lm0
+                                    DYNROT10(1).value = ABB0
+                                  Catch
+                                  End Try
+                                  irl1.Visible = True
+                                  irl1.Update()
+                                  Throw
+                                End Try
                                 Try
                                   If progIDstr = "NanoCAD.Application" Then
                                   Else
@@ -205,9 +219,11 @@ Partial Public Class Form1
                                 Exit For
                               End If
                             Else
-                              ' In AutoCAD the crossing window and layer filter alone pick the
-                              ' neighbour, with no check of its insertion point. The first other
-                              ' block found is taken.
+                              ' In AutoCAD the crossing window and layer filter find the candidates,
+                              ' and only a block that starts at the old end, to three decimals,
+                              ' counts as the neighbour. The first such block found is taken.
+                              Dim ptc As Double() = irl1.Insertionpoint
+                              If Format(TN2(0), "0.000") <> Format(ptc(0), "0.000") Or Format(TN2(1), "0.000") <> Format(ptc(1), "0.000") Then Continue For
                               irl1.Visible = False
                               Dim puntt1x(2) As Double
                               Dim puntt4rr(2) As Double
@@ -219,8 +235,22 @@ Partial Public Class Form1
                               Dim ABB As Double = Activdoc.Utility.AngleFromXAxis(puntt1, puntt4rr)
                               Dim lm As Double
                               lm = Math.Sqrt((puntt1(0) - puntt4rr(0)) * (puntt1(0) - puntt4rr(0)) + (puntt1(1) - puntt4rr(1)) * (puntt1(1) - puntt4rr(1)))
-                              DYNROT10(0).value = lm
-                              DYNROT10(1).value = ABB
+                              Dim lm0 = DYNROT10(0).value
+                              Dim ABB0 = DYNROT10(1).value
+                              Try
+                                DYNROT10(0).value = lm
+                                DYNROT10(1).value = ABB
+                              Catch ex As Exception
+                                Try
+                                  irl1.Insertionpoint = puntt1x
+                                  DYNROT10(0).value = lm0
+                                  DYNROT10(1).value = ABB0
+                                Catch
+                                End Try
+                                irl1.Visible = True
+                                irl1.Update()
+                                Throw
+                              End Try
                               Try
                                 Try
                                   VINOSKA(puntt1, puntt, DYNROT)
