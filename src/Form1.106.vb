@@ -246,6 +246,8 @@ MsgBoxStyle.SystemModal + MsgBoxStyle.Critical,
                                     ' 0.4567×60 = 27.402 gives 27', and 0.402×60 = 24.12 rounds to
                                     ' 24".
                                     Dim sec333 As Double = Math.Round((min222 * 60 - grad333) * 60)
+                                    If sec333 = 60 Then sec333 = 0 : grad333 += 1
+                                    If grad333 = 60 Then grad333 = 0 : grad222 += 1
                                     mass(o, 2) = grad222 & "° " & grad333 & "' " & sec333 & "ʺ"
                                 End If
                                 ' Straight distance between the two vertices to two decimals, so
@@ -273,6 +275,8 @@ MsgBoxStyle.SystemModal + MsgBoxStyle.Critical,
                                     Dim min222 As Double = gg222 - grad222
                                     Dim grad333 As Double = Int(min222 * 60)
                                     Dim sec333 As Double = Math.Round((min222 * 60 - grad333) * 60)
+                                    If sec333 = 60 Then sec333 = 0 : grad333 += 1
+                                    If grad333 = 60 Then grad333 = 0 : grad222 += 1
                                     mass(o, 2) = grad222 & "° " & grad333 & "' " & sec333 & "ʺ"
                                 End If
 
@@ -364,6 +368,8 @@ MsgBoxStyle.SystemModal + MsgBoxStyle.Critical,
                                     Dim min222 As Double = gg222 - grad222
                                     Dim grad333 As Double = Int(min222 * 60)
                                     Dim sec333 As Double = Math.Round((min222 * 60 - grad333) * 60)
+                                    If sec333 = 60 Then sec333 = 0 : grad333 += 1
+                                    If grad333 = 60 Then grad333 = 0 : grad222 += 1
                                     mass(o, 2) = grad222 & "° " & grad333 & "' " & sec333 & "ʺ"
                                 End If
 
@@ -390,6 +396,8 @@ MsgBoxStyle.SystemModal + MsgBoxStyle.Critical,
                                     Dim min222 As Double = gg222 - grad222
                                     Dim grad333 As Double = Int(min222 * 60)
                                     Dim sec333 As Double = Math.Round((min222 * 60 - grad333) * 60)
+                                    If sec333 = 60 Then sec333 = 0 : grad333 += 1
+                                    If grad333 = 60 Then grad333 = 0 : grad222 += 1
                                     mass(o, 2) = grad222 & "° " & grad333 & "' " & sec333 & "ʺ"
                                 End If
 
@@ -436,12 +444,12 @@ MsgBoxStyle.SystemModal + MsgBoxStyle.Critical,
 
         Catch ex As Exception
         End Try
+        Dim WordApp, WordDoc As New Object
+        Dim openss As Integer = 0
         Try
             AcadApp.Update
 
             Dim numword As New Object
-            Dim WordApp, WordDoc As New Object
-            Dim openss As Integer = 0
 
             Try
                 ' The template is looked for first in the folder held in put, then in Файлы under
@@ -551,6 +559,15 @@ MsgBoxStyle.SystemModal + MsgBoxStyle.Information,
                 GoTo metkaend
             End If
         Catch ex As Exception
+            MsgBox("Не удалось сформировать ведомость!!!" & vbCrLf & ex.Message,
+MsgBoxStyle.SystemModal + MsgBoxStyle.Critical,
+"Ошибка")
+            Try
+                WordDoc.Close(False)
+                WordApp.Visible = True
+                If openss = 1 Then WordApp.Quit()
+            Catch
+            End Try
         End Try
 
 
