@@ -100,7 +100,8 @@ Partial Public Class Form1
 
                        Activdoc.SaveAs(SaveFileDialog1.FileName)
                    Catch ex As Exception
-
+                       MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                       Exit Sub
                    End Try
                    MsgBox("Команда выполнена УСПЕШНО!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
 
