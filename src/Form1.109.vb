@@ -68,7 +68,7 @@ Partial Public Class Form1
             ToolStrip4.Visible = False
             ProgressBar1.Visible = True
             ProgressBar1.Minimum = 0
-            ProgressBar1.Maximum = acSSet.count - 1
+            ProgressBar1.Maximum = Math.Max(acSSet.count - 1, 0)
             ProgressBar1.Value = 0
             ProgressBar1.Step = 1
 
@@ -91,20 +91,21 @@ Partial Public Class Form1
                             Dim text1 As String = Attr(1).TextString
 
                             ' Any exception in this block leaves kol at 0, so the pole is still
-                            ' selected. For example, Remove throws when the text has no "\P".
+                            ' selected.
                             Try
                                 Try
-                                    ' Strips each run from "\W" to the first ";", or to "}" when
-                                    ' there is no ";". An exception ends the stripping and keeps
-                                    ' what is left.
+                                    ' Strips each run from "\W" to the next ";" after it, or to "}" when
+                                    ' there is no such ";". When neither follows, the stripping ends and
+                                    ' keeps what is left.
                                     While text1.Contains("\W") = True
                                         Dim i1 As Integer = text1.IndexOf("\W")
                                         Dim i2 As Integer
-                                        If text1.Contains(";") = True Then
-                                            i2 = text1.IndexOf(";")
+                                        If text1.IndexOf(";", i1) >= 0 Then
+                                            i2 = text1.IndexOf(";", i1)
                                         Else
-                                            i2 = text1.IndexOf("}")
+                                            i2 = text1.IndexOf("}", i1)
                                         End If
+                                        If i2 < 0 Then Exit While
                                         text1 = text1.Remove(i1, i2 - i1 + 1)
                                     End While
                                 Catch ex As Exception
@@ -133,11 +134,10 @@ Partial Public Class Form1
                                             Dim matchesVariable As MatchCollection = Regex.Matches(ss, "[0-9]+(\[0-9]+)?")
                                             Dim ArrayVariable() As String = (From M In matchesVariable Select CType(M, Match).Groups(0).Value).ToArray()
                                             ' Numbers found in the text are packed into one value
-                                            ' as first*100000 + second*1000 + third. With two
-                                            ' numbers it is first*100000 + second. For example,
-                                            ' "12 3 5" gives 1203005 and "10 5" gives 1000005.
+                                            ' as first*100000 + second*1000 + third. For example,
+                                            ' "12 3 5" gives 1203005 and "10 5" gives 1005000.
                                             If ArrayVariable.Length = 1 Then Oh1 = CDbl(ArrayVariable(0)) * 100000
-                                            If ArrayVariable.Length = 2 Then Oh1 = CDbl(ArrayVariable(0)) * 100000 + CDbl(ArrayVariable(1))
+                                            If ArrayVariable.Length = 2 Then Oh1 = CDbl(ArrayVariable(0)) * 100000 + CDbl(ArrayVariable(1)) * 1000
                                             If ArrayVariable.Length = 3 Then Oh1 = CDbl(ArrayVariable(0)) * 100000 + CDbl(ArrayVariable(1)) * 1000 + CDbl(ArrayVariable(2))
                                         End If
                                         ' До
@@ -150,7 +150,7 @@ Partial Public Class Form1
                                             Dim matchesVariable As MatchCollection = Regex.Matches(ss, "[0-9]+(\[0-9]+)?")
                                             Dim ArrayVariable() As String = (From M In matchesVariable Select CType(M, Match).Groups(0).Value).ToArray()
                                             If ArrayVariable.Length = 1 Then Oh2 = CDbl(ArrayVariable(0)) * 100000
-                                            If ArrayVariable.Length = 2 Then Oh2 = CDbl(ArrayVariable(0)) * 100000 + CDbl(ArrayVariable(1))
+                                            If ArrayVariable.Length = 2 Then Oh2 = CDbl(ArrayVariable(0)) * 100000 + CDbl(ArrayVariable(1)) * 1000
                                             If ArrayVariable.Length = 3 Then Oh2 = CDbl(ArrayVariable(0)) * 100000 + CDbl(ArrayVariable(1)) * 1000 + CDbl(ArrayVariable(2))
 
                                         End If
@@ -163,14 +163,15 @@ Partial Public Class Form1
                                     ' excluded once a range is set.
                                     Dim hei = -1
                                     If text1 <> "" Then
-                                        text1 = text1.Remove(text1.IndexOf("\P"), text1.Length - text1.IndexOf("\P")).Replace("{\L", "").Replace("}", "")
+                                        If text1.Contains("\P") Then text1 = text1.Remove(text1.IndexOf("\P"), text1.Length - text1.IndexOf("\P"))
+                                        text1 = text1.Replace("{\L", "").Replace("}", "")
                                         text1 = text1.Replace("%%U", "")
                                         Dim ss As String = text1
                                         Dim matchesVariable As MatchCollection = Regex.Matches(ss, "[0-9]+(\[0-9]+)?")
                                         ' Тут у нас набор из 1-3-х элементов, в зависимости от того сколько числовых групп найдено в строке ss
                                         Dim ArrayVariable() As String = (From M In matchesVariable Select CType(M, Match).Groups(0).Value).ToArray()
                                         If ArrayVariable.Length = 1 Then hei = CDbl(ArrayVariable(0)) * 100000
-                                        If ArrayVariable.Length = 2 Then hei = CDbl(ArrayVariable(0)) * 100000 + CDbl(ArrayVariable(1))
+                                        If ArrayVariable.Length = 2 Then hei = CDbl(ArrayVariable(0)) * 100000 + CDbl(ArrayVariable(1)) * 1000
                                         If ArrayVariable.Length = 3 Then hei = CDbl(ArrayVariable(0)) * 100000 + CDbl(ArrayVariable(1)) * 1000 + CDbl(ArrayVariable(2))
                                     End If
 
