@@ -32,7 +32,7 @@ Partial Public Class Form1
                             StartCell = DataGridView.Item(0, i)
                             ' The Commit context returns the text the cell shows, including an
                             ' edit that has not been committed yet.
-                            START = StartCell.GetEditedFormattedValue(0, DataGridViewDataErrorContexts.Commit)
+                            START = StartCell.GetEditedFormattedValue(i, DataGridViewDataErrorContexts.Commit)
                             Try
                                 For vu As Integer = 0 To Первоначальная_База.DataGridView5.Rows.Count - 1
                                     ' A catalogue row matches when column 1, a space and column 2
