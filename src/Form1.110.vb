@@ -63,7 +63,7 @@ Partial Public Class Form1
             ToolStrip4.Visible = False
             ProgressBar1.Visible = True
             ProgressBar1.Minimum = 0
-            ProgressBar1.Maximum = newSelection.count - 1
+            If newSelection.count > 0 Then ProgressBar1.Maximum = newSelection.count - 1 Else ProgressBar1.Maximum = 0
             ProgressBar1.Value = 0
             ProgressBar1.Step = 1
 
@@ -98,7 +98,8 @@ Partial Public Class Form1
                                     While d.Contains("\W")
                                         Dim a1 = d.IndexOf("\W")
                                         Dim b1 As Integer
-                                        If d.Contains(";") Then b1 = d.IndexOf(";") Else b1 = d.IndexOf("}")
+                                        If d.IndexOf(";", a1) >= 0 Then b1 = d.IndexOf(";", a1) Else b1 = d.IndexOf("}", a1)
+                                        If b1 < a1 Then Exit While
                                         d = d.Remove(a1, b1 - a1 + 1)
                                     End While
                                 Catch ex As Exception
@@ -123,14 +124,14 @@ Partial Public Class Form1
                                         Else
                                             fr = ToolStripTextBox5.Text
                                             ' Each digit run is one part. One part gives n*100000,
-                                            ' two give a*100000+b, and three give
-                                            ' a*100000+b*1000+c. For example, "12/3" gives 1200003
+                                            ' two give a*100000+b*1000, and three give
+                                            ' a*100000+b*1000+c. For example, "12/3" gives 1203000
                                             ' and "12/3/4" gives 1203004. A first part of 21475 or
                                             ' more overflows Integer, and the catch then keeps the
                                             ' bound's earlier value.
                                             Dim query = (From M As Match In Regex.Matches(fr, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value).ToArray
                                             If query.Length = 1 Then from = query(0) * 100000
-                                            If query.Length = 2 Then from = query(0) * 100000 + query(1)
+                                            If query.Length = 2 Then from = query(0) * 100000 + query(1) * 1000
                                             If query.Length = 3 Then from = query(0) * 100000 + query(1) * 1000 + query(2)
                                         End If
 
@@ -142,7 +143,7 @@ Partial Public Class Form1
                                             fr = ToolStripTextBox6.Text
                                             Dim query = (From M As Match In Regex.Matches(fr, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value).ToArray
                                             If query.Length = 1 Then too = query(0) * 100000
-                                            If query.Length = 2 Then too = query(0) * 100000 + query(1)
+                                            If query.Length = 2 Then too = query(0) * 100000 + query(1) * 1000
                                             If query.Length = 3 Then too = query(0) * 100000 + query(1) * 1000 + query(2)
                                         End If
 
@@ -156,11 +157,12 @@ Partial Public Class Form1
                                     If d <> "" Then
                                         ' The pole number is the text before "\P", with the
                                         ' underline codes removed.
-                                        d = d.Remove(d.IndexOf("\P"), d.Length - d.IndexOf("\P")).Replace("{\L", "").Replace("}", "")
+                                        If d.IndexOf("\P") >= 0 Then d = d.Remove(d.IndexOf("\P"), d.Length - d.IndexOf("\P"))
+                                        d = d.Replace("{\L", "").Replace("}", "")
                                         d = d.Replace("%%U", "")
                                         Dim query1 = (From M As Match In Regex.Matches(d, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value).ToArray
                                         If query1.Length = 1 Then from1 = query1(0) * 100000
-                                        If query1.Length = 2 Then from1 = query1(0) * 100000 + query1(1)
+                                        If query1.Length = 2 Then from1 = query1(0) * 100000 + query1(1) * 1000
                                         If query1.Length = 3 Then from1 = query1(0) * 100000 + query1(1) * 1000 + query1(2)
                                     End If
                                     If from <= from1 And from1 <= too Then
