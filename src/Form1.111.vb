@@ -68,7 +68,7 @@ Partial Public Class Form1
             ProgressBar1.Minimum = 0
             ' PerformStep runs once per entity, so Value climbs to Maximum and is never pushed
             ' past it.
-            ProgressBar1.Maximum = SelectionSet.count - 1
+            ProgressBar1.Maximum = Math.Max(0, SelectionSet.count - 1)
             ProgressBar1.Value = 0
             ProgressBar1.Step = 1
             For Each iEntity In SelectionSet
@@ -94,17 +94,18 @@ Partial Public Class Form1
                             Try
                                 Try
 
-                                    ' Strips each \W width code up to the first ";" in the string,
-                                    ' or the first "}" if there is none. If neither exists, Remove
-                                    ' throws and stripping stops with what is left.
+                                    ' Strips each \W width code up to the next ";" after it, or
+                                    ' the next "}" if there is none. If neither exists, stripping
+                                    ' stops with what is left.
                                     While (str1.Contains("\W"))
                                         Dim k123 = str1.IndexOf("\W")
                                         Dim h123 As Integer
-                                        If str1.Contains(";") Then
-                                            h123 = str1.IndexOf(";")
+                                        If str1.IndexOf(";", k123) >= 0 Then
+                                            h123 = str1.IndexOf(";", k123)
                                         Else
-                                            h123 = str1.IndexOf("}")
+                                            h123 = str1.IndexOf("}", k123)
                                         End If
+                                        If h123 < 0 Then Exit While
                                         str1 = str1.Remove(k123, h123 - k123 + 1)
 
                                     End While
@@ -129,13 +130,13 @@ Partial Public Class Form1
                                             ' Every run of digits is one match. Up to three
                                             ' numbers are packed into one integer, e.g. "12.3.5"
                                             ' gives 12*100000 + 3*1000 + 5 = 1203005, and "12.3"
-                                            ' gives 1200003.
+                                            ' gives 1203000.
                                             Dim d = From M As Match In Regex.Matches(StringFreq, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value
 
                                             Dim arr() As String = d.ToArray()
 
                                             If arr.Length = 1 Then f1 = CDbl(arr(0)) * 100000
-                                            If arr.Length = 2 Then f1 = CDbl(arr(0)) * 100000 + CDbl(arr(1))
+                                            If arr.Length = 2 Then f1 = CDbl(arr(0)) * 100000 + CDbl(arr(1)) * 1000
                                             If arr.Length = 3 Then f1 = CDbl(arr(0)) * 100000 + CDbl(arr(1)) * 1000 + CDbl(arr(2))
 
                                         End If
@@ -151,7 +152,7 @@ Partial Public Class Form1
                                             Dim arr() As String = d.ToArray()
 
                                             If arr.Length = 1 Then f2 = CDbl(arr(0)) * 100000
-                                            If arr.Length = 2 Then f2 = CDbl(arr(0)) * 100000 + CDbl(arr(1))
+                                            If arr.Length = 2 Then f2 = CDbl(arr(0)) * 100000 + CDbl(arr(1)) * 1000
                                             If arr.Length = 3 Then f2 = CDbl(arr(0)) * 100000 + CDbl(arr(1)) * 1000 + CDbl(arr(2))
                                         End If
                                     Catch ex As Exception
@@ -165,14 +166,15 @@ Partial Public Class Form1
                                     If str1 <> "" Then
                                         ' Keeps only the text before the first \P paragraph break
                                         ' and removes underline codes before reading the number.
-                                        str1 = str1.Remove(str1.IndexOf("\P"), str1.Length - str1.IndexOf("\P")).Replace("{\L", "").Replace("}", "")
+                                        If str1.Contains("\P") Then str1 = str1.Remove(str1.IndexOf("\P"), str1.Length - str1.IndexOf("\P"))
+                                        str1 = str1.Replace("{\L", "").Replace("}", "")
                                         str1 = str1.Replace("%%U", "")
 
                                         Dim StringFreq As String = str1
                                         Dim d = From M As Match In Regex.Matches(StringFreq, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value
                                         Dim arr() As String = d.ToArray()
                                         If arr.Length = 1 Then f3 = CDbl(arr(0)) * 100000
-                                        If arr.Length = 2 Then f3 = CDbl(arr(0)) * 100000 + CDbl(arr(1))
+                                        If arr.Length = 2 Then f3 = CDbl(arr(0)) * 100000 + CDbl(arr(1)) * 1000
                                         If arr.Length = 3 Then f3 = CDbl(arr(0)) * 100000 + CDbl(arr(1)) * 1000 + CDbl(arr(2))
                                     End If
 
