@@ -461,18 +461,19 @@ Partial Public Class Редактор
                                 Dim ИЗМЕН = TextAtr
                                 Try
                                     ' Each \W width code is cut up to its ';' terminator, or up to
-                                    ' '}' when the text has no ';'. For example, "\W0.8;ОП12"
+                                    ' '}' when no ';' follows it. For example, "\W0.8;ОП12"
                                     ' becomes "ОП12". If a cut fails, the text is kept as stripped
                                     ' so far.
                                     While TextAtr.Contains("\W")
                                         Dim indexnach As Integer = TextAtr.IndexOf("\W")
                                         Dim indexcon As Integer
-                                        If TextAtr.Contains(";") Then
-                                            indexcon = TextAtr.IndexOf(";")
+                                        If TextAtr.IndexOf(";", indexnach) >= 0 Then
+                                            indexcon = TextAtr.IndexOf(";", indexnach)
                                         Else
-                                            indexcon = TextAtr.IndexOf("}")
+                                            indexcon = TextAtr.IndexOf("}", indexnach)
                                         End If
 
+                                        If indexcon < 0 Then Exit While
                                         TextAtr = TextAtr.Remove(indexnach, indexcon - indexnach + 1)
 
                                     End While
