@@ -365,7 +365,7 @@ Partial Public Class Чужая_трасса
                             ugol = CDbl(a)
 
                             If ugol1 <> 1000 Then
-                                If DataGridView1.Item(1, I).Tag = "" Then
+                                If DataGridView1.Item(1, I - 1).Tag = "" Then
 
                                     ' This test is true when the turn from the previous span
                                     ' direction ugol1 to the current direction ugol does not cross
@@ -397,15 +397,15 @@ Partial Public Class Чужая_трасса
                                         ' Class 2 covers turns from the row 1 limit up to the row
                                         ' 2 limit. These three tests differ only in the accepted
                                         ' MassivOpor(2, 3) value ("1", "2" or "3").
-                                        If Math.Abs(ugol - ugol1) / Math.PI * 180 > Form1.MassivOpor(1, 5) And
+                                        If Math.Abs(ugol - ugol1) / Math.PI * 180 > PredelOpor1() And
                                     Math.Abs(ugol - ugol1) / Math.PI * 180 <= Form1.MassivOpor(2, 5) And Form1.MassivOpor(2, 3) = "2" Then
                                             nomerop(I - 1) = 2
                                         End If
-                                        If Math.Abs(ugol - ugol1) / Math.PI * 180 > Form1.MassivOpor(1, 5) And
+                                        If Math.Abs(ugol - ugol1) / Math.PI * 180 > PredelOpor1() And
                                     Math.Abs(ugol - ugol1) / Math.PI * 180 <= Form1.MassivOpor(2, 5) And Form1.MassivOpor(2, 3) = "1" Then
                                             nomerop(I - 1) = 2
                                         End If
-                                        If Math.Abs(ugol - ugol1) / Math.PI * 180 > Form1.MassivOpor(1, 5) And
+                                        If Math.Abs(ugol - ugol1) / Math.PI * 180 > PredelOpor1() And
                                     Math.Abs(ugol - ugol1) / Math.PI * 180 <= Form1.MassivOpor(2, 5) And Form1.MassivOpor(2, 3) = "3" Then
                                             nomerop(I - 1) = 2
                                         End If
@@ -429,18 +429,18 @@ Partial Public Class Чужая_трасса
                                         End If
 
                                         If Math.Abs(2 * Math.PI + ugol - ugol1) / Math.PI * 180 > Form1.MassivOpor(0, 5) And
-                                    Math.Abs(2 * Math.PI + ugol - ugol1) / Math.PI * 180 <= Form1.MassivOpor(1, 5) And Form1.MassivOpor(1, 5) <> "-1" Then
+                                    Math.Abs(2 * Math.PI + ugol - ugol1) / Math.PI * 180 <= PredelOpor1() And Form1.MassivOpor(1, 5) <> "-1" Then
                                             nomerop(I - 1) = 1
                                         End If
-                                        If Math.Abs(2 * Math.PI + ugol - ugol1) / Math.PI * 180 > Form1.MassivOpor(1, 5) And
+                                        If Math.Abs(2 * Math.PI + ugol - ugol1) / Math.PI * 180 > PredelOpor1() And
                                     Math.Abs(2 * Math.PI + ugol - ugol1) / Math.PI * 180 <= Form1.MassivOpor(2, 5) And Form1.MassivOpor(2, 3) = "2" Then
                                             nomerop(I - 1) = 2
                                         End If
-                                        If Math.Abs(2 * Math.PI + ugol - ugol1) / Math.PI * 180 > Form1.MassivOpor(1, 5) And
+                                        If Math.Abs(2 * Math.PI + ugol - ugol1) / Math.PI * 180 > PredelOpor1() And
                                     Math.Abs(2 * Math.PI + ugol - ugol1) / Math.PI * 180 <= Form1.MassivOpor(2, 5) And Form1.MassivOpor(2, 3) = "1" Then
                                             nomerop(I - 1) = 2
                                         End If
-                                        If Math.Abs(2 * Math.PI + ugol - ugol1) / Math.PI * 180 > Form1.MassivOpor(1, 5) And
+                                        If Math.Abs(2 * Math.PI + ugol - ugol1) / Math.PI * 180 > PredelOpor1() And
                                     Math.Abs(2 * Math.PI + ugol - ugol1) / Math.PI * 180 <= Form1.MassivOpor(2, 5) And Form1.MassivOpor(2, 3) = "3" Then
                                             nomerop(I - 1) = 2
                                         End If
@@ -459,18 +459,18 @@ Partial Public Class Чужая_трасса
                                         End If
 
                                         If Math.Abs((2 * Math.PI) - ugol + ugol1) / Math.PI * 180 > Form1.MassivOpor(0, 5) And
-                                    Math.Abs((2 * Math.PI) - ugol + ugol1) / Math.PI * 180 <= Form1.MassivOpor(1, 5) And Form1.MassivOpor(1, 5) <> "-1" Then
+                                    Math.Abs((2 * Math.PI) - ugol + ugol1) / Math.PI * 180 <= PredelOpor1() And Form1.MassivOpor(1, 5) <> "-1" Then
                                             nomerop(I - 1) = 1
                                         End If
-                                        If Math.Abs((2 * Math.PI) - ugol + ugol1) / Math.PI * 180 > Form1.MassivOpor(1, 5) And
+                                        If Math.Abs((2 * Math.PI) - ugol + ugol1) / Math.PI * 180 > PredelOpor1() And
                                     Math.Abs((2 * Math.PI) - ugol + ugol1) / Math.PI * 180 <= Form1.MassivOpor(2, 5) And Form1.MassivOpor(2, 3) = "2" Then
                                             nomerop(I - 1) = 2
                                         End If
-                                        If Math.Abs((2 * Math.PI) - ugol + ugol1) / Math.PI * 180 > Form1.MassivOpor(1, 5) And
+                                        If Math.Abs((2 * Math.PI) - ugol + ugol1) / Math.PI * 180 > PredelOpor1() And
                                     Math.Abs((2 * Math.PI) - ugol + ugol1) / Math.PI * 180 <= Form1.MassivOpor(2, 5) And Form1.MassivOpor(2, 3) = "1" Then
                                             nomerop(I - 1) = 2
                                         End If
-                                        If Math.Abs((2 * Math.PI) - ugol + ugol1) / Math.PI * 180 > Form1.MassivOpor(1, 5) And
+                                        If Math.Abs((2 * Math.PI) - ugol + ugol1) / Math.PI * 180 > PredelOpor1() And
                                     Math.Abs((2 * Math.PI) - ugol + ugol1) / Math.PI * 180 <= Form1.MassivOpor(2, 5) And Form1.MassivOpor(2, 3) = "3" Then
                                             nomerop(I - 1) = 2
                                         End If
@@ -581,6 +581,7 @@ Partial Public Class Чужая_трасса
 
 
             Dim dsr(200, 27) As String
+            Dim otmeneno As Boolean = False
 
             Form1.Activdoc = Activdoc
 
@@ -610,6 +611,7 @@ Partial Public Class Чужая_трасса
                             F12.Show()
                         Catch
                         End Try
+                        otmeneno = True
                         Exit For
                     End If
                 Catch
@@ -626,6 +628,7 @@ Partial Public Class Чужая_трасса
                     ' the final span. For example, TN2 = (0,0) and TK2 = (30,40) give dlin = 50
                     ' and TT2 = (30·60/50, 40·60/50) = (36,48).
                     Dim dlin As Double = Math.Sqrt((TN2(0) - TK2(0)) * (TN2(0) - TK2(0)) + (TN2(1) - TK2(1)) * (TN2(1) - TK2(1)))
+                    TT2 = New Double(2) {}
 
                     TT2(0) = TN2(0) + (TK2(0) - TN2(0)) * (dlin + 10) / dlin
                     TT2(1) = TN2(1) + (TK2(1) - TN2(1)) * (dlin + 10) / dlin
@@ -751,7 +754,7 @@ Partial Public Class Чужая_трасса
             End Try
 
             Form4.Close()
-            MsgBox("Команда выполнена УСПЕШНО!!!", vbOKOnly + vbInformation + vbSystemModal, "Сообщение")
+            If Not otmeneno Then MsgBox("Команда выполнена УСПЕШНО!!!", vbOKOnly + vbInformation + vbSystemModal, "Сообщение")
         Catch ex As Exception
             MsgBox("Ошибка " & vbCr & ex.Message, 48 + vbApplicationModal)
 
@@ -792,6 +795,11 @@ Partial Public Class Чужая_трасса
         Me.Show()
 
     End Sub
+
+    Private Function PredelOpor1() As Double
+        If Form1.MassivOpor(1, 5) = "" Then Return CDbl(Form1.MassivOpor(0, 5))
+        Return CDbl(Form1.MassivOpor(1, 5))
+    End Function
 
 
 End Class
