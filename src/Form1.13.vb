@@ -50,6 +50,7 @@ Partial Public Class Form1
                 End If
             End If
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
