@@ -10,6 +10,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Sub FunDLINA2023(ByRef vardynamicblockpropertiesBlPAM As Object, ByRef varAttributesBlPAM As Object)
+        Dim varOld As Double() = Nothing
         Try
             Dim varparam38 As Integer = vardynamicblockpropertiesBlPAM.Item(38).value
             Dim param36 As Double = vardynamicblockpropertiesBlPAM.Item(36).value
@@ -17,6 +18,7 @@ Partial Public Class Form1
             Dim paramPoint As Double() = New Double(2) {}
             paramPoint(0) = vardynamicblockpropertiesBlPAM.Item(32).value
             paramPoint(1) = vardynamicblockpropertiesBlPAM.Item(33).value
+            varOld = New Double() {param36, paramPoint(0), paramPoint(1)}
             Dim varPoint As Double() = New Double(2) {}
             If varparam38 = 1 Then
                 ' varPoint is the leader end opposite the anchor, half the current length (item
@@ -70,6 +72,15 @@ Partial Public Class Form1
                 End If
             End If
         Catch ex As System.Exception
+            ' Put the length and the anchor back as they were, so the block stays consistent.
+            If varOld IsNot Nothing Then
+                Try
+                    vardynamicblockpropertiesBlPAM.Item(36).value = varOld(0)
+                    vardynamicblockpropertiesBlPAM.Item(32).value = varOld(1)
+                    vardynamicblockpropertiesBlPAM.Item(33).value = varOld(2)
+                Catch
+                End Try
+            End If
         End Try
     End Sub
 End Class
