@@ -8,8 +8,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Inserts the pole block at T2, fills labels, sizes, layer and colour, picks the drawing
-    ''' variant, and records row Z of masBLOCK2023. Any exception reaching the outer Catch ends the
-    ''' method silently, leaving the rest of row Z unwritten.
+    ''' variant, and records row Z of masBLOCK2023. Any exception reaching the outer Catch is passed
+    ''' on to the caller, leaving the rest of row Z unwritten.
     ''' </summary>
     Public Sub VSTAVKABLock2023(Activdoc As Object, ByRef T1() As Double, ByRef T2() As Double, ByRef Block As Object, ByRef varAttributesBl As Object, ByRef vardynamicblockpropertiesBl As Object, ByRef opora As String, ByRef Z As Integer)
         Try
@@ -816,7 +816,7 @@ Partial Public Class Form1
             End If
 
         Catch
-
+            Throw
         End Try
 
     End Sub
