@@ -193,8 +193,8 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' An exception in InitializeComponent is swallowed, so the form can open with only the
-    ''' controls created before the failure.
+    ''' An exception in InitializeComponent is passed on to the caller, so the form never opens
+    ''' with only the controls created before the failure.
     ''' </summary>
     Sub New()
 
@@ -205,6 +205,7 @@ Partial Public Class Form1
 
             Dim mf As IMessageFilter = Nothing
         Catch ex As Exception
+            Throw
 
         End Try
 
