@@ -807,12 +807,12 @@ Partial Public Class Form1
 
                                     End Try
 
-                                    SOHRAN2023(blockAP, vA)
-
 
                                 Catch ex As Exception
 
                                 End Try
+
+                                SOHRAN2023(blockAP, vA)
 
 
                                 Gold = uA
@@ -924,12 +924,11 @@ Partial Public Class Form1
                             End Try
 
 
-                            SOHRAN2023(blockAP, vA)
-
                         Catch ex As Exception
 
                         End Try
 
+                        SOHRAN2023(blockAP, vA)
 
                     Else
 
@@ -948,7 +947,7 @@ Partial Public Class Form1
                 Gold = uA
                 Gold37 = Gold
                 If Gold37 + Math.PI >= 2 * Math.PI Then
-                    Gold37 = 2 * Math.PI - Gold37
+                    Gold37 = Gold37 - Math.PI
                 Else
                     Gold37 += Math.PI
                 End If
