@@ -182,6 +182,8 @@ Metka1:
                                                 Next
                                             Catch ex As Exception
                                             End Try
+                                        Else
+                                            kolprov2 += 1
                                         End If
                                     Else
 
@@ -194,7 +196,7 @@ Metka1:
                             ' adds one name*share*шт. triple. With quantity 6, three types and
                             ' kolprov2 = 1, each share is 6/2 = 3. A share that does not divide
                             ' evenly is written as a decimal.
-                            Dim koli As Integer = 0
+                            Dim koli As Double = 0
                             Dim ZN As String = ""
                             For ii = 0 To spprov.Length - 1
                                 Dim ChekProvNew As String = spprov(ii)
@@ -309,10 +311,10 @@ Metka1:
                                         If q <> w Then
                                             If RAZ2(q * 3) = RAZ2(w * 3) And RAZ2(w * 3) <> "-0" Then
                                                 If RAZ2(q * 3 + 2) = "шт." Then
-                                                    ' Quantities in шт. are summed with CInt, so decimal
-                                                    ' shares become whole numbers here. Other units are
+                                                    ' Quantities in шт. are summed as decimals and the sum is
+                                                    ' rounded with CInt, so it becomes a whole number. Other units are
                                                     ' summed as decimals and formatted "0.00".
-                                                    RAZ2(q * 3 + 1) = CInt(RAZ2(q * 3 + 1)) + CInt(RAZ2(w * 3 + 1))
+                                                    RAZ2(q * 3 + 1) = CInt(CDbl(RAZ2(q * 3 + 1)) + CDbl(RAZ2(w * 3 + 1)))
                                                 Else
                                                     RAZ2(q * 3 + 1) = Format(CDbl(RAZ2(q * 3 + 1)) + CDbl(RAZ2(w * 3 + 1)), "0.00")
                                                 End If
