@@ -65,12 +65,16 @@ Partial Public Class Form1
                         ' The photo path is База_данных.put followed by the name in column 11.
                         ' FOTO becomes 1 only when that file exists and loads; otherwise the
                         ' built-in placeholder is shown and FOTO stays 0.
+                        Dim OldImage As Image = Инфо.PictureBox1.Image
                         If System.IO.File.Exists(База_данных.put + Первоначальная_База.DataGridView2.Item(11, I).Value) Then
-                            Инфо.PictureBox1.Image = Bitmap.FromFile(База_данных.put + Первоначальная_База.DataGridView2.Item(11, I).Value)
+                            Using FileImage As Image = Bitmap.FromFile(База_данных.put + Первоначальная_База.DataGridView2.Item(11, I).Value)
+                                Инфо.PictureBox1.Image = New Bitmap(FileImage)
+                            End Using
                             Инфо.FOTO = 1
                         Else
                             Инфо.PictureBox1.Image = My.Resources.Resources.photo
                         End If
+                        If OldImage IsNot Nothing Then OldImage.Dispose()
 
                     Catch ex As Exception
                     End Try
@@ -107,8 +111,7 @@ Partial Public Class Form1
                         Инфо.DataGridView2.Rows(DISTANCE).Cells(0).Value = "Расшифровка наименования СТО"
                         ' Column 18 holds "name^decoding". An empty string blanks rows 9 and
                         ' DISTANCE, and DBNull leaves them as the freshly created empty rows. A
-                        ' value without "^" has no MASSIMA(1), which ends the fill-in through the
-                        ' Catch above.
+                        ' value without "^" fills row 9 only.
                         If Not Первоначальная_База.DataGridView2.Item(18, I).Value Is DBNull.Value Then
                             If Первоначальная_База.DataGridView2.Item(18, I).Value = "" Then
                                 Инфо.DataGridView2.Rows(9).Cells(1).Value = ""
@@ -118,7 +121,7 @@ Partial Public Class Form1
                                 Dim MASSIMA() As String
                                 MASSIMA = Первоначальная_База.DataGridView2.Item(18, I).Value.Split("^")
                                 Инфо.DataGridView2.Rows(9).Cells(1).Value = MASSIMA(0)
-                                Инфо.DataGridView2.Rows(DISTANCE).Cells(1).Value = MASSIMA(1)
+                                If MASSIMA.Length > 1 Then Инфо.DataGridView2.Rows(DISTANCE).Cells(1).Value = MASSIMA(1)
                             End If
 
                         End If
@@ -132,6 +135,7 @@ Partial Public Class Form1
                         ' either a bare name, taken as one "шт.", or "name*qty*unit". For
                         ' "Болт*2*шт.^Гайка" the kit grid gets Болт 2 шт. and Гайка 1 шт. Items
                         ' that split into two parts, or four or more, are skipped.
+                        Инфо.DataGridView3.RowCount = 0
                         If Not Первоначальная_База.DataGridView2.Item(20, I).Value Is DBNull.Value Then
                             If Первоначальная_База.DataGridView2.Item(20, I).Value <> "" Then
                                 Инфо.GroupBox1.Visible = True
