@@ -49,7 +49,7 @@ Partial Public Class Form1
                         Dim КолРазмер As Double = vardynamicblockpropertiesBlPAM(0).value / MASHTAB
                         Dim К As Integer = CInt(Fix(КолРазмер))
                         Dim dd As Double = КолРазмер - К
-                        If dd >= 0.1 Then
+                        If Math.Round(dd, 9) >= 0.1 Then
                             К = К + 1
                         End If
                         ' Unnumbered mode 4 prints a bare integer, while numbered mode 4 uses
@@ -84,7 +84,7 @@ Partial Public Class Form1
                         Dim КолРазмер As Double = vardynamicblockpropertiesBlPAM(0).value / MASHTAB
                         Dim К As Integer = CInt(Fix(КолРазмер))
                         Dim dd As Double = КолРазмер - К
-                        If dd >= 0.1 Then
+                        If Math.Round(dd, 9) >= 0.1 Then
                             К = К + 1
                         End If
                         varAttributesBlPAM(5).TextString = "L" & Nomer & "= " & Format(К, "0.00").Replace(",", ".") & " м"
@@ -129,7 +129,7 @@ Partial Public Class Form1
                         Dim КолРазмер As Double = vardynamicblockpropertiesBlPAM(0).value / MASHTAB
                         Dim К As Integer = CInt(Fix(КолРазмер))
                         Dim dd As Double = КолРазмер - К
-                        If dd >= 0.1 Then
+                        If Math.Round(dd, 9) >= 0.1 Then
                             К = К + 1
                         End If
                         varAttributesBlPAM(5).TextString = АТ.Substring(0, индекс + 1) & " " & К & " м"
@@ -147,7 +147,7 @@ Partial Public Class Form1
                             Dim КолРазмер As Double = vardynamicblockpropertiesBlPAM(0).value / MASHTAB
                             Dim К As Integer = CInt(Fix(КолРазмер))
                             Dim dd As Double = КолРазмер - К
-                            If dd >= 0.1 Then
+                            If Math.Round(dd, 9) >= 0.1 Then
                                 К = К + 1
                             End If
                             varAttributesBlPAM(5).TextString = "L" & Nomer & "= " & Format(К, "0.00").Replace(",", ".") & " м"
@@ -163,7 +163,7 @@ Partial Public Class Form1
                             Dim КолРазмер As Double = vardynamicblockpropertiesBlPAM(0).value / MASHTAB
                             Dim К As Integer = CInt(Fix(КолРазмер))
                             Dim dd As Double = КолРазмер - К
-                            If dd >= 0.1 Then
+                            If Math.Round(dd, 9) >= 0.1 Then
                                 К = К + 1
                             End If
                             varAttributesBlPAM(5).TextString = "L= " & Format(К, "0.00").Replace(",", ".") & " м"
