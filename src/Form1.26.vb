@@ -134,7 +134,7 @@ Partial Public Class Form1
                         kolvoprovod = DataGridView2.Rows(0).Cells(1).Value
                     Else
                         ' "*"-separated wire types, one per row. Missing rows are added as copies
-                        ' of row 0, and rows beyond the stored count are not removed here.
+                        ' of row 0, and rows beyond the stored count are removed.
                         Dim Massiv0 As String() = Massiv(4).Split("*")
                         For y As Integer = 0 To Massiv0.Length - 1
                             If y <> 0 Then
@@ -152,6 +152,10 @@ Partial Public Class Form1
 
                             If ComboBox111.Items.Contains(Massiv0(y)) Then DataGridView2.Rows(y).Cells(0).Value = Massiv0(y)
                         Next
+                        Do While DataGridView2.RowCount > Massiv0.Length
+                            DataGridView2.Rows.RemoveAt(DataGridView2.RowCount - 1)
+                            TabControl3.TabPages(0).Text = "Провод/Кабель" & " (" & DataGridView2.Rows.Count & " шт.)"
+                        Loop
                     End If
 
                     DataGridView2.ClearSelection()
@@ -364,22 +368,29 @@ Partial Public Class Form1
                                             Dim KolNorObor0 As String() = Первоначальная_База.DataGridView3.Item(5, rowBase0).Value.ToString.Split("^")
 
                                             If svobodniprovodniki = 0 Then
-                                                ' Unlike the branch below, this one has no fallback
-                                                ' to element 0. An index that is out of range or not
-                                                ' numeric throws to the catch around field 6, so
-                                                ' later supports are not stored and PRODOLZHIT is
-                                                ' not set.
-                                                Dim MasssivMark300 As String() = MarNorObor0(MassivO0(2)).Split("*")
-                                                ' A mark element must hold "mark*maker". Fewer than
-                                                ' two parts throws.
-                                                marcaOPOR = MasssivMark300(0)
-                                                zavodOPOR = MasssivMark300(1)
-                                                ' Columns 24 to 26 start as copies of column 6, in
-                                                ' the form "mark*quantity*шт.[*norm]".
-                                                MassivOpor(rowmatpol, 6) = MarNorObor0(MassivO0(2)) & "*" & "0" & "*" & "шт."
-                                                MassivOpor(rowmatpol, 24) = MassivOpor(rowmatpol, 6)
-                                                MassivOpor(rowmatpol, 25) = MassivOpor(rowmatpol, 6)
-                                                MassivOpor(rowmatpol, 26) = MassivOpor(rowmatpol, 6)
+                                                ' Like the branch below, an index that is out of
+                                                ' range or not numeric falls back to element 0.
+                                                Try
+                                                    Dim MasssivMark300 As String() = MarNorObor0(MassivO0(2)).Split("*")
+                                                    ' A mark element must hold "mark*maker". Fewer than
+                                                    ' two parts throws.
+                                                    marcaOPOR = MasssivMark300(0)
+                                                    zavodOPOR = MasssivMark300(1)
+                                                    ' Columns 24 to 26 start as copies of column 6, in
+                                                    ' the form "mark*quantity*шт.[*norm]".
+                                                    MassivOpor(rowmatpol, 6) = MarNorObor0(MassivO0(2)) & "*" & "0" & "*" & "шт."
+                                                    MassivOpor(rowmatpol, 24) = MassivOpor(rowmatpol, 6)
+                                                    MassivOpor(rowmatpol, 25) = MassivOpor(rowmatpol, 6)
+                                                    MassivOpor(rowmatpol, 26) = MassivOpor(rowmatpol, 6)
+                                                Catch ex As Exception
+                                                    Dim MasssivMark300 As String() = MarNorObor0(0).Split("*")
+                                                    marcaOPOR = MasssivMark300(0)
+                                                    zavodOPOR = MasssivMark300(1)
+                                                    MassivOpor(rowmatpol, 6) = MarNorObor0(0) & "*" & "0" & "*" & "шт."
+                                                    MassivOpor(rowmatpol, 24) = MassivOpor(rowmatpol, 6)
+                                                    MassivOpor(rowmatpol, 25) = MassivOpor(rowmatpol, 6)
+                                                    MassivOpor(rowmatpol, 26) = MassivOpor(rowmatpol, 6)
+                                                End Try
                                             Else
                                                 Try
                                                     Dim MasssivMark300 As String() = MarNorObor0(MassivO0(2)).Split("*")
@@ -597,6 +608,13 @@ Partial Public Class Form1
                         ' PRODOLZHIT is set only when a support list exists and every support was
                         ' processed without an exception.
                         PRODOLZHIT = 1
+                    Else
+                        МаркаОпоры.Items.Clear()
+                        For vv As Integer = 0 To 200
+                            For yy As Integer = 0 To 27
+                                MassivOpor(vv, yy) = ""
+                            Next
+                        Next
                     End If
                 Catch ex As Exception
                 End Try
