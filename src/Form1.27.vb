@@ -307,6 +307,10 @@ Partial Public Class Form1
                                     combo5 = DataGridView2.Item(0, iL)
                                     If combo5.Items.Contains(razdelenie13(iL)) Then DataGridView2.Item(0, iL).Value = razdelenie13(iL)
                                 Next
+                                Do While DataGridView2.RowCount > razdelenie13.Length
+                                    DataGridView2.Rows.RemoveAt(DataGridView2.RowCount - 1)
+                                    TabControl3.TabPages(0).Text = "Провод/Кабель (" & DataGridView2.Rows.Count & " шт.)"
+                                Loop
                             End If
                             DataGridView2.ClearSelection()
                             DataGridView2.CurrentCell = Nothing
@@ -554,13 +558,19 @@ Partial Public Class Form1
                                                         ' Subfield 2 is the index of the variant in column
                                                         ' 4, whose variants are split by "^". Each variant
                                                         ' starts with a mark and a maker, separated by "*".
-                                                        razdelmarnazv = razdelmar(razdelk(2)).Split("*")
+                                                        Dim razdelvar As String
+                                                        Try
+                                                            razdelvar = razdelmar(razdelk(2))
+                                                        Catch ex As Exception
+                                                            razdelvar = razdelmar(0)
+                                                        End Try
+                                                        razdelmarnazv = razdelvar.Split("*")
                                                         marcaOPOR = razdelmarnazv(0)
                                                         zavodOPOR = razdelmarnazv(1)
                                                         ' If a wire is missing, the count is written as 0.
                                                         ' For example, a variant "M*Z" is stored as
                                                         ' "M*Z*0*шт.".
-                                                        MassivOpor(numberSHS, 6) = razdelmar(razdelk(2)) + "*0*шт."
+                                                        MassivOpor(numberSHS, 6) = razdelvar + "*0*шт."
                                                         MassivOpor(numberSHS, 24) = MassivOpor(numberSHS, 6)
                                                         MassivOpor(numberSHS, 25) = MassivOpor(numberSHS, 6)
                                                         MassivOpor(numberSHS, 26) = MassivOpor(numberSHS, 6)
@@ -827,6 +837,13 @@ Partial Public Class Form1
                                 ' PRODOLZHIT is set only when the pole field was non-empty and
                                 ' nothing above threw.
                                 PRODOLZHIT = 1
+                            Else
+                                МаркаОпоры.Items.Clear()
+                                For kI = 0 To 200
+                                    For kK = 0 To 27
+                                        MassivOpor(kI, kK) = ""
+                                    Next
+                                Next
                             End If
                         Catch ex As Exception
 
