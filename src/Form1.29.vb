@@ -309,10 +309,12 @@ Partial Public Class Form1
                 End If
             Catch ex2 As Exception
             End Try
+            oshibka = 1
+            MsgBox(ex.Message, 16 + TopMostMsg, "Ошибка")
         End Try
 HELL:
-        ' The form comes back only when the start point pick failed and VIDpostr is 0; checks that
-        ' fail before Me.Hide leave it visible, while later exceptions leave it hidden.
+        ' The form comes back only when the start point pick failed or the run threw an error, and
+        ' VIDpostr is 0; checks that fail before Me.Hide leave it visible.
         If oshibka = 1 And VIDpostr = 0 Then
             Me.Show()
         End If
