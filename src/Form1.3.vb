@@ -1149,6 +1149,7 @@ Partial Public Class Form1
                                                 Label9.Text = "д.б. " & alex(search) & " мм"
                                                 Label9.ForeColor = Color.Red
                                             End If
+                                            Label10.Text = "Нет подкоса..."
                                             If TextBox5.Text = "0" Then
                                                 Label10.ForeColor = Color.Black
                                             Else
@@ -1384,8 +1385,8 @@ Partial Public Class Form1
                         If pam = 0 Then Exit For
                     Else
                         ' This is reached for rows of the chosen опора whose стойка differs from
-                        ' ComboBox4.Text. The warning is set only on the last grid row, and only
-                        ' when no earlier row matched (nomer is still 0).
+                        ' ComboBox4.Text. The warning is set here on the last grid row when no
+                        ' earlier row matched (nomer is still 0), and after the scan otherwise.
                         If i = Первоначальная_База.DataGridView3.Rows.Count - 1 And nomer = 0 Then
                             ' These two branch types never get the missing-design warning.
                             If Not svoistva(17) = "3. Ответвление" And Not svoistva(17) = "6. Ответвление (без выноски провода)" Then
@@ -1401,6 +1402,16 @@ Partial Public Class Form1
                     End If
                 End If
             Next
+            ' After the scan, a design with no matching row at all gets the same warning.
+            If nomer = 0 Then
+                If Not svoistva(17) = "3. Ответвление" And Not svoistva(17) = "6. Ответвление (без выноски провода)" Then
+                    If DataGridView1.RowCount = 1 And DataGridView1(0, 0).Value = "" Then
+                    Else
+                        Label6.Text = "НЕТ такой опоры в типовом!!!"
+                        Label6.ForeColor = Color.Red
+                    End If
+                End If
+            End If
         Catch ex As Exception
 
         End Try
