@@ -110,17 +110,18 @@ Partial Public Class Form1
                                 Try
                                     Dim slava As String = ""
                                     slava = Aatr(1).TextString
-                                    ' Cuts each MText "\W" width code up to the first ";" (or "}"
-                                    ' when there is none), so the digits in the width value are
-                                    ' not read as a pole number.
+                                    ' Cuts each MText "\W" width code up to the next ";" after it
+                                    ' (or "}" when there is none), so the digits in the width value
+                                    ' are not read as a pole number.
                                     While slava.Contains("\W") = True
                                         Dim loot1 As Integer = slava.IndexOf("\W")
                                         Dim loot2 As Integer
-                                        If slava.Contains(";") = True Then
-                                            loot2 = slava.IndexOf(";")
+                                        If slava.IndexOf(";", loot1) >= 0 Then
+                                            loot2 = slava.IndexOf(";", loot1)
                                         Else
-                                            loot2 = slava.IndexOf("}")
+                                            loot2 = slava.IndexOf("}", loot1)
                                         End If
+                                        If loot2 < 0 Then Exit While
                                         slava = slava.Remove(loot1, loot2 - loot1 + 1)
                                     End While
                                     ' Keeps only the text before the first "\P" paragraph break,
@@ -192,11 +193,12 @@ Partial Public Class Form1
                                         While slava.Contains("\W") = True
                                             Dim loot1 As Integer = slava.IndexOf("\W")
                                             Dim loot2 As Integer
-                                            If slava.Contains(";") = True Then
-                                                loot2 = slava.IndexOf(";")
+                                            If slava.IndexOf(";", loot1) >= 0 Then
+                                                loot2 = slava.IndexOf(";", loot1)
                                             Else
-                                                loot2 = slava.IndexOf("}")
+                                                loot2 = slava.IndexOf("}", loot1)
                                             End If
+                                            If loot2 < 0 Then Exit While
                                             slava = slava.Remove(loot1, loot2 - loot1 + 1)
                                         End While
                                         slava = slava.Remove(slava.IndexOf("\P"), slava.Length - slava.IndexOf("\P")).Replace("{\L", "").Replace("}", "")
@@ -251,11 +253,12 @@ Partial Public Class Form1
                     While dnfo.Contains("\W") = True
                         Dim loot1 As Integer = dnfo.IndexOf("\W")
                         Dim loot2 As Integer
-                        If dnfo.Contains(";") = True Then
-                            loot2 = dnfo.IndexOf(";")
+                        If dnfo.IndexOf(";", loot1) >= 0 Then
+                            loot2 = dnfo.IndexOf(";", loot1)
                         Else
-                            loot2 = dnfo.IndexOf("}")
+                            loot2 = dnfo.IndexOf("}", loot1)
                         End If
+                        If loot2 < 0 Then Exit While
                         dnfo = dnfo.Remove(loot1, loot2 - loot1 + 1)
                     End While
                     dnfo = dnfo.Remove(dnfo.IndexOf("\P"), dnfo.Length - dnfo.IndexOf("\P")).Replace("{\L", "").Replace("}", "")
@@ -392,6 +395,7 @@ Partial Public Class Form1
                             If myArrayA.Length > 0 Then
                                 For i = 0 To myArrayA.Length - 1
                                     myStr = myArrayA(i)
+                                    If myStr = "" Then Continue For
                                     If myStr.Substring(0, 1) = " " Then
                                         myStr = myStr.Remove(0, 1)
                                     End If
