@@ -27,6 +27,7 @@ Partial Public Class Form1
             Dim masResbuf6
             Dim DataLayer2
             Dim Arrayxx
+            Dim recordRead As Boolean = False
 
 
             Try
@@ -43,6 +44,7 @@ Partial Public Class Form1
 
                 Dim Dimensions = Instance.Elements("Dimensions")
                 Dim PropertyCollection = Dimensions.Elements("Property")
+                recordRead = True
                 For I As Integer = 0 To 50
                     ' Row 200 of masBLOCK2023 holds the selected pole's stored values: index 0
                     ' prefix, 1 number, 2 the brand matched against MassivOpor column 0, 3
@@ -53,6 +55,11 @@ Partial Public Class Form1
                 Next
 
             Catch ex As Exception
+                If recordRead = False Then
+                    MsgBox("У выбранной опоры нет сохранённых данных!!!", 0 + MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                    ko = 1
+                    Exit Sub
+                End If
             End Try
 
             Dim MASline10(2) As Double
@@ -506,6 +513,7 @@ Partial Public Class Form1
                                     For ixy As Integer = 0 To massssStr.Length - 1
 
                                         aaa33 = massssStr(ixy)
+                                        If aaa33 = "" Then Continue For
                                         If aaa33.Substring(0, 1) = " " Then
                                             aaa33 = aaa33.Remove(0, 1)
                                         End If
