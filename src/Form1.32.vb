@@ -18,8 +18,8 @@ Partial Public Class Form1
             ' kol2 counts the anchors still to place. It is a local copy so that kol1 changes only
             ' when a section comes out too long.
             Dim kol2 As Integer = kol1
-            ' Rounded to a whole number when assigned, e.g. 1234.6 becomes 1235. The second branch
-            ' recomputes LAnker from this, not from the reduced l.
+            ' Rounded to a whole number when assigned, e.g. 1234.6 becomes 1235. Both branches
+            ' recompute LAnker from this, not from the reduced l.
             Dim vsego As Integer = l
             ' Reading j + 3 and j + 4 needs a next vertex, so the last triple is skipped. ii is
             ' expected to be a multiple of 3, so that j / 3 is a vertex index.
@@ -50,8 +50,8 @@ Partial Public Class Form1
                                 qq += vstavka2
                             Else
                                 Dim vstavka3 As Double
-                                ' l drops by the whole segment first, so a later l / kol1 divides
-                                ' only the length beyond this segment.
+                                ' l drops by the whole segment first, so l holds only the length
+                                ' beyond this segment.
                                 l -= vstavka2
                                 vstavka3 = 0
                                 For i As Integer = 0 To kol2 - 1
@@ -167,7 +167,7 @@ Partial Public Class Form1
                                             ' the rest of the route is left untouched.
                                             If qwerty + qq > DLINAPROLET(12) * MASHTAB Then
                                                 kol1 += 1
-                                                LAnker = l / kol1
+                                                LAnker = vsego / kol1
                                                 Exit Sub
                                             Else
                                                 vstavka2 -= qwerty
