@@ -1254,8 +1254,7 @@ metkaaa:
 
                     Else
 
-                        ' AcDb2dPolyline goes through the same steps with stride 3. In this branch
-                        ' section lengths are divided by DLINAPROLET(12) with no MASHTAB factor.
+                        ' AcDb2dPolyline goes through the same steps with stride 3.
                         Form4.ProgressBar1.Visible = True
                         Form4.ProgressBar1.Minimum = 0
                         Dim volumprogress As Integer = 0
@@ -1322,8 +1321,8 @@ metkaaa:
                         Dim DLINAPOLNAAAaa As Double = 0
 
                         If DLINAPROLET(12) <> 0 Then
-                            poz234cc = CInt(Fix(DLINAPOLNAAA / DLINAPROLET(12)))
-                            If Math.Truncate(DLINAPOLNAAA / DLINAPROLET(12)) <> DLINAPOLNAAA / DLINAPROLET(12) Then poz234cc = poz234cc + 1
+                            poz234cc = CInt(Fix(DLINAPOLNAAA / (DLINAPROLET(12) * MASHTAB)))
+                            If Math.Truncate(DLINAPOLNAAA / (DLINAPROLET(12) * MASHTAB)) <> DLINAPOLNAAA / (DLINAPROLET(12) * MASHTAB) Then poz234cc = poz234cc + 1
 
                             DLINAPOLNAAAaa = DLINAPOLNAAA / poz234cc
 
@@ -1379,9 +1378,9 @@ metkaaa:
                                     VIDOP2 = NomOporBlock(poz / 3 + 1)
                                 End If
 
-                                If DLINAPROLET(12) <> 0 And poz <> Point0A.Length - 2 Then
+                                If DLINAPROLET(12) <> 0 And poz <> Point0A.Length - 3 Then
 
-                                    If DLINAPROLET(12) < DLINAPOLNAAA + DLINAPOLNAA1 Then
+                                    If DLINAPROLET(12) * MASHTAB < DLINAPOLNAAA + DLINAPOLNAA1 Then
 
                                         If NomOporBlock(poz / 3 + 1) = 1 Or NomOporBlock(poz / 3 + 1) = 0 Then
 
@@ -1427,6 +1426,7 @@ metkaaa:
                                                         VIDOP2 = 3
                                                     Else
                                                         NomYchOp = MassivOpor(3, 0)
+                                                        VIDOP1 = 3
                                                         If poz23 = poz234cc - 1 Then
                                                             VIDOP2 = NomOporBlock(poz / 3 + 1)
                                                         Else
@@ -1508,6 +1508,7 @@ metkaaa:
                                                 Else
 
                                                     NomYchOp = MassivOpor(3, 0)
+                                                    VIDOP1 = 3
                                                     If poz23 = poz234cc - 1 Then
                                                         VIDOP2 = NomOporBlock(poz / 3 + 1)
                                                     Else
@@ -1536,8 +1537,8 @@ metkaaa:
                                             Next
 
                                             DLINAPOLNAAA = MassDLINAPROLET(poz245)
-                                            poz234cc = CInt(Fix(DLINAPOLNAAA / DLINAPROLET(12)))
-                                            If Math.Truncate(DLINAPOLNAAA / DLINAPROLET(12)) <> DLINAPOLNAAA / DLINAPROLET(12) Then poz234cc = poz234cc + 1
+                                            poz234cc = CInt(Fix(DLINAPOLNAAA / (DLINAPROLET(12) * MASHTAB)))
+                                            If Math.Truncate(DLINAPOLNAAA / (DLINAPROLET(12) * MASHTAB)) <> DLINAPOLNAAA / (DLINAPROLET(12) * MASHTAB) Then poz234cc = poz234cc + 1
 
                                             DLINAPOLNAAAaa = DLINAPOLNAAA / poz234cc
 
@@ -1560,8 +1561,8 @@ metkaaa:
                                         poz245 = poz245 + 1
 
                                         DLINAPOLNAAA = MassDLINAPROLET(poz245)
-                                        poz234cc = CInt(Fix(DLINAPOLNAAA / DLINAPROLET(12)))
-                                        If Math.Truncate(DLINAPOLNAAA / DLINAPROLET(12)) <> DLINAPOLNAAA / DLINAPROLET(12) Then poz234cc = poz234cc + 1
+                                        poz234cc = CInt(Fix(DLINAPOLNAAA / (DLINAPROLET(12) * MASHTAB)))
+                                        If Math.Truncate(DLINAPOLNAAA / (DLINAPROLET(12) * MASHTAB)) <> DLINAPOLNAAA / (DLINAPROLET(12) * MASHTAB) Then poz234cc = poz234cc + 1
 
                                         DLINAPOLNAAAaa = DLINAPOLNAAA / poz234cc
 
@@ -1587,12 +1588,14 @@ metkaaa:
                                     poz245 = poz245 + 1
 
                                     DLINAPOLNAAA = MassDLINAPROLET(poz245)
-                                    poz234cc = CInt(Fix(DLINAPOLNAAA / DLINAPROLET(12)))
-                                    If Math.Truncate(DLINAPOLNAAA / DLINAPROLET(12)) <> DLINAPOLNAAA / DLINAPROLET(12) Then poz234cc = poz234cc + 1
+                                    poz234cc = CInt(Fix(DLINAPOLNAAA / (DLINAPROLET(12) * MASHTAB)))
+                                    If Math.Truncate(DLINAPOLNAAA / (DLINAPROLET(12) * MASHTAB)) <> DLINAPOLNAAA / (DLINAPROLET(12) * MASHTAB) Then poz234cc = poz234cc + 1
 
                                     DLINAPOLNAAAaa = DLINAPOLNAAA / poz234cc
 
-                                    PROVANKER1(DLINAPOLNAAAaa, poz234cc, Point0A, poz + 3, DLINAPOLNAAA, NomOporBlock)
+                                    If poz <> Point0A.Length - 3 Then
+                                        PROVANKER1(DLINAPOLNAAAaa, poz234cc, Point0A, poz + 3, DLINAPOLNAAA, NomOporBlock)
+                                    End If
 
                                     DLINAPOLNAA1 = 0
 
