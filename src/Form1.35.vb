@@ -199,10 +199,12 @@ Partial Public Class Form1
                                 End Try
 
                                 Dim r As Integer = 0
+                                Dim sc As Integer = 0
                                 Dim deystv = ""
-                                ' Each served point gets quantity / (points - ss). Example: 6
-                                ' pieces, 3 points and ss = 0 give 2 per point. r totals the
-                                ' shares handed out so far, so the parts never exceed the item's
+                                ' Each served point gets a whole share of what is left, divided by
+                                ' the served points still to come (points - ss - sc). Example: 6
+                                ' pieces over 3 points give 2 each, 5 pieces give 1, 2 and 2. r totals
+                                ' the shares handed out so far, so the parts never exceed the item's
                                 ' quantity.
                                 For jk = 0 To proverka_c_c.Length - 1
 
@@ -229,16 +231,20 @@ Partial Public Class Form1
 
                                                             If Первоначальная_База.DataGridView2(16, k).Value.Contains(c_c) = True Then
                                                                 If raza = "" Then
-                                                                    If CInt(spliter(q * 3 + 5)) / proverka_c_c.Length + r <= CInt(spliter(q * 3 + 5)) Then
+                                                                    Dim dolya As Integer = (CInt(spliter(q * 3 + 5)) - r) \ (proverka_c_c.Length - ss - sc)
+                                                                    If dolya + r <= CInt(spliter(q * 3 + 5)) Then
 
-                                                                        raza = raza + Первоначальная_База.DataGridView2(1, k).Value + " " + Первоначальная_База.DataGridView2(DISTANCE, k).Value + "*" + CStr(CInt(spliter(q * 3 + 5)) / (proverka_c_c.Length - ss)) + "*" + "шт."
-                                                                        r = r + CInt(spliter(q * 3 + 5)) / (proverka_c_c.Length - ss)
+                                                                        raza = raza + Первоначальная_База.DataGridView2(1, k).Value + " " + Первоначальная_База.DataGridView2(DISTANCE, k).Value + "*" + CStr(dolya) + "*" + "шт."
+                                                                        r = r + dolya
+                                                                        sc = sc + 1
                                                                     End If
 
                                                                 Else
-                                                                    If CInt(spliter(q * 3 + 5)) / proverka_c_c.Length + r <= CInt(spliter(q * 3 + 5)) Then
-                                                                        raza = raza + "*" + Первоначальная_База.DataGridView2(1, k).Value + " " + Первоначальная_База.DataGridView2(DISTANCE, k).Value + "*" + CStr(CInt(spliter(q * 3 + 5)) / (proverka_c_c.Length - ss)) + "*" + "шт."
-                                                                        r = r + CInt(spliter(q * 3 + 5)) / (proverka_c_c.Length - ss)
+                                                                    Dim dolya As Integer = (CInt(spliter(q * 3 + 5)) - r) \ (proverka_c_c.Length - ss - sc)
+                                                                    If dolya + r <= CInt(spliter(q * 3 + 5)) Then
+                                                                        raza = raza + "*" + Первоначальная_База.DataGridView2(1, k).Value + " " + Первоначальная_База.DataGridView2(DISTANCE, k).Value + "*" + CStr(dolya) + "*" + "шт."
+                                                                        r = r + dolya
+                                                                        sc = sc + 1
                                                                     End If
                                                                 End If
 
@@ -260,15 +266,19 @@ Partial Public Class Form1
                                     Else
 
                                         If raza = "" Then
-                                            If CInt(spliter(q * 3 + 5)) / (proverka_c_c.Length - ss) + r <= CInt(spliter(q * 3 + 5)) Then
-                                                raza = raza + spliter(q * 3 + 4) + "*" + CStr(CInt(spliter(q * 3 + 5)) / (proverka_c_c.Length - ss)) + "*" + "шт."
-                                                r = r + CInt(spliter(q * 3 + 5)) / (proverka_c_c.Length - ss)
+                                            Dim dolya As Integer = (CInt(spliter(q * 3 + 5)) - r) \ (proverka_c_c.Length - ss - sc)
+                                            If dolya + r <= CInt(spliter(q * 3 + 5)) Then
+                                                raza = raza + spliter(q * 3 + 4) + "*" + CStr(dolya) + "*" + "шт."
+                                                r = r + dolya
+                                                sc = sc + 1
                                             End If
 
                                         Else
-                                            If CInt(spliter(q * 3 + 5)) / (proverka_c_c.Length - ss) + r <= CInt(spliter(q * 3 + 5)) Then
-                                                raza = raza + "*" + spliter(q * 3 + 4) + "*" + CStr(CInt(spliter(q * 3 + 5)) / (proverka_c_c.Length - ss)) + "*" + "шт."
-                                                r = r + CInt(spliter(q * 3 + 5)) / (proverka_c_c.Length - ss)
+                                            Dim dolya As Integer = (CInt(spliter(q * 3 + 5)) - r) \ (proverka_c_c.Length - ss - sc)
+                                            If dolya + r <= CInt(spliter(q * 3 + 5)) Then
+                                                raza = raza + "*" + spliter(q * 3 + 4) + "*" + CStr(dolya) + "*" + "шт."
+                                                r = r + dolya
+                                                sc = sc + 1
                                             End If
 
                                         End If
