@@ -325,6 +325,9 @@ nezamena:
                                                             End If
                                                             If index = 2 Then
                                                                 regexIndex = regex.Length - 1
+                                                            Else
+                                                                sostav = ""
+                                                                index = 0
                                                             End If
                                                         End If
                                                         If sech_mag <> "" And sech_otv <> "" Then
@@ -527,16 +530,16 @@ nesechenie:
                                                     Next
                                                     If sech <> "" Then
 
-                                                        ' In this block the split is 3 and 1 for both
-                                                        ' quantity 4 and quantity 5. index is not reset
+                                                        ' Here the split is 3 and 1 for quantity 4 and
+                                                        ' 4 and 1 for quantity 5. index is not reset
                                                         ' between alternatives here, so a single match
                                                         ' carries over to the next one.
                                                         If sip_sech_down = sech Then
                                                             'попадает в диапазон
                                                             If sostav = "" Then
-                                                                sostav = sostav + Первоначальная_База.DataGridView2.Item(1, tt).Value + " " + Первоначальная_База.DataGridView2.Item(DISTANCE, tt).Value + "*" + "3" + "*" + "шт."
+                                                                sostav = sostav + Первоначальная_База.DataGridView2.Item(1, tt).Value + " " + Первоначальная_База.DataGridView2.Item(DISTANCE, tt).Value + "*" + CStr(CType(mas(i * 3 + 2), Integer) - 1) + "*" + "шт."
                                                             Else
-                                                                sostav = sostav + "*" + Первоначальная_База.DataGridView2.Item(1, tt).Value + " " + Первоначальная_База.DataGridView2.Item(DISTANCE, tt).Value + "*" + "3" + "*" + "шт."
+                                                                sostav = sostav + "*" + Первоначальная_База.DataGridView2.Item(1, tt).Value + " " + Первоначальная_База.DataGridView2.Item(DISTANCE, tt).Value + "*" + CStr(CType(mas(i * 3 + 2), Integer) - 1) + "*" + "шт."
                                                             End If
 
                                                             index = index + 1
@@ -561,17 +564,17 @@ nesechenie:
                                                         Dim diap_magistral = sech_mag.Split("-")
                                                         Dim diap_otvetvl = sech_otv.Split("-")
                                                         If diap_magistral.Length = 2 And diap_otvetvl.Length = 2 Then
-                                                            ' The 3-piece entry needs index = 0 and the 1-piece
-                                                            ' entry needs index = 1, so the 1-piece entry is
-                                                            ' added only after the 3-piece one. For example, a
+                                                            ' The 3-piece (or 4-piece) entry needs index = 0 and
+                                                            ' the 1-piece entry needs index = 1, so the 1-piece
+                                                            ' entry is added only after the larger one. For example, a
                                                             ' main-line range "50-95" and a branch range "16-35"
                                                             ' accept a column-11 value of 70 paired with 25.
                                                             If CDbl(sip_sech_down) >= CDbl(diap_magistral(0)) And CDbl(sip_sech_down) <= CDbl(diap_magistral(1)) And CDbl(provod_sech) >= CDbl(diap_otvetvl(0)) And CDbl(provod_sech) <= CDbl(diap_otvetvl(1)) And index = 0 Then
                                                                 'попадает в диапазон
                                                                 If sostav = "" Then
-                                                                    sostav = sostav + Первоначальная_База.DataGridView2.Item(1, tt).Value + " " + Первоначальная_База.DataGridView2.Item(DISTANCE, tt).Value + "*" + "3" + "*" + "шт."
+                                                                    sostav = sostav + Первоначальная_База.DataGridView2.Item(1, tt).Value + " " + Первоначальная_База.DataGridView2.Item(DISTANCE, tt).Value + "*" + CStr(CType(mas(i * 3 + 2), Integer) - 1) + "*" + "шт."
                                                                 Else
-                                                                    sostav = sostav + "*" + Первоначальная_База.DataGridView2.Item(1, tt).Value + " " + Первоначальная_База.DataGridView2.Item(DISTANCE, tt).Value + "*" + "3" + "*" + "шт."
+                                                                    sostav = sostav + "*" + Первоначальная_База.DataGridView2.Item(1, tt).Value + " " + Первоначальная_База.DataGridView2.Item(DISTANCE, tt).Value + "*" + CStr(CType(mas(i * 3 + 2), Integer) - 1) + "*" + "шт."
                                                                 End If
 
                                                                 index = index + 1
@@ -722,7 +725,8 @@ nesechenie:
                                 ' Duplicate names are summed into their first occurrence, and the
                                 ' later triple is marked "-0". For example,
                                 ' "A*3*шт.*B*1*шт.*A*1*шт." becomes "A*4*шт.*B*1*шт.". Quantities
-                                ' with unit "шт." are added as Integer; others are added as Double
+                                ' with unit "шт." are added as Double rounded to ten decimals, so
+                                ' fractional shares add up to the whole; others are added as Double
                                 ' with two decimals.
                                 Dim list = sostav.Split("*")
 
@@ -736,7 +740,7 @@ nesechenie:
                                             ' so each duplicate is counted once.
                                             If list(qqq * 3) = list(qqq1 * 3) And list(qqq1 * 3) <> "-0" Then
                                                 If list(qqq * 3 + 2) = "шт." Then
-                                                    list(qqq * 3 + 1) = CType(list(qqq * 3 + 1), Integer) + CType(list(qqq1 * 3 + 1), Integer)
+                                                    list(qqq * 3 + 1) = Round(CType(list(qqq * 3 + 1), Double) + CType(list(qqq1 * 3 + 1), Double), 10)
                                                 Else
                                                     list(qqq * 3 + 1) = Format((CType(list(qqq * 3 + 1), Double) + CType(list(qqq1 * 3 + 1), Double)), "0.00")
                                                 End If
