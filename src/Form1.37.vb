@@ -347,9 +347,9 @@ end1:
                                             ' "A*2*шт.*B*1*шт.*A*1*шт." becomes "A*3*шт.*B*1*шт.".
                                             If is_mass(j * 3) = is_mass(k * 3) And is_mass(k * 3) <> "-0" Then
                                                 If is_mass(j * 3 + 2) = "шт." Then
-                                                    ' Pieces are summed as integers; other units are
-                                                    ' summed as decimals and formatted with two places.
-                                                    is_mass(j * 3 + 1) = CInt(is_mass(j * 3 + 1)) + CInt(is_mass(k * 3 + 1))
+                                                    ' Pieces are summed rounded to ten decimals, so the shares add up to the
+                                                    ' whole; other units are summed as decimals and formatted with two places.
+                                                    is_mass(j * 3 + 1) = Math.Round(CDbl(is_mass(j * 3 + 1)) + CDbl(is_mass(k * 3 + 1)), 10)
                                                 Else
                                                     is_mass(j * 3 + 1) = Format(CDbl(is_mass(j * 3 + 1)) + CDbl(is_mass(k * 3 + 1)), "0.00")
                                                 End If
