@@ -95,9 +95,9 @@ Partial Public Class Form1
                             Dim kolc As Integer = 0
                             For jj As Integer = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1
                                 If Первоначальная_База.DataGridView3.Item(11, jj).Value = ComboBox3.Text Then
-                                    ' Here column 3 is converted whole, without the "+" split used
-                                    ' for a single pole.
-                                    If CInt(Первоначальная_База.DataGridView3.Item(3, jj).Value) > kolc Then kolc = CInt(Первоначальная_База.DataGridView3.Item(3, jj).Value)
+                                    ' Here only the leading count of column 3 is taken, so "3+1"
+                                    ' counts as 3.
+                                    If CInt(Первоначальная_База.DataGridView3.Item(3, jj).Value.ToString.Split("+")(0)) > kolc Then kolc = CInt(Первоначальная_База.DataGridView3.Item(3, jj).Value.ToString.Split("+")(0))
                                 End If
                             Next
                             If DataGridView1.Rows.Count + 1 > kolc Then
@@ -328,8 +328,8 @@ Partial Public Class Form1
                         If DataGridView5.RowCount <> 0 Then
                             For i As Integer = 0 To DataGridView5.RowCount - 1
                                 ' The count appended to each cell's list is removed again at the
-                                ' end of the same pass, so the list ends as it was. The only
-                                ' lasting change is that a row whose selected circuit number is
+                                ' end of the same pass, together with the number of the removed
+                                ' circuit. A row whose selected circuit number is
                                 ' above the remaining count is reset to "1". For example, going
                                 ' from 3 circuits to 2 resets a row set to "3".
                                 Dim resproverka As String = DataGridView5.Item(0, i).Value
@@ -338,6 +338,7 @@ Partial Public Class Form1
                                 'при добавлении цепи при существующих деревьях нужно увеличить кол-во линий и у всех деревьев в строке пункте 2 выбрать (но не для новой ЗАТЕРТОЙ цепи, а ранее имеющихся)
                                 If DataGridView1.RowCount < CInt(resproverka) Then DataGridView5.Item(0, i).Value = "1"
                                 Combobox_5.Items.RemoveAt(Combobox_5.Items.Count - 1)
+                                Combobox_5.Items.Remove(CStr(DataGridView1.RowCount + 1))
                             Next
                         End If
                     Catch ex As Exception
