@@ -24,7 +24,7 @@ Partial Public Class Form1
 
             ' Column 1 opens the catalog window only when the row has a wire. The combo's item
             ' list is copied there so the same wires can be chosen.
-            If DataGridView22.CurrentCell.ColumnIndex = 1 And DataGridView22.Rows(DataGridView22.CurrentRow.Index).Cells(0).Value <> "" Then
+            If DataGridView22.CurrentCell IsNot Nothing AndAlso (DataGridView22.CurrentCell.ColumnIndex = 1 And DataGridView22.Rows(DataGridView22.CurrentRow.Index).Cells(0).Value <> "") Then
                 Try
                     Dim cb As DataGridViewComboBoxCell = DataGridView22(0, DataGridView22.CurrentRow.Index)
                     Информация1.ComboBox2.Items.Clear()
@@ -160,7 +160,8 @@ Partial Public Class Form1
                         Else
                             Dim nov As String() = danv(0).Split("*")
                             linpos = MassivOpor(nomst, 13)
-                            For hh As Integer = danv.Length + 1 To DataGridView22.RowCount
+                            ' An empty string holds no segment yet, so it takes every row's wire.
+                            For hh As Integer = If(linpos = "", 1, danv.Length + 1) To DataGridView22.RowCount
                                 Dim nopro As String = DataGridView22(0, hh - 1).Value
                                 If nov.Length > 1 Then
                                     For dd As Double = 0 To (nov.Length - 1) / 3 - 1
@@ -170,7 +171,7 @@ Partial Public Class Form1
                                         nopro = nopro + "*" + nov(1) + "*0*" + nov(3)
                                     Next
                                 End If
-                                linpos = linpos + "^" + nopro
+                                If hh = 1 Then linpos = nopro Else linpos = linpos + "^" + nopro
                             Next
                         End If
                         MassivOpor(nomst, 13) = linpos
@@ -388,7 +389,7 @@ Partial Public Class Form1
                TextBox1.Text.Contains(":") Or TextBox1.Text.Contains(";") Or TextBox1.Text.Contains("?") Or TextBox1.Text.Contains("|") Or _
                 TextBox1.Text.Contains("*") Or TextBox1.Text.Contains("=") Or TextBox1.Text.Contains("`") Or TextBox1.Text.Contains("#") Then
                 MsgBox("Не допускается употребление следующих символов: # " + Chr(34) + " , < > / \ : ; ? | * = ` ^ { } $ % & @ [ ]", vbCritical + vbSystemModal, "Ошибка")
-                TextBox1.Text = TextBox1.Text.Replace(",", "").Replace("<", "").Replace(">", "").Replace("/", "").Replace("\", "").Replace(Chr(34), "").Replace(":", "").Replace(";", "").Replace("?", "").Replace("*", "").Replace("|", "").Replace("`", "").Replace("#", "").Replace("^", "").Replace("{", "").Replace("}", "").Replace("]", "").Replace("[", "").Replace("$", "").Replace("%", "").Replace("&", "").Replace("@", "")
+                TextBox1.Text = TextBox1.Text.Replace(",", "").Replace("<", "").Replace(">", "").Replace("/", "").Replace("\", "").Replace(Chr(34), "").Replace(":", "").Replace(";", "").Replace("?", "").Replace("*", "").Replace("|", "").Replace("`", "").Replace("#", "").Replace("^", "").Replace("{", "").Replace("}", "").Replace("]", "").Replace("[", "").Replace("$", "").Replace("%", "").Replace("&", "").Replace("@", "").Replace("=", "")
                 ' Assigning Text moves the caret to the start, so it is put back at the end.
                 TextBox1.SelectionStart = TextBox1.TextLength
                 TextBox1.Focus()
