@@ -564,19 +564,19 @@ Partial Public Class Form1
                                                 Try
                                                     ' Removes each MText width code "\W…;" before the
                                                     ' series text is taken. The end used is the first
-                                                    ' ";" in the whole string, or "}" when there is no
-                                                    ' ";", not the first one after "\W". If that
-                                                    ' position lies before "\W", or neither character
-                                                    ' exists, Remove gets a negative count and throws.
-                                                    ' The text is then left as far as stripping got.
+                                                    ' ";" after "\W", or the first "}" after it when
+                                                    ' there is no such ";". If neither character
+                                                    ' exists, the loop stops and the text is left as
+                                                    ' far as stripping got.
                                                     While strTipovoi.Contains("\W")
                                                         Dim First As Integer = strTipovoi.IndexOf("\W")
                                                         Dim Last As Integer
-                                                        If strTipovoi.Contains(";") Then
-                                                            Last = strTipovoi.IndexOf(";")
+                                                        If strTipovoi.IndexOf(";", First) >= 0 Then
+                                                            Last = strTipovoi.IndexOf(";", First)
                                                         Else
-                                                            Last = strTipovoi.IndexOf("}")
+                                                            Last = strTipovoi.IndexOf("}", First)
                                                         End If
+                                                        If Last < First Then Exit While
                                                         strTipovoi = strTipovoi.Remove(First, Last - First + 1)
                                                     End While
                                                 Catch ex As Exception
@@ -756,10 +756,9 @@ Partial Public Class Form1
                                                             For iii = 0 To arr.Length - 1
                                                                 PROVODITOT = arr(iii)
                                                                 ' An empty entry, such as the one after a trailing
-                                                                ' ";", makes Substring(0, 1) throw. The catch sits
-                                                                ' outside the loop, so that entry and every entry
-                                                                ' after it are dropped. Only one leading space is
+                                                                ' ";", is skipped. Only one leading space is
                                                                 ' removed from each entry.
+                                                                If PROVODITOT = "" Then Continue For
                                                                 If PROVODITOT.Substring(0, 1) = " " Then
                                                                     PROVODITOT = PROVODITOT.Remove(0, 1)
                                                                 End If
@@ -1665,7 +1664,15 @@ Partial Public Class Form1
                                         ' failure.
                                         Panel1.Visible = True
 
+                                    Else
+                                        Panel1.Visible = False
+                                        kolBLOK = 2
+                                        TabControl1.TabPages(1).Text = "Корректировка"
                                     End If
+                                Else
+                                    Panel1.Visible = False
+                                    kolBLOK = 2
+                                    TabControl1.TabPages(1).Text = "Корректировка"
                                 End If
 
                             End If
@@ -2195,11 +2202,12 @@ Partial Public Class Form1
                                                                 While strTipovoi.Contains("\W")
                                                                     Dim First As Integer = strTipovoi.IndexOf("\W")
                                                                     Dim Last As Integer
-                                                                    If strTipovoi.Contains(";") Then
-                                                                        Last = strTipovoi.IndexOf(";")
+                                                                    If strTipovoi.IndexOf(";", First) >= 0 Then
+                                                                        Last = strTipovoi.IndexOf(";", First)
                                                                     Else
-                                                                        Last = strTipovoi.IndexOf("}")
+                                                                        Last = strTipovoi.IndexOf("}", First)
                                                                     End If
+                                                                    If Last < First Then Exit While
                                                                     strTipovoi = strTipovoi.Remove(First, Last - First + 1)
                                                                 End While
                                                             Catch ex As Exception
