@@ -71,16 +71,17 @@ Partial Public Class Form1
                                     Dim str As String = ATR(1).TextString
                                     Try
                                         ' Strip the \W…; or \W…} codes. If neither terminator
-                                        ' exists, Remove throws and str is kept as it was stripped
+                                        ' exists, stripping stops and str is kept as it was stripped
                                         ' so far.
                                         While str.Contains("\W")
                                             Dim a As Integer = str.IndexOf("\W")
                                             Dim b As Integer
-                                            If str.Contains(";") Then
-                                                b = str.IndexOf(";")
+                                            If str.IndexOf(";", a) >= 0 Then
+                                                b = str.IndexOf(";", a)
                                             Else
-                                                b = str.IndexOf("}")
+                                                b = str.IndexOf("}", a)
                                             End If
+                                            If b < 0 Then Exit While
                                             str = str.Remove(a, b - a + 1)
                                         End While
                                     Catch ex As Exception
@@ -178,8 +179,7 @@ Partial Public Class Form1
                     TabShow(TabControl2, TabPage15, True, 6)
                     TabShow(TabControl2, TabPage10, False, 0)
                     TabShow(TabControl2, TabPage11, False, 0)
-                    DataGridView5.Sort(DataGridView5.Columns(3), System.ComponentModel.ListSortDirection.Ascending)
-                    DataGridView5.Sort(DataGridView5.Columns(1), System.ComponentModel.ListSortDirection.Ascending)
+                    DataGridView5.Sort(New TypeNameRowComparer())
                     DataGridView5.CurrentCell = Nothing
                     DataGridView5.ClearSelection()
                     Try
@@ -263,4 +263,15 @@ Partial Public Class Form1
         Timer1.Start()
         koff = 0
     End Sub
+
+    Private Class TypeNameRowComparer
+        Implements System.Collections.IComparer
+        Public Function Compare(x As Object, y As Object) As Integer Implements System.Collections.IComparer.Compare
+            Dim rx As DataGridViewRow = CType(x, DataGridViewRow)
+            Dim ry As DataGridViewRow = CType(y, DataGridViewRow)
+            Dim c As Integer = String.Compare(CStr(rx.Cells(1).Value), CStr(ry.Cells(1).Value))
+            If c = 0 Then c = String.Compare(CStr(rx.Cells(3).Value), CStr(ry.Cells(3).Value))
+            Return c
+        End Function
+    End Class
 End Class
