@@ -164,17 +164,18 @@ Partial Public Class Form1
                                 Dim Line = instr
 
                                 Try
-                                    ' Strips \W width codes up to the first ";" or else "}". If
-                                    ' this throws, Line keeps whatever was already stripped.
+                                    ' Strips \W width codes up to the next ";" or else "}". Without
+                                    ' either, Line keeps whatever was already stripped.
                                     While Line.Contains("\W")
                                         Dim indkhh = Line.IndexOf("\W")
-                                        Dim ifchast = Line.Contains(";")
+                                        Dim ifchast = Line.IndexOf(";", indkhh) >= 0
                                         Dim indsign As Integer
                                         If ifchast = True Then
-                                            indsign = Line.IndexOf(";")
+                                            indsign = Line.IndexOf(";", indkhh)
                                         Else
-                                            indsign = Line.IndexOf("}")
+                                            indsign = Line.IndexOf("}", indkhh)
                                         End If
+                                        If indsign < 0 Then Exit While
                                         Line = Line.Remove(indkhh, indsign - indkhh + 1)
                                     End While
                                 Catch ex As Exception
@@ -191,7 +192,9 @@ Partial Public Class Form1
                                 ' text before the first number is removed, e.g. "ВЛ 3-5" becomes
                                 ' "3-5". The new first line is the typed text followed by this
                                 ' remainder.
-                                If arr.Length = 1 Then
+                                If arr.Length = 0 Then
+                                    Line = ""
+                                ElseIf arr.Length = 1 Then
                                     Line = arr(0)
                                 Else
                                     If Not txt.Contains("/") Then
@@ -202,7 +205,11 @@ Partial Public Class Form1
                                         End If
 
                                     Else
-                                        Line = txt.Replace(txt.Substring(0, txt.IndexOf(arr(0))), "")
+                                        If txt.IndexOf(arr(0)) <> 0 Then
+                                            Line = txt.Replace(txt.Substring(0, txt.IndexOf(arr(0))), "")
+                                        Else
+                                            Line = txt
+                                        End If
                                     End If
 
 
