@@ -72,7 +72,7 @@ Partial Public Class Form1
                             If vardynamicblockpropertiesBlPAM(13).value > 0.1 Then
                                 If ComboBox15.SelectedIndex = 0 Then
                                     vardynamicblockpropertiesBlPAM(31).value = TextBox17.Text * MASHTAB / 2
-                                    vardynamicblockpropertiesBlPAM(44).value = 0.0001
+                                    vardynamicblockpropertiesBlPAM(44).value = 0.0001 * MASHTAB
                                 End If
                                 If ComboBox15.SelectedIndex = 1 Then
                                     vardynamicblockpropertiesBlPAM(44).value = TextBox17.Text * MASHTAB / 2
