@@ -53,8 +53,7 @@ Partial Public Class Form1
                                 BlockPAM = Activdoc.HandleToObject(partshandle(i))
                                 vardynamicblockpropertiesBlPAM = BlockPAM.GetDynamicBlockProperties()
 
-                                ' This compares the unscaled text with 200, while KeyDown compares
-                                ' the scaled value.
+                                ' This compares the unscaled text with 200, as KeyDown does.
                                 If CType(TextBox13.Text, Double) < 200 Then
                                     vardynamicblockpropertiesBlPAM(50).value = 0.0001 * MASHTAB
                                 Else
@@ -116,7 +115,7 @@ Partial Public Class Form1
 
                                 ' Index 23 holds the block type; the two branch types are skipped.
                                 If vardynamicblockpropertiesBlPAM(23).value <> "3. Ответвление" And vardynamicblockpropertiesBlPAM(23).value <> "6. Ответвление (без выноски провода)" Then
-                                    If (TextBox13.Text * MASHTAB) < 200 Then
+                                    If TextBox13.Text < 200 Then
                                         vardynamicblockpropertiesBlPAM(50).value = 0.0001 * MASHTAB
                                     Else
                                         vardynamicblockpropertiesBlPAM(50).value = (TextBox13.Text * MASHTAB) / 1000
