@@ -306,6 +306,7 @@ Partial Public Class Form1
                                 ' only if every assignment above succeeded.
                                 BlockPAM.Update()
                             Catch ex As Exception
+                                MsgBox(ex.Message)
 
                             End Try
 
@@ -360,8 +361,8 @@ Partial Public Class Form1
                                 ' inherits the previous block's size.
                                 Dim SHld As Double = 0
                                 Dim SHrab As Double = 0
-                                ' An exception while reading sizes is swallowed, and the values
-                                ' reached so far (0 if none) are still written below.
+                                ' An exception while reading sizes skips this block, so no
+                                ' partial sizes are written into it.
                                 Try
 
 
@@ -426,7 +427,7 @@ Partial Public Class Form1
 
                                     End If
                                 Catch
-
+                                    Continue For
                                 End Try
 
 
@@ -738,6 +739,7 @@ Partial Public Class Form1
             ProgressBar1.Visible = False
             ToolStrip4.Visible = True
             ProgressBar1.Value = 0
+            MsgBox(ex.Message)
         End Try
     End Sub
 
