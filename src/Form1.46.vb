@@ -39,13 +39,13 @@ Partial Public Class Form1
                         ' Only sides whose value at index 15 or 13 exceeds 0.1 are checked against
                         ' the sizes.
                         If vardynamicblockpropertiesBlPAM(15).value > 0.1 Then
-                            ' Both supports must fit on the brace: half of each size together may
-                            ' not exceed the value at index 15. For example, sizes 0.4 and 0.6
-                            ' need at least 0.5. With 0.45 the toast shows and nothing is changed.
-                            ' The texts are converted implicitly here, not through Val. A
-                            ' conversion failure lands in the Catch below and the resize then goes
-                            ' ahead.
-                            If vardynamicblockpropertiesBlPAM(15).value < (TextBox15.Text / 2 + TextBox17.Text / 2) Then
+                            ' Both supports get the new size and must fit on the brace: half of
+                            ' each size together may not exceed the value at index 15. For example,
+                            ' size 0.5 needs at least 0.5. With 0.45 the toast shows and nothing is
+                            ' changed. The text is converted implicitly here, not through Val. A
+                            ' conversion failure lands in the Catch below and the resize is then
+                            ' not applied.
+                            If vardynamicblockpropertiesBlPAM(15).value < (TextBox15.Text / 2 + TextBox15.Text / 2) Then
                                 Try
                                     ' Next with equal bounds returns that bound, so the toast
                                     ' always gets 2000 and a height of 100.
@@ -60,7 +60,7 @@ Partial Public Class Form1
                             End If
                         End If
                         If vardynamicblockpropertiesBlPAM(13).value > 0.1 Then
-                            If vardynamicblockpropertiesBlPAM(13).value < (TextBox15.Text / 2 + TextBox17.Text / 2) Then
+                            If vardynamicblockpropertiesBlPAM(13).value < (TextBox15.Text / 2 + TextBox15.Text / 2) Then
                                 Try
                                     Dim t As New ToastForm(rng.Next(2000, 2000), "Размеры опоры больше длины подкоса!!!")
                                     t.Height = rng.Next(100, 100)
@@ -73,7 +73,7 @@ Partial Public Class Form1
                             End If
                         End If
                     Catch ex As Exception
-
+                        Exit Sub
                     End Try
                     ' koff stays 1 while TextBox17 is rewritten and GEOMETRIA runs, so any text
                     ' change raised in that span re-enters this handler and returns at once
@@ -315,11 +315,16 @@ vuli:
                         End If
 
                         ' The new values are written back only here. A failure in any assignment
-                        ' above is swallowed, and this call is then skipped for the selected
-                        ' block.
+                        ' above skips this call for the selected block and shows a message.
                         BlockPAM.Update()
                     Catch ex As Exception
+                        Try
+                            Dim t As New ToastForm(rng.Next(2000, 2000), "Ошибка при изменении размеров опоры!!!")
+                            t.Height = rng.Next(100, 100)
+                            t.Show()
+                        Catch ex2 As Exception
 
+                        End Try
                     End Try
                 Else
                     ' With more than one block, resizing happens only when KOR100 = 1. Otherwise
