@@ -19,7 +19,7 @@ Partial Public Class Form1
             If koff = 0 Then
                 Try
                     CSIFRA(TextBox15)
-
+                    Dim razm As Double = Val(TextBox15.Text.Replace(",", "."))
                     Try
                         ' Val returns 0 for text with no leading number, so empty or non-numeric
                         ' input ends here, as does any size below 0.3. Val reads only a dot as the
@@ -139,22 +139,20 @@ Partial Public Class Form1
                                     ' A block is left unchanged when property 15 or 13 (each only
                                     ' if above 0.1) is smaller than half the typed size plus
                                     ' END_Y. With size 10 and END_Y 2, the value must reach 7.
-                                    ' TextBox15.Text is converted here with the current culture,
-                                    ' unlike the Val check. If the conversion fails, the Catch
-                                    ' swallows it and the block is not skipped.
+                                    ' The size is read as the Val check reads it.
                                     If vardynamicblockpropertiesBlPAM(15).value > 0.1 Then
-                                        If vardynamicblockpropertiesBlPAM(15).value < TextBox15.Text / 2 + END_Y Then Continue For
+                                        If vardynamicblockpropertiesBlPAM(15).value < razm / 2 + END_Y Then Continue For
                                     End If
 
                                     If vardynamicblockpropertiesBlPAM(13).value > 0.1 Then
-                                        If vardynamicblockpropertiesBlPAM(13).value < TextBox15.Text / 2 + END_Y Then Continue For
+                                        If vardynamicblockpropertiesBlPAM(13).value < razm / 2 + END_Y Then Continue For
                                     End If
 
-                                    ' Unlike the two checks above, this one scales the size by
-                                    ' MASHTAB and allows 0.001 of slack. With size 1, MASHTAB 2
-                                    ' and END_Y 1.5, half the scaled size is 1, which is below
+                                    ' Unlike the two checks above, this one compares half the size
+                                    ' with END_Y alone and allows 0.001 of slack. With size 2
+                                    ' and END_Y 1.5, half the size is 1, which is below
                                     ' 1.499, so the block is skipped.
-                                    If (TextBox15.Text * MASHTAB / 2) < (END_Y - 0.001) Then Continue For
+                                    If (razm / 2) < (END_Y - 0.001) Then Continue For
                                 Catch ex As Exception
                                 End Try
 
@@ -166,7 +164,7 @@ Partial Public Class Form1
                                     ' branches are separate Ifs, but BAZ is not changed inside
                                     ' them, so only one runs.
                                     If BAZ = 0 Then
-                                        vardynamicblockpropertiesBlPAM(33).value = (TextBox15.Text * MASHTAB / 2)
+                                        vardynamicblockpropertiesBlPAM(33).value = (razm * MASHTAB / 2)
                                         vardynamicblockpropertiesBlPAM(48).value = (0.0001 * MASHTAB)
                                         If NOVIYBlock = 1 Then vardynamicblockpropertiesBlPAM(58).value = (0.0001 * MASHTAB)
 
@@ -249,7 +247,7 @@ Partial Public Class Form1
                                     End If
 
                                     If BAZ = 1 Then
-                                        vardynamicblockpropertiesBlPAM(48).value = (TextBox15.Text * MASHTAB / 2)
+                                        vardynamicblockpropertiesBlPAM(48).value = (razm * MASHTAB / 2)
                                         vardynamicblockpropertiesBlPAM(33).value = (0.0001 * MASHTAB)
                                         If NOVIYBlock = 1 Then vardynamicblockpropertiesBlPAM(58).value = (0.0001 * MASHTAB)
 
@@ -322,7 +320,7 @@ Partial Public Class Form1
                                     If BAZ = 2 Then
                                         vardynamicblockpropertiesBlPAM(48).value = (0.0001 * MASHTAB)
                                         vardynamicblockpropertiesBlPAM(33).value = (0.0001 * MASHTAB)
-                                        vardynamicblockpropertiesBlPAM(58).value = (TextBox15.Text * MASHTAB / 2)
+                                        vardynamicblockpropertiesBlPAM(58).value = (razm * MASHTAB / 2)
 
                                         If ComboBox15.Visible Then
 
