@@ -22,6 +22,7 @@ Partial Public Class Form1
             If koff = 0 Then
                 Try
                     Call CSIFRA(TextBox17)
+                    Dim razm As Double = Val(TextBox17.Text.Replace(",", "."))
                     Try
                         ' Val reads only "." as the decimal separator, so commas are swapped
                         ' first. Values below 0.3 end the command silently.
@@ -45,6 +46,7 @@ Partial Public Class Form1
                             ProgressBar1.Maximum = MyArr.Length - 1
                             ProgressBar1.Value = 0
                             ProgressBar1.Step = 1
+                            Dim oshibka As Boolean = False
                             For g = 0 To MyArr.Length - 1
                                 ' Stepping comes before any skip, so blocks that are skipped still
                                 ' advance the bar.
@@ -118,12 +120,12 @@ Partial Public Class Form1
                                     End Try
                                     Try
                                         If vardynamicblockpropertiesBlPAM(15).value > 0.1 Then
-                                            If vardynamicblockpropertiesBlPAM(15).value < (CDbl(TextBox17.Text) / 2 + p3) Then
+                                            If vardynamicblockpropertiesBlPAM(15).value < (razm / 2 + p3) Then
                                                 Continue For
                                             End If
                                         End If
                                         If vardynamicblockpropertiesBlPAM(13).value > 0.1 Then
-                                            If vardynamicblockpropertiesBlPAM(13).value < (CDbl(TextBox17.Text) / 2 + p3) Then
+                                            If vardynamicblockpropertiesBlPAM(13).value < (razm / 2 + p3) Then
                                                 Continue For
                                             End If
                                         End If
@@ -131,10 +133,11 @@ Partial Public Class Form1
                                         ' exactly from being skipped. For example, with MASHTAB 1,
                                         ' p3 0.5 and size 1.2, 0.501 < 0.6, so the block is
                                         ' skipped.
-                                        If p3 + 0.001 < CDbl(TextBox17.Text) * MASHTAB / 2 Then
+                                        If p3 + 0.001 < razm / 2 Then
                                             Continue For
                                         End If
                                     Catch ex As Exception
+                                        Continue For
                                     End Try
                                     ' The chosen side gets half the entered size times MASHTAB,
                                     ' and the other side gets 0.0001 * MASHTAB. For example, size
@@ -142,11 +145,11 @@ Partial Public Class Form1
                                     Try
                                         If vardynamicblockpropertiesBlPAM(15).value > 0.1 Then
                                             If p0 = 0 Then
-                                                vardynamicblockpropertiesBlPAM(35).value = CDbl(TextBox17.Text) * MASHTAB / 2
+                                                vardynamicblockpropertiesBlPAM(35).value = razm * MASHTAB / 2
                                                 vardynamicblockpropertiesBlPAM(46).value = 0.0001 * MASHTAB
                                             End If
                                             If p0 = 1 Then
-                                                vardynamicblockpropertiesBlPAM(46).value = CDbl(TextBox17.Text) * MASHTAB / 2
+                                                vardynamicblockpropertiesBlPAM(46).value = razm * MASHTAB / 2
                                                 vardynamicblockpropertiesBlPAM(35).value = 0.0001 * MASHTAB
                                             End If
                                         Else
@@ -157,11 +160,11 @@ Partial Public Class Form1
                                         ' is reused here for pair 31/44.
                                         If vardynamicblockpropertiesBlPAM(13).value > 0.1 Then
                                             If p0 = 0 Then
-                                                vardynamicblockpropertiesBlPAM(31).value = CDbl(TextBox17.Text) * MASHTAB / 2
+                                                vardynamicblockpropertiesBlPAM(31).value = razm * MASHTAB / 2
                                                 vardynamicblockpropertiesBlPAM(44).value = 0.0001 * MASHTAB
                                             End If
                                             If p0 = 1 Then
-                                                vardynamicblockpropertiesBlPAM(44).value = CDbl(TextBox17.Text) * MASHTAB / 2
+                                                vardynamicblockpropertiesBlPAM(44).value = razm * MASHTAB / 2
                                                 vardynamicblockpropertiesBlPAM(31).value = 0.0001 * MASHTAB
                                             End If
                                         Else
@@ -172,6 +175,7 @@ Partial Public Class Form1
                                         ' block. Earlier assignments in this Try are not undone.
                                         BlockPAM.Update()
                                     Catch w As Exception
+                                        oshibka = True
 
                                     End Try
 
@@ -182,9 +186,13 @@ Partial Public Class Form1
                             Try
                                 ' Random.Next returns the lower bound when both bounds are equal,
                                 ' so the duration is always 2000 and the height is always 100.
-                                Dim t = New ToastForm(rng.Next(2000, 2000), "Команда выполнена успешно!!!")
-                                t.Height = rng.Next(100, 100)
-                                t.Show()
+                                If oshibka Then
+                                    MessageBox.Show("Не все блоки удалось изменить")
+                                Else
+                                    Dim t = New ToastForm(rng.Next(2000, 2000), "Команда выполнена успешно!!!")
+                                    t.Height = rng.Next(100, 100)
+                                    t.Show()
+                                End If
                             Catch xx As Exception
 
                             End Try
