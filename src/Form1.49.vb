@@ -132,6 +132,7 @@ Partial Public Class Form1
                         ' the inner Try blocks throws.
                         BlockPAM.Update()
                     Catch ex As Exception
+                        MsgBox(ex.Message)
                     End Try
                 Else
 
