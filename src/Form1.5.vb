@@ -131,6 +131,7 @@ Partial Class Form1
                 'запускаем массовое действие если выделено больше
                 Try
                     Dim h As Integer = 0
+                    Dim failed As Integer = 0
                     ' Handles are separated by "^". Split always returns at least one element,
                     ' so the test below always passes. An empty Obhandle gives one empty
                     ' handle.
@@ -150,9 +151,9 @@ Partial Class Form1
                         For i = 0 To Obhandleb.Length - 1
                             ProgressBar1.PerformStep()
 
-                            ' This lookup and the two array loads below are outside the inner
-                            ' Try blocks. A bad handle ends the whole loop, and the remaining
-                            ' blocks stay unchanged.
+                            ' This lookup and the two array loads below are inside a per-block
+                            ' Try. A bad handle skips only that block and is counted.
+                            Try
                             BlockPAM = Activdoc.HandleToObject(Obhandleb(i))
 
                             'Атрибуты блока
@@ -237,12 +238,18 @@ Partial Class Form1
                                 End If
                             Catch oEx As Exception
                             End Try
-                            ' An exception here also ends the loop for the remaining blocks.
+                            ' An exception here skips only this block and is counted.
                             BlockPAM.Update()
+                            Catch blockEx As Exception
+                                failed += 1
+                            End Try
                         Next
                         ' Puts the bar at its end before the toast shows, whatever the steps
                         ' reached.
                         ProgressBar1.Value = ProgressBar1.Maximum
+                        If failed > 0 Then
+                            MessageBox.Show("Не удалось обработать блоков: " & failed.ToString())
+                        End If
                         Try
                             Dim toast As New ToastForm(rng.Next(2000, 2000), "Команда выполнена успешно!!!")
                             toast.Height = rng.Next(100, 100)
