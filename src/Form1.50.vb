@@ -8,8 +8,9 @@ Partial Public Class Form1
     ''' <summary>
     ''' Fills the column, brace and crossarm fields from the first DataGridView3 row of
     ''' Первоначальная_База whose column 11 equals ComboBox3 and column 1 equals ComboBox4, then
-    ''' resizes BlockPAM. Each section has its own empty catch, so a bad cell stops only that
-    ''' section, and later sections run with whatever the fields hold.
+    ''' resizes BlockPAM. Most sections have their own empty catch, so a bad cell stops only that
+    ''' section, and later sections run with whatever the fields hold. A throw in the span and
+    ''' brace section ends the click before the block is resized.
     ''' </summary>
     Private Sub PictureBox4_Click(sender As Object, e As EventArgs) Handles PictureBox4.Click
         Try
@@ -19,10 +20,9 @@ Partial Public Class Form1
                         TextBox5.Visible = True
                         Label10.Visible = True
                         ' A previous click may have removed the third entry when the brace covers
-                        ' the full span. Restoring it before any SelectedIndex = 2 keeps index 2
-                        ' in range. An out-of-range index throws, and the catch would then skip
-                        ' the rest of the column settings.
-                        If ComboBox12.Items.Count = 2 Then
+                        ' the full span. For the 60-property block, restoring it keeps index 2 in
+                        ' range; the older block has no triangular shape.
+                        If NOVIYBlock = 1 And ComboBox12.Items.Count = 2 Then
                             ComboBox12.Items.Add("Треугольная")
                         End If
                         koff = 1
@@ -263,9 +263,9 @@ Partial Public Class Form1
                                             End If
                                         End If
                                         If kk(0) = "2" Then
-                                            ' Index 2 exists here because the top of the handler
-                                            ' restores the third entry.
-                                            ComboBox12.SelectedIndex = 2
+                                            ' Without the third entry (older block) the red hint
+                                            ' below shows instead.
+                                            If ComboBox12.Items.Count > 2 Then ComboBox12.SelectedIndex = 2
                                             TextBox15.Text = kk(1) / 1000
                                             If ComboBox12.SelectedIndex = 2 Then
                                                 Label32.Text = "Вид опоры:"
@@ -825,6 +825,7 @@ Partial Public Class Form1
                                                 Label9.Text = "д.б. " & strN(xxx) & " мм"
                                                 Label9.ForeColor = Color.Red
                                             End If
+                                            Label10.Text = "Нет подкоса..."
                                             If TextBox5.Text = "0" Then
                                                 Label10.ForeColor = Color.Black
                                             Else
@@ -1002,6 +1003,8 @@ Partial Public Class Form1
                             End If
 
                         Catch ex As Exception
+                            koff = 0
+                            Return
                         End Try
 
                         Try
@@ -1134,11 +1137,12 @@ Partial Public Class Form1
                                         vardynamicblockpropertiesBlPAM(13).value = TextBox5.Text * MASHTAB / 1000 'Расстояние подкоса от опорной балки
                                         vardynamicblockpropertiesBlPAM(15).value = TextBox4.Text * MASHTAB / 1000 'Расстояние опорной балки от боковой щеки
 
-                                        Dim sww As Double = LZJ / 2000
+                                        Dim sww As Double = LZJ * MASHTAB / 2000
                                         Dim w As Double = 0
 
                                         ' Half of LZJ, converted from millimetres (divided by
-                                        ' 2000), over distance 15 gives the sine of half the
+                                        ' 2000) and scaled by MASHTAB like distance 15, over
+                                        ' distance 15 gives the sine of half the
                                         ' angle. With MASHTAB 1 and TextBox4 1000, 15 is 1.0; LZJ
                                         ' 1000 then gives asin(0.5) = π/6, so 56 becomes π/3
                                         ' (60°). Math.Asin returns NaN when the ratio is outside
