@@ -105,7 +105,7 @@ Partial Public Class Form1
                                     If ComboBox9.Text = "Ответвительная линия" Then
                                         If kkk(CInt(chast(1)) - 1) = "0" Or kkk(CInt(chast(1)) - 1) = "" Then
 
-                                            nomerstr(1) = "0"
+                                            nomerstr(1) = "0;" + chast(1)
                                             nomerstr(2) = "0"
                                         Else
                                             nomerstr(1) = kkk(CInt(chast(1)) - 1)
@@ -216,6 +216,7 @@ Partial Public Class Form1
             ' The same column check is repeated in CellEditing11, because the handler stays
             ' attached to the editing control after editing moves to another column.
             If DataGridView4.CurrentCell.ColumnIndex = 2 Or DataGridView4.CurrentCell.ColumnIndex = 3 Then
+                RemoveHandler DataGridView4.EditingControl.TextChanged, New EventHandler(AddressOf CellEditing11)
                 AddHandler DataGridView4.EditingControl.TextChanged, New EventHandler(AddressOf CellEditing11)
             End If
         Catch ex As Exception
