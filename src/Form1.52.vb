@@ -245,11 +245,13 @@ Partial Public Class Form1
                                                             Dim SECHENIE As String = ""
                                                             SECHENIE = kc1(3)
                                                             Dim Prov As Integer = CInt(DataGridView5.Item(0, e.RowIndex).Value) - 1
-                                                            ' Row Prov is read even when column 1 is visible, so
-                                                            ' it must exist.
-                                                            Dim KOPT As String = DataGridView1.Item(0, Prov).Value
+                                                            ' When column 1 is visible, row 0 is used instead of
+                                                            ' row Prov.
+                                                            Dim KOPT As String = ""
                                                             If DataGridView1.Columns(1).Visible = True Then
                                                                 KOPT = DataGridView1.Item(0, 0).Value
+                                                            Else
+                                                                KOPT = DataGridView1.Item(0, Prov).Value
                                                             End If
                                                             Dim Nspec As String = attributes1(0).TextString
                                                             Dim Prov12 As String = ""
