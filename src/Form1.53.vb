@@ -41,6 +41,7 @@ Partial Public Class Form1
                         Next
                         BlockPAM.Update()
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message)
                     End Try
 
 
@@ -142,6 +143,7 @@ Partial Public Class Form1
                 ProgressBar1.Visible = False
                 ToolStrip4.Visible = True
                 ProgressBar1.Value = 0
+                MessageBox.Show(ex.Message)
             End Try
 
         End If
