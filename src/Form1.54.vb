@@ -130,10 +130,14 @@ Partial Public Class Form1
                             ProgressBar1.PerformStep()
 
                             ' After the loop, the shared block fields point at the last block in
-                            ' the list.
-                            BlockPAM = Activdoc.HandleToObject(vbArrayMethodName(i))
-                            varAttributesBlPAM = BlockPAM.GetAttributes
-                            vardynamicblockpropertiesBlPAM = BlockPAM.GetDynamicBlockProperties
+                            ' the list that resolved.
+                            Try
+                                BlockPAM = Activdoc.HandleToObject(vbArrayMethodName(i))
+                                varAttributesBlPAM = BlockPAM.GetAttributes
+                                vardynamicblockpropertiesBlPAM = BlockPAM.GetDynamicBlockProperties
+                            Catch ex As Exception
+                                Continue For
+                            End Try
                             ' A failing block is skipped without notice and the loop goes on to
                             ' the next handle.
                             Try
