@@ -219,6 +219,7 @@ Partial Public Class Form1
             ProgressBar1.Visible = False
             ToolStrip4.Visible = True
             ProgressBar1.Value = 0
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
