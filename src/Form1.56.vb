@@ -96,6 +96,7 @@ Partial Public Class Form1
 
             Else
                 Dim mas() As String
+                Dim oshibka As Boolean = False
 
                 ' A mixed selection always resolves to on, so the next press turns every block
                 ' off.
@@ -124,13 +125,13 @@ Partial Public Class Form1
                     For i As Integer = 0 To mas.Length - 1
                         ProgressBar1.PerformStep()
 
-                        ' This lookup is outside the per-block Try. A handle that fails to resolve
-                        ' jumps to the outer Catch and skips the remaining blocks.
-                        BlockPAM = Activdoc.HandleToObject(mas(i))
-                        varAttributesBlPAM = BlockPAM.GetAttributes
-                        vardynamicblockpropertiesBlPAM = BlockPAM.GetDynamicBlockProperties
-                        ' Errors on one block are swallowed so the loop continues with the rest.
+                        ' This lookup is inside the per-block Try. A handle that fails to resolve
+                        ' skips only that block.
+                        ' Errors on one block are recorded so the loop continues with the rest.
                         Try
+                            BlockPAM = Activdoc.HandleToObject(mas(i))
+                            varAttributesBlPAM = BlockPAM.GetAttributes
+                            vardynamicblockpropertiesBlPAM = BlockPAM.GetDynamicBlockProperties
 
                             If vardynamicblockpropertiesBlPAM(23).value = "6. Ответвление (без выноски провода)" Or
                             vardynamicblockpropertiesBlPAM(23).value = "3. Ответвление" Or
@@ -182,7 +183,8 @@ Partial Public Class Form1
                             End If
 
                         Catch ex As Exception
-
+                            oshibka = True
+                            Continue For
                         End Try
                         FunDLINA(vardynamicblockpropertiesBlPAM, varAttributesBlPAM)
                         BlockPAM.Update()
@@ -190,13 +192,17 @@ Partial Public Class Form1
 
 
                     ProgressBar1.Value = ProgressBar1.Maximum
+                    If oshibka Then
+                        Button9.Text = "*РАЗНЫЕ*"
+                        MessageBox.Show("Не все выбранные блоки удалось изменить.")
+                    End If
                     Try
                         Dim frm As ToastForm
                         ' Next(2000, 2000) always returns 2000, and Next(100, 100) below always
                         ' returns 100.
                         frm = New ToastForm(rng.Next(2000, 2000), "Команда выполнена успешно!!!")
                         frm.Height = rng.Next(100, 100)
-                        frm.Show()
+                        If Not oshibka Then frm.Show()
                     Catch ex As Exception
 
                     End Try
