@@ -182,10 +182,9 @@ Partial Public Class Form1
 
                                                 End Try
 
-                                                ' The branch reads part 5, so it needs at least six
-                                                ' "^" parts. Fewer throws into the Catch below, and
-                                                ' attribute 7 is not written.
-                                                If z1.Length <> 4 Then
+                                                ' The branch reads part 5, so it runs only when there
+                                                ' are at least six "^" parts.
+                                                If z1.Length > 5 Then
                                                     If z1(5) <> "" Then
                                                         Dim sss As String() = z1(5).Split("*")
                                                         ' A leading "*" is added unless z1(5) has exactly
@@ -294,11 +293,8 @@ Partial Public Class Form1
 
 
                                 If ComboBox5.SelectedIndex = 1 Then
-                                    ' svoistva is shared by all blocks, so every block gets text
-                                    ' built from the same svoistva(11), not from its own attribute
-                                    ' 7. After the first pass it already has four fields, so later
-                                    ' blocks get the same value.
-                                    Dim s As String() = svoistva(11).Split("*")
+                                    ' Each block's text is built from its own attribute 7.
+                                    Dim s As String() = CStr(varAttributesBlPAM(7).TextString).Split("*")
                                     If s.Length > 2 Then
                                         svoistva(11) = s(0) + "*" + s(1) + "*0*шт."
                                         varAttributesBlPAM(7).TextString = svoistva(11)
@@ -346,7 +342,7 @@ Partial Public Class Form1
 
                                             End Try
 
-                                            If z1.Length <> 4 Then
+                                            If z1.Length > 5 Then
                                                 If z1(5) <> "" Then
                                                     Dim sss As String() = z1(5).Split("*")
                                                     If p11 + 1 <> sss.Length Then
