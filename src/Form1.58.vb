@@ -161,6 +161,7 @@ Partial Public Class Form1
             ProgressBar1.Visible = False
             ToolStrip4.Visible = True
             ProgressBar1.Value = 0
+            MsgBox("Команда не выполнена: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
