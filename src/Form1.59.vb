@@ -41,13 +41,15 @@ Partial Public Class Form1
                 Try
                     Dim adr As String = varAttributesBlPAM(1).TextString
                     Try
-                        ' MText "\W" codes are removed from the start of "\W" to the first ";" in
-                        ' the text, or to the first "}" when there is no ";". Example:
+                        ' MText "\W" codes are removed from the start of "\W" to the first ";"
+                        ' after it, or to the first "}" after it when there is no such ";". With
+                        ' neither, only "\W" itself is removed. Example:
                         ' "{\W0.8;Отв. №3}\PX" becomes "{Отв. №3}\PX".
                         Do While adr.Contains("\W")
                             Dim istartvorot As Integer = adr.IndexOf("\W")
-                            Dim iendvorot As Integer
-                            If adr.Contains(";") Then iendvorot = adr.IndexOf(";") Else iendvorot = adr.IndexOf("}")
+                            Dim iendvorot As Integer = adr.IndexOf(";", istartvorot)
+                            If iendvorot < 0 Then iendvorot = adr.IndexOf("}", istartvorot)
+                            If iendvorot < 0 Then iendvorot = istartvorot + 1
                             adr = adr.Remove(istartvorot, iendvorot - istartvorot + 1)
                         Loop
                     Catch ex As Exception
@@ -114,8 +116,8 @@ Partial Public Class Form1
                                 For g = 0 To mas1.Length - 1
                                     VIVOD1 = mas1(g)
                                     ' Only one leading space is removed, the one after "; ". An
-                                    ' empty entry, such as one after a trailing ";", throws here
-                                    ' and ends parsing. Entries parsed before it are kept in el.
+                                    ' empty entry, such as one after a trailing ";", is skipped.
+                                    If VIVOD1 = "" Then Continue For
                                     If VIVOD1.Substring(0, 1) = " " Then VIVOD1 = VIVOD1.Remove(0, 1)
                                     If VIVOD1.Contains("х(") Then
                                         Dim ind As Integer = VIVOD1.IndexOf("х(")
@@ -472,9 +474,9 @@ Partial Public Class Form1
                         Label6.ForeColor = Color.Black
                         TextBox5.Visible = True
                         Label10.Visible = True
-                        ' Makes sure index 2 exists before 588 may select it. 1528 can remove it
-                        ' again later in the same call.
-                        If ComboBox12.Items.Count = 2 Then ComboBox12.Items.Add("Треугольная")
+                        ' For the 60-property block, makes sure index 2 exists before 588 may
+                        ' select it. 1528 can remove it again later in the same call.
+                        If NOVIYBlock = 1 And ComboBox12.Items.Count = 2 Then ComboBox12.Items.Add("Треугольная")
                         koff = 1
                         Try
                             ' Column 19 sets the pole and brace shape and size. An empty value or
@@ -702,7 +704,9 @@ Partial Public Class Form1
                                             End If
                                         End If
                                         If masasd(0) = "2" Then
-                                            ComboBox12.SelectedIndex = 2
+                                            ' Without the third entry (older block) the red hint
+                                            ' below shows instead.
+                                            If ComboBox12.Items.Count > 2 Then ComboBox12.SelectedIndex = 2
                                             TextBox15.Text = masasd(1) / 1000
                                             If ComboBox12.SelectedIndex = 2 Then
                                                 Label32.Text = "Вид опоры:"
@@ -1231,6 +1235,7 @@ Partial Public Class Form1
                                                 Label9.Text = "д.б. " + imas(NN) + " мм"
                                                 Label9.ForeColor = Color.Red
                                             End If
+                                            Label10.Text = "Нет подкоса..."
                                             If TextBox5.Text = "0" Then
                                                 Label10.ForeColor = Color.Black
                                             Else
@@ -1443,11 +1448,9 @@ Partial Public Class Form1
                                 Next
                                 If VIDPROVODA.EndsWith(";") Then VIDPROVODA = VIDPROVODA.Remove(VIDPROVODA.Length - 1, 1)
                                 nazvanie = ""
-                                ' With exactly four parts there is no name list, so nazvanie stays
-                                ' empty and svoistva(29) is emptied. A list of five parts, or of
-                                ' fewer than four, throws at imas3(5). That skips SPEC and the
-                                ' writes to svoistva(29) and svoistva(30).
-                                If imas3.Length <> 4 Then
+                                ' With fewer than six parts there is no name list, so nazvanie
+                                ' stays empty, and with fewer than five svoistva(29) is emptied.
+                                If imas3.Length > 5 Then
                                     If imas3(5) <> "" Then
                                         Dim masnazvanie = imas3(5).Split(New Char() {"*"c})
                                         ' The name list in part 5 is prefixed with "*" when its
@@ -1464,7 +1467,7 @@ Partial Public Class Form1
                                 ' nazvanie is written to attribute 17 at 1397.
                                 svoistva(30) = nazvanie
                                 Try
-                                    If imas3.Length <> 4 Then
+                                    If imas3.Length > 4 Then
                                         svoistva(29) = imas3(4)
                                     Else
                                         svoistva(29) = ""
@@ -1573,7 +1576,7 @@ Partial Public Class Form1
                                 ' Attribute 1 is written back as an underlined first line from
                                 ' TextBox2 and a second line from ComboBox4, joined by the MText
                                 ' "\P" break.
-                                varAttributesBlPAM(1).TextString = "{\L" + TextBox2.Text + "}" + "\P" + ComboBox4.Text
+                                varAttributesBlPAM(1).TextString = "{\L" + If(PEREKL = 0, "Отв. №", "") + TextBox2.Text + "}" + "\P" + ComboBox4.Text
                                 ' BricsCAD does not write attribute 13. This matches the read
                                 ' side, where svoistva(25) is left empty for it.
                                 If progIDstr = "NanoCAD.Application" Or progIDstr = "AutoCAD.Application" Then
@@ -1902,7 +1905,7 @@ Partial Public Class Form1
                                                     If (vardynamicblockpropertiesBlPAM(52).value + 0.1) >= 2 * vardynamicblockpropertiesBlPAM(15).value Then
                                                         If (vardynamicblockpropertiesBlPAM(54).value + 0.1) >= 2 * vardynamicblockpropertiesBlPAM(15).value Then
                                                             vardynamicblockpropertiesBlPAM(31).value = (0.0001 * MASHTAB)
-                                                            vardynamicblockpropertiesBlPAM(44).value = (0.0001)
+                                                            vardynamicblockpropertiesBlPAM(44).value = (0.0001 * MASHTAB)
                                                         Else
                                                             If ComboBox15.SelectedIndex = 0 Then
                                                                 vardynamicblockpropertiesBlPAM(31).value = (TextBox17.Text * MASHTAB / 2)
