@@ -150,9 +150,11 @@ Partial Public Class Form1
                     End If
 
                 Catch ex As Exception
+                    MsgBox("Ошибка: " & ex.Message)
+                    Exit Sub
                 End Try
-                ' Update runs even if any of the Try steps above failed, so partial changes are
-                ' still redrawn.
+                ' Update runs even if the caption or label length steps above failed, so partial
+                ' changes are still redrawn.
                 BlockPAM.Update()
 
                 'Toast оповещение
@@ -302,6 +304,7 @@ Partial Public Class Form1
 
 
                             Catch ex As Exception
+                                Throw
                             End Try
                             ' Each block is redrawn once, after all of its properties are set.
                             BlockPAM.Update()
@@ -323,6 +326,7 @@ Partial Public Class Form1
                     End If
 
                 Catch ex As Exception
+                    MsgBox("Ошибка: " & ex.Message)
                 End Try
                 ' This runs whether or not the loop succeeded, and resets the bar for the next
                 ' command.
