@@ -57,9 +57,9 @@ Partial Public Class Form1
                         For i = 0 To stoicimas.Length - 1
                             stoikastr = stoicimas(i)
 
-                            ' An empty entry, such as the one after a trailing ';', makes
-                            ' Substring throw. Parsing ends there, and the entries already
-                            ' read are kept.
+                            ' An empty entry, such as the one after a trailing ';', is
+                            ' skipped.
+                            If stoikastr = "" Then Continue For
                             If stoikastr.Substring(0, 1) = " " Then
                                 stoikastr = stoikastr.Remove(0, 1)
                             End If
@@ -168,11 +168,11 @@ Partial Public Class Form1
                                                                 masSECONDopory(t, 3) = 1
                                                                 If masSECONDopory(t, 1) <> 0 Then
                                                                     ' When column 21 is "1", the row count becomes the
-                                                                    ' count divided by 3. Example: a count of 6 gives 2
+                                                                    ' count divided by 3, at least 1. Example: a count of 6 gives 2
                                                                     ' rows. Otherwise the full count is used, and a
                                                                     ' count of 0 keeps the single row.
                                                                     If Первоначальная_База.DataGridView5(21, ii).Value.ToString() = "1" Then 'подключена в конце относитально части
-                                                                        masSECONDopory(t, 2) = masSECONDopory(t, 1) / 3
+                                                                        masSECONDopory(t, 2) = Math.Max(1.0, CDbl(masSECONDopory(t, 1)) / 3)
                                                                     Else
                                                                         masSECONDopory(t, 2) = masSECONDopory(t, 1)
                                                                     End If
@@ -211,7 +211,7 @@ Partial Public Class Form1
                                                     masSECONDopory(t, 3) = 1
                                                     If masSECONDopory(t, 1) <> 0 Then
                                                         If Первоначальная_База.DataGridView5(21, ii).Value.ToString() = "1" Then 'подключена в конце относитально части
-                                                            masSECONDopory(t, 2) = masSECONDopory(t, 1) / 3
+                                                            masSECONDopory(t, 2) = Math.Max(1.0, CDbl(masSECONDopory(t, 1)) / 3)
                                                         Else
                                                             masSECONDopory(t, 2) = masSECONDopory(t, 1)
                                                         End If
@@ -952,10 +952,8 @@ Partial Public Class Form1
                                 Dim primstring As String = ""
 
 
-                                ' Only a four-part value skips this read. Any other length
-                                ' needs at least six parts, or the read throws and the rest of
-                                ' the main-route step, including SPEC, is skipped.
-                                If masseLENTOCHN.Length = 4 Then
+                                ' The read needs at least six parts; a shorter value skips it.
+                                If masseLENTOCHN.Length < 6 Then
                                 Else
                                     If masseLENTOCHN(5) <> "" Then
                                         Dim massZAPOVLENIE() As String = masseLENTOCHN(5).Split("*")
@@ -990,9 +988,9 @@ Partial Public Class Form1
 
 
                                 Try
-                                    ' A four-part value has no fifth part, so svoistva(29) is
-                                    ' cleared instead.
-                                    If masseLENTOCHN.Length <> 4 Then
+                                    ' A value of four parts or fewer has no fifth part, so
+                                    ' svoistva(29) is cleared instead.
+                                    If masseLENTOCHN.Length > 4 Then
                                         svoistva(29) = masseLENTOCHN(4)
                                     Else
                                         svoistva(29) = ""
@@ -1108,6 +1106,7 @@ Partial Public Class Form1
                                         Try
                                             InfoBLOCK2023(obektbl200, 200)
                                         Catch ex As Exception
+                                            Continue For
 
                                         End Try
 
@@ -1180,7 +1179,8 @@ Partial Public Class Form1
                                                                 SPECmag(TEXTsveta, nachaClSv, chastnostototsv)
                                                             End If
 
-                                                            masBLOCK2023(200, 40) = TEXTsveta
+                                                            massivOTV(i5) = TEXTsveta
+                                                            masBLOCK2023(200, 40) = String.Join("^", massivOTV)
 
                                                         Next i5
                                                     End If
