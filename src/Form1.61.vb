@@ -88,10 +88,10 @@ Partial Public Class Form1
                         If kolBLOK = 2 Then
                             If svoistva(11) = "*РАЗНЫЕ*" Or svoistva(30) = "*РАЗНЫЕ*" Or svoistva(29) = "*РАЗНЫЕ*" Then
                                 Try
-                                    ' Field 4 is read only when the split does not give exactly
-                                    ' four parts. With fewer than four, the index throws and this
-                                    ' Try skips BDspec1 and SPEC.
-                                    If spravSPEC3.Length <> 4 Then
+                                    ' Field 4 is read only when the split gives more than four
+                                    ' parts.
+                                    Спецификация.BDspec3 = ""
+                                    If spravSPEC3.Length > 4 Then
                                         If spravSPEC3(4) <> "" Then
                                             Спецификация.BDspec3 = spravSPEC3(4)
                                         End If
@@ -101,12 +101,11 @@ Partial Public Class Form1
                                 Catch ex As Exception
                                 End Try
                                 If svoistva(29) = "*РАЗНЫЕ*" Then
-                                    ' BDspec3 is assigned only from field 4 above. When that step
-                                    ' was skipped, it keeps whatever value the dialog held before.
+                                    ' BDspec3 is cleared above and assigned only from field 4.
                                     svoistva(29) = Спецификация.BDspec3
                                 End If
                                 If svoistva(11) = "*РАЗНЫЕ*" Or svoistva(30) = "*РАЗНЫЕ*" Then
-                                    If spravSPEC3.Length <> 4 Then
+                                    If spravSPEC3.Length > 5 Then
                                         If spravSPEC3(5) <> "" Then
                                             ' Field 5 gets a leading "*", so splitting it later
                                             ' gives an empty first entry.
@@ -402,7 +401,7 @@ Partial Public Class Form1
                             Спецификация.otvetv = svoistva(15)
                         End If
                     Else
-                        If svoistva(15) = "0" Or svoistva(15) = "" Then
+                        If svoistva(15) = "0" Or svoistva(15) = "" Or svoistva(15) = "*РАЗНЫЕ*" Then
                         Else
                             Спецификация.otvetv = Спецификация.otvetv + "^" + svoistva(15)
                         End If
