@@ -116,6 +116,7 @@ Partial Public Class Form1
             ' Only Yes saves; No and Cancel both leave without writing anything.
             response = MsgBox(message, styles + MsgBoxStyle.Question + TopMostMsg, title)
             Dim parametryline As String = ""
+            Dim svoistvoProchitano As Boolean = False
             If response = MsgBoxResult.Yes Then
                 Try
 
@@ -292,6 +293,7 @@ Partial Public Class Form1
 
                     Dim VESCHBD As String = ""
                     Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", VESCHBD)
+                    svoistvoProchitano = True
                     ' Stored lines are separated by "$", and each line's fields by "^".
                     Dim massCUSTOMS() As String = VESCHBD.Split("$")
                     Dim J1 As Integer = 0
@@ -345,7 +347,17 @@ Partial Public Class Form1
                 Catch
                     ' Reached chiefly when the drawing has no "Построение_TALRIVIO" property yet,
                     ' because GetCustomByKey throws and the key is then created holding only this
-                    ' record. Any other failure after the confirmation also lands here.
+                    ' record. Any other failure after the confirmation also lands here; once the
+                    ' property has been read, such a failure is passed on to the outer handler.
+                    If svoistvoProchitano Then
+                        Try
+                            If progIDstr = "AutoCAD.Application" Then
+                                Activdoc.SendCommand("_UNDO" + Chr(13) + "_All" + Chr(13))
+                            End If
+                        Catch
+                        End Try
+                        Throw
+                    End If
                     Try
 
                         If progIDstr = "AutoCAD.Application" Then
