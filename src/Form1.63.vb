@@ -36,7 +36,7 @@ Partial Public Class Form1
                             Dim massik As String() = Первоначальная_База.DataGridView3(12, I).Value.ToString.Split("^")
                             ' An empty second "^" part in column 12 means this pole type cannot
                             ' carry a branch, so the method stops.
-                            If massik(1) = "" Or massik(1) = Nothing Then MsgBox("Нельзя построить ответвление для данной марки опоры!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : GoTo 1
+                            If massik.Length < 2 OrElse massik(1) = "" OrElse massik(1) = Nothing Then MsgBox("Нельзя построить ответвление для данной марки опоры!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка") : GoTo 1
                             SpecDopol = Первоначальная_База.DataGridView3(16, I).Value + Первоначальная_База.DataGridView3(24, I).Value
                             marcamagic = Первоначальная_База.DataGridView3(12, I).Value
                             zavodMagic = Первоначальная_База.DataGridView3(19, I).Value
