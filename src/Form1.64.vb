@@ -62,11 +62,10 @@ Partial Public Class Form1
                     If Первоначальная_База.DataGridView3.Item(11, I).Value = masBLOCK2023(200, 3) Then
                         If Первоначальная_База.DataGridView3.Item(1, I).Value = masBLOCK2023(200, 2) Then
 
-                            ' If the catalog mark in column 12 has no "^", indexing adp(1) throws.
-                            ' The inner Catch then leaves MARK and VES empty, and the branch is
-                            ' still built.
+                            ' If the catalog mark in column 12 has no "^", or nothing follows it,
+                            ' the branch is refused.
                             Dim adp() As String = Первоначальная_База.DataGridView3.Item(12, I).Value.ToString.Split("^")
-                            If adp(1) = "" Or adp(1) = Nothing Then
+                            If adp.Length < 2 OrElse (adp(1) = "" Or adp(1) = Nothing) Then
                                 MsgBox("Нельзя построить ответвление для данной марки опоры!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                                 GoTo ofw
                             End If
@@ -201,7 +200,7 @@ Partial Public Class Form1
                     ' Text pointing into (90°, 270°] is turned by π so it never reads upside down.
                     ' For example, 200° becomes 20°.
                     If ANG > Math.PI / 2 And ANG <= 3 * Math.PI / 2 Then
-                        BKatt(2).Rotation = BKatt(2).Rotation - Math.PI
+                        BKatt(2).Rotation = ANG - Math.PI
                     End If
                 End If
             Catch ex As Exception
@@ -393,8 +392,8 @@ Partial Public Class Form1
                                     BKdin(33).value = (T2(1) - T1(1)) / 2 + 10
                                 End If
                                 If T1(1) >= T2(1) Then
-                                    BKdin(32).value = (T1(0) - T2(0)) / 2 + 10
-                                    BKdin(33).value = (T1(1) - T2(1)) / 2 - 10
+                                    BKdin(32).value = (T2(0) - T1(0)) / 2 + 10
+                                    BKdin(33).value = (T2(1) - T1(1)) / 2 - 10
                                 End If
                             End If
 
