@@ -47,10 +47,9 @@ Partial Public Class Form1
                     If Первоначальная_База.DataGridView3(11, f).Value = Marka2 Then
                         If Первоначальная_База.DataGridView3(1, f).Value = Marka1 Then
                             Dim arrsplit = Первоначальная_База.DataGridView3(12, f).Value.ToString.Split("^")
-                            ' A column-12 value with no "^" throws on arrsplit(1). The catch then
-                            ' leaves NewNamber and SecondDopNamber empty, and construction goes
-                            ' on.
-                            If arrsplit(1) = "" Or arrsplit(1) = Nothing Then
+                            ' A column-12 value with no "^", or with an empty part after it, means
+                            ' no branch can be built for this mark.
+                            If arrsplit.Length < 2 OrElse arrsplit(1) = "" OrElse arrsplit(1) = Nothing Then
                                 MsgBox("Нельзя построить ответвление для данной марки опоры!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
                                 Exit Sub
                             End If
