@@ -62,13 +62,13 @@ Partial Public Class Form1
             Dim Magis_Otv As String = ""
             Try
                 ' The pole catalogue row is matched on column 11 = type and column 1 = (200,2).
-                ' Column 12 is separated by "^", and an empty second piece means this pole mark
-                ' takes no branch.
+                ' Column 12 is separated by "^", and a missing or empty second piece means this
+                ' pole mark takes no branch.
                 For i = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1
                     If Первоначальная_База.DataGridView3.Item(11, i).Value = masBLOCK2023(200, 3) Then
                         If Первоначальная_База.DataGridView3.Item(1, i).Value = masBLOCK2023(200, 2) Then
                             Dim xit = Первоначальная_База.DataGridView3.Item(12, i).Value.ToString.Split("^")
-                            If xit(1) = "" Or xit(1) = Nothing Then
+                            If xit.Length < 2 OrElse xit(1) = "" OrElse xit(1) = Nothing Then
                                 MsgBox("Нельзя построить ответвление для данной марки опоры!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
                                 GoTo GoTo1
                             End If
@@ -213,7 +213,7 @@ LaLa1:
                     ' Angles in (π/2, 3π/2] are turned by π so the text does not read upside down.
                     ' For example, 2.5 rad becomes about -0.64.
                     If ss1 > Math.PI / 2 And ss1 <= 3 * Math.PI / 2 Then 'расстановка 
-                        att(2).Rotation = att(2).Rotation - Math.PI
+                        att(2).Rotation = ss1 - Math.PI
                     End If
                 End If
             Catch
@@ -455,8 +455,8 @@ LaLa1:
                                 End If
                                 If T1(1) >= T2(1) Then
 
-                                    ublr(32).value = (T1(0) - T2(0)) / 2 + 10
-                                    ublr(33).value = (T1(1) - T2(1)) / 2 - 10
+                                    ublr(32).value = (T2(0) - T1(0)) / 2 + 10
+                                    ublr(33).value = (T2(1) - T1(1)) / 2 - 10
 
                                 End If
                             End If
