@@ -520,6 +520,7 @@ Partial Public Class Form1
 
                             If Okoshko.ShowDialog() = DialogResult.OK Then
                             End If
+                            Okoshko.Dispose()
 
                             ' pommag is read whatever the dialog returns and needs one "^" part
                             ' per circuit. A missing part ends the fill through the outer Catch.
@@ -797,14 +798,14 @@ Partial Public Class Form1
                 Меню.Visible = False
                 Меню.Show()
                 Меню.DataGridView1.CurrentCell = Меню.DataGridView1(0, 0)
-                ' The menu opens at the cursor and is pulled left or up so that a rectangle the
-                ' size of this form stays inside the host window.
+                ' The menu opens at the cursor and is pulled left or up so that it stays inside
+                ' the host window.
                 Dim X As Integer = Cursor.Position.X
                 Dim Y As Integer = Cursor.Position.Y
                 Dim xp As Integer = AcadApp.Width + AcadApp.WindowLeft
                 Dim yp As Integer = AcadApp.Height + AcadApp.WindowTop
-                If X > xp - Me.Width Then X = xp - Me.Width
-                If Y > yp - Me.Height Then Y = yp - Me.Height
+                If X > xp - Меню.Width Then X = xp - Меню.Width
+                If Y > yp - Меню.Height Then Y = yp - Меню.Height
                 Меню.Location = New System.Drawing.Point(X, Y)
                 Меню.Visible = True
 
