@@ -186,7 +186,7 @@ Partial Public Class Form1
                     ' For angles in (90°, 270°], the wire label is turned by 180° so that it
                     ' does not read upside down.
                     If zagon2 > (Math.PI / 2) And zagon2 <= (3 * Math.PI / 2) Then
-                        patt(2).Rotation = patt(2).Rotation - Math.PI
+                        patt(2).Rotation = zagon2 - Math.PI
                     End If
                 End If
             Catch ex As Exception
@@ -292,8 +292,8 @@ Partial Public Class Form1
                                     dynprops2(33).value = (T2(1) - T1(1)) / 2 + 10
                                 End If
                                 If T1(1) >= T2(1) Then
-                                    dynprops2(32).value = (T1(0) - T2(0)) / 2 + 10
-                                    dynprops2(33).value = (T1(1) - T2(1)) / 2 - 10
+                                    dynprops2(32).value = (T2(0) - T1(0)) / 2 + 10
+                                    dynprops2(33).value = (T2(1) - T1(1)) / 2 - 10
                                 End If
                             End If
                         Catch ex As Exception
@@ -318,8 +318,9 @@ Partial Public Class Form1
                 NBlock.Layer = TextBox1.Text
             End Try
             masBLOCK2023(201, 11) = "Нет"
+            masBLOCK2023(201, 12) = ""
             ' Only the first row that matches both the note (column 1) and the wire type
-            ' (column 11) is used. If no row matches, fields 12 to 40 of row 201 keep the
+            ' (column 11) is used. If no row matches, fields 13 to 40 of row 201 keep the
             ' values they held before.
             For i As Integer = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1
                 If Первоначальная_База.DataGridView3.Item(1, i).Value = primtext And Первоначальная_База.DataGridView3.Item(11, i).Value = VIDPROVOD Then
@@ -392,6 +393,7 @@ Partial Public Class Form1
                         If Ogb.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 
                         End If
+                        Ogb.Dispose()
                         ' pommag must have at least as many "^" items as MASS2 has groups.
                         ' Otherwise the indexing outside the inner Try ends the whole method.
                         Dim MASSRR() As String = pommag.Split("^")
@@ -529,17 +531,17 @@ Partial Public Class Form1
                 Меню.Visible = False
                 Меню.Show()
                 Меню.DataGridView1.CurrentCell = Меню.DataGridView1.Item(0, 0)
-                ' The menu is placed at the cursor but kept at least one form size inside the
-                ' right and bottom edges of the CAD window.
+                ' The menu is placed at the cursor but kept inside the right and bottom edges
+                ' of the CAD window.
                 Dim best As Integer = System.Windows.Forms.Cursor.Position.X
                 Dim best2 As Integer = System.Windows.Forms.Cursor.Position.Y
                 Dim bxx As Integer = AcadApp.Width + AcadApp.WindowLeft
                 Dim bxx2 As Integer = AcadApp.Height + AcadApp.WindowTop
-                If best > (bxx - Me.Width) Then
-                    best = bxx - Me.Width
+                If best > (bxx - Меню.Width) Then
+                    best = bxx - Меню.Width
                 End If
-                If best2 > (bxx2 - Me.Height) Then
-                    best2 = bxx2 - Me.Height
+                If best2 > (bxx2 - Меню.Height) Then
+                    best2 = bxx2 - Меню.Height
                 End If
                 Меню.Location = New Point(best, best2)
                 Меню.Visible = True
