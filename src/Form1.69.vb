@@ -686,14 +686,14 @@ Partial Public Class Form1
 
 
                                 If NOVIYBlock = 1 Then
-                                    If Props1(58).value > 0.01 Then
-                                        Props1(58).value = Props1(58).value * MASHTAB
+                                    If Props2(58).value > 0.01 Then
+                                        Props2(58).value = Props2(58).value * MASHTAB
                                     End If
-                                    If Props1(52).value > Props1(15).value + 0.01 Then
-                                        Props1(52).value = Props1(15).value * 2
+                                    If Props2(52).value > Props2(15).value + 0.01 Then
+                                        Props2(52).value = Props2(15).value * 2
                                     End If
-                                    If Props1(54).value > Props1(15).value + 0.01 Then
-                                        Props1(54).value = Props1(15).value * 2
+                                    If Props2(54).value > Props2(15).value + 0.01 Then
+                                        Props2(54).value = Props2(15).value * 2
                                     End If
 
                                 End If
