@@ -67,8 +67,8 @@ Partial Public Class Form1
                 p01(1) = pp(1) + 40
                 p01(2) = 0
 
-                ' Each step has its own Try, so an error here still lets the reselect and the
-                ' notice run.
+                ' Each step has its own Try; an error here is shown to the user and the
+                ' command stops without the notice.
                 Try
 
                     Activdoc.Application.ZoomWindow(p00, p01)
@@ -143,7 +143,8 @@ Partial Public Class Form1
                     End If
 
                 Catch ex As Exception
-
+                    MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Сообщение")
+                    Exit Sub
                 End Try
 
                 Try
