@@ -44,6 +44,7 @@ Partial Public Class Form1
 
 
                             MsgBox("Выберите опору магистральной линии!!!", vbSystemModal + vbCritical, "Ошибка")
+                            ko = 1
 
                             Exit Sub
                         End If
@@ -276,7 +277,7 @@ Partial Public Class Form1
                     ' For angles in (π/2, 3π/2] the label would read upside down, so it is turned
                     ' by π.
                     If Ы > 1.5707963267948966 And Ы <= 4.71238898038469 Then
-                        Attributes(2).Rotation = Attributes(2).Rotation - 3.141592653589793
+                        Attributes(2).Rotation = Ы - 3.141592653589793
                     End If
                 End If
             Catch ex As Exception
@@ -546,6 +547,7 @@ Partial Public Class Form1
 
 
                     masBLOCK2023(201, 11) = "Нет"
+                    masBLOCK2023(201, 12) = ""
                     Try
                         If ComboBox19.Text <> "" And ComboBox19.Text <> Nothing Then
                             ' "+1" or "+2" in column 3 marks one or two extra entries, and each
@@ -935,8 +937,8 @@ Partial Public Class Form1
                 Dim P_X As Integer = AcadApp.Width + AcadApp.WindowLeft
                 Dim P_Y As Integer = AcadApp.Height + AcadApp.WindowTop
 
-                If ScrX > P_X - Me.Width Then ScrX = P_X - Me.Width
-                If ScrY > P_Y - Me.Height Then ScrY = P_Y - Me.Height
+                If ScrX > P_X - My.Forms.Меню.Width Then ScrX = P_X - My.Forms.Меню.Width
+                If ScrY > P_Y - My.Forms.Меню.Height Then ScrY = P_Y - My.Forms.Меню.Height
 
                 My.Forms.Меню.Location = New Point(ScrX, ScrY)
                 My.Forms.Меню.Visible = True
