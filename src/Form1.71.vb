@@ -116,7 +116,7 @@ Partial Public Class Form1
                                     If trassa(CInt(strs(0)), CInt(strs(1)), 0) <> Nothing Then
                                         ' This removes the text before the first number, so
                                         ' "A12.3" is recorded as "12.3".
-                                        Sovpadenie(j) = s.Replace(s.Substring(0, s.IndexOf(strs(0))), "")
+                                        Sovpadenie(j) = If(s.IndexOf(strs(0)) <> 0, s.Replace(s.Substring(0, s.IndexOf(strs(0))), ""), s)
                                         j = j + 1
                                     Else
                                         If progIDstr = "AutoCAD.Application" Then
@@ -179,7 +179,7 @@ Partial Public Class Form1
                                     ' With a slash, the second number is the pole number and is
                                     ' stored in the main slot 100. So "5/12" goes to row 12.
                                     If trassa(CInt(strs(1)), 100, 0) <> Nothing Then
-                                        Sovpadenie(j) = s.Replace(s.Substring(0, s.IndexOf(strs(0))), "")
+                                        Sovpadenie(j) = If(s.IndexOf(strs(0)) <> 0, s.Replace(s.Substring(0, s.IndexOf(strs(0))), ""), s)
                                         j = j + 1
                                     Else
                                         If progIDstr = "AutoCAD.Application" Then
