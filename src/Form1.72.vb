@@ -157,7 +157,7 @@ Partial Public Class Form1
                                 ' pole 12 at sub index 100.
                                 If Not input.Contains("/") Then
                                     If trassa(CInt(filtr(0)), CInt(filtr(1)), 0) <> vbNullString Then
-                                        Sovpadenie(oss) = input.Replace(input.Substring(0, input.IndexOf(filtr(0))), "")
+                                        Sovpadenie(oss) = If(input.IndexOf(filtr(0)) <> 0, input.Replace(input.Substring(0, input.IndexOf(filtr(0))), ""), input)
                                         oss = oss + 1
                                     Else
                                         trassa(CInt(filtr(0)), CInt(filtr(1)), 0) = entity.Handle
@@ -219,14 +219,14 @@ Partial Public Class Form1
                                     End If
                                 Else
                                     If trassa(CInt(filtr(1)), 100, 0) <> vbNullString Then
-                                        Sovpadenie(oss) = input.Replace(input.Substring(0, input.IndexOf(filtr(0))), "")
+                                        Sovpadenie(oss) = If(input.IndexOf(filtr(0)) <> 0, input.Replace(input.Substring(0, input.IndexOf(filtr(0))), ""), input)
                                         oss = oss + 1
                                     Else
 
                                         If progIDstr = "AutoCAD.Application" Then
                                             trassa(CInt(filtr(1)), 100, 0) = entity.Handle
                                             trassa(CInt(filtr(1)), 100, 1) = input.Substring(0, input.IndexOf(filtr(0)))
-                                            trassa(CInt(filtr(1)), 100, 2) = input.Replace(input.Substring(0, input.IndexOf(filtr(0))), "")
+                                            trassa(CInt(filtr(1)), 100, 2) = If(input.IndexOf(filtr(0)) <> 0, input.Replace(input.Substring(0, input.IndexOf(filtr(0))), ""), input)
                                             trassa(CInt(filtr(1)), 100, 4) = attr(7).TextString
                                             trassa(CInt(filtr(1)), 100, 5) = attr(8).TextString
                                             trassa(CInt(filtr(1)), 100, 6) = attr(1).TextString.ToString.Remove(0, CInt(attr(1).TextString.ToString.IndexOf("\P") + 2))
@@ -238,7 +238,7 @@ Partial Public Class Form1
                                         If progIDstr = "NanoCAD.Application" Or progIDstr = "BricscadApp.AcadApplication" Then
                                             trassa(CInt(filtr(1)), 100, 0) = entity.Handle
                                             trassa(CInt(filtr(1)), 100, 1) = input.Substring(0, input.IndexOf(filtr(0)))
-                                            trassa(CInt(filtr(1)), 100, 2) = input.Replace(input.Substring(0, input.IndexOf(filtr(0))), "")
+                                            trassa(CInt(filtr(1)), 100, 2) = If(input.IndexOf(filtr(0)) <> 0, input.Replace(input.Substring(0, input.IndexOf(filtr(0))), ""), input)
                                             trassa(CInt(filtr(1)), 100, 4) = attr(7).TextString
                                             trassa(CInt(filtr(1)), 100, 5) = attr(8).TextString
                                             trassa(CInt(filtr(1)), 100, 6) = attr(1).TextString.ToString.Remove(0, CInt(attr(1).TextString.ToString.IndexOf("\P") + 2))
