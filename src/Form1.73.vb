@@ -125,7 +125,7 @@ Partial Public Class Form1
                                     ' with the second as branch index, so the second must stay
                                     ' below 100 or it lands in, or past, the main slot.
                                     If trassa(CInt(chmss(0)), CInt(chmss(1)), 0) <> Nothing Then
-                                        Sovpadenie(sovp%) = strokaObr1$.Replace(strokaObr1$.Substring(0, strokaObr1$.IndexOf(chmss(0))), "")
+                                        Sovpadenie(sovp%) = If(strokaObr1$.IndexOf(chmss(0)) <> 0, strokaObr1$.Replace(strokaObr1$.Substring(0, strokaObr1$.IndexOf(chmss(0))), ""), strokaObr1$)
                                         sovp% += 1
                                     Else
                                         If progIDstr = "AutoCAD.Application" Then
@@ -195,7 +195,7 @@ Partial Public Class Form1
                                     ' pole goes on the main index 100; e.g. "A5/7" is filed as
                                     ' pole 7, with "A" in slot 1 and "5/7" in slot 2.
                                     If trassa(CInt(chmss(1)), 100, 0) <> Nothing Then
-                                        Sovpadenie(sovp%) = strokaObr1$.Replace(strokaObr1$.Substring(0, strokaObr1$.IndexOf(chmss(0))), "")
+                                        Sovpadenie(sovp%) = If(strokaObr1$.IndexOf(chmss(0)) <> 0, strokaObr1$.Replace(strokaObr1$.Substring(0, strokaObr1$.IndexOf(chmss(0))), ""), strokaObr1$)
                                         sovp% += 1
                                     Else
                                         If progIDstr = "AutoCAD.Application" Then
