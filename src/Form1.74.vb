@@ -153,7 +153,7 @@ Partial Public Class Form1
                                 ' and numbers(0) then throws.
                                 If Not (s.Contains("/")) Then
                                     If (trassa(CInt(numbers(0)), CInt(numbers(1)), 0) <> Nothing) Then
-                                        Sovpadenie(y) = s.Replace(s.Substring(0, s.IndexOf(numbers(0))), "")
+                                        Sovpadenie(y) = If(s.IndexOf(numbers(0)) <> 0, s.Replace(s.Substring(0, s.IndexOf(numbers(0))), ""), s)
 
                                         y = y + 1
                                         GoTo 20
@@ -230,7 +230,7 @@ Partial Public Class Form1
                                     ' With "/" the pole is filed as a main pole under the second
                                     ' number, e.g. "12/13" goes to trassa(13, 100, ...).
                                     If (trassa(CInt(numbers(1)), 100, 0) <> Nothing) Then
-                                        Sovpadenie(y) = s.Replace(s.Substring(0, s.IndexOf(numbers(0))), "")
+                                        Sovpadenie(y) = If(s.IndexOf(numbers(0)) <> 0, s.Replace(s.Substring(0, s.IndexOf(numbers(0))), ""), s)
                                         y = y + 1
                                         GoTo 20
                                     End If
@@ -238,7 +238,7 @@ Partial Public Class Form1
                                     If progIDstr = "AutoCAD.Application" Then
                                         trassa(CInt(numbers(1)), 100, 0) = Doc.Handle
                                         trassa(CInt(numbers(1)), 100, 1) = s.Substring(0, s.IndexOf(numbers(0)))
-                                        trassa(CInt(numbers(1)), 100, 2) = s.Replace(s.Substring(0, s.IndexOf(numbers(0))), "")
+                                        trassa(CInt(numbers(1)), 100, 2) = If(s.IndexOf(numbers(0)) <> 0, s.Replace(s.Substring(0, s.IndexOf(numbers(0))), ""), s)
                                         trassa(CInt(numbers(1)), 100, 4) = ResBuf3(7).TextString
                                         trassa(CInt(numbers(1)), 100, 5) = ResBuf3(8).TextString
                                         trassa(CInt(numbers(1)), 100, 6) = ResBuf3(1).TextString.ToString.Remove(0, ResBuf3(1).TextString.ToString.IndexOf("\P") + 2)
@@ -251,7 +251,7 @@ Partial Public Class Form1
                                     If progIDstr = "NanoCAD.Application" Or progIDstr = "BricscadApp.AcadApplication" Then
                                         trassa(CInt(numbers(1)), 100, 0) = Doc.Handle
                                         trassa(CInt(numbers(1)), 100, 1) = s.Substring(0, s.IndexOf(numbers(0)))
-                                        trassa(CInt(numbers(1)), 100, 2) = s.Replace(s.Substring(0, s.IndexOf(numbers(0))), "")
+                                        trassa(CInt(numbers(1)), 100, 2) = If(s.IndexOf(numbers(0)) <> 0, s.Replace(s.Substring(0, s.IndexOf(numbers(0))), ""), s)
                                         trassa(CInt(numbers(1)), 100, 4) = ResBuf3(7).TextString
                                         trassa(CInt(numbers(1)), 100, 5) = ResBuf3(8).TextString
                                         trassa(CInt(numbers(1)), 100, 6) = ResBuf3(1).TextString.ToString.Remove(0, ResBuf3(1).TextString.ToString.IndexOf("\P") + 2)
