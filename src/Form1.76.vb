@@ -105,18 +105,19 @@ Partial Public Class Form1
 
 
                             Try
-                                ' Removes each "\W" code from its start up to the first ";" in the
-                                ' text, or the first "}" if there is none. If that end is missing
-                                ' or lies before the "\W", Remove throws and the remaining codes
-                                ' stay in the name.
+                                ' Removes each "\W" code from its start up to the first ";" after
+                                ' it, or the first "}" after it if the text has no ";". If that end
+                                ' is missing, the loop ends and the remaining codes stay in the
+                                ' name.
                                 While entName.Contains("\W")
                                     Dim startIndexI As Integer = entName.IndexOf("\W")
                                     Dim endIndexI As Integer
-                                    If entName.Contains(";") Then
-                                        endIndexI = entName.IndexOf(";")
+                                    If entName.IndexOf(";", startIndexI) >= 0 Then
+                                        endIndexI = entName.IndexOf(";", startIndexI)
                                     Else
-                                        endIndexI = entName.IndexOf("}")
+                                        endIndexI = entName.IndexOf("}", startIndexI)
                                     End If
+                                    If endIndexI < 0 Then Exit While
 
                                     entName = entName.Remove(startIndexI, endIndexI - startIndexI + 1)
 
