@@ -40,10 +40,10 @@ Partial Public Class Form1
                                 Dim coordinatn() As Double = DataGridView10.Item(12, i1).Value
                                 Dim coordinat1n As Double = coordinatn(0)
                                 Dim coordinat2n As Double = coordinatn(1)
-                                ' Exact Double equality here, unlike the two-decimal match used
+                                ' Two-decimal match here, the same as used
                                 ' when chaining below. A start that differs from an end only by
-                                ' float noise counts as unmatched.
-                                If coordinat1 = coordinat1n And coordinat2 = coordinat2n Then
+                                ' float noise counts as matched.
+                                If Format(coordinat1, "0.00") = Format(coordinat1n, "0.00") And Format(coordinat2, "0.00") = Format(coordinat2n, "0.00") Then
                                     ISTINA = 1
                                     Exit For
                                 End If
