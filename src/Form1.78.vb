@@ -89,19 +89,19 @@ Partial Public Class Form1
                                         Dim sss As String = TextString
                                         Try
                                             ' Cuts each \W format code from "\W" through the first
-                                            ' ";" (or "}" if there is no ";"). If there is no
-                                            ' terminator, or the terminator comes before "\W",
-                                            ' Remove throws and the catch ends the loop with the
-                                            ' code still in place.
+                                            ' ";" after it (or "}" if there is no such ";"). If
+                                            ' there is no terminator after "\W", the loop ends
+                                            ' with the code still in place.
                                             While TextString.Contains("\W")
                                                 Dim l1 = TextString.IndexOf("\W")
                                                 Dim l2 As Integer
 
-                                                If TextString.Contains(";") Then
-                                                    l2 = TextString.IndexOf(";")
+                                                If TextString.IndexOf(";", l1) >= 0 Then
+                                                    l2 = TextString.IndexOf(";", l1)
                                                 Else
-                                                    l2 = TextString.IndexOf("}")
+                                                    l2 = TextString.IndexOf("}", l1)
                                                 End If
+                                                If l2 < 0 Then Exit While
 
                                                 TextString = TextString.Remove(l1, (l2 - l1) + 1)
                                             End While
