@@ -27,6 +27,7 @@ Partial Public Class Form1
                 For i As Integer = 0 To erBlock.Length - 1
                     Dim kat As Double = 1
 
+                    If erBlock(i) = "" Then Continue For
                     If erBlock(i).Substring(0, 1) = " " Then
                         PerevodBl = erBlock(i).Remove(0, 1)
                     Else
@@ -88,7 +89,7 @@ Partial Public Class Form1
                                     If k = Первоначальная_База.DataGridView5.Rows.Count - 1 _
                                     And (Первоначальная_База.DataGridView5(1, k).Value + " " +
                                             Первоначальная_База.DataGridView5(2, k).Value <> PerevodBl _
-                                            Or strArray1(e9) = "1") Then _
+                                            Or strArray1(e9) <> "1") Then _
                                         DataGridView201(3, DataGridView201.Rows.Count - 1).Style.BackColor = Color.Red
                                 End If
                                 k += 1
@@ -147,7 +148,7 @@ Partial Public Class Form1
                                                 If k = Первоначальная_База.DataGridView5.Rows.Count - 1 _
                                             And (Первоначальная_База.DataGridView5(1, k).Value + " " +
                                                     Первоначальная_База.DataGridView5(2, k).Value <> PerevodBl _
-                                                    Or strArray1(e9) = "1") Then _
+                                                    Or strArray1(e9) <> "1") Then _
                                                     DataGridView201(3, DataGridView201.Rows.Count - 1).Style.BackColor = Color.Red
                                             End If
                                             k += 1
