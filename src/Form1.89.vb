@@ -648,10 +648,19 @@ m33:                If RadioButton4.Checked = True Or arrayName.Length > 1 Then
                                 wordsheet1.Cell(22 + i1, 3).Range.Text = Format(CDbl(DataGridView201.Item(2, i1).Value) * (1 + CDbl(KOFzapasa) / 100), "0")
                             Next
                         Catch ex As Exception
+                            MsgBox("Не все данные внесены в паспорт: " & ex.Message, MsgBoxStyle.Critical + 4096, "Ошибка")
                         End Try
 
                         ' Saving under the chosen name leaves the template file itself unchanged.
-                        worddoc.SaveAs(SaveFileDialog1.FileName)
+                        Try
+                            worddoc.SaveAs(SaveFileDialog1.FileName)
+                        Catch ex As Exception
+                            MsgBox("Не удалось сохранить файл: " & ex.Message, MsgBoxStyle.Critical + 4096, "Ошибка")
+                            worddoc.Close(False)
+                            wordapp.Visible = True
+                            If sozdan = 1 Then wordapp.Quit()
+                            GoTo L44
+                        End Try
                         worddoc.Activate()
                         wordapp.Visible = True
                         Try
