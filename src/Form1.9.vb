@@ -135,7 +135,7 @@ Partial Public Class Form1
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
