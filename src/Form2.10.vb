@@ -100,7 +100,7 @@ Partial Public Class Form2
                                         If ComboBox5.Text = poprkof(l, 0) Then
 
                                             tem = poprkof(l, 1)
-                                            DataGridView1.CurrentCell = DataGridView1.Rows(i).Cells(7)
+                                            If DataGridView1.Rows(i).Visible Then DataGridView1.CurrentCell = DataGridView1.Rows(i).Cells(7)
                                             ' The replacement lets the implicit string-to-Double
                                             ' conversion read the base value where the decimal
                                             ' separator is a comma. Example: a base value of
