@@ -262,13 +262,17 @@ Partial Public Class Form2
 
                         End Try
 
-                        ' Rebuilds circuit 0 of Tablica from the grid. Every row is stored as a
-                        ' main line. Grid column 15 goes to slot 13, and columns 9 and 10 go to
-                        ' slots 16 and 17.
+                        ' Rebuilds circuit 0 of Tablica from the grid. Branch rows keep their
+                        ' branch type; all other rows are stored as main lines. Grid column 15
+                        ' goes to slot 13, and columns 9 and 10 go to slots 16 and 17.
                         For i = 1 To DataGridView1.RowCount - 1
 
                             Tablica(i, 0, 15) = ""
-                            Tablica(i, 0, 14) = "Магистральная линия"
+                            If DataGridView1(18, i).Value = "Ответвительная линия" Then
+                                Tablica(i, 0, 14) = "Ответвительная линия"
+                            Else
+                                Tablica(i, 0, 14) = "Магистральная линия"
+                            End If
                             Tablica(i, 0, 0) = DataGridView1(0, i).Value
                             Tablica(i, 0, 3) = DataGridView1(3, i).Value
                             Tablica(i, 0, 8) = ""
@@ -431,6 +435,7 @@ Partial Public Class Form2
 
                     ' Subscribed only when editing starts in numeric columns 1, 2, 3, 5, 6, 9 or
                     ' 10. CellEditing10 checks the column again on every text change.
+                    RemoveHandler DataGridView1.EditingControl.TextChanged, AddressOf CellEditing10
                     AddHandler DataGridView1.EditingControl.TextChanged, AddressOf CellEditing10
 
                 End If
