@@ -275,7 +275,7 @@ Partial Class Form2
         '
         Me.ToolStripMenuItem38.Name = "ToolStripMenuItem38"
         Me.ToolStripMenuItem38.Size = New System.Drawing.Size(265, 22)
-        Me.ToolStripMenuItem38.Text = "7. Зона IV (L=2-3м, t=0.5-0.8) = 1.75"
+        Me.ToolStripMenuItem38.Text = "7. Зона IV (L=2-3м, t=0.5-0.8) = 1.3"
         '
         'ToolStripMenuItem39
         '
