@@ -192,7 +192,7 @@ Partial Public Class Form2
 
                         ' The row copies are made from row 0 after its lists are filled. For
                         ' example, mmm = 3 adds two copies, so the header shows "Провод (3 шт.)".
-                        For j = 1 To mmm - 1
+                        For j = 1 To If(mmm = 1000, 0, mmm - 1)
                             DataGridView3.Rows.AddCopy(0)
                         Next
 
@@ -217,9 +217,10 @@ Partial Public Class Form2
         Try
             For x = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1
                 If Первоначальная_База.DataGridView3.Item(11, x).Value = ComboBox100.Text Then
-                    ' A row is kept when its wire count equals the number of wire rows or, when
-                    ' ComboBox37 is shown, equals the chosen count. Or evaluates both sides.
-                    If Первоначальная_База.DataGridView3.Item(3, x).Value = CStr(DataGridView3.Rows.Count) Or (ComboBox37.Visible = True And Первоначальная_База.DataGridView3.Item(3, x).Value = ComboBox37.Text) Then
+                    ' A row is kept when ComboBox37 is hidden and its wire count equals the number
+                    ' of wire rows or, when ComboBox37 is shown, equals the chosen count. Or
+                    ' evaluates both sides.
+                    If (ComboBox37.Visible = False And Первоначальная_База.DataGridView3.Item(3, x).Value = CStr(DataGridView3.Rows.Count)) Or (ComboBox37.Visible = True And Первоначальная_База.DataGridView3.Item(3, x).Value = ComboBox37.Text) Then
 
                         DataGridView2.Rows.Add()
                         DataGridView2.Item(0, DataGridView2.Rows.Count - 1).Value = Первоначальная_База.DataGridView3.Item(1, x).Value
