@@ -153,9 +153,9 @@ Partial Public Class Form2
                 Catch
 
                 End Try
-                ' DataGridView3(0, 0) throws when DataGridView3 has no rows. The outer Catch then
-                ' ends the handler, so the reset of the output tables below is skipped as well.
-                If DataGridView3(0, 0).Value <> "" Or DataGridView3(0, 0).Value <> Nothing Then
+                ' DataGridView3(0, 0) is read only when DataGridView3 has rows. With no rows this
+                ' block is skipped and the reset of the output tables below still runs.
+                If DataGridView3.RowCount > 0 AndAlso (DataGridView3(0, 0).Value <> "" Or DataGridView3(0, 0).Value <> Nothing) Then
                     Try
                         Dim iopor As String = ""
 
