@@ -256,8 +256,14 @@ Partial Public Class Form2
             'обновляем оборудование ВЛ
             Try
                 DataGridView60.Rows.Clear()
-                ' ToolStripComboBox2 is refilled only at the end of this handler, so here it still
-                ' lists the wires from before this addition.
+                ' ToolStripComboBox2 is refilled here from the current wires, so it already
+                ' lists the wire from this addition.
+                ToolStripComboBox2.Items.Clear()
+                For iw As Integer = 0 To DataGridView3.RowCount - 1
+                    If DataGridView3.Item(0, iw).Value <> "" Then
+                        ToolStripComboBox2.Items.Add(DataGridView3.Item(0, iw).Value)
+                    End If
+                Next
                 For i As Integer = 0 To DataGridView2.Rows.Count - 1
                     If DataGridView2.Item(6, i).Value <> "" Then
                         Dim str2() As String = DataGridView2.Item(6, i).Value.ToString.Split(New [Char]() {"#"c})
