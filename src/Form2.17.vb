@@ -167,9 +167,9 @@ Partial Public Class Form2
                             Try
                                 ' Pole count is spans plus one. For example, 1030 / 40 = 25.75
                                 ' truncates to 25 spans, giving 26 poles. A value that does not
-                                ' convert jumps to the catch below, which skips the whole
-                                ' distribution and leaves every quantity at "0" from the reset
-                                ' above.
+                                ' convert jumps to the catch below, which reports an error and
+                                ' stops the calculation, leaving every quantity at "0" from the
+                                ' reset above.
                                 uu = Truncate(CDbl(Me.TextBox101.Text) / CDbl(Me.TextBox102.Text)) + 1
                                 uu5 = Me.TextBox104.Text
                                 ' The TextBox105 value is doubled before use.
@@ -188,11 +188,13 @@ Partial Public Class Form2
                                     uu3 = CInt(Truncate((uu - (uu5 + uu6 + uu4)) * 0.3))
                                 End If
 
-                                ' The remainder goes to the ОП row, so the five counts always add
-                                ' up to uu. Example: uu = 26, TextBox104 = 2, TextBox105 = 1
+                                If uu3 < 0 Then uu3 = 0
+                                ' The remainder goes to the ОП row, so the five counts add up to
+                                ' uu whenever uu covers the fixed poles. Example: uu = 26,
+                                ' TextBox104 = 2, TextBox105 = 1
                                 ' (doubled to 2), plus 2 gives 6 fixed. Средняя then gives
                                 ' Truncate(20 * 0.2) = 4 and uu2 = 26 - 10 = 16.
-                                uu2 = uu - (uu5 + uu6 + uu4 + uu3)
+                                uu2 = Max(0, uu - (uu5 + uu6 + uu4 + uu3))
 
                                 Dim flag1 As Integer = 0
                                 Dim flag2 As Integer = 0
@@ -270,12 +272,12 @@ Partial Public Class Form2
                                     Next
 
                                     ' With no transitional row, its count is folded into the ОП
-                                    ' row so the total is kept. flag5 stays 0 when no ОП row
-                                    ' matched, so row 0 then receives this total.
+                                    ' row so the total is kept. When no ОП row matched, no row
+                                    ' receives this total.
                                     If flag7 = 0 Then
                                         uu2 = uu2 + uu6
                                         uu6 = 0
-                                        Me.DataGridView2.Item(2, flag5).Value = CStr(uu2)
+                                        If flag1 = 1 Then Me.DataGridView2.Item(2, flag5).Value = CStr(uu2)
                                     End If
 
                                     ' The ОУП count is folded back the same way. Only the
@@ -284,7 +286,7 @@ Partial Public Class Form2
                                     If flag2 = 0 Then
                                         uu2 = uu2 + uu3
                                         uu3 = 0
-                                        Me.DataGridView2.Item(2, flag5).Value = CStr(uu2)
+                                        If flag1 = 1 Then Me.DataGridView2.Item(2, flag5).Value = CStr(uu2)
                                     End If
                                 Catch ex As Exception
 
@@ -292,7 +294,8 @@ Partial Public Class Form2
 
 
                             Catch ex As Exception
-
+                                MsgBox("Проверьте исходные данные!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                                Throw
                             End Try
 
 
@@ -478,7 +481,7 @@ Partial Public Class Form2
                             End Try
 
 
-                            ' This is shown whenever the user confirmed, even if a step above
+                            ' This is shown once the counts are computed, even if a later step
                             ' failed, because those steps swallow their errors.
                             MsgBox("Расчет выполнен!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
 
