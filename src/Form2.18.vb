@@ -208,7 +208,7 @@ vru:
                                         If peli = 1 Then
                                             Dim vrem As String = ""
                                             For i = 0 To ratm.Length - 1
-                                                If vrem = "" Then
+                                                If i = 0 Then
                                                     vrem = ratm(i)
                                                 Else
                                                     vrem += "*" + ratm(i)
@@ -530,6 +530,7 @@ vru:
     Public Sub EditStart23(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView4.EditingControlShowing
         Try
             If DataGridView4.RowCount > 0 Then
+                RemoveHandler DataGridView4.EditingControl.TextChanged, AddressOf CellEditing23
                 If DataGridView4.CurrentCell.ColumnIndex = 1 Then
 
                     AddHandler DataGridView4.EditingControl.TextChanged, AddressOf CellEditing23
