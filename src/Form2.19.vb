@@ -295,6 +295,7 @@ Partial Public Class Form2
                 If DataGridView60.CurrentCell.ColumnIndex = 1 Then
                     ' The editing control is shared by the grid's cells, so CellEditing60 checks
                     ' the column again on each change.
+                    RemoveHandler DataGridView60.EditingControl.TextChanged, AddressOf CellEditing60
                     AddHandler DataGridView60.EditingControl.TextChanged, New EventHandler(AddressOf CellEditing60)
                 End If
             End If
@@ -346,7 +347,7 @@ Partial Public Class Form2
                     'ШАГ 2 разбить на массив по символу ^
                     Dim strarr2 As String() = strarr(ToolStripComboBox2.SelectedIndex).Split("^"c)
 
-                    If strarr2.Length - 1 >= ToolStripComboBox2.SelectedIndex Then
+                    If strarr2.Length - 1 >= e.RowIndex Then
                         ' Drops the first two '*' fields of the span, leaving only
                         ' name*quantity*unit triples. "A*B*n1*q1*u1" becomes "n1*q1*u1".
                         Dim info As String = strarr2(e.RowIndex).Remove(0, strarr2(e.RowIndex).IndexOf("*") + 1)
@@ -490,6 +491,20 @@ Partial Public Class Form2
 
                 DataGridView2.Rows(stroka).Cells(6).Value = stroka1
                 Try
+                    PRAZDELV = "" : PRAZDELVgot = "" : PSORTV2 = "0"
+                    If DataGridView5.RowCount <> 0 Then
+                        DataGridView5.Rows.Clear() : DataGridView5.Visible = False
+                    End If
+                    If DataGridView500.RowCount <> 0 Then
+                        DataGridView500.Rows.Clear() : DataGridView500.Visible = False
+                    End If
+                    If DataGridView330.RowCount <> 0 Then
+                        DataGridView330.Rows.Clear() : DataGridView330.Visible = False
+                    End If
+                Catch ex As Exception
+
+                End Try
+                Try
                     ' Next(2000, 2000) always returns 2000 and Next(100, 100) always returns 100,
                     ' so both values are fixed.
                     Dim toast As New ToastForm(rng.Next(2000, 2000), "Команда выполнена успешно!!!") With {.Height = rng.Next(100, 100)}
@@ -522,7 +537,7 @@ Partial Public Class Form2
     Private Sub DataGridView40_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView40.CellValueChanged
         If pred = 0 Then
             Try
-                If e.ColumnIndex = 0 Or e.ColumnIndex = 1 Or e.ColumnIndex = 1 Then
+                If e.ColumnIndex = 0 Or e.ColumnIndex = 1 Or e.ColumnIndex = 2 Then
                     Dim stroka1 = ""
                     For i = 0 To DataGridView40.Rows.Count - 1
                         If i = DataGridView40.Rows.Count - 1 Then
