@@ -98,6 +98,7 @@ Partial Public Class Form2
         Try
 
             If DataGridView400.CurrentCell.ColumnIndex = 1 Then
+                RemoveHandler DataGridView400.EditingControl.TextChanged, AddressOf CellEditing12
                 AddHandler DataGridView400.EditingControl.TextChanged, AddressOf CellEditing12
             End If
         Catch ex As Exception
@@ -244,6 +245,7 @@ Partial Public Class Form2
             If DataGridView10K.RowCount > 0 Then
                 If DataGridView10K.CurrentCell.ColumnIndex = 4 Then
                     ' Only column 4 of DataGridView10K gets the number filter.
+                    RemoveHandler DataGridView10K.EditingControl.TextChanged, AddressOf CellEditing120
                     AddHandler DataGridView10K.EditingControl.TextChanged, AddressOf CellEditing120
                 End If
             End If
@@ -329,7 +331,7 @@ Partial Public Class Form2
                             DataGridView30.Columns(6).Visible = False
                             DataGridView30.RowCount = 0
                             ' Each record in column 5 is split on "^", and each record's fields on
-                            ' "*". This closed-crossing layout needs at least 8 fields: name,
+                            ' "*". This closed-crossing layout needs at least 7 fields: name,
                             ' flag, amount, unit, note, flag, optional field 6 and field 7. A
                             ' shorter record throws inside this Try, which leaves the grid partly
                             ' filled.
@@ -359,7 +361,7 @@ Partial Public Class Form2
                                 Else
                                     DataGridView30.Item(8, DataGridView30.RowCount - 1).Value = False
                                 End If
-                                DataGridView30.Item(13, DataGridView30.RowCount - 1).Value = stroka2(7)
+                                DataGridView30.Item(13, DataGridView30.RowCount - 1).Value = If(stroka2.Length = 7, stroka2(6), stroka2(7))
 
                                 ' Field 6 is copied only when the record has exactly 8 fields. Any
                                 ' other count leaves column 9 empty.
@@ -374,6 +376,7 @@ Partial Public Class Form2
                                 ' The picture path is put1 followed by column 6. If loading fails,
                                 ' no picture is shown. Either way, index 1 is selected, which
                                 ' shows only Panel1 of SplitContainer15.
+                                If PictureBox72.Image IsNot Nothing Then PictureBox72.Image.Dispose()
                                 PictureBox72.Image = Image.FromFile(put1 + DataGridView10K.Item(6, e.RowIndex).Value)
                                 ToolStripComboBox3.SelectedIndex = 1
                             Catch ex As Exception
@@ -429,6 +432,7 @@ Partial Public Class Form2
                             End If
                         Next
                         Try
+                            If PictureBox72.Image IsNot Nothing Then PictureBox72.Image.Dispose()
                             PictureBox72.Image = Image.FromFile(put1 + DataGridView10K.Item(6, e.RowIndex).Value)
                             ToolStripComboBox3.SelectedIndex = 1
                         Catch ex As Exception
