@@ -16,7 +16,7 @@ Partial Public Class Form2
             ' below are still cleared.
             If ComboBox103.Text = "Простая" Then
                 ' Text is converted to a number implicitly, so non-numeric input throws and the
-                ' empty Catch leaves TextBox104 and TextBox105 unchanged. Math.Round rounds halves
+                ' Catch clears TextBox104 and TextBox105. Math.Round rounds halves
                 ' to even: 2500 m gives 2 km, so Простая gives 4 and 2, while 3500 m gives 4 km,
                 ' so 8 and 4.
                 TextBox104.Text = 2 * System.Math.Round(TextBox101.Text / 1000)  'пересчет из метров в километры
@@ -31,6 +31,8 @@ Partial Public Class Form2
                 TextBox105.Text = 2 * System.Math.Round(TextBox101.Text / 1000)
             End If
         Catch ex As Exception
+            TextBox104.Text = ""
+            TextBox105.Text = ""
         End Try
         ' This is a separate Try so the lists are cleared even when the length could not be
         ' converted.
