@@ -149,16 +149,18 @@ Partial Public Class Form2
 
     ''' <summary>
     ''' Fills the settings dialog from the stored strings and opens it. On the first run, while
-    ''' PRAZDEL is empty, the section list is built from the line and crossing tables. This handler
-    ''' never empties PRAZDEL again, so later clicks reuse the stored list.
+    ''' PRAZDEL is empty, the section list is built from the line and crossing tables. Apart from
+    ''' undoing a failed click, this handler never empties PRAZDEL again, so later clicks reuse the stored list.
     ''' </summary>
     Private Sub ToolStripButton62_Click(sender As Object, e As EventArgs) Handles ToolStripButton62.Click
+        Dim oldRazdel As String = PRAZDEL
+        Dim oldRazdelGot As String = PRAZDELgot
         Try
             ' Form2_Настройки is the default instance and keeps its rows between clicks. Clearing
             ' the rows here stops them from piling up.
             Form2_Настройки.DataGridView1.RowCount = 0
             Form2_Настройки.DataGridView2.RowCount = 0
-            ' If PKATEGORIA is Nothing, Split throws and the empty Catch ends the handler before
+            ' If PKATEGORIA is Nothing, Split throws and the Catch ends the handler before
             ' the dialog opens.
             Dim B() As String = PKATEGORIA.Split("^")
             For k = 0 To B.Length - 1
@@ -351,7 +353,9 @@ Partial Public Class Form2
             Form2_Настройки.ShowDialog(Me)
 
         Catch ex As Exception
-
+            PRAZDEL = oldRazdel
+            PRAZDELgot = oldRazdelGot
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
