@@ -17,6 +17,7 @@ Partial Public Class Form2
             ' PSORT2 = "1" groups the output by the "^"-separated section names in PRAZDELgot. Any
             ' other value outputs all categories as one block.
             If PSORT2 = "1" Then
+                Dim nomer0 As Integer = nomer
                 Dim parraz() As String = PRAZDEL.Split(New Char() {CType("^", Char)})
                 Dim parrazgot() As String = PRAZDELgot.Split(New Char() {CType("^", Char)})
                 ' Only the first occurrence of each section name is processed. Example: "A^B^A"
@@ -195,9 +196,10 @@ Partial Public Class Form2
                                 If k = parrka.Length - 1 Then
                                     ' The yellow "Спецификация ВЛ:" header is added only when no
                                     ' section name applies. A named section already has its pink
-                                    ' header. It takes the current nomer, so its items read
-                                    ' nomer.1, nomer.2.
+                                    ' header. It takes nomer, or the next number once a pink
+                                    ' header has taken nomer, so its items read nomer.1, nomer.2.
                                     If (DataGridView23.RowCount <> 0) And (raz = "") Then
+                                        If nomer <> nomer0 Then nomer += 1
                                         Try
                                             DataGridView5.Rows.Add()
                                             DataGridView5.Item(0, DataGridView5.Rows.Count - 1).Value = CStr(nomer)
