@@ -13,6 +13,7 @@ Partial Public Class Form2
             Dim psearchrazdel = ""
             Dim prazdelo As String
             If PSORT2 = "1" Then 'группировка по разделам
+                Dim nomer0 As Integer = nomer
                 Dim arrayPRAZDEL() As String = PRAZDEL.Split("^")
                 Dim arrayPRAZDELgot() As String = PRAZDELgot.Split("^")
                 ' Each distinct name in PRAZDELgot is handled once, at its first position. For
@@ -198,8 +199,9 @@ Partial Public Class Form2
                                     ' Inside a named section the pink heading already stands above
                                     ' the items. The yellow "Спецификация ВЛ:" heading is added
                                     ' only when there is no section name. It takes the current
-                                    ' number without advancing it.
+                                    ' number, or the next one once a section heading has taken it.
                                     If DataGridView23.RowCount <> 0 And prazdelo = "" Then 'проверяем есть ли разделы
+                                        If nomer <> nomer0 Then nomer = nomer + 1
                                         Try
                                             DataGridView500.Rows.Add()
                                             DataGridView500.Item(0, DataGridView500.Rows.Count - 1).Value = CStr(nomer)
