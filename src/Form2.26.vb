@@ -68,7 +68,7 @@ Partial Public Class Form2
                             ' Rows at indices 0 to 1000 are added directly, in table order. Rows
                             ' beyond that go through the grouping pass below.
                             If i <= 1000 Then
-                                If MASSIV(i, 4) <> "0" Then
+                                If MASSIV(i, 4) <> "0" And MASSIV(i, 7) <> "1" Then
                                     DataGridView23.Rows.Add()
                                     ' When the code is empty, the name moves into column 1 and
                                     ' column 2 is left blank.
@@ -93,7 +93,7 @@ Partial Public Class Form2
                                     ' Marks the row as used so that the grouping pass does not add
                                     ' it again. The flag is never cleared here, so it persists
                                     ' into later calls with the same MASSIV. The direct path above
-                                    ' does not check this flag.
+                                    ' skips rows that are already flagged.
                                     MASSIV(i, 7) = "1"
                                     DataGridView23.Item(9, DataGridView23.Rows.Count - 1).Value = MASSIV(i, 8)
                                     ' Column 10 receives an empty string when column 9 is empty or
@@ -108,11 +108,11 @@ Partial Public Class Form2
                                 ' Grouping pass for a row past index 1000. It scans the whole
                                 ' table for unused rows whose code has the same first five
                                 ' characters as the previous row's code. For example, "12345A" and
-                                ' "12345B" match. Matching rows are added and flagged, with no
-                                ' category or quantity check. Because i is above 1000, i - 1 is
+                                ' "12345B" match. Matching rows of this category with a non-zero
+                                ' quantity are added and flagged. Because i is above 1000, i - 1 is
                                 ' always a valid index.
                                 For j = 0 To KOL - 1
-                                    If MASSIV(j, 7) <> "1" Then
+                                    If MASSIV(j, 7) <> "1" And MASSIV(j, 10) = razd And MASSIV(j, 4) <> "0" Then
                                         ' Both codes must be longer than five characters. A code
                                         ' of exactly five characters never matches.
                                         If (MASSIV(i - 1, 0).Length > 5 And MASSIV(j, 0).Length > 5) Then
