@@ -103,8 +103,9 @@ Partial Public Class Form2
                                 ' Each match is added and marked.
                                 For j = 0 To KOL - 1
                                     ' Entries already marked in column 7 are passed over, so each
-                                    ' entry appears only once.
-                                    If MASSIV(j, 7) <> "1" Then
+                                    ' entry appears only once. Entries of other sections and
+                                    ' entries whose column 4 is "0" are passed over as well.
+                                    If MASSIV(j, 7) <> "1" And MASSIV(j, 10) = razd And MASSIV(j, 4) <> "0" Then
                                         ' Both codes must be longer than five characters before
                                         ' Substring(0, 5) is taken. Shorter codes are never
                                         ' grouped. With And rather than AndAlso, both lengths are
@@ -136,8 +137,8 @@ Partial Public Class Form2
                                         End If
                                     End If
                                     ' After the last entry of the scan, entry i itself is added if
-                                    ' no earlier step marked it.
-                                    If j = KOL - 1 And MASSIV(i, 7) <> "1" Then
+                                    ' no earlier step marked it and its column 4 is not "0".
+                                    If j = KOL - 1 And MASSIV(i, 7) <> "1" And MASSIV(i, 4) <> "0" Then
                                         DataGridView23.Rows.Add()
                                         If MASSIV(i, 0) <> "" Then
                                             DataGridView23(1, DataGridView23.Rows.Count - 1).Value = MASSIV(i, 0)
