@@ -695,8 +695,12 @@ Partial Public Class Form2
                                     ' gives 11, while 6 × 3 / 2 = 9 stays 9.
                                     If StArr2(4) = "шт." Then
 
-                                        Dim kol2 As Double = kol4 * CDbl(StArr2(3)) / kol5
-                                        Dim kol3 As Double = System.Math.Truncate(kol4 * CDbl(StArr2(3)) / kol5)
+                                        Dim kolF As String = StArr2(3)
+                                        If kolF = "" Then
+                                            kolF = StArr2(2)
+                                        End If
+                                        Dim kol2 As Double = kol4 * CDbl(kolF) / kol5
+                                        Dim kol3 As Double = System.Math.Truncate(kol4 * CDbl(kolF) / kol5)
                                         If kol2 = kol3 Then
                                             kol = kol3
                                         Else
