@@ -17,7 +17,7 @@ Partial Public Class Form2
 
         Try
 
-            If e.ColumnIndex = 13 Then
+            If e.ColumnIndex = 13 And e.RowIndex >= 0 Then
 
                 ' An ordinary row: not a yellow category header and not a pink section header in
                 ' column 1.
@@ -256,15 +256,17 @@ Partial Public Class Form2
                         End If
                     Next
 
-                    ' Every part's search restarts from the row above the removed assembly. The
+                    ' Every part's search restarts from the row above the removed assembly, or from
+                    ' row 0 when it was the first row. The
                     ' assembly row itself is deleted before any part is placed.
-                    Dim indexdelete = e.RowIndex - 1
+                    Dim indexdelete = System.Math.Max(e.RowIndex - 1, 0)
 
                     DataGridView5.Rows.RemoveAt(e.RowIndex)
 
                     Dim indexkontrol = 0
 
                     For u = 0 To fd.Length - 1
+                        Try
                         Dim kof() As String
                         kof = fd(u).Split("*")
                         Dim kefi As Double = 1
@@ -275,7 +277,6 @@ Partial Public Class Form2
                         Dim kontrol = 0
 
                         '---Начало подстановки строки в таблицу документации по разбиению
-                        Try
                             ' Only the first base row whose "column1 column10" equals the part key
                             ' is used (Exit For below). A part with no match is skipped silently.
                             For i = 0 To Первоначальная_База.DataGridView2.Rows.Count - 1
@@ -313,7 +314,7 @@ Partial Public Class Form2
                                                 Dim kof1 As String = ""
                                                 kor = Первоначальная_База.DataGridView2(1, i).Value
                                                 kof1 = Первоначальная_База.DataGridView2(10, i).Value
-                                                If DataGridView5(2, a).Value = kor And DataGridView5(3, a).Value = kof1 Then
+                                                If (DataGridView5(2, a).Value = kor Or (DataGridView5(2, a).Value = "" And DataGridView5(1, a).Value = kor)) And DataGridView5(3, a).Value = kof1 Then
                                                     aaa = a
                                                     DataGridView5.CurrentCell = DataGridView5(1, aaa)
                                                     kontrol = 1
@@ -409,7 +410,7 @@ Partial Public Class Form2
                                                         Dim kof1 As String = ""
                                                         kor = Первоначальная_База.DataGridView2(1, i).Value
                                                         kof1 = Первоначальная_База.DataGridView2(10, i).Value
-                                                        If DataGridView5(2, a1).Value = kor And DataGridView5(3, a1).Value = kof1 Then
+                                                        If (DataGridView5(2, a1).Value = kor Or (DataGridView5(2, a1).Value = "" And DataGridView5(1, a1).Value = kor)) And DataGridView5(3, a1).Value = kof1 Then
                                                             aaa = a1
                                                             DataGridView5.CurrentCell = DataGridView5(1, aaa)
                                                             kontrol = 1
@@ -445,8 +446,8 @@ ljiljil:                            DataGridView5.Rows(aaa).Selected = True
 
                                     ' When the base has a display name in column 2, it is shown in
                                     ' column 1 and the base name is kept in column 2. The lookups
-                                    ' above and the column 8 info key depend on column 2 holding
-                                    ' the base name.
+                                    ' above read column 1 when column 2 is blank, and the column 8
+                                    ' info key depends on column 2 holding the base name.
                                     If Первоначальная_База.DataGridView2(2, i).Value <> "" Then
                                         DataGridView5(1, aaa).Value = Первоначальная_База.DataGridView2(2, i).Value
                                         DataGridView5(2, aaa).Value = Первоначальная_База.DataGridView2(1, i).Value
