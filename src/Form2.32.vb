@@ -141,6 +141,12 @@ Partial Public Class Form2
                         If NRows_V_word = 1 Then oWord.Quit()
                     End If
                 Catch ex As Exception
+                    oWord.Visible = True
+                    Try
+                        thread1.Abort()
+                    Catch ex1 As Exception
+                    End Try
+                    MsgBox("Программа не может СОХРАНИТЬ документ!!!" & vbCrLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 End Try
             Else
                 Dim oWord = New Object()
@@ -254,6 +260,12 @@ Partial Public Class Form2
                         If NRows_V_word = 1 Then oWord.Quit()
                     End If
                 Catch ex As Exception
+                    oWord.Visible = True
+                    Try
+                        thread1.Abort()
+                    Catch ex1 As Exception
+                    End Try
+                    MsgBox("Программа не может СОХРАНИТЬ документ!!!" & vbCrLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 End Try
             End If
         Catch ex As Exception
