@@ -51,7 +51,7 @@ Partial Public Class Form1
                         ' gives 12 and 12.1 gives 13. Fix truncates toward zero.
                         vData = CDbl(vardynamicblockpropertiesBlPAM(0).value) / MASHTAB
                         Del = Fix(vData)
-                        If vData - Del >= 0.1 Then Del = Del + 1
+                        If Math.Round(vData - Del, 9) >= 0.1 Then Del = Del + 1
 
                         varAttributesBlPAM(4).TextString = "L= " & Del & " м"
                     End If
@@ -89,7 +89,7 @@ Partial Public Class Form1
                         Dim Del As Integer
                         vData = CDbl(vardynamicblockpropertiesBlPAM(0).value) / MASHTAB
                         Del = Fix(vData)
-                        If vData - Del >= 0.1 Then Del = Del + 1
+                        If Math.Round(vData - Del, 9) >= 0.1 Then Del = Del + 1
                         ' Here the rounded value is printed with two decimals, so 13 shows as
                         ' "13.00".
                         varAttributesBlPAM(4).TextString = "L" + Nomer + "= " & Format(Del, "0.00").Replace(",", ".") + " м"
@@ -139,7 +139,7 @@ Partial Public Class Form1
                         vData = CDbl(vardynamicblockpropertiesBlPAM(0).value) / MASHTAB
                         Del = Fix(vData)
 
-                        If vData - Del >= 0.1 Then Del = Del + 1
+                        If Math.Round(vData - Del, 9) >= 0.1 Then Del = Del + 1
 
                         varAttributesBlPAM(4).TextString = st.Substring(0, ind + 1) & " " & Del & " м"
                     End If
@@ -161,7 +161,7 @@ Partial Public Class Form1
                             Dim Del As Integer
                             vData = CDbl(vardynamicblockpropertiesBlPAM(0).value) / MASHTAB
                             Del = Fix(vData)
-                            If vData - Del >= 0.1 Then Del = Del + 1
+                            If Math.Round(vData - Del, 9) >= 0.1 Then Del = Del + 1
                             varAttributesBlPAM(4).TextString = "L" + Nomer + "= " & Format(Del, "0.00").Replace(",", ".") + " м"
                         End If
                     Else
@@ -178,7 +178,7 @@ Partial Public Class Form1
                             Dim Del As Integer
                             vData = CDbl(vardynamicblockpropertiesBlPAM(0).value) / MASHTAB
                             Del = Fix(vData)
-                            If vData - Del >= 0.1 Then Del = Del + 1
+                            If Math.Round(vData - Del, 9) >= 0.1 Then Del = Del + 1
                             varAttributesBlPAM(4).TextString = "L= " & Format(Del, "0.00").Replace(",", ".") + " м"
                         End If
                     End If
