@@ -28,4 +28,28 @@ Public Class CataloguePhotoPathTests
             File.Delete(photo)
         End Try
     End Sub
+
+    ' J3/J10: the card shows the kit of the entry it opens for, not the kit of the entry before.
+    <Fact>
+    Public Sub CalculationsCardShowsOnlyItsOwnKit()
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_kit_" & Guid.NewGuid().ToString("N") & ".db")
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CataloguePhotoPathTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        Using c As New System.Data.SQLite.SQLiteConnection("Data Source=" & work), q As New System.Data.SQLite.SQLiteCommand(
+            "INSERT INTO Каталог (Номер, Позиция, Имя, Тип, Производитель, Еденица, ДОП1) VALUES (2, 'AB 7', 'Bolt', 'Материалы', 'YY', 'шт.', 'Болт*2*шт.')", c)
+            c.Open()
+            q.ExecuteNonQuery()
+        End Using
+        Try
+            Dim start As New TELREVAN.Первоначальная With {.SQLite_DB = "Data Source=" & work}
+            start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+            Dim kit = TELREVAN.My.MyProject.Forms.Инфо.DataGridView3
+            TELREVAN.My.MyProject.Forms.Form1.INFOKATALOG("AB 7 YY")
+            Dim first As Integer = kit.RowCount
+            TELREVAN.My.MyProject.Forms.Form1.INFOKATALOG("SO 158 НИЛЕД")
+            Assert.Equal({1, 0}, {first, kit.RowCount})
+        Finally
+            System.Data.SQLite.SQLiteConnection.ClearAllPools()
+            File.Delete(work)
+        End Try
+    End Sub
 End Class

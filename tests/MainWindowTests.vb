@@ -158,4 +158,35 @@ Public Class MainWindowTests
             Assert.Equal(0.5, main.MASHTAB)
         End Using
     End Sub
+
+    ' J2: in label mode 4 a span's length rounds up once its fraction reaches a tenth, so 12.1 m
+    ' reads 13.
+    <Fact>
+    Public Sub SpanLabelModeFourRoundsUpFromATenth()
+        Dim doc As Object = OpenDrawing()
+        Dim block As Object = doc.ModelSpace.InsertBlock(New Double() {0, 0, 0}, PoleBlock, 1, 1, 1, 0)
+        Dim attributes As Object = block.GetAttributes
+        Dim props As Object = block.GetDynamicBlockProperties
+        props(0).Value = 12.1
+        Dim mode As Integer = TELREVAN.My.MySettings.Default.Выноскадлины
+        TELREVAN.My.MySettings.Default.Выноскадлины = 4
+        Try
+            Using main As New TELREVAN.Form1()
+                main.FunLvinoska(attributes, props, block, 0, "")
+            End Using
+        Finally
+            TELREVAN.My.MySettings.Default.Выноскадлины = mode
+        End Try
+        Assert.Equal("L= 13 м", attributes(5).TextString)
+    End Sub
+
+    ' A pole's list "2х(A);;B" with a doubled separator expands to every wire it names.
+    <Fact>
+    Public Sub WireListWithEmptyEntryKeepsLaterWires()
+        Dim wires As String = ""
+        Using main As New TELREVAN.Form1()
+            main.OBRVINnov("2х(A);;B", "нет такого типа", wires)
+        End Using
+        Assert.Equal("A; B", wires)
+    End Sub
 End Class
