@@ -503,8 +503,8 @@ Partial Public Class Form1
                                                 Dim ssotr() As String = sotr.Split(New Char() {CChar(";")})
                                                 For r As Integer = 0 To ssotr.Length - 1
                                                     ' An empty piece, for example from two ';' in a row,
-                                                    ' makes Substring throw. The surrounding Catch then
-                                                    ' drops the remaining pieces of this row.
+                                                    ' is skipped.
+                                                    If ssotr(r) = "" Then Continue For
                                                     If ssotr(r).Substring(0, 1) = " " Then ssotr(r) = ssotr(r).Remove(0, 1)
                                                     ' A wire added to DataGridView1 gets its one-based
                                                     ' row number n. Spacing columns are headed with that
@@ -779,6 +779,7 @@ Partial Public Class Form1
                                                     Dim sotr As String = DataGridView10.Item(9, k).Value.ToString + element
                                                     Dim ssotr() As String = sotr.Split(New Char() {CChar(";")})
                                                     For r As Integer = 0 To ssotr.Length - 1
+                                                        If ssotr(r) = "" Then Continue For
                                                         If ssotr(r).Substring(0, 1) = " " Then ssotr(r) = ssotr(r).Remove(0, 1)
                                                         ' From here on, a wire name already present in
                                                         ' DataGridView1 gets no new row and no new columns.
