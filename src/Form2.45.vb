@@ -59,16 +59,16 @@ Partial Public Class Form2
             If MASSIV_ATRIBYT.Length >= 1 And str <> "" Then
                 For iig As Integer = 0 To MASSIV_ATRIBYT.Length - 1 Step 1
                     Dim KOLVOPROVOD As Double = 1
-                    ' An empty item, such as one after a trailing ';', makes Substring throw. The
-                    ' outer Catch then ends the whole procedure.
+                    ' An empty item, such as one after a trailing ';', is skipped.
+                    If MASSIV_ATRIBYT(iig) = "" Then Continue For
                     If MASSIV_ATRIBYT(iig).Substring(0, 1) = " " Then nazvanie = MASSIV_ATRIBYT(iig).Remove(0, 1) Else nazvanie = MASSIV_ATRIBYT(iig)
                     ' "Nх(name)" means N parallel conductors of that name, for example "2х(A)"
                     ' gives KOLVOPROVOD 2 and nazvanie "A". The separator is the х character
                     ' exactly as in this literal, so a look-alike letter will not match. A
-                    ' non-numeric N throws, and the outer Catch then ends the whole procedure.
+                    ' non-numeric N keeps KOLVOPROVOD at 1.
                     If nazvanie.Contains("х(") Then
                         Dim nameprovod() As String = nazvanie.Split("х")
-                        KOLVOPROVOD = nameprovod(0)
+                        If IsNumeric(nameprovod(0)) Then KOLVOPROVOD = nameprovod(0)
                         nazvanie = nazvanie.Remove(0, nazvanie.IndexOf("х(") + 2).Replace(")", "")
                     End If
                     ' This branch is needed because the loop over existing rows would not run at
