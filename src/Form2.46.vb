@@ -51,9 +51,9 @@ Partial Public Class Form2
             If qwqw.Length > 0 Then
                 For w = 0 To qwqw.Length - 1
                     Dim kof As Double = 1
-                    ' An empty element, such as one left by a trailing ";", makes Substring throw.
-                    ' The outer Catch then skips the remaining brands and every later section.
+                    ' An empty element, such as one left by a trailing ";", is skipped.
                     ' Only one leading space is removed.
+                    If qwqw(w) = "" Then Continue For
                     If qwqw(w).Substring(0, 1) = " " Then
 
                         marka = qwqw(w).Remove(0, 1)
@@ -65,7 +65,7 @@ Partial Public Class Form2
                     ' literal.
                     If marka.Contains("х(") Then
                         Dim LustParts() As String = marka.Split("х")
-                        kof = Convert.ToDouble(LustParts(0))
+                        If IsNumeric(LustParts(0)) Then kof = Convert.ToDouble(LustParts(0))
                         ' Replace removes every ")" in the brand, not only the closing one.
                         marka = marka.Remove(0, marka.IndexOf("х(") + 2).Replace(")", "")
 
