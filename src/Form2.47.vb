@@ -42,18 +42,19 @@ Partial Public Class Form2
                 For ik = 0 To aProvod.Length - 1
                     Dim Kol As Double = 1
                     ' One leading space is dropped because entries are separated by "; ". An empty
-                    ' entry makes Substring throw, and the outer Catch ends the method.
+                    ' entry is skipped.
+                    If aProvod(ik) = "" Then Continue For
                     If aProvod(ik).Substring(0, 1) = " " Then
                         Tprov = aProvod(ik).Remove(0, 1)
                     Else
                         Tprov = aProvod(ik)
                     End If
                     ' The separator is the Cyrillic "х", so a Latin "x" is not recognised. For
-                    ' example, "3х(A)" gives Kol 3 and Tprov "A". A non-numeric prefix makes Kol
-                    ' throw, and the outer Catch then ends the method.
+                    ' example, "3х(A)" gives Kol 3 and Tprov "A". A non-numeric prefix keeps Kol
+                    ' at 1.
                     If Tprov.Contains("х(") = True Then
                         Dim s As String() = Tprov.Split("х")
-                        Kol = s(0)
+                        If IsNumeric(s(0)) Then Kol = s(0)
                         Tprov = Tprov.Remove(0, Tprov.IndexOf("х(") + 2).Replace(")", "")
                     End If
                     ' An empty table cannot be searched for a matching row, so the first material
