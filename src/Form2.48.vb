@@ -262,12 +262,11 @@ Partial Public Class Form2
                                 Dim yo As Object = AttrbArr(0).TextString
                                 '''''''''''''''''''''''''''Провода СИЗ:''''''''''''''''''''''''''
                                 Dim Ar3() As String = yo.Split("; ")
-                                ' An empty entry throws at the Substring call below. The
-                                ' surrounding Try then drops all remaining wire entries for this
-                                ' support.
+                                ' An empty entry is skipped.
                                 If Ar3.Length >= 1 And yo <> "" Then
                                     For i = 0 To Ar3.Length - 1
                                         Dim KolSIZ As Double = 1
+                                        If Ar3(i) = "" Then Continue For
                                         ' Entries after the separator can start with a space,
                                         ' which is removed before matching.
                                         If Ar3(i).Substring(0, 1) = " " Then
@@ -280,7 +279,7 @@ Partial Public Class Form2
                                         ' letter as the Contains test.
                                         If TextOld.Contains("х(") = True Then
                                             Dim Ar4() As String = TextOld.Split("х")
-                                            KolSIZ = Ar4(0)
+                                            If IsNumeric(Ar4(0)) Then KolSIZ = Ar4(0)
                                             TextOld = TextOld.Remove(0, TextOld.IndexOf("х(") + 2).Replace(")", "")
                                         End If
                                         ' J is the row of the support's typical project in
