@@ -455,7 +455,7 @@ ely:
 
     Private Sub ToolStripMenuItem38_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem38.Click
         Try
-            TextBox65.Text = "1,75"
+            TextBox65.Text = "1,3"
         Catch ex As Exception
 
         End Try
