@@ -97,6 +97,26 @@ Public Class CalculationsJ3cTests
     End Sub
 
     ' Runs the action, answering its message boxes Yes and its save dialog with the file.
+    ' J3, general specification by sections with numbered headings: with the unnamed part of the
+    ' section list moved below section "А", "А" takes 3 and the unnamed block 4 with its rows 4.1;
+    ' the unnamed block took 3 again, so two blocks read 3.1.
+    <Fact>
+    Public Sub UnnamedBlockAfterASectionTakesTheNextNumber()
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.PSORT1 = "0" : f.PSORT2 = "1" : f.PSORT3 = "0"
+            f.PRAZDEL = "А^!Раздел отсутствует" : f.PRAZDELgot = "А^"
+            f.DataGridView500.Rows.Add("1", "Кабельно-проводниковая продукция")
+            Dim mater(1000, 11) As String, none(1000, 11) As String
+            mater(0, 0) = "Лента" : mater(0, 3) = "м" : mater(0, 4) = "2" : mater(0, 10) = "А"
+            mater(1, 0) = "Скрепа" : mater(1, 3) = "шт." : mater(1, 4) = "3" : mater(1, 10) = ""
+            Dim nomer = 2
+            f.PVIVOD100(nomer, none, 0, none, 0, none, 0, none, 0, mater, 2, none, 0, none, 0, none, 0, none, 0, none, 0)
+            Dim numbers = Enumerable.Range(0, f.DataGridView500.RowCount).Select(Function(i) CStr(f.DataGridView500(0, i).Value)).ToArray()
+            Assert.Equal({"1", "3", "3.1", "4", "4.1"}, numbers)
+        End Using
+    End Sub
+
     Private Shared Sub Answering(file As String, action As Action)
         Using answer As New Timer With {.Interval = 300}
             AddHandler answer.Tick, Sub()
