@@ -453,6 +453,7 @@ Partial Public Class Form2
         Try
             If DataGridView500.RowCount > 1 Then
                 If DataGridView500.CurrentCell.ColumnIndex > 11 Then
+                    RemoveHandler DataGridView500.EditingControl.TextChanged, AddressOf Me.CellEditing500
                     AddHandler DataGridView500.EditingControl.TextChanged, AddressOf Me.CellEditing500
                 End If
             End If
