@@ -311,6 +311,7 @@ ShowForm:
                 If DataGridView10.CurrentCell.ColumnIndex = 1 Then
                     ' The editing control is shared by all columns, so CellEditing10s checks the
                     ' column again before filtering.
+                    RemoveHandler DataGridView10.EditingControl.TextChanged, AddressOf Me.CellEditing10s
                     AddHandler DataGridView10.EditingControl.TextChanged, AddressOf Me.CellEditing10s
                 End If
             End If
