@@ -258,6 +258,7 @@ Partial Public Class Form2
             ' the grid has more than one row.
             If DataGridView130.RowCount > 1 Then
                 If (DataGridView130.CurrentCell.ColumnIndex > 11) Then
+                    RemoveHandler DataGridView130.EditingControl.TextChanged, AddressOf CellEditing130
                     AddHandler DataGridView130.EditingControl.TextChanged, AddressOf CellEditing130    'теперь, когда начнется редактирование ячейки DataGridView130, это свойство уже будет создано, поэтому можно напрямую обратиться к нему и подключить к нему метод CellEditing130 (обработчик события)
                 End If
             End If
