@@ -579,6 +579,7 @@ Partial Public Class Form2
         Try
             If DataGridView9.RowCount > 0 Then
                 If DataGridView9.CurrentCell.ColumnIndex = 1 Then
+                    RemoveHandler DataGridView9.EditingControl.TextChanged, AddressOf CellEditing
                     AddHandler DataGridView9.EditingControl.TextChanged, AddressOf CellEditing
                 End If
             End If
@@ -592,6 +593,7 @@ Partial Public Class Form2
 
             If DataGridView14.RowCount > 0 Then
                 If DataGridView14.CurrentCell.ColumnIndex = 1 Then
+                    RemoveHandler DataGridView14.EditingControl.TextChanged, AddressOf CellEditing1
                     AddHandler DataGridView14.EditingControl.TextChanged, AddressOf CellEditing1
                 End If
             End If
@@ -604,6 +606,7 @@ Partial Public Class Form2
         Try
             If DataGridView50.RowCount > 0 Then
                 If DataGridView50.CurrentCell.ColumnIndex = 1 Or DataGridView50.CurrentCell.ColumnIndex = 2 Or DataGridView50.CurrentCell.ColumnIndex = 3 Then
+                    RemoveHandler DataGridView50.EditingControl.TextChanged, AddressOf CellEditing2
                     AddHandler DataGridView50.EditingControl.TextChanged, AddressOf CellEditing2
                 End If
             End If
@@ -616,6 +619,7 @@ Partial Public Class Form2
         Try
             If DataGridView51.RowCount > 0 Then
                 If DataGridView51.CurrentCell.ColumnIndex = 3 Or DataGridView51.CurrentCell.ColumnIndex = 2 Or DataGridView51.CurrentCell.ColumnIndex = 0 Then
+                    RemoveHandler DataGridView51.EditingControl.TextChanged, AddressOf CellEditing4
                     AddHandler DataGridView51.EditingControl.TextChanged, AddressOf CellEditing4
                 End If
             End If
