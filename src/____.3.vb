@@ -128,18 +128,21 @@ Partial Public Class Инфо
 			' repeats the same row and tab tests, so the two must be changed together.
 			If (DataGridView2.CurrentCell.RowIndex = 4 Or DataGridView2.CurrentCell.RowIndex = 0 Or DataGridView2.CurrentCell.RowIndex = 2) And Каталог.TabControl1.SelectedIndex = 2 Then
 				If DataGridView2.CurrentCell.ColumnIndex = 1 Then
+					RemoveHandler DataGridView2.EditingControl.TextChanged, AddressOf CellEditing2
 					AddHandler DataGridView2.EditingControl.TextChanged, AddressOf CellEditing2
 				End If
 			End If
 
 			If (DataGridView2.CurrentCell.RowIndex = 0 Or DataGridView2.CurrentCell.RowIndex = 9) And Каталог.TabControl1.SelectedIndex = 3 Then
 				If DataGridView2.CurrentCell.ColumnIndex = 1 Then
+					RemoveHandler DataGridView2.EditingControl.TextChanged, AddressOf CellEditing2
 					AddHandler DataGridView2.EditingControl.TextChanged, AddressOf CellEditing2
 				End If
 			End If
 
 			If (DataGridView2.CurrentCell.RowIndex >= 2 And DataGridView2.CurrentCell.RowIndex <= 5) And Каталог.TabControl1.SelectedIndex = 3 Then
 				If DataGridView2.CurrentCell.ColumnIndex = 1 Then
+					RemoveHandler DataGridView2.EditingControl.TextChanged, AddressOf CellEditing2
 					AddHandler DataGridView2.EditingControl.TextChanged, AddressOf CellEditing2
 				End If
 			End If
@@ -229,6 +232,7 @@ Partial Public Class Инфо
 		Try
 			' Every row of column 1 in DataGridView3 accepts only digits and commas.
 			If DataGridView3.CurrentCell.ColumnIndex = 1 Then
+				RemoveHandler DataGridView3.EditingControl.TextChanged, AddressOf CellEditing3
 				AddHandler DataGridView3.EditingControl.TextChanged, AddressOf CellEditing3
 			End If
 		Catch ex As Exception
