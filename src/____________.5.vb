@@ -108,6 +108,7 @@ Public Class Электрика_Ко
         Try
             If DataGridView1.RowCount > 0 Then
                 If DataGridView1.CurrentCell.ColumnIndex = 1 Or DataGridView1.CurrentCell.ColumnIndex = 0 Then
+                    RemoveHandler DataGridView1.EditingControl.TextChanged, AddressOf CellEditing23
                     AddHandler DataGridView1.EditingControl.TextChanged, AddressOf CellEditing23
                 End If
             End If
