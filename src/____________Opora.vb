@@ -124,6 +124,7 @@ Public Class Опора_нагрузка
         Try
             If DataGridView1.RowCount > 1 Then
                 If DataGridView1.CurrentCell.ColumnIndex > 0 Then
+                    RemoveHandler DataGridView1.EditingControl.TextChanged, AddressOf CellEditing500
                     AddHandler DataGridView1.EditingControl.TextChanged, AddressOf CellEditing500
                 End If
             End If
