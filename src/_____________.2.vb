@@ -191,6 +191,7 @@ Public Class Охранная_зона
     Sub EditStart2(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles DataGridView2.EditingControlShowing
         Try
             If DataGridView2.CurrentCell.ColumnIndex > 2 Then
+                RemoveHandler DataGridView2.EditingControl.TextChanged, AddressOf CellEditing2
                 AddHandler DataGridView2.EditingControl.TextChanged, AddressOf CellEditing2
             End If
         Catch ex As Exception
