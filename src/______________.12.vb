@@ -18,6 +18,7 @@ Partial Public Class Кабель_каталог
                         DataGridView20.CurrentCell.RowIndex = 30 Or
                        DataGridView20.CurrentCell.RowIndex = 39 Then
                         ' добавление обработчика события на этапе ввода
+                        RemoveHandler DataGridView20.EditingControl.TextChanged, AddressOf CellEditing3
                         AddHandler DataGridView20.EditingControl.TextChanged, AddressOf CellEditing3
                     End If
                 End If
@@ -88,6 +89,7 @@ Partial Public Class Кабель_каталог
                           DataGridView20.CurrentCell.RowIndex = 40 Then
                     Else
                         ' добавление обработчика события на этапе ввода
+                        RemoveHandler DataGridView20.EditingControl.TextChanged, AddressOf CellEditing4
                         AddHandler DataGridView20.EditingControl.TextChanged, AddressOf CellEditing4
                     End If
                 End If
