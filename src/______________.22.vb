@@ -22,6 +22,7 @@ Partial Public Class Редактор_опоры
     Public Sub editStart11(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView5.EditingControlShowing
         Try
             If (DataGridView5.CurrentCell.ColumnIndex = 6 Or DataGridView5.CurrentCell.ColumnIndex = 7 Or DataGridView5.CurrentCell.ColumnIndex = DISTANCE) Then
+                RemoveHandler DataGridView5.EditingControl.TextChanged, AddressOf CellEditing11
                 AddHandler DataGridView5.EditingControl.TextChanged, AddressOf CellEditing11
             End If
         Catch ex As Exception
