@@ -245,6 +245,7 @@ x1:
             'Проверка чтобы таблица не была пуста
             If DataGridView1.RowCount > 0 Then
                 If DataGridView1.CurrentCell.ColumnIndex = (9) Or DataGridView1.CurrentCell.ColumnIndex = (10) Or DataGridView1.CurrentCell.ColumnIndex = (11) Or DataGridView1.CurrentCell.ColumnIndex = (16) Then
+                    RemoveHandler DataGridView1.EditingControl.TextChanged, AddressOf CellEditing
                     AddHandler DataGridView1.EditingControl.TextChanged, AddressOf CellEditing
                 End If
             End If
