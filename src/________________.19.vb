@@ -315,7 +315,7 @@ Partial Public Class Редактор_траншеи
     Sub editStart1(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView1T.EditingControlShowing
         Try
             ' Only columns 2, 3 and 5 get the character filter.
-            If DataGridView1T.RowCount > 0 Then If DataGridView1T.CurrentCell.ColumnIndex = 2 Or DataGridView1T.CurrentCell.ColumnIndex = 3 Or DataGridView1T.CurrentCell.ColumnIndex = 5 Then AddHandler DataGridView1T.EditingControl.TextChanged, New EventHandler(AddressOf CellEditing1)
+            If DataGridView1T.RowCount > 0 Then If DataGridView1T.CurrentCell.ColumnIndex = 2 Or DataGridView1T.CurrentCell.ColumnIndex = 3 Or DataGridView1T.CurrentCell.ColumnIndex = 5 Then RemoveHandler DataGridView1T.EditingControl.TextChanged, AddressOf CellEditing1 : AddHandler DataGridView1T.EditingControl.TextChanged, New EventHandler(AddressOf CellEditing1)
         Catch ex As Exception
 
         End Try
