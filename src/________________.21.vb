@@ -370,6 +370,7 @@ Partial Public Class Редактор_траншеи
                     ' The editing control is shared between cells, so this handler stays attached
                     ' after the user moves to another column. CellEditing2 checks the column again
                     ' for that reason.
+                    RemoveHandler DataGridView1D.EditingControl.TextChanged, AddressOf CellEditing2
                     AddHandler DataGridView1D.EditingControl.TextChanged, AddressOf CellEditing2
                 End If
             End If
@@ -477,6 +478,7 @@ Partial Public Class Редактор_траншеи
 
                     ' Only column 4 gets the filter; CellEditing2U checks the column again because
                     ' the editing control is shared.
+                    RemoveHandler DataGridView2U.EditingControl.TextChanged, AddressOf CellEditing2U
                     AddHandler DataGridView2U.EditingControl.TextChanged, AddressOf CellEditing2U
                 End If
             End If
