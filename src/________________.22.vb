@@ -276,6 +276,7 @@ Partial Public Class Редактор_траншеи
             If DataGridView2G.RowCount > 0 Then
                 Dim cell As DataGridViewCell = DataGridView2G.CurrentCell
                 If cell.ColumnIndex = 4 Then
+                    RemoveHandler DataGridView2G.EditingControl.TextChanged, AddressOf CellEditing2g
                     AddHandler DataGridView2G.EditingControl.TextChanged, AddressOf CellEditing2g
                 End If
             End If
@@ -533,6 +534,7 @@ Partial Public Class Редактор_траншеи
                 ' Only quantity (column 0) and cable diameter (column 2) are filtered. These are
                 ' the two values RPLOSHAD reads from the grid.
                 If cell.ColumnIndex = 0 Or cell.ColumnIndex = 2 Then
+                    RemoveHandler DataGridView3G.EditingControl.TextChanged, AddressOf CellEditing3g
                     AddHandler DataGridView3G.EditingControl.TextChanged, AddressOf CellEditing3g
                 End If
             End If
@@ -576,6 +578,7 @@ Partial Public Class Редактор_траншеи
                 Dim cell As DataGridViewCell = DataGridView100.CurrentCell
                 ' Only columns 3 and 7 of this grid get the input handler.
                 If cell.ColumnIndex = 3 Or cell.ColumnIndex = 7 Then
+                    RemoveHandler DataGridView100.EditingControl.TextChanged, AddressOf CellEditing100
                     AddHandler DataGridView100.EditingControl.TextChanged, AddressOf CellEditing100
                 End If
             End If
