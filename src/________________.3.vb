@@ -187,6 +187,7 @@ Public Class Механика_провода
         Try
             If DataGridView50.RowCount > 0 Then
                 If DataGridView50.CurrentCell.ColumnIndex = 1 Then
+                    RemoveHandler DataGridView50.EditingControl.TextChanged, AddressOf CellEditing1
                     AddHandler DataGridView50.EditingControl.TextChanged, New EventHandler(AddressOf CellEditing1)
                 End If
             End If
@@ -231,6 +232,7 @@ Public Class Механика_провода
             If DataGridView51.RowCount > 0 Then
                 ' On the right, H is column 2.
                 If DataGridView51.CurrentCell.ColumnIndex = 2 Then
+                    RemoveHandler DataGridView51.EditingControl.TextChanged, AddressOf CellEditing2
                     AddHandler DataGridView51.EditingControl.TextChanged, New EventHandler(AddressOf CellEditing2)
                 End If
             End If
