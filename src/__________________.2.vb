@@ -141,6 +141,7 @@ Public Class Электрика_добавить
     Public Sub editStart11(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView4.EditingControlShowing
         Try
             If (DataGridView4.CurrentCell.ColumnIndex = 2) Or (DataGridView4.CurrentCell.ColumnIndex = 3) Then
+                RemoveHandler DataGridView4.EditingControl.TextChanged, AddressOf Me.CellEditing11
                 AddHandler DataGridView4.EditingControl.TextChanged, AddressOf Me.CellEditing11
             End If
         Catch ex As Exception
