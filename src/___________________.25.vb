@@ -106,6 +106,7 @@ Partial Public Class Корректировка_новая
     Public Sub EditStart11(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView4.EditingControlShowing
         Try
             If DataGridView4.CurrentCell.ColumnIndex = 2 Or DataGridView4.CurrentCell.ColumnIndex = 3 Then ' 2 or 3 = column index where only numbers are allowed.
+                RemoveHandler DataGridView4.EditingControl.TextChanged, AddressOf CellEditing11
                 AddHandler DataGridView4.EditingControl.TextChanged, New EventHandler(AddressOf CellEditing11)
             End If
         Catch ex As Exception
