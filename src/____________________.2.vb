@@ -41,6 +41,7 @@ Public Class Спецификация_абонент
     Public Sub editStart11(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles DataGridView5.EditingControlShowing
         Try
             If (CType(DataGridView5.CurrentCell.ColumnIndex = 2, Boolean) Or CType(DataGridView5.CurrentCell.ColumnIndex = 3, Boolean)) = True Then
+                RemoveHandler DataGridView5.EditingControl.TextChanged, AddressOf CellEditing11
                 AddHandler DataGridView5.EditingControl.TextChanged, AddressOf CellEditing11
             End If
         Catch ex As Exception
