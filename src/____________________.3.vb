@@ -64,6 +64,7 @@ Public Class Электрика_напряжение
 
         Try
             If Me.DataGridView4.CurrentCell.ColumnIndex = 2 Then
+                RemoveHandler DataGridView4.EditingControl.TextChanged, AddressOf Me.CellEditing11
                 AddHandler DataGridView4.EditingControl.TextChanged, AddressOf Me.CellEditing11
             End If
         Catch ex As Exception
