@@ -334,6 +334,7 @@ Partial Public Class Механика_Редактор_опоры
             And DataGridView51R.CurrentCell.ColumnIndex < 10 Then
                     ' The handler is attached to the grid's editing control and stays attached, so
                     ' CellEditing3 checks the column again itself.
+                    RemoveHandler DataGridView51R.EditingControl.TextChanged, AddressOf CellEditing3
                     AddHandler DataGridView51R.EditingControl.TextChanged, AddressOf CellEditing3
                 End If
 
