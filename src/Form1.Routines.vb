@@ -665,7 +665,10 @@ Partial Public Class Form1
             Dim atr = Activdoc.HandleToObject(Obhandle).GetAttributes
             Dim adr As String = atr(1).TextString
             Do While adr.Contains("\W")
-                adr = adr.Remove(adr.IndexOf("\W"), If(adr.Contains(";"), adr.IndexOf(";"), adr.IndexOf("}")) - adr.IndexOf("\W") + 1)
+                Dim a As Integer = adr.IndexOf("\W")
+                Dim b As Integer = If(adr.IndexOf(";", a) >= 0, adr.IndexOf(";", a), adr.IndexOf("}", a))
+                If b < 0 Then Exit Do
+                adr = adr.Remove(a, b - a + 1)
             Loop
             Dim nomer As String = adr.Substring(0, adr.IndexOf("\P")).Replace("{\L", "").Replace("}", "").Replace("%%U", "")
             If PEREKL = 0 Then nomer = nomer.Replace("Отв. №", "")
