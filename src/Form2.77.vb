@@ -243,17 +243,17 @@ Partial Public Class Form2
                             value = attributs2(1).TextString
                             Try
                                 ' Width codes \W run up to the next ";" or, if there is none, to
-                                ' "}". If neither is present, Remove gets a negative count and
-                                ' throws. The catch then keeps the label as it stood at that
-                                ' point.
+                                ' "}". If neither follows, stripping stops and the label is kept
+                                ' as it stood at that point.
                                 While value.Contains("\W")
                                     Dim Namevalve As Integer = value.IndexOf("\W")
                                     Dim Namevalve2 As Integer
-                                    If value.Contains(";") Then
-                                        Namevalve2 = value.IndexOf(";")
+                                    If value.IndexOf(";", Namevalve) >= 0 Then
+                                        Namevalve2 = value.IndexOf(";", Namevalve)
                                     Else
-                                        Namevalve2 = value.IndexOf("}")
+                                        Namevalve2 = value.IndexOf("}", Namevalve)
                                     End If
+                                    If Namevalve2 < 0 Then Exit While
                                     value = value.Remove(Namevalve, Namevalve2 - Namevalve + 1)
                                 End While
                             Catch ex As Exception
