@@ -381,18 +381,19 @@ Partial Public Class Редактор
                         ' gets everything after its first "\P", codes included.
                         Dim shkala As String = kluch
                         Try
-                            ' Each "\W" code is cut from its start up to the first ";" in the
-                            ' text, or the first "}" if there is no ";". For example, "\W0.8;Оп.5"
+                            ' Each "\W" code is cut from its start up to the next ";" in the
+                            ' text, or the next "}" if there is no ";". For example, "\W0.8;Оп.5"
                             ' becomes "Оп.5".
                             Do While kluch.Contains("\W")
                                 Dim index1 As Integer = kluch.IndexOf("\W")
                                 Dim index2 As Integer
-                                If kluch.Contains(";") = True Then
-                                    index2 = kluch.IndexOf(";")
+                                If kluch.IndexOf(";", index1) >= 0 Then
+                                    index2 = kluch.IndexOf(";", index1)
                                 Else
-                                    index2 = kluch.IndexOf("}")
+                                    index2 = kluch.IndexOf("}", index1)
                                 End If
 
+                                If index2 < 0 Then Exit Do
                                 kluch = kluch.Remove(index1, index2 - index1 + 1)
                             Loop
                         Catch ex As Exception
