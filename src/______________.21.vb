@@ -417,18 +417,19 @@ Partial Public Class Редактор_опоры
                                 ' №5-2" and "TELREVAN".
                                 Try
                                     ' The label is MText. Each "\W" width code is cut out up to
-                                    ' the first ";" in the text, or up to "}" when there is none.
+                                    ' the next ";" in the text, or up to "}" when there is none.
                                     ' "{\W0.8;\LОтв.}\PСИП" becomes "{\LОтв.}\PСИП".
                                     Dim ssdss As String = Редактор_опоры_дополнительно.varAttributesBlPAM(1).TextString
                                     Try
                                         While ssdss.Contains("\W")
                                             Dim abc1111 = ssdss.IndexOf("\W")
                                             Dim abc22222 As Integer
-                                            If ssdss.Contains(";") = True Then
-                                                abc22222 = ssdss.IndexOf(";")
+                                            If ssdss.IndexOf(";", abc1111) >= 0 Then
+                                                abc22222 = ssdss.IndexOf(";", abc1111)
                                             Else
-                                                abc22222 = ssdss.IndexOf("}")
+                                                abc22222 = ssdss.IndexOf("}", abc1111)
                                             End If
+                                            If abc22222 < 0 Then Exit While
                                             ssdss = ssdss.Remove(abc1111, abc22222 - abc1111 + 1)
                                         End While
                                     Catch ex888 As Exception
