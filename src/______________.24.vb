@@ -751,19 +751,20 @@ Partial Public Class Редактор_опоры
 
                             'Удаляем *1\W1.135; части из строки коническая колба
                             Try
-                                ' Removes each \W width code up to the first ";" (or "}" when
+                                ' Removes each \W width code up to the next ";" (or "}" when
                                 ' there is no ";"). Example: "\W0.8;12+35" becomes "12+35". If
-                                ' neither is found, Remove throws and morf keeps what was stripped
-                                ' so far.
+                                ' neither is found, stripping stops and morf keeps what was
+                                ' stripped so far.
                                 Do While morf.Contains("\W")
                                     Dim izvilS As Integer = morf.IndexOf("\W")
                                     Dim izvilE As Integer
-                                    If morf.Contains(";") = True Then
-                                        izvilE = morf.IndexOf(";")
+                                    If morf.IndexOf(";", izvilS) >= 0 Then
+                                        izvilE = morf.IndexOf(";", izvilS)
                                     Else
-                                        izvilE = morf.IndexOf("}")
+                                        izvilE = morf.IndexOf("}", izvilS)
                                     End If
 
+                                    If izvilE < 0 Then Exit Do
                                     morf = morf.Remove(izvilS, izvilE - izvilS + 1)
                                 Loop
                             Catch ex As Exception
@@ -911,12 +912,13 @@ Partial Public Class Редактор_опоры
                                 Do While morf.Contains("\W")
                                     Dim izvilS As Integer = morf.IndexOf("\W")
                                     Dim izvilE As Integer
-                                    If morf.Contains(";") = True Then
-                                        izvilE = morf.IndexOf(";")
+                                    If morf.IndexOf(";", izvilS) >= 0 Then
+                                        izvilE = morf.IndexOf(";", izvilS)
                                     Else
-                                        izvilE = morf.IndexOf("}")
+                                        izvilE = morf.IndexOf("}", izvilS)
                                     End If
 
+                                    If izvilE < 0 Then Exit Do
                                     morf = morf.Remove(izvilS, izvilE - izvilS + 1)
                                 Loop
                             Catch ex As Exception
