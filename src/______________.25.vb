@@ -134,18 +134,19 @@ Partial Public Class Редактор_опоры
                                     Try
                                         Dim aa0 As String = atrib(0).TextString
                                         Try
-                                            ' Strips MText width codes: each "\W" up to the first
+                                            ' Strips MText width codes: each "\W" up to the next
                                             ' ";" (or "}" when there is none). An exception stops
                                             ' the stripping and keeps the text as it is at that
                                             ' point.
                                             While (aa0.Contains("\W"))
                                                 Dim bbb0 As Integer = aa0.IndexOf("\W")
                                                 Dim fff0 As Integer
-                                                If aa0.Contains(";") Then
-                                                    fff0 = aa0.IndexOf(";")
+                                                If aa0.IndexOf(";", bbb0) >= 0 Then
+                                                    fff0 = aa0.IndexOf(";", bbb0)
                                                 Else
-                                                    fff0 = aa0.IndexOf("}")
+                                                    fff0 = aa0.IndexOf("}", bbb0)
                                                 End If
+                                                If fff0 < 0 Then Exit While
                                                 aa0 = aa0.Remove(bbb0, fff0 - bbb0 + 1)
                                             End While
                                         Catch ex As Exception
@@ -300,11 +301,12 @@ Partial Public Class Редактор_опоры
                                                 While (aa.Contains("\W"))
                                                     Dim bbb As Integer = aa.IndexOf("\W")
                                                     Dim fff As Integer
-                                                    If aa.Contains(";") Then
-                                                        fff = aa.IndexOf(";")
+                                                    If aa.IndexOf(";", bbb) >= 0 Then
+                                                        fff = aa.IndexOf(";", bbb)
                                                     Else
-                                                        fff = aa.IndexOf("}")
+                                                        fff = aa.IndexOf("}", bbb)
                                                     End If
+                                                    If fff < 0 Then Exit While
                                                     aa = aa.Remove(bbb, fff - bbb + 1)
                                                 End While
                                             Catch ex As Exception
@@ -432,11 +434,12 @@ Partial Public Class Редактор_опоры
                                             While (aa0.Contains("\W"))
                                                 Dim bbb0 As Integer = aa0.IndexOf("\W")
                                                 Dim fff0 As Integer
-                                                If aa0.Contains(";") Then
-                                                    fff0 = aa0.IndexOf(";")
+                                                If aa0.IndexOf(";", bbb0) >= 0 Then
+                                                    fff0 = aa0.IndexOf(";", bbb0)
                                                 Else
-                                                    fff0 = aa0.IndexOf("}")
+                                                    fff0 = aa0.IndexOf("}", bbb0)
                                                 End If
+                                                If fff0 < 0 Then Exit While
                                                 aa0 = aa0.Remove(bbb0, fff0 - bbb0 + 1)
                                             End While
                                         Catch ex As Exception
@@ -560,11 +563,12 @@ Partial Public Class Редактор_опоры
                                                 While (aa.Contains("\W"))
                                                     Dim bbb As Integer = aa.IndexOf("\W")
                                                     Dim fff As Integer
-                                                    If aa.Contains(";") Then
-                                                        fff = aa.IndexOf(";")
+                                                    If aa.IndexOf(";", bbb) >= 0 Then
+                                                        fff = aa.IndexOf(";", bbb)
                                                     Else
-                                                        fff = aa.IndexOf("}")
+                                                        fff = aa.IndexOf("}", bbb)
                                                     End If
+                                                    If fff < 0 Then Exit While
                                                     aa = aa.Remove(bbb, fff - bbb + 1)
                                                 End While
                                             Catch ex As Exception
