@@ -81,17 +81,18 @@ Partial Public Class Исполнительная
                             Dim nadpis As String = If(st.EffectiveName = "Блок_ЛЭП_ПРО_Опора2023", "{\L" & attributesl(6).TextString & "}\P" & attributesl(5).TextString, attributesl(1).TextString)
                             txt$ = nadpis
                             Try
-                                ' Strips MText width codes from \W up to the first ";" (or "}"
+                                ' Strips MText width codes from \W up to the next ";" (or "}"
                                 ' when there is none). Any exception leaves the text as it stands.
                                 Do While txt.Contains("\W")
                                     Dim a As Integer = txt.IndexOf("\W")
                                     Dim b As Integer
-                                    If txt.Contains(";") Then
-                                        b = txt.IndexOf(";")
+                                    If txt.IndexOf(";", a) >= 0 Then
+                                        b = txt.IndexOf(";", a)
                                     Else
-                                        b = txt.IndexOf("}")
+                                        b = txt.IndexOf("}", a)
                                     End If
 
+                                    If b < 0 Then Exit Do
                                     txt = txt.Remove(a, b - a + 1)
                                 Loop
                             Catch ex As Exception
