@@ -229,18 +229,18 @@ Partial Public Class Экспресс_панель
                                                         textost = textost.Remove(textost.IndexOf("\P"), textost.Length - textost.IndexOf("\P")).Replace("{\L", "").Replace("}", "")
 
                                                         Try
-                                                            ' This strips each "\W…" width code up to the first
-                                                            ' ";" (or "}"). If the first ";" lies before "\W",
-                                                            ' the count is negative, Remove throws, and the loop
-                                                            ' stops with the text as it is.
+                                                            ' This strips each "\W…" width code up to the next
+                                                            ' ";" (or "}"). Without either, the loop stops with
+                                                            ' the text as it is.
                                                             Do While textost.Contains("\W") = True
                                                                 Dim i1 As Integer = textost.IndexOf("\W")
                                                                 Dim i2 As Integer
-                                                                If textost.Contains(";") = True Then
-                                                                    i2 = textost.IndexOf(";")
+                                                                If textost.IndexOf(";", i1) >= 0 Then
+                                                                    i2 = textost.IndexOf(";", i1)
                                                                 Else
-                                                                    i2 = textost.IndexOf("}")
+                                                                    i2 = textost.IndexOf("}", i1)
                                                                 End If
+                                                                If i2 < 0 Then Exit Do
                                                                 textost = textost.Remove(i1, i2 - i1 + 1)
                                                             Loop
                                                         Catch ex As Exception
