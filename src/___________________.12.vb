@@ -284,7 +284,7 @@ Partial Public Class Корректировка_новая
                                     Dim strg1 As String = Form1.varAttributesBlPAM(1).TextString
                                     Try
                                         Try
-                                            ' This removes each "\W" width code up to the first
+                                            ' This removes each "\W" width code up to the next
                                             ' ";" (or "}" if there is no ";"). For example,
                                             ' "{\W0.8;AB}" becomes "{AB}". Any error leaves strg1
                                             ' as far as it got.
@@ -292,12 +292,13 @@ Partial Public Class Корректировка_новая
 
                                                 Dim ind0 As Integer = strg1.IndexOf("\W")
                                                 Dim ind1 As Integer
-                                                If strg1.Contains(";") Then
-                                                    ind1 = strg1.IndexOf(";")
+                                                If strg1.IndexOf(";", ind0) >= 0 Then
+                                                    ind1 = strg1.IndexOf(";", ind0)
                                                 Else
-                                                    ind1 = strg1.IndexOf("}")
+                                                    ind1 = strg1.IndexOf("}", ind0)
                                                 End If
 
+                                                If ind1 < 0 Then Exit Do
                                                 strg1 = strg1.Remove(ind0, ind1 - ind0 + 1)
 
 
