@@ -595,17 +595,18 @@ Partial Public Class Корректировка_новая
                                                 Try
                                                     Try
                                                         ' Each "\W" code is removed from the "\W" through
-                                                        ' the first ";" in the string, or through the first
+                                                        ' the next ";" in the string, or through the next
                                                         ' "}" when there is no ";". Example:
                                                         ' "{\W0.8;\LA1}\P" becomes "{\LA1}\P".
                                                         While iik.Contains("\W")
                                                             Dim j1 As Integer = iik.IndexOf("\W")
                                                             Dim j2 As Integer
-                                                            If iik.Contains(";") Then
-                                                                j2 = iik.IndexOf(";")
+                                                            If iik.IndexOf(";", j1) >= 0 Then
+                                                                j2 = iik.IndexOf(";", j1)
                                                             Else
-                                                                j2 = iik.IndexOf("}")
+                                                                j2 = iik.IndexOf("}", j1)
                                                             End If
+                                                            If j2 < 0 Then Exit While
                                                             iik = iik.Remove(j1, j2 - j1 + 1)
 
                                                         End While
