@@ -47,4 +47,19 @@ Public Class CorrectionTabJ2MarkTests
         main.ComboBox12.SelectedIndex = 0
         Assert.Equal(main.MASHTAB / 2, CDbl(opora.GetDynamicBlockProperties()(33).Value))
     End Sub
+
+    ' A number typed for several chosen poles and Enter: a pole whose number holds no digit takes the
+    ' typed text alone, and the poles after it are renumbered too.
+    <Fact>
+    Public Sub NumberTypedForSeveralPolesReachesEachPole()
+        Dim opora As Object = Nothing, tick As Action = Nothing
+        Dim main = Shown(opora, tick)
+        Dim sled = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object).Single(Function(o) o.ObjectName = "AcDbBlockReference" AndAlso CStr(o.GetAttributes()(1).TextString).StartsWith("{\LN-3}"))
+        Dim marka As String = CStr(sled.GetAttributes()(1).TextString).Substring(9)
+        opora.GetAttributes()(1).TextString = "{\LТП}\PП1"
+        main.koff = 0 : main.kolBLOK = 2 : main.Obhandle = opora.Handle & "^" & sled.Handle
+        main.TextBox2.Text = "Оп."
+        GetType(TELREVAN.Form1).GetMethod("TextBox2_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {main.TextBox2, New KeyEventArgs(Keys.Enter)})
+        Assert.Equal({"{\LОп.}\PП1", "{\LОп.3}\P" & marka}, {opora.GetAttributes()(1).TextString, sled.GetAttributes()(1).TextString})
+    End Sub
 End Class
