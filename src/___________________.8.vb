@@ -223,18 +223,18 @@ Partial Public Class Корректировка_новая
                     Dim navigak As String = My.Forms.Form1.varAttributesBlPAM(1).TextString
                     Try
                         ' Strips MText width codes from the label. Each pass removes from "\W"
-                        ' through the first ";" in the whole string, or through the first "}" when
-                        ' there is no ";". For example "{\W0.8;12}\PX" becomes "{12}\PX". If
-                        ' neither character is present, Remove gets a negative count and throws,
-                        ' and navigak stays partly cleaned.
+                        ' through the next ";", or through the next "}" when there is no ";". For
+                        ' example "{\W0.8;12}\PX" becomes "{12}\PX". If neither follows, the
+                        ' stripping stops and navigak stays partly cleaned.
                         While navigak.Contains("\W")
                             Dim start1URADL As Integer = navigak.IndexOf("\W")
                             Dim start2URADL As Integer
-                            If navigak.Contains(";") Then
-                                start2URADL = navigak.IndexOf(";")
+                            If navigak.IndexOf(";", start1URADL) >= 0 Then
+                                start2URADL = navigak.IndexOf(";", start1URADL)
                             Else
-                                start2URADL = navigak.IndexOf("}")
+                                start2URADL = navigak.IndexOf("}", start1URADL)
                             End If
+                            If start2URADL < 0 Then Exit While
                             navigak = navigak.Remove(start1URADL, start2URADL - start1URADL + 1)
                         End While
                     Catch ex As Exception
@@ -1767,11 +1767,12 @@ Partial Public Class Корректировка_новая
                         While Posit1.Contains("\W")
                             Dim start1URADL As Integer = Posit1.IndexOf("\W")
                             Dim start2URADL As Integer
-                            If Posit1.Contains(";") Then
-                                start2URADL = Posit1.IndexOf(";")
+                            If Posit1.IndexOf(";", start1URADL) >= 0 Then
+                                start2URADL = Posit1.IndexOf(";", start1URADL)
                             Else
-                                start2URADL = Posit1.IndexOf("}")
+                                start2URADL = Posit1.IndexOf("}", start1URADL)
                             End If
+                            If start2URADL < 0 Then Exit While
                             Posit1 = Posit1.Remove(start1URADL, start2URADL - start1URADL + 1)
                         End While
                     Catch ex As Exception
