@@ -357,7 +357,7 @@ Public Class Корректировка_новая_Выбор
                                                 Dim st As String = attributes(1).TextString 'Лес
                                                 Try
                                                     ' This removes each "\W...;" width code, from "\W"
-                                                    ' up to the first ";" in the text, or to the first
+                                                    ' up to the next ";" in the text, or to the next
                                                     ' "}" when there is no ";". Example:
                                                     ' "{\W0.8;\L12}\PA" becomes "{\L12}\PA". Column 2
                                                     ' then gets "A" (the text after "\P") and column 0
@@ -365,11 +365,12 @@ Public Class Корректировка_новая_Выбор
                                                     While st.Contains("\W")
                                                         Dim mm As Integer = st.IndexOf("\W")
                                                         Dim kk As Integer = 0
-                                                        If st.Contains(";") = True Then
-                                                            kk = st.IndexOf(";")
+                                                        If st.IndexOf(";", mm) >= 0 Then
+                                                            kk = st.IndexOf(";", mm)
                                                         Else
-                                                            kk = st.IndexOf("}")
+                                                            kk = st.IndexOf("}", mm)
                                                         End If
+                                                        If kk < 0 Then Exit While
                                                         st = st.Remove(mm, kk - mm + 1)
                                                     End While
                                                 Catch ex As Exception
@@ -602,11 +603,12 @@ Public Class Корректировка_новая_Выбор
                                                 While st.Contains("\W")
                                                     Dim mm As Integer = st.IndexOf("\W")
                                                     Dim kk As Integer = 0
-                                                    If st.Contains(";") = True Then
-                                                        kk = st.IndexOf(";")
+                                                    If st.IndexOf(";", mm) >= 0 Then
+                                                        kk = st.IndexOf(";", mm)
                                                     Else
-                                                        kk = st.IndexOf("}")
+                                                        kk = st.IndexOf("}", mm)
                                                     End If
+                                                    If kk < 0 Then Exit While
                                                     st = st.Remove(mm, kk - mm + 1)
                                                 End While
                                             Catch ex As Exception
