@@ -369,20 +369,20 @@ Partial Public Class Редактор
                                 Try
 
                                     ' This removes MText "\W" width codes. Each pass cuts from
-                                    ' "\W" to the first ";" in the whole string, or to the first
-                                    ' "}" if there is no ";". If that end lies before "\W" or is
-                                    ' missing, Remove throws. The error is swallowed and the label
-                                    ' keeps whatever codes are left.
+                                    ' "\W" to the next ";", or to the next "}" if there is no ";".
+                                    ' If neither follows, the stripping stops and the label keeps
+                                    ' whatever codes are left.
                                     While y7.Contains("\W")
                                         Dim st_ind As Integer = y7.IndexOf("\W")
                                         Dim en_ind As Integer
 
-                                        If y7.Contains(";") Then
-                                            en_ind = y7.IndexOf(";")
+                                        If y7.IndexOf(";", st_ind) >= 0 Then
+                                            en_ind = y7.IndexOf(";", st_ind)
                                         Else
-                                            en_ind = y7.IndexOf("}")
+                                            en_ind = y7.IndexOf("}", st_ind)
                                         End If
 
+                                        If en_ind < 0 Then Exit While
                                         y7 = y7.Remove(st_ind, en_ind - st_ind + 1)
                                     End While
                                 Catch ex As Exception
