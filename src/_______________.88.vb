@@ -347,6 +347,8 @@ Partial Public Class Экспресс_панель
                                                     Dim vlMName1239 As Double = Int(vlMName1238 * 60)
                                                     Dim vlMName1240 As Double = ((vlMName1238 * 60) - vlMName1239) * 60
                                                     vlMName1240 = Math.Round(vlMName1240)
+                                                    If vlMName1240 = 60 Then vlMName1240 = 0 : vlMName1239 += 1
+                                                    If vlMName1239 = 60 Then vlMName1239 = 0 : vlMName1235 += 1
 
                                                     Освещение_ведомость.DataGridView3.Item(9, Освещение_ведомость.DataGridView3.RowCount - 1).Value = vlMName1235 & "° " & vlMName1239 & "' " & vlMName1240 & "ʺ"
                                                 End If
@@ -632,6 +634,8 @@ Partial Public Class Экспресс_панель
                                                     Dim vlMName1239 As Double = Int(vlMName1238 * 60)
                                                     Dim vlMName1240 As Double = ((vlMName1238 * 60) - vlMName1239) * 60
                                                     vlMName1240 = Math.Round(vlMName1240)
+                                                    If vlMName1240 = 60 Then vlMName1240 = 0 : vlMName1239 += 1
+                                                    If vlMName1239 = 60 Then vlMName1239 = 0 : vlMName1235 += 1
 
                                                     Освещение_ведомость.DataGridView3.Item(9, Освещение_ведомость.DataGridView3.RowCount - 1).Value = vlMName1235 & "° " & vlMName1239 & "' " & vlMName1240 & "ʺ"
                                                 End If
