@@ -166,6 +166,8 @@ Partial Public Class Экспресс_панель
                                         Dim minytos2 As Double = Grad2 - gradys2
                                         Dim minytys3 As Double = Int(minytos2 * 60)
                                         Dim secynd2 = Math.Round(((minytos2 * 60) - minytys3) * 60)
+                                        If secynd2 = 60 Then secynd2 = 0 : minytys3 += 1
+                                        If minytys3 = 60 Then minytys3 = 0 : gradys2 += 1
                                         MassPoint(j2, 2) = gradys2 & "° " & minytys3 & "' " & secynd2 & "ʺ"
                                     End If
                                     ' Plane distance in drawing units, always shown with two
@@ -207,6 +209,8 @@ Partial Public Class Экспресс_панель
                                         Dim minytos2 As Double = Grad2 - gradys2
                                         Dim minytys3 As Double = Int(minytos2 * 60)
                                         Dim secynd2 = Math.Round(((minytos2 * 60) - minytys3) * 60)
+                                        If secynd2 = 60 Then secynd2 = 0 : minytys3 += 1
+                                        If minytys3 = 60 Then minytys3 = 0 : gradys2 += 1
                                         MassPoint(j2, 2) = gradys2 & "° " & minytys3 & "' " & secynd2 & "ʺ"
                                     End If
                                     MassPoint(j2, 3) = Format(Math.Sqrt((x1 - x2) * (x1 - x2) + (y1 - y2) * (y1 - y2)), "0.00")
@@ -318,6 +322,8 @@ Partial Public Class Экспресс_панель
                                         Dim minytos2 As Double = Grad2 - gradys2
                                         Dim minytys3 As Double = Int(minytos2 * 60)
                                         Dim secynd2 = Math.Round(((minytos2 * 60) - minytys3) * 60)
+                                        If secynd2 = 60 Then secynd2 = 0 : minytys3 += 1
+                                        If minytys3 = 60 Then minytys3 = 0 : gradys2 += 1
                                         MassPoint(j2, 2) = gradys2 & "° " & minytys3 & "' " & secynd2 & "ʺ"
                                     End If
                                     MassPoint(j2, 3) = Format(Math.Sqrt((x1 - x2) * (x1 - x2) + (y1 - y2) * (y1 - y2)), "0.00")
@@ -357,6 +363,8 @@ Partial Public Class Экспресс_панель
                                         Dim minytos2 As Double = Grad2 - gradys2
                                         Dim minytys3 As Double = Int(minytos2 * 60)
                                         Dim secynd2 = Math.Round(((minytos2 * 60) - minytys3) * 60)
+                                        If secynd2 = 60 Then secynd2 = 0 : minytys3 += 1
+                                        If minytys3 = 60 Then minytys3 = 0 : gradys2 += 1
                                         MassPoint(j2, 2) = gradys2 & "° " & minytys3 & "' " & secynd2 & "ʺ"
                                     End If
                                     MassPoint(j2, 3) = Format(Math.Sqrt((x1 - x2) * (x1 - x2) + (y1 - y2) * (y1 - y2)), "0.00")
