@@ -255,6 +255,8 @@ Partial Public Class Кабель_основная
                                     min = Int(dol * 60.0)
                                     Dim sec As Double
                                     sec = System.Math.Round((dol * 60.0 - min) * 60.0)
+                                    If sec = 60 Then sec = 0 : min += 1
+                                    If min = 60 Then min = 0 : ugl += 1
 
                                     ArrayPL(n101, 2) = ugl & ("°") & " " & min & ("'") & " " & sec & ("ʺ")
                                 End If
@@ -299,6 +301,8 @@ Partial Public Class Кабель_основная
                                     min = Int(dol * 60.0)
                                     Dim sec As Double
                                     sec = System.Math.Round((dol * 60.0 - min) * 60.0)
+                                    If sec = 60 Then sec = 0 : min += 1
+                                    If min = 60 Then min = 0 : ugl += 1
 
                                     ArrayPL(n101, 2) = ugl & ("°") & " " & min & ("'") & " " & sec & ("ʺ")
                                 End If
@@ -399,6 +403,8 @@ Partial Public Class Кабель_основная
                                     min = Int(dol * 60.0)
                                     Dim sec As Double
                                     sec = System.Math.Round((dol * 60.0 - min) * 60.0)
+                                    If sec = 60 Then sec = 0 : min += 1
+                                    If min = 60 Then min = 0 : ugl += 1
 
                                     ArrayPL(n101, 2) = ugl & ("°") & " " & min & ("'") & " " & sec & ("ʺ")
                                 End If
@@ -443,6 +449,8 @@ Partial Public Class Кабель_основная
                                     min = Int(dol * 60.0)
                                     Dim sec As Double
                                     sec = System.Math.Round((dol * 60.0 - min) * 60.0)
+                                    If sec = 60 Then sec = 0 : min += 1
+                                    If min = 60 Then min = 0 : ugl += 1
 
                                     ArrayPL(n101, 2) = ugl & ("°") & " " & min & ("'") & " " & sec & ("ʺ")
                                 End If
