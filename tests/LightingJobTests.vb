@@ -87,4 +87,23 @@ Public Class LightingJobTests
         Assert.Equal({"0 0", "60 0", "70 10"}, Opory(main).Select(Function(p) p(0) & " " & p(1)).ToArray())
         f.Hide()
     End Sub
+
+    ' J16: a line over a foreign route turning 5° at a pole whose mark is not in the project, the next
+    ' pole's mark in it: the turn is judged by the project's limits, and no warning comes up.
+    <Fact>
+    Public Sub TurnAtPoleOutsideProjectIsJudgedByProjectLimits()
+        Dim main = Glavnoe()
+        Dim f = TELREVAN.My.MyProject.Forms.Чужая_трасса
+        f.Activdoc = main.Activdoc
+        f.Show()
+        f.DataGridView1.Visible = True
+        f.DataGridView1.Rows.Clear()
+        For Each t In {({"1", "П1", 0.0, 0.0}), ({"2", "Х9", 60.0, 0.0}), ({"3", "П1", 120.0, 5.0})}
+            f.DataGridView1.Rows.Add(t(0), t(1), "Опора_чужая", New Double() {t(2), t(3), 0})
+        Next
+        Dim teksty = Soobshcheniya(Sub() f.ToolStripButton10.PerformClick())
+        f.Hide()
+        f.DataGridView1.Rows.Clear()
+        Assert.DoesNotContain("Угол поворота трассы больше допустимого для опоры!!!", teksty)
+    End Sub
 End Class
