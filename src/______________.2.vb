@@ -23,14 +23,14 @@ Partial Public Class Исполнительная
                                 Dim lett2 As Double() = DataGridView10.Item(12, j).Value
                                 Dim X_NEXT As Double = lett2(0)
                                 Dim Y_NEXT As Double = lett2(1)
-                                If X_CURR = X_NEXT And Y_CURR = Y_NEXT Then
+                                If Format(X_CURR, "0.00") = Format(X_NEXT, "0.00") And Format(Y_CURR, "0.00") = Format(Y_NEXT, "0.00") Then
                                     y = 1
                                     Exit For
                                 End If
                             End If
                         Next
                         ' The start segment is the first visible row whose start point (column 11)
-                        ' exactly equals no other visible row's end point (column 12). If every
+                        ' matches, to two decimals, no other visible row's end point (column 12). If every
                         ' start has a match, or the loop throws, NU stays 0 and the next step
                         ' moves nothing.
                         If y = 0 Then
