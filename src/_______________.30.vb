@@ -32,8 +32,8 @@ Partial Public Class Кабель_основная
                                 Dim dalinaXY1() As Double = DataGridView2.Item(13, j).Value
                                 Dim dalinaX1 As Double = dalinaXY1(0)
                                 Dim dalinaY1 As Double = dalinaXY1(1)
-                                ' Exact equality here, unlike the rounded match in the tail pass.
-                                If dalinaX = dalinaX1 And dalinaY = dalinaY1 Then
+                                ' Two-decimal match here, as in the tail pass.
+                                If Format(dalinaX, "0.00") = Format(dalinaX1, "0.00") And Format(dalinaY, "0.00") = Format(dalinaY1, "0.00") Then
                                     est1 = 1
                                     Exit For
                                 End If
