@@ -278,7 +278,7 @@ Line0:
                                 ' Finds the catalogue row for this pole type (cell 11) and the
                                 ' chosen fitting set (cell 1). Cell 12 is split by "^". Part 2 is
                                 ' required for a three-phase branch, part 1 for a single-phase
-                                ' one. If either is empty, the branch cannot be specified and the
+                                ' one. If either is missing or empty, the branch cannot be specified and the
                                 ' command stops. If no row matches, volo1001 stays "" and the
                                 ' checks are skipped.
                                 For i = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1
@@ -286,13 +286,13 @@ Line0:
                                         If Первоначальная_База.DataGridView3.Rows(i).Cells(1).Value = vaa0 Then
                                             Dim mass2 = Первоначальная_База.DataGridView3.Rows(i).Cells(12).Value.ToString.Split("^")
                                             If ToolStripComboBox4.SelectedIndex = 0 Then
-                                                If mass2(2) = "" Or mass2(2) = Nothing Then
+                                                If mass2.Length < 3 OrElse mass2(2) = "" OrElse mass2(2) = Nothing Then
                                                     MsgBox("Нельзя построить ответвление для данной марки опоры! Не заполнена спецификация", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Ошибка")
                                                     GoTo Zavershenie
                                                 End If
 
                                             Else
-                                                If mass2(1) = "" Or mass2(1) = Nothing Then
+                                                If mass2.Length < 2 OrElse mass2(1) = "" OrElse mass2(1) = Nothing Then
                                                     MsgBox("Нельзя построить ответвление для данной марки опоры! Не заполнена спецификация", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Ошибка")
                                                     GoTo Zavershenie
                                                 End If
@@ -1231,13 +1231,13 @@ Line2:
 
                                             Dim mass2 = Первоначальная_База.DataGridView3.Rows(i).Cells(12).Value.ToString.Split("^")
                                             If ToolStripComboBox4.SelectedIndex = 0 Then
-                                                If mass2(2) = "" Or mass2(2) = Nothing Then
+                                                If mass2.Length < 3 OrElse mass2(2) = "" OrElse mass2(2) = Nothing Then
                                                     MsgBox("Нельзя построить ответвление для данной марки опоры! Не заполнена спецификация", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Ошибка")
                                                     GoTo Zavershenie
                                                 End If
 
                                             Else
-                                                If mass2(1) = "" Or mass2(1) = Nothing Then
+                                                If mass2.Length < 2 OrElse mass2(1) = "" OrElse mass2(1) = Nothing Then
                                                     MsgBox("Нельзя построить ответвление для данной марки опоры! Не заполнена спецификация", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Ошибка")
                                                     GoTo Zavershenie
                                                 End If
