@@ -142,6 +142,31 @@ Public Class MainWindowTests
         End Using
     End Sub
 
+    ' The statements read an older pole (Блок_Опора_Нилед) through MASSIVVIBPAM: a label styled in
+    ' the CAD, a font code right before its width code, still gives the pole's number. The read
+    ' runs on its own thread, so a read that never ends fails the test.
+    <Fact>
+    Public Sub StatementsReadStyledLabelOfOlderPole()
+        Dim dwg As String = Path.Combine(Path.GetTempPath(), "telrevan_ved_" & Guid.NewGuid().ToString("N") & ".dwg")
+        IO.File.WriteAllText(dwg, "TELREVAN CAD stand-in drawing" & vbLf & "ENTITY" & vbTab & "A1" & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=VL1" & vbTab & "Name=Блок_Опора_Нилед" & vbLf &
+            String.Concat({"", "{\L{\fArial;\W0.8;ОП12}}\P40"}.Select(Function(t, i) vbTab & "ATTRIB" & vbTab & "A" & i & vbTab & t & vbTab & vbLf)) &
+            String.Concat(Enumerable.Range(0, 24).Select(Function(i) vbTab & "DYNPROP" & vbTab & "P" & i & vbTab & "0" & vbLf)))
+        Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(dwg)
+        IO.File.Delete(dwg)
+        Dim nomer As String = Nothing
+        Dim potok As New Threading.Thread(Sub()
+                                              Using main As New TELREVAN.Form1()
+                                                  main.Activdoc = doc
+                                                  main.MASSIVVIBPAM("VL1", New List(Of Object) From {doc.HandleToObject("A1")})
+                                                  nomer = CStr(Control(Of DataGridView)(main, "DataGridView10")(3, 0).Value)
+                                              End Using
+                                          End Sub) With {.IsBackground = True}
+        potok.SetApartmentState(Threading.ApartmentState.STA)
+        potok.Start()
+        Assert.True(potok.Join(20000))
+        Assert.Equal("12", nomer)
+    End Sub
+
     ' The drawing scale is taken from the drawing when it holds one, else the window's is stored.
     <Fact>
     Public Sub ScaleComesFromDrawingOrIsStoredInIt()
