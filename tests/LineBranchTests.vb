@@ -111,6 +111,31 @@ Public Class LineBranchTests
         Next
     End Sub
 
+    ' A branch of the existing 2023 line, from a pole whose catalogue circuit holds "+1": its
+    ' record keeps the rope chosen (field 12); with the rope cleared, the next branch keeps none.
+    <Fact>
+    Public Sub BranchKeepsOnlyTheRopeChosen()
+        NarisovatLiniyu(1,
+            Sub(main, doc)
+                Dim katalog = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView3
+                For r As Integer = 0 To katalog.RowCount - 1
+                    If Not katalog.Rows(r).IsNewRow Then katalog(3, r).Value = "1+1"
+                Next
+                Dim ko As Integer = 0
+                Dim opory = Poles(doc)
+                MainWindowTests.WithPicks({"0,100", ""}, Sub() main.SUCHOTVETV2023(opory.Single(Function(p) Nomer(p) = "N-1"), ko, Nothing, Nothing))
+                Control(Of ComboBox)(main, "ComboBox19").Text = ""
+                MainWindowTests.WithPicks({"200,200", ""}, Sub() main.SUCHOTVETV2023(opory.Single(Function(p) Nomer(p) = "N-3"), ko, Nothing, Nothing))
+                Dim mesto = Function(p As Object) CDbl(p.InsertionPoint(0)) & "," & CDbl(p.InsertionPoint(1))
+                Dim tros = Poles(doc).Except(opory).Where(Function(p) mesto(p) = "0,0" Or mesto(p) = "200,100").Select(
+                    Function(p)
+                        main.InfoBLOCK2023(p, 300)
+                        Return mesto(p) & " " & main.masBLOCK2023(300, 12)
+                    End Function).OrderBy(Function(t) t, StringComparer.Ordinal).ToList()
+                Assert.Equal({"0,0 трос", "200,100 "}, tros)
+            End Sub)
+    End Sub
+
     Private Shared Function Opory(poles As List(Of Object)) As List(Of String)
         Return poles.Select(Function(p) Nomer(p) & " " & CDbl(p.InsertionPoint(0)) & "," & CDbl(p.InsertionPoint(1))).OrderBy(Function(t) t, StringComparer.Ordinal).ToList()
     End Function
