@@ -187,6 +187,7 @@ ed:
 
                                 End Try
                                 Dim m2 As Integer = 0
+                                Dim m3 As Integer = 0
                                 Dim yst As String = ""
 
                                 For e = 0 To delimet2.Length - 1
@@ -211,20 +212,21 @@ ed:
                                                                     ' example, take quantity 6 and grades "A; B; C",
                                                                     ' where the fitting has A, a substitute has B and
                                                                     ' nothing has C. Then m1 = 1, so A and B each get 6
-                                                                    ' / 2 = 3. An entry is appended only if the share
-                                                                    ' over all grades plus m2 does not exceed the
-                                                                    ' original quantity.
-                                                                    If CInt(strA(i * 3 + 5)) / delimet2.Length + m2 <= CInt(strA(i * 3 + 5)) Then
-                                                                        ogr = ogr + Первоначальная_База.DataGridView2.Item(1, h).Value + " " + Первоначальная_База.DataGridView2.Item(DISTANCE, h).Value + "*" + CStr(CInt(strA(i * 3 + 5)) / (delimet2.Length - m1)) + "*" + "шт."
-                                                                        ' m2 is an Integer, so a fractional share such as 5
-                                                                        ' / 2 = 2.5 is rounded when added, while the entry
-                                                                        ' text keeps 2.5.
-                                                                        m2 = m2 + CInt(strA(i * 3 + 5)) / (delimet2.Length - m1)
+                                                                    ' / 2 = 3. Each share is a whole part of what is left
+                                                                    ' (m2 handed out) over the grades still to be served
+                                                                    ' (m3 served), so 5 over A and B gives 2 and 3.
+                                                                    Dim dolya As Integer = (CInt(strA(i * 3 + 5)) - m2) \ (delimet2.Length - m1 - m3)
+                                                                    If dolya + m2 <= CInt(strA(i * 3 + 5)) Then
+                                                                        ogr = ogr + Первоначальная_База.DataGridView2.Item(1, h).Value + " " + Первоначальная_База.DataGridView2.Item(DISTANCE, h).Value + "*" + CStr(dolya) + "*" + "шт."
+                                                                        m2 = m2 + dolya
+                                                                        m3 = m3 + 1
                                                                     End If
                                                                 Else
-                                                                    If CInt(strA(i * 3 + 5)) / delimet2.Length + m2 <= CInt(strA(i * 3 + 5)) Then
-                                                                        ogr = ogr + "*" + Первоначальная_База.DataGridView2.Item(1, h).Value + " " + Первоначальная_База.DataGridView2.Item(DISTANCE, h).Value + "*" + CStr(CInt(strA(i * 3 + 5)) / (delimet2.Length - m1)) + "*" + "шт."
-                                                                        m2 = m2 + CInt(strA(i * 3 + 5)) / (delimet2.Length - m1)
+                                                                    Dim dolya As Integer = (CInt(strA(i * 3 + 5)) - m2) \ (delimet2.Length - m1 - m3)
+                                                                    If dolya + m2 <= CInt(strA(i * 3 + 5)) Then
+                                                                        ogr = ogr + "*" + Первоначальная_База.DataGridView2.Item(1, h).Value + " " + Первоначальная_База.DataGridView2.Item(DISTANCE, h).Value + "*" + CStr(dolya) + "*" + "шт."
+                                                                        m2 = m2 + dolya
+                                                                        m3 = m3 + 1
                                                                     End If
                                                                 End If
 
@@ -250,14 +252,18 @@ ed:
                                         ' stays under the current name. That name may already be
                                         ' the brand substitute chosen above.
                                         If ogr = "" Then
-                                            If CInt(strA(i * 3 + 5)) / (delimet2.Length - m1) + m2 <= CInt(strA(i * 3 + 5)) Then
-                                                ogr = ogr + strA(i * 3 + 4) + "*" & CInt(strA(i * 3 + 5)) / (delimet2.Length - m1) & "*" & "шт."
-                                                m2 = m2 + CInt(strA(i * 3 + 5)) / (delimet2.Length - m1)
+                                            Dim dolya As Integer = (CInt(strA(i * 3 + 5)) - m2) \ (delimet2.Length - m1 - m3)
+                                            If dolya + m2 <= CInt(strA(i * 3 + 5)) Then
+                                                ogr = ogr + strA(i * 3 + 4) + "*" & dolya & "*" & "шт."
+                                                m2 = m2 + dolya
+                                                m3 = m3 + 1
                                             End If
                                         Else
-                                            If CInt(strA(i * 3 + 5)) / (delimet2.Length - m1) + m2 <= CInt(strA(i * 3 + 5)) Then
-                                                ogr = ogr + "*" + strA(i * 3 + 4) + "*" & CInt(strA(i * 3 + 5)) / (delimet2.Length - m1) & "*" & "шт."
-                                                m2 = m2 + CInt(strA(i * 3 + 5)) / (delimet2.Length - m1)
+                                            Dim dolya As Integer = (CInt(strA(i * 3 + 5)) - m2) \ (delimet2.Length - m1 - m3)
+                                            If dolya + m2 <= CInt(strA(i * 3 + 5)) Then
+                                                ogr = ogr + "*" + strA(i * 3 + 4) + "*" & dolya & "*" & "шт."
+                                                m2 = m2 + dolya
+                                                m3 = m3 + 1
                                             End If
                                         End If
                                     End If
