@@ -681,11 +681,12 @@ nahising:
                                             ' A triple already blanked with "-0" is never merged
                                             ' again, so each quantity is counted once.
                                             If rezsp(k1 * 3) = rezsp(k2 * 3) And rezsp(k2 * 3) <> "-0" Then
-                                                ' Piece counts are added as integers. Other units
-                                                ' are added as numbers and written with two
-                                                ' decimals, for example 1.5 + 2.25 gives "3.75".
+                                                ' Piece counts are added rounded to ten decimals, so
+                                                ' shares add up to the whole. Other units are added
+                                                ' as numbers and written with two decimals, for
+                                                ' example 1.5 + 2.25 gives "3.75".
                                                 If rezsp(k1 * 3 + 2) = "шт." Then
-                                                    rezsp(k1 * 3 + 1) = CStr(CInt(rezsp(k1 * 3 + 1)) + CInt(rezsp(k2 * 3 + 1)))
+                                                    rezsp(k1 * 3 + 1) = CStr(Math.Round(CDbl(rezsp(k1 * 3 + 1)) + CDbl(rezsp(k2 * 3 + 1)), 10))
                                                 Else
                                                     rezsp(k1 * 3 + 1) = Format(CDbl(rezsp(k1 * 3 + 1)) + CDbl(rezsp(k2 * 3 + 1)), "0.00")
                                                 End If
