@@ -505,13 +505,13 @@ nahising:
                                                         End If
                                                     Next
                                                     ' Only the exact-match form is used here. The split
-                                                    ' is 3 and 1 pieces for both quantities 4 and 5.
+                                                    ' is 3 and 1 pieces for quantity 4, 4 and 1 for 5.
                                                     If secHkabel <> "" Then
                                                         If zna4HCH = secHkabel Then
                                                             If controlsipov = "" Then
-                                                                controlsipov = controlsipov + Первоначальная_База.DataGridView2(1, u1).Value + " " + Первоначальная_База.DataGridView2(DISTANCE, u1).Value + "*" + "3" + "*" + "шт."
+                                                                controlsipov = controlsipov + Первоначальная_База.DataGridView2(1, u1).Value + " " + Первоначальная_База.DataGridView2(DISTANCE, u1).Value + "*" + CStr(CInt(rez1(U * 3 + 2)) - 1) + "*" + "шт."
                                                             Else
-                                                                controlsipov = controlsipov + "*" + Первоначальная_База.DataGridView2(1, u1).Value + " " + Первоначальная_База.DataGridView2(DISTANCE, u1).Value + "*" + "3" + "*" + "шт."
+                                                                controlsipov = controlsipov + "*" + Первоначальная_База.DataGridView2(1, u1).Value + " " + Первоначальная_База.DataGridView2(DISTANCE, u1).Value + "*" + CStr(CInt(rez1(U * 3 + 2)) - 1) + "*" + "шт."
                                                             End If
                                                             counter2 += 1
                                                         End If
@@ -539,9 +539,9 @@ nahising:
                                                             ' second entry may come from a later connector row.
                                                             If CDbl(zna4HCH) >= CDbl(rezSKm(0)) And CDbl(zna4HCH) <= CDbl(rezSKm(1)) And CDbl(zna4HCHp) >= CDbl(rezSKo(0)) And CDbl(zna4HCHp) <= CDbl(rezSKo(1)) And counter2 = 0 Then
                                                                 If controlsipov = "" Then
-                                                                    controlsipov = controlsipov + Первоначальная_База.DataGridView2(1, u1).Value + " " + Первоначальная_База.DataGridView2(DISTANCE, u1).Value + "*" + "3" + "*" + "шт."
+                                                                    controlsipov = controlsipov + Первоначальная_База.DataGridView2(1, u1).Value + " " + Первоначальная_База.DataGridView2(DISTANCE, u1).Value + "*" + CStr(CInt(rez1(U * 3 + 2)) - 1) + "*" + "шт."
                                                                 Else
-                                                                    controlsipov = controlsipov + "*" + Первоначальная_База.DataGridView2(1, u1).Value + " " + Первоначальная_База.DataGridView2(DISTANCE, u1).Value + "*" + "3" + "*" + "шт."
+                                                                    controlsipov = controlsipov + "*" + Первоначальная_База.DataGridView2(1, u1).Value + " " + Первоначальная_База.DataGridView2(DISTANCE, u1).Value + "*" + CStr(CInt(rez1(U * 3 + 2)) - 1) + "*" + "шт."
                                                                 End If
                                                                 counter2 += 1
                                                             End If
