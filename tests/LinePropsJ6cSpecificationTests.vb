@@ -73,4 +73,27 @@ Public Class LinePropsJ6cSpecificationTests
         zakryt.Stop()
         Assert.Equal({"15", "0,9", "1"}, {stolbcy("Мощность, кВт"), stolbcy("Cosφ"), stolbcy("Номер линии")})
     End Sub
+
+    ' A fitting tied to each of the line's three wires is shared among them in whole pieces that add
+    ' up to its quantity (Form1.SPEC): five pieces over three wires stay five.
+    <Fact>
+    Public Sub PiecesSharedOverThreeWiresKeepTheirQuantity()
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_share_" & Guid.NewGuid().ToString("N") & ".db")
+        File.Copy(Path.Combine(Papka, "База", "DatabaseLEPPRO.db"), work)
+        Using connection As New System.Data.SQLite.SQLiteConnection("Data Source=" & work), command As New System.Data.SQLite.SQLiteCommand("INSERT INTO Каталог (Номер, Позиция, Производитель, Еденица, Провод) VALUES (9001, 'Z 1', 'M', 'шт.', 'A;B;C')", connection)
+            connection.Open()
+            command.ExecuteNonQuery()
+        End Using
+        Dim start As TELREVAN.Первоначальная = TELREVAN.My.MyProject.Forms.Первоначальная
+        start.SQLite_DB = "Data Source=" & work
+        start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.marcaOPOR = ""
+        Dim spec As String = "П1*Завод*0*0*Z 1 M*5*шт."
+        main.SPEC(spec, "A;B;C", "", "")
+        main.marcaOPOR = ""
+        System.Data.SQLite.SQLiteConnection.ClearAllPools()
+        File.Delete(work)
+        Assert.Equal("П1*Завод*0*0*Z 1 M*5*шт.", spec)
+    End Sub
 End Class
