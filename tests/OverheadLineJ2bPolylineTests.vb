@@ -33,4 +33,41 @@ Public Class OverheadLineJ2bPolylineTests
             main.Hide()
         End Using
     End Sub
+
+    ' An older 2D polyline in a drawing at 1:500 takes its anchor length (250 m, 125 drawing units) at
+    ' that scale, as a lightweight polyline does: its 350 units get two anchors, every 116.7 units.
+    <Fact>
+    Public Sub Polyline2DAnchorsTakeTheDrawingScale()
+        Dim baza As String = Path.GetDirectoryName(GetType(OverheadLineJ2bPolylineTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
+        Using start As New TELREVAN.Первоначальная()
+            start.Show()
+            Application.DoEvents()
+            Dim doc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(baza, "Файлы", "Шаблон файла ВЛ.dwg"))
+            doc.SummaryInfo.AddCustomInfo("Масштаб_ЛЭП_ПРО", "1:500")
+            Dim polyline = doc.ModelSpace.AddPolyline(New Double() {0, 0, 0, 100, 0, 0, 200, 0, 0, 350, 0, 0})
+            Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+            main.BLOCK2023 = 0
+            main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+            main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+            main.TextBox1.Text = "VL8" : main.ПрефОоры.Text = "P-" : main.НомОпоры.Text = "1"
+            Dim prolety = CType(main.DLINAPROLET.Clone(), Double())
+            For i = 0 To 11 : main.DLINAPROLET(i) = 40 : Next
+            main.DLINAPROLET(12) = 250
+            Dim otvet As New Timer With {.Interval = 200}
+            AddHandler otvet.Tick, Sub()
+                                       For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm").ToList()
+                                           okno.DialogResult = DialogResult.Yes
+                                       Next
+                                   End Sub
+            otvet.Start()
+            MainWindowTests.WithPicks({CStr(polyline.Handle)}, Sub() main.ToolStripButton15.PerformClick())
+            otvet.Stop()
+            prolety.CopyTo(main.DLINAPROLET, 0)
+            Dim opory = CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.Name = "Блок_Опора_Нилед").
+                Select(Function(p) Math.Round(CDbl(p.InsertionPoint(0)), 1)).OrderBy(Function(x) x).ToArray()
+            Assert.Equal({0, 100, 116.7, 200, 233.3, 350}, opory)
+            main.Hide()
+        End Using
+    End Sub
 End Class
