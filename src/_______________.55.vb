@@ -243,6 +243,8 @@ Partial Class Кабель_редактор
             col(1) = col2(1) + 60
             Activdoc.Application.ZoomWindow(col2, col)
         Catch ff As Exception
+            MsgBox("Блок не найден в чертеже!!!", vbSystemModal + vbCritical, "Ошибка")
+            Exit Sub
         End Try
         ' The editor is hidden so the user can pick in the CAD window. If picking fails it is
         ' shown again.
