@@ -69,6 +69,7 @@ Public Class MainWindowSelectionTests
             MainWindowTests.WithPicks({"PICKFIRST " & wire.Handle}, tick)
             Assert.False(panel.Visible)
             Assert.Equal(2, main.kolBLOK)
+            Assert.Equal("Корректировка", tabs.TabPages(1).Text)
         End Using
     End Sub
 
