@@ -134,6 +134,43 @@ Public Class CableTests
         End Try
     End Sub
 
+    ' A ground mark for a block erased from the drawing is refused with a message: no height is
+    ' worked out at the point of the block marked before, and the cable window keeps its mark.
+    <Fact>
+    Public Sub GroundMarkForErasedBlockIsRefused()
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Dim o = TELREVAN.My.MyProject.Forms.Отметка
+        Dim otvet As New Timer With {.Interval = 300}
+        Dim soobshenie As String = ""
+        AddHandler otvet.Tick, Sub()
+                                   For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                                       soobshenie = okno.Text
+                                       okno.DialogResult = DialogResult.OK
+                                   Next
+                               End Sub
+        Try
+            k.progIDstr = "AutoCAD.Application"
+            k.Activdoc = Drawing()
+            Dim blok As Object = k.Activdoc.ModelSpace.AddPoint(New Double() {50, 50, 0})
+            k.ObhandleKL = blok.Handle
+            blok.Delete()
+            k.TextBox15.Text = "12,00"
+            o.T0(0) = 5 : o.T0(1) = 5
+            otvet.Start()
+            WithPicks({"0,0", "10,0", "0,10"}, Sub() Нажать(k.Button9))
+            otvet.Stop()
+            Assert.Equal("Ошибка", soobshenie)
+            Assert.False(o.Visible)
+            Assert.Equal("12,00", k.TextBox15.Text)
+            Assert.Equal(0, CInt(k.Activdoc.ModelSpace.Count))
+        Finally
+            otvet.Dispose()
+            k.ObhandleKL = ""
+            o.Dispose()
+            k.Dispose()
+        End Try
+    End Sub
+
     ' A cancelled pick leaves the wizard at its step, so the next click asks for the same point.
     <Fact>
     Public Sub CancelledPickKeepsGroundMarkStep()
