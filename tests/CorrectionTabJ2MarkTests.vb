@@ -33,6 +33,11 @@ Public Class CorrectionTabJ2MarkTests
         Dim main = Shown(opora, tick)
         Assert.Equal("П1", main.ComboBox4.Text)
         main.ComboBox4.SelectedItem = "УП1"
+        Dim g = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView3
+        For r = 0 To g.RowCount - 1
+            Console.WriteLine("ROW " & CStr(g(1, r).Value) & " | " & CStr(g(11, r).Value) & " | " & CStr(g(4, r).Value) & " | " & CStr(g(5, r).Value) & " | " & CStr(g(12, r).Value))
+        Next
+        Console.WriteLine("ITEMS " & String.Join(", ", main.ComboBox4.Items.Cast(Of Object)))
         tick()
         Assert.Equal("УП1", main.ComboBox4.Text)
         Assert.Equal("{\LN-2}\PУП1", opora.GetAttributes()(1).TextString)
@@ -61,5 +66,18 @@ Public Class CorrectionTabJ2MarkTests
         main.TextBox2.Text = "Оп."
         GetType(TELREVAN.Form1).GetMethod("TextBox2_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {main.TextBox2, New KeyEventArgs(Keys.Enter)})
         Assert.Equal({"{\LОп.}\PП1", "{\LОп.3}\P" & marka}, {opora.GetAttributes()(1).TextString, sled.GetAttributes()(1).TextString})
+    End Sub
+
+    ' "Вариант 2" chosen for several poles at once, one of them on another stand: each pole keeps
+    ' its own stand in its specification (attribute 7), with no count.
+    <Fact>
+    Public Sub VariantChosenForSeveralPolesKeepsEachStand()
+        Dim opora As Object = Nothing, tick As Action = Nothing
+        Dim main = Shown(opora, tick)
+        Dim opory = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object).Where(Function(o) o.ObjectName = "AcDbBlockReference" AndAlso CStr(o.GetAttributes()(1).TextString).StartsWith("{\LN-")).ToList()
+        opora.GetAttributes()(7).TextString = "СВ110-5*НИЛЕД*1*шт."
+        MainWindowTests.WithPicks({"PICKFIRST " & String.Join(" ", opory.Select(Function(o) CStr(o.Handle)))}, tick)
+        main.ComboBox5.SelectedIndex = 1
+        Assert.Equal(opory.Select(Function(o) If(o Is opora, "СВ110-5", "СВ95-3") & "*НИЛЕД*0*шт."), opory.Select(Function(o) CStr(o.GetAttributes()(7).TextString)))
     End Sub
 End Class
