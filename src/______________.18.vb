@@ -453,9 +453,8 @@ Partial Class Редактор_опоры
                                 End Try
                                 Dim provods As String = ""
                                 Dim otrezok As String = ""
-                                ' A value with four parts has no part 4 or part 5. Any other count
-                                ' is expected to reach part 5, or the rest of this Try is skipped.
-                                If marka2.Length <> 4 Then
+                                ' Part 5 is read only when there is one.
+                                If marka2.Length > 5 Then
                                     If marka2(5) <> "" Then
                                         Dim ffv = marka2(5).Split("*")
                                         ' When the number of "*" parts of marka2(5) differs from
@@ -484,7 +483,7 @@ Partial Class Редактор_опоры
                                 Catch : End Try
 
                                 Try
-                                    If marka2.Length <> 4 Then
+                                    If marka2.Length > 4 Then
                                         Form1.svoistva(29) = marka2(4)
                                     Else
                                         Form1.svoistva(29) = ""
