@@ -230,11 +230,9 @@ Partial Public Class Корректировка_новая
                                                     oboz_provoda = oboz_provoda.Remove(oboz_provoda.Length - 1, 1)
                                                 End If
                                                 Dim oboz_mont As String = ""
-                                                ' Column 12 must split into exactly 4 items or at
-                                                ' least 6. Any other count throws at masSPEC(5), and
-                                                ' the Catch skips every save below, so attributes
-                                                ' and masBLOCK2023 keep their old values.
-                                                If masSPEC.Length <> 4 Then
+                                                ' Items 4 and 5 of column 12 are read only when
+                                                ' present.
+                                                If masSPEC.Length > 5 Then
                                                     ' Item 5, when present, is the mounting text and
                                                     ' gets a leading "*". Item 4 goes to svoistva(29).
                                                     If masSPEC(5) <> "" Then
@@ -252,7 +250,7 @@ Partial Public Class Корректировка_новая
                                                 ' Reset so that a value from an earlier block never
                                                 ' carries into this one.
                                                 Form1.svoistva(29) = ""
-                                                If masSPEC.Length <> 4 Then
+                                                If masSPEC.Length > 4 Then
                                                     If (masSPEC(4)) <> "" Then
                                                         Form1.svoistva(29) = (masSPEC(4))
                                                     End If
@@ -1011,9 +1009,9 @@ Partial Public Class Корректировка_новая
                                                     oboz_provoda = oboz_provoda.Remove(oboz_provoda.Length - 1, 1)
                                                 End If
                                                 Dim oboz_mont As String = ""
-                                                ' The same rule applies: column 12 must split into 4
-                                                ' items or at least 6.
-                                                If masSPEC.Length <> 4 Then
+                                                ' The same rule applies: items 4 and 5 are read only
+                                                ' when present.
+                                                If masSPEC.Length > 5 Then
                                                     If masSPEC(5) <> "" Then
                                                         oboz_mont = "*" & masSPEC(5)
                                                     End If
@@ -1025,7 +1023,7 @@ Partial Public Class Корректировка_новая
                                                     reg_poisk = 1
                                                 End If
                                                 Form1.svoistva(29) = ""
-                                                If masSPEC.Length <> 4 Then
+                                                If masSPEC.Length > 4 Then
                                                     If (masSPEC(4)) <> "" Then
                                                         Form1.svoistva(29) = (masSPEC(4))
                                                     End If
@@ -1784,7 +1782,7 @@ Partial Public Class Корректировка_новая
                                                     oboz_provoda = oboz_provoda.Remove(oboz_provoda.Length - 1, 1)
                                                 End If
                                                 Dim oboz_mont As String = ""
-                                                If masSPEC.Length <> 4 Then
+                                                If masSPEC.Length > 5 Then
                                                     If masSPEC(5) <> "" Then
                                                         oboz_mont = "*" & masSPEC(5)
                                                     End If
@@ -1796,7 +1794,7 @@ Partial Public Class Корректировка_новая
                                                     v2 = 1
                                                 End If
                                                 Form1.svoistva(29) = ""
-                                                If masSPEC.Length <> 4 Then
+                                                If masSPEC.Length > 4 Then
                                                     If (masSPEC(4)) <> "" Then
                                                         Form1.svoistva(29) = (masSPEC(4))
                                                     End If
@@ -2265,7 +2263,7 @@ Partial Public Class Корректировка_новая
                                                     oboz_provoda = oboz_provoda.Remove(oboz_provoda.Length - 1, 1)
                                                 End If
                                                 Dim oboz_mont As String = ""
-                                                If masSPEC.Length <> 4 Then
+                                                If masSPEC.Length > 5 Then
                                                     If masSPEC(5) <> "" Then
                                                         oboz_mont = "*" & masSPEC(5)
                                                     End If
@@ -2275,7 +2273,7 @@ Partial Public Class Корректировка_новая
                                                     v2 = 1
                                                 End If
                                                 Form1.svoistva(29) = ""
-                                                If masSPEC.Length <> 4 Then
+                                                If masSPEC.Length > 4 Then
                                                     If (masSPEC(4)) <> "" Then
                                                         Form1.svoistva(29) = (masSPEC(4))
                                                     End If
