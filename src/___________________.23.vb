@@ -205,15 +205,11 @@ Partial Class Корректировка_новая
                                             Catch ex As Exception
 
                                             End Try
-                                            ' The four-field form has no raz(4) or raz(5), so
-                                            ' Comment1 stays "" and svoistva(29) is cleared below.
-                                            If raz.Length = 4 Then '"Ответвление изолированным проводом"
+                                            ' Without raz(5) (the four-field form, or five),
+                                            ' Comment1 stays "".
+                                            If raz.Length < 6 Then '"Ответвление изолированным проводом"
 
                                             Else
-                                                ' Outside the four-field form, raz needs at least
-                                                ' six "^" fields. With five, raz(5) throws, and the
-                                                ' catch skips the rest of this spec update,
-                                                ' including the notice.
                                                 If raz(5) <> "" Then
                                                     Dim sravnenie = raz(5).Split("*"c)
                                                     ' The comment is expected to have one more "*" field
@@ -235,7 +231,7 @@ Partial Class Корректировка_новая
                                             Form1.svoistva(30) = Comment1
                                             Form1.varAttributesBlPAM(17).TextString = Form1.svoistva(30)
                                             Try
-                                                If raz.Length <> 4 Then
+                                                If raz.Length > 4 Then
                                                     Form1.svoistva(29) = raz(4)
                                                 Else
                                                     Form1.svoistva(29) = ""
@@ -421,8 +417,8 @@ Partial Class Корректировка_новая
                                             Catch ex As Exception
 
                                             End Try
-                                            ' Same four-field rule as at 141.
-                                            If raz.Length = 4 Then '"Ответвление изолированным проводом"
+                                            ' Same rule as at 141.
+                                            If raz.Length < 6 Then '"Ответвление изолированным проводом"
 
                                             Else
                                                 If raz(5) <> "" Then
@@ -437,7 +433,7 @@ Partial Class Корректировка_новая
                                             SPEC(TotS, NameSv, Comment, Comment1)
                                             masBLOCK2023(Form1.kolBLOK, 7) = TotS
                                             Try
-                                                If raz.Length <> 4 Then
+                                                If raz.Length > 4 Then
                                                     Form1.svoistva(29) = raz(4)
                                                 Else
                                                     Form1.svoistva(29) = ""
@@ -665,7 +661,7 @@ Partial Class Корректировка_новая
                                         Catch ex As Exception
 
                                         End Try
-                                        If raz.Length = 4 Then '"Ответвление изолированным проводом"
+                                        If raz.Length < 6 Then '"Ответвление изолированным проводом"
 
                                         Else
                                             If raz(5) <> "" Then
@@ -686,7 +682,7 @@ Partial Class Корректировка_новая
                                         Form1.svoistva(30) = Comment1
                                         Form1.varAttributesBlPAM(17).TextString = Form1.svoistva(30)
                                         Try
-                                            If raz.Length <> 4 Then
+                                            If raz.Length > 4 Then
                                                 Form1.svoistva(29) = raz(4)
                                             Else
                                                 Form1.svoistva(29) = ""
@@ -758,7 +754,7 @@ Partial Class Корректировка_новая
                                             Catch ex As Exception
 
                                             End Try
-                                            If raz.Length = 4 Then '"Ответвление изолированным проводом"
+                                            If raz.Length < 6 Then '"Ответвление изолированным проводом"
 
                                             Else
                                                 If raz(5) <> "" Then
@@ -773,7 +769,7 @@ Partial Class Корректировка_новая
                                             SPEC(TotS, Komm, NameSv, Comment1)
                                             masBLOCK2023(Form1.kolBLOK, 7) = TotS
                                             Try
-                                                If raz.Length <> 4 Then
+                                                If raz.Length > 4 Then
                                                     Form1.svoistva(29) = raz(4)
                                                 Else
                                                     Form1.svoistva(29) = ""
