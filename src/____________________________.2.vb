@@ -680,11 +680,8 @@ Partial Public Class Редактор_опоры_дополнительно
                                         'Проверка точек подвеса провода
 
                                         Dim vezdeprov = ""
-                                        ' Column 12 with exactly four fields has no field 4 or 5,
-                                        ' hence this check. With any other count below six,
-                                        ' Mas7(5) throws and the Catch skips SPEC and both
-                                        ' svoistva slots.
-                                        If Mas7.Length <> 4 Then
+                                        ' Fields 4 and 5 of column 12 are read only when present.
+                                        If Mas7.Length > 5 Then
                                             If Mas7(5) <> "" Then
                                                 Dim Drdr = Mas7(5).Split("*")
                                                 ' Field 5 lists the suspension points. When its
@@ -706,7 +703,7 @@ Partial Public Class Редактор_опоры_дополнительно
                                         Form1.svoistva(30) = vezdeprov
 
                                         Try
-                                            If Mas7.Length <> 4 Then
+                                            If Mas7.Length > 4 Then
                                                 Form1.svoistva(29) = Mas7(4)
                                             Else
                                                 Form1.svoistva(29) = ""
@@ -1293,7 +1290,7 @@ Partial Public Class Редактор_опоры_дополнительно
                                         'Проверка точек подвеса провода
 
                                         Dim vezdeprov = ""
-                                        If Mas7.Length <> 4 Then
+                                        If Mas7.Length > 5 Then
                                             If Mas7(5) <> "" Then
                                                 Dim Drdr = Mas7(5).Split("*")
                                                 If Drdr.Length <> kolprovpr Then
@@ -1309,7 +1306,7 @@ Partial Public Class Редактор_опоры_дополнительно
                                         Form1.svoistva(30) = vezdeprov
 
                                         Try
-                                            If Mas7.Length <> 4 Then
+                                            If Mas7.Length > 4 Then
                                                 Form1.svoistva(29) = Mas7(4)
                                             Else
                                                 Form1.svoistva(29) = ""
