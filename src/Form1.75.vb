@@ -126,17 +126,18 @@ Partial Public Class Form1
                             Dim NAMETEXT As String = namePAM
                             Try
                                 ' Strips MText width codes, so "{\W0.8;ТП12}" becomes "{ТП12}".
-                                ' The cut ends at the first ";" in the whole string, or at "}" if
-                                ' there is none. If the removal throws, the text stays as far as
-                                ' it was cleaned.
+                                ' The cut ends at the first ";" after the code, or at "}" if
+                                ' there is none. If neither follows, the text stays as far as it
+                                ' was cleaned.
                                 Do While namePAM.Contains("\W")
                                     Dim nkeg As Integer = namePAM.IndexOf("\W")
                                     Dim kkeg As Integer
-                                    If namePAM.Contains(";") Then
-                                        kkeg = namePAM.IndexOf(";")
+                                    If namePAM.IndexOf(";", nkeg) >= 0 Then
+                                        kkeg = namePAM.IndexOf(";", nkeg)
                                     Else
-                                        kkeg = namePAM.IndexOf("}")
+                                        kkeg = namePAM.IndexOf("}", nkeg)
                                     End If
+                                    If kkeg < 0 Then Exit Do
                                     namePAM = namePAM.Remove(nkeg, kkeg - nkeg + 1)
                                 Loop
                             Catch ex As Exception
