@@ -154,17 +154,19 @@ Partial Public Class Form2
                                 My.Forms.Form1.SHTAMPZapoln(oBook, 1)
                             Catch ex As Exception
                             End Try
-                            ' The third argument opens the PDF after export, which the final
-                            ' message relies on.
-                            oBook.ExportAsFixedFormat(SaveFileDialog1.FileName, Word.WdExportFormat.wdExportFormatPDF, True)
-
-                            ' Closing without saving leaves the template unchanged for the next
-                            ' run.
-                            oBook.Close(SaveChanges:=Word.WdSaveOptions.wdDoNotSaveChanges)
-                            oExcel.Visible = True
-                            If Flag = 1 Then
-                                oExcel.Quit()
-                            End If
+                            Try
+                                ' The third argument opens the PDF after export, which the final
+                                ' message relies on.
+                                oBook.ExportAsFixedFormat(SaveFileDialog1.FileName, Word.WdExportFormat.wdExportFormatPDF, True)
+                            Finally
+                                ' Closing without saving leaves the template unchanged for the next
+                                ' run.
+                                oBook.Close(SaveChanges:=Word.WdSaveOptions.wdDoNotSaveChanges)
+                                oExcel.Visible = True
+                                If Flag = 1 Then
+                                    oExcel.Quit()
+                                End If
+                            End Try
                             Try
                                 thread1.Abort()
                             Catch ex As Exception
@@ -284,13 +286,15 @@ Partial Public Class Form2
                                 My.Forms.Form1.SHTAMPZapoln(oBook, 1)
                             Catch ex As Exception
                             End Try
-                            oBook.ExportAsFixedFormat(SaveFileDialog1.FileName, Word.WdExportFormat.wdExportFormatPDF, True)
-
-                            oBook.Close(SaveChanges:=Word.WdSaveOptions.wdDoNotSaveChanges)
-                            oExcel.Visible = True
-                            If Flag = 1 Then
-                                oExcel.Quit()
-                            End If
+                            Try
+                                oBook.ExportAsFixedFormat(SaveFileDialog1.FileName, Word.WdExportFormat.wdExportFormatPDF, True)
+                            Finally
+                                oBook.Close(SaveChanges:=Word.WdSaveOptions.wdDoNotSaveChanges)
+                                oExcel.Visible = True
+                                If Flag = 1 Then
+                                    oExcel.Quit()
+                                End If
+                            End Try
                             Try
                                 thread1.Abort()
                             Catch ex As Exception
