@@ -43,7 +43,7 @@ Partial Public Class Form2
                                     ' This attaches to an Excel that is already running. If none
                                     ' is running, it throws, so the Catch starts a new one and
                                     ' sets nomerst = 1.
-                                    oExcel = GetObject("Excel.Application")
+                                    oExcel = GetObject(, "Excel.Application")
                                 Catch e1 As Exception
                                     oExcel = CreateObject("Excel.Application")
                                     nomerst = 1
@@ -55,7 +55,7 @@ Partial Public Class Form2
                             Else 'ищем сохранненый шаблон
                                 If IO.File.Exists(Application.StartupPath & "\Файлы\" & "Спецификация.xlsx") = True Then
                                     Try
-                                        oExcel = GetObject("Excel.Application")
+                                        oExcel = GetObject(, "Excel.Application")
                                     Catch e2 As Exception
                                         oExcel = CreateObject("Excel.Application")
                                         nomerst = 1
@@ -68,6 +68,9 @@ Partial Public Class Form2
                             End If
                         Catch e3 As Exception
                             MsgBox("Программа не может ОТКРЫТЬ EXCEL!!!", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.SystemModal, "Ошибка")
+                            If nomerst = 1 Then
+                                oExcel.Quit
+                            End If
                             GoTo Konec
                         End Try
                         ' Excel stays hidden while rows are deleted and filled. It is shown only
@@ -117,6 +120,7 @@ Partial Public Class Form2
 
                                     Next
                                 Catch ex As Exception
+                                    Throw
                                 End Try
 
                                 ' SaveFileDialog1.FileName now holds the full path the user
@@ -141,6 +145,11 @@ Partial Public Class Form2
                                 End If
                             End If
                         Catch ex2 As Exception
+                            MsgBox("Программа не может СФОРМИРОВАТЬ СПЕЦИФИКАЦИЮ!!!", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.SystemModal, "Ошибка")
+                            Try
+                                oExcel.Visible = True
+                            Catch ex5 As Exception
+                            End Try
                         End Try
                     End If
                 End If
@@ -166,7 +175,7 @@ Partial Public Class Form2
                     Try
                         If IO.File.Exists(put & "Спецификация.xlsx") = True Then 'ищем шаблон
                             Try
-                                oExcel = GetObject("Excel.Application")
+                                oExcel = GetObject(, "Excel.Application")
                             Catch e1 As Exception
                                 oExcel = CreateObject("Excel.Application")
                                 nomerst = 1
@@ -175,7 +184,7 @@ Partial Public Class Form2
                         Else 'ищем сохранненый шаблон
                             If IO.File.Exists(Application.StartupPath & "\Файлы\" & "Спецификация.xlsx") = True Then
                                 Try
-                                    oExcel = GetObject("Excel.Application")
+                                    oExcel = GetObject(, "Excel.Application")
                                 Catch e2 As Exception
                                     oExcel = CreateObject("Excel.Application")
                                     nomerst = 1
@@ -188,6 +197,9 @@ Partial Public Class Form2
                         End If
                     Catch e3 As Exception
                         MsgBox("Программа не может ОТКРЫТЬ EXCEL!!!", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.SystemModal, "Ошибка")
+                        If nomerst = 1 Then
+                            oExcel.Quit
+                        End If
                         GoTo Konec
                     End Try
                     oExcel.Visible = False 'делаем объект невидимым
@@ -226,6 +238,7 @@ Partial Public Class Form2
 
                                 Next
                             Catch ex As Exception
+                                Throw
                             End Try
 
                             Try
@@ -261,6 +274,11 @@ Partial Public Class Form2
                             End If
                         End If
                     Catch ex2 As Exception
+                        MsgBox("Программа не может СФОРМИРОВАТЬ СПЕЦИФИКАЦИЮ!!!", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.SystemModal, "Ошибка")
+                        Try
+                            oExcel.Visible = True
+                        Catch ex5 As Exception
+                        End Try
                     End Try
                 End If
             End If
