@@ -9,6 +9,7 @@ Partial Public Class Form2
     ''' </summary>
 
     Private Sub ToolStripButton17_Click(sender As Object, e As EventArgs) Handles ToolStripButton17.Click
+        Dim vidimost11 As Boolean = DataGridView5.Columns(11).Visible
         Try
             ' Printing is refused only when both grids are empty.
             If DataGridView5.RowCount = 0 And DataGridView500.RowCount = 0 Then
@@ -29,18 +30,21 @@ Partial Public Class Form2
             ' Only Yes goes on to print; No, Cancel or closing the box skips printing.
             If Answer = vbNo Or Answer = vbCancel Or Answer = vbAbort Or Answer = vbIgnore Then
             Else
-                ' Columns 8, 11 and 13 are hidden just for the printout and shown again right
-                ' after StartPrint returns.
+                ' Columns 8, 11 and 13 are hidden just for the printout. Once StartPrint returns,
+                ' 8 and 13 are shown again and 11 gets back the visibility it had before printing.
                 DataGridView5.Columns(8).Visible = False
                 DataGridView5.Columns(11).Visible = False
                 DataGridView5.Columns(13).Visible = False
                 DataGridViewPrinter.StartPrint(DataGridView5, True, True, "Предварительная спецификация!", "Исключительно для расчета ПИРов!!!")
                 DataGridView5.Columns(8).Visible = True
-                DataGridView5.Columns(11).Visible = True
+                DataGridView5.Columns(11).Visible = vidimost11
                 DataGridView5.Columns(13).Visible = True
             End If
         Catch ex As Exception
-
+            MsgBox("Ошибка печати: " & ex.Message, 0 + 16 + 4096, "Ошибка")
+            For Each colIndex As Integer In {8, 11, 13}
+                If colIndex < DataGridView5.ColumnCount Then DataGridView5.Columns(colIndex).Visible = colIndex <> 11 Or vidimost11
+            Next
         End Try
     End Sub
 
