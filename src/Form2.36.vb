@@ -37,7 +37,7 @@ Partial Public Class Form2
                         ' without ".dwg" is checked as the same file. For example,
                         ' "D:\Проект\Спецификация" and "D:\Проект\Спецификация.dwg" both test
                         ' "D:\Проект\Спецификация.dwg". An existing file is never overwritten.
-                        If System.IO.File.Exists(SaveFileDialog1.FileName.Replace(".dwg", "") & ".dwg") Then
+                        If System.IO.File.Exists(Microsoft.VisualBasic.Strings.Replace(SaveFileDialog1.FileName, ".dwg", "", , , CompareMethod.Text) & ".dwg") Then
                             MsgBox("Файл с таким именем уже существует!!!", vbOKOnly + vbSystemModal + vbCritical, "Ошибка")
                             Exit Try
                         End If
@@ -195,9 +195,14 @@ Partial Public Class Form2
                             Form1.SHTAMPZapoln(objDoc, 0)
                         Catch ex As Exception
                         End Try
-                        ' SaveAs is not wrapped. If it fails, the outer Catch skips the success
-                        ' message and the thread is stopped at Konec.
-                        objDoc.SaveAs(SaveFileDialog1.FileName)
+                        ' If SaveAs fails, an error is shown, the success message is skipped and
+                        ' the thread is stopped at Konec.
+                        Try
+                            objDoc.SaveAs(SaveFileDialog1.FileName)
+                        Catch ex As Exception
+                            MsgBox("Программа не может СОХРАНИТЬ файл!!!", vbOKOnly + vbSystemModal + vbCritical, "Ошибка")
+                            GoTo Konec
+                        End Try
                         'Закрываем поток у открытой формы
                         Try
                             thread1.Abort()
@@ -229,7 +234,7 @@ Partial Public Class Form2
                     SaveFileDialog1.FileName = "Поопорная спецификация"
                     SaveFileDialog1.Filter = "(*.dwg)|*.dwg|All files (*.*)|*.*"
                     If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                        If System.IO.File.Exists(SaveFileDialog1.FileName.Replace(".dwg", "") & ".dwg") Then
+                        If System.IO.File.Exists(Microsoft.VisualBasic.Strings.Replace(SaveFileDialog1.FileName, ".dwg", "", , , CompareMethod.Text) & ".dwg") Then
                             MsgBox("Файл с таким именем уже существует!!!", vbOKOnly + vbSystemModal + vbCritical, "Ошибка")
                             Exit Try
                         End If
@@ -380,7 +385,12 @@ Partial Public Class Form2
                             Form1.SHTAMPZapoln(objDoc, 0)
                         Catch ex As Exception
                         End Try
-                        objDoc.SaveAs(SaveFileDialog1.FileName)
+                        Try
+                            objDoc.SaveAs(SaveFileDialog1.FileName)
+                        Catch ex As Exception
+                            MsgBox("Программа не может СОХРАНИТЬ файл!!!", vbOKOnly + vbSystemModal + vbCritical, "Ошибка")
+                            GoTo Konec
+                        End Try
                         'Закрываем поток у открытой формы
                         Try
                             thread1.Abort()
