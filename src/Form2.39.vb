@@ -105,7 +105,7 @@ Partial Public Class Form2
                             ' joined by a space, equal the wire name, and the flag at position
                             ' ColZ in the "^"-separated list of column 10 is "1". ColZ is the row
                             ' index of the selected project.
-                            If Первоначальная_База.DataGridView5.Item(1, j).Value.ToString + " " + Первоначальная_База.DataGridView5.Item(2, j).Value.ToString = DataGridView3.Item(0, z).Value And mass333(ColZ) = "1" Then
+                            If Первоначальная_База.DataGridView5.Item(1, j).Value.ToString + " " + Первоначальная_База.DataGridView5.Item(2, j).Value.ToString = DataGridView3.Item(0, z).Value AndAlso mass333.Length > ColZ AndAlso mass333(ColZ) = "1" Then
 
                                 ' Row 0 is always the section 1 header added above, so this loop
                                 ' runs at least once. Its last pass can therefore append a new
@@ -166,6 +166,19 @@ Partial Public Class Form2
                                 ' Only the first catalog row that matches is used for each wire.
                                 Exit For
                             ElseIf j = Первоначальная_База.DataGridView5.Rows.Count - 1 And Первоначальная_База.DataGridView5.Item(1, j).Value.ToString + " " + Первоначальная_База.DataGridView5.Item(2, j).Value.ToString <> DataGridView3.Item(0, z).Value Then
+                                Dim found As Boolean = False
+                                For i = 0 To DataGridView330.Rows.Count - 1
+                                    If DataGridView330.Item(1, i).Value = DataGridView3.Item(0, z).Value Then
+                                        Try
+                                            DataGridView330.Item(2, i).Value = Format(CDbl(DataGridView330.Item(2, i).Value) + CDbl(TextBox101.Text) * (1 + CDbl(TextBox106.Text) / 100), "0")
+                                        Catch ex As Exception
+
+                                        End Try
+                                        found = True
+                                        Exit For
+                                    End If
+                                Next
+                                If Not found Then
                                 DataGridView330.Rows.Add()
                                 DataGridView330.Item(0, DataGridView330.Rows.Count - 1).Value = kvl1 & "." & kvl
                                 DataGridView330.Item(1, DataGridView330.Rows.Count - 1).Value = DataGridView3.Item(0, z).Value
@@ -180,6 +193,7 @@ Partial Public Class Form2
                                 End Try
                                 DataGridView330.Item(4, DataGridView330.Rows.Count - 1).Value = ""
                                 kvl = kvl + 1
+                                End If
                             End If
                         Next
                     Catch ex As Exception
