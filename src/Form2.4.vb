@@ -487,8 +487,7 @@ Partial Public Class Form2
             ' "I" give "^I^II". Because of the leading separator, splitting on "^" yields an empty
             ' first element. Whatever KATEGORIA held before is kept in front.
             For i As Integer = 0 To Первоначальная_База.DataGridView2.Rows.Count - 1 Step +1
-                If KATEGORIA.Contains(Первоначальная_База.DataGridView2.Item(6, i).Value + "^") = True Or KATEGORIA.Contains("^" + Первоначальная_База.DataGridView2.Item(6, i).Value) = True _
-                        Or KATEGORIA.Contains("^" + Первоначальная_База.DataGridView2.Item(6, i).Value + "^") = True Then Continue For
+                If ("^" + KATEGORIA + "^").Contains("^" + Первоначальная_База.DataGridView2.Item(6, i).Value + "^") = True Then Continue For
                 KATEGORIA = KATEGORIA + "^" + Первоначальная_База.DataGridView2.Item(6, i).Value
             Next
             ' Strings are immutable, so later reassignments of KATEGORIA leave this copy as it is
