@@ -61,7 +61,7 @@ Partial Public Class Form2
                     ' If categories come before the first section, that section continues their
                     ' count. Two leading categories 1 and 2 make the first section 3. vi makes
                     ' this happen only once.
-                    If iv <> 1 And vi = 0 Then ii = iv : vi = 1
+                    If ii = 1 And iv <> 1 And vi = 0 Then ii = iv : vi = 1
                     DataGridView330.Item(0, j).Value = CStr(ii)
                     ' A new section starts its category and item counters again at 1. ii - 1 is
                     ' always the number of the current section.
@@ -481,8 +481,8 @@ Partial Public Class Form2
     End Sub
 
     ''' <summary>
-    ''' Sorts the rows between each section row and the next one by column 1. Category rows inside a
-    ''' section are sorted along with the items.
+    ''' Sorts the item rows between each section or category row and the next one by column 1.
+    ''' Section and category rows keep their places.
     ''' </summary>
     Private Sub ToolStripButton71_Click(sender As Object, e As EventArgs) Handles ToolStripButton71.Click
         Try
@@ -496,12 +496,14 @@ Partial Public Class Form2
             Dim first As Integer = 0
             Dim delta As Integer = 0
             For j = 0 To DataGridView330.RowCount - 1
-                If DataGridView330.Item(1, j).Style.BackColor = Color.FromArgb(255, 192, 192) Then
+                If DataGridView330.Item(1, j).Style.BackColor = Color.FromArgb(255, 192, 192) Or DataGridView330.Item(1, j).Style.BackColor = Color.Yellow Then
                     first = j + 1
+                    delta = DataGridView330.RowCount - first
+                    If DataGridView330.AllowUserToAddRows Then delta = delta - 1
                     For r = first To DataGridView330.RowCount - 1
-                        If DataGridView330.Item(1, r).Style.BackColor = Color.FromArgb(255, 192, 192) Then
-                            ' delta is the number of rows between this section row and the next
-                            ' one. It is not set back to 0 for each section.
+                        If DataGridView330.Item(1, r).Style.BackColor = Color.FromArgb(255, 192, 192) Or DataGridView330.Item(1, r).Style.BackColor = Color.Yellow Then
+                            ' delta is the number of rows between this section or category row and
+                            ' the next one, or up to the end of the table when none follows.
                             delta = r - first
                             Exit For
                         End If
