@@ -113,11 +113,11 @@ Partial Public Class Form2
                         ' Column 10 of the cable catalog is a "^" list of flags, one per project,
                         ' read at istPrv. A cable counts only if that flag is "1". Example:
                         ' "1^0^1" with istPrv = 1 gives "0". A list shorter than istPrv + 1
-                        ' throws, and the Catch skips that cable.
+                        ' counts as "0".
                         Dim istovmod2() As String = Первоначальная_База.DataGridView5(10, jj).Value.ToString.Split("^")
                         ' The cable match key is catalog columns 1 and 2 joined by a space,
                         ' compared against column 0 of DataGridView3.
-                        If (Первоначальная_База.DataGridView5(1, jj).Value.ToString + " " + Первоначальная_База.DataGridView5(2, jj).Value.ToString = DataGridView3(0, ii).Value) And (istovmod2(istPrv) = "1") Then
+                        If (Первоначальная_База.DataGridView5(1, jj).Value.ToString + " " + Первоначальная_База.DataGridView5(2, jj).Value.ToString = DataGridView3(0, ii).Value) AndAlso istovmod2.Length > istPrv AndAlso (istovmod2(istPrv) = "1") Then
                             ' A cable already in the spec (same column 2) gets its length added.
                             ' Otherwise a row is appended when the scan reaches the last row.
                             For iii As Integer = 0 To DataGridView500.Rows.Count - 1
@@ -192,7 +192,21 @@ Partial Public Class Form2
                         ' so the cable gets a bare row with just its name, unit and plain length.
                         ' This also happens when an earlier catalog row matched by name but its
                         ' project flag was not "1". With an empty catalog no row is added at all.
+                        ' A name already given such a row gets the length added to it.
                         If (jj = Первоначальная_База.DataGridView5.Rows.Count - 1) And (Первоначальная_База.DataGridView5(1, jj).Value.ToString + " " + Первоначальная_База.DataGridView5(2, jj).Value.ToString <> DataGridView3(0, ii).Value) Then
+                            Dim found As Boolean = False
+                            For iii As Integer = 0 To DataGridView500.Rows.Count - 1
+                                If DataGridView500(2, iii).Value = DataGridView3(0, ii).Value Then
+                                    Try
+                                        DataGridView500(5, iii).Value = Format(CDbl(DataGridView500(5, iii).Value) + TextBox101.Text * (1 + TextBox106.Text / 100), "0")
+                                    Catch ex As Exception
+
+                                    End Try
+                                    found = True
+                                    Exit For
+                                End If
+                            Next
+                            If found Then Exit For
                             DataGridView500.Rows.Add()
                             DataGridView500(0, DataGridView500.Rows.Count - 1).Value = stolb & "." & bufstr
                             DataGridView500(2, DataGridView500.Rows.Count - 1).Value = DataGridView3(0, ii).Value
@@ -334,7 +348,11 @@ RStrMass(j * 3)) Then
                                                     LipSh(NumLipSh, 4) = RStrMass(j * 3 + 1) * CDbl(DataGridView2(2, i).Value)
                                                     ' Catalog column 5 is scaled by 1000 and kept to
                                                     ' three decimals, e.g. 0.12 becomes 120.000.
-                                                    LipSh(NumLipSh, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, ij).Value) * 1000, "0.000")
+                                                    If Первоначальная_База.DataGridView4(5, ij).Value = "" Or Первоначальная_База.DataGridView4(5, ij).Value = Nothing Then
+                                                        LipSh(NumLipSh, 5) = "0"
+                                                    Else
+                                                        LipSh(NumLipSh, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, ij).Value) * 1000, "0.000")
+                                                    End If
                                                     LipSh(NumLipSh, 6) = Первоначальная_База.DataGridView4(12, ij).Value
                                                     LipSh(NumLipSh, 10) = PraSho
                                                     NumLipSh = NumLipSh + 1
@@ -353,14 +371,18 @@ RStrMass(j * 3)) Then
                                                                 Exit For
                                                             End If
                                                         End If
-                                                        If il = (NumLipSh - 1) And (LipSh(il, 1) <> Первоначальная_База.DataGridView2(1, ij).Value Or LipSh(il, 10) <> PraSho) Then
+                                                        If il = (NumLipSh - 1) And (LipSh(il, 1) <> Первоначальная_База.DataGridView4(1, ij).Value Or LipSh(il, 10) <> PraSho) Then
 
                                                             LipSh(NumLipSh, 0) = Первоначальная_База.DataGridView4(2, ij).Value
                                                             LipSh(NumLipSh, 1) = Первоначальная_База.DataGridView4(1, ij).Value
                                                             LipSh(NumLipSh, 2) = Первоначальная_База.DataGridView4(11, ij).Value
                                                             LipSh(NumLipSh, 3) = "шт."
                                                             LipSh(NumLipSh, 4) = RStrMass(j * 3 + 1) * CDbl(DataGridView2(2, i).Value)
-                                                            LipSh(NumLipSh, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, ij).Value) * 1000, "0.000")
+                                                            If Первоначальная_База.DataGridView4(5, ij).Value = "" Or Первоначальная_База.DataGridView4(5, ij).Value = Nothing Then
+                                                                LipSh(NumLipSh, 5) = "0"
+                                                            Else
+                                                                LipSh(NumLipSh, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, ij).Value) * 1000, "0.000")
+                                                            End If
                                                             LipSh(NumLipSh, 6) = Первоначальная_База.DataGridView4(12, ij).Value
                                                             LipSh(NumLipSh, 10) = PraSho
 
@@ -402,7 +424,7 @@ RStrMass(j * 3)) Then
                                                                 Exit For
                                                             End If
                                                         End If
-                                                        If il = (NumDerevoSh - 1) And (DerevoSh(il, 1) <> Первоначальная_База.DataGridView2(1, ij).Value Or DerevoSh(il, 10) <> PraSho) Then
+                                                        If il = (NumDerevoSh - 1) And (DerevoSh(il, 1) <> Первоначальная_База.DataGridView4(1, ij).Value Or DerevoSh(il, 10) <> PraSho) Then
                                                             DerevoSh(NumDerevoSh, 0) = Первоначальная_База.DataGridView4(2, ij).Value
                                                             DerevoSh(NumDerevoSh, 1) = Первоначальная_База.DataGridView4(1, ij).Value
                                                             DerevoSh(NumDerevoSh, 2) = Первоначальная_База.DataGridView4(11, ij).Value
@@ -452,7 +474,7 @@ RStrMass(j * 3)) Then
                                                                 Exit For
                                                             End If
                                                         End If
-                                                        If il = (NumMetKonstrSh - 1) And (MetKonstrSh(il, 1) <> Первоначальная_База.DataGridView2(1, ij).Value Or MetKonstrSh(il, 10) <> PraSho) Then
+                                                        If il = (NumMetKonstrSh - 1) And (MetKonstrSh(il, 1) <> Первоначальная_База.DataGridView4(1, ij).Value Or MetKonstrSh(il, 10) <> PraSho) Then
                                                             MetKonstrSh(NumMetKonstrSh, 0) = Первоначальная_База.DataGridView4(2, ij).Value
                                                             MetKonstrSh(NumMetKonstrSh, 1) = Первоначальная_База.DataGridView4(1, ij).Value
                                                             MetKonstrSh(NumMetKonstrSh, 2) = Первоначальная_База.DataGridView4(11, ij).Value
@@ -501,7 +523,7 @@ RStrMass(j * 3)) Then
                                                                 Exit For
                                                             End If
                                                         End If
-                                                        If il = (NumMateialSh - 1) And (MateialSh(il, 1) <> Первоначальная_База.DataGridView2(1, ij).Value Or MateialSh(il, 10) <> PraSho) Then
+                                                        If il = (NumMateialSh - 1) And (MateialSh(il, 1) <> Первоначальная_База.DataGridView4(1, ij).Value Or MateialSh(il, 10) <> PraSho) Then
                                                             MateialSh(NumMateialSh, 0) = Первоначальная_База.DataGridView4(2, ij).Value
                                                             MateialSh(NumMateialSh, 1) = Первоначальная_База.DataGridView4(1, ij).Value
                                                             MateialSh(NumMateialSh, 2) = Первоначальная_База.DataGridView4(11, ij).Value
@@ -581,7 +603,7 @@ RStrMass(j * 3)) Then
             ' field 1 a place name, and the rest are triples of name, quantity and a third field.
             For i = 0 To DataGridView2.Rows.Count - 1
                 If DataGridView2(2, i).Value <> "0" And DataGridView2(2, i).Value <> "" Then
-                    Dim PoLin() As String = DataGridView2(6, i).Value.Split("#")
+                    Dim PoLin() As String = Convert.ToString(DataGridView2(6, i).Value).Split("#")
                     For ij = 0 To PoLin.Length - 1
                         Dim PoLin2() As String = PoLin(ij).Split("^")
                         For ijj = 0 To PoLin2.Length - 1
