@@ -363,7 +363,7 @@ Partial Public Class Form2
                                                     ' section is reused (flag_stroka = 1), and its
                                                     ' quantities are added to instead of a second row
                                                     ' being made.
-                                                    If DataGridView500.Item(2, i5).Value = variable_H And DataGridView500.Item(3, i5).Value = variable_H2 Then
+                                                    If (DataGridView500.Item(2, i5).Value = variable_H Or (DataGridView500.Item(2, i5).Value = "" And DataGridView500.Item(1, i5).Value = variable_H)) And DataGridView500.Item(3, i5).Value = variable_H2 Then
                                                         Lupa1 = i5
                                                         DataGridView500.CurrentCell = DataGridView500.Item(1, Lupa1)
                                                         flag_stroka = 1
@@ -453,7 +453,7 @@ Partial Public Class Form2
 
                                                             variable_H3 = Первоначальная_База.DataGridView2.Item(1, i).Value
                                                             variable_H4 = Первоначальная_База.DataGridView2.Item(10, i).Value
-                                                            If DataGridView500.Item(2, j).Value = variable_H3 And DataGridView500.Item(3, j).Value = variable_H4 Then
+                                                            If (DataGridView500.Item(2, j).Value = variable_H3 Or (DataGridView500.Item(2, j).Value = "" And DataGridView500.Item(1, j).Value = variable_H3)) And DataGridView500.Item(3, j).Value = variable_H4 Then
                                                                 Lupa1 = j
                                                                 DataGridView500.CurrentCell = DataGridView500.Item(1, Lupa1)
                                                                 flag_stroka = 1
@@ -485,6 +485,19 @@ Partial Public Class Form2
                                                 End If
 
                                             Next
+                                            If Lupa1 = -1 Then
+                                                If CheckBox2.Checked = True Then
+                                                    DataGridView500.Rows.Add()
+                                                    DataGridView500.Item(1, DataGridView500.RowCount - 1).Style.BackColor = Color.Yellow
+                                                    DataGridView500.Item(1, DataGridView500.RowCount - 1).Value = Первоначальная_База.DataGridView2.Item(6, i).Value
+                                                    DataGridView500.Item(1, DataGridView500.RowCount - 1).Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+                                                    DataGridView500.Item(8, DataGridView500.RowCount - 1).Value = DBNull.Value
+                                                    DataGridView500.Item(11, DataGridView500.RowCount - 1).Value = DBNull.Value
+                                                End If
+                                                DataGridView500.Rows.Add()
+                                                Lupa1 = DataGridView500.RowCount - 1
+                                                DataGridView500.CurrentCell = DataGridView500.Item(1, Lupa1)
+                                            End If
                                         Catch ex As Exception
 
                                         End Try
