@@ -84,6 +84,7 @@ Partial Public Class Form2
                             If varAttributesBl(6).TextString = "Магистральная линия" Then DataGridView201.Item(1, DataGridView201.Rows.Count - 1).Tag = KOLMAGIS
                         Catch ex As Exception
                         End Try
+                        DataGridView201.Item(2, DataGridView201.Rows.Count - 1).ToolTipText = "0"
                         ' A block of kind "2. Только опора" contributes no length unless its XData
                         ' value overrides it. The row is still created and counted.
                         If vid_bloka = "2. Только опора" And podcena = "" Then
@@ -116,10 +117,10 @@ Partial Public Class Form2
 
                             For xx = 0 To Первоначальная_База.DataGridView5.Rows.Count - 1
                                 ' Column 10 is a '^'-separated list of flags, one per
-                                ' DataGridView1 row and indexed by provod4. If a list is shorter
-                                ' than provod4 + 1, the index throws and the surrounding Catch
-                                ' ends the lookup for this row, with no red mark.
+                                ' DataGridView1 row and indexed by provod4. A list shorter than
+                                ' provod4 + 1 is padded with empty flags, which are not "1".
                                 Dim proverka_pr() As String = Первоначальная_База.DataGridView5.Item(10, xx).Value.ToString.Split("^")
+                                If proverka_pr.Length <= provod4 Then ReDim Preserve proverka_pr(provod4)
                                 Dim neobsh As Integer = 0
                                 Try
                                     If predimush <> "" Then
@@ -144,9 +145,9 @@ Partial Public Class Form2
                                     ' The red mark is decided only when the loop reaches the last
                                     ' catalogue row without an earlier match. It then depends on
                                     ' that last row alone: red if its name differs from nazvanie
-                                    ' or its flag is "1". An empty catalogue leaves the row
+                                    ' or its flag is not "1". An empty catalogue leaves the row
                                     ' neither matched nor red.
-                                    If xx = Первоначальная_База.DataGridView5.Rows.Count - 1 And (Первоначальная_База.DataGridView5.Item(1, xx).Value + " " + Первоначальная_База.DataGridView5.Item(2, xx).Value <> nazvanie Or (proverka_pr(provod4) = "1")) Then
+                                    If xx = Первоначальная_База.DataGridView5.Rows.Count - 1 And (Первоначальная_База.DataGridView5.Item(1, xx).Value + " " + Первоначальная_База.DataGridView5.Item(2, xx).Value <> nazvanie Or (proverka_pr(provod4) <> "1")) Then
                                         DataGridView201.Item(3, DataGridView201.Rows.Count - 1).Style.BackColor = Color.Red
                                     End If
                                 End If
@@ -207,6 +208,7 @@ Partial Public Class Form2
 
                                         For xx = 0 To Первоначальная_База.DataGridView5.Rows.Count - 1
                                             Dim proverka_pr() As String = Первоначальная_База.DataGridView5.Item(10, xx).Value.ToString.Split("^")
+                                            If proverka_pr.Length <= provod4 Then ReDim Preserve proverka_pr(provod4)
                                             Dim neobsh As Integer = 0
                                             Try
                                                 If predimush <> "" Then
@@ -222,7 +224,7 @@ Partial Public Class Form2
                                                 DataGridView201.Item(4, DataGridView201.Rows.Count - 1).Value = Первоначальная_База.DataGridView5.Item(7, xx).Value
                                                 Exit For
                                             Else
-                                                If xx = Первоначальная_База.DataGridView5.Rows.Count - 1 And (Первоначальная_База.DataGridView5.Item(1, xx).Value + " " + Первоначальная_База.DataGridView5.Item(2, xx).Value <> nazvanie Or (proverka_pr(provod4) = "1")) Then
+                                                If xx = Первоначальная_База.DataGridView5.Rows.Count - 1 And (Первоначальная_База.DataGridView5.Item(1, xx).Value + " " + Первоначальная_База.DataGridView5.Item(2, xx).Value <> nazvanie Or (proverka_pr(provod4) <> "1")) Then
                                                     DataGridView201.Item(3, DataGridView201.Rows.Count - 1).Style.BackColor = Color.Red
                                                 End If
                                             End If
@@ -279,7 +281,7 @@ Partial Public Class Form2
                                 If DataGridView201.Item(1, y).Value = nazvanie Then
                                     If vid_bloka = "2. Только опора" And podcena = "" Then
                                     Else
-                                        DataGridView201.Item(2, y).Value = Format(CDbl(DataGridView201.Item(2, y).Value) / Form1.MASHTAB + cena / Form1.MASHTAB, "0.0")
+                                        DataGridView201.Item(2, y).Value = Format(CDbl(DataGridView201.Item(2, y).Value) + cena / Form1.MASHTAB, "0.0")
                                     End If
                                     Exit For
                                 Else
@@ -327,6 +329,7 @@ Partial Public Class Form2
                         DataGridView201.Rows.Add()
                         DataGridView201.Item(0, DataGridView201.Rows.Count - 1).Value = True
                         DataGridView201.Item(1, DataGridView201.Rows.Count - 1).Value = nazvanie
+                        DataGridView201.Item(2, DataGridView201.Rows.Count - 1).ToolTipText = "0"
                         If vid_bloka = "2. Только опора" And podcena = "" Then
                         Else
                             DataGridView201.Item(2, DataGridView201.Rows.Count - 1).Value = Format((cena * trosK) / Form1.MASHTAB, "0.0")
@@ -353,7 +356,7 @@ Partial Public Class Form2
                             If DataGridView201.Item(1, y).Value = nazvanie Then
                                 If vid_bloka = "2. Только опора" And podcena = "" Then
                                 Else
-                                    DataGridView201.Item(2, y).Value = Format(CDbl(DataGridView201.Item(2, y).Value) / Form1.MASHTAB + (cena * trosK) / Form1.MASHTAB, "0.0")
+                                    DataGridView201.Item(2, y).Value = Format(CDbl(DataGridView201.Item(2, y).Value) + (cena * trosK) / Form1.MASHTAB, "0.0")
                                     DataGridView201.Item(2, y).ToolTipText = Format(CDbl(DataGridView201.Item(2, y).ToolTipText) + cena / Form1.MASHTAB, "0.0")
                                 End If
                                 Exit For
