@@ -114,7 +114,7 @@ Partial Public Class Form2
                                 If (Первоначальная_База.DataGridView5(1, i).Value + " " + Первоначальная_База.DataGridView5(2, i).Value = Tprov) And (mas(num) = "1" Or vkl = 1) Then
                                     DataGridView201.Item(4, DataGridView201.Rows.Count - 1).Value = Первоначальная_База.DataGridView5(7, i).Value
                                     Exit For
-                                ElseIf (i = Первоначальная_База.DataGridView5.Rows.Count - 1) And ((Первоначальная_База.DataGridView5(1, i).Value + " " + Первоначальная_База.DataGridView5(2, i).Value <> Tprov) Or (mas(num) = "1")) Then
+                                ElseIf (i = Первоначальная_База.DataGridView5.Rows.Count - 1) Then
                                     DataGridView201.Item(3, DataGridView201.Rows.Count - 1).Style.BackColor = Color.Red
                                 End If
 
@@ -173,7 +173,7 @@ Partial Public Class Form2
                                         If (Первоначальная_База.DataGridView5(1, j).Value + " " + Первоначальная_База.DataGridView5(2, j).Value = Tprov) And (mas(num) = "1" Or vkl = 1) Then
                                             DataGridView201.Item(4, DataGridView201.Rows.Count - 1).Value = Первоначальная_База.DataGridView5(7, j).Value
                                             Exit For
-                                        ElseIf (j = Первоначальная_База.DataGridView5.Rows.Count - 1) And ((Первоначальная_База.DataGridView5(1, j).Value + " " + Первоначальная_База.DataGridView5(2, j).Value <> Tprov) Or (mas(num) = "1")) Then
+                                        ElseIf (j = Первоначальная_База.DataGridView5.Rows.Count - 1) Then
                                             DataGridView201.Item(3, DataGridView201.Rows.Count - 1).Style.BackColor = Color.Red
                                         End If
                                     Next
