@@ -150,8 +150,12 @@ Partial Public Class Form2
                 End Try
             End If
         Else
-            ' With an empty list the loop body never runs, so no message is shown and the run goes
-            ' on.
+            ' With an empty list the loop body never runs, so the empty list is checked before the
+            ' loop.
+            If CheckedListBox1.Items.Count = 0 Then
+                MsgBox("Не выбрана линия!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                GoTo Konec
+            End If
             For BBBB As Integer = 0 To CheckedListBox1.Items.Count - 1
                 If CheckedListBox1.GetItemChecked(BBBB) = True Then
                     Exit For
@@ -300,6 +304,7 @@ Partial Public Class Form2
                 End Try
             End If
         Catch ex As System.Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
         End Try
 
 ' Every path except the FunCADminus exit ends here, including failed checks and a declined
