@@ -140,8 +140,11 @@ Partial Public Class Form2
             End If
 
         Else
-            ' An empty list never enters the loop, so no message is shown and the run goes on with
-            ' no lines.
+            ' An empty list never enters the loop, so it is checked before the loop.
+            If CheckedListBox1.Items.Count = 0 Then
+                MsgBox("Не выбрана линия!!!", vbCritical + vbSystemModal, "Ошибка")
+                GoTo Finish
+            End If
             For j As Integer = 0 To CheckedListBox1.Items.Count - 1
                 If CheckedListBox1.GetItemChecked(j) = True Then
                     Exit For
@@ -288,7 +291,8 @@ Partial Public Class Form2
                 Catch
                 End Try
             End If
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message, vbCritical + vbSystemModal, "Ошибка")
         End Try
 ' Every path reaches this reset except the early return after FunCADminus. The previous result
 ' tables (13, 130, 33) are emptied and their buttons hidden, so they must be rebuilt after adding.
