@@ -13,7 +13,7 @@ Partial Public Class Form2
     Public Sub VIVOD(ByRef nomer As Integer, ByRef ZHB As Object, ByRef ZHBKol As Integer, ByRef ARM As Object, ByRef ARMKol As Integer,
                      ByRef STAL As Object, ByRef STALKol As Integer, ByRef ELECTROT As Object, ByRef ELECTROTKol As Integer, ByRef MATER As Object, ByRef MATERKol As Integer,
                      ByRef STANDART As Object, ByRef STANDARTKol As Integer, ByRef INSTRUMENT As Object, ByRef INSTRUMENTKol As Integer, ByRef DEREVO As Object, ByRef DEREVOKol As Integer, ByRef SBORUZEL As Object, ByRef SBORUZELKol As Integer, ByRef MATPROKAT As Object, ByRef MATPROKATKol As Integer)
-        ' Any exception in an item row lands here and is dropped. That ends the whole method: the
+        ' Any exception in an item row lands here and is passed on to the caller. That ends the whole method: the
         ' later groups are not written, the rows already added stay in the grid, and nomer keeps
         ' whatever value it had reached.
         Try
@@ -1303,7 +1303,7 @@ Partial Public Class Form2
             End If
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
