@@ -120,9 +120,9 @@ Partial Public Class Form2
                                 ' later row written here is already marked when its own turn
                                 ' comes, so the final check does not write it again.
                                 For rr = 0 To KOL - 1 'ищем по массиву - пропущена ли строка из более правого бюджета
-                                    If MASSIV(rr, 7) <> "1" Then 'таск 2994284 - пропущена строка
+                                    If MASSIV(rr, 7) <> "1" And MASSIV(rr, 10) = razd Then 'таск 2994284 - пропущена строка
                                         ' Rows past index 1000 are not written directly. Instead,
-                                        ' every row not yet marked in column 7 is written here if
+                                        ' every row of the section not yet marked in column 7 is written here if
                                         ' its code in column 0 starts with the same five
                                         ' characters as the code of the row before K13. Related
                                         ' rows therefore come out next to each other. Both codes
@@ -150,9 +150,9 @@ Partial Public Class Form2
                                                 Else
                                                     DataGridView23(10, DataGridView23.Rows.Count - 1).Value = MASSIV(rr, 9) '---основание
                                                 End If
-                                                If MASSIV(K13, 11) <> "" Then '-----расход Пересчет 
-                                                    Dim arrayC As String() = MASSIV(K13, 11).ToString().Split("^")
-                                                    Dim arrayR As String() = MASSIV(K13, 12).ToString().Split("^")
+                                                If MASSIV(rr, 11) <> "" Then '-----расход Пересчет 
+                                                    Dim arrayC As String() = MASSIV(rr, 11).ToString().Split("^")
+                                                    Dim arrayR As String() = MASSIV(rr, 12).ToString().Split("^")
                                                     Dim sumX As String = ""
                                                     For j As Integer = 0 To arrayC.Length - 1
                                                         If sumX = "" Then
@@ -304,9 +304,9 @@ Partial Public Class Form2
                                             Else
                                                 DataGridView23(10, DataGridView23.Rows.Count - 1).Value = MASSIV(rr, 9) '---основание
                                             End If
-                                            If MASSIV(K13, 11) <> "" Then '-----расход Пересчет 
-                                                Dim arrayC As String() = MASSIV(K13, 11).ToString().Split("^")
-                                                Dim arrayR As String() = MASSIV(K13, 12).ToString().Split("^")
+                                            If MASSIV(rr, 11) <> "" Then '-----расход Пересчет 
+                                                Dim arrayC As String() = MASSIV(rr, 11).ToString().Split("^")
+                                                Dim arrayR As String() = MASSIV(rr, 12).ToString().Split("^")
                                                 Dim sumX As String = ""
                                                 For j As Integer = 0 To arrayC.Length - 1
                                                     If sumX = "" Then
