@@ -21,6 +21,7 @@ Partial Public Class Form2
             Dim RAZDELPRED As String = ""
             Dim RAZDELTEK As String = ""
             If (SORT2 = "1") Then
+                Dim nomer0 As Integer = nomer
                 Dim rrr() As String = RAZDEL.Split("^")
                 Dim ppp() As String = RAZDELgot.Split("^")
                 Dim vr As Integer
@@ -215,7 +216,10 @@ Partial Public Class Form2
                                 If (i = rr.Length - 1) Then
                                     ' The yellow heading is written only for items with no
                                     ' section. A named section already has its pink header row.
+                                    ' It takes nomer, or the next number once a pink header has
+                                    ' taken nomer.
                                     If (DataGridView23.RowCount <> 0 And RAZDELTEK = "") Then
+                                        If nomer <> nomer0 Then nomer = nomer + 1
                                         Try
                                             DataGridView130.Rows.Add()
                                             DataGridView130(0, DataGridView130.Rows.Count - 1).Value = CStr(nomer)
