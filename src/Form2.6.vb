@@ -167,7 +167,7 @@ Partial Public Class Form2
                 ' Nothing is stored in Tablica until a section is chosen in ComboBox8.
                 If ComboBox8.Text <> "" Then
                     If chep = "Все" Then
-                        max_i = kol
+                        max_i = ComboBox8.Items.Count - 1
                         For k = 1 To max_i
                             ' In the all-sections view each section takes kol consecutive rows,
                             ' and the first k with RowIndex < kol*k is the row's section. With kol
@@ -194,6 +194,8 @@ Partial Public Class Form2
                                     ' section.
                                     If DataGridView1.CurrentCell.ColumnIndex = 1 And DataGridView1.CurrentCell.Value = "" Then
                                         Tablica(DataGridView1.CurrentCell.RowIndex - kol * (k - 1), k - 1, 2) = ""
+                                    ElseIf DataGridView1.CurrentCell.ColumnIndex = 1 And CheckBox1.Checked = True Then
+                                        Tablica(DataGridView1.CurrentCell.RowIndex - kol * (k - 1), k - 1, 2) = TextBox13.Text
                                     End If
                                 Catch ex As Exception
 
@@ -284,6 +286,8 @@ Partial Public Class Form2
                         Try
                             If DataGridView1.CurrentCell.ColumnIndex = 1 And DataGridView1.CurrentCell.Value = "" Then
                                 Tablica(DataGridView1.CurrentCell.RowIndex, CInt(chep) - 1, 2) = ""
+                            ElseIf DataGridView1.CurrentCell.ColumnIndex = 1 And CheckBox1.Checked = True Then
+                                Tablica(DataGridView1.CurrentCell.RowIndex, CInt(chep) - 1, 2) = TextBox13.Text
                             End If
 
                         Catch ex As Exception
@@ -335,23 +339,31 @@ Partial Public Class Form2
                                 ' it must equal the cell text exactly. The first matching
                                 ' catalogue row is used.
                                 If (Первоначальная_База.DataGridView5.Item(1, io).Value.ToString & " " & Первоначальная_База.DataGridView5.Item(2, io).Value.ToString) = DataGridView1.CurrentCell.Value Then
+                                    Dim rowT As Integer = DataGridView1.CurrentCell.RowIndex
+                                    Dim secT As Integer
+                                    If chep = "Все" Then
+                                        secT = rowT \ kol
+                                        rowT = rowT Mod kol
+                                    Else
+                                        secT = CInt(chep) - 1
+                                    End If
                                     DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(5).Value = Первоначальная_База.DataGridView5.Item(12, io).Value.ToString 'слойность провода
-                                    Tablica(DataGridView1.CurrentCell.RowIndex, CInt(chep) - 1, 5) = Первоначальная_База.DataGridView5.Item(12, io).Value.ToString
+                                    Tablica(rowT, secT, 5) = Первоначальная_База.DataGridView5.Item(12, io).Value.ToString
 
                                     DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(6).Value = Первоначальная_База.DataGridView5.Item(13, io).Value.ToString 'сечение провода
-                                    Tablica(DataGridView1.CurrentCell.RowIndex, CInt(chep) - 1, 6) = Первоначальная_База.DataGridView5.Item(13, io).Value.ToString
+                                    Tablica(rowT, secT, 6) = Первоначальная_База.DataGridView5.Item(13, io).Value.ToString
 
                                     DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(15).Value = Первоначальная_База.DataGridView5.Item(11, io).Value.ToString 'наименьшая слойность провода
                                     ' Grid column 15 is kept in Tablica column 13, and grid
                                     ' columns 9 and 10 in Tablica 16 and 17. The other fields use
                                     ' the same index in both.
-                                    Tablica(DataGridView1.CurrentCell.RowIndex, CInt(chep) - 1, 13) = Первоначальная_База.DataGridView5.Item(11, io).Value.ToString
+                                    Tablica(rowT, secT, 13) = Первоначальная_База.DataGridView5.Item(11, io).Value.ToString
 
                                     DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(9).Value = Первоначальная_База.DataGridView5.Item(25, io).Value.ToString 'число основных проводов
-                                    Tablica(DataGridView1.CurrentCell.RowIndex, CInt(chep) - 1, 16) = Первоначальная_База.DataGridView5.Item(25, io).Value.ToString
+                                    Tablica(rowT, secT, 16) = Первоначальная_База.DataGridView5.Item(25, io).Value.ToString
 
                                     DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(10).Value = Первоначальная_База.DataGridView5.Item(26, io).Value.ToString 'число соединительных проводов
-                                    Tablica(DataGridView1.CurrentCell.RowIndex, CInt(chep) - 1, 17) = Первоначальная_База.DataGridView5.Item(26, io).Value.ToString
+                                    Tablica(rowT, secT, 17) = Первоначальная_База.DataGridView5.Item(26, io).Value.ToString
                                     'мощьность кабеля
                                     Dim clos As Double = 1
                                     Try
@@ -373,7 +385,7 @@ Partial Public Class Form2
                                     ' "40.5" with clos 1.2 gives "48,6". The grid and Tablica get
                                     ' the same string.
                                     DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(7).Value = Format(CDbl(Первоначальная_База.DataGridView5.Item(14, io).Value.ToString.Replace(".", ",")) * clos, "0.0") 'мощность кабеля
-                                    Tablica(DataGridView1.CurrentCell.RowIndex, CInt(chep) - 1, 7) = Format(CDbl(Первоначальная_База.DataGridView5.Item(14, io).Value.ToString.Replace(".", ",")) * clos, "0.0")
+                                    Tablica(rowT, secT, 7) = Format(CDbl(Первоначальная_База.DataGridView5.Item(14, io).Value.ToString.Replace(".", ",")) * clos, "0.0")
                                     ' Column 4 turns green only when the row has power. A wire
                                     ' found on a row without power stays white.
                                     If DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(1).Value <> "" Then
