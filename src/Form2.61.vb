@@ -15,6 +15,32 @@ Partial Public Class Form2
         '-----------------------------------------------------Формирование спецификации
         Dim SPNumRow As Integer = 1 'переменная для нумерации строк в Спецификации
 
+        Dim Zag As String
+        Dim Stil As MsgBoxStyle
+        Dim Tit As String
+        Dim Resultat As MsgBoxResult
+
+        ' The output grid is not cleared yet, so leaving here keeps the previous
+        ' specification.
+        If DataGridView100.RowCount = 0 Then
+            MsgBox("Выполните расчет!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End If
+        If Not IsNumeric(TextBox19.Text) Then
+            MsgBox("Неверное значение запаса!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End If
+
+        Zag = "Вы уверены, что хотите СФОРМИРОВАТЬ спецификацию?"
+        Stil = MsgBoxStyle.YesNoCancel
+        Tit = "Сообщение"
+
+        Resultat = MsgBox(Zag, Stil + MsgBoxStyle.Question + TopMostMsg, Tit)
+        ' Only Yes continues.
+        If Resultat = MsgBoxResult.No Or Resultat = MsgBoxResult.Cancel Or Resultat = MsgBoxResult.Abort Or Resultat = MsgBoxResult.Ignore Then
+            Exit Sub
+        End If
+
         Try
             ' The result grid and the toolbar buttons stay hidden during the build. They are shown
             ' again only when the outer Try reaches its end. DataGridView130 and ToolStripButton74
@@ -42,28 +68,6 @@ Partial Public Class Form2
         Catch ex As Exception
 
         End Try
-
-        Dim Zag As String
-        Dim Stil As MsgBoxStyle
-        Dim Tit As String
-        Dim Resultat As MsgBoxResult
-
-        ' The output grid is already cleared above, so leaving here still discards the previous
-        ' specification.
-        If DataGridView100.RowCount = 0 Then
-            MsgBox("Выполните расчет!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
-            Exit Sub
-        End If
-
-        Zag = "Вы уверены, что хотите СФОРМИРОВАТЬ спецификацию?"
-        Stil = MsgBoxStyle.YesNoCancel
-        Tit = "Сообщение"
-
-        Resultat = MsgBox(Zag, Stil + MsgBoxStyle.Question + TopMostMsg, Tit)
-        ' Only Yes continues.
-        If Resultat = MsgBoxResult.No Or Resultat = MsgBoxResult.Cancel Or Resultat = MsgBoxResult.Abort Or Resultat = MsgBoxResult.Ignore Then
-            Exit Sub
-        End If
 
 
         ToolStripButton75.Visible = True
@@ -95,9 +99,8 @@ Partial Public Class Form2
                         For k As Integer = 0 To Первоначальная_База.DataGridView5.Rows.Count - 1
                             ' A cable matches when base columns 1 and 2, joined with a space,
                             ' equal its name and base column 7 equals its column 4. A Nothing cell
-                            ' in those base columns throws in ToString, and the Try above abandons
-                            ' the cable.
-                            If Первоначальная_База.DataGridView5(1, k).Value.ToString + " " + Первоначальная_База.DataGridView5(2, k).Value.ToString = DataGridView101(1, j).Value And Первоначальная_База.DataGridView5(7, k).Value.ToString = DataGridView101(4, j).Value Then
+                            ' in those base columns reads as an empty string.
+                            If Convert.ToString(Первоначальная_База.DataGridView5(1, k).Value) + " " + Convert.ToString(Первоначальная_База.DataGridView5(2, k).Value) = DataGridView101(1, j).Value And Convert.ToString(Первоначальная_База.DataGridView5(7, k).Value) = DataGridView101(4, j).Value Then
                                 ' VB evaluates the For bound once, so a row appended at the last
                                 ' index is not visited again in this pass. The header row added
                                 ' above means there is always at least one row, so a cable that is
@@ -107,9 +110,7 @@ Partial Public Class Form2
                                         Try
                                             ' Adds this cable's length with the TextBox19 margin,
                                             ' rounded to whole metres: 200 m with 5 % adds 210.
-                                            ' Each addition is rounded before summing. An empty or
-                                            ' non-numeric TextBox19 makes the division throw, and
-                                            ' the Catch leaves the row unchanged.
+                                            ' Each addition is rounded before summing.
                                             DataGridView13(5, h).Value = Format(CDbl(DataGridView13(5, h).Value) + (CDbl(DataGridView101(2, j).Value) * (1 + TextBox19.Text / 100)), "0")
                                             Try
                                                 ' ToolTipText and Tag of column 4 are parallel
@@ -201,9 +202,41 @@ Partial Public Class Form2
                                 Exit For
                             Else
                                 ' On reaching the last base row without a match, the cable still
-                                ' gets a row with name, unit and length only. This branch does not
-                                ' look for an existing row with the same name.
+                                ' gets a row with name, unit and length only. An existing row with
+                                ' the same name gets the length added instead.
                                 If k = Первоначальная_База.DataGridView5.Rows.Count - 1 Then
+                                    Dim hh As Integer = -1
+                                    For h As Integer = 0 To DataGridView13.Rows.Count - 1
+                                        If DataGridView13(2, h).Value = DataGridView101(1, j).Value Then
+                                            hh = h
+                                            Exit For
+                                        End If
+                                    Next
+                                    If hh >= 0 Then
+                                        Try
+                                            DataGridView13(5, hh).Value = Format(CDbl(DataGridView13(5, hh).Value) + (CDbl(DataGridView101(2, j).Value) * (1 + TextBox19.Text / 100)), "0")
+                                            Try
+                                                Dim Mass As String() = DataGridView101(4, j).ToolTipText.ToString.Split("^")
+                                                Dim Mass2 As String() = DataGridView101(4, j).Tag.ToString.Split("^")
+                                                For n As Integer = 0 To Mass.Length - 1
+                                                    If Mass(n) <> "" Then
+                                                        If DataGridView13(13, hh).Value = "" Then
+                                                            DataGridView13(13, hh).Value = " = " + Mass(n).Replace(".", ",") + Mass2(n)
+                                                        Else
+                                                            DataGridView13(13, hh).Value = DataGridView13(13, hh).Value + vbCrLf + " + " + Mass(n).Replace(".", ",") + Mass2(n)
+                                                        End If
+                                                    End If
+                                                Next
+                                                If TextBox19.Text <> "" And TextBox19.Text <> "0" Then
+                                                    DataGridView13(13, hh).Value = DataGridView13(13, hh).Value + vbCrLf + " + " + TextBox19.Text + "%"
+                                                End If
+                                            Catch ex As Exception
+
+                                            End Try
+                                        Catch ex As Exception
+
+                                        End Try
+                                    Else
                                     DataGridView13.Rows.Add()
                                     DataGridView13(0, DataGridView13.Rows.Count - 1).Value = SPNumRow & "." & fff
                                     DataGridView13(2, DataGridView13.Rows.Count - 1).Value = DataGridView101(1, j).Value
@@ -235,6 +268,7 @@ Partial Public Class Form2
                                     End Try
 
                                     fff += 1
+                                    End If
                                 End If
                             End If
                         Next
@@ -353,11 +387,13 @@ Partial Public Class Form2
                                                     SPjd(k1jd, 3) = "шт."
                                                     SPjd(k1jd, 4) = Mass(k * 3 + 1)
                                                     ' Weight from column 5 times 1000, with three
-                                                    ' decimals: 0.125 gives 125.000. In this category an
-                                                    ' empty weight makes CDbl throw and the surrounding
-                                                    ' Try drops the item. The other three categories
-                                                    ' write "0" instead.
-                                                    SPjd(k1jd, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, h).Value) * 1000, "0.000")
+                                                    ' decimals: 0.125 gives 125.000. An empty weight is
+                                                    ' written as "0", as in the other three categories.
+                                                    If Первоначальная_База.DataGridView4(5, h).Value = "" Or Первоначальная_База.DataGridView4(5, h).Value = Nothing Then
+                                                        SPjd(k1jd, 5) = "0"
+                                                    Else
+                                                        SPjd(k1jd, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, h).Value) * 1000, "0.000")
+                                                    End If
 
                                                     SPjd(k1jd, 6) = Первоначальная_База.DataGridView4(12, h).Value
 
@@ -392,13 +428,17 @@ Partial Public Class Form2
                                                         ' The m loop's bound is fixed on entry, so the row
                                                         ' appended on the last pass is not revisited. At
                                                         ' most one row is added per item.
-                                                        If (m = k1jd - 1) And (SPjd(m, 1) <> Первоначальная_База.DataGridView2(1, h).Value Or SPjd(m, 10) <> Strrr) Then
+                                                        If (m = k1jd - 1) And (SPjd(m, 1) <> Первоначальная_База.DataGridView4(1, h).Value Or SPjd(m, 10) <> Strrr) Then
                                                             SPjd(k1jd, 0) = Первоначальная_База.DataGridView4(2, h).Value
                                                             SPjd(k1jd, 1) = Первоначальная_База.DataGridView4(1, h).Value
                                                             SPjd(k1jd, 2) = Первоначальная_База.DataGridView4(11, h).Value
                                                             SPjd(k1jd, 3) = "шт."
                                                             SPjd(k1jd, 4) = Mass(k * 3 + 1)
-                                                            SPjd(k1jd, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, h).Value) * 1000, "0.000")
+                                                            If Первоначальная_База.DataGridView4(5, h).Value = "" Or Первоначальная_База.DataGridView4(5, h).Value = Nothing Then
+                                                                SPjd(k1jd, 5) = "0"
+                                                            Else
+                                                                SPjd(k1jd, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, h).Value) * 1000, "0.000")
+                                                            End If
 
                                                             SPjd(k1jd, 6) = Первоначальная_База.DataGridView4(12, h).Value
 
@@ -451,7 +491,7 @@ Partial Public Class Form2
                                                             End If
                                                         End If
 
-                                                        If (m = k1wood - 1) And (SPwood(m, 1) <> Первоначальная_База.DataGridView2(1, h).Value Or SPwood(m, 10) <> Strrr) Then
+                                                        If (m = k1wood - 1) And (SPwood(m, 1) <> Первоначальная_База.DataGridView4(1, h).Value Or SPwood(m, 10) <> Strrr) Then
                                                             SPwood(k1wood, 0) = Первоначальная_База.DataGridView4(2, h).Value
                                                             SPwood(k1wood, 1) = Первоначальная_База.DataGridView4(1, h).Value
                                                             SPwood(k1wood, 2) = Первоначальная_База.DataGridView4(11, h).Value
@@ -511,7 +551,7 @@ Partial Public Class Form2
                                                             End If
                                                         End If
 
-                                                        If (m = k1m - 1) And (SPm(m, 1) <> Первоначальная_База.DataGridView2(1, h).Value Or SPm(m, 10) <> Strrr) Then
+                                                        If (m = k1m - 1) And (SPm(m, 1) <> Первоначальная_База.DataGridView4(1, h).Value Or SPm(m, 10) <> Strrr) Then
                                                             SPm(k1m, 0) = Первоначальная_База.DataGridView4(2, h).Value
                                                             SPm(k1m, 1) = Первоначальная_База.DataGridView4(1, h).Value
                                                             SPm(k1m, 2) = Первоначальная_База.DataGridView4(11, h).Value
@@ -570,7 +610,7 @@ Partial Public Class Form2
                                                             End If
                                                         End If
 
-                                                        If (m = k1materials - 1) And (SPmaterials(m, 1) <> Первоначальная_База.DataGridView2(1, h).Value Or SPmaterials(m, 10) <> Strrr) Then
+                                                        If (m = k1materials - 1) And (SPmaterials(m, 1) <> Первоначальная_База.DataGridView4(1, h).Value Or SPmaterials(m, 10) <> Strrr) Then
                                                             SPmaterials(k1materials, 0) = Первоначальная_База.DataGridView4(2, h).Value
                                                             SPmaterials(k1materials, 1) = Первоначальная_База.DataGridView4(1, h).Value
                                                             SPmaterials(k1materials, 2) = Первоначальная_База.DataGridView4(11, h).Value
@@ -725,11 +765,8 @@ Partial Public Class Form2
                                         Dim colss As String = mass4(k * 3 + 1)
                                         Dim ssss = ""
                                         Try
-                                            ' The label is taken from the start of the whole
-                                            ' column-5 value, not from group r. Every group in
-                                            ' this branch therefore gets the label of the first
-                                            ' one.
-                                            Dim mass As String() = DataGridView100(5, j).Value.ToString.Split("*")
+                                            ' The label is taken from the start of group r.
+                                            Dim mass As String() = MassBrakeur(r).Split("*")
                                             If mass(0) = "1ф" Then ssss = "Абонентское ответвление (1-фазное)"
                                             If mass(0) = "3ф" Then ssss = "Абонентское ответвление (3-фазное)"
                                             If mass(0) = "3м" Then ssss = "Магистральное ответвление"
@@ -970,8 +1007,8 @@ Partial Public Class Form2
                                     ' a result that is already whole is kept.
                                     If DataGridView13(4, j).Value = "шт." Then
                                         'Проверяем если с процентом: по целому значению
-                                        Dim DanVal13 As Double = CDbl(DataGridView13(5, j).Value) * (1 + CDbl(DataGridView2R(3, r).Value) / 100)
-                                        Dim DanVal13Int As Double = Math.Truncate(CDbl(DataGridView13(5, j).Value) * (1 + CDbl(DataGridView2R(3, r).Value) / 100))
+                                        Dim DanVal13 As Double = CDec(DataGridView13(5, j).Value) * (1 + CDec(DataGridView2R(3, r).Value) / 100)
+                                        Dim DanVal13Int As Double = Math.Truncate(CDec(DataGridView13(5, j).Value) * (1 + CDec(DataGridView2R(3, r).Value) / 100))
                                         If DanVal13 = DanVal13Int Then
                                             DataGridView13(5, j).Value = CStr(DanVal13Int)
                                         Else
