@@ -6,6 +6,31 @@ Partial Public Class Form2
         ' QQQ is the current section number: 1 for the wire section, then advanced and handed to
         ' VIVOD2. Item numbers in a section read "QQQ.u", for example "1.3".
         Dim QQQ = 1
+
+        ' The checks and the prompt come before the reset below, so leaving here keeps the
+        ' previous specification.
+        If DataGridView100.RowCount = 0 Then
+            MsgBox("Выполните расчет!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End If
+        If Not IsNumeric(TextBox19.Text) Then
+            MsgBox("Неверное значение запаса!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End If
+
+        Dim message As String
+        Dim caption As String
+        Dim style As MsgBoxStyle
+        message = "Вы уверены, что хотите СФОРМИРОВАТЬ спецификацию?"     ' Define message.
+        style = MsgBoxStyle.YesNoCancel     ' Define buttons.
+        caption = "Сообщение"       ' Define title.
+        ' Display message.
+        Dim res As MsgBoxResult = MsgBox(message, style + vbQuestion + TopMostMsg, caption)
+        ' Only Yes goes on.
+        If res = vbNo Or res = vbCancel Or res = vbAbort Or res = vbIgnore Then
+            Exit Sub
+        End If
+
         ToolStripButton75.Visible = False
 
         'регенерация
@@ -78,27 +103,6 @@ Partial Public Class Form2
 
         'регенерация
 
-        If DataGridView100.RowCount = 0 Then
-            ' The reset above runs first, so with no calculation the user is left with an empty,
-            ' hidden table rather than the previous specification.
-            MsgBox("Выполните расчет!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
-            Exit Sub
-        End If
-
-        Dim message As String
-        Dim caption As String
-        Dim style As MsgBoxStyle
-        message = "Вы уверены, что хотите СФОРМИРОВАТЬ спецификацию?"     ' Define message.
-        style = MsgBoxStyle.YesNoCancel     ' Define buttons.
-        caption = "Сообщение"       ' Define title.
-        ' Display message.
-        Dim res As MsgBoxResult = MsgBox(message, style + vbQuestion + TopMostMsg, caption)
-        ' Only Yes goes on. Cancelling here also leaves the table cleared and hidden by the reset
-        ' above.
-        If res = vbNo Or res = vbCancel Or res = vbAbort Or res = vbIgnore Then
-            Exit Sub
-        End If
-
         ' This button is shown as soon as the user confirms, even if a later step fails.
         Me.ToolStripButton74.Visible = True
 
@@ -129,8 +133,8 @@ Partial Public Class Form2
                         For v = 0 To Первоначальная_База.DataGridView5.Rows.Count - 1
                             ' A wire matches a catalogue row when catalogue columns 1 and 2,
                             ' joined by a space, equal its name, and catalogue column 7 equals its
-                            ' column 4.
-                            If Первоначальная_База.DataGridView5(1, v).Value.ToString + " " + Первоначальная_База.DataGridView5(2, v).Value.ToString = DataGridView101(1, i).Value And Первоначальная_База.DataGridView5(7, v).Value.ToString = DataGridView101(4, i).Value Then
+                            ' column 4. A Nothing cell in those columns reads as an empty string.
+                            If Convert.ToString(Первоначальная_База.DataGridView5(1, v).Value) + " " + Convert.ToString(Первоначальная_База.DataGridView5(2, v).Value) = DataGridView101(1, i).Value And Convert.ToString(Первоначальная_База.DataGridView5(7, v).Value) = DataGridView101(4, i).Value Then
 
                                 For s = 0 To DataGridView130.Rows.Count - 1
                                     ' A wire already in the table gets its length added; otherwise
@@ -142,8 +146,7 @@ Partial Public Class Form2
                                             ' The length plus the percentage in TextBox19 is added
                                             ' to the current total, and the result is rounded to
                                             ' whole metres each time: 255 already present plus 100
-                                            ' m at 2 % gives 357. A non-numeric TextBox19 makes
-                                            ' CDbl throw, and the quantity stays as it was.
+                                            ' m at 2 % gives 357.
                                             DataGridView130(5, s).Value = Format(CDbl(DataGridView130(5, s).Value) + CDbl((CDbl(DataGridView101(2, i).Value)) * (1 + CDbl(TextBox19.Text) / 100)), "0")
 
                                         Catch ex As Exception
@@ -163,9 +166,7 @@ Partial Public Class Form2
 
 
                                         Try
-                                            ' Example: 250 m with TextBox19 = 2 gives 255. If
-                                            ' TextBox19 is not a number, the row stays without a
-                                            ' quantity.
+                                            ' Example: 250 m with TextBox19 = 2 gives 255.
                                             DataGridView130(5, DataGridView130.Rows.Count - 1).Value = Format(CDbl(DataGridView101(2, i).Value) * (1 + CDbl(TextBox19.Text) / 100), "0")
 
                                         Catch ex As Exception
@@ -192,9 +193,20 @@ Partial Public Class Form2
                             ElseIf v = Первоначальная_База.DataGridView5.Rows.Count - 1 Then
 
                                 ' With no catalogue match, the row gets only the name, unit and
-                                ' quantity. This branch does not look for an existing row, so each
-                                ' unmatched occurrence adds its own row. An empty catalogue adds
-                                ' nothing at all.
+                                ' quantity. A row already listed under the same name gets the
+                                ' length added instead. An empty catalogue adds nothing at all.
+                                Dim s As Integer = 0
+                                Do While s < DataGridView130.Rows.Count AndAlso DataGridView130(2, s).Value <> DataGridView101(1, i).Value
+                                    s += 1
+                                Loop
+                                If s < DataGridView130.Rows.Count Then
+                                    Try
+                                        DataGridView130(5, s).Value = Format(CDbl(DataGridView130(5, s).Value) + CDbl((CDbl(DataGridView101(2, i).Value)) * (1 + CDbl(TextBox19.Text) / 100)), "0")
+                                    Catch ex As Exception
+
+                                    End Try
+                                    Exit For
+                                End If
                                 DataGridView130.Rows.Add()
                                 DataGridView130(0, DataGridView130.Rows.Count - 1).Value = QQQ & "." & u
                                 DataGridView130(2, DataGridView130.Rows.Count - 1).Value = DataGridView101(1, i).Value
@@ -336,8 +348,13 @@ Partial Public Class Form2
                                                     MASSIV(j, 4) = str(h * 3 + 1)
                                                     ' Catalogue column 5 is multiplied by 1000 and kept
                                                     ' with three decimals, so 0.085 becomes "85.000";
-                                                    ' the separator follows the current culture.
-                                                    MASSIV(j, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, b).Value) * 1000, "0.000") 'вес
+                                                    ' the separator follows the current culture. An
+                                                    ' empty weight is stored as "0", as for wooden items.
+                                                    If Первоначальная_База.DataGridView4(5, b).Value = "" Or Первоначальная_База.DataGridView4(5, b).Value = Nothing Then
+                                                        MASSIV(j, 5) = "0"
+                                                    Else
+                                                        MASSIV(j, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, b).Value) * 1000, "0.000") 'вес
+                                                    End If
                                                     MASSIV(j, 6) = Первоначальная_База.DataGridView4(12, b).Value
                                                     MASSIV(j, 10) = raz 'Раздел
                                                     j = j + 1
@@ -367,13 +384,17 @@ Partial Public Class Form2
                                                         ' not visited again in this pass. A match in the
                                                         ' same iteration leaves the loop with Exit For
                                                         ' before this check is reached.
-                                                        If j9 = j - 1 And (MASSIV(j9, 1) <> Первоначальная_База.DataGridView2(1, b).Value Or (MASSIV(j9, 10) <> raz)) Then
+                                                        If j9 = j - 1 And (MASSIV(j9, 1) <> Первоначальная_База.DataGridView4(1, b).Value Or (MASSIV(j9, 10) <> raz)) Then
                                                             MASSIV(j, 0) = Первоначальная_База.DataGridView4(2, b).Value
                                                             MASSIV(j, 1) = Первоначальная_База.DataGridView4(1, b).Value
                                                             MASSIV(j, 2) = Первоначальная_База.DataGridView4(11, b).Value
                                                             MASSIV(j, 3) = "шт."
                                                             MASSIV(j, 4) = str(h * 3 + 1)
-                                                            MASSIV(j, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, b).Value) * 1000, "0.000") 'вес
+                                                            If Первоначальная_База.DataGridView4(5, b).Value = "" Or Первоначальная_База.DataGridView4(5, b).Value = Nothing Then
+                                                                MASSIV(j, 5) = "0"
+                                                            Else
+                                                                MASSIV(j, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, b).Value) * 1000, "0.000") 'вес
+                                                            End If
                                                             MASSIV(j, 6) = Первоначальная_База.DataGridView4(12, b).Value
                                                             MASSIV(j, 10) = raz 'Раздел
                                                             j = j + 1
@@ -419,7 +440,7 @@ Partial Public Class Form2
                                                             End If
                                                         End If
 
-                                                        If j9 = j3 - 1 And (MASSIV3(j9, 1) <> Первоначальная_База.DataGridView2(1, b).Value Or (MASSIV3(j9, 10) <> raz)) Then
+                                                        If j9 = j3 - 1 And (MASSIV3(j9, 1) <> Первоначальная_База.DataGridView4(1, b).Value Or (MASSIV3(j9, 10) <> raz)) Then
                                                             MASSIV3(j3, 0) = Первоначальная_База.DataGridView4(2, b).Value
                                                             MASSIV3(j3, 1) = Первоначальная_База.DataGridView4(1, b).Value
                                                             MASSIV3(j3, 2) = Первоначальная_База.DataGridView4(11, b).Value
@@ -472,7 +493,7 @@ Partial Public Class Form2
                                                             End If
                                                         End If
 
-                                                        If j9 = j4 - 1 And (MASSIV4(j9, 1) <> Первоначальная_База.DataGridView2(1, b).Value Or (MASSIV4(j9, 10) <> raz)) Then
+                                                        If j9 = j4 - 1 And (MASSIV4(j9, 1) <> Первоначальная_База.DataGridView4(1, b).Value Or (MASSIV4(j9, 10) <> raz)) Then
                                                             MASSIV4(j4, 0) = Первоначальная_База.DataGridView4(2, b).Value
                                                             MASSIV4(j4, 1) = Первоначальная_База.DataGridView4(1, b).Value
                                                             MASSIV4(j4, 2) = Первоначальная_База.DataGridView4(11, b).Value
@@ -527,7 +548,7 @@ Partial Public Class Form2
                                                             End If
                                                         End If
 
-                                                        If j9 = j8 - 1 And (MASSIV8(j9, 1) <> Первоначальная_База.DataGridView2(1, b).Value Or (MASSIV8(j9, 10) <> raz)) Then
+                                                        If j9 = j8 - 1 And (MASSIV8(j9, 1) <> Первоначальная_База.DataGridView4(1, b).Value Or (MASSIV8(j9, 10) <> raz)) Then
                                                             MASSIV8(j8, 0) = Первоначальная_База.DataGridView4(2, b).Value
                                                             MASSIV8(j8, 1) = Первоначальная_База.DataGridView4(1, b).Value
                                                             MASSIV8(j8, 2) = Первоначальная_База.DataGridView4(11, b).Value
@@ -731,9 +752,8 @@ Partial Public Class Form2
                                         Try
 
                                             ' The type code and line number come from the start of
-                                            ' the whole cell, not from segment z3, so every
-                                            ' segment here is labelled like the first one.
-                                            Dim toop() As String = DataGridView100(5, i).Value.ToString.Split("*")
+                                            ' segment z3.
+                                            Dim toop() As String = zz_massiv(z3).Split("*")
                                             If toop(0) = "1ф" Then raz = "Абонентское ответвление (1-фазное)"
                                             If toop(0) = "3ф" Then raz = "Абонентское ответвление (3-фазное)"
                                             If toop(0) = "3м" Then raz = "Магистральное ответвление"
@@ -1071,7 +1091,7 @@ Partial Public Class Form2
 
                         Try
                             Dim t1 As String = DataGridView100(4, d).Value
-                            If (DataGridView100(4, d).Value <> "" And DataGridView100(4, d).Value <> "0" And DataGridView100(4, d).Value <> Nothing) Or (DataGridView100(7, d).Value <> "" And DataGridView100(7, d).Value <> "0" And DataGridView100(7, d).Value <> Nothing) Or (DataGridView100(5, d).Value <> "" And DataGridView100(5, d).Value <> "0" And DataGridView100(5, d).Value <> Nothing) Then
+                            If (DataGridView100(4, d).Value <> "" And DataGridView100(4, d).Value <> "0" And DataGridView100(4, d).Value <> Nothing) Or (DataGridView100(7, d).Value <> "" And DataGridView100(7, d).Value <> "0" And DataGridView100(7, d).Value <> Nothing) Or (DataGridView100(7, d).Tag <> "" And DataGridView100(7, d).Tag <> "0" And DataGridView100(7, d).Tag <> Nothing) Or (DataGridView100(5, d).Value <> "" And DataGridView100(5, d).Value <> "0" And DataGridView100(5, d).Value <> Nothing) Then
                                 Dim newColumn As New System.Windows.Forms.DataGridViewTextBoxColumn
                                 With newColumn
                                     ' The header text comes from column 6 of the support, and the
@@ -1099,8 +1119,8 @@ Partial Public Class Form2
                                 ' The new column is always appended last, and every fill below for
                                 ' this support writes to ColumnCount - 1. Those writes land in
                                 ' this support's column only when the column was added here. That
-                                ' happens only when column 4, the Value of column 7 or column 5 of
-                                ' the support is set and is not "0".
+                                ' happens only when column 4, the Value or Tag of column 7 or
+                                ' column 5 of the support is set and is not "0".
                                 DataGridView130.Columns.Insert(DataGridView130.ColumnCount, newColumn)
 
                                 DataGridView130(DataGridView130.ColumnCount - 1, 0).Value = DataGridView100(2, d).Value
@@ -1533,7 +1553,7 @@ Partial Public Class Form2
                                                 Dim raz As String = ""
                                                 Try
 
-                                                    Dim toop() As String = DataGridView100(5, d).Value.ToString.Split("*")
+                                                    Dim toop() As String = zz_massiv(z3).Split("*")
                                                     If toop(0) = "1ф" Then raz = "Абонентское ответвление (1-фазное)"
                                                     If toop(0) = "3ф" Then raz = "Абонентское ответвление (3-фазное)"
                                                     If toop(0) = "3м" Then raz = "Магистральное ответвление"
