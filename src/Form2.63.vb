@@ -8,9 +8,31 @@ Partial Public Class Form2
     Private Sub ToolStripButton38_Click(sender As Object, e As EventArgs) Handles ToolStripButton38.Click
         Dim row As Integer = 1
 
-        ' The grid and the export buttons are hidden before the checks. If the user cancels or no
-        ' calculation exists, they stay hidden. Buttons 74 and 75 are not shown again by this
-        ' method.
+        ' Without support rows from the calculation there is nothing to list.
+        If DataGridView100.RowCount = 0 Then
+            MsgBox("Выполни расчет!!!", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End If
+        ' The cable quantities use the reserve percentage in TextBox19, so it has to be numeric.
+        If Not IsNumeric(TextBox19.Text) Then
+            MsgBox("Укажи процент запаса!!!", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Ошибка")
+            Exit Sub
+        End If
+
+        Dim text1 As String
+        Dim title1 As String
+        text1 = "Вы уверены, что хотите СФОРМИРОВАТЬ спецификацию?" ' Задаем текст сообщения.
+        Dim style1 As MsgBoxStyle = MsgBoxStyle.YesNoCancel 'Задаем кнопки (Да,Нет и Отмена).
+        title1 = "Сообщение" ' Задаем заголовок.
+        Dim response1 As MsgBoxResult
+        response1 = MsgBox(text1, style1 + MsgBoxStyle.Question + TopMostMsg, title1)
+        ' Only Yes continues.
+        If response1 = vbNo Or response1 = vbCancel Or response1 = vbAbort Or response1 = vbIgnore Then
+            Exit Sub
+        End If
+
+        ' The grid and the export buttons are hidden after the checks and the prompt, so leaving
+        ' there keeps the previous list. Buttons 74 and 75 are not shown again by this method.
         ToolStripButton75.Visible = False
         Try
             ' The grid is cleared first so that clicking again rebuilds the list instead of adding
@@ -33,26 +55,6 @@ Partial Public Class Form2
         Catch ex As Exception
 
         End Try
-
-
-
-        ' Without support rows from the calculation there is nothing to list.
-        If DataGridView100.RowCount = 0 Then
-            MsgBox("Выполни расчет!!!", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Ошибка")
-            Exit Sub
-        End If
-
-        Dim text1 As String
-        Dim title1 As String
-        text1 = "Вы уверены, что хотите СФОРМИРОВАТЬ спецификацию?" ' Задаем текст сообщения.
-        Dim style1 As MsgBoxStyle = MsgBoxStyle.YesNoCancel 'Задаем кнопки (Да,Нет и Отмена).
-        title1 = "Сообщение" ' Задаем заголовок.
-        Dim response1 As MsgBoxResult
-        response1 = MsgBox(text1, style1 + MsgBoxStyle.Question + TopMostMsg, title1)
-        ' Only Yes continues.
-        If response1 = vbNo Or response1 = vbCancel Or response1 = vbAbort Or response1 = vbIgnore Then
-            Exit Sub
-        End If
         DataGridView13.Columns(13).Visible = False
         'ПИШЕМ РАЗДЕЛЫ
         Try
@@ -87,8 +89,9 @@ Partial Public Class Form2
 
                             ' A cable matches when catalog columns 1 and 2, joined by a space,
                             ' equal column 1 of DataGridView101 and catalog column 7 equals column
-                            ' 4. The first catalog match ends the search.
-                            If Первоначальная_База.DataGridView5.Item(1, i).Value.ToString + " " + Первоначальная_База.DataGridView5.Item(2, i).Value.ToString = DataGridView101.Item(1, i6).Value And Первоначальная_База.DataGridView5.Item(7, i).Value.ToString = DataGridView101.Item(4, i6).Value Then
+                            ' 4. The first catalog match ends the search. A Nothing cell in those
+                            ' catalog columns reads as an empty string.
+                            If Convert.ToString(Первоначальная_База.DataGridView5.Item(1, i).Value) + " " + Convert.ToString(Первоначальная_База.DataGridView5.Item(2, i).Value) = DataGridView101.Item(1, i6).Value And Convert.ToString(Первоначальная_База.DataGridView5.Item(7, i).Value) = DataGridView101.Item(4, i6).Value Then
                                 ' Columns 0 and 1 of DataGridView13 already hold the section
                                 ' header, so this loop always runs at least once. A new cable row
                                 ' can therefore only be added through the last-row branch. The
@@ -102,9 +105,7 @@ Partial Public Class Form2
                                             ' The quantity is the length multiplied by the reserve
                                             ' percentage in TextBox19 and rounded to whole metres.
                                             ' For example, 250 m at 4 % gives 260, and adding 100
-                                            ' m more gives 260 + 104 = 364. If TextBox19 is not
-                                            ' numeric, this throws and the earlier quantity is
-                                            ' kept.
+                                            ' m more gives 260 + 104 = 364.
                                             DataGridView13.Item(5, j).Value = Format(CDbl(DataGridView13.Item(5, j).Value) + CDbl(DataGridView101.Item(2, i6).Value) * (1 + TextBox19.Text / 100), "0")
 
                                         Catch ex As Exception
@@ -125,8 +126,7 @@ Partial Public Class Form2
 
                                         DataGridView13.Item(4, DataGridView13.Rows.Count - 1).Value = "м"
                                         Try
-                                            ' The same reserve formula is used. If it fails, the
-                                            ' new row is left with no quantity.
+                                            ' The same reserve formula is used.
                                             DataGridView13.Item(5, DataGridView13.Rows.Count - 1).Value = Format(CDbl(DataGridView101.Item(2, i6).Value) * (1 + TextBox19.Text / 100), "0")
 
                                         Catch ex As Exception
@@ -155,6 +155,19 @@ Partial Public Class Form2
 
                                 Exit For
                             ElseIf i = Первоначальная_База.DataGridView5.Rows.Count - 1 Then
+                                ' A cable not in the catalog gets the same merging by name.
+                                Dim j As Integer = 0
+                                Do While j < DataGridView13.Rows.Count AndAlso DataGridView13.Item(2, j).Value <> DataGridView101.Item(1, i6).Value
+                                    j += 1
+                                Loop
+                                If j < DataGridView13.Rows.Count Then
+                                    Try
+                                        DataGridView13.Item(5, j).Value = Format(CDbl(DataGridView13.Item(5, j).Value) + CDbl(DataGridView101.Item(2, i6).Value) * (1 + TextBox19.Text / 100), "0")
+                                    Catch ex As Exception
+
+                                    End Try
+                                    Exit For
+                                End If
                                 DataGridView13.Rows.Add()
                                 DataGridView13.Item(0, DataGridView13.Rows.Count - 1).Value = CStr(row) + "." + CStr(c)
 
@@ -442,11 +455,13 @@ Partial Public Class Form2
                                                 massiv11(i11, 2) = Первоначальная_База.DataGridView4.Item(11, i7).Value
                                                 massiv11(i11, 3) = "шт."
                                                 massiv11(i11, 4) = n2(i3 * 3 + 1)
-                                                ' For reinforced-concrete items, column 5 has to be
-                                                ' numeric. An empty or non-numeric value throws, and
-                                                ' the support's own line is then not added to the
-                                                ' list.
-                                                massiv11(i11, 5) = Format(CDbl(Первоначальная_База.DataGridView4.Item(5, i7).Value) * 1000, "0.000")
+                                                ' An empty or unset weight is stored as "0", as for
+                                                ' the other categories.
+                                                If Первоначальная_База.DataGridView4.Item(5, i7).Value = "" Or Первоначальная_База.DataGridView4.Item(5, i7).Value = Nothing Then
+                                                    massiv11(i11, 5) = "0"
+                                                Else
+                                                    massiv11(i11, 5) = Format(CDbl(Первоначальная_База.DataGridView4.Item(5, i7).Value) * 1000, "0.000")
+                                                End If
                                                 massiv11(i11, 6) = Первоначальная_База.DataGridView4.Item(12, i7).Value
 
 
@@ -470,7 +485,11 @@ Partial Public Class Form2
                                                         massiv11(i11, 2) = Первоначальная_База.DataGridView4.Item(11, i7).Value
                                                         massiv11(i11, 3) = "шт."
                                                         massiv11(i11, 4) = n2(i3 * 3 + 1)
-                                                        massiv11(i11, 5) = Format(CDbl(Первоначальная_База.DataGridView4.Item(5, i7).Value) * 1000, "0.000")
+                                                        If Первоначальная_База.DataGridView4.Item(5, i7).Value = "" Or Первоначальная_База.DataGridView4.Item(5, i7).Value = Nothing Then
+                                                            massiv11(i11, 5) = "0"
+                                                        Else
+                                                            massiv11(i11, 5) = Format(CDbl(Первоначальная_База.DataGridView4.Item(5, i7).Value) * 1000, "0.000")
+                                                        End If
                                                         massiv11(i11, 6) = Первоначальная_База.DataGridView4.Item(12, i7).Value
 
 
