@@ -12,7 +12,7 @@ Partial Public Class Form2
     ''' </summary>
     Private Sub DataGridView13_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView13.CellClick
         Try
-            If DataGridView13.CurrentCell.ColumnIndex = 12 Then
+            If e.RowIndex >= 0 AndAlso e.ColumnIndex = 12 Then
 
                 ' In mode 3 the deletion works on DataGridView130 and its current row, not on the
                 ' clicked grid.
@@ -44,6 +44,7 @@ Partial Public Class Form2
                         ' index is stepped back after each removal so that the row moving into
                         ' that position is checked too.
                         For iii = RR To DataGridView130.Rows.Count - 1
+                            If iii > DataGridView130.Rows.Count - 1 Then Exit For
                             mm = DataGridView130(0, iii).Value.ToString.Split(CChar("."))
                             If mm.Length = 1 Then
                                 RR = iii
@@ -102,7 +103,7 @@ Partial Public Class Form2
                         ' the same depth (one to three parts): removing "2.3" renumbers the next
                         ' rows "2.3", "2.4"… This stops at the next category or section header.
                         For iii = ss To DataGridView13.Rows.Count - 1
-                            If DataGridView13(1, iii).Style.BackColor = Color.Yellow Or DataGridView13(1, iii).Style.BackColor = Color.FromArgb(255, 192, 192) Then Exit For
+                            If DataGridView13(1, iii).Style.BackColor = Color.Yellow Or DataGridView13(1, iii).Style.BackColor = Color.FromArgb(255, 192, 192) Or DataGridView13(0, iii).Style.BackColor = Color.Green Or DataGridView13(0, iii).Style.BackColor = Color.FromArgb(64, 64, 64) Or DataGridView13(0, iii).Style.BackColor = Color.Maroon Then Exit For
                             If mm.Length = 1 Then
                                 DataGridView13(0, iii).Value = mm(0)
                                 mm(0) = CStr(CInt(mm(0)) + 1)
@@ -139,7 +140,7 @@ Partial Public Class Form2
                             ' row and only the header is removed.
                             Dim NN = e.RowIndex
                             For iii = RT + 1 To DataGridView13.Rows.Count - 1
-                                If DataGridView13(1, iii).Style.BackColor = Color.Yellow Or DataGridView13(1, iii).Style.BackColor = Color.FromArgb(255, 192, 192) Then Exit For
+                                If DataGridView13(1, iii).Style.BackColor = Color.Yellow Or DataGridView13(1, iii).Style.BackColor = Color.FromArgb(255, 192, 192) Or DataGridView13(0, iii).Style.BackColor = Color.Green Or DataGridView13(0, iii).Style.BackColor = Color.FromArgb(64, 64, 64) Or DataGridView13(0, iii).Style.BackColor = Color.Maroon Then Exit For
                                 NN = iii
                             Next
                             ' Removal runs backwards so that indices not yet removed stay valid.
@@ -308,8 +309,8 @@ Partial Public Class Form2
                     DataGridView13.ClearSelection()
                     Dim Izd13 As String = DataGridView13(13, e.RowIndex).Value
                     ' The assembly row is removed before its parts are placed. Every part's search
-                    ' then starts from the row above the removed one.
-                    Dim ljjkljkkj As Integer = e.RowIndex - 1
+                    ' then starts from the row above the removed one, or from row 0 when there is none.
+                    Dim ljjkljkkj As Integer = Math.Max(e.RowIndex - 1, 0)
                     DataGridView13.Rows.RemoveAt(e.RowIndex)
                     Dim VV As Integer = 0
                     For mm_ = 0 To mlmlm.Length - 1
@@ -412,8 +413,9 @@ Partial Public Class Form2
 
                                                 ' The table ended without finding the section end,
                                                 ' so the header (when SORT3 = "1") and the part row
-                                                ' are appended.
-                                                If tt = DataGridView13.RowCount - 1 Then
+                                                ' are appended, unless the last row is the part's
+                                                ' own category header, handled just below.
+                                                If tt = DataGridView13.RowCount - 1 And Not (DataGridView13(1, tt).Value = Первоначальная_База.DataGridView2(6, i).Value And DataGridView13(1, tt).Style.BackColor = Color.Yellow) Then
                                                     If SORT3 = "1" Then
                                                         DataGridView13.Rows.Add()
                                                         DataGridView13.Item(1, DataGridView13.RowCount - 1).Style.BackColor = Color.Yellow
@@ -488,7 +490,7 @@ Partial Public Class Form2
                                         Dim XC2 As Integer = 0
                                         ' e.RowIndex now points at the row that moved up into the
                                         ' removed assembly's place.
-                                        For r = e.RowIndex To 0 Step -1
+                                        For r = Math.Min(e.RowIndex, DataGridView13.RowCount - 1) To 0 Step -1
                                             If DataGridView13(0, r).Style.BackColor = Color.Green Then
                                                 XC2 = r
                                                 Exit For
@@ -520,7 +522,7 @@ Partial Public Class Form2
                                                     End If
                                                 End If
 
-                                                If vghv = DataGridView13.RowCount - 1 Then
+                                                If vghv = DataGridView13.RowCount - 1 And Not (DataGridView13(1, vghv).Value = Первоначальная_База.DataGridView2(6, i).Value And DataGridView13(1, vghv).Style.BackColor = Color.Yellow) Then
                                                     DataGridView13.Rows.Add()
                                                     DataGridView13.Item(1, DataGridView13.RowCount - 1).Style.BackColor = Color.Yellow
                                                     DataGridView13.Item(1, DataGridView13.RowCount - 1).Value = Первоначальная_База.DataGridView2(6, i).Value
@@ -689,14 +691,15 @@ Partial Public Class Form2
                             If DataGridView13(1, jgjkfggj).Style.BackColor = Color.Yellow Then
                                 jjj = jgjkfggj + 1
                                 For ooo = jjj To DataGridView13.RowCount - 1
-                                    If DataGridView13(1, ooo).Style.BackColor = Color.Yellow Or DataGridView13(1, ooo).Style.BackColor = Color.FromArgb(255, 192, 192) Or ooo = DataGridView13.RowCount - 1 Then
+                                    Dim zag As Boolean = DataGridView13(1, ooo).Style.BackColor = Color.Yellow Or DataGridView13(1, ooo).Style.BackColor = Color.FromArgb(255, 192, 192) Or DataGridView13(0, ooo).Style.BackColor = Color.Green Or DataGridView13(0, ooo).Style.BackColor = Color.FromArgb(64, 64, 64) Or DataGridView13(0, ooo).Style.BackColor = Color.Maroon
+                                    If zag Or ooo = DataGridView13.RowCount - 1 Then
                                         ' kl is the number of rows from the one below the header
-                                        ' up to the next category or section header. Example:
-                                        ' header at row 4 and next header at row 8 give jjj = 5
-                                        ' and kl = 3. When the block reaches the last row, that
-                                        ' row is counted too.
+                                        ' up to the next category, section or (mode 2) support
+                                        ' header. Example: header at row 4 and next header at row
+                                        ' 8 give jjj = 5 and kl = 3. When the block reaches the
+                                        ' last row and that row is not a header, it is counted too.
                                         kl = ooo - jjj
-                                        If ooo = DataGridView13.RowCount - 1 Then kl += 1
+                                        If Not zag Then kl += 1
                                         Exit For
                                     End If
                                 Next
@@ -746,6 +749,7 @@ Partial Public Class Form2
                         Dim yy As Integer = 1
                         Dim xx As Integer = 1
                         For jj = 0 To DataGridView13.RowCount - 1
+                            If DataGridView13(0, jj).Style.BackColor = Color.FromArgb(255, 192, 192) Then Continue For
                             If DataGridView13(0, jj).Style.BackColor <> Color.Green And DataGridView13(0, jj).Style.BackColor <> Color.FromArgb(64, 64, 64) And DataGridView13(0, jj).Style.BackColor <> Color.Maroon Then
                                 If DataGridView13(1, jj).Style.BackColor = Color.Yellow Then
                                     DataGridView13(0, jj).Value = CStr(yy)
