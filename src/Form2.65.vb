@@ -172,7 +172,8 @@ Partial Public Class Form2
                     DataGridView13.Rows.RemoveAt(DataGridView13.CurrentRow.Index)
                     For i = copiy To DataGridView13.Rows.Count - 1
                         If (DataGridView13.Item(1, i).Style.BackColor = Color.Yellow Or
-                            DataGridView13.Item(1, i).Style.BackColor = Color.FromArgb(255, 192, 192)) Then Exit For
+                            DataGridView13.Item(1, i).Style.BackColor = Color.FromArgb(255, 192, 192) Or
+                            DataGridView13.Item(0, i).Style.BackColor = Color.Green Or DataGridView13.Item(0, i).Style.BackColor = Color.FromArgb(64, 64, 64) Or DataGridView13.Item(0, i).Style.BackColor = Color.Maroon) Then Exit For
                         If nabors.Length = 1 Then
                             DataGridView13.Item(0, i).Value = nabors(0)
                             nabors(0) = CInt(nabors(0)) + 1
@@ -198,7 +199,8 @@ Partial Public Class Form2
                         j = nachalokatigoriy
                         For i = nachalokatigoriy + 1 To DataGridView13.Rows.Count - 1
                             If (DataGridView13.Item(1, i).Style.BackColor = Color.Yellow Or
-                            DataGridView13.Item(1, i).Style.BackColor = Color.FromArgb(255, 192, 192)) Then Exit For
+                            DataGridView13.Item(1, i).Style.BackColor = Color.FromArgb(255, 192, 192) Or
+                            DataGridView13.Item(0, i).Style.BackColor = Color.Green Or DataGridView13.Item(0, i).Style.BackColor = Color.FromArgb(64, 64, 64) Or DataGridView13.Item(0, i).Style.BackColor = Color.Maroon) Then Exit For
                             j = i
                         Next
                         konekatigoriy = j
@@ -409,15 +411,16 @@ Partial Public Class Form2
             Dim ras As MsgBoxResult = MsgBox("Вы уверены, что хотите распечатать ТАБЛИЦУ???", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question + 4096, "Сообщение")
             If ras = MsgBoxResult.No Or ras = MsgBoxResult.Cancel Or ras = MsgBoxResult.Abort Or ras = MsgBoxResult.Ignore Then Exit Sub
 
-            ' Columns 8, 11 and 12 are left out of the printout and shown again once StartPrint
-            ' returns.
+            ' Columns 8, 11 and 12 are left out of the printout. Once StartPrint returns, 8 and
+            ' 12 are shown again and 11 gets back the visibility it had before printing.
+            Dim vidimost11 As Boolean = DataGridView13.Columns(11).Visible
             DataGridView13.Columns(8).Visible = False
             DataGridView13.Columns(11).Visible = False
             DataGridView13.Columns(12).Visible = False
 
             DataGridViewPrinter.StartPrint(DataGridView13, True, True, "Итоговая спецификация!", "Для расчета СМР!!!")
             DataGridView13.Columns(8).Visible = True
-            DataGridView13.Columns(11).Visible = True
+            DataGridView13.Columns(11).Visible = vidimost11
             DataGridView13.Columns(12).Visible = True
         Catch ex As Exception
         End Try
