@@ -162,6 +162,7 @@ Partial Public Class Form2
                             Next
 
                         Catch ex As Exception
+                            Throw
                         End Try
 
                         Try
@@ -209,6 +210,13 @@ Partial Public Class Form2
 
                 End With
             Catch ex As Exception
+                Try
+                    oDoc.Close(0)
+                    oWord.Visible = True
+                    If k = 1 Then oWord.Quit()
+                Catch ex2 As Exception
+                End Try
+                MsgBox("Спецификация НЕ СФОРМИРОВАНА!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
             End Try
 
         Catch ex As Exception
