@@ -49,7 +49,7 @@ Partial Public Class Form2
                             ' GetObject reuses an Excel instance that is already running. Only
                             ' when that fails is a new one created, and ret = 1 records that this
                             ' method started it.
-                            xlApp = GetObject("Excel.Application")
+                            xlApp = GetObject(, "Excel.Application")
                         Catch ex As Exception
                             xlApp = CreateObject("Excel.Application")
                             ret = 1
@@ -62,7 +62,7 @@ Partial Public Class Form2
                         If IO.File.Exists(Application.StartupPath & "\Файлы\Спецификация.xlsx") Then
 
                             Try
-                                xlApp = GetObject("Excel.Application")
+                                xlApp = GetObject(, "Excel.Application")
                             Catch ex As Exception
                                 xlApp = CreateObject("Excel.Application")
                                 ret = 1
@@ -116,8 +116,8 @@ Partial Public Class Form2
                         End Try
 
 
-                        ' Any failure inside this loop silently stops the filling. The workbook is
-                        ' still saved below with only the rows written so far.
+                        ' Any failure inside this loop stops the filling and is passed on, so a
+                        ' partly filled workbook is not saved.
                         Try
                             ' Grid row j goes to sheet row j + 3, so rows 1 and 2 of the template
                             ' stay as the header. The columns are not in grid order: grid column 9
@@ -146,6 +146,7 @@ Partial Public Class Form2
                                 End If
                             Next
                         Catch ex As Exception
+                            Throw
 
                         End Try
 
@@ -175,7 +176,16 @@ Partial Public Class Form2
                         End If
                     End If
                 Catch ex As Exception
+                    MsgBox("Программа не может СФОРМИРОВАТЬ спецификацию!!!" & vbCrLf & ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Ошибка")
+                    Try
+                        xlWB.Close(False)
+                        xlApp.Visible = True
+                        If ret = 1 Then
+                            xlApp.Quit()
+                        End If
+                    Catch ex2 As Exception
 
+                    End Try
                 End Try
 
             End If
@@ -185,7 +195,7 @@ Partial Public Class Form2
                 Try
                     If IO.File.Exists(put & "Спецификация.xlsx") Then
                         Try
-                            xlApp = GetObject("Excel.Application")
+                            xlApp = GetObject(, "Excel.Application")
                         Catch ex As Exception
                             xlApp = CreateObject("Excel.Application")
                             ret = 1
@@ -196,7 +206,7 @@ Partial Public Class Form2
                         If IO.File.Exists(Application.StartupPath & "\Файлы\Спецификация.xlsx") Then
 
                             Try
-                                xlApp = GetObject("Excel.Application")
+                                xlApp = GetObject(, "Excel.Application")
                             Catch ex As Exception
                                 xlApp = CreateObject("Excel.Application")
                                 ret = 1
@@ -254,6 +264,7 @@ Partial Public Class Form2
 
                             Next
                         Catch ex As Exception
+                            Throw
 
                         End Try
 
@@ -278,7 +289,16 @@ Partial Public Class Form2
 
                     End If
                 Catch ex As Exception
+                    MsgBox("Программа не может СФОРМИРОВАТЬ спецификацию!!!" & vbCrLf & ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Ошибка")
+                    Try
+                        xlWB.Close(False)
+                        xlApp.Visible = True
+                        If ret = 1 Then
+                            xlApp.Quit()
+                        End If
+                    Catch ex2 As Exception
 
+                    End Try
                 End Try
 
             End If
@@ -288,7 +308,7 @@ Partial Public Class Form2
                 Try
                     If IO.File.Exists(put & "Спецификация.xlsx") Then
                         Try
-                            xlApp = GetObject("Excel.Application")
+                            xlApp = GetObject(, "Excel.Application")
                         Catch ex As Exception
                             xlApp = CreateObject("Excel.Application")
                             ret = 1
@@ -299,7 +319,7 @@ Partial Public Class Form2
                         If IO.File.Exists(Application.StartupPath & "\Файлы\Спецификация.xlsx") Then
 
                             Try
-                                xlApp = GetObject("Excel.Application")
+                                xlApp = GetObject(, "Excel.Application")
                             Catch ex As Exception
                                 xlApp = CreateObject("Excel.Application")
                                 ret = 1
@@ -350,6 +370,7 @@ Partial Public Class Form2
 
                             Next
                         Catch ex As Exception
+                            Throw
 
                         End Try
 
@@ -368,6 +389,7 @@ Partial Public Class Form2
 
                             Next
                         Catch ex As Exception
+                            Throw
 
                         End Try
 
@@ -393,7 +415,16 @@ Partial Public Class Form2
                         End If
                     End If
                 Catch ex As Exception
+                    MsgBox("Программа не может СФОРМИРОВАТЬ спецификацию!!!" & vbCrLf & ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Ошибка")
+                    Try
+                        xlWB.Close(False)
+                        xlApp.Visible = True
+                        If ret = 1 Then
+                            xlApp.Quit()
+                        End If
+                    Catch ex2 As Exception
 
+                    End Try
                 End Try
 
             End If
