@@ -35,7 +35,7 @@ Partial Public Class Form2
                                 ' Stripping and re-adding ".dwg" tests the same file whether or
                                 ' not the user typed the extension: "A" and "A.dwg" both check
                                 ' "A.dwg".
-                                If System.IO.File.Exists(SaveFileDialog1.FileName.Replace(".dwg", "") + ".dwg") Then
+                                If System.IO.File.Exists(Microsoft.VisualBasic.Strings.Replace(SaveFileDialog1.FileName, ".dwg", "", , , CompareMethod.Text) + ".dwg") Then
                                     MsgBox("Файл с таким именем уже существует!!!", vbCritical + vbSystemModal, "Ошибка")
                                 Else
                                     Try
@@ -245,6 +245,8 @@ Partial Public Class Form2
                                         Catch ex2 As Exception
                                         End Try
                                     Catch ex3 As Exception
+                                        MsgBox("Не удалось заполнить таблицу!!! " & ex3.Message, vbCritical + vbSystemModal, "Ошибка")
+                                        GoTo Lab
                                     End Try
 
                                     Try
@@ -270,6 +272,7 @@ Partial Public Class Form2
                             End If
 
                         Catch ex As Exception
+                            MsgBox("Не удалось сформировать спецификацию!!! " & ex.Message, vbCritical + vbSystemModal, "Ошибка")
                         End Try
 
                     End If
@@ -297,7 +300,7 @@ Partial Public Class Form2
                             SaveFileDialog1.FileName = "Спецификация"
                             SaveFileDialog1.Filter = "(*.dwg)|*.dwg|All files (*.*)|*.*"
                             If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
-                                If System.IO.File.Exists(SaveFileDialog1.FileName.Replace(".dwg", "") + ".dwg") Then
+                                If System.IO.File.Exists(Microsoft.VisualBasic.Strings.Replace(SaveFileDialog1.FileName, ".dwg", "", , , CompareMethod.Text) + ".dwg") Then
                                     MsgBox("Файл с таким именем уже существует!!!", vbCritical + vbSystemModal, "Ошибка")
                                 Else
                                     Try
@@ -441,6 +444,8 @@ Partial Public Class Form2
                                         Catch ex2 As Exception
                                         End Try
                                     Catch ex3 As Exception
+                                        MsgBox("Не удалось заполнить таблицу!!! " & ex3.Message, vbCritical + vbSystemModal, "Ошибка")
+                                        GoTo Lab
                                     End Try
 
                                     Try
@@ -459,6 +464,7 @@ Partial Public Class Form2
                             End If
 
                         Catch ex As Exception
+                            MsgBox("Не удалось сформировать спецификацию!!! " & ex.Message, vbCritical + vbSystemModal, "Ошибка")
                         End Try
 
                     End If
