@@ -94,7 +94,7 @@ Partial Public Class Form2
                                             ' Later rows copy row 0, so each conductor row starts
                                             ' with the same cable list.
                                             If k <> 0 Then Провод1.DataGridView2.Rows.AddCopy(0)
-                                            If c1(k).Substring(0, 1) = " " Then 'если начинается с пробела
+                                            If c1(k).StartsWith(" ") Then 'если начинается с пробела
                                                 sopro = Провод1.DataGridView2.Item(0, k)
                                                 If sopro.Items.Contains(c1(k).Remove(0, 1)) Then
                                                     Провод1.DataGridView2.Item(0, k).Value = c1(k).Remove(0, 1)
@@ -132,7 +132,7 @@ Partial Public Class Form2
                                     Провод1.DataGridView2.Columns(1).Visible = True
                                     If c1.Length >= 1 Then 'если участок в проводниках не пустой
                                         For k = 0 To c1.Length - 1
-                                            If c1(k).Substring(0, 1) = " " Then 'если начинается с пробела
+                                            If c1(k).StartsWith(" ") Then 'если начинается с пробела
                                                 Провод1.DataGridView2.Rows.Add(c1(k).Remove(0, 1))
                                                 Dim sopro As DataGridViewComboBoxCell = Провод1.DataGridView2.Item(0, k)
                                                 sopro.Items.Add(c1(k).Remove(0, 1))
@@ -221,7 +221,10 @@ Partial Public Class Form2
                     Catch ex As Exception
                     End Try
                 Next
-                Провод1.DataGridView2.Item(0, 0).Value = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(4).Value.ToString
+                Dim provText As String = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(4).Value.ToString
+                Dim sopAll As DataGridViewComboBoxCell = Провод1.DataGridView2.Item(0, 0)
+                If Not sopAll.Items.Contains(provText) Then sopAll.Items.Add(provText)
+                Провод1.DataGridView2.Item(0, 0).Value = provText
             Catch ex As Exception
             End Try
         End If
