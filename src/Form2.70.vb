@@ -62,12 +62,13 @@ Partial Public Class Form2
                     ' Only the background of column 1 decides whether a row is a group marker.
                     If DataGridView13(1, s).Style.BackColor = Color.Yellow Then
                         n = s + 1
+                        n0 = 0
                         For s0 = n To DataGridView13.RowCount - 1
                             If DataGridView13(1, s0).Style.BackColor = Color.Yellow Or DataGridView13(1, s0).Style.BackColor = Color.FromArgb(255, 192, 192) Or s0 = DataGridView13.RowCount - 1 Then
                                 n0 = s0 - n
                                 ' The last row belongs to the group when no marker closes it. With
                                 ' 8 rows, n = 6 and no marker gives n0 = 7 - 6 + 1 = 2.
-                                If s0 = DataGridView13.RowCount - 1 Then n0 = n0 + 1
+                                If s0 = DataGridView13.RowCount - 1 And DataGridView13(1, s0).Style.BackColor <> Color.Yellow And DataGridView13(1, s0).Style.BackColor <> Color.FromArgb(255, 192, 192) Then n0 = n0 + 1
                                 Exit For
                             End If
                         Next
@@ -149,10 +150,11 @@ Partial Public Class Form2
                 For s = 0 To DataGridView130.RowCount - 1
                     If DataGridView130(1, s).Style.BackColor = Color.Yellow Then
                         n = s + 1
+                        n0 = 0
                         For s0 = n To DataGridView130.RowCount - 1
                             If DataGridView130(1, s0).Style.BackColor = Color.Yellow Or DataGridView130(1, s0).Style.BackColor = Color.FromArgb(255, 192, 192) Or s0 = DataGridView130.RowCount - 1 Then
                                 n0 = s0 - n
-                                If s0 = DataGridView130.RowCount - 1 Then n0 = n0 + 1
+                                If s0 = DataGridView130.RowCount - 1 And DataGridView130(1, s0).Style.BackColor <> Color.Yellow And DataGridView130(1, s0).Style.BackColor <> Color.FromArgb(255, 192, 192) Then n0 = n0 + 1
                                 Exit For
                             End If
                         Next
