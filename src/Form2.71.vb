@@ -6,17 +6,6 @@ Partial Public Class Form2
             ' j numbers the top-level items across all lists. The cable block is always item 1, so
             ' its lines are 1.1, 1.2 and so on, and later lists continue from 2.
             Dim j As Integer = 1
-            Try
-                ' Output is cleared and hidden before the checks below. A missing calculation or a
-                ' declined prompt therefore leaves the previous bill erased and its buttons
-                ' hidden.
-                DataGridView33.Rows.Clear()
-                DataGridView33.Visible = False
-                ToolStripButton49.Visible = False
-                ToolStripSeparator30.Visible = False
-                ToolStripButton50.Visible = False
-            Catch ex As Exception
-            End Try
 
 
             ' Only the calculation result in DataGridView100 is checked. The cable list read from
@@ -24,6 +13,10 @@ Partial Public Class Form2
             ' alone.
             If DataGridView100.RowCount = 0 Then
                 MsgBox("Выполните расчет!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                Exit Sub
+            End If
+            If Not IsNumeric(TextBox19.Text) Then
+                MsgBox("Неверное значение запаса!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 Exit Sub
             End If
 
@@ -47,6 +40,17 @@ Partial Public Class Form2
             ElseIf Response = vbIgnore Then    ' User chose Ignore.
                 Exit Sub
             End If
+
+            Try
+                ' Output is cleared and hidden only after the checks and the prompt above, so a
+                ' missing calculation or a declined prompt keeps the previous bill.
+                DataGridView33.Rows.Clear()
+                DataGridView33.Visible = False
+                ToolStripButton49.Visible = False
+                ToolStripSeparator30.Visible = False
+                ToolStripButton50.Visible = False
+            Catch ex As Exception
+            End Try
 
 
             'Кабель
@@ -79,8 +83,9 @@ Partial Public Class Form2
                                 ' A cable row matches a base row when base columns 1 and 2, joined
                                 ' by a space, equal its name and base column 7 equals its column
                                 ' 4. Only the first matching base row is used, because of the Exit
-                                ' For below.
-                                If Первоначальная_База.DataGridView5.Item(1, i2).Value.ToString + " " + Первоначальная_База.DataGridView5.Item(2, i2).Value.ToString = DataGridView101.Item(1, i).Value And Первоначальная_База.DataGridView5.Item(7, i2).Value.ToString = DataGridView101.Item(4, i).Value Then
+                                ' For below. A Nothing cell in those base columns reads as an empty
+                                ' string.
+                                If Convert.ToString(Первоначальная_База.DataGridView5.Item(1, i2).Value) + " " + Convert.ToString(Первоначальная_База.DataGridView5.Item(2, i2).Value) = DataGridView101.Item(1, i).Value And Convert.ToString(Первоначальная_База.DataGridView5.Item(7, i2).Value) = DataGridView101.Item(4, i).Value Then
                                     ' The header row added above makes sure this table is never
                                     ' empty, so this scan runs at least once and its last-row
                                     ' branch can add a new line. The To bound is evaluated once,
@@ -91,8 +96,8 @@ Partial Public Class Form2
                                                 ' The margin is applied to each addition, and the
                                                 ' total is rounded to whole metres every time. With
                                                 ' 120 m and 80 m at 5 %, the cell holds 126 and then
-                                                ' 126 + 84 = 210. A non-numeric margin throws here,
-                                                ' and the existing amount is left unchanged.
+                                                ' 126 + 84 = 210. A non-numeric margin is rejected
+                                                ' before the bill is built.
                                                 DataGridView33.Item(2, i3).Value = Format(CDbl(DataGridView33.Item(2, i3).Value) + CDbl(DataGridView101.Item(2, i).Value) * (1 + TextBox19.Text / 100), "0")
                                             Catch ex As Exception
                                             End Try
@@ -106,8 +111,8 @@ Partial Public Class Form2
                                             Try
                                                 ' A new line holds the length times (1 + margin /
                                                 ' 100), rounded to a whole number. For example, 120
-                                                ' m at 5 % gives "126". If the margin is not a
-                                                ' number, the quantity cell stays empty.
+                                                ' m at 5 % gives "126". A non-numeric margin is
+                                                ' rejected before the bill is built.
                                                 DataGridView33.Item(2, DataGridView33.Rows.Count - 1).Value = Format(CDbl(DataGridView101.Item(2, i).Value) * (1 + TextBox19.Text / 100), "0")
                                             Catch ex As Exception
                                             End Try
@@ -121,6 +126,18 @@ Partial Public Class Form2
 
 
                                 ElseIf i2 = Первоначальная_База.DataGridView5.Rows.Count - 1 Then
+                                    ' A cable not in the base gets the same merging by name.
+                                    Dim i3 As Integer = 0
+                                    Do While i3 < DataGridView33.Rows.Count AndAlso DataGridView33.Item(1, i3).Value <> DataGridView101.Item(1, i).Value
+                                        i3 += 1
+                                    Loop
+                                    If i3 < DataGridView33.Rows.Count Then
+                                        Try
+                                            DataGridView33.Item(2, i3).Value = Format(CDbl(DataGridView33.Item(2, i3).Value) + CDbl(DataGridView101.Item(2, i).Value) * (1 + TextBox19.Text / 100), "0")
+                                        Catch ex As Exception
+                                        End Try
+                                        Exit For
+                                    End If
                                     DataGridView33.Rows.Add()
                                     DataGridView33.Item(1, DataGridView33.Rows.Count - 1).Style.BackColor = Color.White
 
@@ -187,8 +204,8 @@ Partial Public Class Form2
                                             ' decimal separator. A value that fails to parse in
                                             ' column 13 is caught only by the handler around the
                                             ' whole grouping block. The remaining lists are then
-                                            ' not built, but the partly filled table is still
-                                            ' shown.
+                                            ' not built, and an error is shown instead of the
+                                            ' table.
                                             DataGridView23.Item(2, i3).Value = CStr(CDbl(DataGridView23.Item(2, i3).Value) + CDbl(split1(i1 * 4 + 1)))
                                             finder1 = 1
                                             Exit For
@@ -671,10 +688,50 @@ Partial Public Class Form2
 
                             If DataGridView100.Item(1, i).Style.BackColor <> Color.Yellow And DataGridView100.Item(0, i).Value = True Then
 
-                                ' In the grouped mode, column 5 is always read as a single branch
-                                ' spec. A subscriber list is not expanded, and meter installations
-                                ' are not counted.
-                                If DataGridView100.Item(5, i).Value <> "" And DataGridView100.Item(5, i).Value <> "0" Then
+                                ' A subscriber list in column 5 is expanded as in the ungrouped
+                                ' mode. Otherwise column 5 holds a single branch spec.
+                                If Convert.ToString(DataGridView100.Item(5, i).Value).StartsWith("Абоненты]*") = True Then
+                                    Dim split4() As String = DataGridView100.Item(5, i).Value.ToString.Split(CChar("^"))
+                                    For i4 = 0 To split4.Length - 1
+                                        If i4 = 0 Then
+                                            Continue For
+                                        End If
+                                        Dim split5 As String() = split4(i4).Split(CChar("#"))
+                                        Dim ot_part1 As String = ""
+                                        Try
+                                            Dim podsplit4() As String = split5(6).Split(CChar("*"))
+                                            If podsplit4(0) = "1ф" Then
+                                                ot_part1 = "Абонентское ответвление (1-фазное)"
+                                            End If
+                                            If podsplit4(0) = "3ф" Then
+                                                ot_part1 = "Абонентское ответвление (3-фазное)"
+                                            End If
+                                            If podsplit4(0) = "3м" Then
+                                                ot_part1 = "Магистральное ответвление"
+                                            End If
+                                            Try
+                                                Dim otpodsplit() As String = podsplit4(1).Split(CChar(";"))
+                                                ot_part1 = ot_part1 + " - линия №" + otpodsplit(1)
+                                            Catch ex As Exception
+                                            End Try
+                                            Dim finder1 As Integer = 0
+                                            For i3 = 0 To DataGridView23.RowCount - 1
+                                                If DataGridView23.Item(1, i3).Value = ot_part1 Then
+                                                    DataGridView23.Item(2, i3).Value = CStr(CDbl(DataGridView23.Item(2, i3).Value) + 1)
+                                                    finder1 = 1
+                                                    Exit For
+                                                End If
+                                            Next
+                                            If finder1 = 0 Then
+                                                DataGridView23.Rows.Add()
+                                                DataGridView23.Item(1, DataGridView23.RowCount - 1).Value = ot_part1
+                                                DataGridView23.Item(2, DataGridView23.RowCount - 1).Value = "1"
+                                                DataGridView23.Item(3, DataGridView23.RowCount - 1).Value = "компл."
+                                            End If
+                                        Catch ex As Exception
+                                        End Try
+                                    Next
+                                ElseIf DataGridView100.Item(5, i).Value <> "" And DataGridView100.Item(5, i).Value <> "0" Then
                                     Dim ot_part1 As String = ""
                                     Dim podsplit4() As String = DataGridView100.Item(5, i).Value.ToString.Split(CChar("*"))
                                     If podsplit4(0) = "1ф" Then
@@ -786,6 +843,28 @@ Partial Public Class Form2
 
                                 End If
 
+                                If Convert.ToString(DataGridView100.Item(5, i).Value).StartsWith("Абоненты]*") = True Then
+                                    Dim split4() As String = DataGridView100.Item(5, i).Value.ToString.Split(CChar("^"))
+                                    Dim split5 As String() = split4(0).Split(CChar("*"))
+                                    If split5(3) <> "" Then
+                                        Dim ot_part1 = "Установка узла учёта"
+                                        Dim finder1 As Integer = 0
+                                        For i3 = 0 To DataGridView23.RowCount - 1
+                                            If DataGridView23.Item(1, i3).Value = ot_part1 Then
+                                                DataGridView23.Item(2, i3).Value = CStr(CDbl(DataGridView23.Item(2, i3).Value) + 1)
+                                                finder1 = 1
+                                                Exit For
+                                            End If
+                                        Next
+                                        If finder1 = 0 Then
+                                            DataGridView23.Rows.Add()
+                                            DataGridView23.Item(1, DataGridView23.RowCount - 1).Value = ot_part1
+                                            DataGridView23.Item(2, DataGridView23.RowCount - 1).Value = "1"
+                                            DataGridView23.Item(3, DataGridView23.RowCount - 1).Value = "компл."
+                                        End If
+                                    End If
+                                End If
+
                             End If
 
                         Next
@@ -823,6 +902,9 @@ Partial Public Class Form2
 
 
             Catch ex As Exception
+                DataGridView23.Rows.Clear()
+                MsgBox("Не удалось сформировать ведомость объёмов работ!!! " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                Exit Sub
             End Try
 
             ' The scratch table is emptied so that no intermediate totals are left in it.
