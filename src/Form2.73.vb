@@ -22,6 +22,7 @@ Partial Public Class Form2
                 For i = 0 To DataGridView33.RowCount - 1
                     If DataGridView33.Item(1, i).Style.BackColor = Color.FromArgb(255, 192, 192) Then
                         NG = i + 1
+                        ng1 = DataGridView33.RowCount - NG
                         For i1 = NG To DataGridView33.RowCount - 1
                             If DataGridView33.Item(1, i1).Style.BackColor = Color.FromArgb(255, 192, 192) Then
                                 ' ng1 counts the rows between two headers. Example: headers at
@@ -58,7 +59,7 @@ Partial Public Class Form2
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Сообщение")
         End Try
 
 
@@ -106,8 +107,8 @@ Partial Public Class Form2
             Dim otdel As Integer = 0
             For i = 0 To DataGridView33.RowCount - 1
                 If DataGridView33.Item(0, i).Style.BackColor = Color.FromArgb(255, 192, 192) Then
-                    ' The first header reached while x1 is past 1 makes ProdID jump to x1, and
-                    ' otdel stops this happening again. Example: two subsections before any header
+                    ' If x1 is past 1 at the first header, ProdID jumps to x1, and otdel stops
+                    ' any later header doing so. Example: two subsections before any header
                     ' get 1 and 2, so that header gets 3.
                     If Not (x1 = 1) And otdel = 0 Then
                         ProdID = x1
@@ -115,6 +116,7 @@ Partial Public Class Form2
                     End If
                     DataGridView33.Item(0, i).Value = CStr(ProdID)
                     ProdID = ProdID + 1
+                    otdel = 1
                     ' A new header restarts the subsection and item counts.
                     x1 = 1
                     ProdID1 = 1
