@@ -45,6 +45,7 @@ Partial Public Class Form2
                             doc = app_Word.Documents.Open(Application.StartupPath & "\Файлы\Ведомость объемов работ ВЛ.docx")
                         Else
                             MsgBox("ШАБЛОН отсутствуют!!!", vbCritical + vbSystemModal, "Ошибка")
+                            If flag_Word = 1 Then app_Word.Quit()
                             GoTo 1
                         End If
                     End If
@@ -200,7 +201,15 @@ Partial Public Class Form2
 
                 End If
             Catch ex As Exception
-
+                MsgBox("Ошибка при формировании ведомости: " & ex.Message, vbCritical + vbSystemModal, "Ошибка")
+                Try
+                    app_Word.Visible = True
+                    If flag_Word = 1 Then
+                        doc.Close(0)
+                        app_Word.Quit()
+                    End If
+                Catch
+                End Try
             End Try
 
         Catch ex As Exception
