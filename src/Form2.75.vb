@@ -131,6 +131,22 @@ Partial Public Class Form2
                             End If
                         End If
                     Catch ex As Exception
+                        Try
+                            doc.Close(SaveChanges:=word.WdSaveOptions.wdDoNotSaveChanges)
+                        Catch
+                        End Try
+                        Try
+                            app.Visible = True
+                            If NewApp = 1 Then
+                                app.Quit()
+                            End If
+                        Catch
+                        End Try
+                        Try
+                            thread1.Abort()
+                        Catch
+                        End Try
+                        MsgBox("Программа не может СОХРАНИТЬ PDF!!!", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                     End Try
                 End If
             End If
