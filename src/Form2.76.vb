@@ -6,8 +6,8 @@ Partial Public Class Form2
     Private Sub TrackBar1_Scroll(sender As Object, e As EventArgs) Handles TrackBar1.Scroll
         PODVEC = 1
 
-        ' Saved so both coordinates get their old text back after the redraw, even when the shift
-        ' or redraw throws, since both Try blocks swallow errors.
+        ' Saved so both coordinates get their old text back, even when the shift or redraw throws;
+        ' a failed shift skips the redraw.
         Dim SmotxBUF As String = TextBox20.Text
         Dim SmotyBUF As String = TextBox28.Text
 
@@ -46,7 +46,10 @@ Partial Public Class Form2
                 End If
             End If
         Catch ex As Exception
-
+            TextBox20.Text = SmotxBUF
+            TextBox28.Text = SmotyBUF
+            PODVEC = 0
+            Exit Sub
         End Try
 
         Try
