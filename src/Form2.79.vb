@@ -1520,7 +1520,7 @@ Partial Public Class Form2
                             DataGridView12(5, 4).Value = Format(hprov - fobsh0 - Ggo / (2 * Ggtv2) * gabopor * (Gtemp - gabopor), "0.00")
 
                             DataGridView12(0, 5).Value = "Ветер (без гололёда)"
-                            DataGridView12(1, 5).Value = CStr(Gt1t)
+                            DataGridView12(1, 5).Value = CStr(Gv02t)
                             DataGridView12(2, 5).Value = Format(Ggtg2, "0.00")
                             DataGridView12(3, 5).Value = Format(L1 * d, "0.00")
 
@@ -1827,7 +1827,7 @@ Partial Public Class Form2
                             DataGridView12(5, 4).Value = Format(hprov - fobsh0 - Ggo / (2 * Ggtv2) * gabopor * (Gtemp - gabopor), "0.00")
 
                             DataGridView12(0, 5).Value = "Ветер (без гололёда)"
-                            DataGridView12(1, 5).Value = CStr(Gt1t)
+                            DataGridView12(1, 5).Value = CStr(Gv02t)
                             DataGridView12(2, 5).Value = Format(Ggtg2, "0.00")
                             DataGridView12(3, 5).Value = Format(L1 * d, "0.00")
 
@@ -2104,7 +2104,7 @@ Partial Public Class Form2
                             DataGridView12(5, 4).Value = Format(hprov - fobsh0 - Ggo / (2 * Ggtv2) * (otl - gabopor) * (Gtemp - (otl - gabopor)), "0.00")
 
                             DataGridView12(0, 5).Value = "Ветер (без гололёда)"
-                            DataGridView12(1, 5).Value = CStr(Gt1t)
+                            DataGridView12(1, 5).Value = CStr(Gv02t)
                             DataGridView12(2, 5).Value = Format(Ggtg2, "0.00")
                             DataGridView12(3, 5).Value = Format(L1 * d, "0.00")
 
@@ -2152,9 +2152,9 @@ Partial Public Class Form2
 
                             Dim cwidth As DataGridViewColumn
                             Dim Gtr2 As Double = 0
-                            ' This branch starts the installation table at Gt1 instead of tnaib.
-                            ' The 10-degree columns are those strictly between Gt1 and Gt0.
-                            Ggtt = Gt1
+                            ' This branch starts the installation table at tnaib.
+                            ' The 10-degree columns are those strictly between tnaib and Gt0.
+                            Ggtt = tnaib
 
 
                             ema = 0.01
@@ -2205,7 +2205,7 @@ Partial Public Class Form2
                             DataGridView15(DataGridView15.Columns.Count - 1, 4).Value = Format(hprov - fobsh0 - gV / (2 * Gtr2) * (otl - gabopor) * (Gtemp - (otl - gabopor)), "0.00")
                             DataGridView15(DataGridView15.Columns.Count - 1, 5).Value = Format(gabopor, "0.00")
                             For q = -100 To 100 Step 10
-                                If q > Gt1 And q < Gt0 Then
+                                If q > tnaib And q < Gt0 Then
                                     Ggtt = q
                                     DataGridView15.Columns.Add(Ggtt, Ggtt)
                                     cwidth = DataGridView15.Columns.Item(DataGridView15.Columns.Count - 1)
@@ -2248,7 +2248,7 @@ Partial Public Class Form2
                             yyy = Gp1
 
                             Try
-                                uuuu = -(n10 - n1 * n1 * rez0 * rez0 * ggz1 / (24 * n10 * n10) - ggz2 * ggz1 * (Ggtt - Gt00))
+                                uuuu = -(n10 - Gv020 * Gv020 * rez0 * rez0 * ggz1 / (24 * n10 * n10) - ggz2 * ggz1 * (Ggtt - Gt00))
                                 uuuuu = -gV * gV * rez0 * rez0 * ggz1 / 24
 
                                 Do While Math.Abs(xxx) > ema
