@@ -443,10 +443,12 @@ Partial Public Class Form2
             If TextBox34.Text.Substring(0, 1) = "," Then
                 TextBox34.Text = "0" + TextBox34.Text
             End If
-            ' Adding the zero shifts the text, so the caret is put at the end instead of at its
-            ' old position.
-            TextBox34.SelectionStart = TextBox34.TextLength
-            TextBox34.Focus()
+            ' Adding the zero shifts the text, so while the box has focus the caret is put at the
+            ' end instead of at its old position.
+            If TextBox34.Focused Then
+                TextBox34.SelectionStart = TextBox34.TextLength
+                TextBox34.Focus()
+            End If
         Catch ex As Exception
         End Try
     End Sub
