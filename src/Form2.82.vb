@@ -53,15 +53,17 @@ Partial Public Class Form2
                 If Strela <> "1000000" Then
                     ' With a numeric operand, + converts the box text to Double and adds rather
                     ' than concatenating. For example, "10" with a Strela of "500" gives 10 + 0.5
-                    ' = 10.5. An empty or non-numeric box throws here, and the adjustment is
-                    ' dropped.
+                    ' = 10.5. An empty or non-numeric box throws here, and nothing is drawn.
                     TextBox20.Text = TextBox20.Text + Strela / 1000
                     TextBox28.Text = TextBox28.Text + Strela / 1000
                 End If
             End If
 
         Catch ex As Exception
-
+            TextBox20.Text = edt0
+            TextBox28.Text = edt1
+            PODVEC = 0
+            Exit Sub
         End Try
 
         Try
@@ -353,11 +355,11 @@ Partial Public Class Form2
                     DataGridView14.Item(1, 5).Value = "1"
 
                     DataGridView14.Item(0, 6).Value = "Коэффициент надежности по гололедной нагрузке"
-                    If TextBox6.Text <> "" Then
+                    Dim pik As Double
+                    If TextBox6.Text <> "" AndAlso Double.TryParse(TextBox6.Text.Replace(".", ","), pik) Then
                         ' Either '.' or ',' may be typed, and the replace leaves a comma, which
-                        ' CDbl reads as the decimal separator under a comma-decimal culture. For
+                        ' Double.TryParse reads as the decimal separator under a comma-decimal culture. For
                         ' example, "20.5" becomes 20,5, which is above 15 and gives "1,6".
-                        Dim pik As Double = CDbl(TextBox6.Text.Replace(".", ","))
                         If pik > 15 Then
                             DataGridView14.Item(1, 6).Value = "1,6"
                         Else
