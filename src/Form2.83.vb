@@ -152,14 +152,14 @@ Partial Public Class Form2
                             ' later index because of >=. An entry with a negative field 0 is never
                             ' picked. Used indices are kept as text in STROKI_SIGMA and checked
                             ' with Contains.
-                            If Povtor1(0) >= VRUCHNU And (Not STROKI_SIGMA.Contains(v) Or STROKI_SIGMA = "") And Povtor1(14) <> "1" Then
+                            If Povtor1(0) >= VRUCHNU And (Not STROKI_SIGMA.Contains("|" & v & "|") Or STROKI_SIGMA = "") And Povtor1(14) <> "1" Then
                                 VRUCHNU = Povtor1(0)
                                 SIGMA_STRING = v
                                 TV_NUMBER_STRING = Povtor1
                             End If
                         End If
                     Next
-                    STROKI_SIGMA = STROKI_SIGMA + SIGMA_STRING
+                    STROKI_SIGMA = STROKI_SIGMA + "|" + SIGMA_STRING + "|"
 
 
                 Else
@@ -170,7 +170,7 @@ Partial Public Class Form2
                 ' The 1000000 start means only values below one million can be chosen. SIGMA =
                 ' 10000 marks that no DataGridView51 row was chosen.
                 MIN_SIGMA = 1000000
-                MIN_SIGMA_INDEX = 0
+                MIN_SIGMA_INDEX = -1
                 SIGMA = 10000
                 If TV_NUMBER_STRING(14) = "1" Then
                     ' With exactly three rows on each side, every DataGridView50 row becomes span
@@ -222,7 +222,7 @@ Partial Public Class Form2
 
                     If SIGMA <> 10000 Then
                         DataGridView51.Item(0, SIGMA).Value = CStr(SIGMA_STRING + 1)
-                    Else
+                    ElseIf MIN_SIGMA_INDEX >= 0 Then
                         DataGridView50.Item(3, MIN_SIGMA_INDEX).Value = CStr(SIGMA_STRING + 1)
                     End If
                 End If
@@ -254,7 +254,16 @@ Partial Public Class Form2
 
 
         Catch ex As Exception
+            Try
+                For i As Integer = 0 To DataGridView50.RowCount - 1
+                    DataGridView50.Item(3, i).Value = ""
+                Next
+                For i As Integer = 0 To DataGridView51.RowCount - 1
+                    DataGridView51.Item(0, i).Value = ""
+                Next
+            Catch ex2 As Exception
 
+            End Try
         End Try
 
         '*****************************************************
