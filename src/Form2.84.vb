@@ -200,8 +200,9 @@ lgg:
             Try
                 ' rr here is the class field set by the last click in DataGridView8, not the loop
                 ' variable of the same name above, so the row cleared in DataGridView17 is the row
-                ' last clicked in DataGridView8. If rr is not a valid row there, this line throws
-                ' and the whole block, including the OPRGabar call, is skipped.
+                ' last clicked in DataGridView8. If rr is not a valid row there, no row is cleared
+                ' and the OPRGabar call below still runs.
+                If rr >= 0 AndAlso rr < DataGridView17.Rows.Count Then
                 DataGridView17.Item(1, rr).Value = ""
                 DataGridView17.Item(2, rr).Value = ""
                 DataGridView17.Item(3, rr).Value = ""
@@ -211,6 +212,7 @@ lgg:
                 DataGridView17.Item(7, rr).Value = ""
                 DataGridView17.Item(8, rr).Value = ""
                 DataGridView17.Item(9, rr).Value = ""
+                End If
                 Try
                     ' Clearances are recalculated only when both TextBox48 and TextBox52 hold a
                     ' non-zero value. Otherwise the result is forced to "0".
