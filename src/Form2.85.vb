@@ -228,7 +228,7 @@ Partial Public Class Form2
                                 ' Circuits are taken in descending order of field 0; ties go to
                                 ' the later row because of >=. Each picked index is added to
                                 ' MassAn so it is not picked again.
-                                If NUNU(0) >= MaxNN And (MassAn.Contains(i) = False Or MassAn = "") And NUNU(14) <> "1" Then
+                                If NUNU(0) >= MaxNN And (MassAn.Contains("|" & i & "|") = False Or MassAn = "") And NUNU(14) <> "1" Then
                                     MaxNN = NUNU(0)
                                     RefNN = i
                                     STROKA = NUNU
@@ -236,13 +236,13 @@ Partial Public Class Form2
                             End If
                         Next
 
-                        MassAn = MassAn & RefNN
+                        MassAn = MassAn & "|" & RefNN & "|"
                     Else
                         RefNN = ii
                     End If
 
                     Dim MinP As Double = 1000000
-                    Dim MinNomP As Integer = 0
+                    Dim MinNomP As Integer = -1
 
                     Dim MaxNomP As Integer = 10000
 
@@ -303,7 +303,7 @@ Partial Public Class Form2
                         ' 10000, the circuit goes to the DataGridView50 row instead.
                         If MaxNomP <> 10000 Then
                             DataGridView51.Item(0, MaxNomP).Value = CStr(RefNN + 1)
-                        Else
+                        ElseIf MinNomP <> -1 Then
                             DataGridView50.Item(3, MinNomP).Value = CStr(RefNN + 1)
                         End If
 
