@@ -167,11 +167,11 @@ Partial Public Class Form2
                                                 End If
                                             Next
                                             If udl <> "" Then
-                                                ' Rewrites field 10 of the first RowCount - 1
-                                                ' entries, one per wire that will remain. An entry
+                                                ' Rewrites field 10 of every entry up to the last
+                                                ' grid row, the removed one included. An entry
                                                 ' with fewer than 16 fields raises, the exception is
                                                 ' swallowed and that entry keeps its old value.
-                                                For j = 0 To DataGridView8.RowCount - 2
+                                                For j = 0 To DataGridView8.RowCount - 1
                                                     Try
                                                         Dim KABELL2() As String = MASPROVOD(j).Split("^")
 
@@ -276,8 +276,10 @@ Partial Public Class Form2
                     End If
                 Catch ex As Exception
                 End Try
-                DataGridView8.Rows.RemoveAt(DataGridView8.CurrentRow.Index)
-                DataGridView17.Rows.RemoveAt(DataGridView8.CurrentRow.Index)
+                Dim udal As Integer = DataGridView8.CurrentRow.Index
+                DataGridView8.Rows.RemoveAt(udal)
+                DataGridView17.Rows.RemoveAt(udal)
+                If rr > udal Then rr -= 1
                 DataGridView8.Columns(0).HeaderText = "Провод TELREVAN (" & DataGridView8.Rows.Count & " шт.)"
                 Try
                     ' Column 3 is renumbered 1..N after removal so the numbers stay contiguous.
@@ -391,6 +393,7 @@ Partial Public Class Form2
 
                 Dim MAX_PRIUOR As String = ""
                 Dim MIN_LINE As Double = 0
+                If MASPROVOD(i) = "" Then Continue For
                 Dim DVA_STR() As String = MASPROVOD(i).Split("^")
 
                 ' Wires whose field 14 is "1" keep their own row index. The others are taken one
@@ -403,7 +406,7 @@ Partial Public Class Form2
                     For id = 0 To DataGridView8.RowCount - 1
                         If MASPROVOD(id) <> "" And MASPROVOD(id) <> Nothing Then
                             Dim DVA_STR22() As String = MASPROVOD(id).Split("^")
-                            If CDbl(DVA_STR22(0)) >= MIN_LINE And (KAKOI_PERV.Contains(id) = False Or KAKOI_PERV = "") And DVA_STR22(14) <> "1" Then
+                            If CDbl(DVA_STR22(0)) >= MIN_LINE And (KAKOI_PERV.Contains("|" & id & "|") = False Or KAKOI_PERV = "") And DVA_STR22(14) <> "1" Then
                                 MIN_LINE = CDbl(DVA_STR22(0))
                                 MAX_PRIUOR = id
                                 DVA_STR = DVA_STR22
@@ -411,7 +414,7 @@ Partial Public Class Form2
                         End If
                     Next
 
-                    KAKOI_PERV = KAKOI_PERV & MAX_PRIUOR
+                    KAKOI_PERV = KAKOI_PERV & "|" & MAX_PRIUOR & "|"
 
                 Else
                     MAX_PRIUOR = i
@@ -478,7 +481,7 @@ Partial Public Class Form2
 
                     If PLIO_MARSH <> 10000 Then
                         DataGridView51.Item(0, PLIO_MARSH).Value = CStr(CDbl(MAX_PRIUOR) + 1)
-                    Else
+                    ElseIf MIN_MARSH < 1000000 Then
                         DataGridView50.Item(3, MIN_MARSH_INDEX).Value = CStr(CDbl(MAX_PRIUOR) + 1)
                     End If
 

@@ -77,6 +77,41 @@ Public Class CalculationsTests
         End Using
     End Sub
 
+    ' The span editor's clearance to the ground under two wires: the sag shown is the one of the
+    ' wire with the smallest clearance (the first, 7 m up), not of the higher wire after it.
+    <Fact>
+    Public Sub SagShownIsTheLowestWires()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Using f As New TELREVAN.Form2()
+            f.TextBox32.Text = "50" : f.TextBox26.Text = "100" : f.TextBox27.Text = "101"
+            f.TextBox20.Text = "7" : f.TextBox28.Text = "7"
+            f.RadioButton4.Checked = True
+            f.DataGridView17.Rows.Clear()
+            f.DataGridView17.Rows.Add("СИП-2 3х35+1х54,6", "7", "7", "", "0,63", "0,2", "100")
+            f.DataGridView17.Rows.Add("СИП-4 4х16", "9", "9", "", "0,5", "0,2", "50")
+            f.ComboBox28.SelectedIndex = 0
+            Assert.Equal({"6,38", "1,13"}, {f.TextBox54.Text, f.TextBox154.Text})
+        End Using
+    End Sub
+
+    ' A wire removed from the list takes its row of the wires' table with it: the last of three
+    ' removed leaves the first two.
+    <Fact>
+    Public Sub RemovedWireTakesItsTableRow()
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.DataGridView8.RowCount = 3
+            f.DataGridView17.Rows.Clear()
+            For Each provod In {"А", "Б", "В"}
+                f.DataGridView17.Rows.Add(provod)
+            Next
+            f.DataGridView8.CurrentCell = f.DataGridView8(3, 2)
+            f.rr = 2
+            f.ToolStripMenuItem20.PerformClick()
+            Assert.Equal({"А", "Б"}, f.DataGridView17.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
+        End Using
+    End Sub
+
     ' A pole's specification shown from its row reads back as the grid's edits write it.
     <Fact>
     Public Sub PoleSpecificationShowsWhatItsEditsWrite()
