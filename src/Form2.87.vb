@@ -241,6 +241,7 @@ Partial Public Class Form2
                                         For ii = 0 To DataGridView8.RowCount - 1
                                             Dim TYAGPROVZNAC As String = ""
                                             Dim TYAGPROVZNA0 As Double = 0
+                                            If MASPROVOD(ii) = "" Then Continue For
                                             Dim MASS() As String = MASPROVOD(ii).Split(New Char() {"^"c})
 
                                             ' Wires whose field 14 isn't "1" are placed heaviest
@@ -252,21 +253,21 @@ Partial Public Class Form2
                                                 For i001 = 0 To DataGridView8.RowCount - 1
                                                     If MASPROVOD(i001) <> "" And MASPROVOD(i001) <> Nothing Then
                                                         Dim MASSS() As String = MASPROVOD(i001).Split(New Char() {"^"c})
-                                                        If MASSS(0) >= TYAGPROVZNA0 And (Not TYAGPROVZN.Contains(i001) Or TYAGPROVZN = "") And MASSS(14) <> "1" Then
+                                                        If MASSS(0) >= TYAGPROVZNA0 And (Not TYAGPROVZN.Contains("," & i001 & ",") Or TYAGPROVZN = "") And MASSS(14) <> "1" Then
                                                             TYAGPROVZNA0 = MASSS(0)
                                                             TYAGPROVZNAC = i001
                                                             MASS = MASSS
                                                         End If
                                                     End If
                                                 Next
-                                                TYAGPROVZN = TYAGPROVZN + TYAGPROVZNAC
+                                                TYAGPROVZN = TYAGPROVZN + "," + TYAGPROVZNAC + ","
                                             Else
                                                 TYAGPROVZNAC = ii
                                             End If
 
                                             'Или или
                                             Dim PODOR As Double = 1000000
-                                            Dim PODOR1 As Integer = 0 'DataGridView50
+                                            Dim PODOR1 As Integer = -1 'DataGridView50
                                             Dim PODOR2 As Integer = 10000 'DataGridView51
                                             ' A wire whose field 14 is "1" is placed as itself.
                                             ' With exactly three rows in each grid, every
@@ -323,7 +324,7 @@ Partial Public Class Form2
                                                 ' was picked.
                                                 If PODOR2 <> 10000 Then
                                                     DataGridView51.Item(0, PODOR2).Value = CStr(TYAGPROVZNAC + 1)
-                                                Else
+                                                ElseIf PODOR1 <> -1 Then
                                                     DataGridView50.Item(3, PODOR1).Value = CStr(TYAGPROVZNAC + 1)
                                                 End If
                                             End If
@@ -363,7 +364,7 @@ Partial Public Class Form2
                             ' Reached only when no base row matched, because a match exits the
                             ' loop first, and then shows the blank 12-row table. With an empty
                             ' base the loop doesn't run and DataGridView9 is left with no rows.
-                            If i = Первоначальная_База.DataGridView5.Rows.Count - 1 And (Первоначальная_База.DataGridView5.Item(1, i).Value.ToString + " " + Первоначальная_База.DataGridView5.Item(2, i).Value.ToString <> DataGridView8.Item(0, rr).Value) Then
+                            If i = Первоначальная_База.DataGridView5.Rows.Count - 1 AndAlso (Convert.ToString(Первоначальная_База.DataGridView5.Item(1, i).Value) + " " + Convert.ToString(Первоначальная_База.DataGridView5.Item(2, i).Value) <> DataGridView8.Item(0, rr).Value) Then
                                 DataGridView9.RowCount = 12
                                 DataGridView9.Item(0, 0).Value = "Масса, кг/км"
                                 DataGridView9.Item(1, 0).Value = ""
