@@ -277,6 +277,7 @@ Partial Public Class Form2
                                         ' number, "1" for index 0. Lines without the field-14 flag
                                         ' are taken heaviest first by field 0.
                                         For i = 0 To DataGridView8.RowCount - 1
+                                            If MASPROVOD(i) = "" Or MASPROVOD(i) = Nothing Then Continue For
                                             Dim number_opori As String = ""
                                             Dim max_mass As Double = 0
                                             Dim ma() As String = MASPROVOD(i).Split("^")
@@ -289,7 +290,7 @@ Partial Public Class Form2
                                                         ' Старое_наименование and excluded by a substring
                                                         ' test. Lines flagged in field 14 never compete
                                                         ' here.
-                                                        If (ma1(0) >= max_mass And (Not Старое_наименование.Contains(j2) Or Старое_наименование = "")) And ma1(14) <> "1" Then
+                                                        If (ma1(0) >= max_mass And (Not Старое_наименование.Contains("|" & j2 & "|") Or Старое_наименование = "")) And ma1(14) <> "1" Then
 
                                                             max_mass = ma1(0)
                                                             number_opori = j2
@@ -298,14 +299,14 @@ Partial Public Class Form2
                                                         End If
                                                     End If
                                                 Next
-                                                Старое_наименование = Старое_наименование & number_opori
+                                                Старое_наименование = Старое_наименование & "|" & number_opori & "|"
 
                                             Else
                                                 number_opori = i
 
                                             End If
                                             Dim max As Double = 1000000
-                                            Dim minW As Integer = 0
+                                            Dim minW As Integer = -1
                                             Dim minW1 As Integer = 10000
                                             If ma(14) = "1" Then
                                                 ' When field 14 is "1" and each grid has exactly
@@ -360,11 +361,11 @@ Partial Public Class Form2
 
                                                 Next
                                                 ' 10000 marks that DataGridView51 gave no candidate.
-                                                ' If neither grid had one, minW is still 0 and row 0
-                                                ' of DataGridView50 receives the number.
+                                                ' If neither grid had one, minW is still -1 and no
+                                                ' slot receives the number.
                                                 If minW1 <> 10000 Then
                                                     DataGridView51(0, minW1).Value = (CDbl(number_opori) + 1).ToString
-                                                Else
+                                                ElseIf minW <> -1 Then
                                                     DataGridView50(3, minW).Value = (CDbl(number_opori) + 1).ToString
                                                 End If
                                             End If
