@@ -47,7 +47,7 @@ Partial Public Class Form2
                             ' The dot becomes a comma because the implicit string-to-Double
                             ' conversion follows the current culture, which this code takes to use
                             ' a comma separator. So "0.85" reads as 0,85.
-                            If DataGridView1.Rows(i).Cells(2).Value.ToString.Replace(".", ",") > 1 Or DataGridView1.Rows(i).Cells(2).Value.ToString.Replace(".", ",") < 0 Then
+                            If Not IsNumeric(DataGridView1.Rows(i).Cells(2).Value.ToString.Replace(".", ",")) OrElse (DataGridView1.Rows(i).Cells(2).Value.ToString.Replace(".", ",") > 1 Or DataGridView1.Rows(i).Cells(2).Value.ToString.Replace(".", ",") < 0) Then
                                 MsgBox("Cosφ не соответствует нормативным значениям!!!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.SystemModal, "Ошибка")
                                 Exit Sub
                             End If
@@ -127,7 +127,7 @@ Partial Public Class Form2
                         ' Kt is the source impedance behind the starting short-circuit value, Un /
                         ' (√3·Ikz). Example: Un = 400 and cell 12 = "Iн=5" give Ikz = 5000 and Kt
                         ' = 400 / (1.732·5000) ≈ 0.0462.
-                        Kt = Un / (System.Math.Sqrt(3) * Ikz)
+                        If Ikz <> 0 Then Kt = Un / (System.Math.Sqrt(3) * Ikz) Else Kt = 0
                     Catch
                         Try
                             Dim messageBoxText = "Начальный Iкз=0, сопротивление системы принимаем =0 Ом, ПРОДОЛЖИТЬ???" 'текст в месседжбоксе
@@ -219,9 +219,9 @@ Partial Public Class Form2
                                                 ' own load only, not the running total. It turns red
                                                 ' when that current exceeds cell 7.
                                                 If DataGridView1.Rows(i).Cells(0).Value.ToString.Contains("-") And DataGridView1.Rows(i).Cells(18).Value = "Ответвительная линия" Then
-                                                    DataGridView1.Rows(i).Cells(11).Value = Format(((Iosv * 1000 * Math.Sqrt(3)) / (Un * (cosn))), "0.00").Replace(".", ",")
-                                                    If ((Iosv * 1000 * Math.Sqrt(3)) / (Un * (cosn))) > DataGridView1.Rows(i).Cells(7).Value.Replace(".", ",") Then DataGridView1.Rows(i).Cells(11).Style.BackColor = Color.Red
-                                                    Iky = ((Iosv * 1000 * Math.Sqrt(3)) / (Un * (cosn))) / Jek
+                                                    DataGridView1.Rows(i).Cells(11).Value = Format(((Iosv * 1000) / (Un * (cosn))), "0.00").Replace(".", ",")
+                                                    If ((Iosv * 1000) / (Un * (cosn))) > DataGridView1.Rows(i).Cells(7).Value.Replace(".", ",") Then DataGridView1.Rows(i).Cells(11).Style.BackColor = Color.Red
+                                                    Iky = ((Iosv * 1000) / (Un * (cosn))) / Jek
                                                 End If
                                             Catch
                                             End Try
@@ -895,16 +895,17 @@ Partial Public Class Form2
                             kk2 = 0
                             ko2 = 0
                             kn2 = 0
+                            FAZITNOST = 0
 
                             ' Same far-end-to-source walk as the single-feeder path, inside block
                             ' p. Coefficients from MASKO are not applied in this path.
                             For i = kol - 1 To 1 Step -1 'проходим по линиям
-                                If Not DataGridView1.Rows(i).Cells(18).Value = "Ответвительная линия" Then
-                                    DataGridView1.Rows(i).Cells(11).ToolTipText = "Iдоп должно быть > Iрасч"
-                                    DataGridView1.Rows(i).Cells(11).Style.BackColor = Color.White
-                                    DataGridView1.Rows(i).Cells(12).Style.BackColor = Color.White
-                                    DataGridView1.Rows(i).Cells(13).Style.BackColor = Color.White
-                                    DataGridView1.Rows(i).Cells(14).Style.BackColor = Color.White
+                                If Not DataGridView1.Rows(i + kol * (p - 1)).Cells(18).Value = "Ответвительная линия" Then
+                                    DataGridView1.Rows(i + kol * (p - 1)).Cells(11).ToolTipText = "Iдоп должно быть > Iрасч"
+                                    DataGridView1.Rows(i + kol * (p - 1)).Cells(11).Style.BackColor = Color.White
+                                    DataGridView1.Rows(i + kol * (p - 1)).Cells(12).Style.BackColor = Color.White
+                                    DataGridView1.Rows(i + kol * (p - 1)).Cells(13).Style.BackColor = Color.White
+                                    DataGridView1.Rows(i + kol * (p - 1)).Cells(14).Style.BackColor = Color.White
                                 End If
                                 Try
                                     For n = 0 To Первоначальная_База.DataGridView5.Rows.Count - 1 'ПРОХОДИМ ПО БАЗЕ
@@ -929,9 +930,9 @@ Partial Public Class Form2
 
                                                 Try
                                                     If DataGridView1.Rows(i + kol * (p - 1)).Cells(0).Value.ToString.Contains("-") And DataGridView1(18, i + kol * (p - 1)).Value = "Ответвительная линия" Then
-                                                        DataGridView1.Rows(i + kol * (p - 1)).Cells(11).Value = Format(((Iosv * 1000 * Math.Sqrt(3)) / (Un * (cosn))), "0.00").Replace(".", ",")
-                                                        If ((Iosv * 1000 * Math.Sqrt(3)) / (Un * (cosn))) > DataGridView1.Rows(i + kol * (p - 1)).Cells(7).Value.Replace(".", ",") Then DataGridView1.Rows(i + kol * (p - 1)).Cells(11).Style.BackColor = Color.Red
-                                                        Iky = ((Iosv * 1000 * Math.Sqrt(3)) / (Un * (cosn))) / Jek
+                                                        DataGridView1.Rows(i + kol * (p - 1)).Cells(11).Value = Format(((Iosv * 1000) / (Un * (cosn))), "0.00").Replace(".", ",")
+                                                        If ((Iosv * 1000) / (Un * (cosn))) > DataGridView1.Rows(i + kol * (p - 1)).Cells(7).Value.Replace(".", ",") Then DataGridView1.Rows(i + kol * (p - 1)).Cells(11).Style.BackColor = Color.Red
+                                                        Iky = ((Iosv * 1000) / (Un * (cosn))) / Jek
                                                     End If
                                                 Catch
                                                 End Try
@@ -1190,8 +1191,22 @@ Partial Public Class Form2
                             csopr = 0
                             csopr1 = 0
                             csopr2 = 0
+                            Uosv = 0
+                            Uosv1 = 0
+                            Uosv2 = 0
+                            FAZITNOST = 0
+                            Try
+                                For n = 0 To Первоначальная_База.DataGridView5.Rows.Count - 1 'ПРОХОДИМ ПО БАЗЕ
+                                    If DataGridView1.Rows(1 + kol * (p - 1)).Cells(4).Value = Первоначальная_База.DataGridView5.Item(1, n).Value.ToString & " " & Первоначальная_База.DataGridView5.Item(2, n).Value.ToString Then
+                                        If Первоначальная_База.DataGridView5.Item(21, n).Value.ToString = "2" Then FAZITNOST = 2
+                                        If Первоначальная_База.DataGridView5.Item(25, n).Value.ToString <> "" Or Первоначальная_База.DataGridView5.Item(26, n).Value.ToString <> "" Then FAZITNOST = 4
+                                        Exit For
+                                    End If
+                                Next
+                            Catch ex As Exception
+                            End Try
                             For i = 1 To kol - 1 Step +1 'ПРОХОДИМ ПО ЛИНИЯМ
-                                If Not DataGridView1.Rows(i).Cells(18).Value = "Ответвительная линия" Then DataGridView1.Rows(i).Cells(14).ToolTipText = "ΔU должно быть < " + TextBox57.Text + " %"
+                                If Not DataGridView1.Rows(i + kol * (p - 1)).Cells(18).Value = "Ответвительная линия" Then DataGridView1.Rows(i + kol * (p - 1)).Cells(14).ToolTipText = "ΔU должно быть < " + TextBox57.Text + " %"
                                 If Not DataGridView1.Rows(i + kol * (p - 1)).Cells(17).Value = Nothing Then
                                     If DataGridView1.Rows(i + kol * (p - 1)).Cells(17).Value <> "" And Not (DataGridView1.Rows(i + kol * (p - 1)).Cells(18).Value = "Ответвительная линия") Then
                                         Dim list2 As String() = DataGridView1.Rows(i + kol * (p - 1)).Cells(16).Value.ToString.Split("^")
@@ -1320,7 +1335,7 @@ Partial Public Class Form2
                                         Exit Sub
                                     End If
                                 End If
-                                Kt = Un / (Math.Sqrt(3) * Ikz)
+                                If Ikz <> 0 Then Kt = Un / (Math.Sqrt(3) * Ikz) Else Kt = 0
                             Catch
                                 Try
                                     Dim messageBoxText = "Начальный Iкз=0, сопротивление системы принимаем =0 Ом, ПРОДОЛЖИТЬ???" 'текст в месседжбоксе
