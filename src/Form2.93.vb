@@ -181,10 +181,12 @@ Partial Public Class Form2
             Dim Block1 As Object = Nothing
             Dim Line1 As Object = Nothing
             Block1 = a.ModelSpace
+            ReDim newx(Block1.Count, 5)
             ' Polyline coordinates are read as flat X, Y, Z triples. The j loops step by 3 and
             ' stop at Length-6, so each pass pairs one vertex with the next.
             coord = Result1.Coordinates
             For io = 0 To Block1.Count - 1
+                Try
                 por = Block1.Item(io)
                 If por.ObjectName = "AcDbLine" Then
                     If Block1.Item(io).Layer = "Профиль ВЛ_Черные отметки" Then
@@ -441,6 +443,8 @@ Partial Public Class Form2
                         End If
                     End If
                 End If
+                Catch ex As Exception
+                End Try
             Next
         Catch ex As Exception
 
@@ -458,8 +462,8 @@ Partial Public Class Form2
             Catch ex As Exception
                 MsgBox("Проблемы с масштабом!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
             End Try
-            ' Checks only the ground row and the first crossing row.
-            If newx(0, 0) = Nothing And newx(1, 0) = Nothing Then
+            ' Checks whether any row holds a result.
+            If Not AnyClearance(newx, count) Then
                 MsgBox("На профиле нет ни земной поверхности, ни пересечений!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 GoTo ShowForm
             End If
@@ -518,4 +522,11 @@ Partial Public Class Form2
 ShowForm:
         MyBase.Show()
     End Sub
+
+    Private Function AnyClearance(newx As Object(,), count As Integer) As Boolean
+        For k As Integer = 0 To count - 1
+            If newx(k, 0) <> Nothing Then Return True
+        Next
+        Return False
+    End Function
 End Class
