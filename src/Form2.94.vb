@@ -124,6 +124,8 @@ Partial Public Class Form2
                         Exit Sub
                     End If
                 Catch ex As Exception
+                    MsgBox("Ошибка в отметках!!!", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Ошибка")
+                    Exit Sub
                 End Try
                 Try
                     item.SummaryInfo.GetCustomByKey("Масштаб", masshtabb)
@@ -290,7 +292,7 @@ Partial Public Class Form2
                 Try
                     ' Wire height above ground in drawing units. Zero or negative means the
                     ' crossing lies at or below the ground, so nothing is inserted.
-                    If (CDbl(TextBox55.Text) - (targetPointE(1) + CDbl(chhkp))) / CDbl(masshtabb) <= 0 Then
+                    If (CDbl(TextBox55.Text) - (targetPointE(1) * CDbl(masshtabb) + CDbl(chhkp))) / CDbl(masshtabb) <= 0 Then
                         MsgBox("Отметка провода ниже отметки низа опоры!!!", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Ошибка")
                         Exit Sub
                     End If
@@ -311,8 +313,8 @@ Partial Public Class Form2
                 pr(0).value = (CDbl(TextBox55.Text) - CDbl(TextBox51.Text)) / CDbl(masshtabb)
             Else
                 ' Block height is the given elevation minus ground elevation, where ground is
-                ' drawing Y plus the reference point, divided by the vertical scale.
-                pr(0).value = (CDbl(TextBox55.Text) - (targetPointE(1) + CDbl(chhkp))) / CDbl(masshtabb)
+                ' drawing Y times the vertical scale plus the reference point, divided by the vertical scale.
+                pr(0).value = (CDbl(TextBox55.Text) - (targetPointE(1) * CDbl(masshtabb) + CDbl(chhkp))) / CDbl(masshtabb)
             End If
             pr(11).value = "2) Действующая"
             Try
@@ -330,17 +332,18 @@ Partial Public Class Form2
                 If RadioButton7.Checked Then
                     secondPoint(1) = targetPointE(1) + (CDbl(TextBox55.Text) - CDbl(TextBox51.Text)) / CDbl(masshtabb) + 1
                 Else
-                    secondPoint(1) = targetPointE(1) + (CDbl(TextBox55.Text) - (targetPointE(1) + CDbl(chhkp))) / CDbl(masshtabb) + 1
+                    secondPoint(1) = targetPointE(1) + (CDbl(TextBox55.Text) - (targetPointE(1) * CDbl(masshtabb) + CDbl(chhkp))) / CDbl(masshtabb) + 1
                 End If
 
                 item.Application.ZoomWindow(basePoint, secondPoint)
             Catch ex As Exception
             End Try
 
-            ' Any failure during insertion is swallowed by the outer Catch, which ends the command
-            ' without this message.
+            ' Any failure during insertion goes to the outer Catch, which shows the error instead
+            ' of this message.
             MsgBox("Команда выполнена УСПЕШНО!!!", MsgBoxStyle.Information Or MsgBoxStyle.SystemModal, "Сообщение")
         Catch ex As Exception
+            MsgBox("Ошибка: " & ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Ошибка")
         End Try
     End Sub
 
