@@ -189,7 +189,6 @@ Partial Public Class Form2
 
     Private Sub PictureBox59_Click(sender As Object, e As EventArgs) Handles PictureBox59.Click
         Try
-            ПРдлина.ShowDialog(Me)
             ПРдлина.RASHET = 0
 
             ПРдлина.ComboBox6.Items.Clear()
@@ -198,6 +197,7 @@ Partial Public Class Form2
                 ПРдлина.ComboBox6.Items.Add(ComboBox9.Items(i))
             Next i
             ПРдлина.ComboBox6.SelectedIndex = ComboBox9.SelectedIndex
+            ПРдлина.ShowDialog(Me)
         Catch ex As Exception
         End Try
     End Sub
@@ -207,9 +207,11 @@ Partial Public Class Form2
             ' The clicked cell is selected first so that the context menu acts on the cell under
             ' the mouse.
             DataGridView9.ClearSelection()
-            ' On a header click RowIndex or ColumnIndex is -1, the indexer throws, and the
-            ' previous ContextMenuStrip stays attached.
-            DataGridView9(e.ColumnIndex, e.RowIndex).Selected = True
+            ' On a header click RowIndex or ColumnIndex is -1, so no cell is selected and the
+            ' menu below is removed.
+            If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
+                DataGridView9(e.ColumnIndex, e.RowIndex).Selected = True
+            End If
 
             ' The menu is offered only on rows 10 and 11 in columns 0 and 1, the two rows whose
             ' meaning the menu switches.
@@ -358,7 +360,8 @@ Partial Public Class Form2
                 If TextBox56.Text <> "0" And TextBox56.Text <> "" Then
                     ' TextBox56 must be strictly below TextBox32. For example, with 50 and 50,
                     ' OPRGabarK is skipped and TextBox49 becomes "0".
-                    If CDbl(TextBox56.Text) < CDbl(TextBox32.Text) Then
+                    Dim kDist, kSpan As Double
+                    If Double.TryParse(TextBox56.Text, kDist) AndAlso Double.TryParse(TextBox32.Text, kSpan) AndAlso kDist < kSpan Then
                         OPRGabarK()
                     Else
                         TextBox49.Text = "0"
@@ -455,10 +458,11 @@ Partial Public Class Form2
                 TextBox53.ReadOnly = False
                 TextBox54.ReadOnly = False
 
-                ' Or does not short-circuit, so all three CDbl calls run. An empty or non-numeric
-                ' box throws, the catch ends the handler, and PictureBox60 keeps its old
-                ' visibility. For example, 30 + 25 > 50 turns both boxes red.
-                If TextBox52.Text = "0" Or TextBox48.Text = "0" Or CDbl(TextBox48.Text) + CDbl(TextBox52.Text) > CDbl(TextBox32.Text) Then
+                ' OrElse stops at the first true part, so a "0" box is flagged without any CDbl
+                ' call. Otherwise an empty or non-numeric box throws, the catch ends the handler,
+                ' and PictureBox60 keeps its old visibility. For example, 30 + 25 > 50 turns both
+                ' boxes red.
+                If TextBox52.Text = "0" OrElse TextBox48.Text = "0" OrElse CDbl(TextBox48.Text) + CDbl(TextBox52.Text) > CDbl(TextBox32.Text) Then
                     TextBox48.ForeColor = Color.Red
                     TextBox52.ForeColor = Color.Red
                 Else
@@ -487,7 +491,7 @@ Partial Public Class Form2
 
                 ' This is the same distance check as index 1. Any of TextBox48 or TextBox52 being
                 ' "0", or their sum exceeding TextBox32, flags both boxes.
-                If TextBox52.Text = "0" Or TextBox48.Text = "0" Or CDbl(TextBox48.Text) + CDbl(TextBox52.Text) > CDbl(TextBox32.Text) Then
+                If TextBox52.Text = "0" OrElse TextBox48.Text = "0" OrElse CDbl(TextBox48.Text) + CDbl(TextBox52.Text) > CDbl(TextBox32.Text) Then
                     TextBox48.ForeColor = Color.Red
                     TextBox52.ForeColor = Color.Red
                 Else
@@ -567,9 +571,9 @@ Partial Public Class Form2
             ' Under type 0 the colors set by ComboBox28 stay.
             If TextBox48.ReadOnly = False Then
                 If ComboBox28.SelectedIndex = 1 Or ComboBox28.SelectedIndex = 2 Then
-                    ' Or evaluates every part, so an empty TextBox48 or TextBox52 makes CDbl throw
+                    ' Unless TextBox48 is "0", an empty TextBox48 or TextBox52 makes CDbl throw
                     ' and the colors stay as they were.
-                    If TextBox48.Text = "0" Or CDbl(TextBox48.Text) + CDbl(TextBox52.Text) > CDbl(TextBox32.Text) Then
+                    If TextBox48.Text = "0" OrElse CDbl(TextBox48.Text) + CDbl(TextBox52.Text) > CDbl(TextBox32.Text) Then
                         TextBox48.ForeColor = Color.Red
                         TextBox52.ForeColor = Color.Red
                     Else
@@ -622,7 +626,7 @@ Partial Public Class Form2
                 If ComboBox28.SelectedIndex = 1 Or ComboBox28.SelectedIndex = 2 Then
                     ' This mirrors the TextBox48 check but tests TextBox52 for "0". A sum above
                     ' TextBox32 flags both boxes.
-                    If TextBox52.Text = "0" Or CDbl(TextBox48.Text) + CDbl(TextBox52.Text) > CDbl(TextBox32.Text) Then
+                    If TextBox52.Text = "0" OrElse CDbl(TextBox48.Text) + CDbl(TextBox52.Text) > CDbl(TextBox32.Text) Then
                         TextBox48.ForeColor = Color.Red
                         TextBox52.ForeColor = Color.Red
                     Else
