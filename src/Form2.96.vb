@@ -541,11 +541,10 @@ Partial Public Class Form2
         End Try
 
         Try
-            ' Or evaluates every operand, so CDbl(TextBox56.Text) runs even when TextBox56 is
-            ' empty. CDbl("") throws, the Catch swallows it, and both icons keep whatever
-            ' visibility they already had. The icons are decided only when TextBox56 is nonzero
+            ' OrElse stops at the first true operand, so CDbl(TextBox56.Text) runs only when
+            ' TextBox56 is neither empty nor "0". The icons are decided only when TextBox56 is nonzero
             ' and below TextBox32, the same condition that decides whether OPRGabarK runs.
-            If TextBox50.Text = "" Or TextBox50.Text = "0" Or CDbl(TextBox56.Text) >= CDbl(TextBox32.Text) Or TextBox56.Text = "" Or TextBox56.Text = "0" Then
+            If TextBox50.Text = "" OrElse TextBox50.Text = "0" OrElse TextBox56.Text = "" OrElse TextBox56.Text = "0" OrElse CDbl(TextBox56.Text) >= CDbl(TextBox32.Text) Then
                 PictureBox200.Visible = False
                 PictureBox201.Visible = False
             Else
@@ -602,9 +601,8 @@ Partial Public Class Form2
 
         Try
             ' Same condition as in TextBox50_TextChanged, so the icons follow whichever of
-            ' TextBox49 or TextBox50 was edited last. Because Or evaluates every operand, an empty
-            ' TextBox56 throws here and leaves the icons unchanged.
-            If TextBox50.Text = "" Or TextBox50.Text = "0" Or CDbl(TextBox56.Text) >= CDbl(TextBox32.Text) Or TextBox56.Text = "" Or TextBox56.Text = "0" Then
+            ' TextBox49 or TextBox50 was edited last. An empty TextBox56 hides the icons here.
+            If TextBox50.Text = "" OrElse TextBox50.Text = "0" OrElse TextBox56.Text = "" OrElse TextBox56.Text = "0" OrElse CDbl(TextBox56.Text) >= CDbl(TextBox32.Text) Then
                 PictureBox200.Visible = False
                 PictureBox201.Visible = False
             Else
