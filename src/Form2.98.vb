@@ -22,10 +22,10 @@ Partial Public Class Form2
                 ' raises this handler again; the second pass finds nothing to strip and stops.
                 If System.Text.RegularExpressions.Regex.IsMatch(tb.Text, pattern) Then
                     Dim curpos As Integer = tb.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(tb.Text.Substring(0, curpos), pattern).Count
                     tb.Text = System.Text.RegularExpressions.Regex.Replace(tb.Text, pattern, "")
-                    ' The caret is moved back one place, on the basis that a single character was
-                    ' removed.
-                    tb.SelectionStart = curpos - 1
+                    ' The caret is moved back by the number of characters removed before it.
+                    tb.SelectionStart = curpos - removed
                     Dim yu As Integer = CInt(Me.Height / 2)
                     Dim jf As Integer = CInt(Me.Width / 2)
                     Tt.ForeColor = Color.White
@@ -46,8 +46,9 @@ Partial Public Class Form2
                 Dim pattern As String = "[^0-9-]"
                 If System.Text.RegularExpressions.Regex.IsMatch(tb.Text, pattern) Then
                     Dim curpos As Integer = tb.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(tb.Text.Substring(0, curpos), pattern).Count
                     tb.Text = System.Text.RegularExpressions.Regex.Replace(tb.Text, pattern, "")
-                    tb.SelectionStart = curpos - 1
+                    tb.SelectionStart = curpos - removed
                     Dim yu As Integer = CInt(Me.Height / 2)
                     Dim jf As Integer = CInt(Me.Width / 2)
                     Tt.ForeColor = Color.White
@@ -138,7 +139,12 @@ Partial Public Class Form2
                 Exit Sub
             End Try
             ' PamHandle is the handle of the chosen support block in the active document.
-            Dim vx As Object = Activdoc.HandleToObject(PamHandle)
+            Dim vx As Object = Nothing
+            Try
+                vx = Activdoc.HandleToObject(PamHandle)
+            Catch ex2 As Exception
+                MsgBox("Выбранная опора не найдена в чертеже!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка") : Exit Sub
+            End Try
             Dim blockProperties As Object = vx.GetDynamicBlockProperties()
             Dim arrayAttributes As Object = vx.GetAttributes()
 
@@ -176,7 +182,7 @@ Partial Public Class Form2
 
                 End Try
             Catch Ex As Exception
-
+                MsgBox("Не удалось сохранить параметры пересечения!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
             End Try
         Catch ex As Exception
 
