@@ -65,10 +65,12 @@ Partial Public Class Редактор_БАЗЫ
                         Try
                             ' New IDs start one past the largest column 0 value. For example, IDs
                             ' 3, 7 and 5 give 8, then 9 and 10 for later rows, and an empty table
-                            ' starts at 1. If a value fails the comparison, the scan stops and the
-                            ' largest value found so far is used.
+                            ' starts at 1. Deleted rows and rows without an ID are skipped. If a
+                            ' value fails the comparison, the scan stops and the largest value
+                            ' found so far is used.
                             For ii As Integer = 0 To Database1DataSet1._Стойка_ж_б.Rows.Count - 1
-                                If Database1DataSet1._Стойка_ж_б.Rows(ii).Item(0) > sm1 Then sm1 = Database1DataSet1._Стойка_ж_б.Rows(ii).Item(0)
+                                Dim r As DataRow = Database1DataSet1._Стойка_ж_б.Rows(ii)
+                                If r.RowState <> DataRowState.Deleted AndAlso Not IsDBNull(r.Item(0)) AndAlso r.Item(0) > sm1 Then sm1 = r.Item(0)
                             Next
                         Catch ex As Exception
                         End Try
@@ -186,7 +188,7 @@ Partial Public Class Редактор_БАЗЫ
             End Try
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
         End Try
 
         ' This sits outside the Try, so it runs after a decline and after any caught error.
@@ -236,9 +238,10 @@ Partial Public Class Редактор_БАЗЫ
                         Try
                             For ii As Integer = 0 To Database1DataSet1.Каталог.Rows.Count - 1
                                 ' Next ID is the largest column 0 value plus 1; an empty table
-                                ' starts at 1, and a failed comparison keeps the maximum found so
-                                ' far.
-                                If Database1DataSet1.Каталог.Rows(ii).Item(0) > sm1 Then sm1 = Database1DataSet1.Каталог.Rows(ii).Item(0)
+                                ' starts at 1, deleted rows and rows without an ID are skipped,
+                                ' and a failed comparison keeps the maximum found so far.
+                                Dim r As DataRow = Database1DataSet1.Каталог.Rows(ii)
+                                If r.RowState <> DataRowState.Deleted AndAlso Not IsDBNull(r.Item(0)) AndAlso r.Item(0) > sm1 Then sm1 = r.Item(0)
                             Next
                         Catch ex As Exception
                         End Try
@@ -358,11 +361,11 @@ Partial Public Class Редактор_БАЗЫ
 
             End Try
             DataGridView5.ClearSelection()
-            ' Selecting the last row scrolls it into view. With no rows the row index is -1, the
-            ' call throws, and the outer Catch swallows it; the toolbar restore still runs.
-            DataGridView5.CurrentCell = DataGridView5.Item(0, DataGridView5.RowCount - 1)
+            ' Selecting the last row scrolls it into view. With no rows nothing is selected; the
+            ' toolbar restore still runs.
+            If DataGridView5.RowCount > 0 Then DataGridView5.CurrentCell = DataGridView5.Item(0, DataGridView5.RowCount - 1)
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
         End Try
         ToolStripTextBox1.Visible = False
         ToolStripLabel1.Visible = True
