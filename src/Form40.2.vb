@@ -27,21 +27,21 @@ Partial Public Class Form40
                 ' Unticked rows keep whatever colour they already had.
                 If row.Cells("CHECK").Value = True Then
                     ' The comparison is an exact string match, so "1" and "01" count as changed.
-                    ' An empty cell throws here and stops the pass.
-                    If row.Cells("НомерЛиста").Value.ToString = massiv(row.Index, 3) Then
+                    ' An empty cell compares as an empty string.
+                    If Convert.ToString(row.Cells("НомерЛиста").Value) = massiv(row.Index, 3) Then
                         row.Cells("НомерЛиста").Style.BackColor = Color.White
                     Else
                         row.Cells("НомерЛиста").Style.BackColor = Color.Yellow
                     End If
 
-                    If row.Cells("НомерСтраницы").Value.ToString = massiv(row.Index, 4) Then
+                    If Convert.ToString(row.Cells("НомерСтраницы").Value) = massiv(row.Index, 4) Then
                         row.Cells("НомерСтраницы").Style.BackColor = Color.White
                     Else
                         row.Cells("НомерСтраницы").Style.BackColor = Color.Yellow
                     End If
 
 
-                    If row.Cells("Приложение").Value.ToString = massiv(row.Index, 5) Then
+                    If Convert.ToString(row.Cells("Приложение").Value) = massiv(row.Index, 5) Then
                         row.Cells("Приложение").Style.BackColor = Color.White
                     Else
                         row.Cells("Приложение").Style.BackColor = Color.Yellow
