@@ -298,10 +298,10 @@ Partial Public Class Form40
                     DataGridView1.Rows(row.Index).Cells(13).Style.BackColor = Color.Gray
                     DataGridView1.Rows(row.Index).Cells(13).ReadOnly = True
 
-                    DataGridView1.Rows(row.Index).Cells(14).Style.BackColor = Color.White
-                    DataGridView1.Rows(row.Index).Cells(14).ReadOnly = False
-                    DataGridView1.Rows(row.Index).Cells(15).Style.BackColor = Color.White
-                    DataGridView1.Rows(row.Index).Cells(15).ReadOnly = False
+                    DataGridView1.Rows(row.Index).Cells(14).Style.BackColor = Color.Gray
+                    DataGridView1.Rows(row.Index).Cells(14).ReadOnly = True
+                    DataGridView1.Rows(row.Index).Cells(15).Style.BackColor = Color.Gray
+                    DataGridView1.Rows(row.Index).Cells(15).ReadOnly = True
 
                     row.Cells("Принтер").Value = ""
                     row.Cells("СтолбецПечать").Value = ""
