@@ -13,7 +13,7 @@ Partial Public Class Form40
 
 
         ' An exception anywhere outside the inner Try, such as massiv being shorter than the grid,
-        ' ends the whole pass silently, so later rows keep their old colour and check state.
+        ' ends the whole pass and is reported to the user, so later rows keep their old colour and check state.
         Try
             ' Clearing the current cell takes the grid out of edit mode before the loop rewrites
             ' values and ReadOnly flags on the rows.
@@ -22,7 +22,7 @@ Partial Public Class Form40
             For Each row As DataGridViewRow In DataGridView1.Rows
                 ' Any row whose Вид is empty or different is treated as not printable and goes to
                 ' the grey branch.
-                If row.Cells("Вид").Value = "Приложение" Then
+                If Convert.ToString(row.Cells("Вид").Value) = "Приложение" Then
                     row.Cells("CHECK").Value = True
                     ' Cells 0 to 3, 8 and 9 only change colour here. Their ReadOnly setting is
                     ' never touched in this pass.
@@ -167,8 +167,8 @@ Partial Public Class Form40
                 End If
             Next
 
-        Catch
-
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
