@@ -209,6 +209,7 @@ Partial Public Class Form40
                                         End If
 
                                         'Монохром!!!!!!!!!!
+                                        Monohrom = 0
                                         If row.Cells("Монохром").Value = "monochrome" Then
                                             Monohrom = 1
                                         End If
@@ -262,7 +263,10 @@ Partial Public Class Form40
                                 End If
                             Next
                         Catch ex As Exception
-
+                            MsgBox(ex.Message, MsgBoxStyle.SystemModal Or MsgBoxStyle.ApplicationModal Or MsgBoxStyle.Critical, "Ошибка")
+                            ToolStripProgressBar2.Visible = False
+                            ToolStripProgressBar2.Value = 0
+                            Exit Sub
                         End Try
 
                         Dim responses_1 As MsgBoxResult 'Сшивать?
