@@ -125,10 +125,9 @@ Partial Public Class Кабель_основная
                     ' Rows whose second column is empty are removed before drawing. Any error
                     ' during removal is ignored.
                     If DataGridView3.RowCount > 0 Then
-                        For S As Integer = 0 To DataGridView3.RowCount - 1
+                        For S As Integer = DataGridView3.RowCount - 1 To 0 Step -1
                             If DataGridView3.Item(1, S).Value = "" Or DataGridView3.Item(1, S).Value = Nothing Then
                                 DataGridView3.Rows.RemoveAt(S)
-                                S = 0
                             End If
                         Next
                         DataGridView3.CurrentCell = Nothing
