@@ -19,7 +19,7 @@ Partial Public Class Редактор_траншеи
                 Exit Sub
             End If
 
-            If TextBox11T.Text = "" Or TextBox11T.Text = "0" Then
+            If TextBox11T.Text = "" Or TextBox11T.Text = "0" Or Not IsNumeric(TextBox11T.Text) Then
                 MsgBox("Укажите количество труб!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 Exit Sub
             End If
@@ -259,11 +259,11 @@ Partial Public Class Редактор_траншеи
             End If
 
 
-            If ComboBox6T.Text = "" Then
+            If ComboBox6T.Text = "" Or Not IsNumeric(TextBox7T.Text) Then
                 MsgBox("Выберите плиту из списка!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 Exit Sub
             End If
-            If TextBox6T.Text = "" Or TextBox6T.Text = "0" Then
+            If TextBox6T.Text = "" Or TextBox6T.Text = "0" Or Not IsNumeric(TextBox6T.Text) Then
                 MsgBox("Укажите количество плит!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 Exit Sub
             End If
@@ -288,9 +288,8 @@ Partial Public Class Редактор_траншеи
 
 
             DataGridView1T.Item(6, DataGridView1T.RowCount - 1).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
-            ' The total area is the count times the per-slab cross-section from TextBox7T. If
-            ' either text cannot be converted by CDbl, the outer Try swallows the error, and the
-            ' row already added stays partly filled.
+            ' The total area is the count times the per-slab cross-section from TextBox7T. Both
+            ' texts are checked as numeric before the row is added.
             DataGridView1T.Item(2, DataGridView1T.RowCount - 1).Value = CStr(CDbl(TextBox6T.Text) * CDbl(TextBox7T.Text))
             DataGridView1T.Item(3, DataGridView1T.RowCount - 1).Value = TextBox6T.Text
             DataGridView1T.Item(4, DataGridView1T.RowCount - 1).Value = "шт."
@@ -424,7 +423,9 @@ Partial Public Class Редактор_траншеи
                 MsgBox("Выберите траншею!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 Exit Sub
             End If
+            Dim oldImage As Drawing.Image = PictureBox1T.Image
             PictureBox1T.Image = Nothing
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             PamkartinkaT = ""
         Catch ex As Exception
 
@@ -442,7 +443,9 @@ Partial Public Class Редактор_траншеи
             Openfile.Filter = "Файлы изображения|*.jpg;*.gif;*.png;*.bmp;"
             If Openfile.ShowDialog = DialogResult.OK Then
                 ' Image.FromFile keeps the file open for as long as the image is in use.
+                Dim oldImage As Drawing.Image = PictureBox1T.Image
                 PictureBox1T.Image = Drawing.Image.FromFile(Openfile.FileNames(0))
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 PamkartinkaT = Openfile.FileNames(0)
                 PamkartinkaTOLD = ""
             End If
