@@ -14,14 +14,16 @@ Partial Public Class Инфо
             'если результат нам подходит, то
             If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
                 'показываем выбранную картинку
+                Dim oldImage As Image = PictureBox1.Image
                 PictureBox1.Image = Image.FromFile(dlg.FileNames(0))
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 ' Set only after the image has loaded, so an unreadable file leaves the path and
                 ' flag unchanged.
                 kartinka = dlg.FileNames(0)
                 FOTO = 1
             End If
         Catch ex As Exception
-
+            MsgBox("Не удалось открыть изображение: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.SystemModal, "Ошибка")
         End Try
     End Sub
 
