@@ -107,6 +107,7 @@ Partial Public Class Инфо
 	Private Sub DataGridView3_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView3.CellMouseDown
 		Try
 			DataGridView3.ClearSelection()
+			DataGridView3.ContextMenuStrip = Nothing
 			If DataGridView3.RowCount > 0 Then
 				DataGridView3(e.ColumnIndex, e.RowIndex).Selected = True
 				stroka3 = e.RowIndex
@@ -126,6 +127,7 @@ Partial Public Class Инфо
 		Try
 			' The rows checked here depend on the catalogue tab (index 2 or 3). CellEditing2
 			' repeats the same row and tab tests, so the two must be changed together.
+			RemoveHandler DataGridView2.EditingControl.TextChanged, AddressOf CellEditing2
 			If (DataGridView2.CurrentCell.RowIndex = 4 Or DataGridView2.CurrentCell.RowIndex = 0 Or DataGridView2.CurrentCell.RowIndex = 2) And Каталог.TabControl1.SelectedIndex = 2 Then
 				If DataGridView2.CurrentCell.ColumnIndex = 1 Then
 					RemoveHandler DataGridView2.EditingControl.TextChanged, AddressOf CellEditing2
@@ -162,10 +164,11 @@ Partial Public Class Инфо
 					'Проверяем на присутствие запрещенных символов
 					If Regex.IsMatch(TB.Text, RBYE) Then
 						Dim n As Integer = TB.SelectionStart
+						Dim removed As Integer = Regex.Matches(TB.Text.Substring(0, n), RBYE).Count
 						TB.Text = Regex.Replace(TB.Text, RBYE, "")
-						' Setting Text moves the caret to the start. This puts it back one place
-						' to the left, assuming a single character was just typed and removed.
-						TB.SelectionStart = n - 1
+						' Setting Text moves the caret to the start. This puts it back, less the
+						' characters removed before it.
+						TB.SelectionStart = n - removed
 						' Height / 2 is floating-point division, rounded when stored in an
 						' Integer, so the tip appears at the form's centre. For example, a width
 						' of 801 gives 400.5, which rounds to 400.
@@ -186,8 +189,9 @@ Partial Public Class Инфо
 					'Проверяем на присутствие запрещенных символов
 					If TB.Text.Contains("^") Or TB.Text.Contains("*") Or TB.Text.Contains("@") Or TB.Text.Contains("#") Or TB.Text.Contains("$") Or TB.Text.Contains("&") Or TB.Text.Contains("[") Or TB.Text.Contains("]") Or TB.Text.Contains("{") Or TB.Text.Contains("}") Then
 						Dim n As Integer = TB.SelectionStart
+						Dim removed As Integer = Regex.Matches(TB.Text.Substring(0, n), "[\^*@#$&\[\]{}]").Count
 						TB.Text = TB.Text.Replace("^", "").Replace("*", "").Replace("@", "").Replace("#", "").Replace("$", "").Replace("&", "").Replace("[", "").Replace("]", "").Replace("{", "").Replace("}", "")
-						TB.SelectionStart = n - 1
+						TB.SelectionStart = n - removed
 					End If
 				End If
 			End If
@@ -199,8 +203,9 @@ Partial Public Class Инфо
 					'Проверяем на присутствие запрещенных символов
 					If TB.Text.Contains("^") Or TB.Text.Contains("*") Or TB.Text.Contains("@") Or TB.Text.Contains("#") Or TB.Text.Contains("$") Or TB.Text.Contains("&") Or TB.Text.Contains("[") Or TB.Text.Contains("]") Or TB.Text.Contains("{") Or TB.Text.Contains("}") Then
 						Dim n As Integer = TB.SelectionStart
+						Dim removed As Integer = Regex.Matches(TB.Text.Substring(0, n), "[\^*@#$&\[\]{}]").Count
 						TB.Text = TB.Text.Replace("^", "").Replace("*", "").Replace("@", "").Replace("#", "").Replace("$", "").Replace("&", "").Replace("[", "").Replace("]", "").Replace("{", "").Replace("}", "")
-						TB.SelectionStart = n - 1
+						TB.SelectionStart = n - removed
 					End If
 				End If
 			End If
@@ -212,8 +217,9 @@ Partial Public Class Инфо
 					'Проверяем на присутствие запрещенных символов
 					If Regex.IsMatch(TB.Text, RBYE) Then
 						Dim n As Integer = TB.SelectionStart
+						Dim removed As Integer = Regex.Matches(TB.Text.Substring(0, n), RBYE).Count
 						TB.Text = Regex.Replace(TB.Text, RBYE, "")
-						TB.SelectionStart = n - 1
+						TB.SelectionStart = n - removed
 						EndLine = Me.Height / 2
 						EndWidth = Me.Width / 2
 						Tt.ForeColor = Color.White
@@ -231,6 +237,7 @@ Partial Public Class Инфо
 	Public Sub EditStart3(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles DataGridView3.EditingControlShowing
 		Try
 			' Every row of column 1 in DataGridView3 accepts only digits and commas.
+			RemoveHandler DataGridView3.EditingControl.TextChanged, AddressOf CellEditing3
 			If DataGridView3.CurrentCell.ColumnIndex = 1 Then
 				RemoveHandler DataGridView3.EditingControl.TextChanged, AddressOf CellEditing3
 				AddHandler DataGridView3.EditingControl.TextChanged, AddressOf CellEditing3
@@ -248,8 +255,9 @@ Partial Public Class Инфо
 				'Проверяем на присутствие запрещенных символов
 				If Regex.IsMatch(TB.Text, RBYE) Then
 					Dim n As Integer = TB.SelectionStart
+					Dim removed As Integer = Regex.Matches(TB.Text.Substring(0, n), RBYE).Count
 					TB.Text = Regex.Replace(TB.Text, RBYE, "")
-					TB.SelectionStart = n - 1
+					TB.SelectionStart = n - removed
 					EndLine = Me.Height / 2
 					EndWidth = Me.Width / 2
 					Tt.ForeColor = Color.White
@@ -360,7 +368,9 @@ Partial Public Class Инфо
 			If openFD.ShowDialog = Windows.Forms.DialogResult.OK Then
 				' Image.FromFile keeps the file open while the image is in use. If loading throws,
 				' kartinka and FOTO keep their previous values.
+				Dim oldImage As Image = PictureBox1.Image
 				PictureBox1.Image = Image.FromFile(openFD.FileNames(0))
+				If oldImage IsNot Nothing Then oldImage.Dispose()
 				kartinka = openFD.FileNames(0)
 				FOTO = 1
 			End If
