@@ -18,7 +18,7 @@ Partial Public Class Кабель_редактор
             Try
 
                 ' The grid is hidden while rows are toggled one by one and shown again once both
-                ' passes finish.
+                ' passes finish or one of them fails.
                 DataGridView1.Visible = False
                 ' start and i_km_end are row indexes, not kilometres. Their initial values mean
                 ' "no bound" when no row matches the typed text.
@@ -213,6 +213,7 @@ Partial Public Class Кабель_редактор
 
                 DataGridView1.Visible = True
             Catch ex As Exception
+                DataGridView1.Visible = True
 
             End Try
         End If
