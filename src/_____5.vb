@@ -52,14 +52,14 @@ Public Class Электрика_нагрузка
             If bounds.X <= sa.Left + DISTANCE Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2,
                                                                       sa.Left)
             ' Sets x so the form's right edge lies on the working area's right edge.
-            If bounds.X + bounds.Width >= sa.Width - DISTANCE Then _
+            If bounds.X + bounds.Width >= sa.Right - DISTANCE Then _
                 Marshal.WriteInt32(m.LParam,
                                    IntPtr.Size * 2,
                                    sa.Right - bounds.Width)
             ' Offset +4 is the y field, which follows the 4-byte x.
             If bounds.Y <= sa.Top + DISTANCE Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4,
                                                                      sa.Top)
-            If bounds.Y + bounds.Height >= sa.Height - DISTANCE Then _
+            If bounds.Y + bounds.Height >= sa.Bottom - DISTANCE Then _
                 Marshal.WriteInt32(m.LParam,
                                    IntPtr.Size * 2 + 4,
                                    sa.Bottom - bounds.Height)
@@ -346,10 +346,16 @@ Public Class Электрика_нагрузка
                                             Dim LLMAS() As String = LMag.Split("^")
                                             Dim CosMAS() As String = CosMag.Split("^")
 
-                                            ' A load of "0" leaves field 40 unchanged, although
-                                            ' fields 14 and 15 already hold "0".
+                                            ' A load of "0" zeroes the load and cos φ parts of
+                                            ' every segment, matching fields 14 and 15.
                                             If LMag = "0" Then
-
+                                                For i = 0 To ll1MAS.Length - 1
+                                                    Dim potrebnasegment As String() = ll1MAS(i).Split("*")
+                                                    potrebnasegment(1) = "0"
+                                                    potrebnasegment(2) = "0"
+                                                    ll1MAS(i) = String.Join("*", potrebnasegment)
+                                                Next
+                                                Form1.masBLOCK2023(501, 40) = String.Join("^", ll1MAS)
                                             Else
                                                 ' Segments are rewritten only when their count
                                                 ' equals the number of circuits in LMag; otherwise
@@ -505,7 +511,13 @@ Public Class Электрика_нагрузка
                                             Dim CosMAS() As String = CosMag.Split("^")
 
                                             If LMag = "0" Then
-
+                                                For i = 0 To ll1MAS.Length - 1
+                                                    Dim potrebnasegment As String() = ll1MAS(i).Split("*")
+                                                    potrebnasegment(1) = "0"
+                                                    potrebnasegment(2) = "0"
+                                                    ll1MAS(i) = String.Join("*", potrebnasegment)
+                                                Next
+                                                atrB(8).TextString = String.Join("^", ll1MAS)
                                             Else
                                                 If ll1MAS.Length = LLMAS.Length Then
                                                     For i = 0 To ll1MAS.Length - 1
@@ -744,7 +756,13 @@ Public Class Электрика_нагрузка
                                             Dim CosMAS() As String = CosMag.Split("^")
 
                                             If LMag = "0" Then
-
+                                                For i = 0 To ll1MAS.Length - 1
+                                                    Dim potrebnasegment As String() = ll1MAS(i).Split("*")
+                                                    potrebnasegment(1) = "0"
+                                                    potrebnasegment(2) = "0"
+                                                    ll1MAS(i) = String.Join("*", potrebnasegment)
+                                                Next
+                                                Form1.masBLOCK2023(501, 40) = String.Join("^", ll1MAS)
                                             Else
                                                 If ll1MAS.Length = LLMAS.Length Then
                                                     For i = 0 To ll1MAS.Length - 1
@@ -873,7 +891,13 @@ Public Class Электрика_нагрузка
                                             Dim CosMAS() As String = CosMag.Split("^")
 
                                             If LMag = "0" Then
-
+                                                For i = 0 To ll1MAS.Length - 1
+                                                    Dim potrebnasegment As String() = ll1MAS(i).Split("*")
+                                                    potrebnasegment(1) = "0"
+                                                    potrebnasegment(2) = "0"
+                                                    ll1MAS(i) = String.Join("*", potrebnasegment)
+                                                Next
+                                                atrB(8).TextString = String.Join("^", ll1MAS)
                                             Else
                                                 If ll1MAS.Length = LLMAS.Length Then
                                                     For i = 0 To ll1MAS.Length - 1
