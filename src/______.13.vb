@@ -27,7 +27,7 @@ Partial Public Class ПРОЕКТ
             ' becomes 1920 - 600 = 1320. This check runs after the left check, so its x wins when
             ' both match.
             If winPos.X + winPos.Width >= _
-                    screenArea.Width - DISTANCE Then
+                    screenArea.Right - DISTANCE Then
                 Runtime.InteropServices.Marshal.WriteInt32( _
                     m.LParam, IntPtr.Size * 2, _
                     screenArea.Right - winPos.Width)
@@ -40,7 +40,7 @@ Partial Public Class ПРОЕКТ
             End If
 
             If winPos.Y + winPos.Height >= _
-                    screenArea.Height - DISTANCE Then
+                    screenArea.Bottom - DISTANCE Then
                 Runtime.InteropServices.Marshal.WriteInt32( _
                     m.LParam, IntPtr.Size * 2 + 4, _
                     screenArea.Bottom - winPos.Height)
