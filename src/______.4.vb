@@ -222,6 +222,9 @@ Partial Public Class Быстро
                                 dynprops(33).value = dynprops(27).value / 2 'Положение ножки по X
                             End If
                         End If
+                    Catch ex As Exception
+                    End Try
+                    Try
                         dynprops(13).value = iDoubleLeft 'Возвращаем длину полки обратно
                     Catch ex As Exception
                     End Try
@@ -243,6 +246,7 @@ Partial Public Class Быстро
                     Catch ex As Exception
 
                     End Try
+                    Try
                     Attributes(5).Height = CDbl(TextBox3.Text) 'Глубина прокладки вертикаль
                     Attributes(6).Height = CDbl(TextBox3.Text) 'Глубина прокладки верт 2
                     Attributes(8).Height = CDbl(TextBox3.Text) 'Глубина прокладки вход 2
@@ -292,8 +296,13 @@ Partial Public Class Быстро
                             dynprops(60).value = double1 * 2 'длина конечной полки выноса высоты текста
                             dynprops(62).value = dynprops(60).value / 2 'Положение ножки по X
                         End If
-                        dynprops(14).value = dynRaznost 'возвращаем обратно отступ
                     Catch ex As Exception
+                    End Try
+                    Finally
+                        Try
+                            dynprops(14).value = dynRaznost 'возвращаем обратно отступ
+                        Catch ex As Exception
+                        End Try
                     End Try
 
                     vBlock.Update()
