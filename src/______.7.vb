@@ -18,6 +18,9 @@ Partial Public Class Печать
             progress = ToolStripProgressBar1
             System.IO.Directory.CreateDirectory(tmp)
 
+            Dim tmp_kolvo As Integer
+            Dim otklyucheny As Boolean = False
+            Try
             ' Overwrite is on, so files left from an earlier run are replaced.
             My.Computer.FileSystem.CopyDirectory(Form10.put, tmp, True)
             ' Drive removal is forced, and any failure, such as a drive that is not mapped, is
@@ -26,6 +29,7 @@ Partial Public Class Печать
                 Dim net As Object
                 net = CreateObject("WScript.Network")
                 net.RemoveNetworkDrive("P:", True)
+                otklyucheny = True
                 net.RemoveNetworkDrive("T:", True)
             Catch ex As Exception
             End Try
@@ -40,8 +44,6 @@ Partial Public Class Печать
             Dim ne_word As String = ""
             ' This fills DataArray from the temp copy and sets kolvo to its row count.
             Form10.Zapolnenie(tmp, DataArray, masiv, ne_word, progress, kolvo)
-            Dim tmp_kolvo As Integer
-
             tmp_kolvo = kolvo
             DataGridView2.Rows.Clear()
             DataGridView2.RowCount = tmp_kolvo
@@ -62,6 +64,7 @@ Partial Public Class Печать
                 Предупреждение.RichTextBox1.Text = "НЕ ШАБЛОНЫ:" + vbLf + ne_word + "Печатай сам!!!"
             End If
 
+            Finally
             Try
                 Dim net As Object
                 net = CreateObject("WScript.Network")
@@ -69,11 +72,13 @@ Partial Public Class Печать
                 net.MapNetworkDrive("P:", "\\fileserver.example\Projekts")
                 net.MapNetworkDrive("T:", "\\fileserver.example\geo500")
             Catch ex As Exception
+                If otklyucheny Then Ошибка.Show() : Ошибка.RichTextBox1.Text = "Не удалось подключить сетевые диски P: и T:" + vbLf + ex.Message
             End Try
 
             If My.Computer.FileSystem.DirectoryExists(tmp) Then
                 System.IO.Directory.Delete(tmp, True)
             End If
+            End Try
 
             Dim imya_col, imya_row As String
             imya_col = ""
