@@ -134,7 +134,7 @@ Partial Public Class Form2
                                             minrra = WK - Wid - PR1
                                             Wi = x
                                             m = Wid
-                                            TextBox154.Text = Format(PR1, "0.00")
+                                            If TextBox54.Text = "0" OrElse TextBox54.Text > minrra Then TextBox154.Text = Format(PR1, "0.00")
                                         End If
                                     Next
                                 Catch ex As Exception
@@ -172,7 +172,7 @@ Partial Public Class Form2
                                             minra1 = WK - Wid - PR11
                                             Wi = x
                                             m = Wid
-                                            TextBox154.Text = Format(PR11, "0.00")
+                                            If TextBox54.Text = "0" OrElse TextBox54.Text > minra1 Then TextBox154.Text = Format(PR11, "0.00")
                                         End If
                                     Next
                                 Catch ex As Exception
@@ -217,7 +217,7 @@ Partial Public Class Form2
                                         minrra2 = WK - Wid - PR1
                                         Wi = t
                                         m = Wid
-                                        TextBox154.Text = Format(PR1, "0.00")
+                                        If TextBox54.Text = "0" OrElse TextBox54.Text > minrra2 Then TextBox154.Text = Format(PR1, "0.00")
                                     End If
                                 Next
                             Catch ex As Exception
@@ -245,7 +245,7 @@ Partial Public Class Form2
                                         minra2 = WK - Wid - PR11
                                         Wi = t
                                         m = Wid
-                                        TextBox154.Text = Format(PR11, "0.00")
+                                        If TextBox54.Text = "0" OrElse TextBox54.Text > minra2 Then TextBox154.Text = Format(PR11, "0.00")
                                     End If
                                 Next
                             Catch ex As Exception
@@ -360,7 +360,7 @@ Partial Public Class Form2
                                                 minrra = WK - Wid - PR1
                                                 Wi = x
                                                 m = Wid
-                                                TextBox149.Text = Format(PR1, "0.00")
+                                                If TextBox49.Text = "0" OrElse TextBox49.Text > Math.Abs(minrra) Then TextBox149.Text = Format(PR1, "0.00")
                                             End If
                                         Next
                                     Catch ex As Exception
@@ -391,7 +391,7 @@ Partial Public Class Form2
                                                 minra1 = WK - Wid - PR11
                                                 Wi = x
                                                 m = Wid
-                                                TextBox149.Text = Format(PR11, "0.00")
+                                                If TextBox49.Text = "0" OrElse TextBox49.Text > Math.Abs(minra1) Then TextBox149.Text = Format(PR11, "0.00")
                                             End If
                                         Next
                                     Catch ex As Exception
@@ -456,7 +456,7 @@ Partial Public Class Form2
                                                 minrra2 = WK - Wid - PR1
                                                 Wi = y
                                                 m = Wid
-                                                TextBox149.Text = Format(PR1, "0.00")
+                                                If TextBox49.Text = "0" OrElse TextBox49.Text > Math.Abs(minrra2) Then TextBox149.Text = Format(PR1, "0.00")
                                             End If
                                         Next
                                     Catch ex As Exception
@@ -485,7 +485,7 @@ Partial Public Class Form2
                                                 minra2 = WK - Wid - PR11
                                                 Wi = t
                                                 m = Wid
-                                                TextBox149.Text = Format(PR11, "0.00")
+                                                If TextBox49.Text = "0" OrElse TextBox49.Text > Math.Abs(minra2) Then TextBox149.Text = Format(PR11, "0.00")
                                             End If
                                         Next
                                     Catch ex As Exception
