@@ -200,9 +200,8 @@ Partial Public Class Form2
                             Dim minrra2 As Double = 1000
                             Wi = 0
                             Try
-                                ' If TextBox48 or TextBox52 is not numeric, this Try catches the
-                                ' error, the scan is skipped, and the start value 1000 is written
-                                ' as the clearance.
+                                ' If TextBox48 or TextBox52 is not numeric, this Try passes the
+                                ' error on, the row loop ends, and TextBox54 stays "0".
                                 NT = TextBox48.Text
                                 NK = CDbl(TextBox48.Text) + CDbl(TextBox52.Text)
                                 ' This scans only the window from TextBox48 to TextBox48 +
@@ -221,7 +220,7 @@ Partial Public Class Form2
                                     End If
                                 Next
                             Catch ex As Exception
-
+                                Throw
                             End Try
 
                             If TextBox54.Text = "0" Then
@@ -249,7 +248,7 @@ Partial Public Class Form2
                                     End If
                                 Next
                             Catch ex As Exception
-
+                                Throw
                             End Try
 
                             If TextBox54.Text = "0" Then
