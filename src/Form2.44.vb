@@ -111,6 +111,7 @@ Partial Public Class Form2
                     End If
                     DataGridView500.Item(0, i).Value = CType(stroka1, String)
                     stroka1 = stroka1 + 1
+                    raz0 = 1
                     stroka3 = 1
                     stroka4 = 1
                 Else
@@ -446,8 +447,8 @@ Partial Public Class Form2
 
     ''' <summary>
     ''' Applies only to columns after 11, and only when the grid has rows beyond the multiplier row.
-    ''' The handler is never removed from the reused editing control, so CellEditing500 checks the
-    ''' column again.
+    ''' The handler stays attached to the reused editing control between edits, so CellEditing500
+    ''' checks the column again.
     ''' </summary>
     Public Sub EditStart5000(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView500.EditingControlShowing
         Try
@@ -493,26 +494,26 @@ Partial Public Class Form2
 
     End Sub
     ''' <summary>
-    ''' Recomputes the total in column 5, skipping yellow rows. The arguments do not identify the
-    ''' changed cell, so it always works on the current cell's row.
+    ''' Recomputes the total in column 5 of the changed cell's row, skipping yellow rows, while the
+    ''' current cell is in the quantity columns (a typed, deleted or pasted value).
     ''' </summary>
-    Private Sub DataGridView500_CellValueChanged(sender As Object, e As System.EventArgs) Handles DataGridView500.CellValueChanged
+    Private Sub DataGridView500_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView500.CellValueChanged
         Try
-            If DataGridView500.Item(1, DataGridView500.CurrentCell.RowIndex).Style.BackColor <> Color.Yellow Then
-                If DataGridView500.CurrentCell.ColumnIndex > 11 Then
+            If DataGridView500.Item(1, e.RowIndex).Style.BackColor <> Color.Yellow Then
+                If DataGridView500.CurrentCell.ColumnIndex > 11 And e.ColumnIndex > 11 Then
                     Dim dd As Double = 0
                     For n As Integer = 13 To DataGridView500.ColumnCount - 1
                         ' Blank cells count as zero. Text CDbl cannot parse throws, and the total
                         ' keeps its previous value.
-                        If DataGridView500.Item(n, DataGridView500.CurrentCell.RowIndex).Value <> "" Then
+                        If DataGridView500.Item(n, e.RowIndex).Value <> "" Then
                             ' Row 0 holds one multiplier per column, which is why the numbering
                             ' routines start at row 1. Example: multipliers 2 and 3 in columns 13
                             ' and 14 with quantities 5 and 1 give 5×2 + 1×3 = 13. Column 12 is not
                             ' summed.
-                            dd += CDbl(DataGridView500.Item(n, DataGridView500.CurrentCell.RowIndex).Value) * CDbl(DataGridView500(n, 0).Value)
+                            dd += CDbl(DataGridView500.Item(n, e.RowIndex).Value) * CDbl(DataGridView500(n, 0).Value)
                         End If
                     Next
-                    DataGridView500.Item(5, DataGridView500.CurrentCell.RowIndex).Value = CStr(dd)
+                    DataGridView500.Item(5, e.RowIndex).Value = CStr(dd)
                 End If
             End If
         Catch ex As Exception
