@@ -200,10 +200,10 @@ Partial Public Class Form2
                             ' column 9 their values, both joined with '^', so a name and its value
                             ' share one index.
                             If Первоначальная_База.DataGridView2.Item(1, a).Value = Стоимость.DataGridView1.Item(1, i).Value And Первоначальная_База.DataGridView2.Item(10, a).Value = Стоимость.DataGridView1.Item(2, i).Value Then
-                                Dim STR2 As String() = Первоначальная_База.DataGridView2.Item(8, a).Value.ToString.Split(Chr(94))
-                                Dim STR3 As String() = Первоначальная_База.DataGridView2.Item(9, a).Value.ToString.Split(Chr(94))
+                                Dim STR2 As String() = Convert.ToString(Первоначальная_База.DataGridView2.Item(8, a).Value).Split(Chr(94))
+                                Dim STR3 As String() = Convert.ToString(Первоначальная_База.DataGridView2.Item(9, a).Value).Split(Chr(94))
                                 For k = 0 To STR2.Length - 1 Step +1
-                                    If STR2(k) = "Стоимость, руб." Then
+                                    If STR2(k) = "Стоимость, руб." AndAlso k < STR3.Length AndAlso STR3(k) <> "" Then
                                         Стоимость.DataGridView1.Item(4, i).Value = STR3(k).Replace(".", ",")
                                         Стоимость.DataGridView1.Item(5, i).Value = Format(CDbl(Стоимость.DataGridView1.Item(4, i).Value) * 1.2, "0.00")
                                         Exit For
@@ -246,7 +246,7 @@ Partial Public Class Form2
                     Next
 
                 Catch ex As Exception
-
+                    MsgBox("Проверьте стоимость и количество позиций!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 End Try
                 Стоимость.DataGridView1.Visible = True
                 Стоимость.DataGridView1.CurrentCell = Nothing
@@ -290,10 +290,10 @@ Partial Public Class Form2
                     For i = 0 To Стоимость.DataGridView1.RowCount - 1 Step +1
                         For a = 0 To Первоначальная_База.DataGridView2.Rows.Count - 1 Step +1
                             If Первоначальная_База.DataGridView2.Item(1, a).Value = Стоимость.DataGridView1.Item(1, i).Value And Первоначальная_База.DataGridView2.Item(10, a).Value = Стоимость.DataGridView1.Item(2, i).Value Then
-                                Dim STR2 As String() = Первоначальная_База.DataGridView2.Item(8, a).Value.ToString.Split(Chr(94))
-                                Dim STR3 As String() = Первоначальная_База.DataGridView2.Item(9, a).Value.ToString.Split(Chr(94))
+                                Dim STR2 As String() = Convert.ToString(Первоначальная_База.DataGridView2.Item(8, a).Value).Split(Chr(94))
+                                Dim STR3 As String() = Convert.ToString(Первоначальная_База.DataGridView2.Item(9, a).Value).Split(Chr(94))
                                 For k = 0 To STR2.Length - 1 Step +1
-                                    If STR2(k) = "Стоимость, руб." Then
+                                    If STR2(k) = "Стоимость, руб." AndAlso k < STR3.Length AndAlso STR3(k) <> "" Then
                                         Стоимость.DataGridView1.Item(4, i).Value = STR3(k).Replace(".", ",")
                                         Стоимость.DataGridView1.Item(5, i).Value = Format(CDbl(Стоимость.DataGridView1.Item(4, i).Value) * 1.2, "0.00")
                                         Exit For
@@ -329,7 +329,7 @@ Partial Public Class Form2
                     Next
 
                 Catch ex As Exception
-
+                    MsgBox("Проверьте стоимость и количество позиций!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 End Try
                 Стоимость.DataGridView1.Visible = True
                 Стоимость.DataGridView1.CurrentCell = Nothing
@@ -364,6 +364,7 @@ Partial Public Class Form2
             ' The dialog result is not used.
             If Дополнительно_Опора.ShowDialog() = Windows.Forms.DialogResult.OK Then
             End If
+            Дополнительно_Опора.Dispose()
 
             ' dobopor goes back to 0 after the dialog closes. An exception from the dialog skips
             ' this reset and leaves it at 1.
