@@ -312,10 +312,12 @@ Partial Public Class Form2
                                                     ' on 10 supports gives 40.
                                                     a1(r1, 4) = CDbl(StArr(i1 * 3 + 1)) * CDbl(DataGridView2(2, i).Value)
                                                     ' Base column 5 is scaled by 1000. 0.0125 is stored
-                                                    ' as "12.500". Here, unlike the other categories, an
-                                                    ' empty mass is not replaced by "0", so the
-                                                    ' conversion throws and the support is skipped.
-                                                    a1(r1, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, j).Value) * 1000, "0.000")
+                                                    ' as "12.500". An empty mass gives "0".
+                                                    If Первоначальная_База.DataGridView4(5, j).Value = "" Or Первоначальная_База.DataGridView4(5, j).Value = Nothing Then
+                                                        a1(r1, 5) = "0"
+                                                    Else
+                                                        a1(r1, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, j).Value) * 1000, "0.000")
+                                                    End If
                                                     a1(r1, 6) = Первоначальная_База.DataGridView4(12, j).Value
                                                     a1(r1, 10) = simv0
 
@@ -350,7 +352,11 @@ Partial Public Class Form2
                                                             a1(r1, 2) = Первоначальная_База.DataGridView4(11, j).Value
                                                             a1(r1, 3) = "шт."
                                                             a1(r1, 4) = CDbl(StArr(i1 * 3 + 1)) * CDbl(DataGridView2(2, i).Value)
-                                                            a1(r1, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, j).Value) * 1000, "0.000")
+                                                            If Первоначальная_База.DataGridView4(5, j).Value = "" Or Первоначальная_База.DataGridView4(5, j).Value = Nothing Then
+                                                                a1(r1, 5) = "0"
+                                                            Else
+                                                                a1(r1, 5) = Format(CDbl(Первоначальная_База.DataGridView4(5, j).Value) * 1000, "0.000")
+                                                            End If
                                                             a1(r1, 6) = Первоначальная_База.DataGridView4(12, j).Value
                                                             a1(r1, 10) = simv0
                                                             r1 = r1 + 1
