@@ -117,6 +117,48 @@ Public Class CalculationsJ3cTests
         End Using
     End Sub
 
+    ' J3, the wires of a line of older poles: a cable on two poles adds each pole's span at the
+    ' drawing's scale (2 here: 100 and 100 give 100,0); the second added the first again divided by
+    ' the scale.
+    <Fact>
+    Public Sub CableOnTwoPolesAddsBothSpansAtTheScale()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim dwg = Path.Combine(Path.GetTempPath(), "telrevan_cab_" & Guid.NewGuid().ToString("N") & ".dwg")
+        Dim opora = Function(handle As String) "ENTITY" & vbTab & handle & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=VL1" & vbTab & "Name=Блок_Опора_Нилед" & vbLf &
+            String.Concat(Enumerable.Range(0, 21).Select(Function(i) vbTab & "ATTRIB" & vbTab & "A" & i & vbTab & If(i = 13, "АВБбШв 4х50*1", "") & vbTab & vbLf)) &
+            String.Concat(Enumerable.Range(0, 24).Select(Function(i) vbTab & "DYNPROP" & vbTab & "P" & i & vbTab & If(i = 0, "100", If(i = 23, "1. Основной", "0")) & vbLf))
+        File.WriteAllText(dwg, "TELREVAN CAD stand-in drawing" & vbLf & opora("A1") & opora("A2"))
+        Dim doc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(dwg)
+        TELREVAN.My.MyProject.Forms.Form1.MASHTAB = 2
+        Try
+            Using f As New TELREVAN.Form2()
+                f.Show()
+                For Each handle In {"A1", "A2"}
+                    Dim blok = doc.HandleToObject(handle)
+                    f.Provod1(blok.GetAttributes, blok.GetDynamicBlockProperties, blok)
+                Next
+                Assert.Equal({"АВБбШв 4х50", "100,0"}, {CStr(f.DataGridView201(1, 0).Value), CStr(f.DataGridView201(2, 0).Value)})
+            End Using
+        Finally
+            TELREVAN.My.MyProject.Forms.Form1.MASHTAB = 1
+        End Try
+    End Sub
+
+    ' J3, per-pole specification: a quantity pasted or deleted in a row other than the current
+    ' cell's gives that row its total, quantities times the pole counts of row 0 (2 × 5 = 10).
+    <Fact>
+    Public Sub QuantityChangedInAnotherRowTotalsThatRow()
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.DataGridView500.Columns.Add("П1", "П1")
+            f.DataGridView500.Rows.Add(3)
+            f.DataGridView500(13, 0).Value = "5"
+            f.DataGridView500.CurrentCell = f.DataGridView500(13, 1)
+            f.DataGridView500(13, 2).Value = "2"
+            Assert.Equal({Nothing, "10"}, {CStr(f.DataGridView500(5, 1).Value), CStr(f.DataGridView500(5, 2).Value)})
+        End Using
+    End Sub
+
     Private Shared Sub Answering(file As String, action As Action)
         Using answer As New Timer With {.Interval = 300}
             AddHandler answer.Tick, Sub()
