@@ -57,4 +57,47 @@ Public Class CalculationsJ3ElectricReportTests
             Assert.Contains("сечение токоведущей жилы: 35", d.MainDocumentPart.Document.Body.InnerText)
         End Using
     End Sub
+
+    ' J3, "Электрический расчет (старый)": a starting Iкз typed as "Iн=0", with "ПРОДОЛЖИТЬ???"
+    ' answered Yes, takes the system's impedance as 0 Ом, so the far pole's short-circuit current is
+    ' the line's own, 380/(√3·0,03·|0,868+j0,0802|)/1000 = 8,39 кА; it was 0,00 (Kt = 380/0).
+    <Fact>
+    Public Sub ZeroStartingShortCircuitLeavesTheLineImpedance()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        TELREVAN.My.MyProject.Forms.Form2 = Nothing
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(CalculationsJ3ElectricReportTests).Assembly.Location), "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim f = TELREVAN.My.MyProject.Forms.Form2
+        f.Show()
+        Do While f.BackgroundWorker1.IsBusy
+            Application.DoEvents()
+        Loop
+        f.ToolStripMenuItem56.PerformClick()
+        f.TabControl2.SelectedTab = f.TabPage1
+        For Each prolet In {({"30", "20", "0,8"}), ({"50", "10", "0,9"})}
+            f.ToolStripButton34.PerformClick()
+            Dim okno = TELREVAN.My.MyProject.Forms.Пролет
+            okno.TextBox1.Text = prolet(0) : okno.ComboBox1.Text = "СИП-2 3х35+1х54,6"
+            okno.ComboBox2.SelectedIndex = 1 : okno.ComboBox3.SelectedIndex = 0
+            okno.TextBox2.Text = prolet(1) : okno.TextBox3.Text = prolet(2)
+            okno.Button2.PerformClick()
+            f.DataGridView1.CurrentCell = f.DataGridView1(0, f.DataGridView1.RowCount - 1)
+        Next
+        f.TextBox12.Text = "380"
+        f.DataGridView1(12, 0).Value = "Iн=0"
+        Using answer As New Timer With {.Interval = 300}
+            AddHandler answer.Tick, Sub()
+                                        For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal).ToList()
+                                            dialog.DialogResult = DialogResult.Yes
+                                        Next
+                                    End Sub
+            answer.Start()
+            f.Button1.PerformClick()
+        End Using
+        Dim tok = CStr(f.DataGridView1(12, 2).Value)
+        TELREVAN.My.MyProject.Forms.Form2 = Nothing
+        Assert.Equal("8,39", tok)
+    End Sub
 End Class
