@@ -323,7 +323,9 @@ Partial Public Class Редактор_траншеи
             GroupBox1T.Text = "Участок траншеи:" & If(ComboBox2T.Items.Count > 0, " (всего " & ComboBox2T.Items.Count & ")", "")
             PamkartinkaT = row(4).ToString
             PamkartinkaTOLD = PamkartinkaT
+            Dim oldImage As Image = PictureBox1T.Image
             PictureBox1T.Image = КартинкаТраншеи(PamkartinkaT)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             ЧитатьПараметрыПерехода(False, row(5).ToString)
             СпискиКаталога(ComboBox4T, ComboBox5T, ComboBox6T, ComboBox8T, ComboBox9T)
             If ComboBox2T.Items.Count > 0 Then ComboBox2T.SelectedIndex = 0
