@@ -205,4 +205,55 @@ Public Class ElectricsTests
             el.Dispose()
         End Try
     End Sub
+
+    ' J12 on a drawn line: a load removed from a pole leaves none in the pole's branch record (field
+    ' 40) either, as in fields 14 and 15.
+    <Fact>
+    Public Sub RemovedLoadLeavesNoneInTheBranchRecord()
+        Dim block As New Text.StringBuilder("BLOCK" & vbTab & "Блок_ЛЭП_ПРО_Опора2023" & vbLf)
+        For i As Integer = 0 To 79
+            block.Append(vbTab & "DYNPROP" & vbTab & "P" & i & vbTab & "0" & vbLf)
+        Next
+        Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_el_" & Guid.NewGuid().ToString("N") & ".dwg")
+        IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & block.ToString())
+        Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(file)
+        IO.File.Delete(file)
+        app.ActiveDocument = doc
+        Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+        Dim poles As New List(Of Object)
+        For Each x As Integer In {0, 30}
+            Dim pole As Object = doc.ModelSpace.InsertBlock(New Double() {x, 0, 0}, "Блок_ЛЭП_ПРО_Опора2023", 1, 1, 1, 0)
+            pole.Layer = "Л2"
+            For i As Integer = 0 To 50
+                k.masBLOCK2023(1, i) = ""
+            Next
+            k.masBLOCK2023(1, 0) = "N-"
+            k.masBLOCK2023(1, 1) = CStr(poles.Count + 1)
+            k.masBLOCK2023(1, 6) = "Магистральная линия"
+            k.masBLOCK2023(1, 14) = "10 (3ф.);1" : k.masBLOCK2023(1, 15) = "1"
+            k.masBLOCK2023(1, 40) = "3ф*10 (3ф.);1*1*Зажим ответвительный*1*шт."
+            k.SOHRAN2023(pole, 1)
+            poles.Add(pole)
+        Next
+        Dim main = TELREVAN.My.MyProject.Forms.Form1
+        main.progIDstr = "AutoCAD.Application"
+        Dim el = TELREVAN.My.MyProject.Forms.Электрика
+        Try
+            el.Show()
+            el.ComboBox1.SelectedIndex = 0
+            GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(el.ComboBox1, {EventArgs.Empty})
+            Using d As New TELREVAN.Электрика_нагрузка()
+                d.IND = 1
+                d.ComboBox1.Items.Add("1")
+                d.ComboBox1.SelectedIndex = 0
+                d.Show()
+                d.Button1.PerformClick()
+            End Using
+            main.InfoBLOCK2023(poles(1), 501)
+            Assert.Equal({"0", "3ф*0*0*Зажим ответвительный*1*шт."}, {main.masBLOCK2023(501, 14), main.masBLOCK2023(501, 40)})
+        Finally
+            el.Dispose()
+        End Try
+    End Sub
 End Class
