@@ -15,13 +15,13 @@ Public Class Редактор10
             If (r.X <= area.Left + DISTANCE) Then
                 Marshal.WriteInt32(m.LParam, 2 * IntPtr.Size, area.Left)
             End If
-            If (r.X + r.Width >= area.Width - DISTANCE) Then
+            If (r.X + r.Width >= area.Right - DISTANCE) Then
                 Marshal.WriteInt32(m.LParam, 2 * IntPtr.Size, area.Right - r.Width)
             End If
             If (r.Y <= area.Top + DISTANCE) Then
                 Marshal.WriteInt32(m.LParam, (2 * IntPtr.Size) + 4, area.Top)
             End If
-            If (r.Y + r.Height >= area.Height - DISTANCE) Then
+            If (r.Y + r.Height >= area.Bottom - DISTANCE) Then
                 Marshal.WriteInt32(m.LParam, (2 * IntPtr.Size) + 4, area.Bottom - r.Height)
             End If
         End If
