@@ -31,14 +31,14 @@ Public Class Кабель_меню
             If wp.X <= r.Left + DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, r.Left)
             End If
-            If wp.X + wp.Width >= r.Width - DISTANCE Then
+            If wp.X + wp.Width >= r.Right - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, r.Right - wp.Width)
             End If
             ' The y field sits 4 bytes after x.
             If wp.Y <= r.Top + DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, r.Top)
             End If
-            If wp.Y + wp.Height >= r.Height - DISTANCE Then
+            If wp.Y + wp.Height >= r.Bottom - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, r.Bottom - wp.Height)
             End If
         End If
