@@ -26,7 +26,7 @@ Public Class Электрика_Ко
             ' Within DISTANCE pixels of an edge, the proposed position is rewritten so the window
             ' sits flush. For example, with a working area 1920 wide and the form 284 wide, X =
             ' 1630 gives 1914 >= 1910, so X becomes 1636.
-            If windowPos.X + windowPos.Width >= screenRect.Width - DISTANCE Then
+            If windowPos.X + windowPos.Width >= screenRect.Right - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, screenRect.Right - windowPos.Width)
             End If
 
@@ -34,7 +34,7 @@ Public Class Электрика_Ко
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, screenRect.Top)
             End If
 
-            If windowPos.Y + windowPos.Height >= screenRect.Height - DISTANCE Then
+            If windowPos.Y + windowPos.Height >= screenRect.Bottom - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, screenRect.Bottom - windowPos.Height)
             End If
         End If
