@@ -24,9 +24,9 @@ Public Class Оборудование
             ' A window within DISTANCE pixels of a working-area edge is pulled onto that edge.
             ' Offset +0 writes x and +4 writes y.
             If rc.X <= scr.Left + DISTANCE Then Marshal.WriteInt32(m.LParam, 2 * IntPtr.Size, scr.Left)
-            If rc.X + rc.Width >= scr.Width - DISTANCE Then Marshal.WriteInt32(m.LParam, 2 * IntPtr.Size, scr.Right - rc.Width)
+            If rc.X + rc.Width >= scr.Right - DISTANCE Then Marshal.WriteInt32(m.LParam, 2 * IntPtr.Size, scr.Right - rc.Width)
             If rc.Y <= scr.Top + DISTANCE Then Marshal.WriteInt32(m.LParam, 2 * IntPtr.Size + 4, scr.Top)
-            If rc.Y + rc.Height >= scr.Height - DISTANCE Then Marshal.WriteInt32(m.LParam, 2 * IntPtr.Size + 4, scr.Bottom - rc.Height)
+            If rc.Y + rc.Height >= scr.Bottom - DISTANCE Then Marshal.WriteInt32(m.LParam, 2 * IntPtr.Size + 4, scr.Bottom - rc.Height)
         End If
         MyBase.WndProc(m)
     End Sub
