@@ -30,9 +30,8 @@ Public Class Оборудование1
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, containerBounds.Left)
             End If
 
-            ' This test is against the working-area width, not its right edge. When both side
-            ' tests hold, this later write to x replaces the left snap.
-            If Not windowPositionInfo.X + windowPositionInfo.Width >= containerBounds.Width - DISTANCE Then
+            ' When both side tests hold, this later write to x replaces the left snap.
+            If Not windowPositionInfo.X + windowPositionInfo.Width >= containerBounds.Right - DISTANCE Then
             Else
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, containerBounds.Right - windowPositionInfo.Width)
             End If
@@ -43,7 +42,7 @@ Public Class Оборудование1
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, containerBounds.Top)
             End If
 
-            If Not windowPositionInfo.Y + windowPositionInfo.Height >= containerBounds.Height - DISTANCE Then
+            If Not windowPositionInfo.Y + windowPositionInfo.Height >= containerBounds.Bottom - DISTANCE Then
             Else
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, containerBounds.Bottom - windowPositionInfo.Height)
             End If
