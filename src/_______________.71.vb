@@ -15,9 +15,9 @@ Public Class Профиль_отметка
             ' proposed x is overwritten. Offset + 4 is y. Only the position changes, never the
             ' size.
             If BoundsRectangle.X <= DisplayRectangle.Left + DISTANCE Then System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, DisplayRectangle.Left)
-            If BoundsRectangle.X + BoundsRectangle.Width >= DisplayRectangle.Width - DISTANCE Then System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, DisplayRectangle.Right - BoundsRectangle.Width)
+            If BoundsRectangle.X + BoundsRectangle.Width >= DisplayRectangle.Right - DISTANCE Then System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, DisplayRectangle.Right - BoundsRectangle.Width)
             If BoundsRectangle.Y <= DisplayRectangle.Top + DISTANCE Then System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, DisplayRectangle.Top)
-            If BoundsRectangle.Y + BoundsRectangle.Height >= DisplayRectangle.Height - DISTANCE Then System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, DisplayRectangle.Bottom - BoundsRectangle.Height)
+            If BoundsRectangle.Y + BoundsRectangle.Height >= DisplayRectangle.Bottom - DISTANCE Then System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, DisplayRectangle.Bottom - BoundsRectangle.Height)
         End If
         MyBase.WndProc(m)
     End Sub
