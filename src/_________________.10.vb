@@ -28,14 +28,14 @@ Public Class Экспресс_проверка
             ' Every check reads the original Pair. If both the left and right edges are near, the
             ' later write to x wins, so the right snap takes effect. The same holds for top and
             ' bottom.
-            If Pair.X + Pair.Width >= R.Width - DISTANCE Then
+            If Pair.X + Pair.Width >= R.Right - DISTANCE Then
                 'Пытаюсь разобраться с определением крайнего правого положения
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, R.Right - Pair.Width)
             End If
             If Pair.Y <= R.Top + DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, R.Top)
             End If
-            If Pair.Y + Pair.Height >= R.Height - DISTANCE Then
+            If Pair.Y + Pair.Height >= R.Bottom - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, R.Bottom - Pair.Height)
             End If
         End If
