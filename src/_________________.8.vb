@@ -32,10 +32,10 @@ Public Class Освещение_разбить
             Dim rect As Rectangle = CType(Marshal.PtrToStructure((IntPtr.Size * 2) + m.LParam, GetType(Rectangle)), Rectangle)
 
             If rect.X <= screen.Left + DISTANCE Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, screen.Left)
-            If rect.X + rect.Width >= screen.Width - DISTANCE Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, screen.Right - rect.Width)
+            If rect.X + rect.Width >= screen.Right - DISTANCE Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, screen.Right - rect.Width)
 
             If rect.Y <= screen.Top + DISTANCE Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, screen.Top)
-            If rect.Y + rect.Height >= screen.Height - DISTANCE Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, screen.Bottom - rect.Height)
+            If rect.Y + rect.Height >= screen.Bottom - DISTANCE Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, screen.Bottom - rect.Height)
         End If
 
         MyBase.WndProc(m)
