@@ -49,7 +49,7 @@ Public Class Электрика_добавить
                 ' flush to it.
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, scnArea.Left)
             End If
-            If (oldRect.X + oldRect.Width) >= scnArea.Width - DISTANCE Then
+            If (oldRect.X + oldRect.Width) >= scnArea.Right - DISTANCE Then
                 ' This test runs after the left one. When both match, this write overwrites x, so
                 ' the right edge wins.
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, scnArea.Right - oldRect.Width)
@@ -59,7 +59,7 @@ Public Class Электрика_добавить
                 ' Offset + 4 is the y field, right after the 4-byte x.
                 Marshal.WriteInt32(m.LParam, (IntPtr.Size * 2) + 4, scnArea.Top)
             End If
-            If (oldRect.Y + oldRect.Height) >= scnArea.Height - DISTANCE Then
+            If (oldRect.Y + oldRect.Height) >= scnArea.Bottom - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, (IntPtr.Size * 2) + 4, scnArea.Bottom - oldRect.Height)
             End If
         End If
