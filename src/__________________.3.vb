@@ -41,7 +41,7 @@ Public Class Электрика_нагрузки
             ' All four tests read pos, the copy taken before any write, so each sees the requested
             ' position and not an already snapped one. The new x keeps the requested width flush
             ' with the right side.
-            If pos.X + pos.Width >= WorkingArea.Width - DISTANCE Then _
+            If pos.X + pos.Width >= WorkingArea.Right - DISTANCE Then _
                 Marshal.WriteInt32(
                     New IntPtr(m.LParam.ToInt64() + CLng(IntPtr.Size * 2)),
                     WorkingArea.Right - pos.Width
@@ -57,7 +57,7 @@ Public Class Электрика_нагрузки
                 )
 
             ' The new y keeps the requested height flush with the bottom of the working area.
-            If pos.Y + pos.Height >= WorkingArea.Height - DISTANCE Then _
+            If pos.Y + pos.Height >= WorkingArea.Bottom - DISTANCE Then _
                 Marshal.WriteInt32(
                     New IntPtr(m.LParam.ToInt64() + CLng(IntPtr.Size * 2 + 4)),
                     WorkingArea.Bottom - pos.Height
