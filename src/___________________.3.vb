@@ -20,13 +20,13 @@ Partial Public Class Корректировка_новая
             End If
             ' When both the left and right tests hold, this write replaces the left snap, because
             ' both go to the same offset. Top and bottom work the same way.
-            If s.X + s.Width >= r.Width - DISTANCE Then
+            If s.X + s.Width >= r.Right - DISTANCE Then
                 System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, System.IntPtr.Size * 2, r.Right - s.Width)
             End If
             If s.Y <= r.Top + DISTANCE Then
                 System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, System.IntPtr.Size * 2 + 4, r.Top)
             End If
-            If s.Y + s.Height >= r.Height - DISTANCE Then
+            If s.Y + s.Height >= r.Bottom - DISTANCE Then
                 System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, System.IntPtr.Size * 2 + 4, r.Bottom - s.Height)
             End If
         End If
