@@ -25,14 +25,14 @@ Public Class Спецификация_абонент
             If rectangle.X <= area.Left + DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, area.Left) ' Автозагиб на границах в расстоянии DISTANCE
             End If
-            If rectangle.X + rectangle.Width >= area.Width - DISTANCE Then
+            If rectangle.X + rectangle.Width >= area.Right - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, area.Right - rectangle.Width)
             End If
             If rectangle.Y <= area.Top + DISTANCE Then
                 ' The offset +4 addresses y, the field right after x.
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, area.Top) ' Автозагиб на границах в расстоянии DISTANCE
             End If
-            If rectangle.Y + rectangle.Height >= area.Height - DISTANCE Then
+            If rectangle.Y + rectangle.Height >= area.Bottom - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, area.Bottom - rectangle.Height)
             End If
         End If
