@@ -20,7 +20,7 @@ Public Class Электрика_напряжение
             End If
 
             ' если около правого края, то приклеиваем
-            If rect.X + rect.Width < area.Width - DISTANCE = False Then
+            If rect.X + rect.Width < area.Right - DISTANCE = False Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2,
                              area.Right - rect.Width)
             End If
@@ -32,7 +32,7 @@ Public Class Электрика_напряжение
             End If
 
             ' если около нижнего края, то приклеиваем
-            If rect.Y + rect.Height < area.Height - DISTANCE = False Then
+            If rect.Y + rect.Height < area.Bottom - DISTANCE = False Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4,
                              area.Bottom - rect.Height)
             End If
