@@ -43,7 +43,7 @@ Public Class Электрика_Результаты
             If tooltipBounds.X <= workingArea.Left + DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, workingArea.Left)
             End If
-            If tooltipBounds.X + tooltipBounds.Width >= workingArea.Width - DISTANCE Then
+            If tooltipBounds.X + tooltipBounds.Width >= workingArea.Right - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, workingArea.Right - tooltipBounds.Width)
             End If
 
@@ -53,7 +53,7 @@ Public Class Электрика_Результаты
                 ' MyBase.WndProc runs, so the window is placed at the corrected spot.
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, workingArea.Top)
             End If
-            If tooltipBounds.Y + tooltipBounds.Height >= workingArea.Height - DISTANCE Then
+            If tooltipBounds.Y + tooltipBounds.Height >= workingArea.Bottom - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, workingArea.Bottom - tooltipBounds.Height)
             End If
         End If
