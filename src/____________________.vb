@@ -30,16 +30,15 @@ Public Class Редактор_Список_опор
                          workingRectangle.Left)
             ' Example: working area 1920 wide starting at 0, form 322 wide, rc.X = 1595. The right
             ' edge 1917 is >= 1910, so X becomes 1920 - 322 = 1598 and the form sits flush right.
-            ' The test uses Width, while the new X uses Right.
             If rc.X + rc.Width >=
-      workingRectangle.Width - DISTANCE Then _
+      workingRectangle.Right - DISTANCE Then _
       Marshal.WriteInt32(m.LParam, IntPtr.Size * 2,
                          workingRectangle.Right - rc.Width)
             If rc.Y <= workingRectangle.Top + DISTANCE Then _
       Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4,
                          workingRectangle.Top)
             If rc.Y + rc.Height >=
-      workingRectangle.Height - DISTANCE Then _
+      workingRectangle.Bottom - DISTANCE Then _
       Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4,
                          workingRectangle.Bottom - rc.Height)
         End If
