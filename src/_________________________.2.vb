@@ -31,7 +31,7 @@ Public Class Корректировка_новая_Выбор
 
             ' Example: the working area runs from 0 to 1920 and the window is 400 wide at x 1515.
             ' Its right side at 1915 is within 10 of 1920, so x becomes 1920-400 = 1520.
-            If windowPosition.Left + windowPosition.Width >= workingArea.Width - DISTANCE Then _
+            If windowPosition.Left + windowPosition.Width >= workingArea.Right - DISTANCE Then _
                 Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, workingArea.Right - windowPosition.Width)
 
             If windowPosition.Y <= workingArea.Top + DISTANCE Then _
@@ -39,7 +39,7 @@ Public Class Корректировка_новая_Выбор
 
             ' Example: the working area runs from 0 to 1040 and the window is 300 high at y 735.
             ' Its bottom at 1035 is within 10, so y becomes 1040-300 = 740.
-            If windowPosition.Top + windowPosition.Height >= workingArea.Height - DISTANCE Then _
+            If windowPosition.Top + windowPosition.Height >= workingArea.Bottom - DISTANCE Then _
                 Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, workingArea.Bottom - windowPosition.Height)
         End If
         ' Every message is forwarded, adjusted or not.
