@@ -43,7 +43,7 @@ Partial Public Class Редактор_опоры_дополнительно
 
             ' Example: area 0 to 1920, window 800 wide, x 1115. Then 1915 ≥ 1910, so x snaps to
             ' 1120.
-            If wp.X + wp.Width < ClassSreen.Width - DISTANCE Then
+            If wp.X + wp.Width < ClassSreen.Right - DISTANCE Then
             Else
                 Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, ClassSreen.Right - wp.Width)
             End If
@@ -54,7 +54,7 @@ Partial Public Class Редактор_опоры_дополнительно
             End If
 
 
-            If wp.Y + wp.Height < ClassSreen.Height - DISTANCE Then
+            If wp.Y + wp.Height < ClassSreen.Bottom - DISTANCE Then
             Else
                 Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, ClassSreen.Bottom - wp.Height)
             End If
