@@ -87,15 +87,17 @@ Public Class Содержание
             ' The temp copy takes the name of the last folder in the project path.
             way = My.Computer.FileSystem.SpecialDirectories.Temp + "\" + txtData.Name
             Dim e1 As New Object
+            Dim otklyucheny As Boolean = False
             Try
-                ' P: and T: are disconnected during the fill and mapped again afterwards. Failures
-                ' are ignored. An exception in the fill skips the remapping and the temp cleanup
-                ' below.
+                ' P: and T: are disconnected during the fill and mapped again afterwards, also when
+                ' the fill fails, as the temp copy is removed. A failure to disconnect is ignored.
                 e1 = CreateObject("WScript.Network")
                 e1.RemoveNetworkDrive("P:", True)
+                otklyucheny = True
                 e1.RemoveNetworkDrive("T:", True)
             Catch ex As Exception
             End Try
+            Try
             System.IO.Directory.CreateDirectory(way)
             My.Computer.FileSystem.CopyDirectory(Form10.put, way, True)
             Form10.Zapolnenie(Form10.put, DataArray, DataArray1, sh, ToolStripProgressBar1, kolvo)
@@ -124,16 +126,19 @@ Public Class Содержание
                 Предупреждение.RichTextBox1.Text = "НЕ ШАБЛОНЫ:" + Chr(10) + sh + "Заполни сам!!!"
             End If
 
+            Finally
             Dim e3 As New Object
             Try
                 e3 = CreateObject("WScript.Network")
                 e3.MapNetworkDrive("P:", "\\fileserver.example\Projekts")
                 e3.MapNetworkDrive("T:", "\\fileserver.example\geo500")
             Catch ex As Exception
+                If otklyucheny Then Ошибка.Show() : Ошибка.RichTextBox1.Text = "Не удалось подключить сетевые диски P: и T:" + vbLf + ex.Message
             End Try
             If My.Computer.FileSystem.DirectoryExists(way) Then
                 System.IO.Directory.Delete(way, True)
             End If
+            End Try
         End If
     End Sub
 
