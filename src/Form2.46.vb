@@ -140,7 +140,7 @@ Partial Public Class Form2
                                     Exit For
 
 
-                                ElseIf y = Первоначальная_База.DataGridView5.Rows.Count - 1 And ((Первоначальная_База.DataGridView5.Item(1, y).Value + " " + Первоначальная_База.DataGridView5.Item(2, y).Value <> marka) Or (ProektK(npr) = "1")) Then
+                                ElseIf y = Первоначальная_База.DataGridView5.Rows.Count - 1 And ((Первоначальная_База.DataGridView5.Item(1, y).Value + " " + Первоначальная_База.DataGridView5.Item(2, y).Value <> marka) Or (ProektK(npr) <> "1")) Then
                                     ' Red is decided only while the last reference row is
                                     ' examined, so it depends on that row's own name and flag.
                                     DataGridView201.Item(3, DataGridView201.Rows.Count - 1).Style.BackColor = Color.Red
@@ -165,9 +165,9 @@ Partial Public Class Form2
                                     ' kof 2 and MASHTAB 100 gives "150.0". The row keeps the Tag
                                     ' set when it was created.
                                     DataGridView201.Item(2, i).Value = Format(CDbl(DataGridView201.Item(2, i).Value) + ((Llust * kof) / Form1.MASHTAB), "0.0")
-                                    ' Under Option Strict Off, String + Double is numeric
-                                    ' addition, so "50.0" + 25 gives 75.
-                                    DataGridView201.Item(2, i).ToolTipText = Format(DataGridView201.Item(2, i).ToolTipText + (Llust / Form1.MASHTAB), "0.0")
+                                    ' The tooltip text is added as a number, and an empty
+                                    ' tooltip counts as 0, so "50.0" plus 25 gives 75.
+                                    DataGridView201.Item(2, i).ToolTipText = Format(If(DataGridView201.Item(2, i).ToolTipText = "", 0, CDbl(DataGridView201.Item(2, i).ToolTipText)) + (Llust / Form1.MASHTAB), "0.0")
                                 End If
 
                                 Exit For
@@ -229,7 +229,7 @@ Partial Public Class Form2
                                             Exit For
 
 
-                                        ElseIf y = Первоначальная_База.DataGridView5.Rows.Count - 1 And ((Первоначальная_База.DataGridView5.Item(1, y).Value + " " + Первоначальная_База.DataGridView5.Item(2, y).Value <> marka) Or (ProektK(npr) = "1")) Then
+                                        ElseIf y = Первоначальная_База.DataGridView5.Rows.Count - 1 And ((Первоначальная_База.DataGridView5.Item(1, y).Value + " " + Первоначальная_База.DataGridView5.Item(2, y).Value <> marka) Or (ProektK(npr) <> "1")) Then
                                             DataGridView201.Item(3, DataGridView201.Rows.Count - 1).Style.BackColor = Color.Red
                                         End If
                                     Next
@@ -382,7 +382,7 @@ Partial Public Class Form2
                                 If VidOPOR.Contains("(только опора)") And Lust = "" Then
                                 Else
                                     DataGridView201.Item(2, i).Value = Format(CDbl(DataGridView201.Item(2, i).Value) + ((Llust * kdi) / Form1.MASHTAB), "0.0")
-                                    DataGridView201.Item(2, i).ToolTipText = Format(DataGridView201.Item(2, i).ToolTipText + (Llust / Form1.MASHTAB), "0.0")
+                                    DataGridView201.Item(2, i).ToolTipText = Format(If(DataGridView201.Item(2, i).ToolTipText = "", 0, CDbl(DataGridView201.Item(2, i).ToolTipText)) + (Llust / Form1.MASHTAB), "0.0")
                                 End If
 
                                 Exit For
