@@ -295,7 +295,7 @@ ShowForm:
                 DataGridView104.Rows.Clear()
 
             End If
-            If DataGridView100.CurrentCell.ColumnIndex = 3 And masdop1(ToolStripComboBox1.SelectedIndex + 1, DataGridView10.CurrentRow.Index, 1) = "" Then
+            If DataGridView10.CurrentCell.ColumnIndex = 2 And masdop1(ToolStripComboBox1.SelectedIndex + 1, DataGridView10.CurrentRow.Index, 1) = "" Then
                 DataGridView103.Rows.Clear()
                 TextBox25.Text = "Спецификация"
                 TextBox72.Text = "Ведомость объёмов работ"
@@ -456,11 +456,12 @@ ShowForm:
                         For j2 = 0 To DataGridView101.Columns.Count - 1
                             ' Red and yellow cells are skipped, so checking or unchecking a row
                             ' never repaints them. STILLEPRPO picks the highlight colour: 0 is
-                            ' green, 1 is gray and 2 is red.
+                            ' green, 1 is gray and 2 is a red that is not Color.Red, so it is
+                            ' not skipped.
                             If DataGridView101(j2, row.Index).Style.BackColor <> Color.Red And DataGridView101(j2, row.Index).Style.BackColor <> Color.Yellow Then
                                 If Первоначальная.STILLEPRPO = 0 Then DataGridView101(j2, row.Index).Style.BackColor = Color.Green
                                 If Первоначальная.STILLEPRPO = 1 Then DataGridView101(j2, row.Index).Style.BackColor = Color.Gray
-                                If Первоначальная.STILLEPRPO = 2 Then DataGridView101(j2, row.Index).Style.BackColor = Color.Red
+                                If Первоначальная.STILLEPRPO = 2 Then DataGridView101(j2, row.Index).Style.BackColor = Color.FromArgb(255, 0, 0)
                             End If
                         Next
                     Catch ex As Exception
