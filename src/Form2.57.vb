@@ -35,6 +35,7 @@ Partial Public Class Form2
             ' With SORT2 = "1", output is grouped by the section names in RAZDELgot. Otherwise
             ' there is a single pass with no section headers.
             If SORT2 = "1" Then
+                Dim nomer0 As Integer = nomer
 
                 toast = RAZDEL.Split("^")
                 toift = RAZDELgot.Split("^")
@@ -224,10 +225,11 @@ Partial Public Class Form2
                                 ' single nomer, numbered nomer.1, nomer.2 and so on.
                                 If ii_ = kategoria_.Length - 1 Then
                                     ' The title "Спецификация ВЛ:" is added only when there is no
-                                    ' section name and rows exist. It takes the current nomer
-                                    ' without advancing it, so the title and its items share the
-                                    ' same number.
+                                    ' section name and rows exist. It takes nomer, or the next
+                                    ' number once a section header has taken nomer, so the title
+                                    ' and its items share one number.
                                     If DataGridView23.RowCount <> 0 And name_ = "" Then
+                                        If nomer <> nomer0 Then nomer += 1
                                         Try
                                             DataGridView13.Rows.Add()
                                             DataGridView13.Item(0, DataGridView13.Rows.Count - 1).Value = CStr(nomer)
