@@ -107,10 +107,10 @@ Partial Public Class Form2
                                 ' Grouping path: the whole array is scanned for unmarked items
                                 ' that share their first five code characters with item k1 - 1.
                                 ' Each match is added and marked. For example, codes "AB-01-07"
-                                ' and "AB-01-12" share "AB-01". This scan tests neither section
-                                ' nor quantity.
+                                ' and "AB-01-12" share "AB-01". This scan tests the section but
+                                ' not the quantity.
                                 For k11 = 0 To KOL - 1
-                                    If MASSIV(k11, 7) <> "1" Then
+                                    If MASSIV(k11, 7) <> "1" And MASSIV(k11, 10) = razd Then
                                         ' Both codes must be longer than five characters before
                                         ' Substring(0, 5) is taken. Because And does not
                                         ' short-circuit, both lengths are always read.
