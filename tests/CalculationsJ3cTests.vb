@@ -159,6 +159,50 @@ Public Class CalculationsJ3cTests
         End Using
     End Sub
 
+    ' J3, the general specification and the final one by sections with numbered headings
+    ' (VIVOD1, VIVOD2): after section "А" (3, rows 3.1) the unnamed block takes 4 with its rows 4.1;
+    ' it took 3 again, so two blocks read 3.1.
+    <Fact>
+    Public Sub SpecificationsNumberTheUnnamedBlockAfterASection()
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.SORT1 = "0" : f.SORT2 = "1" : f.SORT3 = "0"
+            f.RAZDEL = "А^!Раздел отсутствует" : f.RAZDELgot = "А^"
+            For Each grid In {f.DataGridView13, f.DataGridView130}
+                grid.Rows.Add("1", "Кабельно-проводниковая продукция")
+                Dim mater(1000, 13) As String, none(1000, 13) As String
+                mater(0, 0) = "Лента" : mater(0, 3) = "м" : mater(0, 4) = "2" : mater(0, 10) = "А"
+                mater(1, 0) = "Скрепа" : mater(1, 3) = "шт." : mater(1, 4) = "3" : mater(1, 10) = ""
+                Dim nomer = 2
+                If grid Is f.DataGridView13 Then
+                    f.VIVOD1(nomer, none, 0, none, 0, none, 0, none, 0, mater, 2, none, 0, none, 0, none, 0, none, 0, none, 0, none, 0)
+                Else
+                    f.VIVOD2(nomer, none, 0, none, 0, none, 0, none, 0, mater, 2, none, 0, none, 0, none, 0, none, 0, none, 0, none, 0)
+                End If
+                Assert.Equal({"1", "3", "3.1", "4", "4.1"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid(0, i).Value)).ToArray())
+            Next
+        End Using
+    End Sub
+
+    ' J3, the line's wires (Provod2): a 2023 pole drawn as "(только опора)" lists its wire with no
+    ' length; the next pole of that wire adds its 40 m, and the second wire of its list is listed too
+    ' (the empty length hint threw, and the rest of the pole's wires were lost).
+    <Fact>
+    Public Sub WireFirstListedWithoutLengthTakesTheNextPolesLength()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_pr_" & Guid.NewGuid().ToString("N") & ".dwg")
+        IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & "BLOCK" & vbTab & "Опора" & vbLf & vbTab & "DYNPROP" & vbTab & "P0" & vbTab & "40" & vbLf)
+        Dim doc As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(file)
+        IO.File.Delete(file)
+        Dim pole As Object = doc.ModelSpace.InsertBlock(New Double() {0, 0, 0}, "Опора", 1, 1, 1, 0)
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.Provod2(pole, "", "СИП-2 3х35+1х54,6", "(только опора)", "ВЛИ 0,4кВ СИП", "", "", "")
+            f.Provod2(pole, "", "СИП-2 3х35+1х54,6; СИП-4 2х16", "", "ВЛИ 0,4кВ СИП", "", "", "")
+            Assert.Equal({"СИП-2 3х35+1х54,6", "СИП-4 2х16"}, f.DataGridView201.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Value)).ToArray())
+            Assert.Equal({"40,0", "40,0"}, {CStr(f.DataGridView201(2, 0).Value), f.DataGridView201(2, 0).ToolTipText})
+        End Using
+    End Sub
+
     Private Shared Sub Answering(file As String, action As Action)
         Using answer As New Timer With {.Interval = 300}
             AddHandler answer.Tick, Sub()
