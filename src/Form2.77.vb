@@ -412,7 +412,7 @@ Partial Public Class Form2
                                                                             DataGridView9.Item(0, 1).Value = "Наружный диаметр, мм"
                                                                             DataGridView9.Item(1, 1).Value = Первоначальная_База.DataGridView5.Item(3, rrr).Value
                                                                             DataGridView9.Item(0, 2).Value = "Сечение токопроводящей жилы, мм²"
-                                                                            If DataGridView8.Item(0, rr).Value.ToString.Contains("TELREVAN-4") Then
+                                                                            If DataGridView8.Item(0, nProv).Value.ToString.Contains("TELREVAN-4") Then
                                                                                 DataGridView9.Item(1, 2).Value = CStr(CDbl(Первоначальная_База.DataGridView5.Item(11, rrr).Value) * 4)
                                                                             Else
                                                                                 DataGridView9.Item(1, 2).Value = Первоначальная_База.DataGridView5.Item(11, rrr).Value
@@ -814,7 +814,7 @@ Partial Public Class Form2
                                     ' Poles from different projects give only a notice. The end
                                     ' pole's lists are still built with the start pole's project
                                     ' and wire count.
-                                    If ComboBox11.Items.Contains(attributs2(2).TextString) = True Then
+                                    If attributs2(2).TextString = ComboBox11.Text Then
                                     Else
                                         MsgBox("Опоры из разных типовых проектов!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
                                     End If
