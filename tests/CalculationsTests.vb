@@ -234,6 +234,33 @@ Public Class CalculationsTests
             Assert.Equal({"VL1"}, f.ToolStripComboBox1.Items.Cast(Of Object).Select(Function(o) CStr(o)).ToArray())
         End Using
     End Sub
+    ' The work volumes ("Объемы работ"): sorting orders each section under its header, the last one
+    ' too, and the numbering gives each header the next number, whatever came under the one before.
+    <Fact>
+    Public Sub WorkVolumesSortAndNumberEachSection()
+        Using f As New TELREVAN.Form2(), timer As New Timer With {.Interval = 200}
+            AddHandler timer.Tick, Sub()
+                                       For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                           If box.GetType().Name = "MessageBoxForm" Then box.DialogResult = DialogResult.Yes
+                                       Next
+                                   End Sub
+            timer.Start()
+            Dim g = f.DataGridView33
+            For Each t In {"Раздел А", "в", "а", "б", "Раздел Б", "д", "г"}
+                g.Rows.Add("", t)
+            Next
+            For Each r In {0, 4}
+                g(0, r).Style.BackColor = Drawing.Color.FromArgb(255, 192, 192)
+                g(1, r).Style.BackColor = Drawing.Color.FromArgb(255, 192, 192)
+            Next
+            f.ToolStripButton58.PerformClick()
+            Assert.Equal({"Раздел А", "а", "б", "в", "Раздел Б", "г", "д"}, Enumerable.Range(0, 7).Select(Function(r) CStr(g(1, r).Value)).ToArray())
+            g(1, 1).Style.BackColor = Drawing.Color.Yellow
+            g(1, 2).Style.BackColor = Drawing.Color.Yellow
+            f.ToolStripMenuItem47.PerformClick()
+            Assert.Equal({"1", "1.1", "1.2", "1.2.1", "2", "2.1", "2.2"}, Enumerable.Range(0, 7).Select(Function(r) CStr(g(0, r).Value)).ToArray())
+        End Using
+    End Sub
     ' The export's wait window ("Процесс идет..."): shown with ShowDialog on a thread of its own and
     ' ended with Abort when the file is written; it goes with the thread and the windows stay usable.
     <Fact>
