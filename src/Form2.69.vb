@@ -58,19 +58,19 @@ Partial Public Class Form2
 
                 ' Unit prices come from the base grid: column 1 is the name and column 10 the
                 ' brand. Columns 8 and 9 are parallel "^"-separated lists of property names and
-                ' values. If any lookup throws, the remaining rows are left unpriced and no
+                ' values. If any lookup throws, the remaining rows are left unpriced and a
                 ' message is shown.
                 Try
                     For oo = 0 To Стоимость.DataGridView1.RowCount - 1
                         For i = 0 To Первоначальная_База.DataGridView2.Rows.Count - 1
                             If Первоначальная_База.DataGridView2(1, i).Value = Стоимость.DataGridView1(1, oo).Value And Первоначальная_База.DataGridView2(10, i).Value = Стоимость.DataGridView1(2, oo).Value Then
-                                Dim pp = Первоначальная_База.DataGridView2(8, i).Value.ToString.Split("^")
-                                Dim sss = Первоначальная_База.DataGridView2(9, i).Value.ToString.Split("^")
+                                Dim pp = Convert.ToString(Первоначальная_База.DataGridView2(8, i).Value).Split("^")
+                                Dim sss = Convert.ToString(Первоначальная_База.DataGridView2(9, i).Value).Split("^")
                                 For ii = 0 To pp.Length - 1
                                     ' The dot is replaced by a comma so that CDbl reads the price
                                     ' with a comma decimal separator. Column 5 is the price plus
                                     ' 20% tax, so 100,50 becomes 120,60.
-                                    If pp(ii) = "Стоимость, руб." Then
+                                    If pp(ii) = "Стоимость, руб." AndAlso ii < sss.Length AndAlso sss(ii) <> "" Then
                                         Стоимость.DataGridView1(4, oo).Value = sss(ii).Replace(".", ",")
                                         Стоимость.DataGridView1(5, oo).Value = Format(CDbl(Стоимость.DataGridView1(4, oo).Value) * 1.2, "0.00")
                                         Exit For
@@ -86,7 +86,7 @@ Partial Public Class Form2
                         Next
                     Next
                 Catch ex As Exception
-
+                    MsgBox("Не найдена стоимость некоторых позиций!!!", MsgBoxStyle.Exclamation + MsgBoxStyle.SystemModal, "Ошибка")
                 End Try
                 ' The totals row is price times quantity summed over all rows. For quantity 10 at
                 ' 100, t is 1000 and t1 is 1200. If a cell cannot be converted, the totals and the
@@ -187,10 +187,10 @@ Partial Public Class Form2
                     For oo = 0 To Стоимость.DataGridView1.RowCount - 1
                         For i = 0 To Первоначальная_База.DataGridView2.Rows.Count - 1
                             If Первоначальная_База.DataGridView2(1, i).Value = Стоимость.DataGridView1(1, oo).Value And Первоначальная_База.DataGridView2(10, i).Value = Стоимость.DataGridView1(2, oo).Value Then
-                                Dim pp = Первоначальная_База.DataGridView2(8, i).Value.ToString.Split("^")
-                                Dim sss = Первоначальная_База.DataGridView2(9, i).Value.ToString.Split("^")
+                                Dim pp = Convert.ToString(Первоначальная_База.DataGridView2(8, i).Value).Split("^")
+                                Dim sss = Convert.ToString(Первоначальная_База.DataGridView2(9, i).Value).Split("^")
                                 For ii = 0 To pp.Length - 1
-                                    If pp(ii) = "Стоимость, руб." Then
+                                    If pp(ii) = "Стоимость, руб." AndAlso ii < sss.Length AndAlso sss(ii) <> "" Then
                                         Стоимость.DataGridView1(4, oo).Value = sss(ii).Replace(".", ",")
                                         Стоимость.DataGridView1(5, oo).Value = Format(CDbl(Стоимость.DataGridView1(4, oo).Value) * 1.2, "0.00")
                                         Exit For
@@ -204,7 +204,7 @@ Partial Public Class Form2
                         Next
                     Next
                 Catch ex As Exception
-
+                    MsgBox("Не найдена стоимость некоторых позиций!!!", MsgBoxStyle.Exclamation + MsgBoxStyle.SystemModal, "Ошибка")
                 End Try
                 Try
                     Стоимость.DataGridView1.Rows.Add()
@@ -323,6 +323,8 @@ Partial Public Class Form2
             End If
 
 
+        Catch ex As InvalidCastException
+            MsgBox("Проверьте количество позиций в спецификации!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
         Catch ex As Exception
         End Try
     End Sub
