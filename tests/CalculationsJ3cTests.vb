@@ -96,6 +96,41 @@ Public Class CalculationsJ3cTests
         End Using
     End Sub
 
+    ' J3, bill of works by sections ("Ведомость объёмов работ"): a pole's subscriber list counts
+    ' each subscriber branch and the metering node, as the flat bill does (the list was read as
+    ' one branch spec, so a bogus branch was counted and the two branches lost).
+    <Fact>
+    Public Sub BillBySectionsCountsSubscriberBranches()
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.TextBox19.Text = "5" : f.SORTV2 = "1" : f.RAZDELV = "" : f.RAZDELVgot = ""
+            f.DataGridView100.Rows.Add()
+            f.DataGridView100(0, 0).Value = True
+            f.DataGridView100(5, 0).Value = "Абоненты]*0*0*1*0*^1#2#0#0#1#N-1#1ф*a;1#VL1^1#2#0#0#1#N-1#1ф*a;1#VL1"
+            Answering("", Sub() f.GetType().GetMethod("ToolStripButton51_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.ToolStripButton51, EventArgs.Empty}))
+            Dim rows = Enumerable.Range(0, f.DataGridView33.RowCount).Select(Function(i) CStr(f.DataGridView33(1, i).Value) & "=" & CStr(f.DataGridView33(2, i).Value)).ToArray()
+            Assert.Contains("Абонентское ответвление (1-фазное) - линия №1=2", rows)
+            Assert.Contains("Установка узла учёта=1", rows)
+        End Using
+    End Sub
+
+    ' J3, general specification "Сортировка": a group closed by a section row (pink) at the end of
+    ' the table is sorted without it; the section row's name was sorted in among the items.
+    <Fact>
+    Public Sub SortLeavesClosingSectionRowInPlace()
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.VidSPEC = 1
+            For Each name In {"Линейная арматура", "Я", "А", "Раздел"}
+                f.DataGridView13.Rows.Add("", name)
+            Next
+            f.DataGridView13(1, 0).Style.BackColor = Drawing.Color.Yellow
+            f.DataGridView13(1, 3).Style.BackColor = Drawing.Color.FromArgb(255, 192, 192)
+            Answering("", Sub() f.GetType().GetMethod("ToolStripButton47_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.ToolStripButton47, EventArgs.Empty}))
+            Assert.Equal({"Линейная арматура", "А", "Я", "Раздел"}, Enumerable.Range(0, 4).Select(Function(i) CStr(f.DataGridView13(1, i).Value)).ToArray())
+        End Using
+    End Sub
+
     ' Runs the action, answering its message boxes Yes and its save dialog with the file.
     ' J3, general specification by sections with numbered headings: with the unnamed part of the
     ' section list moved below section "А", "А" takes 3 and the unnamed block 4 with its rows 4.1;
