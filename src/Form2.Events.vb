@@ -391,6 +391,11 @@ Partial Public Class Form2
             Doc.Close(SaveChanges:=Microsoft.Office.Interop.Word.WdSaveOptions.wdDoNotSaveChanges)
             MsgBox("Спецификация СФОРМИРОВАНА и открыта!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
         Catch ex As Exception
+            MsgBox("Программа не может СФОРМИРОВАТЬ спецификацию!!!" & vbCrLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Try
+                Doc.Close(SaveChanges:=Microsoft.Office.Interop.Word.WdSaveOptions.wdDoNotSaveChanges)
+            Catch
+            End Try
         End Try
     End Sub
 
