@@ -131,6 +131,22 @@ Public Class CalculationsJ3cTests
         End Using
     End Sub
 
+    ' J3, the three final specifications (general, per pole, by pole type): "Нет" to "СФОРМИРОВАТЬ
+    ' спецификацию?" keeps the one formed before; it was cleared first.
+    <Fact>
+    Public Sub DecliningToFormKeepsTheSpecification()
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.DataGridView100.Rows.Add()
+            f.DataGridView13.Rows.Add("1.1", "Зажим анкерный") : f.DataGridView130.Rows.Add("1.1", "Зажим анкерный")
+            Dim pervaya = Function(g As DataGridView) If(g.RowCount > 0, CStr(g(1, 0).Value), "")
+            For Each knopka In {f.ToolStripButton21, f.ToolStripButton33, f.ToolStripButton38}
+                Answering("", Sub() knopka.PerformClick(), DialogResult.No)
+                Assert.Equal({"Зажим анкерный", "Зажим анкерный"}, {pervaya(f.DataGridView13), pervaya(f.DataGridView130)})
+            Next
+        End Using
+    End Sub
+
     ' Runs the action, answering its message boxes Yes and its save dialog with the file.
     ' J3, general specification by sections with numbered headings: with the unnamed part of the
     ' section list moved below section "А", "А" takes 3 and the unnamed block 4 with its rows 4.1;
@@ -238,12 +254,12 @@ Public Class CalculationsJ3cTests
         End Using
     End Sub
 
-    Private Shared Sub Answering(file As String, action As Action)
+    Private Shared Sub Answering(file As String, action As Action, Optional otvet As DialogResult = DialogResult.Yes)
         Using answer As New Timer With {.Interval = 300}
             AddHandler answer.Tick, Sub()
                                         For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal).ToList()
                                             If dialog.GetType().Name = "MessageBoxForm" Then
-                                                dialog.DialogResult = DialogResult.Yes
+                                                dialog.DialogResult = otvet
                                             ElseIf dialog.Controls.OfType(Of Button).Any(Function(b) b.Text = "Save") Then
                                                 dialog.Controls.OfType(Of ComboBox).First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = file
                                                 dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()

@@ -43,6 +43,60 @@ Public Class OlderPoleSpecificationTests
         Assert.Superset(New HashSet(Of String) From {"Зажим анкерный", "3", "0,35"}, New HashSet(Of String)(stroka("SO 158")))
     End Sub
 
+    ' The general specification's reserve of 10 % on 50 posts gives 55, not 56 (50 × 1,1 came out
+    ' a hair above 55 and was rounded up).
+    <Fact>
+    Public Sub ReserveOnFiftyPostsGivesFiftyFive()
+        Dim main = Линия()
+        Dim f = TELREVAN.My.MyProject.Forms.Form2
+        f.Show()
+        f.Activdoc = main.Activdoc
+        f.DataGridView100.Rows.Clear() : f.DataGridView101.Rows.Clear()
+        f.Zapolnenie10("VL1", 0, "")
+        f.DataGridView100(4, 1).Value = "СВ95-3*НИЛЕД*48*шт.*SO 158 НИЛЕД*1*шт."
+        f.DataGridView2R.Rows.Add(Nothing, "СВ95-3 НИЛЕД", Nothing, "10", "%")
+        Dim otvet As New Timer With {.Interval = 300}
+        AddHandler otvet.Tick, Sub()
+                                   For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm").ToList()
+                                       okno.DialogResult = DialogResult.Yes
+                                   Next
+                               End Sub
+        otvet.Start()
+        f.ToolStripButton21.PerformClick()
+        otvet.Stop()
+        Assert.Equal("55", f.DataGridView13.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(2).Value) = "СВ95-3").Cells(5).Value)
+    End Sub
+
+    ' J3, the per-pole-type specification: splitting the assembly on the last row puts its parts
+    ' (3 SO 158 an assembly, 2 assemblies) under the pole's category; the parts were lost.
+    <Fact>
+    Public Sub SplittingTheLastAssemblyListsItsParts()
+        TELREVAN.My.MyProject.Forms.Первоначальная.SQLite_DB = "Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(OlderPoleSpecificationTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
+        TELREVAN.My.MyProject.Forms.Первоначальная.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.VidSPEC = 2
+            f.DataGridView13.Rows.Add("", "Опора А1", "", "", "шт.", "2")
+            f.DataGridView13(0, 0).Style.BackColor = Drawing.Color.Green
+            f.DataGridView13.Rows.Add("1", "Линейная арматура")
+            f.DataGridView13(1, 1).Style.BackColor = Drawing.Color.Yellow
+            f.DataGridView13.Rows.Add("1.1", "Узел", "У1", "", "шт.", "2")
+            f.DataGridView13(10, 2).Value = "SO 158 НИЛЕД*3*шт."
+            f.DataGridView13.Columns(11).Visible = True
+            f.DataGridView13.CurrentCell = f.DataGridView13(11, 2)
+            Dim otvet As New Timer With {.Interval = 300}
+            AddHandler otvet.Tick, Sub()
+                                       For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm").ToList()
+                                           okno.DialogResult = DialogResult.Yes
+                                       Next
+                                   End Sub
+            otvet.Start()
+            f.GetType().GetMethod("DataGridView13_CellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.DataGridView13, New DataGridViewCellEventArgs(11, 2)})
+            otvet.Stop()
+            Assert.Equal({"|Опора А1|2", "1|Линейная арматура|", "1.1|SO 158|6"}, f.DataGridView13.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value & "|" & If(r.Index = 2, r.Cells(2).Value, r.Cells(1).Value) & "|" & r.Cells(5).Value).ToArray())
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SpecificationEditLandsInTheOlderPolesAttribute7()
         Dim main = Линия()
