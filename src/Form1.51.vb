@@ -236,11 +236,11 @@ Partial Public Class Form1
                 If Regex.IsMatch(tb.Text, strPattern) Then
 
                     Dim i As Integer = tb.SelectionStart
+                    Dim removed As Integer = Regex.Matches(tb.Text.Substring(0, i), strPattern).Count
                     tb.Text = Regex.Replace(tb.Text, strPattern, "")
 
-                    ' The caret moves back one place, on the assumption that a single invalid
-                    ' character was just typed.
-                    tb.SelectionStart = i - 1
+                    ' The caret moves back by the number of characters removed before it.
+                    tb.SelectionStart = i - removed
 
                     Dim halfHeight As Integer = Me.Height / 2
                     Dim halfWidth As Integer = Me.Width / 2
