@@ -453,13 +453,14 @@ Partial Public Class Form2
             If DataGridView1.CurrentCell.ColumnIndex = 2 Or DataGridView1.CurrentCell.ColumnIndex = 3 Or DataGridView1.CurrentCell.ColumnIndex = 5 Or DataGridView1.CurrentCell.ColumnIndex = 6 Or DataGridView1.CurrentCell.ColumnIndex = 9 Or DataGridView1.CurrentCell.ColumnIndex = 10 Then
                 Dim iTb As DataGridViewTextBoxEditingControl = sender
                 ' Only digits and the comma decimal separator survive, so a dot is stripped too.
-                ' The caret moves back one place, which matches a single typed character: "12a"
+                ' The caret moves back by the number of characters removed before it: "12a"
                 ' with the caret at 3 becomes "12" with the caret at 2.
                 Dim sRegexPattern As String = "[^0-9,]"
                 If System.Text.RegularExpressions.Regex.IsMatch(iTb.Text, sRegexPattern) Then
                     Dim intCarretPosition As Integer = iTb.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(iTb.Text.Substring(0, intCarretPosition), sRegexPattern).Count
                     iTb.Text = System.Text.RegularExpressions.Regex.Replace(iTb.Text, sRegexPattern, "")
-                    iTb.SelectionStart = intCarretPosition - 1
+                    iTb.SelectionStart = intCarretPosition - removed
 
                     ' Places the tooltip at the form's centre. "/" yields a Double, which is
                     ' rounded to Integer on assignment.
@@ -485,8 +486,9 @@ Partial Public Class Form2
                     Dim sRegexPattern As String = "[^0-9,]"
                     If System.Text.RegularExpressions.Regex.IsMatch(iTb.Text, sRegexPattern) Then
                         Dim intCarretPosition As Integer = iTb.SelectionStart
+                        Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(iTb.Text.Substring(0, intCarretPosition), sRegexPattern).Count
                         iTb.Text = System.Text.RegularExpressions.Regex.Replace(iTb.Text, sRegexPattern, "")
-                        iTb.SelectionStart = intCarretPosition - 1
+                        iTb.SelectionStart = intCarretPosition - removed
 
                         Dim Y As Integer = Me.Height / 2
                         Dim X As Integer = Me.Width / 2
