@@ -41,10 +41,10 @@ Partial Public Class Form2
                     pattern_replace = "[^0-9]"
                     If Regex.IsMatch(vTB.Text, pattern_replace) = True Then
                         Dim vCurPos As Integer = vTB.SelectionStart
+                        Dim removed As Integer = Regex.Matches(vTB.Text.Substring(0, vCurPos), pattern_replace).Count
                         vTB.Text = Regex.Replace(vTB.Text, pattern_replace, "")
-                        ' The cursor steps back one place for the removed character. This assumes
-                        ' one character was entered.
-                        vTB.SelectionStart = vCurPos - 1
+                        ' The cursor steps back by the number of characters removed before it.
+                        vTB.SelectionStart = vCurPos - removed
                         Dim xRes = CType((Me.Height / 2), Integer)
                         Dim yRes = CType((Me.Width / 2), Integer)
                         Tt.ForeColor = System.Drawing.Color.White
@@ -59,8 +59,9 @@ Partial Public Class Form2
                     pattern_replace = "[^0-9,]"
                     If Regex.IsMatch(vTB.Text, pattern_replace) = True Then
                         Dim vCurPos As Integer = vTB.SelectionStart
+                        Dim removed As Integer = Regex.Matches(vTB.Text.Substring(0, vCurPos), pattern_replace).Count
                         vTB.Text = Regex.Replace(vTB.Text, pattern_replace, "")
-                        vTB.SelectionStart = vCurPos - 1
+                        vTB.SelectionStart = vCurPos - removed
                         Dim xRes = CType((Me.Height / 2), Integer)
                         Dim yRes = CType((Me.Width / 2), Integer)
                         Tt.ForeColor = System.Drawing.Color.White
@@ -311,8 +312,9 @@ Partial Public Class Form2
                 pattern_replace = "[^0-9]"
                 If Regex.IsMatch(vTB.Text, pattern_replace) = True Then
                     Dim vCurPos As Integer = vTB.SelectionStart
+                    Dim removed As Integer = Regex.Matches(vTB.Text.Substring(0, vCurPos), pattern_replace).Count
                     vTB.Text = Regex.Replace(vTB.Text, pattern_replace, "")
-                    vTB.SelectionStart = vCurPos - 1
+                    vTB.SelectionStart = vCurPos - removed
                     Dim xRes = CType((Me.Height / 2), Integer)
                     Dim yRes = CType((Me.Width / 2), Integer)
                     Tt.ForeColor = System.Drawing.Color.White
