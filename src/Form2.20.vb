@@ -121,14 +121,15 @@ Partial Public Class Form2
                 ' the regular expression. 
                 If Regex.IsMatch(textBox.Text, strPattern) Then
                     ' Invalid characters are stripped after the text has changed. The caret moves
-                    ' back one place to where the rejected character was typed.
+                    ' back by the number of characters removed before it.
                     Dim intSel As Integer = textBox.SelectionStart
+                    Dim removed As Integer = Regex.Matches(textBox.Text.Substring(0, intSel), strPattern).Count
                     ' Replace all characters that do not match the regular expression.
                     textBox.Text =
                     Regex.Replace(textBox.Text, strPattern, "")
 
                     ' Reset the insertion point to just after the inserted character.
-                    textBox.SelectionStart = intSel - 1
+                    textBox.SelectionStart = intSel - removed
                     Dim pointx As Integer = CInt(Me.Height / 2)
                     Dim pointy As Integer = CInt(Me.Width / 2)
 
@@ -262,8 +263,9 @@ Partial Public Class Form2
                 ' Determine whether the string contains a match 
                 If Regex.IsMatch(textBox.Text, strPattern) Then
                     Dim intSel As Integer = textBox.SelectionStart
+                    Dim removed As Integer = Regex.Matches(textBox.Text.Substring(0, intSel), strPattern).Count
                     textBox.Text = Regex.Replace(textBox.Text, strPattern, "")
-                    textBox.SelectionStart = intSel - 1
+                    textBox.SelectionStart = intSel - removed
                     Dim pointx As Integer = CInt(Me.Height / 2)
                     Dim pointy As Integer = CInt(Me.Width / 2)
                     Tt.ForeColor = Color.White
