@@ -20,14 +20,15 @@ Partial Public Class Form2
             If DataGridView2.CurrentCell.ColumnIndex = 2 Then
                 Dim TextBox1 As DataGridViewTextBoxEditingControl = DirectCast(sender, DataGridViewTextBoxEditingControl)
                 Dim ss As String = "[^0-9]"
-                ' Every non-digit is stripped, but the caret moves back one place. Typing "a" at
-                ' the end of "12" gives "12" with the caret at 2. Setting Text raises this event
-                ' again, and the second pass finds nothing to strip.
+                ' Every non-digit is stripped, and the caret moves back by the number removed
+                ' before it. Typing "a" at the end of "12" gives "12" with the caret at 2.
+                ' Setting Text raises this event again, and the second pass finds nothing to
+                ' strip.
                 If System.Text.RegularExpressions.Regex.IsMatch(TextBox1.Text, ss) Then
                     Dim position As Integer = TextBox1.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(TextBox1.Text.Substring(0, position), ss).Count
                     TextBox1.Text = System.Text.RegularExpressions.Regex.Replace(TextBox1.Text, ss, "")
-                    ' With the caret at 0 this throws, and the empty handler swallows it.
-                    TextBox1.SelectionStart = position - 1
+                    TextBox1.SelectionStart = position - removed
                     ' '/' divides as Double and then rounds to Integer. The tooltip appears at the
                     ' centre of the form for 3 seconds.
                     Dim h As Integer = Me.Height / 2
@@ -62,8 +63,9 @@ Partial Public Class Form2
                 Dim ss As String = "[^0-9]"
                 If System.Text.RegularExpressions.Regex.IsMatch(TextBox1.Text, ss) Then
                     Dim position As Integer = TextBox1.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(TextBox1.Text.Substring(0, position), ss).Count
                     TextBox1.Text = System.Text.RegularExpressions.Regex.Replace(TextBox1.Text, ss, "")
-                    TextBox1.SelectionStart = position - 1
+                    TextBox1.SelectionStart = position - removed
                     Dim h As Integer = Me.Height / 2
                     Dim w As Integer = Me.Width / 2
                     Tt.ForeColor = Color.White
@@ -97,8 +99,9 @@ Partial Public Class Form2
                 Dim ss As String = "[^0-9,]"
                 If System.Text.RegularExpressions.Regex.IsMatch(TextBox1.Text, ss) Then
                     Dim position As Integer = TextBox1.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(TextBox1.Text.Substring(0, position), ss).Count
                     TextBox1.Text = System.Text.RegularExpressions.Regex.Replace(TextBox1.Text, ss, "")
-                    TextBox1.SelectionStart = position - 1
+                    TextBox1.SelectionStart = position - removed
                     Dim h As Integer = Me.Height / 2
                     Dim w As Integer = Me.Width / 2
                     Tt.ForeColor = Color.White
