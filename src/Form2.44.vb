@@ -474,11 +474,12 @@ Partial Public Class Form2
 
                 If System.Text.RegularExpressions.Regex.IsMatch(tb.Text, pattern) Then
                     Dim index1 As Integer = tb.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(tb.Text.Substring(0, index1), pattern).Count
                     tb.Text = System.Text.RegularExpressions.Regex.Replace(tb.Text, pattern, "")
-                    ' Moves the caret back one place, assuming one character was typed. Setting
+                    ' Moves the caret back by the number of characters removed before it. Setting
                     ' Text raises TextChanged again, but the cleaned text no longer matches, so
                     ' the second pass does nothing.
-                    tb.SelectionStart = index1 - 1
+                    tb.SelectionStart = index1 - removed
                     Dim y As Integer = Me.Height / 2
                     Dim x As Integer = Me.Width / 2
                     Tt.ForeColor = Color.White
