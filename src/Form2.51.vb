@@ -325,13 +325,13 @@ ShowForm:
 
                 Dim dt As DataGridViewTextBoxEditingControl = CType(sender, DataGridViewTextBoxEditingControl)
                 Dim pattern As String = "[^0-9]"
-                ' Strips every non-digit and moves the caret back by one, assuming one character
-                ' was just typed. For example, typing "a" after "12" leaves "12" with the caret at
-                ' 2.
+                ' Strips every non-digit and moves the caret back by the number removed before
+                ' it. For example, typing "a" after "12" leaves "12" with the caret at 2.
                 If System.Text.RegularExpressions.Regex.IsMatch(dt.Text, pattern) Then
                     Dim a As Integer = dt.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(dt.Text.Substring(0, a), "[^0-9]").Count
                     dt.Text = System.Text.RegularExpressions.Regex.Replace(dt.Text, "[^0-9]", "")
-                    dt.SelectionStart = a - 1
+                    dt.SelectionStart = a - removed
 
 
                     ' The tooltip is placed at the centre of the form.
