@@ -276,10 +276,10 @@ Partial Public Class Form2
                 Dim pattern As String = "[^0-9,]"
                 If Regex.IsMatch(tb.Text, pattern) Then
                     Dim cursorpos As Integer = tb.SelectionStart
+                    Dim removed As Integer = Regex.Matches(tb.Text.Substring(0, cursorpos), pattern).Count
                     tb.Text = Regex.Replace(tb.Text, pattern, "")
-                    ' The caret is moved back one place so it stays where the removed character
-                    ' was.
-                    tb.SelectionStart = cursorpos - 1
+                    ' The caret is moved back by the number of characters removed before it.
+                    tb.SelectionStart = cursorpos - removed
 
                     ' The warning tooltip is shown near the middle of the form for 3000 ms.
                     Dim qaz As Integer = CInt(Me.Height / 2)
