@@ -641,10 +641,10 @@ Partial Public Class Form2
                 ' Если введено что не то, то:
                 If System.Text.RegularExpressions.Regex.IsMatch(TX.Text, strCheck) Then
                     Dim curPos As Integer = TX.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(TX.Text.Substring(0, curPos), strCheck).Count
                     TX.Text = System.Text.RegularExpressions.Regex.Replace(TX.Text, strCheck, [String].Empty)
-                    ' This steps back one place for the single rejected character typed at the
-                    ' caret.
-                    TX.SelectionStart = curPos - 1    ' возвращаем курсор на место
+                    ' This steps back by the number of rejected characters before the caret.
+                    TX.SelectionStart = curPos - removed    ' возвращаем курсор на место
 
 
                     ' The tooltip is placed at the centre of the form, in the form's own
@@ -673,8 +673,9 @@ Partial Public Class Form2
                 ' Если введено что не то, то:
                 If System.Text.RegularExpressions.Regex.IsMatch(TX.Text, strCheck) Then
                     Dim curPos As Integer = TX.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(TX.Text.Substring(0, curPos), strCheck).Count
                     TX.Text = System.Text.RegularExpressions.Regex.Replace(TX.Text, strCheck, [String].Empty)
-                    TX.SelectionStart = curPos - 1    ' возвращаем курсор на место
+                    TX.SelectionStart = curPos - removed    ' возвращаем курсор на место
 
 
                     Dim Y As Integer = Math.Round(Me.Height / 2)
