@@ -262,11 +262,12 @@ Public Class Электрика_Ко
                     pattern = "[^0-9]"
                     If Regex.IsMatch(TextBox.Text, pattern) Then
                         Dim pos = TextBox.SelectionStart
+                        Dim removed As Integer = Regex.Matches(TextBox.Text.Substring(0, pos), pattern).Count
                         TextBox.Text = Regex.Replace(TextBox.Text, pattern, "")
-                        ' Assigning Text moves the caret to the start, so it is put back one place
-                        ' left of where it was. For example, typing "a" into "12" gives "12a" with
-                        ' the caret at 3, which becomes "12" with the caret at 2.
-                        TextBox.SelectionStart = pos - 1
+                        ' Assigning Text moves the caret to the start, so it is put back, less the
+                        ' characters removed before it. For example, typing "a" into "12" gives
+                        ' "12a" with the caret at 3, which becomes "12" with the caret at 2.
+                        TextBox.SelectionStart = pos - removed
                         Dim q As Integer = CInt(Me.Height / 2)
                         Dim e2 As Integer = CInt(Me.Width / 2)
 
@@ -282,8 +283,9 @@ Public Class Электрика_Ко
                     pattern = "[^0-9,]"
                     If Regex.IsMatch(TextBox.Text, pattern) Then
                         Dim pos = TextBox.SelectionStart
+                        Dim removed As Integer = Regex.Matches(TextBox.Text.Substring(0, pos), pattern).Count
                         TextBox.Text = Regex.Replace(TextBox.Text, pattern, "")
-                        TextBox.SelectionStart = pos - 1
+                        TextBox.SelectionStart = pos - removed
                         Dim q As Integer = CInt(Me.Height / 2)
                         Dim e2 As Integer = CInt(Me.Width / 2)
 
