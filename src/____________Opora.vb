@@ -141,9 +141,10 @@ Public Class Опора_нагрузка
                 Dim reg As String = "[^0-9,]"
                 If System.Text.RegularExpressions.Regex.IsMatch(tb.Text, reg) Then
                     Dim i As Integer = tb.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(tb.Text.Substring(0, i), reg).Count
                     tb.Text = System.Text.RegularExpressions.Regex.Replace(tb.Text, reg, "")
-                    ' Moving the caret back one keeps it where the removed character was typed.
-                    tb.SelectionStart = i - 1
+                    ' Moving the caret back by the characters removed before it keeps it in place.
+                    tb.SelectionStart = i - removed
                     '///////////////////////////////////////////////Выезжающий тултхинт///////////////////////////////////////////////
                     Dim wstart As Integer = Me.Height / 2
                     Dim wstop As Integer = Me.Width / 2
