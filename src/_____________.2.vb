@@ -206,10 +206,10 @@ Public Class Охранная_зона
                 Dim pattern As String = "[^0-9-]"
                 If System.Text.RegularExpressions.Regex.IsMatch(tb.Text, pattern) Then
                     Dim ssts As Integer = tb.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(tb.Text.Substring(0, ssts), pattern).Count
                     tb.Text = System.Text.RegularExpressions.Regex.Replace(tb.Text, pattern, "")
-                    ' Assumes one character was removed and moves the caret back by one. If the
-                    ' caret was at 0, the negative position throws and the empty Catch hides it.
-                    tb.SelectionStart = ssts - 1
+                    ' Moves the caret back by the number of characters removed before it.
+                    tb.SelectionStart = ssts - removed
                     Dim V = CInt(Me.Height / 2)
                     Dim G = CInt(Me.Width / 2)
                     Tt.ForeColor = Color.White
