@@ -44,12 +44,12 @@ Partial Public Class Кабель_каталог
                 If System.Text.RegularExpressions.Regex.IsMatch(textBoxSender.Text, lPattern) Then
                     'если содержит буквы или символы
                     Dim SS = textBoxSender.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(textBoxSender.Text.Substring(0, SS), lPattern).Count
 
                     textBoxSender.Text =
                     System.Text.RegularExpressions.Regex.Replace(textBoxSender.Text, lPattern, "")
-                    ' Puts the caret back one place, on the basis that the text shrank by the
-                    ' single character just typed.
-                    textBoxSender.SelectionStart = SS - 1
+                    ' Puts the caret back by the number of characters removed before it.
+                    textBoxSender.SelectionStart = SS - removed
 
                     ' The tip is shown at the middle of the form: an 800x600 form gives x=400,
                     ' y=300, for 3000 ms.
@@ -122,10 +122,11 @@ Partial Public Class Кабель_каталог
                 If System.Text.RegularExpressions.Regex.IsMatch(textBoxSender.Text, lPattern) Then
                     'если содержит буквы или символы
                     Dim SS = textBoxSender.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(textBoxSender.Text.Substring(0, SS), lPattern).Count
 
                     textBoxSender.Text =
                     System.Text.RegularExpressions.Regex.Replace(textBoxSender.Text, lPattern, "")
-                    textBoxSender.SelectionStart = SS - 1
+                    textBoxSender.SelectionStart = SS - removed
 
                     Dim ss1 As Integer = CInt(Me.Height / 2) 'высота формы
                     Dim ss2 As Integer = CInt(Me.Width / 2) 'ширина формы
