@@ -39,11 +39,12 @@ Partial Public Class Редактор_опоры
                 Dim check As String = "[^0-9,]"
                 If System.Text.RegularExpressions.Regex.IsMatch(tb.Text, check) = True Then
                     Dim intCurLoc As Integer = tb.SelectionStart 'текущее положение в строке
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(tb.Text.Substring(0, intCurLoc), check).Count
                     ' Setting Text raises TextChanged again; the cleaned text no longer matches,
                     ' which ends the repeat.
                     tb.Text = System.Text.RegularExpressions.Regex.Replace(tb.Text, check, "") ' удаляем все не числа
                     ' Typing "x" after "12" gives caret 3; the text becomes "12" and the caret 2.
-                    tb.SelectionStart = intCurLoc - 1 'курсор
+                    tb.SelectionStart = intCurLoc - removed 'курсор
                     Dim p_h As Integer = Me.Height / 2 'определяем координаты
                     Dim p_w As Integer = Me.Width / 2 'выпадающего сообщения
                     Tt.ForeColor = Color.White 'цвет самого текста сообщения
