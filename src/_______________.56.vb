@@ -266,13 +266,13 @@ x1:
                 If System.Text.RegularExpressions.Regex.IsMatch(EdTextBox.Text, sPattern) Then
                     Dim pos As Integer
                     pos = EdTextBox.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(EdTextBox.Text.Substring(0, pos), sPattern).Count
                     ' Setting Text raises TextChanged again; the cleaned text no longer matches,
                     ' so that nested call does nothing.
                     EdTextBox.Text = System.Text.RegularExpressions.Regex.Replace(EdTextBox.Text, sPattern, "")
-                    ' Puts the caret one place to the left, where a single typed character was
-                    ' removed. Example: "12a" with the caret at 3 becomes "12" with the caret at
-                    ' 2.
-                    EdTextBox.SelectionStart = pos - 1
+                    ' Moves the caret left by the number of characters removed before it.
+                    ' Example: "12a" with the caret at 3 becomes "12" with the caret at 2.
+                    EdTextBox.SelectionStart = pos - removed
 
                     Dim y As Integer
                     Dim x As Integer
