@@ -331,13 +331,13 @@ Partial Public Class Редактор_траншеи
                 If System.Text.RegularExpressions.Regex.IsMatch(editBox.Text, patternD) Then
 
                     Dim selSt As Integer = editBox.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(editBox.Text.Substring(0, selSt), patternD).Count
 
                     ' Setting Text raises TextChanged again, and the cleaned text no longer
                     ' matches, so it stops there.
                     editBox.Text = System.Text.RegularExpressions.Regex.Replace(editBox.Text, patternD, "")
-                    ' This assumes exactly one typed character was removed, so the caret steps
-                    ' back by one.
-                    editBox.SelectionStart = selSt - 1
+                    ' The caret steps back by the number of characters removed before it.
+                    editBox.SelectionStart = selSt - removed
                     Dim CellHeight As Integer = Me.Height / 2
                     Dim CellWidth As Integer = Me.Width / 2
                     Tt.ForeColor = Color.White
