@@ -389,13 +389,14 @@ Partial Public Class Редактор_траншеи
                 Dim format As String = "[^0-9,-]"
                 If System.Text.RegularExpressions.Regex.IsMatch(txtBox.Text, format) Then
                     Dim p = txtBox.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(txtBox.Text.Substring(0, p), format).Count
                     ' Assigning Text raises TextChanged again; the cleaned text no longer matches,
                     ' so the nested call does nothing.
                     txtBox.Text = System.Text.RegularExpressions.Regex.Replace(txtBox.Text, format, String.Empty)
 
-                    ' Assumes exactly one character was removed. Typing "a" after "12" leaves "12"
-                    ' and moves the caret from 3 to 2.
-                    txtBox.SelectionStart = p - 1
+                    ' The caret moves back by the characters removed before it. Typing "a" after
+                    ' "12" leaves "12" and moves the caret from 3 to 2.
+                    txtBox.SelectionStart = p - removed
 
                     ' The division gives a Double that is rounded on assignment, e.g. a height of
                     ' 451 gives 225.5, stored as 226. The balloon appears near the form's centre
@@ -497,10 +498,11 @@ Partial Public Class Редактор_траншеи
                 Dim format As String = "[^0-9,]"
                 If System.Text.RegularExpressions.Regex.IsMatch(txtBox.Text, format) Then
                     Dim p = txtBox.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(txtBox.Text.Substring(0, p), format).Count
                     txtBox.Text = System.Text.RegularExpressions.Regex.Replace(txtBox.Text, format, String.Empty)
 
-                    ' Assumes one removed character, as in CellEditing2.
-                    txtBox.SelectionStart = p - 1
+                    ' The caret moves back as in CellEditing2.
+                    txtBox.SelectionStart = p - removed
 
                     Dim cent11 As Integer = Me.Height / 2
                     Dim cent12 As Integer = Me.Width / 2
