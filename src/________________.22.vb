@@ -297,9 +297,10 @@ Partial Public Class Редактор_траншеи
                 Dim pattern = "[^0-9,]"
                 If Regex.IsMatch(tb.Text, pattern) Then
                     Dim pos = tb.SelectionStart
+                    Dim removed As Integer = Regex.Matches(tb.Text.Substring(0, pos), pattern).Count
                     tb.Text = Regex.Replace(tb.Text, pattern, "")    'если введено не то, удаляем наше не то
-                    ' Moves the caret back one place, for the single character just typed.
-                    tb.SelectionStart = pos - 1
+                    ' Moves the caret back by the number of characters removed before it.
+                    tb.SelectionStart = pos - removed
                     Dim x As New Integer, y As New Integer
                     ' Centres the warning on the form and shows it for 3000 ms.
                     y = Me.Height / 2
@@ -553,8 +554,9 @@ Partial Public Class Редактор_траншеи
                 Dim pattern = "[^0-9,]"
                 If Regex.IsMatch(tb.Text, pattern) Then
                     Dim pos = tb.SelectionStart
+                    Dim removed As Integer = Regex.Matches(tb.Text.Substring(0, pos), pattern).Count
                     tb.Text = Regex.Replace(tb.Text, pattern, "")    'если введено не то, удаляем наше не то
-                    tb.SelectionStart = pos - 1
+                    tb.SelectionStart = pos - removed
                     Dim x As New Integer, y As New Integer
                     y = Me.Height / 2
                     x = Me.Width / 2
