@@ -207,9 +207,10 @@ Public Class Механика_провода
                 Dim notANumber As String = "[^0-9-]"
                 If System.Text.RegularExpressions.Regex.IsMatch(dcTB.Text, notANumber) Then
                     Dim selstop As Integer = dcTB.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(dcTB.Text.Substring(0, selstop), notANumber).Count
                     dcTB.Text = System.Text.RegularExpressions.Regex.Replace(dcTB.Text, notANumber, "")
-                    ' This assumes exactly one character was removed.
-                    dcTB.SelectionStart = selstop - 1
+                    ' The caret moves back by the number of characters removed before it.
+                    dcTB.SelectionStart = selstop - removed
                     ' Half the form's outer size, rounded, places the tip near the middle of the
                     ' form. For example, a 1000×340 form shows it at (500, 170).
                     Dim yy As Double = Me.Height / 2
@@ -247,8 +248,9 @@ Public Class Механика_провода
                 Dim notANumber As String = "[^0-9-]"
                 If System.Text.RegularExpressions.Regex.IsMatch(dcTB.Text, notANumber) Then
                     Dim selstop As Integer = dcTB.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(dcTB.Text.Substring(0, selstop), notANumber).Count
                     dcTB.Text = System.Text.RegularExpressions.Regex.Replace(dcTB.Text, notANumber, "")
-                    dcTB.SelectionStart = selstop - 1
+                    dcTB.SelectionStart = selstop - removed
                     Dim yy As Double = Me.Height / 2
                     Dim xx As Double = Me.Width / 2
                     Dim ypos As Integer = Math.Round(yy)
