@@ -162,12 +162,12 @@ Public Class Электрика_добавить
                 Dim rgxIsNum As String = "[^0-9,]"      ' Это только разрешенные символы в любом месте строки
                 If Regex.IsMatch(txtBox.Text, rgxIsNum) Then
                     Dim i As Integer = txtBox.SelectionStart
+                    Dim removed As Integer = Regex.Matches(txtBox.Text.Substring(0, i), rgxIsNum).Count
                     ' Setting Text raises TextChanged again. On that second pass nothing matches,
                     ' so the filter does not loop.
                     txtBox.Text = Regex.Replace(txtBox.Text, rgxIsNum, "")
-                    ' This assumes exactly one character was rejected. With the caret at 0, the
-                    ' value is -1, the setter throws, and the Catch skips the tooltip.
-                    txtBox.SelectionStart = i - 1
+                    ' The caret moves back by the number of characters rejected before it.
+                    txtBox.SelectionStart = i - removed
                     Dim top = CInt((Me.Height / 2))
                     Dim left = CInt((Me.Width / 2))
                     Tt.ForeColor = Color.White

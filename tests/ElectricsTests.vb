@@ -146,6 +146,23 @@ Public Class ElectricsTests
         End Using
     End Sub
 
+    ' Two letters pasted into cos φ are stripped, and the caret stays where the paste began.
+    <Fact>
+    Public Sub PastedLettersLeaveCaretWherePasteBegan()
+        Using d As New TELREVAN.Электрика_добавить()
+            d.DataGridView4.Rows.Add()
+            d.Show()
+            d.DataGridView4.CurrentCell = d.DataGridView4.Item(3, 0)
+            d.DataGridView4.BeginEdit(True)
+            Dim tb = CType(d.DataGridView4.EditingControl, TextBox)
+            tb.Text = "0,9"
+            tb.SelectionStart = 2
+            tb.SelectedText = "ab"
+            Assert.Equal("0,9", tb.Text)
+            Assert.Equal(2, tb.SelectionStart)
+        End Using
+    End Sub
+
     ' J12 on a drawn line: the line chosen in the window lists its poles in order, each with the span
     ' from the pole before and the load it keeps, and a load saved on a pole goes into its record.
     <Fact>
