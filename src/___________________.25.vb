@@ -125,10 +125,11 @@ Partial Public Class Корректировка_новая
 
                 If System.Text.RegularExpressions.Regex.IsMatch(tb.Text, patern) Then
                     Dim pos As Integer = tb.SelectionStart
+                    Dim removed As Integer = Regex.Matches(tb.Text.Substring(0, pos), patern).Count
                     tb.Text = Regex.Replace(tb.Text, patern, "")
-                    ' Steps the caret back over the one character just removed. Typing "x" after
+                    ' Steps the caret back over the characters removed before it. Typing "x" after
                     ' "12" leaves pos at 3, and the caret then sits at 2.
-                    tb.SelectionStart = pos - 1
+                    tb.SelectionStart = pos - removed
 
                     Dim h As Integer
                     Dim w As Integer
