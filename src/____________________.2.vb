@@ -57,9 +57,10 @@ Public Class Спецификация_абонент
                 Dim pattern As String = "[^0-9]"                   ' Любой символ, кроме цифр
                 If Regex.IsMatch(tb.Text, pattern) Then
                     Dim curIndex As Integer = tb.SelectionStart
+                    Dim removed As Integer = Regex.Matches(tb.Text.Substring(0, curIndex), pattern).Count
                     tb.Text = Regex.Replace(tb.Text, pattern, "")   ' Replace удаление всех символов, кроме цифр
-                    ' Assumes a single rejected character sat just before the caret.
-                    tb.SelectionStart = curIndex - 1                ' Перемещение курсора на текущее место
+                    ' Moves the caret back by the number of rejected characters before it.
+                    tb.SelectionStart = curIndex - removed          ' Перемещение курсора на текущее место
                     ' Height and Width are halved and passed swapped as Y and X, so the tip
                     ' appears near the form's center: a 1000x400 form shows it at (500, 200).
                     Dim X As Integer = Me.Height / 2
