@@ -79,10 +79,11 @@ Public Class Электрика_напряжение
                 Dim pattern As String = "[^0-9,]" ' not digit
                 If System.Text.RegularExpressions.Regex.IsMatch(tb.Text, pattern) = True Then
                     Dim i As Integer = tb.SelectionStart
+                    Dim removed As Integer = System.Text.RegularExpressions.Regex.Matches(tb.Text.Substring(0, i), pattern).Count
                     ' Only digits and commas survive, e.g. "2a30" becomes "230".
                     tb.Text = System.Text.RegularExpressions.Regex.Replace(tb.Text, pattern, "")
-                    ' Moves the caret back one place, matching a single removed character.
-                    tb.SelectionStart = i - 1
+                    ' Moves the caret back by the number of characters removed before it.
+                    tb.SelectionStart = i - removed
                     Dim h1 As Integer = Me.Height / 2
                     Dim w1 As Integer = Me.Width / 2
                     Tt.ForeColor = Color.White
