@@ -356,12 +356,13 @@ Partial Public Class Механика_Редактор_опоры
                 Dim strRegex As String = "[^0-9,-]"
                 If Regex.IsMatch(tb.Text, strRegex) Then
                     Dim pos = tb.SelectionStart
+                    Dim removed As Integer = Regex.Matches(tb.Text.Substring(0, pos), strRegex).Count
                     ' Setting Text raises TextChanged again. On that pass nothing matches, so the
                     ' loop ends.
                     tb.Text = Regex.Replace(tb.Text, strRegex, "")
-                    ' Moves the caret back by the one removed character. For example, typing "x"
-                    ' at position 3 leaves the caret at 3.
-                    tb.SelectionStart = pos - 1
+                    ' Moves the caret back by the characters removed before it. For example,
+                    ' typing "x" at position 3 leaves the caret at 3.
+                    tb.SelectionStart = pos - removed
 
                     ' The tooltip is placed at half the form's width and height, measured from the
                     ' form's top-left, and is shown for 3000 ms.
