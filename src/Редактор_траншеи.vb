@@ -512,8 +512,9 @@ Partial Public Class Редактор_траншеи
                 Dim pattern = "[^0-9,]"
                 If Regex.IsMatch(tb.Text, pattern) Then
                     Dim pos = tb.SelectionStart
+                    Dim removed As Integer = Regex.Matches(tb.Text.Substring(0, pos), pattern).Count
                     tb.Text = Regex.Replace(tb.Text, pattern, "")
-                    tb.SelectionStart = Math.Max(pos - 1, 0)
+                    tb.SelectionStart = pos - removed
                     Tt.ForeColor = Color.White
                     Tt.ToolTipIcon = ToolTipIcon.Info
                     Tt.ToolTipTitle = "Ошибка!"
