@@ -561,8 +561,8 @@ Partial Public Class Form2
                 ' With a 1920×1040 working area the window is 1920×640 with Top = 1040 − 640 =
                 ' 400. Left = 1920 − 1920 = 0, so the window spans the full width along the
                 ' bottom.
-                Me.Top = Screen.PrimaryScreen.WorkingArea.Height - Me.Height
-                Me.Left = Screen.PrimaryScreen.WorkingArea.Width - Me.Width
+                Me.Top = Screen.PrimaryScreen.WorkingArea.Bottom - Me.Height
+                Me.Left = Screen.PrimaryScreen.WorkingArea.Right - Me.Width
                 Me.BringToFront()
                 ' NOMOVE and NOSIZE keep the position and size just set and change only the
                 ' z-order, so the window stays above non-topmost windows such as the CAD program.
