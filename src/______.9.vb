@@ -147,7 +147,7 @@ Partial Public Class Печать
                                 If DataGridView2.Rows.Item(DataGridView2.CurrentCell.RowIndex).Cells(3).Value = "Без подписей" Then
 
                                     '2) Удаляем подписи
-                                    oTable = oDoc.Sections.Item(1).Footers.Item(Microsoft.Office.Interop.Word.WdHeaderFooterIndex.wdHeaderFooterFirstPage).Range.Tables(1)
+                                    If oDoc.BuiltInDocumentProperties("Keywords").Value = "Записка" Or oDoc.BuiltInDocumentProperties("Keywords").Value = "Лист согласований" Or oDoc.BuiltInDocumentProperties("Keywords").Value = "Содержание" Or oDoc.BuiltInDocumentProperties("Keywords").Value = "Объемы работ" Or oDoc.BuiltInDocumentProperties("Keywords").Value = "Спецификация" Then oTable = oDoc.Sections.Item(1).Footers.Item(Microsoft.Office.Interop.Word.WdHeaderFooterIndex.wdHeaderFooterFirstPage).Range.Tables(1)
                                     If oDoc.BuiltInDocumentProperties("Keywords").Value = "Записка" Then
                                         oTable.Cell(4, 3).Range.Delete()
                                         oTable.Cell(5, 3).Range.Delete()
@@ -197,7 +197,7 @@ Partial Public Class Печать
                                 If DataGridView2.Rows.Item(DataGridView2.CurrentCell.RowIndex).Cells(3).Value = "Без подписей" Then
 
                                     '2) Удаляем подписи
-                                    oTable = oDoc.Sections.Item(1).Footers.Item(Microsoft.Office.Interop.Word.WdHeaderFooterIndex.wdHeaderFooterFirstPage).Range.Tables(1)
+                                    If oDoc.BuiltInDocumentProperties("Keywords").Value = "Записка" Or oDoc.BuiltInDocumentProperties("Keywords").Value = "Лист согласований" Or oDoc.BuiltInDocumentProperties("Keywords").Value = "Содержание" Or oDoc.BuiltInDocumentProperties("Keywords").Value = "Объемы работ" Or oDoc.BuiltInDocumentProperties("Keywords").Value = "Спецификация" Then oTable = oDoc.Sections.Item(1).Footers.Item(Microsoft.Office.Interop.Word.WdHeaderFooterIndex.wdHeaderFooterFirstPage).Range.Tables(1)
                                     If oDoc.BuiltInDocumentProperties("Keywords").Value = "Записка" Then
                                         oTable.Cell(4, 3).Range.Delete()
                                         oTable.Cell(5, 3).Range.Delete()
@@ -237,7 +237,7 @@ Partial Public Class Печать
                                 If DataGridView2.Rows.Item(DataGridView2.CurrentCell.RowIndex).Cells(3).Value = "Без подписей" Then
 
                                     '2) Удаляем подписи
-                                    oTable = oDoc.Sections.Item(1).Footers.Item(Microsoft.Office.Interop.Word.WdHeaderFooterIndex.wdHeaderFooterFirstPage).Range.Tables(1)
+                                    If oDoc.BuiltInDocumentProperties("Keywords").Value = "Записка" Or oDoc.BuiltInDocumentProperties("Keywords").Value = "Лист согласований" Or oDoc.BuiltInDocumentProperties("Keywords").Value = "Содержание" Or oDoc.BuiltInDocumentProperties("Keywords").Value = "Объемы работ" Or oDoc.BuiltInDocumentProperties("Keywords").Value = "Спецификация" Then oTable = oDoc.Sections.Item(1).Footers.Item(Microsoft.Office.Interop.Word.WdHeaderFooterIndex.wdHeaderFooterFirstPage).Range.Tables(1)
                                     If oDoc.BuiltInDocumentProperties("Keywords").Value = "Записка" Then
                                         oTable.Cell(4, 3).Range.Delete()
                                         oTable.Cell(5, 3).Range.Delete()
@@ -276,7 +276,7 @@ Partial Public Class Печать
 
 
                         Catch ex As Exception
-
+                            MsgBox(ex.Message, 0, "Печать")
                         Finally
 
                             'закрываем ворд
@@ -510,7 +510,7 @@ Partial Public Class Печать
 
 
                                 Catch ex As Exception
-
+                                    MsgBox(ex.Message, 0, "Печать")
                                 Finally
                                     ' The drawing is closed even when opening layers or plotting
                                     ' throws.
@@ -541,6 +541,8 @@ Partial Public Class Печать
 
         Catch ex As Exception
 
+        Finally
+            ToolStripProgressBar1.Visible = False
         End Try
 
         ' The warning is built after all the Try blocks, so it appears even when printing stopped
