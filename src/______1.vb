@@ -91,8 +91,10 @@ Partial Public Class Кабель_основная
                     ToolStrip1.Items(x).Visible = False
                 Next
                 ToolStripProgressBar1.Visible = True
+                Dim skipped As New System.Collections.Generic.List(Of Object)
                 Try
                     For Each elem In ss
+                        Try
                         ' PerformStep is called only for block references. The filter already
                         ' limits the set to inserts, so the two passes together still reach
                         ' Maximum.
@@ -463,6 +465,9 @@ Partial Public Class Кабель_основная
 
                             End If
                         End If
+                        Catch ex As Exception
+                            skipped.Add(elem)
+                        End Try
                     Next
                 Catch ex As Exception
                 End Try
@@ -475,11 +480,11 @@ Partial Public Class Кабель_основная
                 Catch ex As Exception
                 End Try
                 Try
-                    ' Deletes the original references after all exploding is done. The loop stops
-                    ' at the first object that fails to delete.
+                    ' Deletes the original references after all exploding is done, keeping those
+                    ' whose processing failed. The loop stops at the first object that fails to delete.
                     For Each objcable In ss
                         ToolStripProgressBar1.PerformStep()
-                        objcable.Delete
+                        If Not skipped.Contains(objcable) Then objcable.Delete
                     Next
 
                 Catch ex As Exception
