@@ -14,8 +14,8 @@ Partial Public Class Корректировка_новая
 #Region "Сохраненение и Экспорт свойств опоры TELREVAN-2023"
     ''' <summary>
     ''' Serializes row Z of masBLOCK2023 to XML and stores it in the block's extension dictionary.
-    ''' Any exception, including Z out of range, is swallowed, and the block is then left without a
-    ''' new record.
+    ''' Any exception, including Z out of range, is reported in a message box, and the block is then
+    ''' left without a new record.
     ''' </summary>
     Public Sub SOHRAN2023(ByRef Block As Object, ByVal Z As Integer)
         Try
@@ -91,9 +91,11 @@ Partial Public Class Корректировка_новая
                 ' only the first value.
                 xRecord.SetXRecordData(New Short() {CShort(1)}, New Object() {xmlString})
             Catch ex As System.Exception
+                MsgBox("Не удалось сохранить свойства опоры: " & ex.Message, MsgBoxStyle.Exclamation)
             End Try
 
-        Catch
+        Catch ex As System.Exception
+            MsgBox("Не удалось сохранить свойства опоры: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     '''<summary>
