@@ -408,7 +408,8 @@ Partial Public Class Редактор
                     ' caught locally skips Update and the remaining writes.
                     q.Update()
                 Catch ex As Exception
-
+                    MsgBox(ex.Message, vbCritical + vbSystemModal, "Ошибка")
+                    GoTo KONEC
                 End Try
                 Try
                     ' After saving, the tooltips record the values now in the drawing. Columns 20,
