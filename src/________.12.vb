@@ -159,6 +159,7 @@ Partial Public Class Редактор
             ' the dialog changed it. That case is treated as nothing chosen and ends the load.
             If DELAY = 0 Then
                 'НЕ ВЫБРАЛИ НИЧЕГО НАДО ЗАКРЫВАТЬ
+                DataGridView1.Visible = True
                 GoTo 1
             End If
 
@@ -248,7 +249,9 @@ Partial Public Class Редактор
 
 
         Catch eg As Exception
-
+            DataGridView1.Visible = True
+            MsgBox(eg.Message, vbCritical + vbSystemModal, "Сообщение")
+            GoTo 1
         End Try
 
         Dim MASS(2) As Double
