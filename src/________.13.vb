@@ -73,18 +73,18 @@ Partial Public Class Редактор
                         For i = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1
                             ' Only reference rows whose column 11 equals this row's column 8 are
                             ' offered.
-                            If Первоначальная_База.DataGridView3.Item(11, i).Value = DataGridView1.Item(8, e.RowIndex).Value Then
-                                Dim prov() As String = DataGridView1.Item(9, e.RowIndex).Value.ToString.Split(";")
+                            If Convert.ToString(Первоначальная_База.DataGridView3.Item(11, i).Value) = Convert.ToString(DataGridView1.Item(8, e.RowIndex).Value) Then
+                                Dim prov() As String = Convert.ToString(DataGridView1.Item(9, e.RowIndex).Value).Split(";")
                                 ' The "х" here is the Cyrillic letter. For a value such as
                                 ' "4х(...)", the text before the first "х" ("4") must match
                                 ' reference column 3.
-                                If DataGridView1.Item(9, e.RowIndex).Value.Contains("х(") = True Then
+                                If Convert.ToString(DataGridView1.Item(9, e.RowIndex).Value).Contains("х(") = True Then
                                     Dim vn() As String = DataGridView1.Item(9, e.RowIndex).Value.ToString.Split("х")
-                                    If Первоначальная_База.DataGridView3.Item(3, i).Value = vn(0) Then ToolStripComboBox10.Items.Add(Первоначальная_База.DataGridView3.Item(1, i).Value)
+                                    If Convert.ToString(Первоначальная_База.DataGridView3.Item(3, i).Value) = vn(0) Then ToolStripComboBox10.Items.Add(Первоначальная_База.DataGridView3.Item(1, i).Value)
                                 Else
                                     ' Otherwise the count of ";"-separated parts is compared as
                                     ' text, so "a;b;c" must match "3".
-                                    If Первоначальная_База.DataGridView3.Item(3, i).Value = CStr(prov.Length) Then ToolStripComboBox10.Items.Add(Первоначальная_База.DataGridView3.Item(1, i).Value)
+                                    If Convert.ToString(Первоначальная_База.DataGridView3.Item(3, i).Value) = CStr(prov.Length) Then ToolStripComboBox10.Items.Add(Первоначальная_База.DataGridView3.Item(1, i).Value)
                                 End If
                             End If
                         Next
@@ -168,7 +168,7 @@ Partial Public Class Редактор
                         Try
                             ' Column 16 text is carried into the menu only when the cell is bold;
                             ' otherwise the box is cleared.
-                            If DataGridView1.Item(16, e.RowIndex).Style.Font.Bold Then ToolStripTextBox11.Text = DataGridView1.Item(16, e.RowIndex).Value Else ToolStripTextBox11.Text = ""
+                            If DataGridView1.Item(16, e.RowIndex).Style.Font IsNot Nothing AndAlso DataGridView1.Item(16, e.RowIndex).Style.Font.Bold Then ToolStripTextBox11.Text = DataGridView1.Item(16, e.RowIndex).Value Else ToolStripTextBox11.Text = ""
                         Catch ex As Exception
                         End Try
                     End If
