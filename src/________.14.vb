@@ -196,7 +196,7 @@ Partial Public Class Редактор
                                         ' one name and the rest form triplets. For example,
                                         ' "A*B*C*D*E*F*G" gives {"A B","C","D","E","F","G"}.
                                         ' Without any "*", IndexOf returns -1, Substring throws,
-                                        ' and the Catch drops the whole block.
+                                        ' and the Catch reports the error and ends the handler.
                                         Dim asd11opor As String = OPOR_SPEC.Substring(0, OPOR_SPEC.IndexOf("*")) + " " + OPOR_SPEC.Substring(OPOR_SPEC.IndexOf("*") + 1, OPOR_SPEC.Length - OPOR_SPEC.IndexOf("*") - 1)
                                         Dim opor() As String = asd11opor.ToString.Split("*")
                                         Dim asdopor() As String = DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(11).Tag.ToString.Split("*")
@@ -365,7 +365,13 @@ Partial Public Class Редактор
                             End If
                             Спецификация.DataGridView1(5, 0).Value = DBNull.Value
                         Catch ex As Exception
+                            Try
+                                Спецификация.Close()
+                            Catch ex1 As Exception
 
+                            End Try
+                            MsgBox("Ошибка чтения спецификации опоры: " + ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Ошибка")
+                            GoTo jj1
                         End Try
 jj11:
                         Try
