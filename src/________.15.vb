@@ -431,8 +431,8 @@ Partial Public Class Редактор
                         End If
                         Try
 
-                            DataGridView1.Item(29, k1).Value = DataGridView1.Item(12, k1).Value
-                            DataGridView1.Item(17, k1).ToolTipText = "Открыть"
+                            DataGridView1.Item(29, j11).Value = DataGridView1.Item(12, j11).Value
+                            DataGridView1.Item(17, j11).ToolTipText = "Открыть"
 
                         Catch ex As Exception
 
@@ -466,7 +466,7 @@ Partial Public Class Редактор
 
                         block.Update()
                     Catch ex As Exception
-
+                        Continue For
                     End Try
 
 
