@@ -419,8 +419,8 @@ Partial Public Class Редактор
                                 atributesnn(13).TextString = DataGridView1.Item(19, i).Tag
                             End If
                             Try
-                                DataGridView1.Item(29, kost).Value = DataGridView1.Item(12, kost).Value
-                                DataGridView1.Item(17, kost).ToolTipText = "Открыть"
+                                DataGridView1.Item(29, i).Value = DataGridView1.Item(12, i).Value
+                                DataGridView1.Item(17, i).ToolTipText = "Открыть"
                             Catch ex As Exception
 
                             End Try
@@ -449,11 +449,11 @@ Partial Public Class Редактор
 
                             End Try
                             ' Update redraws the block. Any earlier uncaught error in the row
-                            ' skips it, yet the row is still marked written below.
+                            ' skips it, and the row then stays yellow and is not marked written.
                             nn.Update()
 
                         Catch ex As Exception
-
+                            Continue For
                         End Try
 
 
