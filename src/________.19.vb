@@ -317,7 +317,9 @@ Partial Public Class Редактор
                     ' koff is 1 only while the first entry, "Все", is being selected.
                     koff = 1
 
-                    ToolStripComboBox1.SelectedIndex = 0
+                    If ToolStripComboBox1.Items.Count > 0 Then
+                        ToolStripComboBox1.SelectedIndex = 0
+                    End If
 
                     koff = 0
 
