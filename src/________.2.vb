@@ -85,7 +85,8 @@ Partial Public Class Добавить
                             Next
                             For c = 0 To Первоначальная_База.DataGridView4.Rows.Count - 1
                                 If ComboBox1.Text = Первоначальная_База.DataGridView4.Item(DISTANCE, c).Value Then
-                                    If ComboBox2.Items.Contains(Первоначальная_База.DataGridView4.Item(11, c).Value) = False Then
+                                    If ComboBox2.Items.Contains(Первоначальная_База.DataGridView4.Item(11, c).Value) = False And _
+                                   Первоначальная_База.DataGridView4.Item(11, c).Value <> "" And Первоначальная_База.DataGridView4.Item(11, c).Value <> Nothing Then
                                         ComboBox2.Items.Add(Первоначальная_База.DataGridView4.Item(11, c).Value)
                                     End If
                                 End If
