@@ -35,6 +35,7 @@ Partial Public Class Редактор
                             koff = 1
                         End If
                     Catch bel As Exception
+                        MsgBox("Не удалось удалить спецификацию в строке " & (q + 1) & ": " & bel.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
 
                     End Try
                 End If
@@ -60,6 +61,7 @@ Partial Public Class Редактор
             ' Сбрасываем текущую ячейку выделения строки!!!
             DataGridView1.CurrentCell = Nothing
         Catch bem As Exception
+            MsgBox("Очистка спецификации прервана: " & bem.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
 
         End Try
         ' The symbol step runs even when the specification step failed, because that failure is
@@ -154,6 +156,7 @@ Partial Public Class Редактор
                 End Try
 
             Catch bej As Exception
+                MsgBox("Очистка условных обозначений прервана: " & bej.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
 
             End Try
         End If
