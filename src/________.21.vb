@@ -26,8 +26,9 @@ Partial Public Class Редактор
             ' Holds up to 501 order numbers (indices 0 to 500). O1 counts how many are filled.
             Dim ORD1 As String() = New String(500) {}
             Dim O1 As Integer = 0
-            ' Accumulates every device-list string already added to the dialog.
-            Dim DE As String = ""
+            ' Accumulates every device-list string already added to the dialog, each one
+            ' followed by a line feed.
+            Dim DE As String = vbLf
             Редактор_спецификация.CheckedListBox1.Items.Clear()
 
             For z = 0 To DataGridView1.Rows.Count - 1
@@ -38,10 +39,10 @@ Partial Public Class Редактор
                     ' same row is still collected below.
                     Try
                         Dim we = DataGridView1(9, z).Value
-                        ' This is a substring test against all lists added so far. A device list
-                        ' that already appears inside DE is skipped entirely, and its devices are
+                        ' This is a whole-entry test against all lists added so far. A device list
+                        ' that was already added is skipped entirely, and its devices are
                         ' not added again.
-                        If DE.Contains(we) = False Then
+                        If DE.Contains(vbLf & we & vbLf) = False Then
                             Dim DEV() As String = we.Split(";")
                             For p = 0 To DEV.Length - 1
                                 Dim DEV_1 As String = ""
@@ -50,19 +51,19 @@ Partial Public Class Редактор
                                 If DEV_1.StartsWith(" ") Then
                                     DEV_1 = DEV_1.Remove(0, 1)
                                 End If
-                                Редактор_спецификация.CheckedListBox1.Items.Add(DEV_1)
+                                Dim idx As Integer = Редактор_спецификация.CheckedListBox1.Items.Add(DEV_1)
                                 ' Option index 0 ticks every device. Index k ticks only the device
                                 ' at position k - 1 of this list. An empty option text ticks
                                 ' nothing.
                                 If ToolStripComboBox1.Text <> "" Then
-                                    If ToolStripComboBox1.SelectedIndex = 0 Then Редактор_спецификация.CheckedListBox1.SetItemChecked(p, True) : GoTo ЕЕ
+                                    If ToolStripComboBox1.SelectedIndex = 0 Then Редактор_спецификация.CheckedListBox1.SetItemChecked(idx, True) : GoTo ЕЕ
                                     If p = ToolStripComboBox1.SelectedIndex - 1 Then
-                                        Редактор_спецификация.CheckedListBox1.SetItemChecked(p, True)
+                                        Редактор_спецификация.CheckedListBox1.SetItemChecked(idx, True)
                                     End If
                                 End If
 ЕЕ:
                             Next
-                            DE += we
+                            DE += we & vbLf
                         End If
                     Catch ex As Exception
 
@@ -115,7 +116,7 @@ Partial Public Class Редактор
                                 For zz = 0 To type.Length - 1
                                     type_1 = type(zz).ToString.Split("*")
                                     Dim cell As DataGridViewComboBoxCell
-                                    For i = 0 To 7
+                                    For i = 0 To 9
                                         ' The option text starts with a "N]" tag naming its row in
                                         ' the block. Removing two characters turns "3]Cable" into
                                         ' "Cable".
