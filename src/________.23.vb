@@ -29,12 +29,12 @@ Partial Public Class Редактор
 
                     Dim Name As String = DataGridView1.Rows.Item(i).Cells(9).Value
                     Dim Mat As String = DataGridView1.Rows.Item(i).Cells(24).Value
-                    ' Cells 18 and 21 must not be Nothing, because ToString on them throws outside
-                    ' any inner Try and stops the check for every remaining row.
-                    Dim Mark As String = DataGridView1.Rows.Item(i).Cells(18).Value.ToString
+                    ' Empty cells 18 and 21 are read as an empty string, so the check goes on
+                    ' with the remaining rows.
+                    Dim Mark As String = Convert.ToString(DataGridView1.Rows.Item(i).Cells(18).Value)
                     Dim MarkBAZA As String = ""
 
-                    Dim Kol As String = DataGridView1.Rows.Item(i).Cells(21).Value.ToString
+                    Dim Kol As String = Convert.ToString(DataGridView1.Rows.Item(i).Cells(21).Value)
                     Dim KolBAZA As String = ""
                     Dim MATIZM As String = "0"
                     Try
@@ -45,11 +45,10 @@ Partial Public Class Редактор
                     End Try
                     Dim MatBAZA As String = "" 'мат ответвление
                     ' WM_SETREDRAW is 11, so this reads the Tag of cell 11. A Nothing Tag here or
-                    ' in cell 13 throws outside the inner Try blocks, and the outer Catch ends the
-                    ' whole check.
-                    Dim KAB As String = DataGridView1.Rows.Item(i).Cells(WM_SETREDRAW).Tag.ToString 'мат КАБЕЛИ
+                    ' in cell 13 is read as an empty string.
+                    Dim KAB As String = Convert.ToString(DataGridView1.Rows.Item(i).Cells(WM_SETREDRAW).Tag) 'мат КАБЕЛИ
                     Dim KABBAZA As String = ""
-                    Dim KONSTRARM As String = DataGridView1.Rows.Item(i).Cells(13).Tag.ToString 'РОЖКИ
+                    Dim KONSTRARM As String = Convert.ToString(DataGridView1.Rows.Item(i).Cells(13).Tag) 'РОЖКИ
                     Dim KONSTRARMBAZA As String = ""
 
                     Dim ПРОЕКТ_МАРКА_ОПОРЫ_В_СПЕЦИФИКАЦИИ As String = ""
