@@ -79,6 +79,7 @@ Partial Public Class Добавить
                     Try
                         Try
                             TextBox4.Text = ""
+                            If Button1.BackgroundImage IsNot Nothing Then Button1.BackgroundImage.Dispose()
                             Button1.BackgroundImage = Nothing
                         Catch
 
@@ -160,6 +161,7 @@ Partial Public Class Добавить
                 Try
                     Try
                         TextBox4.Text = ""
+                        If Button1.BackgroundImage IsNot Nothing Then Button1.BackgroundImage.Dispose()
                         Button1.BackgroundImage = Nothing
                     Catch
 
@@ -203,11 +205,9 @@ Partial Public Class Добавить
                                 TextBox4.Text = Первоначальная_База.DataGridView4.Item(2, i).Value
                                 TextBox5.Text = "1"
                                 Try
-                                    ' The guard only ensures one row exists, but the read takes
-                                    ' row index 1, which is the second row. With fewer than two
-                                    ' rows the read throws, the exception is swallowed, and the
-                                    ' quantity stays "1".
-                                    If База_данных.DataGridView4.RowCount > 0 Then TextBox5.Text = База_данных.DataGridView4.Item(0, 1).Value
+                                    ' When at least one row exists, the quantity is read from
+                                    ' the first row.
+                                    If База_данных.DataGridView4.RowCount > 0 Then TextBox5.Text = База_данных.DataGridView4.Item(0, 0).Value
                                 Catch ex As Exception
                                 End Try
 
