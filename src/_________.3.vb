@@ -22,7 +22,7 @@ Partial Public Class Освещение
             Освещение_Редактор.ComboBox1.SelectedIndex = 0
             Освещение_Редактор.ShowDialog(Me)
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 End Class
