@@ -198,7 +198,7 @@ Partial Public Class Освещение
 
                 End If
 
-                ' The table holds at most 5001 rows, each an X and Y pair.
+                ' Each table row holds an X and Y pair; the table is resized once the points are selected.
                 Dim Otladka(5000, 1) As Object
                 Dim Kol_vo As Integer = 1
                 Try
@@ -230,6 +230,7 @@ Partial Public Class Освещение
 
                     Dim Selection = Activdoc.SelectionSets.Add("Brirolio")
                     Selection.Select(5, , , Line, Line1)
+                    ReDim Otladka(Selection.Count + 2, 1)
 
                     Dim TR As Double() = New Double(2) {}
                     TR = Razmetka.Coordinate(0)
@@ -293,7 +294,7 @@ Partial Public Class Освещение
                     ' the measured points run from the far end, so rows 1 to Kol_vo-1 are reversed
                     ' in place. With an interval of 25 and a gap of 75, for example, the points
                     ' are flipped.
-                    If Val(Format(Math.Sqrt((Otladka(0, 0) - Otladka(1, 0)) ^ 2 + (Otladka(0, 1) - Otladka(1, 1)) ^ 2), "0.000")) > KolTOKInline Then
+                    If Math.Round(Math.Sqrt((Otladka(0, 0) - Otladka(1, 0)) ^ 2 + (Otladka(0, 1) - Otladka(1, 1)) ^ 2), 3, MidpointRounding.AwayFromZero) > KolTOKInline Then
                         Dim Otladka1(Kol_vo, 1) As Object
                         Dim K21 As Integer
                         K21 = Kol_vo - 1
@@ -463,6 +464,7 @@ Partial Public Class Освещение
             End Try
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
         End Try
 
 ' Every exit path ends here, hiding and resetting the progress bar.
