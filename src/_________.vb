@@ -35,6 +35,7 @@ Partial Public Class Освещение
             Длина_пролёта.kk = 0
             Длина_пролёта.ShowDialog(Me)
         Catch ex As Exception
+            Длина_пролёта.kk = 0
         End Try
     End Sub
 
