@@ -20,7 +20,14 @@ Partial Public Class Кабель_ГНБ
 
         ' rasstoyaniMex is the largest change of slope, in percent points, allowed between one rod
         ' and the next.
-        Dim rasstoyaniMex = CDbl(Профиль.TextBox102.Text)
+        Dim rasstoyaniMex As Double
+        Try
+            rasstoyaniMex = CDbl(Профиль.TextBox102.Text)
+        Catch ex As Exception
+            MsgBox("Неверно задан допустимый изгиб!", MsgBoxStyle.SystemModal Or MsgBoxStyle.Critical, "Ошибка")
+
+            Exit Sub
+        End Try
 
         If Кабель_основная.progIDstr = "AutoCAD.Application" Then
             Dim _AcadApp2 As Object
@@ -182,10 +189,12 @@ Partial Public Class Кабель_ГНБ
 
                                 Else
 
+                                    Block1 = Nothing
                                     Continue While
 
                                 End If
                             Else
+                                Block1 = Nothing
                                 Continue While
                             End If
                         End If
@@ -217,6 +226,7 @@ Partial Public Class Кабель_ГНБ
                 ' at or above zero.
                 If TN(1) < 0 Then
                     MsgBox("Построение ниже точки отсчета НЕВОЗМОЖНО!", MsgBoxStyle.SystemModal Or MsgBoxStyle.Critical, "Ошибка")
+                    Block1 = Nothing
                 Else
                     Exit While
                 End If
@@ -663,7 +673,7 @@ SS:             DT_STROIT = Activdoc1.Utility.GetPoint(TN, "Укажите сл�
                             Профиль.MassivSCVA(Профиль.KolSCVA, 1) = kof1
                             Профиль.MassivSCVA(Профиль.KolSCVA, 2) = PRprocent
                             Профиль.MassivSCVA(Профиль.KolSCVA, 3) = PRparam1
-                            Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN
+                            Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN.Clone()
                             Профиль.MassivSCVA(Профиль.KolSCVA, 5) = kof
                             Профиль.KolSCVA += 1
                         Catch ex As Exception
@@ -784,7 +794,7 @@ SS:             DT_STROIT = Activdoc1.Utility.GetPoint(TN, "Укажите сл�
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 1) = kof1
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 2) = PRprocent
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 3) = PRparam1
-                                    Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN
+                                    Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN.Clone()
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 5) = kof
                                     Профиль.KolSCVA += 1
                                 Catch ex As Exception
@@ -979,7 +989,7 @@ SS:             DT_STROIT = Activdoc1.Utility.GetPoint(TN, "Укажите сл�
 
                                                 procent = 0
                                             End If
-                                            uglor1 = CDbl(Format((Math.PI - Math.Atan(procent / 100)) / Math.PI * 180, "0.")) * Math.PI / 180
+                                            uglor1 = CDbl(Format((Math.PI + Math.Atan(procent / 100)) / Math.PI * 180, "0.")) * Math.PI / 180
                                         End If
                                     End If
 
@@ -1106,7 +1116,7 @@ SS:             DT_STROIT = Activdoc1.Utility.GetPoint(TN, "Укажите сл�
 
                                 BlockDynamicProperties6(20).value = "2) Угол 0 градусов"
 
-                                BlockDynamicProperties6(21).value = BlockDynamicProperties6(2).value / 2
+                                BlockDynamicProperties6(21).value = -BlockDynamicProperties6(2).value / 2
 
                                 BlockAttributes7(2).Textstring = "L=" & Профиль.TextBox100.Text
 
@@ -1192,7 +1202,7 @@ SS:             DT_STROIT = Activdoc1.Utility.GetPoint(TN, "Укажите сл�
                             Профиль.MassivSCVA(Профиль.KolSCVA, 1) = kof1
                             Профиль.MassivSCVA(Профиль.KolSCVA, 2) = PRprocent
                             Профиль.MassivSCVA(Профиль.KolSCVA, 3) = PRparam1
-                            Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN
+                            Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN.Clone()
                             Профиль.MassivSCVA(Профиль.KolSCVA, 5) = kof
                             Профиль.KolSCVA += 1
                         Catch ex As Exception
@@ -1309,7 +1319,7 @@ SS:             DT_STROIT = Activdoc1.Utility.GetPoint(TN, "Укажите сл�
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 1) = kof1
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 2) = PRprocent
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 3) = PRparam1
-                                    Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN
+                                    Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN.Clone()
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 5) = kof
                                     Профиль.KolSCVA += 1
                                 Catch ex As Exception
