@@ -24,7 +24,12 @@ Partial Public Class Кабель_ГНБ
         Dim dlina As Double
         ' Largest change of slope, in percent points, allowed between one rod and the next. Every
         ' clamp below adds it to or subtracts it from the previous slope.
-        dlina = CDbl(Профиль.TextBox102.Text)
+        Try
+            dlina = CDbl(Профиль.TextBox102.Text)
+        Catch ex As Exception
+            MsgBox("Неверное значение допустимого изгиба!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            GoTo Label1
+        End Try
         Dim AcadApplication As Object
         ' The running-instance and busy checks are done only for the AutoCAD progID; with any
         ' other value they are skipped.
@@ -153,9 +158,11 @@ Zade:       Try
                                 End If
                             Else
                                 ' Anything but a bore block reference repeats the pick prompt.
+                                Block1 = Nothing
                                 GoTo Zade
                             End If
                         Else
+                            Block1 = Nothing
                             GoTo Zade
                         End If
                     End If
@@ -183,6 +190,7 @@ Zade2:      Try
             ' Drawing starts only from an end at or above the y = 0 reference line of the profile.
             If TN(1) < 0 Then
                 MsgBox("Построение ниже точки отсчета НЕВОЗМОЖНО!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                Block1 = Nothing
                 GoTo Zade
             End If
 
@@ -543,7 +551,7 @@ ZADE1:      'точка вниз
                                 Профиль.MassivSCVA(Профиль.KolSCVA, 1) = kof1 'popravka
                                 Профиль.MassivSCVA(Профиль.KolSCVA, 2) = PRprocent 'popravka
                                 Профиль.MassivSCVA(Профиль.KolSCVA, 3) = PRparam1 'popravka
-                                Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN
+                                Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN.Clone()
                                 Профиль.MassivSCVA(Профиль.KolSCVA, 5) = kof
 
                                 Профиль.KolSCVA = Профиль.KolSCVA + 1
@@ -628,7 +636,7 @@ Label99:                        If ProverkaIzgiba = 0 Then
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 1) = kof1 'popravka
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 2) = PRprocent 'popravka
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 3) = PRparam1 'popravka
-                                    Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN
+                                    Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN.Clone()
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 5) = kof
 
                                     Профиль.KolSCVA = Профиль.KolSCVA + 1
@@ -774,7 +782,7 @@ Label1002:
                                                 If ProverkaIzgiba < 0 Then
                                                     ProverkaIzgiba = 0
                                                 End If
-                                                u = CDbl(Format(((Math.PI - Math.Atan(ProverkaIzgiba / 100)) / (Math.PI) * 180), "0.")) * Math.PI / 180
+                                                u = CDbl(Format(((Math.PI + Math.Atan(ProverkaIzgiba / 100)) / (Math.PI) * 180), "0.")) * Math.PI / 180
                                             End If
                                         End If
                                     End If
@@ -863,7 +871,7 @@ Label1002:
                                     kof3 = 1
                                 Else
                                     objects2(20).value = "2) Угол 0 градусов"
-                                    objects2(21).value = objects2(2).value / 2
+                                    objects2(21).value = (-objects2(2).value) / 2
                                     Atributes2(2).Textstring = "L=" + Профиль.TextBox100.Text
                                 End If
                             End If
@@ -927,7 +935,7 @@ Label1002:
                                 Профиль.MassivSCVA(Профиль.KolSCVA, 1) = kof1 'popravka
                                 Профиль.MassivSCVA(Профиль.KolSCVA, 2) = PRprocent 'popravka
                                 Профиль.MassivSCVA(Профиль.KolSCVA, 3) = PRparam1 'popravka
-                                Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN
+                                Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN.Clone()
                                 Профиль.MassivSCVA(Профиль.KolSCVA, 5) = kof
 
                                 Профиль.KolSCVA = Профиль.KolSCVA + 1
@@ -1006,7 +1014,7 @@ Label90:                        If ProverkaIzgiba = 0 Then
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 1) = kof1 'popravka
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 2) = PRprocent 'popravka
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 3) = PRparam1 'popravka
-                                    Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN
+                                    Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN.Clone()
                                     Профиль.MassivSCVA(Профиль.KolSCVA, 5) = kof
 
                                     Профиль.KolSCVA = Профиль.KolSCVA + 1
