@@ -179,12 +179,14 @@ Partial Public Class Кабель_ГНБ
                                         kof2 = 2
                                     End If
                                 Else
-                                    ' Continue Do re-runs the first branch against the newly
-                                    ' picked entity.
+                                    ' Clearing Block1 makes the next pass prompt for the pick
+                                    ' again.
+                                    Block1 = Nothing
                                     Continue Do
                                 End If
 
                             Else
+                                Block1 = Nothing
                                 Continue Do
                             End If
                         End If
@@ -539,7 +541,7 @@ Partial Public Class Кабель_ГНБ
                         Профиль.MassivSCVA(Профиль.KolSCVA, 1) = kof1
                         Профиль.MassivSCVA(Профиль.KolSCVA, 2) = PRprocent
                         Профиль.MassivSCVA(Профиль.KolSCVA, 3) = PRparam1
-                        Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN
+                        Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN.Clone()
                         Профиль.MassivSCVA(Профиль.KolSCVA, 5) = kof
                         Профиль.KolSCVA = Профиль.KolSCVA + 1
                     Catch ex As Exception
@@ -673,7 +675,7 @@ Partial Public Class Кабель_ГНБ
                                     If Math.Abs(PRprocent - procent) > TDI Then
                                         procent = PRprocent + TDI
                                         If procent < 0 Then procent = 0
-                                        PRR = CDbl(Format(((Math.PI - Math.Atan(procent / 100)) / Math.PI) * 180, "0.")) * Math.PI / 180
+                                        PRR = CDbl(Format(((Math.PI + Math.Atan(procent / 100)) / Math.PI) * 180, "0.")) * Math.PI / 180
                                     End If
                                 End If
                             End If
@@ -756,7 +758,7 @@ Partial Public Class Кабель_ГНБ
                             TT10 = 1
                         Else
                             BPs1(20).value = "2) Угол 0 градусов"
-                            BPs1(21).value = BPs1(2).value / 2
+                            BPs1(21).value = (-BPs1(2).value / 2)
                             ATTs(2).Textstring = "L=" & Профиль.TextBox100.Text
                         End If
 
@@ -820,7 +822,7 @@ Partial Public Class Кабель_ГНБ
                         Профиль.MassivSCVA(Профиль.KolSCVA, 1) = kof1
                         Профиль.MassivSCVA(Профиль.KolSCVA, 2) = PRprocent
                         Профиль.MassivSCVA(Профиль.KolSCVA, 3) = PRparam1
-                        Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN
+                        Профиль.MassivSCVA(Профиль.KolSCVA, 4) = TN.Clone()
                         Профиль.MassivSCVA(Профиль.KolSCVA, 5) = kof
                         Профиль.KolSCVA = Профиль.KolSCVA + 1
                     Catch ex As Exception
