@@ -10,8 +10,8 @@ Partial Public Class Добавить_КЛ
     ''' branch usually belongs in all four.
     ''' </summary>
     Private Sub ComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox3.SelectedIndexChanged
-        ' Any exception in the lookup is swallowed here, so fields assigned before the failure
-        ' keep their new values.
+        ' Any exception in the lookup is caught here, and the price, quantity and unit fields
+        ' are then cleared as when no row matches.
         Try
             ' When Varint is 80 the tables are read through Form1. Any other value reads the same
             ' tables through Кабель_основная.
@@ -197,7 +197,11 @@ Partial Public Class Добавить_КЛ
                 End If
             End If
         Catch ex As Exception
-
+            ComboBox6.Items.Clear()
+            TextBox4.Text = ""
+            TextBox5.Text = ""
+            ComboBox6.SelectedItem = Nothing
+            ComboBox6.Enabled = False
         End Try
     End Sub
 
