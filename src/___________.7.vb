@@ -63,7 +63,7 @@ Partial Public Class Редактор_БАЗЫ
                 DataGridView1.Item(0, x).Value = CStr(x + 1)
                 DataGridView1.Item(0, x).Tag = ""
                 DataGridView1.Item(1, x).Tag = ""
-                DataGridView1.Item(2, x).ToolTipText = CStr(DataGridView1.Item(3, x).Value)
+                DataGridView1.Item(2, x).ToolTipText = Convert.ToString(DataGridView1.Item(3, x).Value)
             Next
             DataGridView1.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
             ComboBox1.Text = "Проектирование ВЛ"
@@ -85,7 +85,7 @@ Partial Public Class Редактор_БАЗЫ
             For x = 0 To DataGridView2.RowCount - 1
                 DataGridView2.Item(0, x).Value = CStr(x + 1)
                 DataGridView2.Item(0, x).Tag = "" 'Обнулить
-                DataGridView2.Item(3, x).ToolTipText = CStr(DataGridView2.Item(6, x).Value)
+                DataGridView2.Item(3, x).ToolTipText = Convert.ToString(DataGridView2.Item(6, x).Value)
             Next
         Catch ex As Exception 'Провода
         End Try
@@ -96,7 +96,7 @@ Partial Public Class Редактор_БАЗЫ
                 ' this wire to that row. With three project rows, "1^0^1" adds the wire to rows 0
                 ' and 2. A value whose count differs from DataGridView1.RowCount is skipped
                 ' entirely.
-                If DataGridView2.Item(11, j).Value <> "" Then
+                If Convert.ToString(DataGridView2.Item(11, j).Value) <> "" Then
                     Dim razb() As String = DataGridView2.Item(11, j).Value.ToString.Split("^")
                     If razb.Length = DataGridView1.RowCount Then
                         For k = 0 To razb.Length - 1
@@ -128,7 +128,7 @@ Partial Public Class Редактор_БАЗЫ
             ' This runs before DataGridView3 is sorted, so the names follow load order.
             For m = 0 To DataGridView3.RowCount - 1
                 For n = 0 To DataGridView1.RowCount - 1
-                    If DataGridView3.Item(12, m).Value = DataGridView1.Item(2, n).Value Then
+                    If Not IsDBNull(DataGridView3.Item(12, m).Value) AndAlso Not IsDBNull(DataGridView1.Item(2, n).Value) AndAlso DataGridView3.Item(12, m).Value = DataGridView1.Item(2, n).Value Then
                         If DataGridView1.Item(1, n).Tag = "" Then
                             DataGridView1.Item(1, n).Tag = DataGridView3.Item(2, m).Value
                         Else
@@ -163,7 +163,7 @@ Partial Public Class Редактор_БАЗЫ
             For j = 0 To DataGridView4.RowCount - 1
                 DataGridView4.Item(0, j).Value = CStr(j + 1)
                 DataGridView4.Item(0, j).Tag = "" 'Обнулить
-                DataGridView4.Item(2, j).ToolTipText = CStr(DataGridView4.Item(3, j).Value)
+                DataGridView4.Item(2, j).ToolTipText = Convert.ToString(DataGridView4.Item(3, j).Value)
             Next
         Catch ex As Exception 'Стойка_ж_б
         End Try
