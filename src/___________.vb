@@ -98,7 +98,9 @@ Partial Public Class Добавить_КЛ
             End If
 
         Catch ex As Exception
-
+            ComboBox2.SelectedItem = "!Все"
+            ComboBox3.Text = ""
+            MsgBox(ex.Message)
         End Try
 
     End Sub
