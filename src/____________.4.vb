@@ -51,7 +51,7 @@ Partial Public Class Чужая_трасса
             maxy = -1 * 10 ^ 8
 
             ' 50000 values hold 25000 points. More rows raise an error, which the outer Try
-            ' swallows, so nothing is drawn and no message is shown.
+            ' catches and reports in a message, so nothing is drawn.
             Dim wrk(50000) As Double   'массив привязок из селекции
             Dim zel_select As Object
             zel_select = Nothing
@@ -245,6 +245,7 @@ Partial Public Class Чужая_трасса
             Catch ex As Exception
             End Try
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
         End Try
     End Sub
 
