@@ -77,7 +77,7 @@ Partial Public Class Редактор_БАЗЫ
                         Catch ex As Exception
                         End Try
                     Next
-                    If ttp1 = "" Then
+                    If DataGridView30.Item(13, e.RowIndex).Value.ToString = "" Then
                         Редактор_БАЗЫ_Info.DataGridView2.Item(0, 10).ToolTipText = "Спецификация не заполнена!"
                     Else
                         Редактор_БАЗЫ_Info.DataGridView2.Item(0, 10).ToolTipText = ttp1
@@ -134,7 +134,7 @@ Partial Public Class Редактор_БАЗЫ
                         Catch ex As Exception
                         End Try
                     Next
-                    If ttp1 = "" Then
+                    If DataGridView30.Item(17, e.RowIndex).Value.ToString = "" Then
                         Редактор_БАЗЫ_Info.DataGridView2.Item(0, 14).ToolTipText = "Спецификация не заполнена!"
                     Else
                         Редактор_БАЗЫ_Info.DataGridView2.Item(0, 14).ToolTipText = ttp1
@@ -288,7 +288,7 @@ Partial Public Class Редактор_БАЗЫ
                                     Catch ex As Exception
                                     End Try
                                 Next
-                                If ttp1 = "" Then
+                                If DataGridView3.Item(13, i).Value.ToString = "" Then
                                     Редактор_БАЗЫ_Info.DataGridView1.Item(1, 10).ToolTipText = "Спецификация не заполнена!"
                                 Else
                                     Редактор_БАЗЫ_Info.DataGridView1.Item(1, 10).ToolTipText = ttp1
@@ -342,7 +342,7 @@ Partial Public Class Редактор_БАЗЫ
 
                                     End Try
                                 Next
-                                If ttp1 = "" Then
+                                If DataGridView3.Item(17, i).Value.ToString = "" Then
                                     Редактор_БАЗЫ_Info.DataGridView1.Item(1, 14).ToolTipText = "Спецификация не заполнена!"
                                 Else
                                     Редактор_БАЗЫ_Info.DataGridView1.Item(1, 14).ToolTipText = ttp1
@@ -469,7 +469,11 @@ Partial Public Class Редактор_БАЗЫ
                 End If
                 Редактор_БАЗЫ_Info.Text = "Информация по опоре"
 
-                Редактор_БАЗЫ_Info.Show(Me)
+                If Редактор_БАЗЫ_Info.Visible Then
+                    Редактор_БАЗЫ_Info.Activate()
+                Else
+                    Редактор_БАЗЫ_Info.Show(Me)
+                End If
                 Редактор_БАЗЫ_Info.DataGridView1.CurrentCell = Nothing
                 Редактор_БАЗЫ_Info.DataGridView1.ClearSelection()
                 Редактор_БАЗЫ_Info.DataGridView2.CurrentCell = Nothing
@@ -1059,6 +1063,9 @@ Partial Public Class Редактор_БАЗЫ
                 End If
             End If
         Catch ex As Exception
+            If e.RowIndex >= 0 And e.ColumnIndex = 29 Then
+                MsgBox(ex.Message, MsgBoxStyle.Critical Or vbSystemModal, "Ошибка")
+            End If
         End Try
 ' This label is reached on every path: the normal end, the GoTo jumps, swallowed exceptions and
 ' clicks on other columns. So the toolbar is always restored.
