@@ -3,8 +3,8 @@ Partial Public Class Редактор_БАЗЫ
 
     Private Sub DataGridView5_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView5.CellClick
         ' Any exception outside the inner Try blocks ends the handler silently before Show, so
-        ' nothing opens. For example, an empty (Nothing) cell in column 19 fails on ToString and
-        ' stops everything.
+        ' nothing opens. For example, a click on the column header (row index -1) fails on the
+        ' first cell read and stops everything.
         Try
             ' Only the info column (index 25) opens the window. Setting RowCount to 0 before 20
             ' throws away the rows from an earlier click, so their values, tooltips, red text and
@@ -121,7 +121,7 @@ Partial Public Class Редактор_БАЗЫ
                 End Try
 
                 Редактор_БАЗЫ_Info.DataGridView1(0, 15).Value = "Наименование по СТО"
-                Редактор_БАЗЫ_Info.DataGridView1(1, 15).Value = DataGridView5(19, e.RowIndex).Value.ToString.Replace("^", " - ")
+                Редактор_БАЗЫ_Info.DataGridView1(1, 15).Value = Convert.ToString(DataGridView5(19, e.RowIndex).Value).Replace("^", " - ")
                 Редактор_БАЗЫ_Info.DataGridView1(0, 16).Value = "Позиция заменена на:"
                 Редактор_БАЗЫ_Info.DataGridView1(1, 16).Value = DataGridView5(20, e.RowIndex).Value
                 Редактор_БАЗЫ_Info.DataGridView1(0, 17).Value = "Если комплект, то состав"
@@ -142,11 +142,11 @@ Partial Public Class Редактор_БАЗЫ
                     GoTo lStart
                 End If
                 For i = 0 To DataGridView50.RowCount - 1 Step 1
-                    ' A match needs column 2 joined with column 11 to be equal, and the column 24
-                    ' Tag values to be equal. Only the joined text is compared, so "AB" + "C"
-                    ' equals "A" + "BC". And does not short-circuit, so both sides are always
+                    ' A match needs column 2 and column 11 each to be equal, and the column 24
+                    ' Tag values to be equal. Each column is compared on its own, so "AB" + "C"
+                    ' does not equal "A" + "BC". And does not short-circuit, so both sides are always
                     ' evaluated.
-                    If ((DataGridView5(2, e.RowIndex).Value + DataGridView5(11, e.RowIndex).Value) = (DataGridView50(2, i).Value + DataGridView50(11, i).Value)) And DataGridView5(24, e.RowIndex).Tag = DataGridView50(24, i).Tag Then
+                    If Convert.ToString(DataGridView5(2, e.RowIndex).Value) = Convert.ToString(DataGridView50(2, i).Value) And Convert.ToString(DataGridView5(11, e.RowIndex).Value) = Convert.ToString(DataGridView50(11, i).Value) And DataGridView5(24, e.RowIndex).Tag = DataGridView50(24, i).Tag Then
                         Редактор_БАЗЫ_Info.DataGridView2(1, 0).Value = "Марка позиции"
                         Редактор_БАЗЫ_Info.DataGridView2(0, 0).Value = DataGridView50(2, i).Value
                         Редактор_БАЗЫ_Info.DataGridView2(1, 1).Value = "Наименование позиции"
@@ -240,7 +240,7 @@ Partial Public Class Редактор_БАЗЫ
                         End Try
 
                         Редактор_БАЗЫ_Info.DataGridView2(1, 15).Value = "Наименование по СТО"
-                        Редактор_БАЗЫ_Info.DataGridView2(0, 15).Value = DataGridView50(19, i).Value.ToString.Replace("^", " - ")
+                        Редактор_БАЗЫ_Info.DataGridView2(0, 15).Value = Convert.ToString(DataGridView50(19, i).Value).Replace("^", " - ")
                         Редактор_БАЗЫ_Info.DataGridView2(1, 16).Value = "Позиция заменена на:"
                         Редактор_БАЗЫ_Info.DataGridView2(0, 16).Value = DataGridView50(20, i).Value
                         Редактор_БАЗЫ_Info.DataGridView2(1, 17).Value = "Если комплект, то состав"
@@ -320,7 +320,11 @@ Partial Public Class Редактор_БАЗЫ
 ' displayed, and that would highlight a row.
 lStart:
                 Редактор_БАЗЫ_Info.Text = "Информация по позиции каталога"
-                Редактор_БАЗЫ_Info.Show(Me)
+                If Редактор_БАЗЫ_Info.Visible Then
+                    Редактор_БАЗЫ_Info.Activate()
+                Else
+                    Редактор_БАЗЫ_Info.Show(Me)
+                End If
                 Редактор_БАЗЫ_Info.DataGridView1.CurrentCell = Nothing
                 Редактор_БАЗЫ_Info.DataGridView1.ClearSelection()
                 Редактор_БАЗЫ_Info.DataGridView2.CurrentCell = Nothing
