@@ -123,13 +123,13 @@ Partial Public Class Редактор_БАЗЫ
 
                 End Try
                 Редактор_БАЗЫ_Info.DataGridView2.Item(1, 15).Value = "Наименование по СТО"
-                Редактор_БАЗЫ_Info.DataGridView2.Item(0, 15).Value = DataGridView60.Item(19, e.RowIndex).Value.ToString.Replace("^", " - ")
+                Редактор_БАЗЫ_Info.DataGridView2.Item(0, 15).Value = Convert.ToString(DataGridView60.Item(19, e.RowIndex).Value).Replace("^", " - ")
                 Редактор_БАЗЫ_Info.DataGridView2.Item(1, 16).Value = "Позиция заменена на:"
                 Редактор_БАЗЫ_Info.DataGridView2.Item(0, 16).Value = DataGridView60.Item(20, e.RowIndex).Value
                 Редактор_БАЗЫ_Info.DataGridView2.Item(1, 17).Value = "Если комплект, то состав"
                 ' This check is outside the inner Try blocks, so an exception here ends the
                 ' handler through the outer Catch before the window is shown.
-                If DataGridView60.Item(21, e.RowIndex).Value = "" Then
+                If Convert.ToString(DataGridView60.Item(21, e.RowIndex).Value) = "" Then
                     Редактор_БАЗЫ_Info.DataGridView2.Item(0, 17).Value = "Не комплект!"
                 Else
                     Редактор_БАЗЫ_Info.DataGridView2.Item(0, 17).Value = DataGridView60.Item(21, e.RowIndex).Value.ToString.Replace("^", " + ")
@@ -141,12 +141,12 @@ Partial Public Class Редактор_БАЗЫ
 
 
                 ' Looks for the catalogue row with the same mark and manufacturer (columns 2 and
-                ' 11 joined) and the same status tag in column 24. Only the first match is shown.
+                ' 11, each compared on its own) and the same status tag in column 24. Only the first match is shown.
                 ' With no match the window stays 600 pixels wide with the catalogue pane
                 ' collapsed.
                 If DataGridView5.RowCount <> 0 Then
                     For i = 0 To DataGridView5.RowCount - 1
-                        If DataGridView60.Item(2, e.RowIndex).Value + DataGridView60.Item(11, e.RowIndex).Value = DataGridView5.Item(2, i).Value + DataGridView5.Item(11, i).Value And DataGridView60.Item(24, e.RowIndex).Tag = DataGridView5.Item(24, i).Tag Then
+                        If Convert.ToString(DataGridView60.Item(2, e.RowIndex).Value) = Convert.ToString(DataGridView5.Item(2, i).Value) And Convert.ToString(DataGridView60.Item(11, e.RowIndex).Value) = Convert.ToString(DataGridView5.Item(11, i).Value) And DataGridView60.Item(24, e.RowIndex).Tag = DataGridView5.Item(24, i).Tag Then
 
                             Редактор_БАЗЫ_Info.DataGridView1.Item(0, 0).Value = "Марка позиции"
                             Редактор_БАЗЫ_Info.DataGridView1.Item(1, 0).Value = DataGridView5.Item(2, i).Value
@@ -232,11 +232,11 @@ Partial Public Class Редактор_БАЗЫ
 
                             End Try
                             Редактор_БАЗЫ_Info.DataGridView1.Item(0, 15).Value = "Наименование по СТО"
-                            Редактор_БАЗЫ_Info.DataGridView1.Item(1, 15).Value = DataGridView5.Item(19, i).Value.ToString.Replace("^", " - ")
+                            Редактор_БАЗЫ_Info.DataGridView1.Item(1, 15).Value = Convert.ToString(DataGridView5.Item(19, i).Value).Replace("^", " - ")
                             Редактор_БАЗЫ_Info.DataGridView1.Item(0, 16).Value = "Позиция заменена на:"
                             Редактор_БАЗЫ_Info.DataGridView1.Item(1, 16).Value = DataGridView5.Item(20, i).Value
                             Редактор_БАЗЫ_Info.DataGridView1.Item(0, 17).Value = "Если комплект, то состав"
-                            If DataGridView5.Item(21, i).Value = "" Then
+                            If Convert.ToString(DataGridView5.Item(21, i).Value) = "" Then
                                 Редактор_БАЗЫ_Info.DataGridView1.Item(1, 17).Value = "Не комплект!"
                             Else
                                 Редактор_БАЗЫ_Info.DataGridView1.Item(1, 17).Value = DataGridView5.Item(21, i).Value.ToString.Replace("^", " + ")
@@ -310,7 +310,11 @@ Partial Public Class Редактор_БАЗЫ
 
 
                 Редактор_БАЗЫ_Info.Text = "Информация по позиции каталога"
-                Редактор_БАЗЫ_Info.Show(Me)
+                If Редактор_БАЗЫ_Info.Visible Then
+                    Редактор_БАЗЫ_Info.Activate()
+                Else
+                    Редактор_БАЗЫ_Info.Show(Me)
+                End If
 
 
                 Редактор_БАЗЫ_Info.DataGridView1.CurrentCell = Nothing
@@ -361,12 +365,12 @@ Partial Public Class Редактор_БАЗЫ
                     Dim nn As Integer = 0
                     Dim maxx As Integer = 0
                     Dim ii As Integer = e.RowIndex
-                    ' Finds the imported-list row by mark (column 2) joined with manufacturer
+                    ' Finds the imported-list row by mark (column 2) and manufacturer
                     ' (column 11), the same key used to match catalogue rows above. If nothing
                     ' matches, ii keeps the clicked row's index, and that row of DataGridView50 is
                     ' the one copied.
                     For i = 0 To DataGridView50.RowCount - 1
-                        If DataGridView50.Item(2, i).Value + DataGridView50.Item(11, i).Value = DataGridView60.Item(2, e.RowIndex).Value + DataGridView60.Item(11, e.RowIndex).Value Then
+                        If Convert.ToString(DataGridView50.Item(2, i).Value) = Convert.ToString(DataGridView60.Item(2, e.RowIndex).Value) And Convert.ToString(DataGridView50.Item(11, i).Value) = Convert.ToString(DataGridView60.Item(11, e.RowIndex).Value) Then
                             ii = i
                             Exit For
                         End If
@@ -445,7 +449,13 @@ Partial Public Class Редактор_БАЗЫ
                         ' Update writes the added row to the database and must come before
                         ' AcceptChanges. Accepting first would mark the row unchanged, and it
                         ' would never be inserted.
-                        Me.КаталогTableAdapter.Update(Me.Database1DataSet1.Каталог)
+                        Try
+                            Me.КаталогTableAdapter.Update(Me.Database1DataSet1.Каталог)
+                        Catch ex As Exception
+                            marc.RejectChanges()
+                            MsgBox("Не удалось сохранить позицию: " + ex.Message, MsgBoxStyle.Critical + TopMostMsg, szTitle2)
+                            Throw
+                        End Try
                         Me.Database1DataSet1.Каталог.AcceptChanges()
 
                         Try
