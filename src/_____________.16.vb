@@ -130,17 +130,19 @@ Partial Public Class Редактор_БАЗЫ
                         ' grid.
                         DataGridView2.CurrentCell = Nothing
                         DataGridView2.EndEdit()
-                        Dim ss = DataGridView10.Item(0, i).Tag.ToString
+                        Dim ss = Convert.ToString(DataGridView10.Item(0, i).Tag)
                         ' The project's wires are stored in the Tag of column 0 as "^"-separated
                         ' entries, each with at least three "#"-separated parts. A shorter entry,
-                        ' or an empty Tag, throws on the part index. The catch at the end of this
-                        ' Try then ends wire handling for this project only; the poles below run
+                        ' or an empty Tag, is skipped, so every wire row still gets one flag for
+                        ' this project. Any other exception is caught at the end of this Try and
+                        ' ends wire handling for this project only; the poles below run
                         ' in their own Try.
                         Dim s1() = ss.Split("^")
                         For i3 = 0 To Me.Database1DataSet1.Провода_Zalnonix.Rows.Count - 1 'поиск провода в таблице проводов
                             Dim matchProv = 0 'переменная проверки (если соответствуют значит равно 1)
                             For j1 = 0 To s1.Length - 1 'проход по массиву проводов/строке из DataGridView10 для поиска данных проводов в таблице проводов
                                 Dim js = s1(j1).Split("#")
+                                If js.Length < 3 Then Continue For
                                 ' A wire is identified by joining its three "#"-separated parts
                                 ' and comparing the result with columns 1, 2 and 7 of the table
                                 ' row joined the same way.
@@ -161,6 +163,7 @@ Partial Public Class Редактор_БАЗЫ
                         Next
                         For j1 = 0 To s1.Length - 1 'проход по массиву проводов из DataGridView10 чтобы найти новые пров. которые нужно записать в базу
                             Dim st = s1(j1).Split("#")
+                            If st.Length < 3 Then Continue For
                             For j2 = 0 To DataGridView20.RowCount - 1
                                 ' A wire row is inserted only if its key matches and its status is
                                 ' "2" (new).
@@ -727,6 +730,7 @@ Partial Public Class Редактор_БАЗЫ
                 DataGridView2.Update()
                 Провода_ZalnonixTableAdapter.Update(Me.Database1DataSet1.Провода_Zalnonix)
                 Database1DataSet1.Провода_Zalnonix.AcceptChanges()
+                Try
                 ' Wire rows are matched by column 1 against the snapshot taken before any insert.
                 For i = 0 To DataGridView2.RowCount - 1
                     DataGridView2.Item(0, i).Value = CStr(i + 1)
@@ -774,6 +778,8 @@ Partial Public Class Редактор_БАЗЫ
                         DataGridView2.Item(8, i9).Style.ForeColor = Color.Black
                     End If
                 Next
+                Catch ex As Exception
+                End Try
             End If
 
             If newoporaProver = 1 Then
@@ -941,12 +947,13 @@ Partial Public Class Редактор_БАЗЫ
             Catch ex As Exception
             End Try
             DataGridView1.ClearSelection()
-            ' Selects the last row of DataGridView1. With no rows the index is -1, and the outer
-            ' handler catches the exception.
-            DataGridView1.CurrentCell = DataGridView1(0, DataGridView1.RowCount - 1)
-            DataGridView1.Item(0, DataGridView1.RowCount - 1).Selected = True
+            ' Selects the last row of DataGridView1. With no rows there is nothing to select.
+            If DataGridView1.RowCount > 0 Then
+                DataGridView1.CurrentCell = DataGridView1(0, DataGridView1.RowCount - 1)
+                DataGridView1.Item(0, DataGridView1.RowCount - 1).Selected = True
+            End If
         Catch ex As Exception
-
+            MsgBox("Ошибка при добавлении типовых проектов: " & ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
         End Try
         ' These lines run after the outer Try, so the toolbar comes back after a normal run, a
         ' cancelled dialog or a caught exception.
