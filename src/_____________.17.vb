@@ -285,9 +285,10 @@ Partial Public Class Редактор_БАЗЫ
             Catch ex As Exception
             End Try
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
         End Try
 2:
-        ' Reached after Yes, after a declined prompt and after any swallowed exception, so the
+        ' Reached after Yes, after a declined prompt and after any reported exception, so the
         ' toolbar is always restored.
         ToolStripTextBox1.Visible = False
         ToolStripLabel1.Visible = True
