@@ -940,6 +940,8 @@ Partial Public Class Редактор_БАЗЫ
                                                                 DataGridView1.Item(2, k).Style.ForeColor = Color.Black
                                                                 DataGridView1.Item(0, k).Style.ForeColor = Color.Black
                                                                 DataGridView1.Item(4, k).Style.ForeColor = Color.Black
+                                                                matr_proekt(k, 0) = "1"
+                                                                matr_proekt(k, 1) = DataGridView10.Item(0, l).Tag
 
                                                                 DataGridView10.Item(9, l).Tag = "1"
                                                                 DataGridView10.Item(9, l).Value = My.Resources.равно
@@ -956,6 +958,8 @@ Partial Public Class Редактор_БАЗЫ
                                                                 DataGridView1.Item(2, k).Style.ForeColor = Color.Red
                                                                 DataGridView1.Item(0, k).Style.ForeColor = Color.Red
                                                                 DataGridView1.Item(4, k).Style.ForeColor = Color.Red
+                                                                matr_proekt(k, 0) = "0"
+                                                                matr_proekt(k, 1) = DataGridView10.Item(0, l).Tag
 
                                                                 DataGridView10.Item(9, l).Tag = "0"
                                                                 DataGridView10.Item(9, l).Value = My.Resources.Неравно
@@ -973,8 +977,10 @@ Partial Public Class Редактор_БАЗЫ
                                                     Else
                                                         If DataGridView1.Item(0, k).Tag = "" Then
                                                             DataGridView1.Item(0, k).Tag = DataGridView20.Item(2, m).Value + "#" + DataGridView20.Item(3, m).Value + "#" + DataGridView20.Item(8, m).Value
+                                                            matr_proekt(k, 1) = DataGridView1.Item(0, k).Tag
                                                         Else
                                                             DataGridView1.Item(0, k).Tag = DataGridView1.Item(0, k).Tag + "^" + DataGridView20.Item(2, m).Value + "#" + DataGridView20.Item(3, m).Value + "#" + DataGridView20.Item(8, m).Value
+                                                            matr_proekt(k, 1) = DataGridView1.Item(0, k).Tag
 
 
 
