@@ -124,7 +124,11 @@ Partial Public Class Редактор_БАЗЫ
                 End If
                 Редактор_БАЗЫ_Info.Text = "Информация по типовому проекту"
 
-                Редактор_БАЗЫ_Info.Show(Me)
+                If Редактор_БАЗЫ_Info.Visible Then
+                    Редактор_БАЗЫ_Info.Activate()
+                Else
+                    Редактор_БАЗЫ_Info.Show(Me)
+                End If
                 Редактор_БАЗЫ_Info.DataGridView1.CurrentCell = Nothing
                 Редактор_БАЗЫ_Info.DataGridView1.ClearSelection()
                 Редактор_БАЗЫ_Info.DataGridView2.CurrentCell = Nothing
@@ -310,6 +314,7 @@ Partial Public Class Редактор_БАЗЫ
                             Dim n As Integer = 0
                             For L = 0 To razbPr.Length - 1
                                 Dim razbPr2() As String = razbPr(L).Split("#")
+                                If razbPr2.Length < 3 Then Continue For
                                 If razbPr2(0) + razbPr2(1) + razbPr2(2) = Database1DataSet1.Провода_Zalnonix.Rows(I).Item(1) + Database1DataSet1.Провода_Zalnonix.Rows(I).Item(2) + Database1DataSet1.Провода_Zalnonix.Rows(I).Item(7) Then
                                     Database1DataSet1.Провода_Zalnonix.Rows(I).Item(10) = (Database1DataSet1.Провода_Zalnonix.Rows(I).Item(10) & "^" & "1").TrimStart("^"c)
                                     n = 1
@@ -345,6 +350,7 @@ Partial Public Class Редактор_БАЗЫ
                             For I = 0 To razbPr.Length - 1
                                 Dim n As Integer = 0
                                 Dim razbPr3() As String = razbPr(I).Split("#")
+                                If razbPr3.Length < 3 Then Continue For
 
                                 For L = 0 To Database1DataSet1.Провода_Zalnonix.Rows.Count - 1
                                     If razbPr3(0) + razbPr3(1) + razbPr3(2) = Database1DataSet1.Провода_Zalnonix.Rows(L).Item(1) + Database1DataSet1.Провода_Zalnonix.Rows(L).Item(2) + Database1DataSet1.Провода_Zalnonix.Rows(L).Item(7) Then
@@ -631,7 +637,7 @@ Partial Public Class Редактор_БАЗЫ
                         Next
 
                     Catch ex As Exception
-
+                        MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
                     End Try
 
                     Try
