@@ -120,7 +120,7 @@ Partial Public Class Редактор_БАЗЫ
                 If Not DataGridView20.RowCount = 0 Then
 
 
-                    For sd = 0 To DataGridView20.RowCount - 1
+                    For sd = 0 To DataGridView2.RowCount - 1
                         ' The stored entry is found by joining type, mark and manufacturer
                         ' (columns 2, 3 and 8). This is the same triple shown in the confirmation
                         ' at 236 and used as the project key at 311.
@@ -215,7 +215,11 @@ Partial Public Class Редактор_БАЗЫ
                             ' the freshly created rows.
                             Try
                                 For gg = 0 To 24
-                                    If Редактор_БАЗЫ_Info.DataGridView1(1, gg).Value = Редактор_БАЗЫ_Info.DataGridView2(0, gg).Value Then
+                                    Dim gv1 As Object = Редактор_БАЗЫ_Info.DataGridView1(1, gg).Value
+                                    Dim gv2 As Object = Редактор_БАЗЫ_Info.DataGridView2(0, gg).Value
+                                    If IsDBNull(gv1) Then gv1 = Nothing
+                                    If IsDBNull(gv2) Then gv2 = Nothing
+                                    If gv1 = gv2 Then
                                         Редактор_БАЗЫ_Info.DataGridView1(2, gg).Value = My.Resources.Resources.равно
                                     Else
                                         Редактор_БАЗЫ_Info.DataGridView1(2, gg).Value = My.Resources.Resources.Неравно
@@ -249,7 +253,11 @@ Partial Public Class Редактор_БАЗЫ
                 End If
 
                 Редактор_БАЗЫ_Info.Text = "Информация по проводу"
-                Редактор_БАЗЫ_Info.Show(Me)
+                If Редактор_БАЗЫ_Info.Visible Then
+                    Редактор_БАЗЫ_Info.Activate()
+                Else
+                    Редактор_БАЗЫ_Info.Show(Me)
+                End If
                 Редактор_БАЗЫ_Info.DataGridView1.CurrentCell = Nothing
                 Редактор_БАЗЫ_Info.DataGridView1.ClearSelection()
 
@@ -508,7 +516,18 @@ Partial Public Class Редактор_БАЗЫ
                         ' as the snapshot and ID scan had finished.
                         If tyty55 = 1 Then
                             .DataGridView2.Update()
-                            Провода_ZalnonixTableAdapter.Update(.Database1DataSet1.Провода_Zalnonix)
+                            Try
+                                Провода_ZalnonixTableAdapter.Update(.Database1DataSet1.Провода_Zalnonix)
+                            Catch ex As Exception
+                                For gfd = .Database1DataSet1.Провода_Zalnonix.Rows.Count - 1 To 0 Step -1
+                                    If .Database1DataSet1.Провода_Zalnonix.Rows(gfd).RowState = DataRowState.Added AndAlso .Database1DataSet1.Провода_Zalnonix.Rows(gfd).Item(0) = tyty56 Then .Database1DataSet1.Провода_Zalnonix.Rows(gfd).RejectChanges()
+                                Next
+                                DataGridView20(29, e.RowIndex).Tag = "2"
+                                DataGridView20(29, e.RowIndex).Value = My.Resources.Resources.Плюс
+                                DataGridView20(29, e.RowIndex).ToolTipText = "Новый провод!!!"
+                                MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, strwm1)
+                                GoTo 1
+                            End Try
                             ' This marks the saved rows as unchanged, so a later Update does not
                             ' send them again.
                             .Database1DataSet1.Провода_Zalnonix.AcceptChanges()
