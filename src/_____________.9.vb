@@ -73,8 +73,9 @@ Partial Public Class Редактор_БАЗЫ
                         Catch ex As Exception
                         End Try
                     Next
-                    ' The message starts with a heading before any item is added.
-                    If el = "" Then
+                    ' The message starts with a heading before any item is added, so the cell itself
+                    ' is checked for an empty specification.
+                    If DataGridView3(13, e.RowIndex).Value.ToString = "" Then
                         Редактор_БАЗЫ_Info.DataGridView1(1, 10).ToolTipText = "Спецификация не заполнена!"
                     Else
                         Редактор_БАЗЫ_Info.DataGridView1(1, 10).ToolTipText = el
@@ -123,7 +124,7 @@ Partial Public Class Редактор_БАЗЫ
                         Catch ex As Exception
                         End Try
                     Next
-                    If el = "" Then
+                    If DataGridView3(17, e.RowIndex).Value.ToString = "" Then
                         Редактор_БАЗЫ_Info.DataGridView1(1, 14).ToolTipText = "Спецификация не заполнена!"
                     Else
                         Редактор_БАЗЫ_Info.DataGridView1(1, 14).ToolTipText = el
@@ -256,7 +257,7 @@ Partial Public Class Редактор_БАЗЫ
                                     Catch ex As Exception
                                     End Try
                                 Next
-                                If el = "" Then
+                                If DataGridView30(13, i).Value.ToString = "" Then
                                     Редактор_БАЗЫ_Info.DataGridView2(0, 10).ToolTipText = "Спецификация не заполнена!"
                                 Else
                                     Редактор_БАЗЫ_Info.DataGridView2(0, 10).ToolTipText = el
@@ -294,7 +295,7 @@ Partial Public Class Редактор_БАЗЫ
                                     Catch ex As Exception
                                     End Try
                                 Next
-                                If el = "" Then
+                                If DataGridView30(17, i).Value.ToString = "" Then
                                     Редактор_БАЗЫ_Info.DataGridView2(0, 14).ToolTipText = "Спецификация не заполнена!"
                                 Else
                                     Редактор_БАЗЫ_Info.DataGridView2(0, 14).ToolTipText = el
@@ -419,7 +420,11 @@ Partial Public Class Редактор_БАЗЫ
                     Next
                 End If
                 Редактор_БАЗЫ_Info.Text = "Информация по опоре"
-                Редактор_БАЗЫ_Info.Show(Me)
+                If Редактор_БАЗЫ_Info.Visible Then
+                    Редактор_БАЗЫ_Info.Activate()
+                Else
+                    Редактор_БАЗЫ_Info.Show(Me)
+                End If
                 Редактор_БАЗЫ_Info.DataGridView1.CurrentCell = Nothing
                 Редактор_БАЗЫ_Info.DataGridView1.ClearSelection()
                 Редактор_БАЗЫ_Info.DataGridView2.CurrentCell = Nothing
