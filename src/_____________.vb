@@ -9,6 +9,7 @@ Partial Public Class Корректировка_новая_геометрия
     ''' 1 edits the current block; any other value walks all Kolvl blocks.
     ''' </summary>
     Private Sub ComboBox6_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox6.SelectedIndexChanged
+        Dim startKol = Form1.kolBLOK
         Try
 
             If Mozhno = 0 Then
@@ -55,10 +56,11 @@ Partial Public Class Корректировка_новая_геометрия
                     If Form1.koffBL = 50 Then
                         Dim tt As String = ""
                         Dim hh As Double = 1
-                        ' If the text does not convert, hh stays 1 and the block gets MASHTAB / 2.
+                        ' If the text does not convert, the error is passed on and nothing is changed.
                         Try
                             hh = TextBox7.Text
                         Catch ex As Exception
+                            Throw
                         End Try
                         ' With no valid selection (index -1), tt stays "". That empty value is
                         ' still written to property 17 and column 28, and no size is set.
@@ -146,9 +148,10 @@ Partial Public Class Корректировка_новая_геометрия
                             Dim tt As String = ""
                             Dim hh As Double = 1
                             Try
-                                ' A column 30 value that does not convert leaves hh at 1.
+                                ' A column 30 value that does not convert is passed on and stops the loop.
                                 hh = razshir
                             Catch ex As Exception
+                                Throw
                             End Try
                             If ComboBox6.Text = "Квадратный" Then tt = "Прямоугольник"
                             If ComboBox6.Text = "Круглый" Then tt = "Круг"
@@ -190,8 +193,10 @@ Partial Public Class Корректировка_новая_геометрия
             End If
 
         Catch ex As Exception
+            If startKol <> 1 Then Form1.kolBLOK = 2
             Корректировка_новая.ProgressBar1.Visible = False
             Корректировка_новая.ProgressBar1.Value = 0
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
