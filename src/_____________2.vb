@@ -12,9 +12,9 @@ Partial Public Class Кабель_проект2
     Private Sub ToolStripMenuItem7_Click(sender As Object, e As EventArgs)
         Try
             ' The method name comes from column 1 of the current row. A missing current cell or a
-            ' DBNull value throws here, and the outer Catch ends the handler silently with no
-            ' notice.
+            ' DBNull value throws here, and the outer Catch shows the error in a message box.
             Dim nam As String = DataGridView4(1, DataGridView4.CurrentCell.RowIndex).Value
+            Dim ok As Boolean = False
             ' The row index picks the laying method: 0 open trench, 1 and 2 utility crossing, 3
             ' road, 4 closed crossing. The index checks are independent, but only one can match.
             If DataGridView4.CurrentCell.RowIndex = 0 Then
@@ -32,13 +32,15 @@ Partial Public Class Кабель_проект2
                     Next
                     ' Row 0 fills ComboBox1 and leaves the editor's tab index as it was.
                     If obrabotka = 1 Then
-                        ' Show runs before the combo box is filled. The inner Catch swallows
-                        ' editor errors, so the notice still appears.
+                        ' Show runs before the combo box is filled. The inner Catch shows
+                        ' editor errors, and the notice is then skipped.
                         Try
                             Редактор_траншеи.Show()
                             Редактор_траншеи.WindowState = FormWindowState.Maximized
                             Редактор_траншеи.ComboBox1.Text = nam
+                            ok = True
                         Catch ex As Exception
+                            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Сообщение")
                         End Try
                     Else
                         MsgBox("Такой спецификации нет в базе данных!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
@@ -63,7 +65,9 @@ Partial Public Class Кабель_проект2
                             Редактор_траншеи.WindowState = FormWindowState.Maximized
                             Редактор_траншеи.ComboBox1T.Text = nam
                             Редактор_траншеи.TabControl1.SelectedIndex = 1
+                            ok = True
                         Catch ex As Exception
+                            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Сообщение")
                         End Try
                     Else
                         MsgBox("Такой спецификации нет в базе данных!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
@@ -88,7 +92,9 @@ Partial Public Class Кабель_проект2
                             Редактор_траншеи.WindowState = FormWindowState.Maximized
                             Редактор_траншеи.ComboBox1T.Text = nam
                             Редактор_траншеи.TabControl1.SelectedIndex = 1
+                            ok = True
                         Catch ex As Exception
+                            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Сообщение")
                         End Try
                     Else
                         MsgBox("Такой спецификации нет в базе данных!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
@@ -113,7 +119,9 @@ Partial Public Class Кабель_проект2
                             Редактор_траншеи.WindowState = FormWindowState.Maximized
                             Редактор_траншеи.ComboBox1D.Text = nam
                             Редактор_траншеи.TabControl1.SelectedIndex = 2
+                            ok = True
                         Catch ex As Exception
+                            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Сообщение")
                         End Try
                     Else
                         MsgBox("Такой спецификации нет в базе данных!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
@@ -139,7 +147,9 @@ Partial Public Class Кабель_проект2
                             Редактор_траншеи.WindowState = FormWindowState.Maximized
                             Редактор_траншеи.ComboBox1G.Text = nam
                             Редактор_траншеи.TabControl1.SelectedIndex = 4
+                            ok = True
                         Catch ex As Exception
+                            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Сообщение")
                         End Try
                     Else
                         MsgBox("Такой спецификации нет в базе данных!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
@@ -148,8 +158,9 @@ Partial Public Class Кабель_проект2
             End If
 
 
-            ' This notice runs after every path, including the empty-name and not-found messages,
+            ' This notice runs only after the editor has been opened,
             ' and its own Catch keeps a failed notice from reaching the outer handler.
+            If Not ok Then Exit Sub
             Try
                 ' Random.Next returns its lower bound when both bounds are equal, so the notice
                 ' always gets 2000 and a height of 100.
@@ -160,7 +171,7 @@ Partial Public Class Кабель_проект2
 
             End Try
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Сообщение")
         End Try
     End Sub
 End Class
