@@ -185,6 +185,7 @@ Partial Public Class Кабель_каталог
                     Catch ex As Exception
                     End Try
 
+                    Dim delRow As System.Data.DataRow = Nothing
                     Try
 
 
@@ -193,6 +194,7 @@ Partial Public Class Кабель_каталог
                             ' the Deleted row from the table, and the adapter would then send no
                             ' delete to the database.
                             If (Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(I).Item(1) = DataGridView1.Item(0, e.RowIndex).Value) And (Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(I).Item(9) = DataGridView1.Item(2, e.RowIndex).Value) Then
+                                delRow = Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(I)
                                 Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(I).Delete()
                                 Кабель_основная.Каталог_для_КЛTableAdapter1.Update(Кабель_основная.Database1DataSet1.Каталог_для_КЛ)
                                 Кабель_основная.Database1DataSet1.Каталог_для_КЛ.AcceptChanges()
@@ -200,10 +202,13 @@ Partial Public Class Кабель_каталог
                             End If
                         Next
                     Catch ex As Exception
+                        If delRow IsNot Nothing AndAlso delRow.RowState = System.Data.DataRowState.Deleted Then delRow.RejectChanges()
+                        MsgBox(ex.Message)
+                        Exit Sub
                     End Try
 
                     ' This runs outside the inner Try, so the grid row is removed whether or not a
-                    ' matching catalogue row was found and saved.
+                    ' matching catalogue row was found.
                     DataGridView1.Rows.RemoveAt(e.RowIndex)
                     Try
                         KOLICHESTVO()
