@@ -149,11 +149,11 @@ Partial Public Class Кабель_каталог
             Try
 
                 ' The search text is the brand from row 0, a space, then the manufacturer from row
-                ' 2 with double quotes removed, appended without URL encoding. For example, brand
+                ' 2 with double quotes removed, URL-encoded as a whole and appended. For example, brand
                 ' АВВГ and manufacturer Завод "Кабель" give "АВВГ Завод Кабель". If the
                 ' manufacturer cell holds Nothing, ToString throws and the catch below silently
                 ' skips the search.
-                Dim myUrl As String = "https://yandex.ru/search/?text=" + DataGridView20.Item(1, 0).Value + " " + DataGridView20.Item(1, 2).Value.ToString.Replace("""", "")
+                Dim myUrl As String = "https://yandex.ru/search/?text=" + Uri.EscapeDataString(CStr(DataGridView20.Item(1, 0).Value + " " + DataGridView20.Item(1, 2).Value.ToString.Replace("""", "")))
 
                 ' Given a URL string, Process.Start opens it in the default browser; any failure
                 ' to launch is ignored by the catch.
