@@ -32,7 +32,7 @@ Partial Public Class Первоначальная_настройки
                     ToolStripProgressBar1.PerformStep() 'ProgressBar
                     ' Column 27 is the wire status. Rows with any value other than "1", "2" or "3"
                     ' are not imported at all.
-                    If Первоначальная_База.DataGridView51.Item(27, i).Value = "1" Or Первоначальная_База.DataGridView51.Item(27, i).Value = "3" Or Первоначальная_База.DataGridView51.Item(27, i).Value = "2" Then
+                    If Первоначальная_База.DataGridView51.Item(27, i).Value IsNot DBNull.Value AndAlso (Первоначальная_База.DataGridView51.Item(27, i).Value = "1" Or Первоначальная_База.DataGridView51.Item(27, i).Value = "3" Or Первоначальная_База.DataGridView51.Item(27, i).Value = "2") Then
                         Dim m_f1 As Integer = 0
                         For j As Integer = 0 To Первоначальная_База.DataGridView5.Rows.Count - 1
                             ' The wire key is columns 1, 2 and 7 joined by single spaces, e.g.
@@ -156,13 +156,12 @@ Partial Public Class Первоначальная_настройки
                 For i As Integer = 0 To Первоначальная_База.DataGridView11.Rows.Count - 1
                     ToolStripProgressBar1.PerformStep() 'ProgressBar
                     ' Column 5 is the line status; only "1" and "2" are merged.
-                    If Первоначальная_База.DataGridView11.Item(5, i).Value = "1" Or Первоначальная_База.DataGridView11.Item(5, i).Value = "2" Then
+                    If Первоначальная_База.DataGridView11.Item(5, i).Value IsNot DBNull.Value AndAlso (Первоначальная_База.DataGridView11.Item(5, i).Value = "1" Or Первоначальная_База.DataGridView11.Item(5, i).Value = "2") Then
 
                         Dim m_f1 As Integer = 0
                         For j As Integer = 0 To Первоначальная_База.DataGridView1.Rows.Count - 1
-                            ' Lines match on column 1 alone. On overwrite, column 11 is set from
-                            ' the imported column 1, not column 11; only the append path copies
-                            ' column 11.
+                            ' Lines match on column 1 alone. Both the overwrite and the append
+                            ' path copy column 11 from the imported column 11.
                             IMAPOS = Первоначальная_База.DataGridView1.Item(1, j).Value 'SHOS
                             If IMAPOS = Первоначальная_База.DataGridView11.Item(1, i).Value Then
                                 Первоначальная_База.DataGridView1.Item(1, j).Value = Первоначальная_База.DataGridView11.Item(1, i).Value
@@ -181,7 +180,7 @@ Partial Public Class Первоначальная_настройки
                                 Первоначальная_База.DataGridView1.Item(8, j).Value = Первоначальная_База.DataGridView11.Item(8, i).Value
                                 Первоначальная_База.DataGridView1.Item(9, j).Value = Первоначальная_База.DataGridView11.Item(9, i).Value
                                 Первоначальная_База.DataGridView1.Item(DISTANCE, j).Value = Первоначальная_База.DataGridView11.Item(DISTANCE, i).Value
-                                Первоначальная_База.DataGridView1.Item(11, j).Value = Первоначальная_База.DataGridView11.Item(1, i).Value
+                                Первоначальная_База.DataGridView1.Item(11, j).Value = Первоначальная_База.DataGridView11.Item(11, i).Value
                                 Первоначальная_База.DataGridView1.Item(12, j).Value = ""
                                 Первоначальная_База.DataGridView1.Item(13, j).Value = ""
                                 Первоначальная_База.DataGridView1.Item(14, j).Value = ""
