@@ -156,13 +156,13 @@ Partial Class Редактор_опоры
                                 Dim marka2 = Первоначальная_База.DataGridView3.Item(4, ik).Value.ToString.Split("^")
                                 Dim locor As Integer = 0
                                 Try
+                                    Dim markaTek As String = MarkaOpory(marka2)
                                     For h = 0 To marka2.Length - 1
-                                        ' marcaOPOR and zavodOPOR are reassigned only further
-                                        ' down, in the specification step. So this lookup uses the
-                                        ' brand and factory left by the previous selection. When
+                                        ' The brand and factory are chosen for this row the same
+                                        ' way as in the specification step below. When
                                         ' nothing matches, locor stays 0 and the first column 8
                                         ' entry is used.
-                                        If Form1.marcaOPOR & "*" & Form1.zavodOPOR = marka2(h) Then
+                                        If markaTek = marka2(h) Then
                                             locor = h
                                             Exit For
                                         End If
@@ -397,10 +397,12 @@ Partial Class Редактор_опоры
                                 Try
                                     Dim marka4nad As String = ""
                                     Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", marka4nad)
-                                    ' Here the property is split on "^" only, without the "$"
-                                    ' record split used above.
-                                    Dim nadi = marka4nad.Split("^")
-                                    If nadi(6) <> "" Then
+                                    ' Each "$" record is split on "^"; field 6 of the record
+                                    ' of the pole's line (field 1) is searched.
+                                    Dim naideno As Boolean = False
+                                    For Each nadzap In marka4nad.Split("$")
+                                    Dim nadi = nadzap.Split("^")
+                                    If nadi.Length > 6 AndAlso nadi(1) = Form1.masBLOCK2023(500, DISTANCE) AndAlso nadi(6) <> "" Then
                                         Dim nadl = nadi(6).Split("#")
                                         For ii = 0 To nadl.Length - 1
                                             Dim nadu = nadl(ii).Split("@")
@@ -411,10 +413,13 @@ Partial Class Редактор_опоры
                                                 Dim nadi2 = marka3(nadu(2)).Split("*")
                                                 Form1.marcaOPOR = nadi2(0)
                                                 Form1.zavodOPOR = nadi2(1)
+                                                naideno = True
                                                 Exit For
                                             End If
                                         Next
                                     End If
+                                    If naideno Then Exit For
+                                    Next
                                 Catch
                                 End Try
                                 ' Format "brand*type*шт.*materials". An existing pole (slot 13 =
@@ -659,8 +664,9 @@ Partial Class Редактор_опоры
                                                                 Else
                                                                     Form1.SPECmag(tipprov, otrecont11, otrezokNom)
                                                                 End If
-                                                                Form1.masBLOCK2023(200, 40) = tipprov
+                                                                otrezoklos(ik2) = tipprov
                                                             Next
+                                                            Form1.masBLOCK2023(200, 40) = String.Join("^", otrezoklos)
                                                         End If
                                                     End If
                                                     If Form1.masBLOCK2023(200, 32) = "Магистральное ответвление" Then
@@ -1059,5 +1065,23 @@ Partial Class Редактор_опоры
             End If
         Catch : End Try
     End Sub
+
+    Private Function MarkaOpory(ByVal marki As String()) As String
+        Try
+            Dim nad As String = ""
+            Activdoc.SummaryInfo.GetCustomByKey("Построение_TALRIVIO", nad)
+            For Each zapis In nad.Split("$")
+                Dim polya = zapis.Split("^")
+                If polya.Length > 6 AndAlso polya(1) = Form1.masBLOCK2023(500, DISTANCE) AndAlso polya(6) <> "" Then
+                    For Each el In polya(6).Split("#")
+                        Dim nadu = el.Split("@")
+                        If nadu(0) = ComboBox1.Text And nadu(7) = Form1.masBLOCK2023(500, 3) Then Return marki(nadu(2))
+                    Next
+                End If
+            Next
+        Catch
+        End Try
+        Return marki(0)
+    End Function
 
 End Class
