@@ -445,7 +445,7 @@ Partial Public Class Исполнительная
                                                         Dim ep As Double = Math.Sqrt((UAs(non, 1) - ins(0)) * (UAs(non, 1) - ins(0)) + (UAs(non, 2) - ins(1)) * (UAs(non, 2) - ins(1)))
                                                         Dim ep2 As Double = Math.Sqrt((ins1(0) - UAs(non, 1)) * (ins1(0) - UAs(non, 1)) + (ins1(1) - UAs(non, 2)) * (ins1(1) - UAs(non, 2)))
                                                         Dim pp2 As Double = (ip + ep + ep2) / 2
-                                                        Dim inhh As Double = 2 * Math.Sqrt(pp2 * (pp2 - ip) * (pp2 - ep) * (pp2 - ep2)) / ip
+                                                        Dim inhh As Double = 2 * Math.Sqrt(Math.Max(0, pp2 * (pp2 - ip) * (pp2 - ep) * (pp2 - ep2))) / ip
 
                                                         If Math.Round(inhh - 0.001, 3, MidpointRounding.AwayFromZero) <= Math.Round(CDbl(blo_param(24).value), 3, MidpointRounding.AwayFromZero) And ip > ep And ip > ep2 Then
 
@@ -744,7 +744,7 @@ Vii:
                                                 Dim ep As Double = Math.Sqrt((UAs(non, 1) - twoi(0)) * (UAs(non, 1) - twoi(0)) + (UAs(non, 2) - twoi(1)) * (UAs(non, 2) - twoi(1)))
                                                 Dim ep2 As Double = Math.Sqrt((onei(0) - UAs(non, 1)) * (onei(0) - UAs(non, 1)) + (onei(1) - UAs(non, 2)) * (onei(1) - UAs(non, 2)))
                                                 Dim pp2 As Double = (ipo + ep + ep2) / 2
-                                                Dim inhh As Double = 2 * Math.Sqrt(pp2 * (pp2 - ipo) * (pp2 - ep) * (pp2 - ep2)) / ipo
+                                                Dim inhh As Double = 2 * Math.Sqrt(Math.Max(0, pp2 * (pp2 - ipo) * (pp2 - ep) * (pp2 - ep2))) / ipo
 
                                                 If Math.Round(inhh - 0.001, 3, MidpointRounding.AwayFromZero) <= Math.Round(s_, 3, MidpointRounding.AwayFromZero) And ipo > ep And ipo > ep2 Then
                                                     If abba = 0 Then perue2 = UAs(non, 5) Else perue2 = perue2 + ";" + UAs(non, 5)
