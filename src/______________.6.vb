@@ -44,11 +44,15 @@ Partial Public Class Исполнительная
                         Try
                             Dim fl As New System.IO.DirectoryInfo(fff(ii - 1))
                             nameFILE = fl.Name
-                            ' Renaming each file to its name plus "1" and back fails while Word
-                            ' holds it open, so this pair of renames detects locked documents
-                            ' without changing the folder.
-                            Dim FILE As String = put & "\" & nameFILE.Replace(fl.Extension, "") & "1" & fl.Extension
-                            My.Computer.FileSystem.RenameFile(fff(ii - 1), nameFILE.Replace(fl.Extension, "") & "1" & fl.Extension)
+                            ' Renaming each file to its name plus "1" (repeated until unused) and back
+                            ' fails while Word holds it open, so this pair of renames detects locked
+                            ' documents without changing the folder.
+                            Dim sfx As String = "1"
+                            Do While System.IO.File.Exists(put & "\" & nameFILE.Replace(fl.Extension, "") & sfx & fl.Extension)
+                                sfx = sfx & "1"
+                            Loop
+                            Dim FILE As String = put & "\" & nameFILE.Replace(fl.Extension, "") & sfx & fl.Extension
+                            My.Computer.FileSystem.RenameFile(fff(ii - 1), nameFILE.Replace(fl.Extension, "") & sfx & fl.Extension)
                             My.Computer.FileSystem.RenameFile(FILE, nameFILE)
                         Catch
                             MsgBox("В проекте есть открытые документы. Закройте!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
@@ -101,23 +105,33 @@ Partial Public Class Исполнительная
                             j = j + numpg
                         Catch
                         End Try
-                        oDoc.Save()
-                        oDoc.Close(0)
+                        Try
+                            oDoc.Save()
+                            oDoc.Close(0)
+                        Catch
+                        End Try
                         ' Marking the Normal template as saved stops Word from prompting when it
                         ' quits.
                         oWord.NormalTemplate.Saved = True
                         oWord.Quit()
+                        oWord = Nothing
                     Finally
-                        oDoc.Save()
-                        oDoc.Close(0)
-                        oWord.NormalTemplate.Saved = True
-                        oWord.Quit()
+                        If oWord IsNot Nothing Then
+                            Try
+                                oDoc.Save()
+                                oDoc.Close(0)
+                            Catch
+                            End Try
+                            oWord.NormalTemplate.Saved = True
+                            oWord.Quit()
+                        End If
                     End Try
                     DataGridView1.Update()
                 End If
             Next
             MsgBox("Команда выполнена успешно!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
         End Try
 Завершение:
         ToolStripProgressBar1.Visible = False
