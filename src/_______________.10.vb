@@ -92,10 +92,9 @@ Partial Public Class Кабель_основная
                 Try
                     If DataGridView1.RowCount > 0 Then
                         ' Rows whose second column is empty are dropped before drawing.
-                        For i = 0 To DataGridView1.RowCount - 1
-                            If DataGridView1.Item(1, i).Value = "" Or DataGridView1.Item(1, i).Value = Nothing Then
+                        For i = DataGridView1.RowCount - 1 To 0 Step -1
+                            If Not DataGridView1.Rows(i).IsNewRow AndAlso (DataGridView1.Item(1, i).Value = "" Or DataGridView1.Item(1, i).Value = Nothing) Then
                                 DataGridView1.Rows.RemoveAt(i)
-                                i = 0
                             End If
                         Next
                         DataGridView1.CurrentCell = Nothing
@@ -231,7 +230,7 @@ Partial Public Class Кабель_основная
                                     Catch ex As Exception
 
                                     End Try
-                                    Exit For
+                                    GoTo Finish
                                 End If
 
                             Catch ex As Exception
@@ -276,7 +275,8 @@ Partial Public Class Кабель_основная
                                 RISOVANIEPol(Activdoc, TN, ptZP1, STR, starBlock)
                             End If
                         Catch ex As Exception
-
+                            MsgBox("Ошибка при построении трассы: " & ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
+                            GoTo Finish
                         End Try
                     Next
                     ' The final zoom window spans the first and last vertices.
@@ -312,7 +312,7 @@ Partial Public Class Кабель_основная
                                 Catch ex As Exception
 
                                 End Try
-                                Exit For
+                                GoTo Finish
                             End If
 
                         Catch ex As Exception
@@ -353,7 +353,8 @@ Partial Public Class Кабель_основная
                                 RISOVANIEPol(Activdoc, TN, ptZP1, STR, starBlock)
                             End If
                         Catch ex As Exception
-
+                            MsgBox("Ошибка при построении трассы: " & ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
+                            GoTo Finish
                         End Try
                     Next
                     ptZP2(0) = coord(0)
