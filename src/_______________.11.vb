@@ -185,7 +185,7 @@ Partial Public Class Кабель_основная
 
                 'исключаем ситуацию, когда участки не стыкуются друг с другом
 
-                If Not ((x1(0) = ins2(0) And x1(1) = ins2(1)) Or (y1(0) = ins1(0) And y1(1) = ins1(1))) Then
+                If Not ((Format(x1(0), "0.000") = Format(ins2(0), "0.000") And Format(x1(1), "0.000") = Format(ins2(1), "0.000")) Or (Format(y1(0), "0.000") = Format(ins1(0), "0.000") And Format(y1(1), "0.000") = Format(ins1(1), "0.000"))) Then
                     MsgBox("Участки не стыкуются друг с другом!!!", vbInformation + vbSystemModal, "Сообщение")
                 End If
 
@@ -222,9 +222,9 @@ Partial Public Class Кабель_основная
                     Dim point1(2) As Double
                     Dim point2(2) As Double
 
-                    ' The coordinates must match exactly, with no tolerance. Otherwise the joint
-                    ' is taken to be segment 1's end and segment 2's start.
-                    If y1(0) = ins1(0) And y1(1) = ins1(1) Then
+                    ' The joint is the pairing of end and insertion point that lies closer. Otherwise
+                    ' the joint is taken to be segment 1's end and segment 2's start.
+                    If Abs(y1(0) - ins1(0)) + Abs(y1(1) - ins1(1)) <= Abs(x1(0) - ins2(0)) + Abs(x1(1) - ins2(1)) Then
                         point1(0) = y1(0) - 5.0
                         point1(1) = y1(1) - 5.0
                         point1(2) = 0
@@ -255,7 +255,8 @@ Partial Public Class Кабель_основная
                     Next
 
                 Catch ex As Exception
-
+                    MsgBox(ex.Message, vbCritical + vbSystemModal, "Ошибка")
+                    GoTo Err1
                 End Try
 
 
@@ -265,7 +266,7 @@ Partial Public Class Кабель_основная
                 Try
                     ' Whichever segment has its insertion point at the joint is passed first, so
                     ' SOPRB always gets the two segments in the same roles.
-                    If (y1(0) = ins1(0) And y1(1) = ins1(1)) Then
+                    If Abs(y1(0) - ins1(0)) + Abs(y1(1) - ins1(1)) <= Abs(x1(0) - ins2(0)) + Abs(x1(1) - ins2(1)) Then
 
                         SOPRB(props1, props2, ins1, ins2, KABEL1, KABEL2)
 
@@ -279,7 +280,7 @@ Partial Public Class Кабель_основная
                 End Try
             Loop
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbCritical + vbSystemModal, "Ошибка")
         End Try
 Err1:
         Me.Show()
