@@ -158,7 +158,7 @@ ret:
                     Dim Point3(2), Point4(2) As Double
                     ' The window is ±5 units around the joint. For example, a joint at (100,200)
                     ' gives corners (95,195) and (105,205).
-                    If Point2(0) = KL1_point1(0) And Point2(1) = KL1_point1(1) Then
+                    If Format(Point2(0), "0.000") = Format(KL1_point1(0), "0.000") And Format(Point2(1), "0.000") = Format(KL1_point1(1), "0.000") Then
                         Point3(0) = Point2(0) - 5
                         Point3(1) = Point2(1) - 5
                         Point3(2) = 0
@@ -183,18 +183,19 @@ ret:
                 Catch ex As Exception
                 End Try
                 Try
-                    ' The period is swapped for a comma so that "2.5" parses under a comma-decimal
-                    ' culture.
-                    Dim rad As Double = TextBox9.Text.Replace(".", ",")
+                    ' The period is swapped for the current culture's decimal separator so that
+                    ' "2.5" parses under any culture.
+                    Dim rad As Double = TextBox9.Text.Replace(".", System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
                     Dim lay As String = KL1.Layer
                     ' The segment whose end meets the other segment's insertion point is passed to
                     ' SOPR first.
-                    If Point2(0) = KL1_point1(0) And Point2(1) = KL1_point1(1) Then
+                    If Format(Point2(0), "0.000") = Format(KL1_point1(0), "0.000") And Format(Point2(1), "0.000") = Format(KL1_point1(1), "0.000") Then
                         SOPR(KL1_prop, KL2_prop, rad, KL1_point1, KL2_point1, lay)
                     Else
                         SOPR(KL2_prop, KL1_prop, rad, KL2_point1, KL1_point1, lay)
                     End If
                 Catch ex As Exception
+                    MsgBox(ex.Message, 16 + 4096, "Ошибка")
                 End Try
             Loop
         Catch ex As Exception
