@@ -138,15 +138,15 @@ Partial Public Class Кабель_основная
 
                     ' Exactly one of CheckBox12 and CheckBox11 is checked, which gives two lines.
                     ' The entered value is split evenly between items 24 and 26, for example 10
-                    ' becomes 5 and 5. Unlike the other numeric fields, TextBox21 and TextBox20
-                    ' get no dot-to-comma replacement.
+                    ' becomes 5 and 5. As with the other numeric fields, TextBox21 and TextBox20
+                    ' get the dot-to-comma replacement.
                     If (CheckBox12.Checked = True And CheckBox11.Checked = False) Or CheckBox12.Checked = False And CheckBox11.Checked = True Then
                         If CheckBox12.Checked = True Then
-                            Props.Item(24).value = CDbl(TextBox21.Text) / 2
-                            Props.Item(26).value = CDbl(TextBox21.Text) / 2
+                            Props.Item(24).value = CDbl(TextBox21.Text.Replace(".", ",")) / 2
+                            Props.Item(26).value = CDbl(TextBox21.Text.Replace(".", ",")) / 2
                         Else
-                            Props.Item(24).value = CDbl(TextBox20.Text) / 2
-                            Props.Item(26).value = CDbl(TextBox20.Text) / 2
+                            Props.Item(24).value = CDbl(TextBox20.Text.Replace(".", ",")) / 2
+                            Props.Item(26).value = CDbl(TextBox20.Text.Replace(".", ",")) / 2
                         End If
 
                         ' And binds tighter than Or, so this reads as (12 and not 9) or (not 8 and
@@ -154,7 +154,7 @@ Partial Public Class Кабель_основная
                         If CheckBox12.Checked = True And CheckBox9.Checked = False Or CheckBox8.Checked = False And CheckBox11.Checked = True Then 'деление на 2
                             Props.Item(8).value = "3) 2 Линии"
                         End If
-                        If CheckBox9.Checked = True Or (CheckBox11.Checked = True And CheckBox10.Checked = True) Then 'деление на 2
+                        If (CheckBox9.Checked = True And CheckBox12.Checked = True) Or (CheckBox11.Checked = True And CheckBox10.Checked = True) Then 'деление на 2
                             If CheckBox11.Checked = False Then
                                 Props.Item(32).value = CDbl(TextBox19.Text.Replace(".", ","))
                                 If Button6.Tag = "1" Then 'ЛЕВАЯ
@@ -175,7 +175,7 @@ Partial Public Class Кабель_основная
                         End If
 
 
-                        If (CheckBox10.Checked = True And CheckBox12.Checked = True) Or CheckBox8.Checked = True Then 'деление на 2
+                        If (CheckBox10.Checked = True And CheckBox12.Checked = True) Or (CheckBox8.Checked = True And CheckBox11.Checked = True) Then 'деление на 2
 
                             If CheckBox12.Checked = True Then
                                 Props.Item(38).value = CDbl(TextBox18.Text.Replace(".", ","))
@@ -218,8 +218,8 @@ Partial Public Class Кабель_основная
                     ' Both checkboxes are checked, which gives three lines. Here items 24 and 26
                     ' take the full values from the two boxes, with no halving.
                     If CheckBox12.Checked = True And CheckBox11.Checked = True Then 'деление на 2
-                        Props.Item(24).value = CDbl(TextBox21.Text)
-                        Props.Item(26).value = CDbl(TextBox20.Text)
+                        Props.Item(24).value = CDbl(TextBox21.Text.Replace(".", ","))
+                        Props.Item(26).value = CDbl(TextBox20.Text.Replace(".", ","))
                         If CheckBox10.Checked = True Then
                             If Button5.Tag = "1" Then 'ЛЕВАЯ
                                 Props.Item(15).value = 0S
@@ -295,12 +295,11 @@ Partial Public Class Кабель_основная
                 ' swallowed.
                 If DataGridView100.RowCount > 0 Then
                     Try
-                        For i = 0 To DataGridView100.RowCount - 1
+                        For i = DataGridView100.RowCount - 1 To 0 Step -1
                             If DataGridView100(2, i).Value = Nothing Then DataGridView100(2, i).Value = ""
 
                             If DataGridView100(1, i).Value = "" Or DataGridView100(1, i).Value = Nothing Then
                                 DataGridView100.Rows.RemoveAt(i)
-                                i = 0
                             End If
                         Next '''удаляем пустые строки
 
@@ -363,12 +362,16 @@ Partial Public Class Кабель_основная
             End Try
 
             ' Joint section: dimensions, the well option and the per-side attributes. A
-            ' non-numeric TextBox26 or TextBox27 aborts the whole section.
+            ' non-numeric TextBox26 or TextBox27 is reported and the rest is still written.
             If koffBL = 2 Then ''участок муфты
                 Try
 
-                    Props.Item(44).value = CDbl(TextBox26.Text)
-                    Props.Item(42).value = CDbl(TextBox27.Text)
+                    Try
+                        Props.Item(44).value = CDbl(TextBox26.Text)
+                        Props.Item(42).value = CDbl(TextBox27.Text)
+                    Catch ex As Exception
+                        MsgBox(ex.Message, vbCritical + vbSystemModal, "Ошибка")
+                    End Try
 
                     If CheckBox15.Checked = True Then
                         Props.Item(58).value = "С колодцем"
@@ -497,7 +500,7 @@ Partial Public Class Кабель_основная
 
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbCritical + vbSystemModal, "Ошибка")
         End Try
 1:
 
