@@ -12,8 +12,8 @@ Partial Public Class Кабель_основная
 
     ''' <summary>
     ''' Writes the form's values for a closed crossing into the block whose handle is ObhandleKL.
-    ''' Any error escaping the inner blocks is swallowed by the outer Catch, so the later steps, the
-    ''' sohr flag and the notice are all skipped.
+    ''' Any error escaping the inner blocks is caught by the outer Catch and shown in a message; the
+    ''' later steps, the sohr flag and the notice are then all skipped.
     ''' </summary>
     Private Sub PRIMENITG()
         If progIDstr = "AutoCAD.Application" Then
@@ -210,8 +210,12 @@ Partial Public Class Кабель_основная
                 End If
 
 
-                DYN(14).value = si
             Catch ex As Exception
+            Finally
+                Try
+                    DYN(14).value = si
+                Catch
+                End Try
             End Try
 
             'по линии
@@ -263,6 +267,7 @@ Partial Public Class Кабель_основная
             End Try
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
         End Try
     End Sub
 
