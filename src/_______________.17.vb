@@ -33,6 +33,13 @@ Partial Public Class Кабель_основная
 
         End Try
 
+        If Not IsNumeric(TextBox40.Text) Or (CheckBox25.Checked And Not IsNumeric(TextBox48.Text)) Or
+                (Not CheckBox25.Checked And ((CheckBox23.Checked And Not IsNumeric(TextBox45.Text)) Or
+                (CheckBox22.Checked And Not IsNumeric(TextBox43.Text)))) Then
+            MsgBox("Неверное значение расстояния!!!", vbCritical + vbSystemModal, "Ошибка")
+            Exit Sub
+        End If
+
         Try
 
             Activdoc.Activate()
@@ -241,10 +248,12 @@ Partial Public Class Кабель_основная
 
                 End If
 
-                dbz(13).value = zar13
-
             Catch ex As System.Exception
 
+            End Try
+            Try
+                dbz(13).value = zar13
+            Catch ex As System.Exception
             End Try
 
 
@@ -253,7 +262,7 @@ Partial Public Class Кабель_основная
                     Dim rrs As String
 
                     Try
-                        For i = 0 To DataGridView100.RowCount - 1
+                        For i = DataGridView100.RowCount - 1 To 0 Step -1
                             If DataGridView100(2, i).Value = Nothing Then
                                 DataGridView100(2, i).Value = ""
                             End If
@@ -262,7 +271,6 @@ Partial Public Class Кабель_основная
                             If DataGridView100(1, i).Value = "" Or
                                     DataGridView100(1, i).Value = Nothing Then
                                 DataGridView100.Rows.RemoveAt(i)
-                                i = 0
                             End If
 
                         Next
