@@ -67,7 +67,7 @@ Partial Public Class Кабель_основная
                     ' When the third-line box is the only one checked, CheckBox10's cable
                     ' (TextBox18, Button5) fills the 32/40 slot. With CheckBox12 it fills the
                     ' 38/41 slot instead.
-                    If CheckBox9.Checked Or CheckBox11.Checked And CheckBox10.Checked Then
+                    If CheckBox9.Checked And CheckBox12.Checked Or CheckBox11.Checked And CheckBox10.Checked Then
                         If Not CheckBox11.Checked Then
                             vardynamicblockpropertiesBlPAM(32).value = CDbl(TextBox19.Text.Replace(".", ","))
                             If Button6.Tag = "1" Then
@@ -86,7 +86,7 @@ Partial Public Class Кабель_основная
                     End If
                     ' The 38/41 slot takes CheckBox10's cable when CheckBox12 is checked.
                     ' Otherwise it takes CheckBox8's cable (TextBox17, Button4).
-                    If CheckBox10.Checked And CheckBox12.Checked Or CheckBox8.Checked Then
+                    If CheckBox10.Checked And CheckBox12.Checked Or CheckBox8.Checked And CheckBox11.Checked Then
                         If CheckBox12.Checked Then
                             vardynamicblockpropertiesBlPAM(38).value = CDbl(TextBox18.Text.Replace(".", ","))
                             If Button5.Tag = "1" Then
