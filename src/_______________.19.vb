@@ -29,7 +29,7 @@ Partial Public Class Кабель_основная
                 Dim UnderEarth As Double = 0
                 Try
                     ' Property 14 is zeroed while the text spans are measured and put back
-                    ' afterwards; if anything in the width block throws first, it stays 0.
+                    ' afterwards, even if something in the width block throws.
                     UnderEarth = vardynamicblockpropertiesBlPAM(14).value
                     vardynamicblockpropertiesBlPAM(14).value = 0.0
                 Catch ex As Exception
@@ -103,6 +103,10 @@ Partial Public Class Кабель_основная
                         vardynamicblockpropertiesBlPAM(62).value = vardynamicblockpropertiesBlPAM(60).value / 2
                     End If
 
+                Catch ex As Exception
+                End Try
+
+                Try
                     vardynamicblockpropertiesBlPAM(14).value = UnderEarth
                 Catch ex As Exception
                 End Try
