@@ -350,7 +350,7 @@ Partial Public Class Кабель_основная
                                 Button2.Tag = "1"
                             End If
                         End If
-                        If AttributeArray(8).value = "8) 3 Линии с ВОЛС" Or AttributeArray(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or AttributeArray(8).value = "14) 3 Линии с ВОЛС (2 шт.нет н)" Then
+                        If AttributeArray(8).value = "8) 3 Линии с ВОЛС" Or AttributeArray(8).value = "9) 3 Линии с ВОЛС (1 шт. в)" Or AttributeArray(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or AttributeArray(8).value = "14) 3 Линии с ВОЛС (2 шт.нет н)" Then
 
 
                             CheckBox5.Checked = True
@@ -364,7 +364,7 @@ Partial Public Class Кабель_основная
                             End If
                         End If
 
-                        If AttributeArray(8).value = "8) 3 Линии с ВОЛС" Or AttributeArray(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or AttributeArray(8).value = "12) 3 Линии с ВОЛС (2 шт.нет в)" Then
+                        If AttributeArray(8).value = "8) 3 Линии с ВОЛС" Or AttributeArray(8).value = "11) 3 Линии с ВОЛС (1 шт. н)" Or AttributeArray(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or AttributeArray(8).value = "12) 3 Линии с ВОЛС (2 шт.нет в)" Then
 
                             CheckBox6.Checked = True
                             TextBox8.Text = CType(AttributeArray(38).value, String).Replace(".", ",")
@@ -402,6 +402,7 @@ Partial Public Class Кабель_основная
                 MsgBox("Выбери кабельную линию (кроме ГНБ)!!!", vbCritical + vbSystemModal, "Ошибка")
             End If
         Catch ex As Exception
+            cerrr = 1
         End Try
 ' Every abort lands here; the form is shown again only when cerrr = 1.
 metkaKL:
