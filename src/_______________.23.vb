@@ -195,9 +195,9 @@ OPAN100:
                         dlmuf = Math.Sqrt((pt1(0) - pt2(0)) * (pt1(0) - pt2(0)) + (pt1(1) - pt2(1)) * (pt1(1) - pt2(1)))
                         ' hh is the distance along the axis from pt1 to the foot of the
                         ' perpendicular. In the example, d2=5 and d1=4, so hh=3 and pt0=(3,0).
-                        ' The root is never negative, so the projected point always lies on
-                        ' the pt2 side of pt1.
-                        hh = Math.Sqrt(d2 * d2 - d1 * d1)
+                        ' The distance is signed, so a point lying before pt1 projects to the
+                        ' side of pt1 away from pt2.
+                        hh = ((pt3(0) - pt1(0)) * (pt2(0) - pt1(0)) + (pt3(1) - pt1(1)) * (pt2(1) - pt1(1))) / dlmuf
 
                         pt0(0) = hh / dlmuf * (pt2(0) - pt1(0)) + pt1(0)
                         pt0(1) = hh / dlmuf * (pt2(1) - pt1(1)) + pt1(1)
@@ -205,7 +205,7 @@ OPAN100:
 
                         d1 = Math.Abs(A * pt4(0) + B * pt4(1) + C) / Math.Sqrt(A * A + B * B)
                         d2 = Math.Sqrt((pt1(0) - pt4(0)) * (pt1(0) - pt4(0)) + (pt1(1) - pt4(1)) * (pt1(1) - pt4(1)))
-                        hh = Math.Sqrt(d2 * d2 - d1 * d1)
+                        hh = ((pt4(0) - pt1(0)) * (pt2(0) - pt1(0)) + (pt4(1) - pt1(1)) * (pt2(1) - pt1(1))) / dlmuf
 
                         pt00(0) = hh / dlmuf * (pt2(0) - pt1(0)) + pt1(0)
                         pt00(1) = hh / dlmuf * (pt2(1) - pt1(1)) + pt1(1)
