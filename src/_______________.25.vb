@@ -561,10 +561,11 @@ Partial Public Class Кабель_основная
                         For r4 = 0 To massiv4.Length / 6 - 1
                             ComboBox8.Items.Add(massiv4(r4 * 6))
                         Next
-                        ' A project with fewer than six section fields leaves the list empty.
-                        ' Setting index 0 then throws, and the outer catch also skips copying the
-                        ' name into TextBox1.
-                        ComboBox8.SelectedIndex = 0
+                        ' A project with fewer than six section fields leaves the list empty, and
+                        ' then no section is selected.
+                        If ComboBox8.Items.Count > 0 Then
+                            ComboBox8.SelectedIndex = 0
+                        End If
                     End If
                 Next
             End If
