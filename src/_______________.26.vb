@@ -527,7 +527,7 @@ Partial Public Class Кабель_основная
                 ' Setting Text raises TextChanged again before this call finishes. The nested call
                 ' rebuilds ComboBox11 and DataGridView4, and then this call rebuilds them once
                 ' more.
-                TextBox1G.Text = TextBox1G.Text.Replace("^", "").Replace(",", "").Replace("<", "").Replace(">", "").Replace("/", "").Replace("\", "").Replace("""", "").Replace(":", "").Replace(";", "").Replace("?", "").Replace("*", "").Replace("|", "").Replace("`", "").Replace("#", "").Replace("^", "").Replace("{", "").Replace("}", "")
+                TextBox1G.Text = TextBox1G.Text.Replace("^", "").Replace(",", "").Replace("<", "").Replace(">", "").Replace("/", "").Replace("\", "").Replace("""", "").Replace(":", "").Replace(";", "").Replace("?", "").Replace("*", "").Replace("|", "").Replace("`", "").Replace("#", "").Replace("^", "").Replace("{", "").Replace("}", "").Replace("=", "")
                 TextBox1G.SelectionStart = idx
                 TextBox1G.Focus()
 
@@ -554,9 +554,10 @@ Partial Public Class Кабель_основная
                         Next
                         ' Selecting the first section raises ComboBox11_SelectedIndexChanged,
                         ' which loads that section's settings. If the record has no sections, the
-                        ' list is empty and this throws. The outer catch takes it, so the TextBox1
-                        ' sync below is skipped as well.
-                        ComboBox11.SelectedIndex = 0
+                        ' list is empty and nothing is selected.
+                        If ComboBox11.Items.Count > 0 Then
+                            ComboBox11.SelectedIndex = 0
+                        End If
                     End If
                 Next
             End If
