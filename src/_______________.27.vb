@@ -308,7 +308,7 @@ Partial Public Class Кабель_основная
                 MsgBox("Не допускается употребление следующих символов: # "" , < > / \ : ; ? | * = ` ^ { }", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 ' Assigning Text raises this handler again. The second pass finds no separator,
                 ' skips the message and runs the lookup below on the cleaned name.
-                TextBox1T.Text = TextBox1T.Text.Replace("^", "").Replace(",", "").Replace("<", "").Replace(">", "").Replace("/", "").Replace("\", "").Replace("""", "").Replace(":", "").Replace(";", "").Replace("?", "").Replace("*", "").Replace("|", "").Replace("`", "").Replace("#", "").Replace("^", "").Replace("{", "").Replace("}", "")
+                TextBox1T.Text = TextBox1T.Text.Replace("^", "").Replace(",", "").Replace("<", "").Replace(">", "").Replace("/", "").Replace("\", "").Replace("""", "").Replace(":", "").Replace(";", "").Replace("?", "").Replace("*", "").Replace("|", "").Replace("=", "").Replace("`", "").Replace("#", "").Replace("^", "").Replace("{", "").Replace("}", "")
                 TextBox1T.SelectionStart = CC
                 TextBox1T.Focus()
             End If
@@ -378,6 +378,8 @@ Partial Public Class Кабель_основная
                                         For k = 0 To Database1DataSet1.Траншея.Rows.Count - 1
                                             If Database1DataSet1.Траншея.Rows(k)(1) = J1 And Database1DataSet1.Траншея.Rows(k)(2) = "Открытая траншея" Then
                                                 Dim MASS As String() = Database1DataSet1.Траншея.Rows(k)(5).ToString.Split("^")
+                                                TextBox35.Text = ""
+                                                TextBox38.Text = ""
 
                                                 ' Items 0 and 2 are "1"/"0" flags, and the number
                                                 ' set picks the ComboBox2 index. Other values leave
