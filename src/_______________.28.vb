@@ -178,6 +178,9 @@ Partial Public Class Кабель_основная
                             ' The progress bar steps only for cables, couplings and ГНБ, while its
                             ' maximum counts every selected object, pipes included.
                             ToolStripProgressBar1.PerformStep()
+                            If Strings.Length = 0 Then
+                                GoTo 1
+                            End If
 
                             If Strings.Length = 1 Then
                                 ' A main route number already present is not overwritten. It is
@@ -339,13 +342,13 @@ Partial Public Class Кабель_основная
                                                     ' A=10 and a pipe at (4,3): C=5, B≈6.708, the area
                                                     ' is 15 and M1=3.
                                                     p = (A + B + C) / 2
-                                                    M1 = 2 * Math.Sqrt(p * (p - A) * (p - B) * (p - C)) / A
+                                                    M1 = 2 * Math.Sqrt(Math.Max(0, p * (p - A) * (p - B) * (p - C))) / A
 
                                                     ' Accepts the pipe when its distance to the line,
                                                     ' less 0.001, is within aF(24), and the pipe point
                                                     ' is closer to each end than the cable is long. Both
-                                                    ' sides are compared as formatted text.
-                                                    If (Format(M1 - 0.001, "0.000")) <= (Format(CDbl(aF(24).value), "0.000")) And (A > B And A > C) Then
+                                                    ' sides are rounded to 3 decimals and compared as numbers.
+                                                    If CDbl(Format(M1 - 0.001, "0.000")) <= CDbl(Format(CDbl(aF(24).value), "0.000")) And (A > B And A > C) Then
 
                                                         If l = 0 Then
                                                             RazmCBLTRK = masform(i, 5)
@@ -404,7 +407,7 @@ Partial Public Class Кабель_основная
                                 If trassa(CInt(Strings(0)), CInt(Strings(1)), 0) <> Nothing Then
                                     ' Sub-section duplicates are recorded with the text before the
                                     ' first number removed. For example, "Л-12.3" gives "12.3".
-                                    Sovpadenie(E) = TextX.Replace(TextX.Substring(0, TextX.IndexOf(Strings(0))), "")
+                                    Sovpadenie(E) = If(TextX.IndexOf(Strings(0)) > 0, TextX.Replace(TextX.Substring(0, TextX.IndexOf(Strings(0))), ""), TextX)
                                     E = E + 1
                                     GoTo 1
                                 End If
@@ -537,9 +540,9 @@ Partial Public Class Кабель_основная
                                                     B = Math.Sqrt(((masform(i, 1) - temp(0)) * (masform(i, 1) - temp(0))) + ((masform(i, 2) - temp(1)) * (masform(i, 2) - temp(1))))
                                                     C = Math.Sqrt(((MuftaKab(0) - masform(i, 1)) * (MuftaKab(0) - masform(i, 1))) + ((MuftaKab(1) - masform(i, 2)) * (MuftaKab(1) - masform(i, 2))))
                                                     p = (A + B + C) / 2
-                                                    M1 = 2 * Math.Sqrt(p * (p - A) * (p - B) * (p - C)) / A
+                                                    M1 = 2 * Math.Sqrt(Math.Max(0, p * (p - A) * (p - B) * (p - C))) / A
 
-                                                    If (Format(M1 - 0.001, "0.000")) <= (Format(CDbl(aF(24).value), "0.000")) And (A > B And A > C) Then
+                                                    If CDbl(Format(M1 - 0.001, "0.000")) <= CDbl(Format(CDbl(aF(24).value), "0.000")) And (A > B And A > C) Then
                                                         If l = 0 Then
                                                             RazmCBLTRK = masform(i, 5)
                                                         Else
