@@ -290,7 +290,7 @@ Partial Public Class Кабель_основная
                                                             ' c=10, a=b=√26, page≈10.099 and the area is 10, so
                                                             ' S = 2·10/10 = 2.
                                                             page = (c + a + b) / 2
-                                                            S = 2 * Sqrt(page * (page - c) * (page - a) * (page - b)) / c
+                                                            S = 2 * Sqrt(Max(0, page * (page - c) * (page - a) * (page - b))) / c
 
                                                             ' The offset S must not exceed the tolerance in
                                                             ' Props(24), comparing the two values as
@@ -299,7 +299,7 @@ Partial Public Class Кабель_основная
                                                             ' keeps pipes that lie beyond either end of the
                                                             ' cable out. For a zero-length cable, S is not a
                                                             ' number and c > a fails, so nothing matches.
-                                                            If Format(S - 0.001, "0.000") <= Format(CDbl(Props(24).value), "0.000") And c > a And c > b Then
+                                                            If Math.Round(S - 0.001, 3, MidpointRounding.AwayFromZero) <= Math.Round(CDbl(Props(24).value), 3, MidpointRounding.AwayFromZero) And c > a And c > b Then
                                                                 If flag_kab = 0 Then
                                                                     lenmark_str = Massiv(j, 5)
                                                                 Else
@@ -352,7 +352,7 @@ Partial Public Class Кабель_основная
                                         ' The duplicate is reported as the address with the text
                                         ' before the route number removed. For example, "Л-5.2" is
                                         ' reported as "5.2".
-                                        Sovpadenie(nom) = adress.Replace(adress.Substring(0, adress.IndexOf(str(0))), "")
+                                        Sovpadenie(nom) = adress.Substring(adress.IndexOf(str(0)))
                                         nom = nom + 1
                                     Else
 
@@ -447,9 +447,9 @@ Partial Public Class Кабель_основная
                                                             a = Sqrt((Massiv(j, 1) - Insert_point_T(0)) * (Massiv(j, 1) - Insert_point_T(0)) + (Massiv(j, 2) - Insert_point_T(1)) * (Massiv(j, 2) - Insert_point_T(1)))
                                                             b = Sqrt((Insert_point_kab(0) - Massiv(j, 1)) * (Insert_point_kab(0) - Massiv(j, 1)) + (Insert_point_kab(1) - Massiv(j, 2)) * (Insert_point_kab(1) - Massiv(j, 2)))
                                                             page = (c + a + b) / 2
-                                                            S = 2 * Sqrt(page * (page - c) * (page - a) * (page - b)) / c
+                                                            S = 2 * Sqrt(Max(0, page * (page - c) * (page - a) * (page - b))) / c
 
-                                                            If Format(S - 0.001, "0.000") <= Format(CDbl(Props(24).value), "0.000") And c > a And c > b Then
+                                                            If Math.Round(S - 0.001, 3, MidpointRounding.AwayFromZero) <= Math.Round(CDbl(Props(24).value), 3, MidpointRounding.AwayFromZero) And c > a And c > b Then
                                                                 If flag_kab = 0 Then
                                                                     lenmark_str = Massiv(j, 5)
                                                                 Else
