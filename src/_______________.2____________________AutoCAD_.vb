@@ -370,10 +370,10 @@ Partial Public Class Кабель_основная
                                         If RIS = 0 Then atributistam(8).value = CStr("1) 1 Линия")
                                         If (ComboBox1.SelectedIndex = 1 Or ComboBox1.SelectedIndex = 2) And tj = 1 Then
                                             If dobav = 0 Then
-                                                ' The typed point becomes a comma before CDbl, which
-                                                ' parses with the current culture, so the entry is
-                                                ' read as a comma-decimal number.
-                                                Dim rasst As Double = CDbl(TextBox9.Text.Replace(".", ","))
+                                                ' A typed comma becomes a point and the text is parsed
+                                                ' with the invariant culture, so either separator is
+                                                ' read as the decimal separator.
+                                                Dim rasst As Double = Double.Parse(TextBox9.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture)
 
                                                 Dim mico As String = TextBox1.Text
 
@@ -466,7 +466,7 @@ Partial Public Class Кабель_основная
 
                                         If (ComboBox1.SelectedIndex = 1 Or ComboBox1.SelectedIndex = 2) And tj = 1 Then
                                             If dobav = 0 Then
-                                                Dim rasst As Double = CDbl(TextBox9.Text.Replace(".", ","))
+                                                Dim rasst As Double = Double.Parse(TextBox9.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture)
 
                                                 Dim mico As String = TextBox1.Text
 
@@ -748,7 +748,7 @@ Partial Public Class Кабель_основная
 
                                     If (ComboBox1.SelectedIndex = 1 Or ComboBox1.SelectedIndex = 2) And tj = 1 Then
                                         If dobav = 0 Then
-                                            Dim rasst As Double = CDbl(TextBox9.Text.Replace(".", ","))
+                                            Dim rasst As Double = Double.Parse(TextBox9.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture)
 
                                             Dim mico As String = TextBox1.Text
                                             SOPR(atributistam, MYsystemvariables, rasst, T2, pt6, mico)
@@ -1067,7 +1067,7 @@ Partial Public Class Кабель_основная
                                     End If
                                     If (ComboBox1.SelectedIndex = 1 Or ComboBox1.SelectedIndex = 2) And tj = 1 Then
                                         If dobav = 0 Then
-                                            Dim rasst As Double = CDbl(TextBox9.Text.Replace(".", ","))
+                                            Dim rasst As Double = Double.Parse(TextBox9.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture)
 
                                             Dim mico As String = TextBox1.Text
                                             SOPR(atributistam, MYsystemvariables, rasst, T2, pt6, mico)
