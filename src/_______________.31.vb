@@ -427,7 +427,7 @@ Partial Public Class Кабель_основная
                                                     ' distance from P to line AB. For example, A(0,0),
                                                     ' B(10,0), P(5,0.3) give area 1.5 and height 0.3.
                                                     ploi = (dist1 + dist2 + dist3) / 2
-                                                    pr = 2 * Math.Sqrt(ploi * (ploi - dist1) * (ploi - dist2) * (ploi - dist3)) / dist1
+                                                    pr = 2 * Math.Sqrt(Math.Max(0, ploi * (ploi - dist1) * (ploi - dist2) * (ploi - dist3))) / dist1
                                                     ' The height minus 0.001 must not exceed property
                                                     ' 24, both rounded to three places. Requiring |AB|
                                                     ' to be longer than both |PA| and |PB| keeps P
