@@ -333,12 +333,12 @@ Partial Public Class Кабель_основная
                                         lr = DataGridView2.Item(14, i).Value.ToString.Remove(0, (DataGridView2.Item(14, i).Value.ToString.IndexOf(P1(0))))
                                     End If
 
-                                    If lr = TextBox49.Text Then
+                                    If TextBox49.Text <> "" And lr = TextBox49.Text Then
                                         NP1 = DataGridView2.Item(3, i).Value
                                         ggrr = 1
                                     End If
 
-                                    If lr = TextBox50.Text Then
+                                    If TextBox50.Text <> "" And lr = TextBox50.Text Then
                                         NP2 = DataGridView2.Item(3, i).Value
                                         ggrr2 = 1
                                     End If
