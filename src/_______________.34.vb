@@ -140,13 +140,22 @@ Partial Public Class Кабель_основная
             GoTo 1
         End If
 
+        Dim acadProcs As Process() = Nothing
         Try
             Dim currentProcess As Process = New Process
+            currentProcess.Dispose()
             ' Brings the first "acad" process forward. If none is running, the exception is
             ' ignored.
-            currentProcess = Process.GetProcessesByName("acad")(0)
+            acadProcs = Process.GetProcessesByName("acad")
+            currentProcess = acadProcs(0)
             SetForegroundWindow(currentProcess.MainWindowHandle)
         Catch ex As Exception
+        Finally
+            If acadProcs IsNot Nothing Then
+                For Each p As Process In acadProcs
+                    p.Dispose()
+                Next
+            End If
         End Try
 
         Dim priznak As Integer = 0
@@ -278,12 +287,12 @@ Partial Public Class Кабель_основная
                                         otl = DataGridView2(14, i).Value.ToString.Remove(0, DataGridView2(14, i).Value.ToString.IndexOf(digitsInString(0)))
                                     End If
 
-                                    If otl = TextBox49.Text Then
+                                    If TextBox49.Text <> "" And otl = TextBox49.Text Then
                                         etm = DataGridView2(3, i).Value
                                         b1 = 1
                                     End If
 
-                                    If otl = TextBox50.Text Then
+                                    If TextBox50.Text <> "" And otl = TextBox50.Text Then
                                         eto = DataGridView2(3, i).Value
                                         b2 = 1
                                     End If
