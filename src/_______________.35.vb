@@ -300,14 +300,14 @@ Partial Public Class Кабель_основная
                                         ' first digit run onward, so "М12" gives "12". It must
                                         ' equal the box text exactly.
                                         If nums.Length <> 0 Then sleeveNum = DataGridView2(14, rowIdx).Value.ToString().Remove(0, DataGridView2(14, rowIdx).Value.ToString().IndexOf(nums(0)))
-                                        If sleeveNum = TextBox49.Text Then
+                                        If TextBox49.Text <> "" And sleeveNum = TextBox49.Text Then
                                             ' The bounds take the packed column 3 value of the
                                             ' matching sleeve rows, so the half-open range test
                                             ' below applies to them too.
                                             startNum = CInt(DataGridView2(3, rowIdx).Value)
                                             startFound = 1
                                         End If
-                                        If sleeveNum = TextBox50.Text Then
+                                        If TextBox50.Text <> "" And sleeveNum = TextBox50.Text Then
                                             endNum = CInt(DataGridView2(3, rowIdx).Value)
                                             endFound = 1
                                         End If
@@ -414,7 +414,7 @@ Partial Public Class Кабель_основная
                                             ' the entry at the same position in column 24.
                                             Dim pipeLens As String() = DataGridView2(24, rowIdx).Value.ToString().Split(";"c)
                                             Dim pipeLensSet As String() = DataGridView2(25, rowIdx).Value.ToString().Split(";"c)
-                                            For pipeIdx As Integer = 0 To pipeLens.Length
+                                            For pipeIdx As Integer = 0 To pipeLens.Length - 1
                                                 If pipeLensSet(pipeIdx) <> "" Then
                                                     pipeLength += CDbl(pipeLensSet(pipeIdx))
                                                 Else
@@ -439,7 +439,7 @@ Partial Public Class Кабель_основная
                                             Try
                                                 Dim pipeLens As String() = DataGridView2(24, rowIdx).Value.ToString().Split(";"c)
                                                 Dim pipeLensSet As String() = DataGridView2(25, rowIdx).Value.ToString().Split(";"c)
-                                                For pipeIdx As Integer = 0 To pipeLens.Length
+                                                For pipeIdx As Integer = 0 To pipeLens.Length - 1
                                                     If pipeLensSet(pipeIdx) <> "" Then
                                                         pipeLength += CDbl(pipeLensSet(pipeIdx))
                                                     Else
