@@ -340,11 +340,11 @@ Partial Public Class Кабель_основная
                                     ' as "12".
                                     RNAS = DataGridView2.Item(14, J).Value.ToString.Remove(0, DataGridView2.Item(14, J).Value.ToString.IndexOf(masM(0)))
                                 End If
-                                If RNAS = TextBox49.Text Then
+                                If TextBox49.Text <> "" And RNAS = TextBox49.Text Then
                                     PDNN = DataGridView2.Item(3, J).Value
                                     NMY1 = 1
                                 End If
-                                If RNAS = TextBox50.Text Then
+                                If TextBox50.Text <> "" And RNAS = TextBox50.Text Then
                                     PKNN = DataGridView2.Item(3, J).Value
                                     NMY2 = 1
                                 End If
