@@ -311,12 +311,12 @@ Partial Public Class Кабель_основная
                                     If massMufta.Length <> 0 Then
                                         nomermufty = DataGridView2.Item(14, k).Value.ToString.Remove(0, DataGridView2.Item(14, k).Value.ToString.IndexOf(massMufta(0)))
                                     End If
-                                    If nomermufty = TextBox49.Text Then
+                                    If TextBox49.Text <> "" And nomermufty = TextBox49.Text Then
                                         nn1 = DataGridView2.Item(3, k).Value
                                         txt1 = 1
                                     End If
 
-                                    If nomermufty = TextBox50.Text Then
+                                    If TextBox50.Text <> "" And nomermufty = TextBox50.Text Then
                                         nn2 = DataGridView2.Item(3, k).Value
                                         txt2 = 1
                                     End If
@@ -466,6 +466,7 @@ met2:
                         MsgBox("Программа не может ОТКРЫТЬ WORD!!!", vbCritical + MsgBoxStyle.SystemModal, "Ошибка")
                         GoTo met1
                     End Try
+                    Try
                     ' Word stays hidden while the table is filled.
                     MyWordApp.Visible = False
                     SaveFileDialog1.FileName = "Ведомость координат"
@@ -517,6 +518,15 @@ met2:
                         MyWordApp.Visible = True
                         If f1 = 1 Then MyWordApp.Quit()
                     End If
+                    Catch ex As Exception
+                        MsgBox("Ошибка формирования ведомости: " + ex.Message, vbCritical + MsgBoxStyle.SystemModal, "Ошибка")
+                        Try
+                            myWordDoc.Close(False)
+                            MyWordApp.Visible = True
+                            If f1 = 1 Then MyWordApp.Quit()
+                        Catch
+                        End Try
+                    End Try
 
                 End If
             Catch
