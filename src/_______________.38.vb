@@ -284,16 +284,18 @@ Partial Public Class Кабель_основная
                     VYBOR(1) = pt1(1)
                     ' If the pick point is nearer the last point than the first, the two are
                     ' swapped so the route starts at the picked end.
+                    Dim PEREVOROT As Boolean = False
                     If Math.Sqrt((NACH(0) - VYBOR(0)) ^ 2 + (NACH(1) - VYBOR(1)) ^ 2) > Math.Sqrt((KON(0) - VYBOR(0)) ^ 2 + (KON(1) - VYBOR(1)) ^ 2) Then
+                        PEREVOROT = True
                         array(0, 0) = KON(0)
                         array(0, 1) = KON(1)
                         array(j, 0) = NACH(0)
                         array(j, 1) = NACH(1)
                     End If
                     ' The intermediate rows 1..j-1 are reversed in place via OBRAT only when the
-                    ' start-to-second-point distance, rounded to 0.001, exceeds DLINAZP. The
+                    ' endpoints were swapped above. The
                     ' endpoints at rows 0 and j are not moved.
-                    If Val(Format(Math.Sqrt(CDbl(array(0, 0) - array(1, 0)) ^ 2 + CDbl(array(0, 1) - array(1, 1)) ^ 2), "0.000")) > DLINAZP Then
+                    If PEREVOROT Then
                         Dim OBRAT(j, 1) As Object
                         Dim NOMOBR As Integer = j - 1
                         For IOBR = 1 To j - 1
@@ -340,9 +342,9 @@ Partial Public Class Кабель_основная
             GoTo 130
         End If
 
+        Dim HND_DOC As Object = Nothing
         Try
             Dim Cf As OpenFileDialog = New OpenFileDialog()
-            Dim HND_DOC As Object = Nothing
 
             Dim ThWss1(1000, 4) As Object '''' Здесь храним координаты для рисования прямоугольников (кол-во диапазонов углов от ЗП)
 
@@ -680,6 +682,10 @@ Partial Public Class Кабель_основная
                 End If
             End If
         Catch ex As Exception
+            Try
+                If HND_DOC IsNot Nothing Then HND_DOC.Close(Nothing)
+            Catch
+            End Try
         End Try
 
 130:
