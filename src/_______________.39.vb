@@ -11,9 +11,10 @@ Partial Public Class Кабель_основная
     Private Sub startForm10()
         '------------------- ВЫЗОВ СТАТУС -------------------
         Try
-            Dim Статус As New fStatus
-            ' Старт формы
-            Статус.ShowDialog()
+            Using Статус As New fStatus
+                ' Старт формы
+                Статус.ShowDialog()
+            End Using
         Catch ex As Exception
 
         End Try
