@@ -7,8 +7,10 @@ Partial Public Class Кабель_основная
     ''' the bend arc to model space. Both property arrays are changed in place.
     ''' </summary>
     Public Sub SOPR(ByRef vardynamicblockproperties As Object, ByRef vardynamicblockpropertiespr As Object, ByVal radius As Double, ByVal T2() As Double, ByVal T3() As Double, ByVal sloy As String)
-        ' Any exception ends the method silently. Properties already written and arcs already
+        ' Any exception ends the method: the hidden helper lines are removed and the exception is
+        ' passed on to the caller. Properties already written and arcs already
         ' added stay in the drawing.
+        Dim Line1 As Object = Nothing, Line2 As Object = Nothing
         Try
             Dim pii As Double = 0
             Dim pii1 As Double = 0
@@ -23,7 +25,7 @@ Partial Public Class Кабель_основная
             Dim DW1(2), DT1_Tr(2), DT2_Tr(2), DT3_Tr(2), DT4_Tr(2), DTA_Tr(2), DTB_Tr(2), DTC_Tr(2), DF4_Tr(2), DF3_Tr(2), Df5_Tr(2), M0(2), DT0(2), M1(2), M2(2), nap(2), T1RAB(2), T2RAB(2), T3RAB(2) As Double
             Dim bi21(2), bi22(2), bi23(2), bi24(2), bi25(2), bi26(2), bi27(2), bi28(2), bi29(2), bi30(2), bi31(2), bi32(2), bi33(2), bi34(2), bi35(2), bi36(2), bi37(2), bi38(2), bi39(2), bi40(2), bi45(2) As Double
             Dim bi1_2(2), bi2_2(2) As Double
-            Dim lenght12, xxx, NAPR, dv, lenght23, Line1, Line2, Arc1, Arc2, k1, k2, k3, q, v As Object
+            Dim lenght12, xxx, NAPR, dv, lenght23, Arc1, Arc2, k1, k2, k3, q, v As Object
             Dim bi41(2), bi42(2), bi43(2), bi44(2) As Double
 
             ' Property 4 of each block holds its rotation in radians; bi and bi2 are the same
@@ -617,6 +619,15 @@ Partial Public Class Кабель_основная
             End If
 
         Catch e As Exception
+            Try
+                If Line1 IsNot Nothing Then Line1.Delete()
+            Catch
+            End Try
+            Try
+                If Line2 IsNot Nothing Then Line2.Delete()
+            Catch
+            End Try
+            Throw
         End Try
     End Sub
 End Class
