@@ -78,7 +78,7 @@ Partial Public Class Кабель_основная
             ' Mode 5 selects from the whole drawing.
             ss1.Select(5,,, gpDim1, gvDim1)
             For Each item In ss1
-                If item.ObjectName = "AcDbBlockReference" Then
+                If item.ObjectName = "AcDbBlockReference" AndAlso (item.EffectiveName = "Кабельная линия" OrElse item.EffectiveName = "Муфта" OrElse item.EffectiveName = "ГНБ") Then
                     ' Each handle becomes a (handent "...") expression on its own line, answered
                     ' at the object-selection prompt.
                     Handl1 = Handl1 & "(handent " & Chr(34) & item.Handle & Chr(34) & ")" & vbCr
