@@ -15,6 +15,7 @@ Partial Public Class Кабель_редактор
         ' koff stays 1 for the whole save. Every early exit jumps to konec, where it is reset.
         koff = 1
         Dim udalen As Integer = 0
+        Dim oshibka As Boolean = False
         If Кабель_основная.progIDstr = "AutoCAD.Application" Then
             Try
                 AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
@@ -101,7 +102,7 @@ Partial Public Class Кабель_редактор
                         ' Setting a layer that does not exist throws. The layer is then created
                         ' with the color and lineweight of "Кабель_КЛ" and a Continuous linetype.
                         ' If "Кабель_КЛ" is absent, nothing is created, the second assignment
-                        ' throws and is swallowed, and the entity keeps its old layer.
+                        ' throws, a message is shown, and the entity keeps its old layer.
                         ent.Layer = DataGridView1.Rows(i).Cells(4).Value
                     Catch ex As Exception
                         Try
@@ -117,6 +118,8 @@ Partial Public Class Кабель_редактор
                             Next
                             ent.Layer = DataGridView1.Rows(i).Cells(4).Value
                         Catch
+                            oshibka = True
+                            MsgBox("Не удалось назначить слой: " & DataGridView1.Rows(i).Cells(4).Value, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                         End Try
                     End Try
                     If DataGridView1.Rows(i).Cells(6).Value = "Кабельная линия" Then
@@ -188,6 +191,8 @@ Partial Public Class Кабель_редактор
                             End If
                         End If
                     Catch ex As Exception
+                        oshibka = True
+                        MsgBox("Не все параметры элемента трассы записаны: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                     End Try
                     atrCol(1).TextString = DataGridView1.Rows(i).Cells(9).Value
                     atrCol(3).TextString = DataGridView1.Rows(i).Cells(10).Value
@@ -217,6 +222,7 @@ Partial Public Class Кабель_редактор
                             atrCol(16).TextString = str(10)
                             atrCol(17).TextString = str(11)
                         Catch ex As Exception
+                            oshibka = True
                         End Try
                         Try
                             ' Cells 12 and 13 hold ";"-separated lists, and only their first
@@ -230,6 +236,7 @@ Partial Public Class Кабель_редактор
                                 dynCol(76).value = CShort(1)
                             End If
                         Catch ex As Exception
+                            oshibka = True
                         End Try
                     End If
                     Try
@@ -246,8 +253,9 @@ Partial Public Class Кабель_редактор
                     Catch ex As Exception
                     End Try
                     Try
-                        ' The tooltips record the value now on the route, so the row reads as
-                        ' matching the drawing.
+                        ' When every write above succeeded, the tooltips record the value now on
+                        ' the route, so the row reads as matching the drawing.
+                        If Not oshibka Then
                         DataGridView1(2, i).ToolTipText = "На трассе: " + DataGridView1(2, i).Value
                         DataGridView1(3, i).ToolTipText = "На трассе: " + DataGridView1(3, i).Value
                         DataGridView1(4, i).ToolTipText = "На трассе: " + DataGridView1(4, i).Value
@@ -267,6 +275,7 @@ Partial Public Class Кабель_редактор
                             DataGridView1(15, i).ToolTipText = "На трассе: Без колодца"
                         End If
                         DataGridView1(23, i).ToolTipText = "На трассе: " + DataGridView1(23, i).Value
+                        End If
                     Catch ex As Exception
                     End Try
                     Try
@@ -294,6 +303,8 @@ Partial Public Class Кабель_редактор
                             Next
                             ent.Layer = DataGridView1.Rows(i).Cells(4).Value
                         Catch
+                            oshibka = True
+                            MsgBox("Не удалось назначить слой: " & DataGridView1.Rows(i).Cells(4).Value, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                         End Try
                     End Try
                     atrCol(7).TextString = DataGridView1.Rows(i).Cells(24).Value + "#" + DataGridView1.Rows(i).Cells(18).Value
@@ -324,6 +335,8 @@ Partial Public Class Кабель_редактор
                         Catch ex As Exception
                         End Try
                     Catch ex As Exception
+                        oshibka = True
+                        MsgBox("Не все параметры элемента трассы записаны: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                     End Try
                     atrCol(1).TextString = DataGridView1.Rows(i).Cells(9).Value
                     atrCol(3).TextString = DataGridView1.Rows(i).Cells(10).Value
@@ -345,8 +358,8 @@ Partial Public Class Кабель_редактор
                     Catch ex As Exception
                     End Try
                     ' The block's rotation parameter is set to 0 before measuring, so the X
-                    ' distances below are taken along the text. The saved angle is put back at the
-                    ' end of the measuring block.
+                    ' distances below are taken along the text. The saved angle is put back after
+                    ' the measuring block, even if it throws.
                     Dim ugol As Double = 0
                     Try
                         ugol = dynCol(14).value
@@ -406,10 +419,14 @@ Partial Public Class Кабель_редактор
                             dynCol(60).value = CDbl(a * 2.0)
                             dynCol(62).value = dynCol(60).value / 2
                         End If
+                    Catch ex As Exception
+                    End Try
+                    Try
                         dynCol(14).value = ugol
                     Catch ex As Exception
                     End Try
                     Try
+                        If Not oshibka Then
                         DataGridView1(2, i).ToolTipText = "На трассе: " + DataGridView1(2, i).Value
                         DataGridView1(3, i).ToolTipText = "На трассе: " + DataGridView1(3, i).Value
                         DataGridView1(4, i).ToolTipText = "На трассе: " + DataGridView1(4, i).Value
@@ -422,6 +439,7 @@ Partial Public Class Кабель_редактор
                         DataGridView1(17, i).ToolTipText = "На трассе: " + DataGridView1(17, i).Value
                         DataGridView1(18, i).ToolTipText = "На трассе: " + DataGridView1(18, i).Value
                         DataGridView1(24, i).ToolTipText = "На трассе: " + DataGridView1(24, i).Value
+                        End If
                     Catch ex As Exception
                     End Try
                     Try
@@ -446,6 +464,8 @@ Partial Public Class Кабель_редактор
                             Next
                             ent.Layer = DataGridView1.Rows(i).Cells(4).Value
                         Catch
+                            oshibka = True
+                            MsgBox("Не удалось назначить слой: " & DataGridView1.Rows(i).Cells(4).Value, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                         End Try
                     End Try
                     atrCol(6).TextString = DataGridView1.Rows(i).Cells(24).Value + "#" + DataGridView1.Rows(i).Cells(18).Value
@@ -483,6 +503,8 @@ Partial Public Class Кабель_редактор
                             dynCol(25).value = CDbl(stra(8)) / 2000
                         End If
                     Catch ex As Exception
+                        oshibka = True
+                        MsgBox("Не все параметры элемента трассы записаны: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                     End Try
                     Try
                         Dim h = ent
@@ -537,6 +559,9 @@ Partial Public Class Кабель_редактор
                                     dynCol(33).value = dynCol(27).value / 2
                                 End If
                             End If
+                        Catch
+                        End Try
+                        Try
                             dynCol(13).value = ugol
                         Catch
                         End Try
@@ -548,6 +573,7 @@ Partial Public Class Кабель_редактор
                     Catch ex As Exception
                     End Try
                     Try
+                        If Not oshibka Then
                         DataGridView1(4, i).ToolTipText = "На трассе: " + DataGridView1(4, i).Value
                         DataGridView1(5, i).ToolTipText = "Соответствует!!!"
                         DataGridView1(7, i).ToolTipText = "Соответствует!!!"
@@ -555,6 +581,7 @@ Partial Public Class Кабель_редактор
                         DataGridView1(17, i).ToolTipText = "На трассе: " + DataGridView1(17, i).Value
                         DataGridView1(18, i).ToolTipText = "На трассе: " + DataGridView1(18, i).Value
                         DataGridView1(24, i).ToolTipText = "На трассе: " + DataGridView1(24, i).Value
+                        End If
                     Catch ex As Exception
                     End Try
                     Try
@@ -574,7 +601,7 @@ vihod:
                 End If
             Catch ex As Exception
             End Try
-            If udalen = 0 Then
+            If udalen = 0 And Not oshibka Then
                 Try
                     ' Random.Next with equal bounds returns that bound, so the duration is always
                     ' 2000 and the height always 100.
@@ -583,7 +610,7 @@ vihod:
                     toast1.Show()
                 Catch ex As Exception
                 End Try
-            Else
+            ElseIf udalen <> 0 Then
                 Try
                     Dim toast1 As ToastForm = New ToastForm(rng.Next(2000, 2000), "Элемент трассы удален из файла!!!")
                     toast1.Height = rng.Next(100, 100)
@@ -592,6 +619,7 @@ vihod:
                 End Try
             End If
         Catch ex As Exception
+            MsgBox("Ошибка сохранения элемента трассы: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
         End Try
 konec:
         ' Every path ends here, so koff always returns to 0.
