@@ -156,7 +156,7 @@ Partial Public Class Кабель_редактор
                         ' remaining fields.
                         DataGridView1.Item(2, i).Value = bt1.Substring(0, bt1.IndexOf(results(0)))
                         If DataGridView1.Item(2, i).Value <> "" Then
-                            DataGridView1.Item(3, i).Value = bt1.Replace(DataGridView1.Item(2, i).Value, "")
+                            DataGridView1.Item(3, i).Value = bt1.Substring(bt1.IndexOf(results(0)))
                         Else
                             DataGridView1.Item(3, i).Value = bt1
                         End If
@@ -367,13 +367,12 @@ Partial Public Class Кабель_редактор
                                 bll2 = ""
                             End If
                             ' The part before "#" is split on "^": the first item goes to column
-                            ' 24 and the second to column 25. If there is no "^", listt(1) throws,
-                            ' and columns 18, 24 and 25 are then all left unchanged because they
-                            ' are assigned after this line.
+                            ' 24 and the second to column 25. If there is no "^", column 25 is
+                            ' left empty.
                             Dim listt() As String = bll2.Split("^")
                             bll2 = listt(0)
 
-                            bll3 = listt(1)
+                            bll3 = If(listt.Length > 1, listt(1), "")
                             DataGridView1.Item(18, i).Value = bll1
                             'ToolTip
                             DataGridView1.Item(18, i).ToolTipText = "На трассе: " + DataGridView1.Item(18, i).Value
