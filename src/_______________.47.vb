@@ -56,13 +56,12 @@ Partial Class Кабель_редактор
 
                         Try
                             ' Column 2 gets the text before the first digit run and column 3 gets
-                            ' the rest. For example, "АБ12-3" gives "АБ" and "12-3". Replace
-                            ' removes every occurrence of the prefix, not only the leading one, so
-                            ' "А1А" gives "А" and "1". If the text starts with a digit, column 2
+                            ' the rest. For example, "АБ12-3" gives "АБ" and "12-3", and
+                            ' "А1А" gives "А" and "1А". If the text starts with a digit, column 2
                             ' is empty and column 3 holds the whole text.
                             DataGridView1.Item(2, i).Value = Text.Substring(0, Text.IndexOf(results(0)))
                             If DataGridView1.Item(2, i).Value <> "" Then
-                                DataGridView1.Item(3, i).Value = Text.Replace(DataGridView1.Item(2, i).Value, "")
+                                DataGridView1.Item(3, i).Value = Text.Substring(Text.IndexOf(results(0)))
                             Else
                                 DataGridView1.Item(3, i).Value = Text
                             End If
@@ -241,8 +240,8 @@ Partial Class Кабель_редактор
                                 Dim text_Номер As String = ""
                                 ' Attribute 20 is read as "number^extra#subtype". For example,
                                 ' "5^7#X*1" gives column 24 = "5", column 25 = "7" and column 18 =
-                                ' "X*1". If the part before "#" has no "^", M(1) throws and
-                                ' columns 18, 24 and 25 keep their previous values.
+                                ' "X*1". If the part before "#" has no "^", column 25 is left
+                                ' empty.
                                 text_att = Attributes(20).TextString
                                 text_att = text_att.Remove(0, text_att.IndexOf("#") + 1)
                                 If Attributes(20).TextString.ToString.Contains("#") Then
@@ -252,7 +251,7 @@ Partial Class Кабель_редактор
                                 End If
                                 Dim M() As String = text_Номер.Split("^")
                                 text_Номер = M(0)
-                                Dim part2_text_att As String = M(1)
+                                Dim part2_text_att As String = If(M.Length > 1, M(1), "")
                                 DataGridView1.Item(18, i).Value = text_att
                                 DataGridView1.Item(18, i).ToolTipText = "На трассе: " + DataGridView1.Item(18, i).Value
                                 DataGridView1.Item(24, i).Value = text_Номер
