@@ -24,7 +24,7 @@ Public Class Кабель_меню
             ' WINDOWPOS starts with two handles, so x, y, cx and cy begin at IntPtr.Size * 2. That
             ' is 16 bytes in a 64-bit process and 8 in a 32-bit one. Rectangle has the same four
             ' Int32 fields in the same order.
-            Dim wp = DirectCast(Marshal.PtrToStructure(CType(IntPtr.Size * 2, IntPtr) + CInt(m.LParam), GetType(Rectangle)), Rectangle)
+            Dim wp = DirectCast(Marshal.PtrToStructure(IntPtr.Add(m.LParam, IntPtr.Size * 2), GetType(Rectangle)), Rectangle)
 
             ' Only x or y is rewritten, and the size fields are left alone. Example: with the
             ' work-area left at 0 and window X = 7, 7 <= 10, so x becomes 0.
@@ -139,9 +139,8 @@ Public Class Кабель_меню
                         ' the property order of the block definition.
                         Insertionformat(0) = mmm(0) + DynamicProperties(3).value * Math.Cos(DynamicProperties(4).value)
                         Insertionformat(1) = mmm(1) + DynamicProperties(3).value * Math.Sin(DynamicProperties(4).value)
-                        ' TN is overwritten only when both X and Y differ. A change in one axis
-                        ' alone leaves TN as it was.
-                        If Кабель_основная.TN(0) <> Insertionformat(0) And Кабель_основная.TN(1) <> Insertionformat(1) Then
+                        ' TN is overwritten when X or Y differs.
+                        If Кабель_основная.TN(0) <> Insertionformat(0) Or Кабель_основная.TN(1) <> Insertionformat(1) Then
                             Кабель_основная.TN(0) = Insertionformat(0)
                             Кабель_основная.TN(1) = Insertionformat(1)
                         End If
@@ -267,7 +266,7 @@ Public Class Кабель_меню
                         Dim Insertionformat(2) As Double
                         Insertionformat(0) = mmm(0) + DynamicProperties(3).value * Math.Cos(DynamicProperties(4).value)
                         Insertionformat(1) = mmm(1) + DynamicProperties(3).value * Math.Sin(DynamicProperties(4).value)
-                        If Кабель_основная.TN(0) <> Insertionformat(0) And Кабель_основная.TN(1) <> Insertionformat(1) Then
+                        If Кабель_основная.TN(0) <> Insertionformat(0) Or Кабель_основная.TN(1) <> Insertionformat(1) Then
                             Кабель_основная.TN(0) = Insertionformat(0)
                             Кабель_основная.TN(1) = Insertionformat(1)
                         End If
@@ -364,7 +363,7 @@ Public Class Кабель_меню
                         Dim Insertionformat(2) As Double
                         Insertionformat(0) = mmm(0) + DynamicProperties(3).value * Math.Cos(DynamicProperties(4).value)
                         Insertionformat(1) = mmm(1) + DynamicProperties(3).value * Math.Sin(DynamicProperties(4).value)
-                        If Кабель_основная.TN(0) <> Insertionformat(0) And Кабель_основная.TN(1) <> Insertionformat(1) Then
+                        If Кабель_основная.TN(0) <> Insertionformat(0) Or Кабель_основная.TN(1) <> Insertionformat(1) Then
                             Кабель_основная.TN(0) = Insertionformat(0)
                             Кабель_основная.TN(1) = Insertionformat(1)
                         End If
