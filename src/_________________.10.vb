@@ -19,7 +19,7 @@ Public Class Экспресс_проверка
             ' WINDOWPOS starts with two window handles, so x, y, cx and cy begin at offset
             ' IntPtr.Size * 2 and line up with Rectangle's X, Y, Width and Height. On 64-bit, x
             ' sits at byte 16 and y at byte 20.
-            Dim Pair As Rectangle = DirectCast(Marshal.PtrToStructure(CType(IntPtr.Size * 2, IntPtr) + CInt(m.LParam), GetType(Rectangle)), Rectangle)
+            Dim Pair As Rectangle = DirectCast(Marshal.PtrToStructure(IntPtr.Add(m.LParam, IntPtr.Size * 2), GetType(Rectangle)), Rectangle)
             ' Within DISTANCE (10) pixels of an edge the window snaps to it. With the working area
             ' starting at 0, x = 7 becomes 0.
             If Pair.X <= R.Left + DISTANCE Then
