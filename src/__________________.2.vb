@@ -41,7 +41,7 @@ Public Class Электрика_добавить
 
             ' x, y, cx, cy have the same field order as Rectangle's X, Y, Width, Height, so the
             ' four ints read straight into one.
-            Dim oldRect As Rectangle = Marshal.PtrToStructure(CType(IntPtr.Size * 2, IntPtr) + CInt(m.LParam), GetType(Rectangle))
+            Dim oldRect As Rectangle = Marshal.PtrToStructure(IntPtr.Add(m.LParam, IntPtr.Size * 2), GetType(Rectangle))
 
             ' change the x left boundary and x right boundary
             If oldRect.X <= scnArea.Left + DISTANCE Then
