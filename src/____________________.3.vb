@@ -11,7 +11,7 @@ Public Class Электрика_напряжение
             Dim area = SystemInformation.WorkingArea
             ' WINDOWPOS starts with two window handles, so x and y begin at offset IntPtr.Size*2
             ' (16 on 64-bit); x, y, cx, cy line up with Rectangle's X, Y, Width, Height.
-            Dim obj = Marshal.PtrToStructure(New IntPtr(IntPtr.Size * 2) + CInt(m.LParam), GetType(Rectangle))
+            Dim obj = Marshal.PtrToStructure(IntPtr.Add(m.LParam, IntPtr.Size * 2), GetType(Rectangle))
             Dim rect As Rectangle = If(obj Is Nothing, New Rectangle, CType(obj, Rectangle))
 
             ' если около левого края, то приклеиваем
