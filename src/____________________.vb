@@ -22,7 +22,7 @@ Public Class Редактор_Список_опор
             ' Reading a Rectangle at offset 2*IntPtr.Size maps those four ints onto X, Y, Width
             ' and Height. x is written back at that offset and y 4 bytes after it.
             Dim rc = CType(Marshal.PtrToStructure(
-                        CType(IntPtr.Size * 2, IntPtr) + CInt(m.LParam),
+                        IntPtr.Add(m.LParam, IntPtr.Size * 2),
                           GetType(Drawing.Rectangle)),
                               Drawing.Rectangle)
             If rc.X <= workingRectangle.Left + DISTANCE Then _
