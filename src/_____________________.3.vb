@@ -21,7 +21,7 @@ Partial Public Class Исполнительная_список
             'Запрешаем перемещение вверх за пределы разрешения по высоте
             'Запрешаем перемещение к лево за пределы разрешения по шерине
             'Запрешаем перемещение к правой за пределы разрешения по шерине
-            Dim s As Rectangle = CType(Marshal.PtrToStructure(New IntPtr(IntPtr.Size * 2) + CInt(m.LParam), GetType(Rectangle)), Rectangle)
+            Dim s As Rectangle = CType(Marshal.PtrToStructure(IntPtr.Add(m.LParam, IntPtr.Size * 2), GetType(Rectangle)), Rectangle)
 
             ' A window within DISTANCE pixels of an edge snaps to it; for example, X=8 with Left=0
             ' becomes 0.
