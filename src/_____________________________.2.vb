@@ -17,7 +17,7 @@ Partial Public Class Корректировка_новая_геометрия
             Dim currentScreen = SystemInformation.WorkingArea
             ' The first two pointer-sized fields of WINDOWPOS are window handles, so x, y, cx and
             ' cy start at IntPtr.Size * 2 and read as a Rectangle.
-            Dim lParam As Object = Runtime.InteropServices.Marshal.PtrToStructure(New IntPtr(IntPtr.Size * 2 + CInt(m.LParam)), GetType(Rectangle))
+            Dim lParam As Object = Runtime.InteropServices.Marshal.PtrToStructure(IntPtr.Add(m.LParam, IntPtr.Size * 2), GetType(Rectangle))
             Dim rect As Rectangle = CType(lParam, Rectangle)
 
             ' All four checks test the position read once above, not the values just written. For
