@@ -112,6 +112,52 @@ Public Class ProfilesTests
         doc.Close(False)
     End Sub
 
+    ' A pick of something that is not a rod asks for the rod again, and the new rod starts at the
+    ' end of the rod then picked.
+    <Fact>
+    Public Sub RodPickRepeatsAfterOtherEntity()
+        Dim doc As Object = OpenDrawing(RodBlock() & RodEntity("2A", 0, 20, 3, "2) Угол 0 градусов") & Text("5A", 0, 0, "100"))
+        doc.SummaryInfo.Subject = "Профиль закрытого перехода"
+        Dim profile = TELREVAN.My.MyProject.Forms.Профиль
+        profile.Activdoc10 = doc
+        profile.TextBox100.Text = "3"
+        profile.TextBox102.Text = "5"
+        TELREVAN.My.MyProject.Forms.Кабель_основная.progIDstr = "AutoCAD.Application"
+        Picks("5A", "2A", "6,21", "")
+        Using f As New TELREVAN.Кабель_ГНБ()
+            f.Show()
+            Answering(Sub() f.Button2.PerformClick())
+        End Using
+        Dim rods = CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.Name = Rod).ToList()
+        Assert.Equal(2, rods.Count)
+        Assert.Equal({3.0, 20.0}, CType(rods(1).InsertionPoint, Double()).Take(2).ToArray())
+        doc.Close(False)
+    End Sub
+
+    ' Leftward from a level rod, a steep click downward past the allowed change gives a rod that
+    ' falls to the left at the limit, as the rightward rule does, not one that rises.
+    <Fact>
+    Public Sub LeftwardRodFallsTowardLowerClick()
+        Dim doc As Object = OpenDrawing(RodBlock() & RodEntity("2A", 10, 20, 3, "2) Угол 0 градусов").Replace(vbTab & "P3" & vbTab & "0" & vbLf, vbTab & "P3" & vbTab & "3.141592653589793" & vbLf))
+        doc.SummaryInfo.Subject = "Профиль закрытого перехода"
+        Dim profile = TELREVAN.My.MyProject.Forms.Профиль
+        profile.Activdoc10 = doc
+        profile.TextBox100.Text = "3"
+        profile.TextBox102.Text = "5"
+        profile.CheckBox10.Checked = False
+        TELREVAN.My.MyProject.Forms.Кабель_основная.progIDstr = "AutoCAD.Application"
+        Picks("2A", "4,10", "")
+        Using f As New TELREVAN.Кабель_ГНБ()
+            f.Show()
+            Answering(Sub() f.Button2.PerformClick())
+        End Using
+        Dim rods = CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.Name = Rod).ToList()
+        Assert.Equal(2, rods.Count)
+        Assert.Equal("i=5", rods(1).GetAttributes()(0).TextString)
+        Assert.True(Math.Sin(CDbl(rods(1).GetDynamicBlockProperties()(3).Value)) < 0)
+        doc.Close(False)
+    End Sub
+
     ' Correcting the profile open in the CAD joins each rod to the next: a rod that stops short of
     ' the next one is stretched to its start.
     <Fact>
