@@ -9,8 +9,8 @@ Partial Public Class Добавить_КЛ
 #Region "Выдор происхождения и изготовителя кабелной продукции и вывод его в ComboBox"
     ''' <summary>
     ''' Rebuilds the ComboBox3 product list and its autocomplete source from the category in
-    ''' ComboBox1 and the manufacturer in ComboBox2. Any exception is swallowed. The list then keeps
-    ''' whatever was added before the failure, and the dependent fields below are not cleared.
+    ''' ComboBox1 and the manufacturer in ComboBox2. An exception, such as from a row with an empty
+    ''' cell, is shown; the list keeps what was added before it, and the dependent fields are cleared.
     ''' </summary>
     Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
         Try
@@ -234,7 +234,11 @@ Partial Public Class Добавить_КЛ
                 End If
             End If
         Catch ex As Exception
-
+            ComboBox3.Text = ""
+            TextBox4.Text = ""
+            ComboBox6.Text = ""
+            TextBox5.Text = ""
+            MsgBox(ex.Message)
         End Try
     End Sub
 #End Region
