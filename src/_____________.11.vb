@@ -102,7 +102,11 @@ Partial Public Class Редактор_БАЗЫ
                     Next
                 End If
                 Редактор_БАЗЫ_Info.Text = "Информация по стойке опоры"
-                Редактор_БАЗЫ_Info.Show(Me)
+                If Редактор_БАЗЫ_Info.Visible Then
+                    Редактор_БАЗЫ_Info.Activate()
+                Else
+                    Редактор_БАЗЫ_Info.Show(Me)
+                End If
                 Редактор_БАЗЫ_Info.DataGridView1.CurrentCell = Nothing
                 Редактор_БАЗЫ_Info.DataGridView1.ClearSelection()
                 Редактор_БАЗЫ_Info.DataGridView2.CurrentCell = Nothing
