@@ -915,9 +915,9 @@ Partial Public Class Редактор_БАЗЫ
                         ProgressBar1.PerformStep()
                         Dim flag As Integer = 0
                         For pp = 0 To DataGridView5.RowCount - 1
-                            ' The key is brand and manufacturer (columns 2 and 11), joined with no
-                            ' separator.
-                            If DataGridView50(2, i4).Value + DataGridView50(11, i4).Value = DataGridView5(2, pp).Value + DataGridView5(11, pp).Value Then
+                            ' The key is brand and manufacturer (columns 2 and 11), each compared
+                            ' on its own.
+                            If Convert.ToString(DataGridView50(2, i4).Value) = Convert.ToString(DataGridView5(2, pp).Value) And Convert.ToString(DataGridView50(11, i4).Value) = Convert.ToString(DataGridView5(11, pp).Value) Then
 
 
                                 ' Empty values in columns 19 to 23 become "" before the
@@ -926,8 +926,7 @@ Partial Public Class Редактор_БАЗЫ
                                     If DataGridView50(uu, i4).Value Is DBNull.Value Then DataGridView50(uu, i4).Value = ""
                                 Next
 
-                                ' Columns 2 and 11 are tested one by one here, since the key joins
-                                ' them as one text. Column 8 is not compared.
+                                ' Column 8 is not compared.
                                 If DataGridView50(2, i4).Value = DataGridView5(2, pp).Value And DataGridView50(3, i4).Value = DataGridView5(3, pp).Value And DataGridView50(4, i4).Value = DataGridView5(4, pp).Value And DataGridView50(5, i4).Value = DataGridView5(5, pp).Value And DataGridView50(6, i4).Value = DataGridView5(6, pp).Value And DataGridView50(7, i4).Value = DataGridView5(7, pp).Value And DataGridView50(9, i4).Value = DataGridView5(9, pp).Value And DataGridView50(10, i4).Value = DataGridView5(10, pp).Value And DataGridView50(11, i4).Value = DataGridView5(11, pp).Value And DataGridView50(12, i4).Value = DataGridView5(12, pp).Value And DataGridView50(13, i4).Value = DataGridView5(13, pp).Value And DataGridView50(14, i4).Value = DataGridView5(14, pp).Value And DataGridView50(15, i4).Value = DataGridView5(15, pp).Value And DataGridView50(16, i4).Value = DataGridView5(16, pp).Value And DataGridView50(17, i4).Value = DataGridView5(17, pp).Value And DataGridView50(18, i4).Value = DataGridView5(18, pp).Value And DataGridView50(19, i4).Value = DataGridView5(19, pp).Value And DataGridView50(20, i4).Value = DataGridView5(20, pp).Value And DataGridView50(21, i4).Value = DataGridView5(21, pp).Value And DataGridView50(22, i4).Value = DataGridView5(22, pp).Value And DataGridView50(23, i4).Value = DataGridView5(23, pp).Value Then
                                     DataGridView5(24, pp).Tag = "1"
                                     DataGridView50(24, i4).Tag = "1"
