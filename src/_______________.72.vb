@@ -485,13 +485,13 @@ Partial Public Class Редактор_БАЗЫ
                     DataGridView10(0, n).Tag = ""
                     DataGridView10(1, n).Tag = ""
                     ' The code cell's tooltip shows the hidden column 3.
-                    DataGridView10(2, n).ToolTipText = DataGridView10(3, n).Value
+                    DataGridView10(2, n).ToolTipText = Convert.ToString(DataGridView10(3, n).Value)
                 Next
 
                 For n = 0 To DataGridView20.RowCount - 1
                     DataGridView20(0, n).Value = CStr(n + 1)
                     ' The brand cell's tooltip shows the hidden column 6.
-                    DataGridView20(3, n).ToolTipText = DataGridView20(6, n).Value
+                    DataGridView20(3, n).ToolTipText = Convert.ToString(DataGridView20(6, n).Value)
                 Next
 
                 For n = 0 To DataGridView30.RowCount - 1
@@ -503,7 +503,7 @@ Partial Public Class Редактор_БАЗЫ
                     DataGridView40(0, n).Value = CStr(n + 1)
                     DataGridView40(0, n).Tag = ""
                     ' The brand cell's tooltip shows the hidden column 3.
-                    DataGridView40(2, n).ToolTipText = DataGridView40(3, n).Value
+                    DataGridView40(2, n).ToolTipText = Convert.ToString(DataGridView40(3, n).Value)
                 Next
 
                 For n = 0 To DataGridView50.RowCount - 1
@@ -516,7 +516,7 @@ Partial Public Class Редактор_БАЗЫ
                     For a = 0 To DataGridView20.RowCount - 1
 
 
-                        If DataGridView20(11, a).Value <> "" Then
+                        If Convert.ToString(DataGridView20(11, a).Value) <> "" Then
 
                             Dim s() As String
                             Dim s1 As String
@@ -556,7 +556,7 @@ Partial Public Class Редактор_БАЗЫ
 
                     For y = 0 To DataGridView30.RowCount - 1
                         For u = 0 To DataGridView10.RowCount - 1
-                            If DataGridView30(12, y).Value = DataGridView10(2, u).Value Then
+                            If Not IsDBNull(DataGridView30(12, y).Value) AndAlso Not IsDBNull(DataGridView10(2, u).Value) AndAlso DataGridView30(12, y).Value = DataGridView10(2, u).Value Then
                                 If DataGridView10(1, u).Tag = "" Then
 
                                     DataGridView10(1, u).Tag = DataGridView30(2, y).Value
