@@ -132,7 +132,7 @@ Partial Public Class Редактор_БАЗЫ
 
                 End Try
                 Редактор_БАЗЫ_Info.DataGridView1.Item(0, 15).Value = "Наименование по СТО"
-                Редактор_БАЗЫ_Info.DataGridView1.Item(1, 15).Value = DataGridView6.Item(19, e.RowIndex).Value.ToString.Replace("^", " - ")
+                Редактор_БАЗЫ_Info.DataGridView1.Item(1, 15).Value = Convert.ToString(DataGridView6.Item(19, e.RowIndex).Value).Replace("^", " - ")
                 Редактор_БАЗЫ_Info.DataGridView1.Item(0, 16).Value = "Позиция заменена на:"
                 Редактор_БАЗЫ_Info.DataGridView1.Item(1, 16).Value = DataGridView6.Item(20, e.RowIndex).Value
                 Редактор_БАЗЫ_Info.DataGridView1.Item(0, 17).Value = "Если комплект, то состав"
@@ -271,7 +271,7 @@ Partial Public Class Редактор_БАЗЫ
 
                             End Try
                             Редактор_БАЗЫ_Info.DataGridView2.Item(1, 15).Value = "Наименование по СТО"
-                            Редактор_БАЗЫ_Info.DataGridView2.Item(0, 15).Value = DataGridView50.Item(19, c).Value.ToString.Replace("^", " - ")
+                            Редактор_БАЗЫ_Info.DataGridView2.Item(0, 15).Value = Convert.ToString(DataGridView50.Item(19, c).Value).Replace("^", " - ")
                             Редактор_БАЗЫ_Info.DataGridView2.Item(1, 16).Value = "Позиция заменена на:"
                             Редактор_БАЗЫ_Info.DataGridView2.Item(0, 16).Value = DataGridView50.Item(20, c).Value
                             Редактор_БАЗЫ_Info.DataGridView2.Item(1, 17).Value = "Если комплект, то состав"
