@@ -183,16 +183,25 @@ Public Class Содержание
                         ' Each candidate file gets its own hidden Word instance.
                         app = CreateObject("Word.Application")
                         app.Visible = False
-                        app1 = app.Documents.Open(folder1(i - 1))
+                        ' A file that fails to open or to give its keywords quits its Word before the
+                        ' error goes on.
+                        Try
+                            app1 = app.Documents.Open(folder1(i - 1))
+                            Dim kw As Object = app1.BuiltInDocumentProperties("Keywords").Value
+                        Catch
+                            app.NormalTemplate.Saved = True
+                            app.Quit()
+                            Throw
+                        End Try
                         ' The Keywords document property equal to "Содержание" is what marks the
                         ' contents template.
                         If app1.BuiltInDocumentProperties("Keywords").Value = "Содержание" Then
                             sod = 1
 
                             dov = app1.Tables(1)
-                            ' Rows 2 onward are cleared. A row where a cell cannot be reached is
-                            ' deleted instead.
-                            For j As Integer = 2 To dov.Rows.Count
+                            ' Rows 2 onward are cleared from the last up. A row where a cell cannot
+                            ' be reached is deleted instead, which shifts no row still to be cleared.
+                            For j As Integer = dov.Rows.Count To 2 Step -1
                                 Try
                                     dov.Cell(j, 1).Range.Text = ""
                                     dov.Cell(j, 2).Range.Text = ""
@@ -257,7 +266,7 @@ Public Class Содержание
                     sod = 1
                     dov = app1.Tables(1)
 
-                    For j As Integer = 2 To dov.Rows.Count
+                    For j As Integer = dov.Rows.Count To 2 Step -1
                         Try
                             dov.Cell(j, 1).Range.Text = ""
                             dov.Cell(j, 2).Range.Text = ""
