@@ -41,6 +41,14 @@ Public Class ImportJ17MergeTests
         Assert.Equal("1^0", Merge("UPDATE Проект SET Шифр = 'ВЛЗ 10кВ Н4-Заречная'; UPDATE Провод SET Проект = '0'", "SELECT Проект FROM Провод"))
     End Sub
 
+    ' A line both catalogues hold takes the older catalogue's original code (column 11), not its
+    ' code (column 1).
+    <Fact>
+    Public Sub MatchedLineTakesItsOriginalCode()
+        Assert.Equal("ВЛИ 0,4кВ СИП 2019", Merge("UPDATE Проект SET [Исходный шифр] = 'ВЛИ 0,4кВ СИП 2019' WHERE Номер = 1",
+                                                 "SELECT [Исходный шифр] FROM Проект WHERE Номер = 1"))
+    End Sub
+
     ''' <summary>Makes an older catalogue from the shipped one changed by <paramref name="change"/>,
     ''' merges it through the settings window's button as the program loads it, and returns what
     ''' <paramref name="query"/> reads from the current file.</summary>
