@@ -24,6 +24,29 @@ Public Class PrintingJ15dSheetTests
         Assert.Contains("ТЛ-01.ЭС", Text.Encoding.GetEncoding(1251).GetString(reader.GetPageContent(1)))
         reader.Close()
     End Sub
+
+    ' A document of a kind whose first-page footer holds no signature table goes to a paper
+    ' printer "without signatures" as it is: it is printed, its copies cell taking the default 1.
+    <Fact>
+    Public Sub DocumentWithoutFooterTablePrintsWithoutSignatures()
+        Dim project As String = Path.Combine(Path.GetTempPath(), "telrevan_print_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(project)
+        Using d = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Create(Path.Combine(project, "01 Письмо.docx"), DocumentFormat.OpenXml.WordprocessingDocumentType.Document)
+            d.AddMainDocumentPart().Document = New DocumentFormat.OpenXml.Wordprocessing.Document(New DocumentFormat.OpenXml.Wordprocessing.Body(New DocumentFormat.OpenXml.Wordprocessing.Paragraph()))
+            d.PackageProperties.Keywords = "Ведомость"
+        End Using
+        TELREVAN.My.MyProject.Forms.Form10.put = project
+        Using f As New TELREVAN.Печать()
+            f.Show()
+            f.ToolStripButton1.PerformClick()
+            f.DataGridView2.Item(2, 0).Value = "Ineo 280 (4et)"
+            f.DataGridView2.Item(3, 0).Value = "Без подписей"
+            f.DataGridView2.Item(5, 0).Value = "Печать"
+            f.DataGridView2.CurrentCell = f.DataGridView2.Item(5, 0)
+            GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.DataGridView2, {New DataGridViewCellEventArgs(5, 0)})
+            Assert.Equal("1", f.DataGridView2.Item(4, 0).Value)
+        End Using
+    End Sub
 End Class
 
 ' J15: the set assembly (Form40) shows no tool strip button whose click does nothing.
