@@ -32,7 +32,7 @@ Partial Class Первоначальная_настройки
                     ' The step comes before the status test, so rows that are skipped still count.
                     ToolStripProgressBar1.PerformStep()
                     'Если провод новая или удаленная 
-                    If Первоначальная_База.DataGridView51.Item(27, n).Value = "1" Or Первоначальная_База.DataGridView51.Item(27, n).Value = "3" Or Первоначальная_База.DataGridView51.Item(27, n).Value = "2" Then 'Новая провод
+                    If Первоначальная_База.DataGridView51.Item(27, n).Value IsNot DBNull.Value AndAlso (Первоначальная_База.DataGridView51.Item(27, n).Value = "1" Or Первоначальная_База.DataGridView51.Item(27, n).Value = "3" Or Первоначальная_База.DataGridView51.Item(27, n).Value = "2") Then 'Новая провод
                         Dim IME As Integer = 0
 
                         'сначала проверяем если такой уже имеется
@@ -169,7 +169,7 @@ Partial Class Первоначальная_настройки
                 For n = 0 To Первоначальная_База.DataGridView11.Rows.Count - 1
                     ToolStripProgressBar1.PerformStep()
                     'Если опора новая или удаленная 
-                    If Первоначальная_База.DataGridView11.Item(5, n).Value = "1" Or Первоначальная_База.DataGridView11.Item(5, n).Value = "2" Then 'Новая опора
+                    If Первоначальная_База.DataGridView11.Item(5, n).Value IsNot DBNull.Value AndAlso (Первоначальная_База.DataGridView11.Item(5, n).Value = "1" Or Первоначальная_База.DataGridView11.Item(5, n).Value = "2") Then 'Новая опора
                         'сначала проверяем если такой уже имеется
                         Dim IME As Integer = 0
                         For j = 0 To Первоначальная_База.DataGridView1.Rows.Count - 1
