@@ -252,8 +252,8 @@ Public Class Электрика_Ко
 
     Public Sub CellEditing23(sender As Object, e As EventArgs)
         Try
-            ' The TextChanged handler is never detached, so the column is checked again on every
-            ' change.
+            ' The grid reuses one editing control for every cell, so the column is checked again on
+            ' every change.
             If DataGridView1.CurrentCell.ColumnIndex = 1 Or DataGridView1.CurrentCell.ColumnIndex = 0 Then
                 Dim TextBox = DirectCast(sender, DataGridViewTextBoxEditingControl)
                 Dim pattern As String
