@@ -104,7 +104,11 @@ Public Class Оборудование
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+        Dim cell21 As Object = Nothing
+        Dim cell21Saved As Boolean = False
         Try
+            cell21 = Редактор.DataGridView1.Rows(stroka).Cells(21).Value
+            cell21Saved = True
             ' Only the first ticked row is applied, because Close and Exit For follow it.
             For i = 0 To DataGridView1.RowCount - 1
                 If DataGridView1.Item(1, i).Value = True Then
@@ -175,7 +179,7 @@ Public Class Оборудование
                         Dim sosem3() As String = sosem2.Split(";")
                         Dim sosemte = ""
                         ' If there are fewer entries than the index, this throws. The outer Catch
-                        ' then leaves the form open with nothing applied.
+                        ' then names the error and leaves the form open with nothing applied.
                         sosemte = sosem1(Редактор.ToolStripComboBox1.SelectedIndex - 1)
                         If sosemte.StartsWith(" ") Then
                             sosemte = sosemte.Remove(0, 1)
@@ -205,7 +209,9 @@ Public Class Оборудование
                 End If
             Next
         Catch ex As Exception
-
+            ' Phases already appended are taken back, so a retry does not add them twice.
+            If cell21Saved Then Редактор.DataGridView1.Rows(stroka).Cells(21).Value = cell21
+            MsgBox("Не удалось добавить спецификацию: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
         End Try
     End Sub
 
