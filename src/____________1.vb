@@ -101,6 +101,8 @@ Public Class Оборудование1
 
     Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
         Try
+            ' Column 0 holds the equipment names, which are not ticks.
+            If stolb = 0 Then Exit Sub
             Dim i As Integer
             For i = 0 To DataGridView1.RowCount - 1
 
@@ -119,6 +121,7 @@ Public Class Оборудование1
     Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
 
         Try
+            If stolb = 0 Then Exit Sub
             Dim i As Integer
             For i = 0 To DataGridView1.RowCount - 1
                 Me.DataGridView1.Item(stolb, i).Value = False
