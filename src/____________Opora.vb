@@ -16,7 +16,7 @@ Public Class Опора_нагрузка
         ' only runs while Первоначальная.OKNO is 1.
         If m.Msg = 70 And Первоначальная.OKNO = 1 Then
             Dim r As Rectangle = SystemInformation.WorkingArea
-            Dim rc As Rectangle = CType(System.Runtime.InteropServices.Marshal.PtrToStructure(CType(System.IntPtr.Size * 2, IntPtr) + CInt(m.LParam), GetType(Rectangle)), Rectangle)
+            Dim rc As Rectangle = CType(System.Runtime.InteropServices.Marshal.PtrToStructure(IntPtr.Add(m.LParam, System.IntPtr.Size * 2), GetType(Rectangle)), Rectangle)
             ' An edge within DISTANCE pixels of the working area, or past it, is pulled flush with
             ' it. Example: with the area's left at 0 and the form's X at 7, the test 7 > 10 fails,
             ' so X is written as 0.
@@ -122,7 +122,7 @@ Public Class Опора_нагрузка
     End Sub
     Public Sub editStart5000(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles DataGridView1.EditingControlShowing
         Try
-            If DataGridView1.RowCount > 1 Then
+            If DataGridView1.RowCount > 0 Then
                 If DataGridView1.CurrentCell.ColumnIndex > 0 Then
                     RemoveHandler DataGridView1.EditingControl.TextChanged, AddressOf CellEditing500
                     AddHandler DataGridView1.EditingControl.TextChanged, AddressOf CellEditing500
