@@ -135,6 +135,28 @@ Public Class AsBuiltTests
         End Using
     End Sub
 
+    ' ПРОНУМЕРОВАТЬ: each ticked document's pages start after those of the one above it, also where
+    ' one document is named as another plus "1".
+    <Fact>
+    Public Sub NumberingStartsEachDocumentAfterThePrevious()
+        Dim project As String = Папка()
+        Docx(Path.Combine(project, "Акт.docx"), "")
+        Docx(Path.Combine(project, "Акт1.docx"), "")
+        Using f As New TELREVAN.Исполнительная(), user As New Ответчик(DialogResult.Yes)
+            f.put = project
+            f.ZAPOLNITPROEKT()
+            f.DataGridView1(0, 0).Value = True
+            f.DataGridView1(0, 1).Value = True
+            f.ToolStripTextBox1.Text = "3"
+            f.ToolStripMenuItem18.PerformClick()
+        End Using
+        For Each n In {3, 4}
+            Using d = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(Path.Combine(project, If(n = 3, "Акт.docx", "Акт1.docx")), False)
+                Assert.Equal(n, d.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.PageNumberType).Single.Start.Value)
+            End Using
+        Next
+    End Sub
+
     ' "Выделить ИД" ticks the as-built documents alone.
     <Fact>
     Public Sub SelectAsBuiltTicksOnlyAsBuiltDocuments()
