@@ -195,7 +195,7 @@ Partial Public Class Редактор
                 DynProps = Block.GetDynamicBlockProperties()
 
                 ' Any exception while reading either block type jumps to the end of this Try, past
-                ' the line flags and PROVERCA. The removal check and the toast still run.
+                ' the line flags and PROVERCA. An error message is shown and the method ends.
                 Try
 
                     ' Blocks with any other effective name get no field updates here, yet still
@@ -776,6 +776,8 @@ Partial Public Class Редактор
                     End Try
 
                 Catch ex As Exception
+                    MsgBox("Ошибка чтения данных опоры!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
+                    GoTo kon
                 End Try
             End If
 proverka2:
