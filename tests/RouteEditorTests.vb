@@ -37,6 +37,18 @@ Public Class RouteEditorTests
         End Using
     End Sub
 
+    ' Switching the device mode on while no visible row is ticked leaves an empty line list
+    ' and the editor free for the next step (koff back at 0).
+    <Fact>
+    Public Sub DeviceModeWithNoTickedRowFreesEditor()
+        Using f As New TELREVAN.Редактор()
+            f.ComboBox1.Items.AddRange({"!Все", "ВЛ-1"})
+            f.ComboBox1.Text = "ВЛ-1"
+            f.ToolStripButton20.PerformClick()
+            Assert.Equal(0, f.koff)
+        End Using
+    End Sub
+
     ' Sorting by pole number compares the numbers, not the text: 2 comes before 10.
     <Fact>
     Public Sub SortByNumberIsNumeric()
