@@ -49,6 +49,36 @@ Public Class RouteEditorTests
         End Using
     End Sub
 
+    ' The specification dialog of poles with different wire lists: with "Линия №2" chosen, it
+    ' ticks the second wire of each pole.
+    <Fact>
+    Public Sub SpecificationDialogTicksChosenLineOfEachPole()
+        Using f As New TELREVAN.Редактор()
+            f.ComboBox1.Items.AddRange({"!Все", "ВЛ-1"})
+            f.ComboBox1.Text = "ВЛ-1"
+            For Each провода In {"A;B", "C;D"}
+                Dim r = Опора(f, "1", "0; 0", "1; 0", "1")
+                f.DataGridView1.Item(9, r).Value = провода
+                f.DataGridView1.Item(10, r).Value = "П1"
+            Next
+            f.koff = 1
+            f.ToolStripComboBox1.Items.AddRange({"Все", "Линия №1", "Линия №2"})
+            f.ToolStripComboBox1.SelectedIndex = 2
+            Dim seen = ""
+            Using t As New Timer With {.Interval = 200}
+                AddHandler t.Tick, Sub()
+                                       Dim dialog = TELREVAN.My.MyProject.Forms.Редактор_спецификация
+                                       If Not dialog.Visible Then Exit Sub
+                                       seen = String.Join(" ", dialog.CheckedListBox1.CheckedItems.Cast(Of Object))
+                                       dialog.Close()
+                                   End Sub
+                t.Start()
+                f.ToolStripButton23.PerformClick()
+            End Using
+            Assert.Equal("B D", seen)
+        End Using
+    End Sub
+
     ' Sorting by pole number compares the numbers, not the text: 2 comes before 10.
     <Fact>
     Public Sub SortByNumberIsNumeric()
