@@ -147,6 +147,29 @@ Public Class CableRouteCommandsTests
         End Try
     End Sub
 
+    ' "С ПРИВЯЗКОЙ": ends picked before the segment's start project onto the line behind it.
+    <Fact>
+    Public Sub PipeBeforeTheSegmentStartStaysBehindIt()
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Try
+            Dim doc = FromTemplate()
+            Dim b = doc.ModelSpace.InsertBlock(New Double() {0, 0, 0}, "Кабельная линия", 1, 1, 1, 0)
+            b.GetDynamicBlockProperties()(3).Value = 100.0
+            b.GetDynamicBlockProperties()(8).Value = "1) 1 Линия"
+            k.Show()
+            k.progIDstr = "AutoCAD.Application"
+            k.TextBox1T.Text = "КЛ-1"
+            k.TextBox100.Text = "110"
+            Ответить("No")
+            WithPicks({CStr(b.Handle), "-10,5", "-30,5"}, Sub() k.ToolStripButton17.PerformClick())
+            Dim t = Assert.Single(Трубы(doc))
+            Assert.Equal(-10.0, CDbl(t.InsertionPoint(0)), 6)
+            Assert.Equal(20.0, CDbl(t.GetDynamicBlockProperties()(0).Value), 6)
+        Finally
+            k.Dispose()
+        End Try
+    End Sub
+
     ' The correction page: a cable line selected in the CAD shows its route variant among the
     ' variants of its line in the drawing's "ПРОЕКТ"; another variant chosen shows the apply button,
     ' which writes it into attribute 5 of the block.
