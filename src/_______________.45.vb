@@ -313,10 +313,9 @@ Partial Public Class Кабель_редактор
                 Catch ex As Exception
 
                 End Try
-                ' Property 14 is held at 0 while widths 60 and 62 are recomputed, then set back at
-                ' the end of the next Try. If anything in that Try throws first, the restore is
-                ' skipped and property 14 stays 0. If reading it fails here, 0 is what gets
-                ' restored.
+                ' Property 14 is held at 0 while widths 60 and 62 are recomputed, then set back
+                ' after the next Try, even if something in it throws. If reading it fails here, 0
+                ' is what gets restored.
                 Dim RasstoyanieObsh As Double = 0
 
                 Try
@@ -410,10 +409,13 @@ Partial Public Class Кабель_редактор
 
 
                     End If
-                    DynamicProperties(14).value = RasstoyanieObsh
 
                 Catch ex As Exception
 
+                End Try
+                Try
+                    DynamicProperties(14).value = RasstoyanieObsh
+                Catch ex As Exception
                 End Try
                 Try
                     DataGridView1.Item(2, i).ToolTipText = "На трассе: " + DataGridView1.Item(2, i).Value
