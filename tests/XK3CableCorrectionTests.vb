@@ -47,6 +47,48 @@ Public Class XK3CableCorrectionTests
         End Try
     End Sub
 
+    ' Two lines by the third line's box, the second line's fibre box still checked while hidden: the
+    ' middle cable's distance is not written into the second line's fibre slot (property 32).
+    <Fact>
+    Public Sub HiddenFibreOfAnUncheckedLineIsNotApplied()
+        Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(Path.Combine(папка, "Файлы", "Шаблон_кабель.dwg"), True)
+        app.ActiveDocument = doc
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Dim picks As String = Path.Combine(Path.GetTempPath(), "telrevan_picks_" & Guid.NewGuid().ToString("N") & ".txt")
+        Try
+            Dim b = doc.ModelSpace.InsertBlock(New Double() {0, 0, 0}, "Кабельная линия", 1, 1, 1, 0)
+            b.Layer = "KL1"
+            b.GetDynamicBlockProperties()(3).Value = 40.0
+            b.GetDynamicBlockProperties()(8).Value = "1) 1 Линия"
+            k.Show()
+            k.progIDstr = "AutoCAD.Application"
+            k.TabControl1.SelectedIndex = 1
+            IO.File.WriteAllLines(picks, {"PICKFIRST " & CStr(b.Handle)})
+            Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", picks)
+            Dim limit = DateTime.Now.AddSeconds(10)
+            While k.TextBox10.Text <> "KL1" AndAlso DateTime.Now < limit
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+            k.CheckBox12.Checked = True
+            k.CheckBox9.Checked = True
+            k.TextBox18.Text = "300"
+            k.CheckBox12.Checked = False
+            k.CheckBox11.Checked = True
+            k.TextBox20.Text = "600"
+            Assert.True(k.Button8.Visible)
+            Dim before = CDbl(b.GetDynamicBlockProperties()(32).Value)
+            k.Button8.PerformClick()
+            Assert.Equal("3) 2 Линии", CStr(b.GetDynamicBlockProperties()(8).Value))
+            Assert.Equal(before, CDbl(b.GetDynamicBlockProperties()(32).Value), 6)
+        Finally
+            Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", Nothing)
+            IO.File.Delete(picks)
+            k.Dispose()
+        End Try
+    End Sub
+
     ' Each correction page's apply button stands in front of its "Отменить", which it overlaps, so
     ' the user can press it once it shows.
     <Fact>
