@@ -469,6 +469,7 @@ Partial Public Class Кабель_основная
                                 Object11 = Activdoc.ModelSpace.AddText(Str(num), coordinate2, 2)
 
                                 num = num + 1
+                                Object11.layer = Layer1.name
                             Catch ex As Exception
 
                             End Try
@@ -503,14 +504,14 @@ Partial Public Class Кабель_основная
         Catch
         End Try
 
+        Dim ObjNull, WordApp, ExcellBook As Object
+        Dim p As Integer = 0
         Try
             AcadApp.Update()
-            Dim ObjNull, WordApp, ExcellBook As Object
 
             ObjNull = New Object
             WordApp = New Object
             ExcellBook = New Object
-            Dim p As Integer = 0
             Try
                 ' The template is looked for in put1 first and then in the Файлы folder beside the
                 ' executable. A missing template ends the run before any table is filled.
@@ -518,7 +519,7 @@ Partial Public Class Кабель_основная
 
                     Try
                         ' An already running Word is reused. p = 1 records that Word was started
-                        ' here, so only then is it quit when the save is cancelled.
+                        ' here, so only then is it quit when the save is cancelled or the template fails.
                         WordApp = GetObject(, "Word.Application")
                     Catch xd As Exception
                         WordApp = CreateObject("Word.Application")
@@ -543,6 +544,7 @@ Partial Public Class Кабель_основная
                 End If
             Catch ex As Exception
                 MsgBox("Программа не может ОТКРЫТЬ WORD!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                If p = 1 Then WordApp.Quit()
                 GoTo Finish
             End Try
 
@@ -635,7 +637,13 @@ Partial Public Class Кабель_основная
             End If
 
         Catch ex As Exception
-
+            MsgBox("Ошибка формирования ведомости: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+            Try
+                ExcellBook.Close(False)
+                WordApp.Visible = True
+                If p = 1 Then WordApp.Quit()
+            Catch
+            End Try
         End Try
 
 ' Every early exit jumps here, so the toolbar items hidden during selection are always shown again
