@@ -500,7 +500,7 @@ Partial Public Class Кабель_основная
                                                         ' closer to each end than the segment is long. A
                                                         ' zero-length segment fails the length test and so
                                                         ' matches nothing.
-                                                        If Strings.Format(pldobav - 0.001, "0.000") <= Strings.Format(CDbl(objBlockprops(24).value), "0.000") And dlinaPER > storona_a And dlinaPER > storona_b Then
+                                                        If CDbl(Strings.Format(pldobav - 0.001, "0.000")) <= CDbl(Strings.Format(CDbl(objBlockprops(24).value), "0.000")) And dlinaPER > storona_a And dlinaPER > storona_b Then
                                                             If runi = 0 Then
                                                                 KABYR = mass(i, 5)
                                                             Else
