@@ -541,10 +541,10 @@ Partial Class Кабель_редактор
                                                 ' and it is nearer to each end than the ends are to
                                                 ' each other. That second test keeps the point
                                                 ' within the segment's span. The two sides of the
-                                                ' first test are compared as formatted text. With
+                                                ' first test are rounded to 3 decimals and compared as numbers. With
                                                 ' the example above and a value of 0.5, the point is
                                                 ' accepted.
-                                                If Format(dd5 - 0.001, "0.000") <= Format(CDbl(msiv3(1)), "0.000") And dd1 > dd2 And dd1 > dd3 Then
+                                                If CDbl(Format(dd5 - 0.001, "0.000")) <= CDbl(Format(CDbl(msiv3(1)), "0.000")) And dd1 > dd2 And dd1 > dd3 Then
 
                                                     ToolStripProgressBar1.PerformStep()
                                                     DataGridView1.Rows.Add()
