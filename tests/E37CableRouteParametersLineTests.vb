@@ -72,4 +72,50 @@ Public Class E37CableRouteParametersLineTests
             k.Dispose()
         End Try
     End Sub
+
+    ' Between couplings with the start box left empty: the range starts at the line's start even
+    ' where a coupling not yet numbered (its number text empty) stands before the end coupling.
+    <Fact>
+    Public Sub EmptyStartBoxKeepsTheRangeOpenPastAnUnnumberedCoupling()
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Try
+            Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+            Dim doc As Object = app.Documents.Open(Path.Combine(Папка, "Файлы", "Шаблон_кабель.dwg"), True)
+            app.ActiveDocument = doc
+            k.Show()
+            k.progIDstr = "AutoCAD.Application"
+            k.ComboBox1.SelectedIndex = 0
+            k.TextBox1.Text = "КЛ-1"
+            WithPicks({"0,0", "100,0", "100,60", ""}, Sub() k.ToolStripButton4.PerformClick())
+            TELREVAN.My.MyProject.Forms.Кабель_меню.Close()
+            For Each m In {({"3", "", "200"}), ({"4", "М1", "300"})}
+                Dim mufta = doc.ModelSpace.InsertBlock(New Double() {CDbl(m(2)), CDbl(m(2)), 0}, "Муфта", 1, 1, 1, 0)
+                mufta.Layer = "КЛ-1"
+                mufta.GetDynamicBlockProperties()(3).Value = 0.0
+                mufta.GetAttributes()(0).TextString = m(0)
+                mufta.GetAttributes()(5).TextString = m(1)
+            Next
+            k.TabControl1.SelectedIndex = 2
+            k.ComboBox6.Items.Add("КЛ-1")
+            k.ComboBox6.SelectedIndex = 0
+            k.RadioButton3.Checked = True
+            k.TextBox49.Text = ""
+            k.TextBox50.Text = "1"
+            Dim messages As New List(Of String)
+            Using answer As New Timer With {.Interval = 200}
+                AddHandler answer.Tick, Sub()
+                                            For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                                                messages.Add(dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog))
+                                                dialog.DialogResult = DialogResult.Yes
+                                            Next
+                                        End Sub
+                answer.Start()
+                k.ToolStripMenuItem10.PerformClick()
+            End Using
+            Assert.Single(messages)
+            Assert.Contains("Общая (установ.) длина: " & Format(160.0, "0.0") & " м", k.RichTextBox2.Text)
+        Finally
+            k.Dispose()
+        End Try
+    End Sub
 End Class
