@@ -377,7 +377,7 @@ Partial Public Class Кабель_основная
                                     dbprops(8).value = "1) 1 Линия"
                                     If (ComboBox1.SelectedIndex = 1 Or ComboBox1.SelectedIndex = 2) And i = 1 Then
                                         If k2 = 0 Then
-                                            SOPR(dbprops, dbpropsPred, TextBox9.Text.Replace(".", ","), T2, oporaPred, TextBox1.Text)
+                                            SOPR(dbprops, dbpropsPred, Double.Parse(TextBox9.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture), T2, oporaPred, TextBox1.Text)
                                         End If
                                         k2 = 0
                                     End If
@@ -451,7 +451,7 @@ Partial Public Class Кабель_основная
 
                                     If (ComboBox1.SelectedIndex = 1 Or ComboBox1.SelectedIndex = 2) And i = 1 Then
                                         If k2 = 0 Then
-                                            SOPR(dbprops, dbpropsPred, TextBox9.Text.Replace(".", ","), T2, oporaPred, TextBox1.Text)
+                                            SOPR(dbprops, dbpropsPred, Double.Parse(TextBox9.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture), T2, oporaPred, TextBox1.Text)
                                         End If
                                         k2 = 0
                                     End If
@@ -693,7 +693,7 @@ Partial Public Class Кабель_основная
 
                                 If (ComboBox1.SelectedIndex = 1 Or ComboBox1.SelectedIndex = 2) And i = 1 Then
                                     If k2 = 0 Then
-                                        SOPR(dbprops, dbpropsPred, TextBox9.Text.Replace(".", ","), T2, oporaPred, TextBox1.Text)
+                                        SOPR(dbprops, dbpropsPred, Double.Parse(TextBox9.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture), T2, oporaPred, TextBox1.Text)
                                     End If
                                     k2 = 0
                                 End If
@@ -961,7 +961,7 @@ Partial Public Class Кабель_основная
 
                                 If (ComboBox1.SelectedIndex = 1 Or ComboBox1.SelectedIndex = 2) And i = 1 Then
                                     If k2 = 0 Then
-                                        SOPR(dbprops, dbpropsPred, TextBox9.Text.Replace(".", ","), T2, oporaPred, TextBox1.Text)
+                                        SOPR(dbprops, dbpropsPred, Double.Parse(TextBox9.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture), T2, oporaPred, TextBox1.Text)
                                     End If
                                     k2 = 0
                                 End If
