@@ -276,14 +276,12 @@ Partial Public Class Кабель_редактор
                                             skob_ = ""
                                         End If
 
-                                        ' The prefix before "#" must itself contain "^", for
-                                        ' example "P^Q" gives skob_ "P" and mesto_ "Q". Without
-                                        ' it, mesto2_(1) throws and the outer Catch ends this
-                                        ' block. The row stays in the grid with columns 23 and 15
-                                        ' unfilled.
+                                        ' The prefix before "#" is split on "^", for example
+                                        ' "P^Q" gives skob_ "P" and mesto_ "Q". Without "^",
+                                        ' mesto_ is left empty.
                                         mesto2_ = skob_.Split("^")
                                         skob_ = mesto2_(0)
-                                        mesto_ = mesto2_(1)
+                                        mesto_ = If(mesto2_.Length > 1, mesto2_(1), "")
 
                                         DataGridView2(18, DataGridView2.RowCount - 1).Value = text_
                                         DataGridView2(24, DataGridView2.RowCount - 1).Value = skob_
