@@ -205,7 +205,7 @@ Partial Class Кабель_редактор
                                 Dim lla = (From M As Match In Regex.Matches(lls, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value).ToArray()
                                 DataGridView1.Item(2, DataGridView1.RowCount - 1).Value = lli.Substring(0, lli.IndexOf(lla(0)))
                                 If DataGridView1.Item(2, DataGridView1.RowCount - 1).Value <> "" Then
-                                    DataGridView1.Item(3, DataGridView1.RowCount - 1).Value = lli.Replace(DataGridView1.Item(2, DataGridView1.RowCount - 1).Value, "")
+                                    DataGridView1.Item(3, DataGridView1.RowCount - 1).Value = lli.Substring(lli.IndexOf(lla(0)))
                                 Else
                                     DataGridView1.Item(3, DataGridView1.RowCount - 1).Value = lli
                                 End If
