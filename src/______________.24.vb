@@ -10,6 +10,7 @@ Partial Public Class Редактор_опоры
     ''' </summary>
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim VyhTolshina As Double
+        Dim oshibka As Boolean = False
         Try
             Dim vremprov As Integer = 0
             ' FunCADprov reports through vremprov; 1 stops the command before DOB is touched.
@@ -972,7 +973,14 @@ Partial Public Class Редактор_опоры
 
 
             Catch ex As Exception
-
+                ' A failed step shows the new pole and reports the error instead of success.
+                oshibka = True
+                Try
+                    BlockPAM2.Visible = True
+                    BlockPAM2.Update()
+                Catch
+                End Try
+                MsgBox("Ошибка при добавлении опоры: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
             End Try
 
             ' Selects the block created by this command.
@@ -1087,6 +1095,7 @@ Partial Public Class Редактор_опоры
             Try
                 ' Random.Next with equal bounds returns that bound, so the toast always gets 2000
                 ' and height 100.
+                If oshibka Then Exit Try
                 Dim obj5 As New ToastForm(rng.Next(2000, 2000), "Команда выполнена успешно!!!")
                 obj5.Height = rng.Next(100, 100)
                 obj5.Show()
