@@ -11,6 +11,7 @@ Partial Public Class Кабель_редактор
     Sub SOHRANENIEVSE(ByRef i As Integer, ByRef udal As Integer)
         Dim Block As Object
         Dim Attributes, DynamicProperties
+        Dim oshibka As Boolean = False
         Try
             Try
                 ' If the handle no longer resolves, HandleToObject throws. The row's handle cell
@@ -29,8 +30,8 @@ Partial Public Class Кабель_редактор
                 Attributes(0).TextString = DataGridView1.Rows(i).Cells(2).Value + DataGridView1.Rows(i).Cells(3).Value
                 ' Assigning a layer that does not exist throws. The handler creates it with the
                 ' color and lineweight of "Кабель_КЛ" and a Continuous linetype, then retries. If
-                ' "Кабель_КЛ" is absent, no layer is made, the retry fails silently, and the block
-                ' keeps its old layer.
+                ' "Кабель_КЛ" is absent, no layer is made, the retry fails, a message is shown, and the
+                ' block keeps its old layer.
                 Try
                     Block.Layer = DataGridView1.Rows(i).Cells(4).Value
                 Catch ex As Exception
@@ -47,7 +48,8 @@ Partial Public Class Кабель_редактор
                         Next
                         Block.Layer = DataGridView1.Rows(i).Cells(4).Value
                     Catch
-
+                        oshibka = True
+                        MsgBox("Не удалось назначить слой: " & DataGridView1.Rows(i).Cells(4).Value, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                     End Try
                 End Try
                 If DataGridView1.Rows(i).Cells(6).Value = "Кабельная линия" Then
@@ -62,7 +64,7 @@ Partial Public Class Кабель_редактор
                     ' Column 17 is a "^"-separated list. Field 0 is the layout name and the later
                     ' fields are its parameters. One-line layouts read up to field 7, the others
                     ' up to field 8. If a list is too short, an index error ends this Try after
-                    ' property 8 and any earlier properties are already set.
+                    ' property 8 and any earlier properties are already set, and a message tells it.
                     Dim Vsegop() = (DataGridView1.Rows(i).Cells(17).Value.ToString).Split("^")
 
 
@@ -121,7 +123,8 @@ Partial Public Class Кабель_редактор
                         End If
                     End If
                 Catch ex As Exception
-
+                    oshibka = True
+                    MsgBox("Не все параметры элемента трассы записаны: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 End Try
 
                 Attributes(1).TextString = DataGridView1.Rows(i).Cells(9).Value
@@ -153,7 +156,7 @@ Partial Public Class Кабель_редактор
                         Attributes(16).TextString = Mufta(10)
                         Attributes(17).TextString = Mufta(11)
                     Catch ex As Exception
-
+                        oshibka = True
                     End Try
                     Try
 
@@ -171,7 +174,7 @@ Partial Public Class Кабель_редактор
                         End If
 
                     Catch ex As Exception
-
+                        oshibka = True
                     End Try
                 End If
                 Try
@@ -192,6 +195,7 @@ Partial Public Class Кабель_редактор
                 Try
                     ' Tooltips record what was written to the drawing, so later edits can be
                     ' compared with "На трассе" values.
+                    If Not oshibka Then
                     DataGridView1.Item(2, i).ToolTipText = "На трассе: " + DataGridView1.Item(2, i).Value
                     DataGridView1.Item(3, i).ToolTipText = "На трассе: " + DataGridView1.Item(3, i).Value
                     DataGridView1.Item(4, i).ToolTipText = "На трассе: " + DataGridView1.Item(4, i).Value
@@ -212,6 +216,7 @@ Partial Public Class Кабель_редактор
                     End If
 
                     DataGridView1.Item(23, i).ToolTipText = "На трассе: " + DataGridView1.Item(23, i).Value
+                    End If
                 Catch ex As Exception
 
                 End Try
@@ -244,7 +249,8 @@ Partial Public Class Кабель_редактор
                         Next
                         Block.Layer = DataGridView1.Rows(i).Cells(4).Value
                     Catch
-
+                        oshibka = True
+                        MsgBox("Не удалось назначить слой: " & DataGridView1.Rows(i).Cells(4).Value, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                     End Try
                 End Try
                 Attributes(7).TextString = DataGridView1.Rows(i).Cells(24).Value + "#" + DataGridView1.Rows(i).Cells(18).Value
@@ -282,7 +288,8 @@ Partial Public Class Кабель_редактор
 
                     End Try
                 Catch ex As Exception
-
+                    oshibka = True
+                    MsgBox("Не все параметры элемента трассы записаны: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 End Try
                 Attributes(1).TextString = DataGridView1.Rows(i).Cells(9).Value
                 Attributes(3).TextString = DataGridView1.Rows(i).Cells(10).Value
@@ -418,6 +425,7 @@ Partial Public Class Кабель_редактор
                 Catch ex As Exception
                 End Try
                 Try
+                    If Not oshibka Then
                     DataGridView1.Item(2, i).ToolTipText = "На трассе: " + DataGridView1.Item(2, i).Value
                     DataGridView1.Item(3, i).ToolTipText = "На трассе: " + DataGridView1.Item(3, i).Value
                     DataGridView1.Item(4, i).ToolTipText = "На трассе: " + DataGridView1.Item(4, i).Value
@@ -430,6 +438,7 @@ Partial Public Class Кабель_редактор
                     DataGridView1.Item(17, i).ToolTipText = "На трассе: " + DataGridView1.Item(17, i).Value
                     DataGridView1.Item(18, i).ToolTipText = "На трассе: " + DataGridView1.Item(18, i).Value
                     DataGridView1.Item(24, i).ToolTipText = "На трассе: " + DataGridView1.Item(24, i).Value
+                    End If
                 Catch ex As Exception
 
                 End Try
@@ -459,7 +468,8 @@ Partial Public Class Кабель_редактор
                         Next
                         Block.Layer = DataGridView1.Rows(i).Cells(4).Value
                     Catch
-
+                        oshibka = True
+                        MsgBox("Не удалось назначить слой: " & DataGridView1.Rows(i).Cells(4).Value, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                     End Try
                 End Try
                 Attributes(6).TextString = DataGridView1.Rows(i).Cells(24).Value + "#" + DataGridView1.Rows(i).Cells(18).Value
@@ -508,7 +518,8 @@ Partial Public Class Кабель_редактор
 
 
                 Catch ex As Exception
-
+                    oshibka = True
+                    MsgBox("Не все параметры элемента трассы записаны: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 End Try
                 ' Property 13 of a pipe block is held at 0 while widths 27 and 33 are recomputed,
                 ' then restored. Errors in the width step are caught inside, so the restore is
@@ -586,6 +597,7 @@ Partial Public Class Кабель_редактор
                 End Try
                 ' Pipe rows get tooltips only for the columns this branch writes.
                 Try
+                    If Not oshibka Then
 
 
                     DataGridView1.Item(4, i).ToolTipText = "На трассе: " + DataGridView1.Item(4, i).Value
@@ -596,6 +608,7 @@ Partial Public Class Кабель_редактор
                     DataGridView1.Item(17, i).ToolTipText = "На трассе: " + DataGridView1.Item(17, i).Value
                     DataGridView1.Item(18, i).ToolTipText = "На трассе: " + DataGridView1.Item(18, i).Value
                     DataGridView1.Item(24, i).ToolTipText = "На трассе: " + DataGridView1.Item(24, i).Value
+                    End If
                 Catch ex As Exception
 
                 End Try
