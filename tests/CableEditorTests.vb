@@ -226,4 +226,26 @@ Public Class CableEditorTests
         Assert.True(t.Join(10000))
         Assert.True(w.IsDisposed)
     End Sub
+
+    ' A line whose name repeats its letters after the number keeps them in column 3 when the
+    ' route is loaded and when the row is refreshed, so saving the row writes the same name back.
+    <Fact>
+    Public Sub NameWithRepeatedLettersSurvivesRefreshAndSave()
+        Dim doc As Object = Чертеж(Линия("2A0", "КЛ1-КЛ2", 0, "1) 1 Линия"))
+        Форма("Кабель_основная").progIDstr = "AutoCAD.Application"
+        Dim editor As TELREVAN.Кабель_редактор = Форма("Кабель_редактор")
+        editor.Show()
+        Ответить(2)
+        editor.ToolStripButton1.PerformClick()
+        Dim g As DataGridView = editor.DataGridView1
+        Assert.Equal({"КЛ", "1-КЛ2"}, {g(2, 0).Value, g(3, 0).Value})
+        Ответить(1)
+        Щелчок(g, 21, 0)
+        Assert.Equal({"КЛ", "1-КЛ2"}, {g(2, 0).Value, g(3, 0).Value})
+        Ответить(1)
+        Щелчок(g, 20, 0)
+        Assert.Equal("КЛ1-КЛ2", CStr(doc.HandleToObject("2A0").GetAttributes()(0).TextString))
+        editor.Close()
+        doc.Close(False)
+    End Sub
 End Class
