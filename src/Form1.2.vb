@@ -173,10 +173,12 @@ Partial Public Class Form1
         ' Если было событие "WM_WINDOWPOSCHANGING"
         If m.Msg = ALink_INTEGER And Первоначальная.OKNO = 1 Then
 
-            ' Получите область экрана в которой можно переместить окно 
-            Dim screen = SystemInformation.WorkingArea
             ' Get current moving rectangle of form
             Dim wndpos = DirectCast(Marshal.PtrToStructure(m.LParam + IntPtr.Size * 2, GetType(System.Drawing.Rectangle)), System.Drawing.Rectangle)
+            ' Получите область экрана в которой можно переместить окно 
+            Dim screen = Windows.Forms.Screen.FromRectangle(wndpos).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Windows.Forms.Screen.FromRectangle(wndpos).Bounds.IntersectsWith(wndpos) Then
             ' Set the left coord
             If Not (wndpos.X > screen.Left + DISTANCE) Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, screen.Left)
             ' Set the right coord
@@ -185,6 +187,7 @@ Partial Public Class Form1
             If Not (wndpos.Y > screen.Top + DISTANCE) Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, screen.Top)
             ' Set the bottom coord
             If Not (wndpos.Y + wndpos.Height < screen.Bottom - DISTANCE) Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, screen.Bottom - wndpos.Height)
+            End If
         End If
         ' Called after the edits so Windows receives the adjusted position; every other message
         ' passes through unchanged.
