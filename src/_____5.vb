@@ -40,12 +40,14 @@ Public Class Электрика_нагрузка
         ' LParam points to a WINDOWPOS structure. Skipping its two pointer-sized handles reaches
         ' x, y, cx and cy, which are read here as X, Y, Width and Height.
         If m.Msg = &H46 And Первоначальная.OKNO = 1 Then
-            Dim sa As Rectangle = SystemInformation.WorkingArea
             Dim bounds As Rectangle = DirectCast(Marshal.PtrToStructure(m.LParam +
                                                                         (IntPtr.Size * 2), GetType(Rectangle)),
                                                                         Rectangle)
 
 
+            Dim sa As Rectangle = Screen.FromRectangle(bounds).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(bounds).Bounds.IntersectsWith(bounds) Then
             ' Writing at offset IntPtr.Size*2 changes the proposed x before the move happens. A
             ' form dropped within DISTANCE pixels of the left edge of the working area snaps onto
             ' it. The offset is 16 in a 64-bit process and 8 in a 32-bit one.
@@ -63,6 +65,7 @@ Public Class Электрика_нагрузка
                 Marshal.WriteInt32(m.LParam,
                                    IntPtr.Size * 2 + 4,
                                    sa.Bottom - bounds.Height)
+            End If
         End If
 
         ' The base call has to come after the writes so Windows uses the adjusted position.
