@@ -8,7 +8,6 @@ Partial Public Class ПРОЕКТ
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As Message)
         If m.Msg = &H46 And Первоначальная.OKNO = 1 Then
-            Dim screenArea As Rectangle = SystemInformation.WorkingArea
 
             ' LParam points to WINDOWPOS. Two pointer fields come first, so x, y, cx and cy start
             ' at IntPtr.Size * 2 and read in Rectangle's X, Y, Width, Height order.
@@ -17,6 +16,9 @@ Partial Public Class ПРОЕКТ
                     m.LParam + (IntPtr.Size * 2), GetType(Rectangle)),  _
                 Rectangle)
 
+            Dim screenArea As Rectangle = Screen.FromRectangle(winPos).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(winPos).Bounds.IntersectsWith(winPos) Then
             If winPos.X <= screenArea.Left + DISTANCE Then
                 ''m.LParam -- > WINDOWPOS -- > x
                 Runtime.InteropServices.Marshal.WriteInt32( _
@@ -44,6 +46,7 @@ Partial Public Class ПРОЕКТ
                 Runtime.InteropServices.Marshal.WriteInt32( _
                     m.LParam, IntPtr.Size * 2 + 4, _
                     screenArea.Bottom - winPos.Height)
+            End If
             End If
         End If
         MyBase.WndProc(m)
