@@ -7,10 +7,12 @@ Public Class Редактор10
         ' Only when Первоначальная.OKNO is 1; the new position is written into LParam before
         ' MyBase.WndProc so the window moves there.
         If m.Msg = 70 And Первоначальная.OKNO = 1 Then
-            Dim area As Rectangle = SystemInformation.WorkingArea
             ' Two pointer-sized fields come first, then x, y, width and height; x is at
             ' 2*IntPtr.Size and y 4 bytes later.
             Dim r As Rectangle = CType(Marshal.PtrToStructure((m.LParam + (2 * IntPtr.Size)), GetType(Rectangle)), Rectangle)
+            Dim area As Rectangle = Screen.FromRectangle(r).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(r).Bounds.IntersectsWith(r) Then
             ' Snap within DISTANCE pixels, e.g. area.Left 0 and X 8 gives X 0.
             If (r.X <= area.Left + DISTANCE) Then
                 Marshal.WriteInt32(m.LParam, 2 * IntPtr.Size, area.Left)
@@ -23,6 +25,7 @@ Public Class Редактор10
             End If
             If (r.Y + r.Height >= area.Bottom - DISTANCE) Then
                 Marshal.WriteInt32(m.LParam, (2 * IntPtr.Size) + 4, area.Bottom - r.Height)
+            End If
             End If
         End If
         MyBase.WndProc(m)
