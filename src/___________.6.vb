@@ -19,13 +19,15 @@ Public Class Кабель_меню
         ' &H46 is WM_WINDOWPOSCHANGING. Editing the WINDOWPOS at LParam before the base handler
         ' runs changes where the window lands. Snapping works only while Первоначальная.OKNO is 1.
         If (m.Msg = &H46) And (Первоначальная.OKNO = 1) Then
-            Dim r As Rectangle = System.Windows.Forms.SystemInformation.WorkingArea
 
             ' WINDOWPOS starts with two handles, so x, y, cx and cy begin at IntPtr.Size * 2. That
             ' is 16 bytes in a 64-bit process and 8 in a 32-bit one. Rectangle has the same four
             ' Int32 fields in the same order.
             Dim wp = DirectCast(Marshal.PtrToStructure(IntPtr.Add(m.LParam, IntPtr.Size * 2), GetType(Rectangle)), Rectangle)
 
+            Dim r As Rectangle = System.Windows.Forms.Screen.FromRectangle(wp).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If System.Windows.Forms.Screen.FromRectangle(wp).Bounds.IntersectsWith(wp) Then
             ' Only x or y is rewritten, and the size fields are left alone. Example: with the
             ' work-area left at 0 and window X = 7, 7 <= 10, so x becomes 0.
             If wp.X <= r.Left + DISTANCE Then
@@ -40,6 +42,7 @@ Public Class Кабель_меню
             End If
             If wp.Y + wp.Height >= r.Bottom - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, r.Bottom - wp.Height)
+            End If
             End If
         End If
         ' Must stay after the edits so that Windows applies the adjusted position.
