@@ -14,11 +14,13 @@ Public Class Электрика_Ко
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As Message)
         If m.Msg = 70 And Первоначальная.OKNO = 1 Then
-            Dim screenRect As Rectangle = SystemInformation.WorkingArea
             ' Reading x, y, cx and cy as a Rectangle gives X, Y, Width and Height in that order.
             Dim applicationBounds = Marshal.PtrToStructure(m.LParam + IntPtr.Size * 2, GetType(Rectangle))
             ' DEFAULTS TO EMPTY RECTANGLE IF VALUE IS NOTHING
             Dim windowPos As Rectangle = If(applicationBounds Is Nothing, New Rectangle(), DirectCast(applicationBounds, Rectangle))
+            Dim screenRect As Rectangle = Screen.FromRectangle(windowPos).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(windowPos).Bounds.IntersectsWith(windowPos) Then
             If windowPos.X <= screenRect.Left + DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, screenRect.Left)
             End If
@@ -36,6 +38,7 @@ Public Class Электрика_Ко
 
             If windowPos.Y + windowPos.Height >= screenRect.Bottom - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, screenRect.Bottom - windowPos.Height)
+            End If
             End If
         End If
 
