@@ -17,16 +17,19 @@ Public Class Оборудование
         ' Snapping only runs when Первоначальная.OKNO is 1. WM_WINDOWPOSCHANGING lets the new
         ' position be changed before the window moves.
         If m.Msg = WM_WINDOWPOSCHANGING And Первоначальная.OKNO = 1 Then
-            Dim scr As Rectangle = SystemInformation.WorkingArea
             ' LParam points to a WINDOWPOS. Skipping two handle-sized fields reaches x, y, cx, cy,
             ' which have the same layout as Rectangle.
             Dim rc As Rectangle = CType(Marshal.PtrToStructure(2 * IntPtr.Size + m.LParam, GetType(Rectangle)), Rectangle)
+            Dim scr As Rectangle = Screen.FromRectangle(rc).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(rc).Bounds.IntersectsWith(rc) Then
             ' A window within DISTANCE pixels of a working-area edge is pulled onto that edge.
             ' Offset +0 writes x and +4 writes y.
             If rc.X <= scr.Left + DISTANCE Then Marshal.WriteInt32(m.LParam, 2 * IntPtr.Size, scr.Left)
             If rc.X + rc.Width >= scr.Right - DISTANCE Then Marshal.WriteInt32(m.LParam, 2 * IntPtr.Size, scr.Right - rc.Width)
             If rc.Y <= scr.Top + DISTANCE Then Marshal.WriteInt32(m.LParam, 2 * IntPtr.Size + 4, scr.Top)
             If rc.Y + rc.Height >= scr.Bottom - DISTANCE Then Marshal.WriteInt32(m.LParam, 2 * IntPtr.Size + 4, scr.Bottom - rc.Height)
+            End If
         End If
         MyBase.WndProc(m)
     End Sub
