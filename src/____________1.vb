@@ -20,9 +20,11 @@ Public Class Оборудование1
         ' handle-sized fields, so they are read at offset IntPtr.Size * 2 into a Rectangle with
         ' the same field order. Snapping applies only while Первоначальная.OKNO is 1.
         If m.Msg = &H46 And Первоначальная.OKNO = 1 Then
-            Dim containerBounds As Rectangle = SystemInformation.WorkingArea
             Dim windowPositionInfo = CType(Marshal.PtrToStructure(IntPtr.Size * 2 + m.LParam, GetType(Rectangle)), Rectangle)
 
+            Dim containerBounds As Rectangle = Screen.FromRectangle(windowPositionInfo).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(windowPositionInfo).Bounds.IntersectsWith(windowPositionInfo) Then
             If Not windowPositionInfo.X <= containerBounds.Left + DISTANCE Then
             Else
                 ' Snaps to the left edge when the window comes within DISTANCE pixels of it. The x
@@ -45,6 +47,7 @@ Public Class Оборудование1
             If Not windowPositionInfo.Y + windowPositionInfo.Height >= containerBounds.Bottom - DISTANCE Then
             Else
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, containerBounds.Bottom - windowPositionInfo.Height)
+            End If
             End If
         End If
 
