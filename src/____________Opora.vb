@@ -15,8 +15,10 @@ Public Class Опора_нагрузка
         ' cy follow two handle-sized fields; that is why the offset is IntPtr.Size * 2. Snapping
         ' only runs while Первоначальная.OKNO is 1.
         If m.Msg = 70 And Первоначальная.OKNO = 1 Then
-            Dim r As Rectangle = SystemInformation.WorkingArea
             Dim rc As Rectangle = CType(System.Runtime.InteropServices.Marshal.PtrToStructure(IntPtr.Add(m.LParam, System.IntPtr.Size * 2), GetType(Rectangle)), Rectangle)
+            Dim r As Rectangle = Screen.FromRectangle(rc).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(rc).Bounds.IntersectsWith(rc) Then
             ' An edge within DISTANCE pixels of the working area, or past it, is pulled flush with
             ' it. Example: with the area's left at 0 and the form's X at 7, the test 7 > 10 fails,
             ' so X is written as 0.
@@ -38,6 +40,7 @@ Public Class Опора_нагрузка
             If rc.Y + rc.Height < r.Bottom - DISTANCE Then
             Else
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, r.Bottom - CInt(rc.Height))
+            End If
             End If
         End If
         MyBase.WndProc(m)
