@@ -6,11 +6,13 @@ Public Class Профиль_отметка
         ' Edge snapping only runs when Первоначальная.OKNO = 1. The message is always passed on to
         ' the base class.
         If m.Msg = &H46 And Первоначальная.OKNO = 1 Then
-            Dim DisplayRectangle As Rectangle = Windows.Forms.SystemInformation.WorkingArea
             ' WM_WINDOWPOSCHANGING (&H46) passes a WINDOWPOS structure. Its two handles take
             ' IntPtr.Size * 2 bytes, then come x, y, cx and cy as Int32, the same layout as
             ' Rectangle.
             Dim BoundsRectangle As Rectangle = CType(System.Runtime.InteropServices.Marshal.PtrToStructure(m.LParam + (IntPtr.Size * 2), GetType(Rectangle)), Rectangle)
+            Dim DisplayRectangle As Rectangle = Windows.Forms.Screen.FromRectangle(BoundsRectangle).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Windows.Forms.Screen.FromRectangle(BoundsRectangle).Bounds.IntersectsWith(BoundsRectangle) Then
             ' When the window is dragged within DISTANCE (10 px) of a working-area edge, the
             ' proposed x is overwritten. Offset + 4 is y. Only the position changes, never the
             ' size.
@@ -18,6 +20,7 @@ Public Class Профиль_отметка
             If BoundsRectangle.X + BoundsRectangle.Width >= DisplayRectangle.Right - DISTANCE Then System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, DisplayRectangle.Right - BoundsRectangle.Width)
             If BoundsRectangle.Y <= DisplayRectangle.Top + DISTANCE Then System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, DisplayRectangle.Top)
             If BoundsRectangle.Y + BoundsRectangle.Height >= DisplayRectangle.Bottom - DISTANCE Then System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, DisplayRectangle.Bottom - BoundsRectangle.Height)
+            End If
         End If
         MyBase.WndProc(m)
     End Sub
