@@ -15,11 +15,13 @@ Public Class Экспресс_проверка
         ' before the base call become the position Windows applies. Snapping runs only when
         ' Первоначальная.OKNO is 1.
         If m.Msg = &H46 And Первоначальная.OKNO = 1 Then            'Вариант работы на 2 мониторах
-            Dim R As Rectangle = SystemInformation.WorkingArea
             ' WINDOWPOS starts with two window handles, so x, y, cx and cy begin at offset
             ' IntPtr.Size * 2 and line up with Rectangle's X, Y, Width and Height. On 64-bit, x
             ' sits at byte 16 and y at byte 20.
             Dim Pair As Rectangle = DirectCast(Marshal.PtrToStructure(IntPtr.Add(m.LParam, IntPtr.Size * 2), GetType(Rectangle)), Rectangle)
+            Dim R As Rectangle = Screen.FromRectangle(Pair).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(Pair).Bounds.IntersectsWith(Pair) Then
             ' Within DISTANCE (10) pixels of an edge the window snaps to it. With the working area
             ' starting at 0, x = 7 becomes 0.
             If Pair.X <= R.Left + DISTANCE Then
@@ -37,6 +39,7 @@ Public Class Экспресс_проверка
             End If
             If Pair.Y + Pair.Height >= R.Bottom - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, R.Bottom - Pair.Height)
+            End If
             End If
         End If
         ' This must come after the writes so that Windows sees the changed WINDOWPOS.
