@@ -25,17 +25,20 @@ Public Class Освещение_разбить
         ' Edge snapping only runs while Первоначальная.OKNO is 1; every message is still passed on
         ' to the base handler.
         If m.Msg = WM_MOVING And Первоначальная.OKNO = 1 Then
-            Dim screen As Rectangle = SystemInformation.WorkingArea
             ' Message &H46 carries a WINDOWPOS pointer; after two handle-sized fields come x, y,
             ' cx, cy, which line up with Rectangle's X, Y, Width, Height. X is written at that
             ' offset and Y 4 bytes further on.
             Dim rect As Rectangle = CType(Marshal.PtrToStructure((IntPtr.Size * 2) + m.LParam, GetType(Rectangle)), Rectangle)
 
+            Dim screen As Rectangle = Windows.Forms.Screen.FromRectangle(rect).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Windows.Forms.Screen.FromRectangle(rect).Bounds.IntersectsWith(rect) Then
             If rect.X <= screen.Left + DISTANCE Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, screen.Left)
             If rect.X + rect.Width >= screen.Right - DISTANCE Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, screen.Right - rect.Width)
 
             If rect.Y <= screen.Top + DISTANCE Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, screen.Top)
             If rect.Y + rect.Height >= screen.Bottom - DISTANCE Then Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, screen.Bottom - rect.Height)
+            End If
         End If
 
         MyBase.WndProc(m)
