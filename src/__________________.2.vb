@@ -37,12 +37,14 @@ Public Class Электрика_добавить
         ' Edge snapping only runs when Первоначальная.OKNO is 1; otherwise the message passes
         ' through unchanged.
         If (m.Msg = 70) And (Первоначальная.OKNO = 1) Then
-            Dim scnArea As Rectangle = SystemInformation.WorkingArea
 
             ' x, y, cx, cy have the same field order as Rectangle's X, Y, Width, Height, so the
             ' four ints read straight into one.
             Dim oldRect As Rectangle = Marshal.PtrToStructure(IntPtr.Add(m.LParam, IntPtr.Size * 2), GetType(Rectangle))
 
+            Dim scnArea As Rectangle = Screen.FromRectangle(oldRect).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(oldRect).Bounds.IntersectsWith(oldRect) Then
             ' change the x left boundary and x right boundary
             If oldRect.X <= scnArea.Left + DISTANCE Then
                 ' Within DISTANCE (10 px) of the working-area left edge, the window is pulled
@@ -61,6 +63,7 @@ Public Class Электрика_добавить
             End If
             If (oldRect.Y + oldRect.Height) >= scnArea.Bottom - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, (IntPtr.Size * 2) + 4, scnArea.Bottom - oldRect.Height)
+            End If
             End If
         End If
         ' The base call must come after the writes so Windows sees the edited position.
