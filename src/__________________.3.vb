@@ -19,7 +19,6 @@ Public Class Электрика_нагрузки
         ' http://msdn.microsoft.com/en-us/library/windows/desktop/ms632634(v=vs.85).aspx
         If m.Msg = WM_WINDOWPOSCHANGING And Первоначальная.OKNO = 1 Then
 
-            Dim WorkingArea = SystemInformation.WorkingArea
             ' lParam points to a WINDOWPOS structure: two window handles, then x, y, cx and cy as
             ' 32-bit ints. Skipping IntPtr.Size * 2 bytes lands on x, so a Rectangle read there
             ' yields X, Y, Width and Height in that order. The offset is 16 in a 64-bit process
@@ -29,6 +28,9 @@ Public Class Электрика_нагрузки
                                     Rectangle
                                 )
 
+            Dim WorkingArea = Screen.FromRectangle(pos).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(pos).Bounds.IntersectsWith(pos) Then
             ' Writing into the structure changes where Windows puts the window. The form snaps to
             ' the left edge once it comes within DISTANCE pixels of it. Example: with Left = 0, a
             ' requested x of 8 becomes 0.
@@ -62,6 +64,7 @@ Public Class Электрика_нагрузки
                     New IntPtr(m.LParam.ToInt64() + CLng(IntPtr.Size * 2 + 4)),
                     WorkingArea.Bottom - pos.Height
                 )
+            End If
         End If
 
         MyBase.WndProc(m)
