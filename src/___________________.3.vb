@@ -13,8 +13,10 @@ Partial Public Class Корректировка_новая
         ' there change the position the window is about to take. Snapping applies only while
         ' Первоначальная.OKNO is 1.
         If m.Msg = &H46& And Первоначальная.OKNO = 1 Then
-            Dim r As Rectangle = System.Windows.Forms.SystemInformation.WorkingArea
             Dim s As System.Drawing.Rectangle = DirectCast(System.Runtime.InteropServices.Marshal.PtrToStructure(System.IntPtr.Add(m.LParam, System.IntPtr.Size * 2), GetType(System.Drawing.Rectangle)), System.Drawing.Rectangle)
+            Dim r As Rectangle = System.Windows.Forms.Screen.FromRectangle(s).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If System.Windows.Forms.Screen.FromRectangle(s).Bounds.IntersectsWith(s) Then
             If s.X <= r.Left + DISTANCE Then
                 System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, System.IntPtr.Size * 2, r.Left)
             End If
@@ -28,6 +30,7 @@ Partial Public Class Корректировка_новая
             End If
             If s.Y + s.Height >= r.Bottom - DISTANCE Then
                 System.Runtime.InteropServices.Marshal.WriteInt32(m.LParam, System.IntPtr.Size * 2 + 4, r.Bottom - s.Height)
+            End If
             End If
         End If
         ' Must run after the edits, since the base handler acts on the changed WINDOWPOS.
