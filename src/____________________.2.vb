@@ -18,10 +18,12 @@ Public Class Спецификация_абонент
         'Ограничивает перемещение формы рамками рабочей области экрана с учетом DISTANCE
         If m.Msg = &H46 And Первоначальная.OKNO = 1 Then
             ' 0x0046 - событие перемещения окна 
-            Dim area As Rectangle = SystemInformation.WorkingArea
             ' LParam points to a WINDOWPOS. Skipping its two window handles (IntPtr.Size * 2)
             ' reaches x, y, cx and cy, which read as the Rectangle's X, Y, Width and Height.
             Dim rectangle As Rectangle = DirectCast(Marshal.PtrToStructure(m.LParam + IntPtr.Size * 2, GetType(Rectangle)), Rectangle)
+            Dim area As Rectangle = Screen.FromRectangle(rectangle).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(rectangle).Bounds.IntersectsWith(rectangle) Then
             If rectangle.X <= area.Left + DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, area.Left) ' Автозагиб на границах в расстоянии DISTANCE
             End If
@@ -34,6 +36,7 @@ Public Class Спецификация_абонент
             End If
             If rectangle.Y + rectangle.Height >= area.Bottom - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, area.Bottom - rectangle.Height)
+            End If
             End If
         End If
         MyBase.WndProc(m)
