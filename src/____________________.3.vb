@@ -8,12 +8,14 @@ Public Class Электрика_напряжение
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         ' интересует сообщение WM_WINDOWPOSCHANGING
         If (m.Msg = &H46 And Первоначальная.OKNO = 1) Then
-            Dim area = SystemInformation.WorkingArea
             ' WINDOWPOS starts with two window handles, so x and y begin at offset IntPtr.Size*2
             ' (16 on 64-bit); x, y, cx, cy line up with Rectangle's X, Y, Width, Height.
             Dim obj = Marshal.PtrToStructure(IntPtr.Add(m.LParam, IntPtr.Size * 2), GetType(Rectangle))
             Dim rect As Rectangle = If(obj Is Nothing, New Rectangle, CType(obj, Rectangle))
 
+            Dim area = Screen.FromRectangle(rect).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(rect).Bounds.IntersectsWith(rect) Then
             ' если около левого края, то приклеиваем
             If rect.X > area.Left + DISTANCE = False Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, area.Left)
@@ -35,6 +37,7 @@ Public Class Электрика_напряжение
             If rect.Y + rect.Height < area.Bottom - DISTANCE = False Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4,
                              area.Bottom - rect.Height)
+            End If
             End If
         End If
         ' Must still run so the edited position in lParam takes effect.
