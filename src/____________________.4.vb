@@ -30,8 +30,6 @@ Public Class Электрика_Результаты
         ' The position is only corrected while Первоначальная.OKNO is 1; otherwise the message
         ' passes through unchanged.
         If (m.Msg = &H46 And Первоначальная.OKNO = 1) Then
-            Dim workingArea As System.Drawing.Rectangle = _
-                SystemInformation.WorkingArea
             ' Msg &H46 is WM_WINDOWPOSCHANGING. LParam points to a WINDOWPOS whose x, y, cx and cy
             ' follow two window handles, so a Rectangle read at offset 2*IntPtr.Size gets exactly
             ' those four ints.
@@ -39,6 +37,9 @@ Public Class Электрика_Результаты
                 CType(Marshal.PtrToStructure(m.LParam + IntPtr.Size * 2, _
                                         GetType(Rectangle)), System.Drawing.Rectangle)
 
+            Dim workingArea As System.Drawing.Rectangle = Screen.FromRectangle(tooltipBounds).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(tooltipBounds).Bounds.IntersectsWith(tooltipBounds) Then
             ' поправляем координаты по X
             If tooltipBounds.X <= workingArea.Left + DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2, workingArea.Left)
@@ -55,6 +56,7 @@ Public Class Электрика_Результаты
             End If
             If tooltipBounds.Y + tooltipBounds.Height >= workingArea.Bottom - DISTANCE Then
                 Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, workingArea.Bottom - tooltipBounds.Height)
+            End If
             End If
         End If
 
