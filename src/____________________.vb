@@ -17,7 +17,6 @@ Public Class Редактор_Список_опор
         Const TopMostMsg As Integer = &H46
         Dim workingRectangle As System.Drawing.Rectangle
         If m.Msg = TopMostMsg And Первоначальная.OKNO = 1 Then
-            workingRectangle = SystemInformation.WorkingArea
             ' LParam points to a WINDOWPOS: two pointer-sized handles, then x, y, cx, cy as Int32.
             ' Reading a Rectangle at offset 2*IntPtr.Size maps those four ints onto X, Y, Width
             ' and Height. x is written back at that offset and y 4 bytes after it.
@@ -25,6 +24,9 @@ Public Class Редактор_Список_опор
                         IntPtr.Add(m.LParam, IntPtr.Size * 2),
                           GetType(Drawing.Rectangle)),
                               Drawing.Rectangle)
+            workingRectangle = Screen.FromRectangle(rc).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(rc).Bounds.IntersectsWith(rc) Then
             If rc.X <= workingRectangle.Left + DISTANCE Then _
       Marshal.WriteInt32(m.LParam, IntPtr.Size * 2,
                          workingRectangle.Left)
@@ -41,6 +43,7 @@ Public Class Редактор_Список_опор
       workingRectangle.Bottom - DISTANCE Then _
       Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4,
                          workingRectangle.Bottom - rc.Height)
+            End If
         End If
         MyBase.WndProc(m)
     End Sub
