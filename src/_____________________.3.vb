@@ -16,13 +16,15 @@ Partial Public Class Исполнительная_список
         ' Snapping runs only for message 70 and only while Первоначальная.OKNO is 1; all other
         ' messages pass straight through.
         If (m.Msg = 70 And Первоначальная.OKNO = 1) Then
-            Dim screen As Rectangle = SystemInformation.WorkingArea
             'Запрешаем перемещение вниз за пределы разрешения по высоте
             'Запрешаем перемещение вверх за пределы разрешения по высоте
             'Запрешаем перемещение к лево за пределы разрешения по шерине
             'Запрешаем перемещение к правой за пределы разрешения по шерине
             Dim s As Rectangle = CType(Marshal.PtrToStructure(IntPtr.Add(m.LParam, IntPtr.Size * 2), GetType(Rectangle)), Rectangle)
 
+            Dim screen As Rectangle = Windows.Forms.Screen.FromRectangle(s).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Windows.Forms.Screen.FromRectangle(s).Bounds.IntersectsWith(s) Then
             ' A window within DISTANCE pixels of an edge snaps to it; for example, X=8 with Left=0
             ' becomes 0.
             If (s.X <= screen.Left + DISTANCE) Then
@@ -44,6 +46,7 @@ Partial Public Class Исполнительная_список
             If (s.Y + s.Height >= screen.Bottom - DISTANCE) Then
                 'bottom
                 Marshal.WriteInt32(m.LParam, (IntPtr.Size * 2) + 4, screen.Bottom - s.Height)
+            End If
             End If
         End If
         ' Called after the edits so the rest of the handling sees the adjusted position.
