@@ -19,11 +19,13 @@ Public Class Корректировка_новая_Выбор
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As Message)
         If m.Msg = 70 And Первоначальная.OKNO = 1 Then  'Нужно проверять! Иначе будет плохо :)
-            Dim workingArea As Rectangle = SystemInformation.WorkingArea
 
             Dim windowPosition As Rectangle =
                 DirectCast(Runtime.InteropServices.Marshal.PtrToStructure(m.LParam + IntPtr.Size * 2, GetType(Rectangle)), Rectangle)
 
+            Dim workingArea As Rectangle = Screen.FromRectangle(windowPosition).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(windowPosition).Bounds.IntersectsWith(windowPosition) Then
             ' Any x at or left of Left+10 becomes Left. With Left 0, a window at x 7 or at x -50
             ' is placed at 0.
             If windowPosition.X <= workingArea.Left + DISTANCE Then _
@@ -41,6 +43,7 @@ Public Class Корректировка_новая_Выбор
             ' Its bottom at 1035 is within 10, so y becomes 1040-300 = 740.
             If windowPosition.Top + windowPosition.Height >= workingArea.Bottom - DISTANCE Then _
                 Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, workingArea.Bottom - windowPosition.Height)
+            End If
         End If
         ' Every message is forwarded, adjusted or not.
         MyBase.WndProc(m)
