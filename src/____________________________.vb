@@ -28,12 +28,14 @@ Partial Public Class Редактор_опоры_дополнительно
         If m.Msg = &H46 And Первоначальная.OKNO = 1 Then
 
             Dim ClassSreen As New System.Drawing.Rectangle
-            ClassSreen = SystemInformation.WorkingArea
 
             ' LParam points to a WINDOWPOS. After its two handle fields come x, y, cx and cy,
             ' which are read here as X, Y, Width and Height.
             Dim wp As System.Drawing.Rectangle = Runtime.InteropServices.Marshal.PtrToStructure(m.LParam + IntPtr.Size * 2, GetType(System.Drawing.Rectangle))
 
+            ClassSreen = Screen.FromRectangle(wp).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(wp).Bounds.IntersectsWith(wp) Then
             ' Every test reads wp, never an earlier write. So if the window is wider than the
             ' area, the right-edge write wins.
             If wp.X > ClassSreen.Left + DISTANCE Then
@@ -59,6 +61,7 @@ Partial Public Class Редактор_опоры_дополнительно
                 Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, ClassSreen.Bottom - wp.Height)
             End If
 
+            End If
         End If
 
         ' Called after the writes, so the clamped position is the one applied.
