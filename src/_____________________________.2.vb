@@ -14,12 +14,14 @@ Partial Public Class Корректировка_новая_геометрия
     Protected Overrides Sub WndProc(ByRef m As Message)
         If m.Msg = &H46 And Первоначальная.OKNO = 1 Then
             'Необходимая коррекция положения по размеру экрана
-            Dim currentScreen = SystemInformation.WorkingArea
             ' The first two pointer-sized fields of WINDOWPOS are window handles, so x, y, cx and
             ' cy start at IntPtr.Size * 2 and read as a Rectangle.
             Dim lParam As Object = Runtime.InteropServices.Marshal.PtrToStructure(IntPtr.Add(m.LParam, IntPtr.Size * 2), GetType(Rectangle))
             Dim rect As Rectangle = CType(lParam, Rectangle)
 
+            Dim currentScreen = Screen.FromRectangle(rect).WorkingArea
+            ' A position on no screen at all, such as the one proposed on minimize, is left as is.
+            If Screen.FromRectangle(rect).Bounds.IntersectsWith(rect) Then
             ' All four checks test the position read once above, not the values just written. For
             ' example, with a working-area left of 0, x = 8 snaps to 0.
             If rect.X <= currentScreen.Left + DISTANCE Then
@@ -39,6 +41,7 @@ Partial Public Class Корректировка_новая_геометрия
             ' As with the left and right checks, the bottom wins over the top when both hold.
             If rect.Y + rect.Height >= currentScreen.Bottom - DISTANCE Then
                 Runtime.InteropServices.Marshal.WriteInt32(m.LParam, IntPtr.Size * 2 + 4, currentScreen.Bottom - rect.Height)
+            End If
             End If
         End If
         MyBase.WndProc(m)
