@@ -493,7 +493,7 @@ Partial Public Class Кабель_основная
                                                         ' sides are 10, 6.708 and 5, s is 10.854, the area
                                                         ' is 15, and the height is 3.
                                                         polper = (dlinaPER + storona_a + storona_b) / 2
-                                                        pldobav = 2 * Sqrt(polper * (polper - dlinaPER) * (polper - storona_a) * (polper - storona_b)) / dlinaPER
+                                                        pldobav = 2 * Sqrt(Max(0, polper * (polper - dlinaPER) * (polper - storona_a) * (polper - storona_b))) / dlinaPER
 
                                                         ' A pipe matches when its distance from the line,
                                                         ' less 0.001, is within property 24 and it lies
