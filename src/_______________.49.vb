@@ -535,7 +535,7 @@ Partial Class Кабель_редактор
                                                 ' zero-length segment makes dd1 zero, but the dd1 >
                                                 ' dd2 test below then fails, so such a segment takes
                                                 ' no points.
-                                                Dim dd5 As Double = 2 * (Math.Sqrt(dd4 * (dd4 - dd1) * (dd4 - dd2) * (dd4 - dd3))) / dd1
+                                                Dim dd5 As Double = 2 * (Math.Sqrt(Math.Max(0, dd4 * (dd4 - dd1) * (dd4 - dd2) * (dd4 - dd3)))) / dd1
                                                 ' The point is accepted when its distance, less
                                                 ' 0.001, is within the value after "^" in column 17,
                                                 ' and it is nearer to each end than the ends are to
