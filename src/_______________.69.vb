@@ -833,7 +833,7 @@ Partial Public Class Кабель_редактор
                                             ' (0,0) to (10,0) and a point at (4,3) give DP2 = 5,
                                             ' DP1 ≈ 6.708 and s ≈ 10.854. The area is 15, so the
                                             ' distance is 2·15/10 = 3.
-                                            Dim DG3 As Double = (2 * Math.Sqrt(DG2 * (DG2 - DG1) * (DG2 - DP1) * (DG2 - DP2))) / DG1 'Расстояние от точки до прямой
+                                            Dim DG3 As Double = (2 * Math.Sqrt(Math.Max(0, DG2 * (DG2 - DG1) * (DG2 - DP1) * (DG2 - DP2)))) / DG1 'Расстояние от точки до прямой
                                             ' The block is accepted when its distance, less 0.001
                                             ' and rounded to 3 places, is at most the offset
                                             ' stored in field 1 of column 17. It must also be
