@@ -211,6 +211,8 @@ Partial Public Class Кабель_редактор
                     End If
                 Next
             Catch EXCC2 As System.Exception
+                MsgBox("Ошибка при сохранении в ФАЙЛ!!!" & Chr(13) & EXCC2.Message, (MsgBoxStyle.SystemModal + MsgBoxStyle.Critical), "Ошибка")
+                GoTo m99
             End Try
             '###############################################################################################
             Try
@@ -437,6 +439,8 @@ m99:
                     End If
                 Next
             Catch EXCC2 As System.Exception
+                MsgBox("Ошибка при сохранении в ФАЙЛ!!!" & Chr(13) & EXCC2.Message, (MsgBoxStyle.SystemModal + MsgBoxStyle.Critical), "Ошибка")
+                GoTo m99
             End Try
             '###############################################################################################
             'cчетчик закончился, ставим progressbar на финал = максимум
