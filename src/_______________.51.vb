@@ -15,6 +15,7 @@ Partial Public Class Кабель_редактор
     Private Sub ToolStripButton13_Click(sender As Object, e As EventArgs) Handles ToolStripButton13.Click
         Dim temp As Integer = 0
         Dim temp3 As Integer = 0
+        Dim refreshStopped As Boolean = False
         ' koff stays 1 for the whole refresh. Every exit path, including the early aborts, reaches
         ' Finish, which resets it to 0.
         koff = 1
@@ -149,7 +150,8 @@ Partial Public Class Кабель_редактор
 
                         End Try
 
-                        GoTo Finish
+                        refreshStopped = True
+                        GoTo Cleanup
                         '-----------
                     End If
                 Catch ex As Exception
@@ -166,7 +168,8 @@ Partial Public Class Кабель_редактор
                             ' become busy while the loop is running.
                             If AcadApp.GetAcadState.IsQuiescent = False Then
                                 MsgBox("AutoCAD занят!!!", 16 + vbSystemModal, "Ошибка")
-                                GoTo Finish
+                                refreshStopped = True
+                                GoTo Cleanup
                                 '------------------------------
                             End If
                         Catch ex As Exception
@@ -189,6 +192,7 @@ Partial Public Class Кабель_редактор
 
         End Try
 
+Cleanup:
         ' Rows are removed only after the refresh pass, so the row indices that OBNOVLENIEVSE
         ' received stay valid for the whole pass. A black first cell marks a row whose drawing
         ' items were removed.
@@ -205,6 +209,8 @@ Partial Public Class Кабель_редактор
         Catch ex As Exception
 
         End Try
+
+        If refreshStopped Then GoTo Finish
 
         Try
             If temp3 = 0 Then
