@@ -28,14 +28,14 @@ Partial Public Class Кабель_редактор
                             ' Only the first run of digits is used. Matching is by string
                             ' equality, so "05" does not match "5". When several rows match, the
                             ' last one wins. A non-empty cell with no digits leaves matches_attw
-                            ' empty, and indexing it throws into the outer Catch.
+                            ' empty and is skipped.
                             Dim matches = From M As Match In Regex.Matches(dds, "[0-9]+(\[0-9]+)?") 'курим БОГА регулярных выражений
                             Dim matches2 = matches.Select(Function(M) M.Groups(0).Value)
                             Dim matches_attw As String() = matches2.ToArray
-                            If TextBox1.Text <> "" Then
+                            If TextBox1.Text <> "" And matches_attw.Length > 0 Then
                                 If matches_attw(0) = TextBox1.Text Then start_i = i
                             End If
-                            If TextBox2.Text <> "" Then
+                            If TextBox2.Text <> "" And matches_attw.Length > 0 Then
                                 If matches_attw(0) = TextBox2.Text Then stop_i = i
                             End If
                         End If
@@ -157,6 +157,7 @@ Partial Public Class Кабель_редактор
                 Next
                 DataGridView1.Visible = True
             Catch ex As Exception
+                DataGridView1.Visible = True
             End Try
         End If
 
