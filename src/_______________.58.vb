@@ -22,15 +22,15 @@ Partial Public Class Кабель_редактор
                         If y <> "" Then
                             ' w(0) is the first run of digits in column 14. The match against the
                             ' text boxes is by text, so "05" does not match "5". If several rows
-                            ' match, the last one wins.
+                            ' match, the last one wins. A cell with no digits is skipped.
                             Dim w() As String = (From M As Match In Regex.Matches(y, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value).ToArray
 
-                            If TextBox1.Text <> "" Then
+                            If TextBox1.Text <> "" And w.Length > 0 Then
                                 If w(0) = TextBox1.Text Then
                                     nom1 = i
                                 End If
                             End If
-                            If TextBox2.Text <> "" Then
+                            If TextBox2.Text <> "" And w.Length > 0 Then
                                 If w(0) = TextBox2.Text Then
                                     nom2 = i
                                 End If
@@ -150,8 +150,10 @@ Partial Public Class Кабель_редактор
 
                 Next
 
-                DataGridView1.Visible = True
             Catch ex As Exception
+                MsgBox(ex.Message)
+            Finally
+                DataGridView1.Visible = True
             End Try
         End If
     End Sub
