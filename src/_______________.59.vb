@@ -23,18 +23,17 @@ Partial Public Class Кабель_редактор
                         Dim jjj12 As String = DataGridView1.Item(14, s).Value
                         If jjj12 <> "" Then
                             ' val(0) is the first run of digits in the cell. A value with no
-                            ' digits throws here, and the outer Catch then ends the pass for all
-                            ' remaining rows.
+                            ' digits is skipped.
                             Dim collection As MatchCollection = Regex.Matches(jjj12, "[0-9]+(\[0-9]+)?")
                             Dim val() = collection.Cast(Of Match)().Select(Function(M) M.Groups(0).Value).ToArray
-                            If TextBox1.Text <> "" Then
+                            If TextBox1.Text <> "" And val.Length > 0 Then
                                 ' This compares text, not numbers, so "05" does not match "5". If
                                 ' several rows match, the last one wins.
                                 If val(0) = TextBox1.Text Then
                                     k12 = s
                                 End If
                             End If
-                            If TextBox2.Text <> "" Then
+                            If TextBox2.Text <> "" And val.Length > 0 Then
                                 If val(0) = TextBox2.Text Then
                                     k13 = s
                                 End If
@@ -209,7 +208,9 @@ Partial Public Class Кабель_редактор
                 DataGridView1.Visible = True
 
             Catch ex As Exception
-
+                System.Windows.Forms.MessageBox.Show(ex.Message)
+            Finally
+                DataGridView1.Visible = True
             End Try
         End If
     End Sub
