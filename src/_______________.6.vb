@@ -267,6 +267,7 @@ Partial Public Class Кабель_основная
                 ' Each section has its own Try, so a failure in one section does not end the
                 ' loop.
                 Try
+                    T = Nothing
                     If n = 1 Then
                         Try
 
@@ -324,7 +325,7 @@ Partial Public Class Кабель_основная
                             Dim lay As Object = Activdoc.Layers
                             For i As Object = 0 To lay.count - 1
                                 If lay(i).Name = "Кабель_КЛ" Then
-                                    Dim LAY3 As Object = Activdoc.Layers.Add(TextBox1.Text)
+                                    Dim LAY3 As Object = Activdoc.Layers.Add(TextBox1M.Text)
                                     LAY3.TrueColor = lay(i).truecolor
                                     LAY3.Linetype = "Continuous"
                                     LAY3.Lineweight = lay(i).Lineweight
@@ -769,7 +770,7 @@ Partial Public Class Кабель_основная
                                 End If
                                 blokDyn(13).value = CDbl(TextBox7.Text.Replace(".", ","))
 
-                                If col2 = 0 Then
+                                If col4 = 0 And n = 1 Then
                                     TL8 = blokDyn(DISTANCE).value
                                     TL7 = blokDyn(12).value
                                     TL14(0) = TL8(0) + T2(0)
