@@ -35,7 +35,7 @@ Partial Public Class Кабель_редактор
                                 Select M.Groups(0).Value).ToArray()
 
 
-                            If Me.TextBox1.Text <> "" Then
+                            If Me.TextBox1.Text <> "" And array.Length > 0 Then
                                 ' This is a text comparison, so "07" does not match "7". When
                                 ' several rows match, the last one wins.
                                 If CType(array(0), String) = Me.TextBox1.Text Then
@@ -43,7 +43,7 @@ Partial Public Class Кабель_редактор
                                 End If
                             End If
 
-                            If Me.TextBox2.Text <> "" Then
+                            If Me.TextBox2.Text <> "" And array.Length > 0 Then
                                 If CType(array(0), String) = Me.TextBox2.Text Then
                                     rownum2 = i
                                 End If
