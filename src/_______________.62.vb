@@ -26,14 +26,13 @@ Partial Public Class Кабель_редактор
                             Dim strArr = (From M As Match In Regex.Matches(supD, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value).ToArray
                             If TextBox1.Text <> "" Then
                                 ' This compares text, not numbers, so "07" does not match "7". A
-                                ' cell with no digits throws here, and the outer Catch then ends
-                                ' the whole filter.
-                                If strArr(0) = TextBox1.Text Then
+                                ' cell with no digits is skipped.
+                                If strArr.Length > 0 AndAlso strArr(0) = TextBox1.Text Then
                                     n = i
                                 End If
                             End If
                             If TextBox2.Text <> "" Then
-                                If strArr(0) = TextBox2.Text Then
+                                If strArr.Length > 0 AndAlso strArr(0) = TextBox2.Text Then
                                     k = i
                                 End If
                             End If
@@ -154,7 +153,7 @@ Partial Public Class Кабель_редактор
                 Next j
                 DataGridView1.Visible = True
             Catch ex As Exception
-
+                DataGridView1.Visible = True
             End Try
         End If
     End Sub
