@@ -31,12 +31,12 @@ Partial Public Class Кабель_редактор
                             Dim str As String() = (From M As Match In Regex.Matches(st, "[0-9]+(\[0-9]+)?") Select M.Groups(0).Value).ToArray
 
 
-                            If TextBox1.Text <> "" Then
+                            If TextBox1.Text <> "" AndAlso str.Length > 0 Then
                                 If str(0) = TextBox1.Text Then
                                     ieust = i
                                 End If
                             End If
-                            If TextBox2.Text <> "" Then
+                            If TextBox2.Text <> "" AndAlso str.Length > 0 Then
                                 If str(0) = TextBox2.Text Then
                                     ipstust = i
                                 End If
@@ -191,7 +191,7 @@ Partial Public Class Кабель_редактор
                 DataGridView1.Visible = True
 
             Catch ex As Exception
-
+                DataGridView1.Visible = True
             End Try
         End If
     End Sub
