@@ -105,6 +105,8 @@ Partial Class Кабель_редактор
                     Try
                         obj = AcadApp.Documents.Open(InsBlockFrom.path)
                     Catch ex As Exception
+                        MsgBox("Не удалось открыть файл внешней ссылки!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                        GoTo 200
                     End Try
                     obj.Activate()
                 Else
