@@ -3,8 +3,8 @@ Partial Public Class Кабель_редактор
 
     Private Sub ToolStripMenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem12.Click
         Try
-            ' Failures while filling the dialog are swallowed here, so it still opens with
-            ' whatever fields were already set. A null in cell 18 ends up here too.
+            ' Failures while filling the dialog are reported here, and the dialog is not
+            ' opened. A null in cell 18 ends up here too.
             Try
                 Кабель_редактор8.Label1.Text = "Расстояние от точки №" + DataGridView1.Rows(stroka).Cells(2).Value + DataGridView1.Rows(stroka).Cells(3).Value + ", м"
                 ' The distance is what remains of the tooltip after the fixed prefix and suffix
@@ -113,7 +113,8 @@ Partial Public Class Кабель_редактор
 
                 End Try
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                Exit Sub
             End Try
 
             Кабель_редактор8.Show(Me)
@@ -167,9 +168,8 @@ Partial Public Class Кабель_редактор
             Dim Proverka1432() As String
             Dim KolonkaTransh() As String
             Dim KolonkaNaTransh() As String
-            ' An exception anywhere in this block lands in the empty catch after the panel has
-            ' been opened and the button relabelled. The panel then shows a partly built table
-            ' while DataGridView1 and GroupBox1 stay enabled.
+            ' An exception anywhere in this block lands in the catch, which reports it,
+            ' collapses the panel again and restores the button caption and image.
             Try
 
                 SplitContainer2.Panel2Collapsed = False
@@ -391,7 +391,10 @@ Partial Public Class Кабель_редактор
 
 
             Catch ex As Exception
-
+                SplitContainer2.Panel2Collapsed = True
+                ToolStripButton19.Text = "Редактор выноски МУФТЫ"
+                ToolStripButton19.Image = My.Resources.Редактировать.ToBitmap
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
             End Try
 
         Else
