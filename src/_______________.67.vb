@@ -92,7 +92,7 @@ Partial Public Class Кабель_редактор
                                     Else
                                         ' A length stored in the entry overrides the row's own
                                         ' length. An empty one falls back to columns 9 and 8.
-                                        vsego = vsego + kabelchik(1)
+                                        vsego = vsego + kabelchik(1).Replace(".", ",")
                                     End If
                                     ' Only the first entry for the selected cable counts.
                                     Exit For
@@ -121,7 +121,7 @@ Partial Public Class Кабель_редактор
                                             End If
                                         End If
                                     Else
-                                        vsego = vsego + kabelchik(1)
+                                        vsego = vsego + kabelchik(1).Replace(".", ",")
                                     End If
                                     Exit For
                                 End If
