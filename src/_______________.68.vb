@@ -55,7 +55,7 @@ Partial Public Class Кабель_редактор
 
                     ' Each row holds a column 3 value, a column 4 value and how many times that
                     ' pair occurred, as a string. There is room for 10001 distinct pairs; past
-                    ' that the index error goes to the empty Catch and no message is shown.
+                    ' that the index error goes to the Catch below, which shows its message.
                     Dim massiv_noumeratsiy_6(10000, 2) As String
                     Dim Gamma = 0
                     Dim Alfa As Integer
@@ -146,7 +146,7 @@ Partial Public Class Кабель_редактор
                     End If
 
                 Catch ex As Exception
-
+                    MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
                 End Try
             Else
                 Button6.Text = "ЗАПУСТИТЬ"
