@@ -718,12 +718,10 @@ Partial Public Class Кабель_основная
                                             ' For a joint, the part before "#" holds the route
                                             ' variant and the joint variant joined by "^".
                                             ' Example: "A^M#..." gives "A" and "M". Without a "^",
-                                            ' mftParts(1) throws, and the Catch below skips the
-                                            ' svoistva slots, the grid, the combo boxes and the
-                                            ' group titles for this element.
+                                            ' the joint variant stays empty.
                                             Dim mftParts() As String = variantTRASS.Split("^")
                                             variantTRASS = mftParts(0)
-                                            varMFT = mftParts(1)
+                                            If mftParts.Length > 1 Then varMFT = mftParts(1) Else varMFT = ""
                                             svoistva(36) = nazvaniebl
                                             svoistva(37) = variantTRASS
                                             svoistva(38) = varMFT
@@ -1312,12 +1310,12 @@ Partial Public Class Кабель_основная
                                             ' removed. The text before the first \P paragraph
                                             ' break goes to TextBox44, and the rest, with \P
                                             ' removed, goes to TextBox28. Example: "a\Pb" gives
-                                            ' "a" and "b". Without a \P, Substring(0, -1) throws,
-                                            ' and both boxes and TextBox28's visibility stay as
-                                            ' they were.
+                                            ' "a" and "b". Without a \P, the whole text goes to
+                                            ' TextBox44 and TextBox28 is left empty.
                                             If vardynamicblockpropertiesBl(13).value = "7) Кривое ГНБ" Then
                                                 Dim VariantTRASS = varAttributesBl(5).TextString.ToString.Replace("\W0.8000;", "")
                                                 Dim lengt = VariantTRASS.IndexOf("\P")
+                                                If lengt < 0 Then lengt = VariantTRASS.Length
                                                 TextBox44.Text = VariantTRASS.Substring(0, lengt)
                                                 TextBox28.Text = VariantTRASS.Replace(TextBox44.Text, "").Replace("\P", "")
                                                 TextBox28.Visible = True
