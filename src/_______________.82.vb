@@ -224,7 +224,7 @@ Partial Public Class Экспресс_панель
                                                     Try
                                                         If DataGridView10.Item(18, Cikl_Po_Opor).Value <> "" And DataGridView10.Item(18, Cikl_Po_Opor).Value <> "0" Then
                                                             Dim zvf() As String = DataGridView10.Item(18, Cikl_Po_Opor).Value.ToString.Split(New [Char]() {"*"c})
-                                                            If zvf.Length > 1 Then
+                                                            If zvf.Length > 2 Then
                                                                 ' The rack count is the third '*' part, e.g. "x*y*2"
                                                                 ' gives "2". An empty value or "0" gives "0".
                                                                 ThtTHtThffghf(DDYVGCH, 5) = zvf(2)
@@ -387,7 +387,7 @@ Partial Public Class Экспресс_панель
                                                     Try
                                                         If DataGridView10.Item(18, Cikl_Po_Opor).Value <> "" And DataGridView10.Item(18, Cikl_Po_Opor).Value <> "0" Then
                                                             Dim zvf() As String = DataGridView10.Item(18, Cikl_Po_Opor).Value.ToString.Split(New [Char]() {"*"c})
-                                                            If zvf.Length > 1 Then
+                                                            If zvf.Length > 2 Then
                                                                 ThtTHtThffghf(DDYVGCH, 5) = zvf(2)
                                                             Else
                                                                 ThtTHtThffghf(DDYVGCH, 5) = "0"
@@ -566,7 +566,7 @@ rtcyfyugjhgj:
                                 ' "Ответвление от опоры" rows have the same mark, but their span
                                 ' still counts through column 2. Header rows add nothing because
                                 ' their column 6 is empty.
-                                If ThtTHtThffghf(iki, 2) = "Ответвление от опоры" Or
+                                If (ThtTHtThffghf(iki, 2) = "Ответвление от опоры" And ThtTHtThffghf(iki, 6) <> "--//--") Or
                                                     (ThtTHtThffghf(iki, 6) <> "--//--" And
                                                      ThtTHtThffghf(iki, 6) <> "" And
                                                      ThtTHtThffghf(iki, 3) <> "--//--") Then
@@ -628,6 +628,7 @@ rtcyfyugjhgj:
                         ' Word stays hidden while the table is filled, and is shown again on both
                         ' the save path and the cancel path.
                         WORD.Visible = False
+                        Try
 
                         SaveFileDialog1.FileName = "Ведомость опор"
                         SaveFileDialog1.Filter = "(*.docx)|*.docx|All files (*.*)|*.*"
@@ -701,6 +702,17 @@ rtcyfyugjhgj:
                                 WORD.Quit()
                             End If
                         End If
+                        Catch ex As Exception
+                            MsgBox("Ведомость опор НЕ сформирована: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                            Try
+                                WORD.Visible = True
+                                WORDBOOK.Close(False)
+                                If ОбычнаяСсылкаНаДокВорд = 1 Then
+                                    WORD.Quit()
+                                End If
+                            Catch ex2 As Exception
+                            End Try
+                        End Try
                     End If
                 Catch ex As Exception
 
