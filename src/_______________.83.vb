@@ -217,7 +217,7 @@ Partial Public Class Экспресс_панель
                                                 ' entry.
                                                 Dim m2 As String() = v.Split(New Char() {"*"c})
                                                 If m2.Length >= 2 Then
-                                                    tippodkosov = m2(2)
+                                                    If m2.Length >= 3 Then tippodkosov = m2(2)
                                                     z = m2(0) + " " + m2(1)
                                                 End If
 
@@ -406,7 +406,7 @@ Partial Public Class Экспресс_панель
 
                                                 Dim m2 As String() = v.Split(New Char() {"*"c})
                                                 If m2.Length >= 2 Then
-                                                    tippodkosov = m2(2)
+                                                    If m2.Length >= 3 Then tippodkosov = m2(2)
                                                     z = m2(0) + " " + m2(1)
                                                 End If
 
@@ -593,6 +593,8 @@ Partial Public Class Экспресс_панель
                             ves(k, 12) = "-"
                             k = k + 1
                         Next
+                        k2 = 0
+                        ReDim ves2(10000, 12)
                     End If
 SKIPLINE:
                     ' The grid is cleared before the next line is loaded.
@@ -740,7 +742,7 @@ SKIPLINE:
                             Next
 
                             Try
-                                For i = 1 To t.Rows.Count - 1
+                                For i = 1 To t.Rows.Count
                                     ' Word returns an empty cell's text as the end-of-cell marker
                                     ' Chr(13) & Chr(7). Rows with nothing in column 3 are the
                                     ' title rows, and they are merged across all 11 columns.
@@ -760,7 +762,13 @@ SKIPLINE:
                             End Try
                             ' SaveAs writes under the chosen name, so the template file keeps its
                             ' content for the next run.
-                            thiswd.SaveAs(SaveFileDialog1.FileName)
+                            Try
+                                thiswd.SaveAs(SaveFileDialog1.FileName)
+                            Catch ex As Exception
+                                thisdoc.Visible = True
+                                MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                                GoTo UP
+                            End Try
 
 
                             thiswd.Activate()
