@@ -86,13 +86,15 @@ Partial Public Class Экспресс_панель
                                 ' Attribute values are read from the reference before Explode,
                                 ' because exploding turns each attribute into a definition that no
                                 ' longer carries the value typed into this insert. AtRef(0) is
-                                ' read for every listed block, so a block with no attributes
-                                ' raises an error and the outer Try ends the whole command there.
+                                ' read only when the block has attributes; a block without them
+                                ' is exploded with no text copied.
                                 Dim AtRef = Axov.GetAttributes
-                                Dim str = AtRef(0).Textstring
-                                Dim Move = AtRef(0).verticalAlignment
-                                Dim angle = AtRef(0).Rotation
-                                Dim text = AtRef(0).Insertionpoint
+                                If AtRef.Length > 0 Then
+                                    Dim str = AtRef(0).Textstring
+                                    Dim Move = AtRef(0).verticalAlignment
+                                    Dim angle = AtRef(0).Rotation
+                                    Dim text = AtRef(0).Insertionpoint
+                                End If
 
                                 ' Explode returns the new objects as an array and leaves the block
                                 ' reference itself in the drawing; the second pass deletes these
@@ -299,7 +301,7 @@ Partial Public Class Экспресс_панель
                                             At.color = Axo(i1).color
                                             At.Linetype = Axo(i1).Linetype
                                             At.Lineweight = Axo(i1).Lineweight
-                                            At.Textstring = str
+                                            At.Textstring = ЗначениеАтрибута(AtRef, Axo(i1).tagstring, str)
                                             At.Stylename = Axo(i1).Stylename
                                             At.Height = Axo(i1).Height
                                             At.Width = MTextBoundarywidth
@@ -309,12 +311,12 @@ Partial Public Class Экспресс_панель
                                             text(0) = text(0) + ((Axo(i1).Height + 0.5) * Math.Cos(AtRef(0).Rotation + (Math.PI / 2)))
                                             text(1) = text(1) + ((Axo(i1).Height + 0.5) * Math.Sin(AtRef(0).Rotation + (Math.PI / 2)))
 
-                                            At = doc.Layouts.Item(Axov.Hyperlinks.Application.Activedocument.activespace).Block.AddMText(text, 1, "Труба")
+                                            At = doc.ActiveLayout.Block.AddMText(text, 1, "Труба")
                                             At.layer = Axo(i1).layer
                                             At.color = Axo(i1).color
                                             At.Linetype = Axo(i1).Linetype
                                             At.Lineweight = Axo(i1).Lineweight
-                                            At.Textstring = str
+                                            At.Textstring = ЗначениеАтрибута(AtRef, Axo(i1).tagstring, str)
                                             At.Stylename = Axo(i1).Stylename
                                             At.Height = Axo(i1).Height
                                             At.Width = MTextBoundarywidth
@@ -437,5 +439,14 @@ Partial Public Class Экспресс_панель
         End Try
 
     End Sub
+
+    Private Function ЗначениеАтрибута(AtRef As Object, tag As String, str As String) As String
+        For Each a As Object In AtRef
+            If a.tagstring = tag Then
+                Return a.Textstring.Replace("\W0.8000;", "")
+            End If
+        Next
+        Return str
+    End Function
 
 End Class
