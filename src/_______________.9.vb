@@ -296,7 +296,8 @@ Partial Public Class Кабель_основная
                                     Button2.Tag = "1"
                                 End If
                             End If
-                            If kop(8).value = "8) 3 Линии с ВОЛС" Or kop(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or kop(8).value = "14) 3 Линии с ВОЛС (2 шт.нет н)" Then
+                            If kop(8).value = "8) 3 Линии с ВОЛС" Or kop(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or kop(8).value = "14) 3 Линии с ВОЛС (2 шт.нет н)" _
+                                Or kop(8).value = "9) 3 Линии с ВОЛС (1 шт. в)" Then
                                 CheckBox5.Checked = True
                                 TextBox6.Text = CStr(kop(32).value).Replace(".", ",")
                                 If kop(40).value = 1 Then
@@ -309,7 +310,8 @@ Partial Public Class Кабель_основная
                             End If
                             ' Variants 8 and 13 turn on both fibre fields, CheckBox5 and
                             ' CheckBox6.
-                            If kop(8).value = "8) 3 Линии с ВОЛС" Or kop(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or kop(8).value = "12) 3 Линии с ВОЛС (2 шт.нет в)" Then
+                            If kop(8).value = "8) 3 Линии с ВОЛС" Or kop(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or kop(8).value = "12) 3 Линии с ВОЛС (2 шт.нет в)" _
+                                Or kop(8).value = "11) 3 Линии с ВОЛС (1 шт. н)" Then
                                 CheckBox6.Checked = True
                                 TextBox8.Text = CStr(kop(38).value).Replace(".", ",")
                                 If kop(41).value = 1 Then
