@@ -101,7 +101,7 @@ Partial Public Class Экспресс_панель
                                 Try
                                     ' A missing attribute only skips the cleanup, and the checks
                                     ' still run.
-                                    blk_attr(1).TextString = blk_attr(1).TextString.ToStringReplace("%%U", "")
+                                    blk_attr(1).TextString = blk_attr(1).TextString.ToString.Replace("%%U", "")
                                 Catch ex As Exception
                                 End Try
                                 Try
@@ -351,10 +351,10 @@ Partial Public Class Экспресс_панель
                                     ' 8 then read the already cleaned text. Afterwards attributes
                                     ' 0, 1, 2 and 8 all hold the same text, without the "%%U"
                                     ' underline code.
-                                    blk_attr(0).TextString = blk_attr(1).TextString.ToStringReplace("%%U", "")
-                                    blk_attr(1).TextString = blk_attr(1).TextString.ToStringReplace("%%U", "")
-                                    blk_attr(2).TextString = blk_attr(1).TextString.ToStringReplace("%%U", "")
-                                    blk_attr(8).TextString = blk_attr(1).TextString.ToStringReplace("%%U", "")
+                                    blk_attr(0).TextString = blk_attr(1).TextString.ToString.Replace("%%U", "")
+                                    blk_attr(1).TextString = blk_attr(1).TextString.ToString.Replace("%%U", "")
+                                    blk_attr(2).TextString = blk_attr(1).TextString.ToString.Replace("%%U", "")
+                                    blk_attr(8).TextString = blk_attr(1).TextString.ToString.Replace("%%U", "")
                                 Catch ex As Exception
                                 End Try
                                 Try
