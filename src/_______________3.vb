@@ -99,7 +99,7 @@ Public Class Кабель_редактор3
                 ' row.
                 If CBool(Кабель_редактор.DataGridView1(1, i).Value = True And Кабель_редактор.DataGridView1.Rows(i).Visible = True And Кабель_редактор.DataGridView1.Rows(i).Cells(6).Value = "Закрытый переход") Then
                     ' Rows that already hold a "7) Кривое ГНБ" code keep it.
-                    If Not Кабель_редактор.DataGridView1.Rows(i).Cells(17).Value.ToString.Contains("7) Кривое ГНБ") Then
+                    If Not Convert.ToString(Кабель_редактор.DataGridView1.Rows(i).Cells(17).Value).Contains("7) Кривое ГНБ") Then
                         Кабель_редактор.DataGridView1.Rows(i).Cells(17).Value = txt.ToString
                         Кабель_редактор.DataGridView1.CurrentCell = Кабель_редактор.DataGridView1.Item(3, i)
                     End If
