@@ -113,6 +113,7 @@ Public Class Кабель_редактор8
         Try
             ' The distance must be below the segment length in column 8. If either value fails to
             ' convert, the check is skipped.
+            If CDbl(TextBox1.Text) = 0 Then TextBox1.Text = "0"
             If CDbl(TextBox1.Text) >= CDbl(Кабель_редактор.DataGridView1.Item(8, Кабель_редактор.stroka).Value) Then
                 MsgBox("Расстояние от точки д.б. меньше участка трассы!!!", 16 + 4096, "Ошибка")
                 Exit Sub
@@ -175,6 +176,7 @@ Public Class Кабель_редактор8
             DynamicProp = objectt.GetDynamicBlockProperties
             ' These totals are read before the segment is shortened. The new block later gets each
             ' total minus what the shortened segment keeps.
+            Dim dlina As Double = DynamicProp(3).value
             Dim speed_prokl As Double = DynamicProp(16).value
             Dim speed_disp As Double = DynamicProp(20).value
             Dim speed_antz As Double = DynamicProp(28).value
@@ -217,6 +219,7 @@ Public Class Кабель_редактор8
                     Try
                         objectt2 = Кабель_редактор.Activdoc.ModelSpace.InsertBlock(Point1, "Муфта", 1, 1, 1, 0)
                     Catch
+                        DynamicProp(3).value = dlina
                         MsgBox("Нет доступа к шаблону блоков, вставь блок в файл вручную!!!", 16 + 4096, "Ошибка")
                         Exit Sub
                     End Try
