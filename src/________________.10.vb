@@ -170,7 +170,7 @@ Partial Public Class Редактор_траншеи
                 CPECIZMD()
 
             Catch ex As Exception
-
+                MsgBox("Изменения не сохранены: " + ex.Message, vbSystemModal + vbCritical, "Ошибка")
             End Try
         End If
 
