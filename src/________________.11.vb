@@ -146,7 +146,11 @@ Partial Public Class Редактор_траншеи
                                     ' The file name is appended to put with no separator inserted.
                                     ' Any trailing separator must already be part of put.
                                     If System.IO.File.Exists(put + Кабель_основная.Database1DataSet1.Кабель.Rows(n).Item(37)) Then
-                                        Кабель_информация.PictureBox1.Image = Image.FromFile(put + Кабель_основная.Database1DataSet1.Кабель.Rows(n).Item(37))
+                                        Dim oldImage As Image = Кабель_информация.PictureBox1.Image
+                                        Using img As Image = Image.FromFile(put + Кабель_основная.Database1DataSet1.Кабель.Rows(n).Item(37))
+                                            Кабель_информация.PictureBox1.Image = New Bitmap(img)
+                                        End Using
+                                        If oldImage IsNot Nothing Then oldImage.Dispose()
                                         Кабель_информация.PictureBox1.Visible = True
                                     Else
                                         Кабель_информация.PictureBox1.Image = Nothing
@@ -268,7 +272,11 @@ Partial Public Class Редактор_траншеи
                                     ' A missing file clears and hides the picture. This keeps an
                                     ' image from an earlier click from being shown for this item.
                                     If System.IO.File.Exists(put + Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(n).Item(10)) Then
-                                        Кабель_информация.PictureBox1.Image = Image.FromFile(put + Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(n).Item(10))
+                                        Dim oldImage As Image = Кабель_информация.PictureBox1.Image
+                                        Using img As Image = Image.FromFile(put + Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(n).Item(10))
+                                            Кабель_информация.PictureBox1.Image = New Bitmap(img)
+                                        End Using
+                                        If oldImage IsNot Nothing Then oldImage.Dispose()
                                         Кабель_информация.PictureBox1.Visible = True
                                     Else
                                         Кабель_информация.PictureBox1.Image = Nothing
