@@ -178,7 +178,9 @@ Partial Public Class Редактор_траншеи
                                     ' Try stops a missing or unreadable picture from ending the
                                     ' method, so the rows after the picture are still added.
                                     If System.IO.File.Exists(put + Кабель_основная.Database1DataSet1.Кабель.Rows(i).Item(37)) Then
+                                        Dim oldImage As Image = Кабель_информация.PictureBox1.Image
                                         Кабель_информация.PictureBox1.Image = Image.FromFile(put + Кабель_основная.Database1DataSet1.Кабель.Rows(i).Item(37))
+                                        If oldImage IsNot Nothing Then oldImage.Dispose()
                                         Кабель_информация.PictureBox1.Visible = True
                                     Else
                                         Кабель_информация.PictureBox1.Image = Nothing
@@ -295,7 +297,9 @@ Partial Public Class Редактор_траншеи
                                     ' The inner Try lets the remaining rows be filled even if
                                     ' loading the picture fails.
                                     If System.IO.File.Exists(put + Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(i).Item(10)) Then
+                                        Dim oldImage As Image = Кабель_информация.PictureBox1.Image
                                         Кабель_информация.PictureBox1.Image = Image.FromFile(put + Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(i).Item(10))
+                                        If oldImage IsNot Nothing Then oldImage.Dispose()
                                         Кабель_информация.PictureBox1.Visible = True
                                     Else
                                         Кабель_информация.PictureBox1.Image = Nothing
