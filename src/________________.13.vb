@@ -197,7 +197,9 @@ Partial Public Class Редактор_траншеи
                                     ' directory separator. Image.FromFile keeps the file locked
                                     ' while the image is in use.
                                     If File.Exists(put + Кабель_основная.Database1DataSet1.Кабель.Rows(i).Item(37)) = True Then
+                                        Dim oldImage As Image = Кабель_информация.PictureBox1.Image
                                         Кабель_информация.PictureBox1.Image = Image.FromFile(put + Кабель_основная.Database1DataSet1.Кабель.Rows(i).Item(37))
+                                        If oldImage IsNot Nothing Then oldImage.Dispose()
                                         Кабель_информация.PictureBox1.Visible = True
                                     Else
                                         Кабель_информация.PictureBox1.Image = Nothing
@@ -234,6 +236,7 @@ Partial Public Class Редактор_траншеи
                     ' in the database.
                     If Кабель_информация.DataGridView1.Rows.Count = 0 Then
                         Кабель_информация.Text = "Такого кабеля нет в базе!!!"
+                        Кабель_информация.PictureBox1.Visible = False
                     Else
                         Кабель_информация.Text = "Информация"
                     End If
@@ -316,7 +319,9 @@ Partial Public Class Редактор_траншеи
                             Else
                                 Try
                                     If File.Exists(put + Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(l).Item(10)) = True Then
+                                        Dim oldImage As Image = Кабель_информация.PictureBox1.Image
                                         Кабель_информация.PictureBox1.Image = Image.FromFile(put + Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(l).Item(10))
+                                        If oldImage IsNot Nothing Then oldImage.Dispose()
                                         Кабель_информация.PictureBox1.Visible = True
                                     Else
                                         Кабель_информация.PictureBox1.Image = Nothing
@@ -364,6 +369,7 @@ Partial Public Class Редактор_траншеи
                     ' title.
                     If Кабель_информация.DataGridView1.Rows.Count = 0 Then
                         Кабель_информация.Text = "Такой позиции нет в базе!!!"
+                        Кабель_информация.PictureBox1.Visible = False
                     Else
                         Кабель_информация.Text = "Информация"
                     End If
