@@ -22,7 +22,7 @@ Partial Public Class Редактор_траншеи
             DataGridView2G.Item(2, DataGridView2G.RowCount() - 1).Value = True
             DataGridView2G.Item(4, DataGridView2G.RowCount() - 1).Value = TextBox4G.Text
             DataGridView2G.Item(5, DataGridView2G.RowCount() - 1).Value = "шт."
-            ' Errors in the lookup are swallowed here, so the row is still added and the steps
+            ' Errors in the lookup are reported here, but the row is still added and the steps
             ' below still run. The row is then kept with only the fields filled so far.
             Try
                 For u As Integer = 0 To Кабель_основная.Database1DataSet1.Кабель.Rows.Count() - 1
@@ -47,7 +47,7 @@ Partial Public Class Редактор_траншеи
                     End If
                 Next
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly Or MsgBoxStyle.SystemModal, "Ошибка")
             End Try
             DataGridView2G.Item(6, DataGridView2G.RowCount() - 1).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             DataGridView2G.Item(7, DataGridView2G.RowCount() - 1).Value = True
@@ -123,7 +123,7 @@ Partial Public Class Редактор_траншеи
                     End If
                 Next
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly Or MsgBoxStyle.SystemModal, "Ошибка")
             End Try
             DataGridView2G.Item(6, DataGridView2G.RowCount() - 1).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             DataGridView2G.Item(7, DataGridView2G.RowCount() - 1).Value = True
@@ -192,7 +192,7 @@ Partial Public Class Редактор_траншеи
                     End If
                 Next
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly Or MsgBoxStyle.SystemModal, "Ошибка")
             End Try
             DataGridView2G.Item(6, DataGridView2G.RowCount() - 1).Style.Alignment = DataGridViewContentAlignment.MiddleLeft
             DataGridView2G.Item(7, DataGridView2G.RowCount() - 1).Value = True
@@ -284,7 +284,9 @@ Partial Public Class Редактор_траншеи
             End If
             ' PamkartinkaGOLD is left untouched when the picture is cleared. Only the current path
             ' is emptied.
+            Dim oldImage As Image = PictureBox1G.Image
             PictureBox1G.Image = Nothing
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             PamkartinkaG = ""
         Catch ex As Exception
 
@@ -301,11 +303,14 @@ Partial Public Class Редактор_траншеи
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' Image.FromFile keeps the file open for as long as the image is in use. The
                 ' chosen path is stored right after, and PamkartinkaGOLD is emptied.
+                Dim oldImage As Image = PictureBox1G.Image
                 PictureBox1G.Image = Image.FromFile(OpenFileDialog1.FileNames(0))
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 PamkartinkaG = OpenFileDialog1.FileNames(0)
                 PamkartinkaGOLD = ""
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly Or MsgBoxStyle.SystemModal, "Ошибка")
         End Try
     End Sub
 
