@@ -197,7 +197,9 @@ Partial Public Class Редактор_траншеи
                                 ' image and visibility.
                                 Try
                                     If File.Exists(put + Кабель_основная.Database1DataSet1.Кабель.Rows(rr).Item(37)) Then
+                                        Dim oldImage As Image = Кабель_информация.PictureBox1.Image
                                         Кабель_информация.PictureBox1.Image = Image.FromFile(put + Кабель_основная.Database1DataSet1.Кабель.Rows(rr).Item(37))
+                                        If oldImage IsNot Nothing Then oldImage.Dispose()
                                         Кабель_информация.PictureBox1.Visible = True
                                     Else
                                         Кабель_информация.PictureBox1.Image = Nothing
@@ -321,7 +323,9 @@ Partial Public Class Редактор_траншеи
                             Else
                                 Try
                                     If File.Exists(put + Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(rr).Item(10)) Then
+                                        Dim oldImage As Image = Кабель_информация.PictureBox1.Image
                                         Кабель_информация.PictureBox1.Image = Image.FromFile(put + Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(rr).Item(10))
+                                        If oldImage IsNot Nothing Then oldImage.Dispose()
                                         Кабель_информация.PictureBox1.Visible = True
                                     Else
                                         Кабель_информация.PictureBox1.Image = Nothing
@@ -364,6 +368,7 @@ Partial Public Class Редактор_траншеи
                     ' window is still shown below.
                     If Кабель_информация.DataGridView1.Rows.Count = 0 Then
                         Кабель_информация.Text = "Такой позиции нет в базе!!!"
+                        Кабель_информация.PictureBox1.Visible = False
                     Else
                         Кабель_информация.Text = "Информация"
                     End If
