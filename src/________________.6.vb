@@ -15,8 +15,12 @@ Partial Public Class Редактор_траншеи
                 MsgBox("Выберите плиту из списка!!!", MsgBoxStyle.Critical + vbSystemModal, "Ошибка")
                 Exit Sub
             End If
-            If TextBox6.Text = "" Or TextBox6.Text = "0" Then
+            If TextBox6.Text = "" Or TextBox6.Text = "0" Or Not IsNumeric(TextBox6.Text) Then
                 MsgBox("Укажите количество плит!!!", MsgBoxStyle.Critical + vbSystemModal, "Ошибка")
+                Exit Sub
+            End If
+            If TextBox7.Text = "" Or Not IsNumeric(TextBox7.Text) Then
+                MsgBox("Укажите размер плиты!!!", MsgBoxStyle.Critical + vbSystemModal, "Ошибка")
                 Exit Sub
             End If
             DataGridView1.Rows.Add()
@@ -43,9 +47,8 @@ Partial Public Class Редактор_траншеи
                 Next
             Catch ex As Exception
             End Try
-            ' The area is the quantity times TextBox7, e.g. 4 × 0.5 gives "2". If TextBox7 is
-            ' empty, CDbl throws and the outer Catch ends the handler after the row is already
-            ' added.
+            ' The area is the quantity times TextBox7, e.g. 4 × 0.5 gives "2". Both fields are
+            ' checked as numbers before the row is added.
             DataGridView1.Item(2, DataGridView1.RowCount - 1).Value = CStr(CDbl(TextBox6.Text) * CDbl(TextBox7.Text))
             DataGridView1.Item(3, DataGridView1.RowCount - 1).Value = TextBox6.Text
             DataGridView1.Item(4, DataGridView1.RowCount - 1).Value = "шт."
@@ -283,6 +286,11 @@ Partial Public Class Редактор_траншеи
             BAZAIZM(-1)
         Catch ex As Exception
         End Try
+    End Sub
+
+    Private Sub DataGridView1_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles DataGridView1.CellBeginEdit
+        ' The edited row's own quantity, also when its cell was reached by keyboard.
+        If e.ColumnIndex = 3 Then pam = If(DataGridView1.Item(8, e.RowIndex).Value = "Плита", CStr(DataGridView1.Item(3, e.RowIndex).Value), "")
     End Sub
 
     Private Sub DataGridView1_CurrentCellDirtyStateChanged(sender As System.Object, e As System.EventArgs) Handles DataGridView1.CurrentCellDirtyStateChanged
