@@ -79,7 +79,7 @@ Partial Public Class Редактор_траншеи
 
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
 
