@@ -149,13 +149,15 @@ Partial Public Class Редактор_траншеи
                                     ' A missing file clears any picture left from an earlier item,
                                     ' so a stale image is not shown for this cable.
                                     If System.IO.File.Exists(put + Кабель_основная.Database1DataSet1.Кабель.Rows(y).Item(37)) = True Then
-                                        Кабель_информация.PictureBox1.Image = System.Drawing.Image.FromFile(put + Кабель_основная.Database1DataSet1.Кабель.Rows(y).Item(37))
+                                        ЗаменитьКартинку(System.Drawing.Image.FromFile(put + Кабель_основная.Database1DataSet1.Кабель.Rows(y).Item(37)))
                                         Кабель_информация.PictureBox1.Visible = True
                                     Else
-                                        Кабель_информация.PictureBox1.Image = Nothing
+                                        ЗаменитьКартинку(Nothing)
                                         Кабель_информация.PictureBox1.Visible = False
                                     End If
                                 Catch ex As Exception
+                                    ЗаменитьКартинку(Nothing)
+                                    Кабель_информация.PictureBox1.Visible = False
                                 End Try
                             End If
                             Кабель_информация.DataGridView1.Rows.Add()
@@ -268,13 +270,15 @@ Partial Public Class Редактор_траншеи
                             Else
                                 Try
                                     If System.IO.File.Exists(put + Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(y).Item(10)) = True Then
-                                        Кабель_информация.PictureBox1.Image = System.Drawing.Image.FromFile(put + Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(y).Item(10))
+                                        ЗаменитьКартинку(System.Drawing.Image.FromFile(put + Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(y).Item(10)))
                                         Кабель_информация.PictureBox1.Visible = True
                                     Else
-                                        Кабель_информация.PictureBox1.Image = Nothing
+                                        ЗаменитьКартинку(Nothing)
                                         Кабель_информация.PictureBox1.Visible = False
                                     End If
                                 Catch ex As Exception
+                                    ЗаменитьКартинку(Nothing)
+                                    Кабель_информация.PictureBox1.Visible = False
                                 End Try
                             End If
                             Кабель_информация.DataGridView1.Rows.Add()
@@ -323,6 +327,12 @@ Partial Public Class Редактор_траншеи
             End If
         Catch ex As Exception
         End Try
+    End Sub
+
+    Private Sub ЗаменитьКартинку(img As System.Drawing.Image)
+        Dim old = Кабель_информация.PictureBox1.Image
+        Кабель_информация.PictureBox1.Image = img
+        If old IsNot Nothing Then old.Dispose()
     End Sub
 
 End Class
