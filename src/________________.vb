@@ -24,14 +24,22 @@ Partial Public Class Кабель_основная
         starOpora = opora
         Dim RAST As Double = 0
 
-        Dim PPP As New Process
+        Dim PPP As Process = Nothing
+        Dim procs() As Process = Nothing
         Try
             ' Brings the first running "acad" process to the front so the point prompt gets the
             ' user's input. If there is no such process, index 0 throws and the error is ignored.
-            PPP = Process.GetProcessesByName("acad")(0)
+            procs = Process.GetProcessesByName("acad")
+            PPP = procs(0)
             Dim acadid = PPP.Id
             SetForegroundWindow(PPP.MainWindowHandle)
         Catch ex As Exception
+        Finally
+            If procs IsNot Nothing Then
+                For Each p As Process In procs
+                    p.Dispose()
+                Next
+            End If
         End Try
 
         If opora <> "" Then
@@ -108,10 +116,10 @@ Partial Public Class Кабель_основная
 
 
                 ' The length is measured in plan only, e.g. T2 (0,0) to (3,4) gives 5.
-                Dim Distance = Math.Sqrt(((T2(0) - Point1(0)) * (T2(0) - Point1(0)) +
+                RAST = Math.Sqrt(((T2(0) - Point1(0)) * (T2(0) - Point1(0)) +
                                         (T2(1) - Point1(1)) * (T2(1) - Point1(1))))
                 Atr(0).TextString = TextBox2G.Text + TextBox3G.Text
-                dBlock(4).value = Distance
+                dBlock(4).value = RAST
                 dBlock(5).value = ANG
 
 
