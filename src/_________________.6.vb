@@ -147,9 +147,9 @@ Partial Public Class Механика_нагрузки
 
                         Dim crs As String = Механика.DataGridView81(4, i).Value
                         For ii As Integer = 0 To DataGridView50.Rows.Count - 1
-                            ' The match is a substring test on the cell text, not an exact
-                            ' comparison.
-                            If DataGridView50(3, ii).Value.ToString.Contains("№" & crs) Then
+                            ' The number must appear in the cell text and must not be followed
+                            ' by another digit.
+                            If NomerNaiden(DataGridView50(3, ii).Value.ToString, crs) Then
                                 massiv(iz, 0) = Механика.DataGridView81(1, i).Value
                                 ' Grid offsets are divided by 1000 and added to the pole value, so
                                 ' 1500 becomes +1.5. The result is stored as text and converted
@@ -160,7 +160,7 @@ Partial Public Class Механика_нагрузки
                             End If
                         Next
                         For ii As Integer = 0 To DataGridView51.Rows.Count - 1
-                            If DataGridView51(0, ii).Value.ToString.Contains("№" & crs) Then
+                            If NomerNaiden(DataGridView51(0, ii).Value.ToString, crs) Then
                                 massiv(iz, 0) = Механика.DataGridView81(1, i).Value
                                 massiv(iz, 1) = Механика.DataGridView1P(NOMER, 6).Value + DataGridView51(2, ii).Value / 1000
                                 massiv(iz, 2) = DataGridView51(3, ii).Value / 1000
@@ -264,7 +264,7 @@ Partial Public Class Механика_нагрузки
 
                         Dim crs As String = Механика.DataGridView81(4, i).Value
                         For ii As Integer = 0 To DataGridView50.Rows.Count - 1
-                            If DataGridView50(3, ii).Value.ToString.Contains("№" & crs) Then
+                            If NomerNaiden(DataGridView50(3, ii).Value.ToString, crs) Then
                                 massiv(iz, 0) = Механика.DataGridView81(1, i).Value
                                 massiv(iz, 1) = Механика.DataGridView1P(NOMER, 6).Value + DataGridView50(1, ii).Value / 1000
                                 massiv(iz, 2) = DataGridView50(2, ii).Value / 1000
@@ -272,7 +272,7 @@ Partial Public Class Механика_нагрузки
                             End If
                         Next
                         For ii As Integer = 0 To DataGridView51.Rows.Count - 1
-                            If DataGridView51(0, ii).Value.ToString.Contains("№" & crs) Then
+                            If NomerNaiden(DataGridView51(0, ii).Value.ToString, crs) Then
                                 massiv(iz, 0) = Механика.DataGridView81(1, i).Value
                                 massiv(iz, 1) = Механика.DataGridView1P(NOMER, 6).Value + DataGridView51(2, ii).Value / 1000
                                 massiv(iz, 2) = DataGridView51(3, ii).Value / 1000
@@ -398,7 +398,7 @@ Format(Fm, "0.000") + " = " : TextBoxR13.Text = Format(Mo1, "0.00")
 
                         Dim crs As String = Механика.DataGridView81(4, i).Value
                         For ii As Integer = 0 To DataGridView50.Rows.Count - 1
-                            If DataGridView50(3, ii).Value.ToString.Contains("№" & crs) Then
+                            If NomerNaiden(DataGridView50(3, ii).Value.ToString, crs) Then
                                 massiv(iz, 0) = Механика.DataGridView81(1, i).Value
                                 massiv(iz, 1) = Механика.DataGridView1P(NOMER, 6).Value + DataGridView50(1, ii).Value / 1000
                                 massiv(iz, 2) = DataGridView50(2, ii).Value / 1000
@@ -406,7 +406,7 @@ Format(Fm, "0.000") + " = " : TextBoxR13.Text = Format(Mo1, "0.00")
                             End If
                         Next
                         For ii As Integer = 0 To DataGridView51.Rows.Count - 1
-                            If DataGridView51(0, ii).Value.ToString.Contains("№" & crs) Then
+                            If NomerNaiden(DataGridView51(0, ii).Value.ToString, crs) Then
                                 massiv(iz, 0) = Механика.DataGridView81(1, i).Value
                                 massiv(iz, 1) = Механика.DataGridView1P(NOMER, 6).Value + DataGridView51(2, ii).Value / 1000
                                 massiv(iz, 2) = DataGridView51(3, ii).Value / 1000
@@ -491,7 +491,7 @@ Format(Fm, "0.000") + " = " : TextBoxR13.Text = Format(Mo1, "0.00")
 
                         Dim crs As String = Механика.DataGridView81(4, i).Value
                         For ii As Integer = 0 To DataGridView50.Rows.Count - 1
-                            If DataGridView50(3, ii).Value.ToString.Contains("№" & crs) Then
+                            If NomerNaiden(DataGridView50(3, ii).Value.ToString, crs) Then
                                 massiv(iz, 0) = Механика.DataGridView81(1, i).Value
                                 massiv(iz, 1) = Механика.DataGridView1P(NOMER, 6).Value + DataGridView50(1, ii).Value / 1000
                                 massiv(iz, 2) = DataGridView50(2, ii).Value / 1000
@@ -499,7 +499,7 @@ Format(Fm, "0.000") + " = " : TextBoxR13.Text = Format(Mo1, "0.00")
                             End If
                         Next
                         For ii As Integer = 0 To DataGridView51.Rows.Count - 1
-                            If DataGridView51(0, ii).Value.ToString.Contains("№" & crs) Then
+                            If NomerNaiden(DataGridView51(0, ii).Value.ToString, crs) Then
                                 massiv(iz, 0) = Механика.DataGridView81(1, i).Value
                                 massiv(iz, 1) = Механика.DataGridView1P(NOMER, 6).Value + DataGridView51(2, ii).Value / 1000
                                 massiv(iz, 2) = DataGridView51(3, ii).Value / 1000
@@ -558,11 +558,9 @@ Format(Fm, "0.000") + " = " : TextBoxL13.Text = Format(Mo1, "0.00")
             Catch ex As Exception
 
             End Try
-            ' If no conductor entries were found, the list is empty and setting SelectedIndex
-            ' throws. The outer Catch then ends the method, so the P panel keeps its previous
-            ' values.
-            ComboBoxR4.SelectedIndex = 0
-            ComboBoxL4.SelectedIndex = 0
+            ' If no conductor entries were found, the list is empty and nothing is selected.
+            If ComboBoxR4.Items.Count > 0 Then ComboBoxR4.SelectedIndex = 0
+            If ComboBoxL4.Items.Count > 0 Then ComboBoxL4.SelectedIndex = 0
 
             Try
 
@@ -604,7 +602,7 @@ Format(Fm, "0.000") + " = " : TextBoxL13.Text = Format(Mo1, "0.00")
 
                         Dim crs As String = Механика.DataGridView81(4, i).Value
                         For ii As Integer = 0 To DataGridView50.Rows.Count - 1
-                            If DataGridView50(3, ii).Value.ToString.Contains("№" & crs) Then
+                            If NomerNaiden(DataGridView50(3, ii).Value.ToString, crs) Then
 
                                 massiv(iz, 0) = Механика.DataGridView81(1, i).Value
                                 massiv(iz, 1) = Механика.DataGridView1P(NOMER, 6).Value + DataGridView50(1, ii).Value / 1000
@@ -613,7 +611,7 @@ Format(Fm, "0.000") + " = " : TextBoxL13.Text = Format(Mo1, "0.00")
                             End If
                         Next
                         For ii As Integer = 0 To DataGridView51.Rows.Count - 1
-                            If DataGridView51(0, ii).Value.ToString.Contains("№" & crs) Then
+                            If NomerNaiden(DataGridView51(0, ii).Value.ToString, crs) Then
 
                                 massiv(iz, 0) = Механика.DataGridView81(1, i).Value
                                 massiv(iz, 1) = Механика.DataGridView1P(NOMER, 6).Value + DataGridView51(2, ii).Value / 1000
@@ -731,6 +729,17 @@ Format(Fm, "0.000") + " = " : TextBoxL13.Text = Format(Mo1, "0.00")
 
         End Try
     End Sub
+
+    Private Function NomerNaiden(ByVal text As String, ByVal nom As String) As Boolean
+        Dim key As String = "№" & nom
+        Dim p As Integer = text.IndexOf(key, StringComparison.Ordinal)
+        Do While p >= 0
+            Dim e As Integer = p + key.Length
+            If e >= text.Length OrElse Not Char.IsDigit(text(e)) Then Return True
+            p = text.IndexOf(key, p + 1, StringComparison.Ordinal)
+        Loop
+        Return False
+    End Function
 
 
 End Class
