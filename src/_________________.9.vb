@@ -161,12 +161,13 @@ Public Class Редактор_проверка
 
                     End If
 
-                    ' Any failure in the drawing update is swallowed here. The main table was
-                    ' already changed above, so it and the drawing can disagree.
+                    ' A failure in the drawing update is reported and the row stays in the list.
+                    ' The main table was already changed above, so it and the drawing can disagree.
                     Objekt.Update()
 
                 Catch ex As System.Exception
-
+                    MsgBox("Не удалось обновить опору в чертеже: " & ex.Message, MsgBoxStyle.Exclamation Or TopMostMsg, "Сообщение")
+                    Exit Sub
                 End Try
 
                 ''''''''''''''''''''''''''''
@@ -216,6 +217,7 @@ Public Class Редактор_проверка
 
             ' Rows are not removed inside this loop, so the indices stay valid. A failing support
             ' is skipped in the drawing but still written to the main table.
+            Dim failed As String = ""
             For xy = 0 To DataGridView1.RowCount - 1
 
                 Редактор.DataGridView1.Rows(DataGridView1(0, xy).Tag).Cells(18).Value = DataGridView1(4, xy).Value
@@ -285,10 +287,15 @@ Public Class Редактор_проверка
                     Objekt.Update()
 
                 Catch ex As System.Exception
-
+                    failed &= DataGridView1(0, xy).Value & ": " & ex.Message & vbCrLf
                 End Try
 
             Next
+
+            If failed <> "" Then
+                MsgBox("Не удалось обновить в чертеже опоры:" & vbCrLf & failed, MsgBoxStyle.Exclamation Or TopMostMsg, "Сообщение")
+                Exit Sub
+            End If
 
             Try
                 Dim toast As ToastForm
@@ -299,7 +306,7 @@ Public Class Редактор_проверка
 
             End Try
 
-            ' The dialog closes even if some drawing updates failed.
+            ' The dialog closes only when every drawing update succeeded.
             Close()
 
         Catch ex As System.Exception
