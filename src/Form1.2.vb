@@ -25,6 +25,7 @@ Partial Public Class Form1
     Public Obhandle As String = ""
     Public Obhandle100 As String = ""
     Public KOLObhandle As Integer = 0
+    Public KOLSelHandles As String = ""
     Public Obhandle1 As String = ""
 
     ''' <summary>
@@ -461,5 +462,17 @@ Partial Public Class Form1
         End Try
 
     End Sub
+
+    ''' <summary>
+    ''' The handles of the pickfirst selection joined with "^", which tell apart two selections of
+    ''' the same size.
+    ''' </summary>
+    Public Function PickfirstHandles() As String
+        Dim s As String = ""
+        For i As Integer = 0 To Activdoc.PickfirstSelectionSet.Count - 1
+            s = s + "^" + Activdoc.PickfirstSelectionSet.Item(i).Handle
+        Next
+        Return s
+    End Function
 
 End Class

@@ -398,9 +398,9 @@ MET:
 
                 If Form1.Activdoc.PickfirstSelectionSet.Count() > 1 Then
                     Label6V.Text = Label6V.Text
-                    ' The selection is reprocessed only when its size differs from the last one
-                    ' handled. A new selection of the same size is not reprocessed.
-                    If Form1.KOLObhandle <> Form1.Activdoc.PickfirstSelectionSet.Count Then
+                    ' The selection is reprocessed only when its size or its handles differ from
+                    ' the last one handled.
+                    If Form1.KOLObhandle <> Form1.Activdoc.PickfirstSelectionSet.Count Or Form1.KOLSelHandles <> Form1.PickfirstHandles() Then
 
                         Kolvl = 0
                         Спецификация.Close()
@@ -420,6 +420,7 @@ MET:
                         ' The count is stored before the loop so that the check inside the loop
                         ' notices any change to the selection while items are being read.
                         Form1.KOLObhandle = Form1.Activdoc.PickfirstSelectionSet.Count
+                        Form1.KOLSelHandles = Form1.PickfirstHandles()
                         ToolStripButton1.Visible = False
                         Dim obHandle As String = ""
                         CHISTKA()
@@ -1010,12 +1011,11 @@ MET:
                                                         End If
 
                                                         ' The multiline styles are taken from the dictionary
-                                                        ' at position 9 of the document's Dictionaries, by
-                                                        ' position rather than by name, so the list depends
-                                                        ' on the order of the dictionaries in the drawing.
+                                                        ' named ACAD_MLINESTYLE among the document's
+                                                        ' Dictionaries, whatever its position.
                                                         If Form1.progIDstr = "NanoCAD.Application" Then
                                                             For ii = 0 To Form1.Activdoc.Dictionaries.Count - 1
-                                                                If ii = 9 Then
+                                                                If Form1.Activdoc.Dictionaries.Item(ii).Name = "ACAD_MLINESTYLE" Then
                                                                     dctions = Form1.Activdoc.Dictionaries.Item(ii)
                                                                     For u = 0 To dctions.Count() - 1
                                                                         ComboBox14.Items.Add(dctions.Item(u).Name)
@@ -1324,9 +1324,12 @@ MET:
                                     Else
                                         ' Planned total = TextBox520 × plan length + number of
                                         ' elements × TextBox530. Example: 1,05 × 200 + 3 × 2 =
-                                        ' 216,00. Any other non-numeric text throws here, and the
-                                        ' rest of the tick is abandoned in the outer Catch.
-                                        Label77.Text = "= " + Format(CDbl(TextBox520.Text) * CDbl(TextBox13P.Text) + CDbl(kol * TextBox530.Text), "0.00")
+                                        ' 216,00. Any other non-numeric text shows "..." instead.
+                                        Try
+                                            Label77.Text = "= " + Format(CDbl(TextBox520.Text) * CDbl(TextBox13P.Text) + CDbl(kol * TextBox530.Text), "0.00")
+                                        Catch ex As Exception
+                                            Label77.Text = "..."
+                                        End Try
 
                                     End If
 
