@@ -43,6 +43,7 @@ Partial Public Class Корректировка_новая
 
                     End Try
 
+                    Dim tekushiiBlock As Object = Nothing
                     Try
                         ' Form1.kolBLOK mirrors i so the Form1 helpers work on the same
                         ' masBLOCK2023 row. Rows 1..Kolvl are the supports to replace.
@@ -77,9 +78,9 @@ Partial Public Class Корректировка_новая
                             ' There are three attempts to obtain the block definition, in this
                             ' order: insert directly; then call Form1.InsertBlock1 and retry; then
                             ' pull it from the template drawing in "Файлы" under the startup path
-                            ' and retry. If all three fail, control jumps to Zavershenie. That
-                            ' exits the loop and skips the layer relock, the selection of new
-                            ' blocks and Timer1.Start.
+                            ' and retry. If all three fail, the layer is relocked, Timer1 is
+                            ' restarted and control jumps to Zavershenie. That exits the loop
+                            ' and skips the selection of new blocks.
                             Try
                                 newBlock = Form1.Activdoc.ModelSpace.InsertBlock(Pt, "Блок_ЛЭП_ПРО_Опора2023", 1, 1, 1, 0)
                             Catch
@@ -95,6 +96,11 @@ Partial Public Class Корректировка_новая
                                         ' Supports already processed in earlier iterations stay
                                         ' replaced. The current old block and the later ones are
                                         ' left untouched.
+                                        Try
+                                            Form1.Activdoc.Layers.Item("Блок_атрибут").Lock = True
+                                        Catch
+                                        End Try
+                                        Timer1.Start()
                                         GoTo Zavershenie
                                     End Try
                                 End Try
@@ -111,6 +117,7 @@ Partial Public Class Корректировка_новая
                             ' The new block stays hidden until its data is saved at the end of the
                             ' iteration.
                             newBlock.Visible = False
+                            tekushiiBlock = newBlock
 
                             varAttributes = newBlock.GetAttributes
                             vardynamicblockproperties = newBlock.GetDynamicBlockProperties
@@ -566,7 +573,8 @@ Partial Public Class Корректировка_новая
                             ' at its first digit run. Examples: "ОП12" gives "ОП" and "12";
                             ' "ОП1/2" gives "ОП" and "1/2"; "12/3" starts with a digit, so column
                             ' 1 keeps the whole name. A name with no digits makes search(0) throw,
-                            ' and the outer Catch then ends the whole loop.
+                            ' and the outer Catch then deletes the hidden new block, tells the user
+                            ' and ends the whole loop.
                             Dim pattern As String = "[0-9]+(\[0-9]+)?"
                             Dim matches = Regex.Matches(name, pattern).Cast(Of Match)().Select(Function(M) M.Value)
                             Dim search As String() = matches.ToArray
@@ -701,7 +709,7 @@ Partial Public Class Корректировка_новая
                                                 Catch ex As Exception
 
                                                 End Try
-                                                masBLOCK2023(500, 23) = masBLOCK2023(500, 23).Replace(masBLOCK2023(Form1.kolBLOK, 8), newblockHANDL)
+                                                masBLOCK2023(500, 23) = ZamenitHandle(masBLOCK2023(500, 23), masBLOCK2023(Form1.kolBLOK, 8), newblockHANDL)
                                                 SOHRAN2023(ent, 500)
                                             End If
                                         End If
@@ -818,7 +826,7 @@ Partial Public Class Корректировка_новая
 
                                                     Try
                                                         For j As Integer = 1 To Kolvl
-                                                            If masBLOCK2023(501, 23) = masBLOCK2023(j, 8) Then
+                                                            If massiiv(i2) = masBLOCK2023(j, 8) Then
                                                                 masBLOCK2023(j, 21) = newblockHANDL
                                                                 Exit For
                                                             End If
@@ -875,6 +883,7 @@ Partial Public Class Корректировка_новая
 
                             SOHRAN2023(newBlock, 501)
                             newBlock.Visible = True
+                            tekushiiBlock = Nothing
 
                             newBlock.Update
 
@@ -885,10 +894,14 @@ Partial Public Class Корректировка_новая
 
                         Next
                     Catch ex As Exception
-
+                        Try
+                            If tekushiiBlock IsNot Nothing Then tekushiiBlock.Delete()
+                        Catch
+                        End Try
+                        MsgBox("Замена опор прервана: " & ex.Message, vbCritical + vbSystemModal, "Ошибка")
                     End Try
                     ' The layer is locked again after every support is processed. The jump to
-                    ' Zavershenie skips this.
+                    ' Zavershenie skips this and relocks the layer before it jumps.
                     Try
                         Form1.Activdoc.Layers.Item("Блок_атрибут").Lock = True
                     Catch ex As Exception
@@ -949,5 +962,12 @@ Zavershenie:
         ProgressBar1.Value = 0
     End Sub
 
+    Private Function ZamenitHandle(spisok As String, stary As String, novy As String) As String
+        Dim chasti() As String = spisok.Split(Chr(94))
+        For n As Integer = 0 To chasti.Length - 1
+            If chasti(n) = stary Then chasti(n) = novy
+        Next
+        Return String.Join(Chr(94), chasti)
+    End Function
 
 End Class
