@@ -244,9 +244,10 @@ Partial Public Class Корректировка_новая
                 End Try
                 koff = 1
                 Try
-                    ' The number of wire rows, as text, is compared with the count part of column
-                    ' 3 of DataGridView3.
+                    ' The number of wire rows (or, for "Провод ВЛН:", the count in column 1), as
+                    ' text, is compared with the count part of column 3 of DataGridView3.
                     Dim kolPro As String = DataGridView1.Rows.Count
+                    If Label1000.Text = "Провод ВЛН:" Then kolPro = DataGridView1.Item(1, 0).Value
                     Dim ttt As String = ComboBox4V.Text
                     ComboBox4V.Items.Clear()
                     For ii = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1
@@ -262,9 +263,9 @@ Partial Public Class Корректировка_новая
                         Else
                             Dim vari As String = Первоначальная_База.DataGridView3.Item(3, ii).Value
                             If vari.Contains("+") Then
-                                ' Only the first character is kept, so "4+1" becomes "4" and is
+                                ' Only the part before "+" is kept, so "4+1" becomes "4" and is
                                 ' compared with kolPro.
-                                vari = vari.Substring(0, 1)
+                                vari = vari.Split("+")(0)
                             End If
                             If Первоначальная_База.DataGridView3.Item(11, ii).Value = ComboBox3V.Text And vari = kolPro Then
                                 ComboBox4V.Items.Add(Первоначальная_База.DataGridView3.Item(1, ii).Value)
