@@ -61,10 +61,13 @@ Partial Public Class Корректировка_новая
                                     Exit For
                                 End If
                             Next idw
+                            If stop1 = 0 Then
+                                DataGridView1(2, DataGridView1.CurrentCell.RowIndex).Style.BackColor = Color.Red
+                            End If
                             Exit For
                         Else
-                            ' Red is set only when no reference row matched; a matched entry whose
-                            ' flag is not "1" keeps its previous colour.
+                            ' Red is set when no reference row matched, or when a matched entry's
+                            ' flag is not "1".
                             If (i = TELREVAN.Первоначальная_База.DataGridView5.Rows.Count - 1) And (stop1 = 0) Then
                                 DataGridView1(2, DataGridView1.CurrentCell.RowIndex).Style.BackColor = Color.Red
                             End If
