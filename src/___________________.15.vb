@@ -89,6 +89,7 @@ Partial Public Class Корректировка_новая
                         ' The second candidate pass runs only while Label5V is not red.
                         If Label5V.ForeColor = Color.Red Then
                         Else
+                            ComboBox4V.Items.Clear()
                             For n = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1 Step 1
                                 If Первоначальная_База.DataGridView3.Item(11, n).Value = ComboBox3V.Text Then
                                     If Label1000.Text = "Провод ВЛН:" Then
@@ -1589,6 +1590,7 @@ Partial Public Class Корректировка_новая
                         End If
                         If Label5V.ForeColor = Color.Red Then
                         Else
+                            ComboBox4V.Items.Clear()
                             For n = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1 Step 1
                                 If Первоначальная_База.DataGridView3.Item(11, n).Value = ComboBox3V.Text Then
                                     If Label1000.Text = "Провод ВЛН:" Then
@@ -1713,9 +1715,10 @@ Partial Public Class Корректировка_новая
                                 ' With one mark chosen, the reference row is looked up once on
                                 ' segment 1 and reused for every segment. With "*РАЗНЫЕ*", each
                                 ' segment uses its own type in column 3 and its own mark in column
-                                ' 2. If no row matches, v1 keeps its previous value, which starts
-                                ' at 0.
+                                ' 2. If no row matches, v1 is -1 and the segment's specification
+                                ' is left as it is.
                                 If (ComboBox4V.Text <> Nothing And ComboBox4V.Text <> "*РАЗНЫЕ*" And n = 1) Or ComboBox4V.Text = "*РАЗНЫЕ*" Then
+                                    v1 = -1
                                     For k = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1 Step 1
                                         If Первоначальная_База.DataGridView3.Item(11, k).Value = masBLOCK2023(n, 3) AndAlso Первоначальная_База.DataGridView3.Item(1, k).Value = masBLOCK2023(n, 2) Then
                                             v1 = k
@@ -1761,6 +1764,7 @@ Partial Public Class Корректировка_новая
                                         Form1.svoistva(17) = Form1.vardynamicblockpropertiesBlPAM(23).value
 
                                         ' Branch segments take the 'ТРало' path.
+                                        If v1 >= 0 Then
                                         If Form1.svoistva(17) <> "3. Ответвление" And
                                             Form1.svoistva(17) <> "6. Ответвление (без выноски провода)" Then
 
@@ -2157,6 +2161,7 @@ Partial Public Class Корректировка_новая
                                             Catch ex As Exception
                                             End Try
                                         End If
+                                        End If
 
                                         ' The distance values are taken from each segment's own
                                         ' cable list.
@@ -2245,6 +2250,7 @@ Partial Public Class Корректировка_новая
                                     Else
 
                                         ' Column 32 "Основная трасса" marks a trunk segment.
+                                        If v1 >= 0 Then
                                         If masBLOCK2023(Form1.kolBLOK, 32) = "Основная трасса" Then
                                             Try
 
@@ -2601,6 +2607,7 @@ Partial Public Class Корректировка_новая
                                                 End If
                                             Catch ex As Exception
                                             End Try
+                                        End If
                                         End If
 
                                         Try
