@@ -297,6 +297,9 @@ Partial Public Class Корректировка_новая
                         Dim tt As String = DataGridView1(0, 0).Value 'запоминаем старое значение типа кабеля
                         Dim dri As DataGridViewComboBoxCell = DataGridView1(0, 0) 'обращаемся к ячейке кабелей
 
+                        'очищаем выпадающий список типов кабеля
+                        dri.Items.Clear()
+
                         'заполняем выпадающий список типов кабеля
                         For i = 0 To Первоначальная_База.DataGridView1.Rows.Count - 1
                             ' Only the first base row whose column 1 equals ComboBox3V's text is
