@@ -216,6 +216,8 @@ Partial Public Class Корректировка_новая
                                 If ComboBox17V.Text = "1-фазное (фаза №3)" Then Form1.svoistva(33) = TextBox18V.Text & " (1ф.№3)" & ";" & ComboBox16V.Text
                                 If ComboBox17V.Text = "3-фазное" Then Form1.svoistva(33) = TextBox18V.Text & " (3ф.)" & ";" & ComboBox16V.Text
                                 Form1.svoistva(34) = TextBox19V.Text
+                                masBLOCK2023(Form1.kolBLOK, 14) = Form1.svoistva(33)
+                                masBLOCK2023(Form1.kolBLOK, 15) = Form1.svoistva(34)
                                 Form1.varAttributesBlPAM(DISTANCE).TextString = Form1.svoistva(33)
                                 Form1.varAttributesBlPAM(12).TextString = Form1.svoistva(34)
                                 Try
