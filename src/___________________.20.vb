@@ -196,7 +196,8 @@ Partial Public Class Корректировка_новая
                                     End If
                                 Next
 
-                            Catch
+                            Catch ex As Exception
+                                MsgBox("Спецификация не обновлена: " & ex.Message, MsgBoxStyle.Exclamation)
                             End Try
                             Try
 
@@ -304,10 +305,11 @@ Partial Public Class Корректировка_новая
                                         End If
                                     End If
                                 Next
-                            Catch
+                            Catch ex As Exception
+                                MsgBox("Спецификация не обновлена: " & ex.Message, MsgBoxStyle.Exclamation)
+                                Return
                             End Try
-                            ' Runs even if the rebuild above failed, because its errors are
-                            ' swallowed.
+                            ' Runs only if the rebuild above completed without an error.
                             SOHRAN2023(Form1.BlockPAM, Form1.kolBLOK)
                             Try
 
