@@ -15,8 +15,8 @@ Partial Public Class Корректировка_новая
     '**************************************ВЫНОСКА ОПОРЫ_Tag=23*********************************
 
     Private Sub Button7V_Click(sender As Object, e As EventArgs) Handles Button7V.Click
-        ' Every error is swallowed here, so a failure leaves the form and drawing as far as they
-        ' got. The inner Try blocks let the layer be relocked and the block updated even when an
+        ' Errors outside the inner Try blocks are shown to the user, and a failure leaves the form
+        ' and drawing as far as they got. The inner Try blocks let the layer be relocked and the block updated even when an
         ' attribute index is missing.
         Try
 
@@ -282,7 +282,7 @@ Partial Public Class Корректировка_новая
 
 
                     Catch ex As Exception
-
+                        MsgBox(ex.Message)
                     End Try
                     Form1.Activdoc.Layers.item("Блок_атрибут").Lock = True
 
@@ -294,7 +294,7 @@ Partial Public Class Корректировка_новая
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
 
