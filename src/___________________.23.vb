@@ -516,7 +516,7 @@ Partial Class Корректировка_новая
                     ProgressBar1.Value = 0
                     ProgressBar1.Step = 1
                     Dim BlockPAMColor
-                    Dim ColorBltmp As Integer = 1
+                    Dim ColorBltmp As Integer = 256
                     ' Rows of masBLOCK2023 are 1-based here. Column 51 holds the block, 52 its
                     ' attributes and 53 its dynamic properties. Each pass makes that pole current
                     ' through Form1.kolBLOK and Form1.BlockPAM.
@@ -527,8 +527,8 @@ Partial Class Корректировка_новая
 
                         ' The colour is resolved and Form1.ComboBox20 is synced only for the first
                         ' pole. Later poles reuse ColorBltmp or BlockPAMColor. ColorBltmp starts
-                        ' at 1, so if the first pass finds no palette match, the later poles get
-                        ' index 1.
+                        ' at 256, so if the first pass finds no palette match, the later poles get
+                        ' ByLayer.
                         If Kolkan = 1 Then
                             Try
                                 If TextBox6V.Text = Form1.TextBox1.Text Then
@@ -560,6 +560,7 @@ Partial Class Корректировка_новая
 
                                 Else
                                     Form1.BlockPAM.Color = 256
+                                    If Form1.progIDstr <> "NanoCAD.Application" Then BlockPAMColor = Form1.BlockPAM.TrueColor
                                     Try
                                         Dim mat As String = ""
                                         Dim proba2 As String = ""
