@@ -205,7 +205,7 @@ Partial Public Class Корректировка_новая
                         Корректировка_новая_геометрия.TextBox1.Text = (masBLOCK2023(qwer, 38)) 'D
                         ' The Text is converted to a number for this test. A stored value that is
                         ' not numeric throws and only the outer Catch handles it, so the dialog is
-                        ' not shown and Mozhno stays 1.
+                        ' not shown and the error message is displayed.
                         If Корректировка_новая_геометрия.TextBox1.Text < 300 Then
                             Корректировка_новая_геометрия.TextBox1.Text = "0"
                         End If
@@ -353,10 +353,11 @@ Partial Public Class Корректировка_новая
 
                         End Try
                         Try
+                            v1popup4 = -1
                             If Form1.vardynamicblockpropertiesBlPAM(33).value >= 0.149 Then
                                 Корректировка_новая_геометрия.ComboBox6.Enabled = False
-                                ' If no section value reaches 0.149, v1popup4 keeps its 0 and the
-                                ' block is written back as a rectangle. The first block instead
+                                ' If no section value reaches 0.149, v1popup4 stays -1 and column
+                                ' 27 keeps its stored shape. The first block instead
                                 ' keeps whatever ComboBox4 already held.
                                 v1popup4 = 0
                                 v1popup5 = CStr((Form1.vardynamicblockpropertiesBlPAM(33).value * 2) / Form1.MASHTAB).Replace(".", ",")
@@ -1151,6 +1152,8 @@ Partial Public Class Корректировка_новая
             Корректировка_новая_геометрия.Mozhno = 0
             Корректировка_новая_геометрия.ShowDialog(Me)
         Catch ex As Exception
+            Корректировка_новая_геометрия.Mozhno = 0
+            MsgBox(ex.Message)
 
         End Try
     End Sub
