@@ -142,13 +142,13 @@ Partial Public Class Корректировка_новая
                             Dim shn As String = "" 'троса]
 
                             'выводим в Спецификация.Column5 только монтажные параметры (если они есть)
-                            If Form1.svoistva(29) = "*РАЗНЫЕ*" Then If Not arrbyf.Length = 4 Then If arrbyf(4) <> "" Then Form1.svoistva(29) = arrbyf(4) '-shy 29
+                            If Form1.svoistva(29) = "*РАЗНЫЕ*" Then If arrbyf.Length > 4 Then If arrbyf(4) <> "" Then Form1.svoistva(29) = arrbyf(4) '-shy 29
                             ' профиль/количество - potyj
 
                             If Form1.svoistva(11) = "*РАЗНЫЕ*" Or Form1.svoistva(30) = "*РАЗНЫЕ*" Then
-                                ' With exactly four fields there is no field 5 and the sag stays
+                                ' With fewer than six fields there is no field 5 and the sag stays
                                 ' as it is; otherwise it is stored with a leading "*".
-                                If Not arrbyf.Length = 4 Then If arrbyf(5) <> "" Then Form1.svoistva(30) = "*" & arrbyf(5) '-shy 30
+                                If arrbyf.Length > 5 Then If arrbyf(5) <> "" Then Form1.svoistva(30) = "*" & arrbyf(5) '-shy 30
                                 ' Result form is wire*шоб*шт.*coefficient, e.g. "P*S*шт.*2" for
                                 ' first entries "P" and "S" and coefficient "2"; SPEC then gets it
                                 ' together with the ";"-joined wire list and the sag.
@@ -502,7 +502,7 @@ Partial Public Class Корректировка_новая
                             Спецификация.otvetv = Form1.svoistva(15)
                         End If
                     Else
-                        If Form1.svoistva(15) = "0" Or Form1.svoistva(15) = "" Then
+                        If Form1.svoistva(15) = "0" Or Form1.svoistva(15) = "" Or Form1.svoistva(15) = "*РАЗНЫЕ*" Then
                         Else
                             Спецификация.otvetv = Спецификация.otvetv + "^" + Form1.svoistva(15)
                         End If
