@@ -202,12 +202,12 @@ MM:
                             Dim OtvMass() As String = otvet.Split(CChar(";"))
                             For t = 0 To ProvMass.Length - 1
                                 Dim rez As String = ProvMass(t)
-                                ' Main and branch variants are paired by position, so otvet must
-                                ' have at least as many entries as prov. Otherwise the exception
-                                ' aborts the whole method and specif keeps its old value. Only the
-                                ' main variant has its leading space removed.
-                                Dim rez2 As String = OtvMass(t)
+                                ' Main and branch variants are paired by position. When otvet has
+                                ' fewer entries than prov, the unpaired main variants carry no
+                                ' branch condition. Both variants have their leading space removed.
+                                Dim rez2 As String = If(t < OtvMass.Length, OtvMass(t), "")
                                 If rez.StartsWith(" ") Then rez = rez.Remove(0, 1)
+                                If rez2.StartsWith(" ") Then rez2 = rez2.Remove(0, 1)
                                 If Первоначальная_База.DataGridView2.Item(16, POSTObh).Value.ToString.Contains(rez) And Первоначальная_База.DataGridView2.Item(17, POSTObh).Value.ToString.Contains(rez2) Then
                                     If spec = "" Then
                                         spec += specifMass(i * 3 + 3) & "*" _
@@ -263,12 +263,12 @@ MM:
                                             ' the quantities of all later ones.
                                             If Mass(u * 3) = Mass(u2 * 3) And Mass(u2 * 3) <> "-0" Then
                                                 If Mass(u * 3 + 2) = "шт." Then
-                                                    ' Piece counts are converted with CInt before
-                                                    ' adding, so fractional shares are rounded first:
-                                                    ' two shares of 1.67 merge to 4, not 3.33. Other
-                                                    ' units are summed as Double and written with two
-                                                    ' decimals.
-                                                    Mass(u * 3 + 1) = CInt(Mass(u * 3 + 1)) + CInt(Mass(u2 * 3 + 1))
+                                                    ' Piece counts are summed as Double, so fractional
+                                                    ' shares keep their value: two shares of 1.67 merge
+                                                    ' to 3.33, and whole sums are written without
+                                                    ' decimals. Other units are summed as Double and
+                                                    ' written with two decimals.
+                                                    Mass(u * 3 + 1) = Format(CDbl(Mass(u * 3 + 1)) + CDbl(Mass(u2 * 3 + 1)), "0.##")
                                                 Else
                                                     Mass(u * 3 + 1) = Format(CDbl(Mass(u * 3 + 1)) + CDbl(Mass(u2 * 3 + 1)), "0.00")
                                                 End If
