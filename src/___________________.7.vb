@@ -379,11 +379,11 @@ aa:
                                         If kk <> kkk Then
                                             If mas2(kk * 3) = mas2(kkk * 3) And mas2(kkk * 3) <> "-0" Then
                                                 If mas2(kk * 3 + 2) = "шт." Then
-                                                    ' CInt rounds half to even, so fractional piece
-                                                    ' counts from the splits above are rounded only when
-                                                    ' merged, e.g. 1.5 + 1.5 gives 2 + 2 = 4. A count
+                                                    ' Fractional piece counts from the splits above
+                                                    ' are added rounded to ten decimals, so shares add
+                                                    ' up to the whole, e.g. 1.5 + 1.5 gives 3. A count
                                                     ' that appears once keeps its fraction.
-                                                    mas2(kk * 3 + 1) = CInt(mas2(kk * 3 + 1)) + CInt(mas2(kkk * 3 + 1))
+                                                    mas2(kk * 3 + 1) = System.Math.Round(CDbl(mas2(kk * 3 + 1)) + CDbl(mas2(kkk * 3 + 1)), 10)
                                                 Else
                                                     mas2(kk * 3 + 1) = Strings.Format(CDbl(mas2(kk * 3 + 1)) + CDbl(mas2(kkk * 3 + 1)), "0.00")
                                                 End If
