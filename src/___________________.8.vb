@@ -1955,7 +1955,7 @@ Partial Public Class Корректировка_новая
                             TextBox6V.Text = "*РАЗНЫЕ*"
                         End If
                     End If
-                    If TextBox6V.Text <> Block.Layer Then
+                    If TextBox6V.Text <> Block.Layer And TextBox6V.Text <> "*РАЗНЫЕ*" Then
                         Block.Layer = TextBox6V.Text
                     End If
 
@@ -2560,7 +2560,8 @@ Partial Public Class Корректировка_новая
                                     End If
                                 Else
                                     Dim masd() As String
-                                    masd = masBLOCK2023(Kolvl, 5).Split("; ")
+                                    Call My.Forms.Form1.VINOSKA1000(masBLOCK2023(Kolvl, 4), masBLOCK2023(Kolvl, 3), 0)
+                                    masd = My.Forms.Form1.VINOSKAPROVODполная.Split("; ")
 
 
                                     If masd.Length > 0 Then
