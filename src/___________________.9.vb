@@ -1444,8 +1444,8 @@ Partial Public Class Корректировка_новая
                             TextBox6V.Text = "*РАЗНЫЕ*"
                         End If
                     End If
-                    If TextBox6V.Text <> Block.Layer Then
-                        Block.Layer = TextBox6V.Text
+                    If masBLOCK2023(Kolvl, DISTANCE) <> Block.Layer Then
+                        Block.Layer = masBLOCK2023(Kolvl, DISTANCE)
                     End If
                 End If
             Catch ex As Exception
