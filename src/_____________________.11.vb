@@ -63,15 +63,15 @@ Partial Public Class Редактирование_штампа
             ent2.Select(1, point1, point2, List1, List2)
             Dim ii, e As Object
 
-            Try
-                For Each ii In ent2
-                    ' An error while deleting stops the clearing loop, but placement still runs
-                    ' afterwards.
+            For Each ii In ent2
+                Try
+                    ' An error while deleting one picture skips only that picture, and placement
+                    ' still runs afterwards.
                     If ii.Layer = "Слой_Подписи" Then ii.Delete()
-                Next
-            Catch ex As Exception
+                Catch ex As Exception
 
-            End Try
+                End Try
+            Next
             Dim dir As String
             dir = Podpisi + "\"
 
@@ -98,11 +98,11 @@ Partial Public Class Редактирование_штампа
 
                             Try
 
-                                ' Pictures always go into paper space, whatever the active space
-                                ' is. The file is the signer name plus .jpg in the signatures
+                                ' Pictures go into the active space, the same space as the title
+                                ' block. The file is the signer name plus .jpg in the signatures
                                 ' folder. A missing file or any other failure here sets pod to 1,
                                 ' and the loop goes on to the next row.
-                                e = Activdoc.PaperSpace.AddRaster(dir + ComboBox22.Text + ".jpg", point2, 15, 0)
+                                e = curDocSpace2.AddRaster(dir + ComboBox22.Text + ".jpg", point2, 15, 0)
 
                                 ' The height is set to 5 after insertion so each picture fits the
                                 ' 5-unit row pitch.
@@ -129,7 +129,7 @@ Partial Public Class Редактирование_штампа
                         If i = 2 And ComboBox21.Text <> "" Then
                             Try
 
-                                e = Activdoc.PaperSpace.AddRaster(dir + ComboBox21.Text + ".jpg", point2, 15, 0)
+                                e = curDocSpace2.AddRaster(dir + ComboBox21.Text + ".jpg", point2, 15, 0)
 
                                 e.ImageHeight = 5
                                 Try
@@ -151,7 +151,7 @@ Partial Public Class Редактирование_штампа
                         If i = 3 And ComboBox20.Text <> "" Then
                             Try
 
-                                e = Activdoc.PaperSpace.AddRaster(dir + ComboBox20.Text + ".jpg", point2, 15, 0)
+                                e = curDocSpace2.AddRaster(dir + ComboBox20.Text + ".jpg", point2, 15, 0)
 
                                 e.ImageHeight = 5
                                 Try
@@ -173,7 +173,7 @@ Partial Public Class Редактирование_штампа
                         If i = 4 And ComboBox19.Text <> "" Then
                             Try
 
-                                e = Activdoc.PaperSpace.AddRaster(dir + ComboBox19.Text + ".jpg", point2, 15, 0)
+                                e = curDocSpace2.AddRaster(dir + ComboBox19.Text + ".jpg", point2, 15, 0)
 
                                 e.ImageHeight = 5
                                 Try
@@ -195,7 +195,7 @@ Partial Public Class Редактирование_штампа
                         If i = 5 And ComboBox18.Text <> "" Then
                             Try
 
-                                e = Activdoc.PaperSpace.AddRaster(dir + ComboBox18.Text + ".jpg", point2, 15, 0)
+                                e = curDocSpace2.AddRaster(dir + ComboBox18.Text + ".jpg", point2, 15, 0)
 
                                 e.ImageHeight = 5
                                 Try
@@ -217,7 +217,7 @@ Partial Public Class Редактирование_штампа
                         If i = 6 And ComboBox17.Text <> "" Then
                             Try
 
-                                e = Activdoc.PaperSpace.AddRaster(dir + ComboBox17.Text + ".jpg", point2, 15, 0)
+                                e = curDocSpace2.AddRaster(dir + ComboBox17.Text + ".jpg", point2, 15, 0)
 
                                 e.ImageHeight = 5
                                 Try
@@ -243,7 +243,7 @@ Partial Public Class Редактирование_штампа
                             If ComboBox11.Text = "Да" And ComboBox17.Text <> "" Then
                                 Try
                                     po1(1) = point1(1) + 40
-                                    e = Activdoc.PaperSpace.AddRaster(dir + ComboBox17.Text + ".jpg", po1, 15, 0)
+                                    e = curDocSpace2.AddRaster(dir + ComboBox17.Text + ".jpg", po1, 15, 0)
 
                                     e.ImageHeight = 5
                                     Try
@@ -265,7 +265,7 @@ Partial Public Class Редактирование_штампа
                             If ComboBox10.Text = "Да" And ComboBox17.Text <> "" Then
                                 Try
                                     po1(1) = point1(1) + 45
-                                    e = Activdoc.PaperSpace.AddRaster(dir + ComboBox17.Text + ".jpg", po1, 15, 0)
+                                    e = curDocSpace2.AddRaster(dir + ComboBox17.Text + ".jpg", po1, 15, 0)
 
                                     e.ImageHeight = 5
                                     Try
@@ -287,7 +287,7 @@ Partial Public Class Редактирование_штампа
                             If ComboBox9.Text = "Да" And ComboBox17.Text <> "" Then
                                 Try
                                     po1(1) = point1(1) + 50
-                                    e = Activdoc.PaperSpace.AddRaster(dir + ComboBox17.Text + ".jpg", po1, 15, 0)
+                                    e = curDocSpace2.AddRaster(dir + ComboBox17.Text + ".jpg", po1, 15, 0)
 
                                     e.ImageHeight = 5
                                     Try
@@ -309,7 +309,7 @@ Partial Public Class Редактирование_штампа
                             If ComboBox8.Text = "Да" And ComboBox17.Text <> "" Then
                                 Try
                                     po1(1) = point1(1) + 55
-                                    e = Activdoc.PaperSpace.AddRaster(dir + ComboBox17.Text + ".jpg", po1, 15, 0)
+                                    e = curDocSpace2.AddRaster(dir + ComboBox17.Text + ".jpg", po1, 15, 0)
 
                                     e.ImageHeight = 5
                                     Try
@@ -343,7 +343,7 @@ Partial Public Class Редактирование_штампа
                     If ComboBox11.Text = "Да" And ComboBox17.Text <> "" Then
                         Try
                             po1(1) = point1(1) + 10
-                            e = Activdoc.PaperSpace.AddRaster(dir + ComboBox17.Text + ".jpg", po1, 15, 0)
+                            e = curDocSpace2.AddRaster(dir + ComboBox17.Text + ".jpg", po1, 15, 0)
 
                             e.ImageHeight = 5
                             Try
@@ -363,7 +363,7 @@ Partial Public Class Редактирование_штампа
                     If ComboBox10.Text = "Да" And ComboBox17.Text <> "" Then
                         Try
                             po1(1) = point1(1) + 15
-                            e = Activdoc.PaperSpace.AddRaster(dir + ComboBox17.Text + ".jpg", po1, 15, 0)
+                            e = curDocSpace2.AddRaster(dir + ComboBox17.Text + ".jpg", po1, 15, 0)
 
                             e.ImageHeight = 5
                             Try
