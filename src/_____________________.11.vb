@@ -7,12 +7,12 @@ Partial Public Class Редактирование_штампа
 
     ''' <summary>
     ''' Clears old signature pictures from the title block area and places the chosen signers'
-    ''' pictures. pod is only ever set to 1, on a failed placement, and is never cleared here, so
-    ''' the caller's earlier value persists.
+    ''' pictures. pod is only ever set to 1, on a failed placement or any other error, and is
+    ''' never cleared here, so the caller's earlier value persists.
     ''' </summary>
     Public Sub PODPIC2(Activdoc As Object, obj As Object, ByRef pod As Integer)
-        ' Errors outside the per-picture blocks end the method silently and leave pod unchanged.
-        ' One example is a block without a fifth dynamic property.
+        ' Errors outside the per-picture blocks end the method and set pod to 1. One example is a
+        ' block without a fifth dynamic property.
         Try
             Dim point1(2) As Double
             Dim point2(2) As Double
@@ -386,7 +386,7 @@ Partial Public Class Редактирование_штампа
             End If
 
         Catch ex As Exception
-
+            pod = 1
         End Try
     End Sub
 

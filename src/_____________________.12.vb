@@ -149,12 +149,12 @@ Partial Public Class Редактирование_штампа
                 End If
             End If
         Next
-        ' An exception from PODPIC2 is caught silently, so the success message still appears
-        ' unless base_p was set to 1.
+        ' An exception from PODPIC2 sets base_p to 1, so the success message appears only
+        ' when all signatures were placed.
         Try
             PODPIC2(doc, ramka, base_p)
         Catch ex As Exception
-
+            base_p = 1
         End Try
         Try
             Try
