@@ -89,6 +89,11 @@ Partial Public Class Профиль_корректировка
 
                 End Try
             End If
+            If (CheckBox1.Checked = True And Not IsNumeric(TextBox2.Text)) Or (CheckBox2.Checked = True And Not IsNumeric(TextBox3.Text)) Or
+                (CheckBox3.Checked = True And Not IsNumeric(TextBox4.Text)) Or (CheckBox4.Checked = True And Not IsNumeric(TextBox5.Text)) Then
+                MsgBox("Введите числовое значение!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                GoTo Finish
+            End If
             Dim ms(2000, 6) As Object
             Dim mindex As Integer = 0
             ' The drawing is only walked when a scale, the offset or a fixed-depth or recompute
@@ -675,7 +680,7 @@ Partial Public Class Профиль_корректировка
             End Try
             MsgBox("Команда выполнена УСПЕШНО!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
         End Try
 
 ' Every early exit also passes through here, so the progress bar and the button are always
