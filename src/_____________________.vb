@@ -136,10 +136,14 @@ Public Class Исполнительная_печать
                         End If
                     End If
                 Catch ex As Exception
+                    MsgBox("Не удалось сохранить PDF:" + vbLf + ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Сообщение")
                 End Try
             Finally
                 Try
                     objdoc.Close(0)
+                Catch ex As Exception
+                End Try
+                Try
                     ' Marking the Normal template as saved keeps Quit from prompting to save it,
                     ' which would block the hidden Word instance.
                     objword.NormalTemplate.Saved = True
@@ -178,6 +182,7 @@ Public Class Исполнительная_печать
         Dim totalNumberOfPages As Integer = 0
         Dim pdfDocument As iTextSharp.text.Document = Nothing
         Dim pdfWriter As iTextSharp.text.pdf.PdfWriter = Nothing
+        Dim outputStream As System.IO.FileStream = Nothing
         Dim contentByte As iTextSharp.text.pdf.PdfContentByte = Nothing
         Dim importedPage As iTextSharp.text.pdf.PdfImportedPage = Nothing
         Dim pdfPageRotation As Integer = 0
@@ -200,7 +205,8 @@ Public Class Исполнительная_печать
                 pdfDocument = New iTextSharp.text.Document(pdfReader.GetPageSizeWithRotation(1), 18, 18, 18, 18)
 
                 'инициализация
-                pdfWriter = iTextSharp.text.pdf.PdfWriter.GetInstance(pdfDocument, New System.IO.FileStream(outputPath, IO.FileMode.Create))
+                outputStream = New System.IO.FileStream(outputPath, IO.FileMode.Create)
+                pdfWriter = iTextSharp.text.pdf.PdfWriter.GetInstance(pdfDocument, outputStream)
 
                 'шаблон
                 With pdfDocument
@@ -276,6 +282,9 @@ Public Class Исполнительная_печать
             End If
 
         Catch ex As Exception
+            If pdfReader IsNot Nothing Then pdfReader.Close()
+            If outputStream IsNot Nothing Then outputStream.Close()
+            MsgBox("Не удалось собрать PDF:" + vbLf + ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Сообщение")
         End Try
         Return success
     End Function
@@ -338,8 +347,8 @@ Public Class Исполнительная_печать
                 Исполнительная.ToolStripProgressBar1.Step = 1
 
                 For ii As Integer = 0 To Исполнительная.DataGridView1.Rows.Count - 1
-                    Исполнительная.ToolStripProgressBar1.PerformStep()
                     If Исполнительная.DataGridView1(0, ii).Value = True Then 'если выб
+                        Исполнительная.ToolStripProgressBar1.PerformStep()
                         'выбрали путь 1-ый раз и составили структуру 
                         PDF(Исполнительная.put, ii, put1, pdfFiles, nomerlista, Nstr, nSH)
                         Исполнительная.DataGridView1.Rows(ii).Cells(4).Value = "ОК"
