@@ -86,7 +86,7 @@ Partial Public Class Механика_Редактор_опоры
                         If Первоначальная_База.DataGridView3.Item(11, y).Value = Механика.DataGridView1P.Item(i, 2).Value Then
                             ' Column 3 of a catalogue row may read "a+b". Only the part before "+"
                             ' is compared with OTXD; without "+" the whole value must equal it.
-                            If Первоначальная_База.DataGridView3.Item(3, y).Value.Contains("+") = True Then
+                            If Convert.ToString(Первоначальная_База.DataGridView3.Item(3, y).Value).Contains("+") = True Then
                                 Dim parts2() As String = Первоначальная_База.DataGridView3.Item(3, y).Value.Split("+")
                                 If parts2(0) = CStr(OTXD) Then
                                     ComboBox2.Items.Add(Первоначальная_База.DataGridView3.Item(1, y).Value)
@@ -94,14 +94,14 @@ Partial Public Class Механика_Редактор_опоры
                                     ' column-3 value supplies the ComboBox4 options and the DBXOD
                                     ' reference.
                                     If Механика.DataGridView1P.Item(i, 3).Value = Первоначальная_База.DataGridView3.Item(1, y).Value Then
-                                        Dim parts As String() = Первоначальная_База.DataGridView3.Item(4, y).Value.Split("^")
-                                        Dim partsyes As String() = Первоначальная_База.DataGridView3.Item(6, y).Value.Split("^")
+                                        Dim parts As String() = Convert.ToString(Первоначальная_База.DataGridView3.Item(4, y).Value).Split("^")
+                                        Dim partsyes As String() = Convert.ToString(Первоначальная_База.DataGridView3.Item(6, y).Value).Split("^")
                                         Dim i1 As Integer
                                         For i1 = 0 To parts.Length - 1
                                             ComboBox4.Items.Add(parts(i1).Replace("*", " "))
-                                            If parts(i1).Replace("*", " ") = Механика.DataGridView1P.Item(i, 14).Value Then
+                                            If parts(i1).Replace("*", " ") = Механика.DataGridView1P.Item(i, 14).Value AndAlso i1 < partsyes.Length AndAlso partsyes(i1) <> "" Then
                                                 ' Column 6 is a "^" list read at the same positions
-                                                ' as column 4, so it needs at least as many entries.
+                                                ' as column 4; a missing or empty entry is skipped.
                                                 ' Values are divided by 1000, so "1500" gives 1.5.
                                                 ' When nothing matches, DBXOD stays "0".
                                                 DBXOD = partsyes(i1) / 1000
@@ -110,15 +110,15 @@ Partial Public Class Механика_Редактор_опоры
                                     End If
                                 End If
                             Else
-                                If Первоначальная_База.DataGridView3.Item(3, y).Value = CStr(OTXD) Then
+                                If Convert.ToString(Первоначальная_База.DataGridView3.Item(3, y).Value) = CStr(OTXD) Then
                                     ComboBox2.Items.Add(Первоначальная_База.DataGridView3.Item(1, y).Value)
                                     If Механика.DataGridView1P.Item(i, 3).Value = Первоначальная_База.DataGridView3.Item(1, y).Value Then
-                                        Dim parts As String() = Первоначальная_База.DataGridView3.Item(4, y).Value.Split("^")
-                                        Dim partsyes As String() = Первоначальная_База.DataGridView3.Item(6, y).Value.Split("^")
+                                        Dim parts As String() = Convert.ToString(Первоначальная_База.DataGridView3.Item(4, y).Value).Split("^")
+                                        Dim partsyes As String() = Convert.ToString(Первоначальная_База.DataGridView3.Item(6, y).Value).Split("^")
                                         Dim i1 As Integer
                                         For i1 = 0 To parts.Length - 1
                                             ComboBox4.Items.Add(parts(i1).Replace("*", " "))
-                                            If parts(i1).Replace("*", " ") = Механика.DataGridView1P.Item(i, 14).Value Then
+                                            If parts(i1).Replace("*", " ") = Механика.DataGridView1P.Item(i, 14).Value AndAlso i1 < partsyes.Length AndAlso partsyes(i1) <> "" Then
                                                 DBXOD = partsyes(i1) / 1000
                                             End If
                                         Next i1
