@@ -135,7 +135,7 @@ Partial Class Кабель_редактор
                     ReDim d3(0)
                     d1(0) = 0
                     d3(0) = "insert"
-                    d2 = Activdoc.SelectionSets.Add("Brirolio37")
+                    d2.Clear()
                     d2.Select(5, , , d1, d3)
                 End If
             Catch ex As Exception
