@@ -105,9 +105,9 @@ Partial Class Кабель_редактор
                                     Else
                                         ' A length stored in the entry overrides the row's columns
                                         ' 9 and 8.
-                                        oshsum = oshsum + ass(1)
+                                        oshsum = oshsum + ass(1).Replace(".", ",")
                                         If DataGridView1.Item(6, q).Value = "Закрытый переход" Then
-                                            sumzamkab = sumzamkab + ass(1)
+                                            sumzamkab = sumzamkab + ass(1).Replace(".", ",")
                                         End If
                                     End If
                                     ' Past the first combo item, couplings come from the entry's
@@ -139,7 +139,7 @@ Partial Class Кабель_редактор
                                             If DataGridView1.Item(8, q).Value <> "" And DataGridView1.Item(8, q).Value <> Nothing Then sumtruby = sumtruby + DataGridView1.Item(8, q).Value.ToString.Replace(".", ",")
                                         End If
                                     Else
-                                        sumtruby = sumtruby + ass(1)
+                                        sumtruby = sumtruby + ass(1).Replace(".", ",")
                                     End If
                                     Exit For
                                 End If
@@ -157,6 +157,7 @@ Partial Class Кабель_редактор
                 MsgBox("Общая длина трассы (уст.), м - " & Format(oshsum, "0.0") & Chr(13) & "Длина трассы по плану, м - " & Format(pervsum, "0.0") & Chr(13) & "В том числе:" & Chr(13) & "Длина труб, м - (фильтр ВЫКЛ)" & Chr(13) & "Длина закрытых переходов, м - " & Format(sumzamkab, "0.0") & Chr(13) & "Количество закрытых переходов, шт. - " & quantzamkab & Chr(13) & "Количество кабельных муфт, шт. - " & summufta, vbInformation + vbSystemModal, "Сообщение")
             End If
         Catch t As Exception
+            MsgBox(t.Message, vbSystemModal + vbCritical, "Ошибка")
         End Try
     End Sub
     Private Sub ToolStripMenuItem14_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItem14.Click
