@@ -25,17 +25,16 @@ Partial Public Class Кабель_редактор
                         Dim s As String = DataGridView1.Item(14, i).Value
                         If s <> "" Then
                             ' FR(0) is the first run of digits in column 14; for example, "12-А"
-                            ' gives "12". A cell with no digits throws here, and the outer Catch
-                            ' ends the whole pass.
+                            ' gives "12". A cell with no digits is skipped.
                             Dim FR As String() = Regex.Matches(s, "[0-9]+(\[0-9]+)?").Cast(Of Match).Select(Function(M) M.Groups(0).Value).ToArray()
-                            If TextBox1.Text <> "" Then
+                            If TextBox1.Text <> "" And FR.Length > 0 Then
                                 ' This is an exact text match, not a numeric one. If several rows
                                 ' match, the last one sets the bound.
                                 If FR(0) = TextBox1.Text Then
                                     min = i
                                 End If
                             End If
-                            If TextBox2.Text <> "" Then
+                            If TextBox2.Text <> "" And FR.Length > 0 Then
                                 If FR(0) = TextBox2.Text Then
                                     max = i
                                 End If
