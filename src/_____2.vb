@@ -36,17 +36,17 @@ Partial Public Class Кабель_редактор
                         If i_km <> "" Then
                             ' PartyNames(0) is the first digit run in column 14, for example "12"
                             ' from "12+300". It is compared as text, so "012" would not match
-                            ' "12".
+                            ' "12". A cell with no digits is skipped.
                             Dim ms = From M As Match In Regex.Matches(i_km, "[0-9]+(\[0-9]+)?") Select M
                             Dim PartyNames() = ms.Select(Function(M) M.Groups(0).Value).ToArray
 
-                            If TextBox1.Text <> "" Then
+                            If TextBox1.Text <> "" And PartyNames.Length > 0 Then
                                 If PartyNames(0) = TextBox1.Text Then
                                     start = i
                                 End If
                             End If
 
-                            If TextBox2.Text <> "" Then
+                            If TextBox2.Text <> "" And PartyNames.Length > 0 Then
                                 If PartyNames(0) = TextBox2.Text Then
                                     i_km_end = i
                                 End If
