@@ -239,6 +239,7 @@ Partial Public Class Кабель_основная
                         ' attributes, property values and layer. If RIS is 1 on entry, the
                         ' first span copies starBlock.
                         If RIS = 0 Or tj = 2 Then
+                            ЛТ = Nothing
                             Try
                                 ЛТ = Activdoc.ModelSpace.InsertBlock(T2, "Кабельная линия", 1, 1, 1, 0)
                             Catch ex2 As Exception
