@@ -262,7 +262,7 @@ Partial Public Class Кабель_основная
                     ' Otherwise the previous block is copied, and the layer and attribute setup
                     ' that follows runs only for fresh inserts.
                     If RIS = 0 Or i = 2 Then
-
+                        newBlockRef = Nothing
                         Try
                             ' On failure, InsertBlock1 is called and the insert retried. The third
                             ' attempt repeats the same call, and if it also fails only a message
