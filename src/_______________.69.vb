@@ -159,6 +159,13 @@ Partial Public Class Кабель_редактор
                             NumReserv = CDbl(matchex1(0)) * 10000 + CDbl(matchex1(1))
                         End If
 
+                        ' The last row on the block's layer takes an element numbered above all
+                        ' others on that layer.
+                        Dim ПоследняяСтрока As Integer = -1
+                        For J As Integer = 0 To DataGridView1.RowCount - 1
+                            If DataGridView1.Item(4, J).Value = PointActive.Layer Then ПоследняяСтрока = J
+                        Next
+
                         For I = 0 To DataGridView1.RowCount - 1 'Обходим массив точек трассы
                             ToolStripProgressBar1.PerformStep()
                             ' Only rows of the same layer as the block (column 4) are compared, so
@@ -170,20 +177,25 @@ Partial Public Class Кабель_редактор
                                     Dim matchexreserv() As String = Regex.Matches(TestStr, "[0-9]+(\[0-9]+)?").Cast(Of Object).Select(Function(M) CType(M, Match)).Select(Function(M As Match) M.Groups(0).Value).ToArray
 
                                     Dim NumReserv2 As Double = 0
-                                    If matchex1.Length = 1 Then
+                                    If matchexreserv.Length = 1 Then
                                         NumReserv2 = CDbl(matchexreserv(0)) * 10000
                                     Else
-                                        NumReserv2 = CDbl(matchexreserv(0)) * 10000 + CDbl(matchex1(1))
+                                        NumReserv2 = CDbl(matchexreserv(0)) * 10000 + CDbl(matchexreserv(1))
                                     End If
 
                                     ' The new row goes just before the first row on the same layer
                                     ' whose key is larger. This keeps the rows of a layer in
                                     ' ascending number order. Only the first such position is
                                     ' used, because of the Exit For below.
-                                    If NumReserv < NumReserv2 Then
+                                    If NumReserv < NumReserv2 Or I = ПоследняяСтрока Then
 
+                                        ' With no larger key on the layer, the new row goes just
+                                        ' after the layer's last row.
+                                        If Not NumReserv < NumReserv2 Then I += 1
+                                        Dim Вставлено As Boolean = False
                                         Try
                                             DataGridView1.Rows.Insert(I)
+                                            Вставлено = True
                                             DataGridView1.Item(0, I).Value = PointActive.Handle
                                             DataGridView1.Item(1, I).Value = True
                                             Try
@@ -194,7 +206,7 @@ Partial Public Class Кабель_редактор
                                                 DataGridView1.Item(2, I).Value = NomVar.Substring(0, NomVar.IndexOf(matchex1(0)))
                                                 If DataGridView1.Item(2, I).Value <> "" Then
 
-                                                    DataGridView1.Item(3, I).Value = NomVar.Replace(CStr(DataGridView1.Item(2, I).Value), "")
+                                                    DataGridView1.Item(3, I).Value = NomVar.Substring(NomVar.IndexOf(matchex1(0)))
 
                                                 Else
                                                     DataGridView1.Item(3, I).Value = NomVar
@@ -419,13 +431,11 @@ Partial Public Class Кабель_редактор
                                                 Otv1 = Otv1.Remove(0, Otv1.IndexOf("#") + 1)
                                                 If RefObj(20).TextString.ToString().Contains("#") Then Otv2 = RefObj(20).TextString.Substring(0, RefObj(20).TextString.IndexOf("#")) Else Otv2 = ""
                                                 ' The part before "#" is read as two fields
-                                                ' separated by "^", and sep(1) is read
-                                                ' unconditionally. Without a "^", the error is
-                                                ' caught by the enclosing Try and the rest of this
-                                                ' row stays unfilled.
+                                                ' separated by "^". Without a "^", column 25 is
+                                                ' left empty.
                                                 Dim sep() = Otv2.Split("^")
                                                 Otv2 = sep(0)
-                                                Otv3 = sep(1)
+                                                If sep.Length > 1 Then Otv3 = sep(1)
                                                 DataGridView1.Item(18, I).Value = Otv1
                                                 DataGridView1.Item(18, I).ToolTipText = "На трассе: " + DataGridView1.Item(18, I).Value
                                                 DataGridView1.Item(24, I).Value = Otv2
@@ -536,7 +546,10 @@ Partial Public Class Кабель_редактор
 
                                             End Try
 
-                                        Catch
+                                        Catch ex As System.Exception
+                                            If Вставлено Then DataGridView1.Rows.RemoveAt(I)
+                                            MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
+                                            GoTo Завершение
                                         End Try
 
                                         ' The new row is selected. The pending row is removed only
@@ -563,9 +576,7 @@ Partial Public Class Кабель_редактор
                             End If
                         Next
 
-                        ' This is also reached when the layer has rows but none has a larger key.
-                        ' Insertion only happens before a larger key, so an element numbered above
-                        ' all others on its layer is never placed.
+                        ' This is reached when no row on the block's layer could be compared.
                         If POO = 0 Then
                             Try
                                 Dim stost As New ToastForm(rng.Next(2000, 2000), "Нет такого участка в файле!!!") With {.Height = rng.Next(100, 100)}
@@ -1119,7 +1130,8 @@ Partial Public Class Кабель_редактор
                     PointActive.Delete()
                     DataGridView4.Rows.Remove(DataGridView4.Rows(DataGridView4.CurrentCell.RowIndex))
                 Catch ex As System.Exception
-
+                    MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
+                    GoTo Завершение
                 End Try
 
                 Try
