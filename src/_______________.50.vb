@@ -33,6 +33,7 @@ Partial Public Class Кабель_редактор
         ' k adds up the Znach values returned after each row is saved. A nonzero total is reported
         ' as the number of supports removed from the file.
         Dim k As Integer = 0
+        Dim saveStopped As Boolean = False
         ' Every exit below jumps to m99, which puts koff back to 0.
         koff = 1 'если = 1, то цикл BackgroundWorker2_DoWork запущен
         '###############################################################################################
@@ -177,9 +178,10 @@ Partial Public Class Кабель_редактор
                                 toast.Show()
                             Catch ex As Exception
                             End Try
-                            ' Cancelling skips the deletion pass and the final report. Rows
-                            ' already written to the drawing stay written.
-                            GoTo m99
+                            ' Cancelling skips the final report. Rows already written to the
+                            ' drawing stay written.
+                            saveStopped = True
+                            GoTo Cleanup
                         End If
                     Catch exsss As System.Exception
                     End Try
@@ -196,7 +198,8 @@ Partial Public Class Кабель_редактор
                                 ' the loop runs. Stopping here also goes through m99.
                                 If AcadApp.GetAcadState.IsQuiescent = False Then
                                     MsgBox("AutoCAD занят!!!", (MsgBoxStyle.SystemModal + MsgBoxStyle.Critical), "Ошибка")
-                                    GoTo m99
+                                    saveStopped = True
+                                    GoTo Cleanup
                                 End If
                             Catch exc As System.Exception
                             End Try
@@ -212,8 +215,9 @@ Partial Public Class Кабель_редактор
                 Next
             Catch EXCC2 As System.Exception
                 MsgBox("Ошибка при сохранении в ФАЙЛ!!!" & Chr(13) & EXCC2.Message, (MsgBoxStyle.SystemModal + MsgBoxStyle.Critical), "Ошибка")
-                GoTo m99
+                saveStopped = True
             End Try
+Cleanup:
             '###############################################################################################
             Try
                 For i As Integer = 0 To DataGridView1.Rows.Count - 1
@@ -232,6 +236,7 @@ Partial Public Class Кабель_редактор
                 Next
             Catch ex As Exception
             End Try
+            If saveStopped Then GoTo m99
             '------------------------------------------------------------------------------------------------------
             Try
                 ' k = 0 gives a short toast. Otherwise a modal box shows how many supports were
@@ -273,6 +278,7 @@ m99:
     Private Sub ToolStripMenuItem37_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem37.Click
         ' Like the save-all handler, k totals Znach over the saved rows for the final report.
         Dim k As Integer = 0
+        Dim saveStopped As Boolean = False
         ' Every exit below jumps to m99, which puts koff back to 0.
         koff = 1 'если = 1, то цикл BackgroundWorker2_DoWork запущен
         '###############################################################################################
@@ -404,9 +410,9 @@ m99:
                                 toast.Show()
                             Catch ex As Exception
                             End Try
-                            ' Cancelling skips the deletion pass and the report. Rows already
-                            ' written stay written.
-                            GoTo m99
+                            ' Cancelling skips the report. Rows already written stay written.
+                            saveStopped = True
+                            GoTo Cleanup
                         End If
                     Catch exsss As System.Exception
                     End Try
@@ -424,7 +430,8 @@ m99:
                                 ' during the loop.
                                 If AcadApp.GetAcadState.IsQuiescent = False Then
                                     MsgBox("AutoCAD занят!!!", (MsgBoxStyle.SystemModal + MsgBoxStyle.Critical), "Ошибка")
-                                    GoTo m99
+                                    saveStopped = True
+                                    GoTo Cleanup
                                 End If
                             Catch exc As System.Exception
                             End Try
@@ -440,8 +447,9 @@ m99:
                 Next
             Catch EXCC2 As System.Exception
                 MsgBox("Ошибка при сохранении в ФАЙЛ!!!" & Chr(13) & EXCC2.Message, (MsgBoxStyle.SystemModal + MsgBoxStyle.Critical), "Ошибка")
-                GoTo m99
+                saveStopped = True
             End Try
+Cleanup:
             '###############################################################################################
             'cчетчик закончился, ставим progressbar на финал = максимум
             ToolStripProgressBar1.Value = ToolStripProgressBar1.Maximum
@@ -463,6 +471,7 @@ m99:
                 Next
             Catch ex As Exception
             End Try
+            If saveStopped Then GoTo m99
             '------------------------------------------------------------------------------------------------------
             Try
                 ' k = 0 gives a short toast. Otherwise a modal box shows how many supports were
