@@ -53,4 +53,30 @@ Public Class CableEditorJ5cNumberFilterTests
         Assert.Equal({"1.1", "2", "2.1"}, Видимые(editor))
         editor.Close()
     End Sub
+
+    ' A label without digits (a crossing's "ГНБ") is passed over by every filter of the table:
+    ' each keeps the rows between М-1 and М-2 and shows the table.
+    <Fact>
+    Public Sub LabelWithoutDigitsKeepsCouplingRange()
+        Dim editor = Редактор({({"1", "Кабельная линия", ""}), ({"1.1", "Муфта", "М-1", "0"}), ({"2", "Кабельная линия", ""}), ({"2.1", "Муфта", "М-2", "1"}), ({"2.2", "Закрытый переход", "ГНБ"}), ({"3", "Кабельная линия", ""})})
+        editor.ComboBox1.Items.Add("КЛ-1")
+        editor.ComboBox2.Items.Add("АПвПу")
+        editor.ComboBox3.SelectedIndex = 2
+        For Each шаги In New Action()() {
+                New Action() {Sub() editor.TextBox1.Text = "1", Sub() editor.TextBox2.Text = "2"},
+                New Action() {Sub() editor.TextBox1.Text = "", Sub() editor.TextBox1.Text = "1"},
+                New Action() {Sub() editor.ComboBox1.SelectedIndex = 1},
+                New Action() {Sub() editor.ComboBox2.SelectedIndex = 1, Sub() editor.ComboBox2.SelectedIndex = 0},
+                New Action() {Sub() editor.CheckBox2.Checked = False, Sub() editor.CheckBox2.Checked = True},
+                New Action() {Sub() editor.CheckBox3.Checked = False, Sub() editor.CheckBox3.Checked = True},
+                New Action() {Sub() editor.CheckBox4.Checked = False, Sub() editor.CheckBox4.Checked = True},
+                New Action() {Sub() editor.CheckBox5.Checked = Not editor.CheckBox5.Checked}}
+            For Each шаг In шаги
+                шаг()
+            Next
+            Assert.True(editor.DataGridView1.Visible)
+            Assert.Equal({"1.1", "2", "2.1"}, Видимые(editor))
+        Next
+        editor.Close()
+    End Sub
 End Class
