@@ -248,4 +248,31 @@ Public Class CableEditorTests
         editor.Close()
         doc.Close(False)
     End Sub
+
+    ' Lines taken back into the table from the pending list ("Обновить") go by their numbers: КЛ3,
+    ' numbered above all, after the layer's last row, and КЛ2 before КЛ2-1.
+    <Fact>
+    Public Sub PendingLinesPlacedByNumber()
+        Dim doc As Object = Чертеж(Линия("2A0", "КЛ1", 0, "1) 1 Линия") & Линия("2A1", "КЛ2", 100, "1) 1 Линия") & Линия("2A2", "КЛ2-1", 200, "1) 1 Линия") & Линия("2A3", "КЛ3", 300, "1) 1 Линия"))
+        Форма("Кабель_основная").progIDstr = "AutoCAD.Application"
+        Dim editor As TELREVAN.Кабель_редактор = Форма("Кабель_редактор")
+        editor.Show()
+        Ответить(2)
+        editor.ToolStripButton1.PerformClick()
+        Dim g As DataGridView = editor.DataGridView1
+        For Each handle In {"2A3", "2A1"}
+            g.Rows.Remove(g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = handle))
+            Dim p = editor.DataGridView4.Rows.Add()
+            editor.DataGridView4(0, p).Value = handle
+            editor.DataGridView4(6, p).Value = "Кабельная линия"
+        Next
+        For n = 1 To 2
+            Ответить(1)
+            Щелчок(editor.DataGridView4, 21, 0)
+        Next
+        Assert.Equal({"2A0", "2A1", "2A2", "2A3"}, g.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
+        Assert.Equal({"КЛ", "3"}, {g(2, 3).Value, g(3, 3).Value})
+        editor.Close()
+        doc.Close(False)
+    End Sub
 End Class
