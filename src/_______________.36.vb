@@ -607,8 +607,8 @@ Partial Public Class Кабель_основная
                                                     ' The second "*" field of the matching column 18
                                                     ' entry, when it is not empty, overrides the table
                                                     ' length for the filtered line.
-                                                    NNN = NNN + MSM1(1)
-                                                    THOD = MSM1(1)
+                                                    NNN = NNN + MSM1(1).Replace(".", ",")
+                                                    THOD = MSM1(1).Replace(".", ",")
                                                 End If
                                                 Exit For
                                             End If
