@@ -173,26 +173,28 @@ Public Class Экспресс_проверка
                         End If
 
                     Catch ex As Exception
-
+                        MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
+                        Return
                     End Try
                     Try
                         'Активация АВТОКАДа
-                        Dim ProcessLst As Process = New Process()
-                        ' GetProcessesByName(...)(0) throws when no such process is running, and
+                        Dim ProcessLst As Process = Nothing
+                        ' FirstByName throws when no such process is running, and
                         ' the Catch then skips bringing the window forward. With several
                         ' instances, the first one found is used.
-                        If Form1.progIDstr = "AutoCAD.Application" Then ProcessLst = Process.GetProcessesByName("acad")(0)
+                        If Form1.progIDstr = "AutoCAD.Application" Then ProcessLst = FirstByName("acad")
                         If Form1.progIDstr = "NanoCAD.Application" Then
                             Try
                                 ' NanoCAD's process may be named ncad or nano, so the second name
                                 ' is tried when the first finds none.
-                                ProcessLst = Process.GetProcessesByName("ncad")(0)
+                                ProcessLst = FirstByName("ncad")
                             Catch ex As Exception
-                                ProcessLst = Process.GetProcessesByName("nano")(0)
+                                ProcessLst = FirstByName("nano")
                             End Try
                         End If
-                        If Form1.progIDstr = "BricscadApp.AcadApplication" Then ProcessLst = Process.GetProcessesByName("bricscad")(0)
+                        If Form1.progIDstr = "BricscadApp.AcadApplication" Then ProcessLst = FirstByName("bricscad")
                         Form1.SetForegroundWindow(ProcessLst.MainWindowHandle)  'ВЫВОД на ЭКРАН
+                        ProcessLst.Dispose()
                     Catch ex As Exception
 
                     End Try
@@ -208,7 +210,7 @@ Public Class Экспресс_проверка
                     End Try
 
                 Catch ex As Exception
-
+                    MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
                 End Try
             End If
             ' This runs the same attach, busy and activate steps as the show branch, then zooms to
@@ -311,21 +313,23 @@ Public Class Экспресс_проверка
                         LineObj.Delete
                         DataGridView1.Rows.RemoveAt(e.RowIndex)
                     Catch ex As Exception
-
+                        MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
+                        Return
                     End Try
                     Try
                         'Активация АВТОКАДа
-                        Dim ProcessLst As Process = New Process()
-                        If Form1.progIDstr = "AutoCAD.Application" Then ProcessLst = Process.GetProcessesByName("acad")(0)
+                        Dim ProcessLst As Process = Nothing
+                        If Form1.progIDstr = "AutoCAD.Application" Then ProcessLst = FirstByName("acad")
                         If Form1.progIDstr = "NanoCAD.Application" Then
                             Try
-                                ProcessLst = Process.GetProcessesByName("ncad")(0)
+                                ProcessLst = FirstByName("ncad")
                             Catch ex As Exception
-                                ProcessLst = Process.GetProcessesByName("nano")(0)
+                                ProcessLst = FirstByName("nano")
                             End Try
                         End If
-                        If Form1.progIDstr = "BricscadApp.AcadApplication" Then ProcessLst = Process.GetProcessesByName("bricscad")(0)
+                        If Form1.progIDstr = "BricscadApp.AcadApplication" Then ProcessLst = FirstByName("bricscad")
                         Form1.SetForegroundWindow(ProcessLst.MainWindowHandle)  'ВЫВОД на ЭКРАН
+                        ProcessLst.Dispose()
                     Catch ex As Exception
 
                     End Try
@@ -349,4 +353,12 @@ Public Class Экспресс_проверка
 
 
     End Sub
+
+    Private Shared Function FirstByName(name As String) As Process
+        Dim found() As Process = Process.GetProcessesByName(name)
+        For i As Integer = 1 To found.Length - 1
+            found(i).Dispose()
+        Next
+        Return found(0)
+    End Function
 End Class
