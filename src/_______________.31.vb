@@ -100,13 +100,13 @@ Partial Public Class Кабель_основная
                                 mas_pipe(kol, 8) = Format(xm(0), "0.0000") + "; " + Format(xm(1), "0.0000")
                                 mas_pipe(kol, 9) = Format(yd(0), "0.0000") + "; " + Format(yd(1), "0.0000")
                                 Try
-                                    Dim distance As String = ""
-                                    distance = oAtrs5(6).TextString
+                                    Dim diametr As String = ""
+                                    diametr = oAtrs5(6).TextString
                                     ' The text after the first '#' is kept. With no '#', IndexOf
                                     ' gives -1, Remove(0, 0) changes nothing, and the whole text
                                     ' is kept.
-                                    distance = distance.Remove(0, distance.IndexOf("#") + 1)
-                                    mas_pipe(kol, DISTANCE) = distance
+                                    diametr = diametr.Remove(0, diametr.IndexOf("#") + 1)
+                                    mas_pipe(kol, DISTANCE) = diametr
                                 Catch ex1 As Exception
 
                                 End Try
