@@ -283,6 +283,21 @@ Public Class CableTests
         End Try
     End Sub
 
+    ' A closed crossing (ГНБ) segment of 100 m gives its third length label (attribute 10) the
+    ' crossing's text height, as the other labels.
+    <Fact>
+    Public Sub CrossingSegmentSetsThirdLabelHeight()
+        Dim k As New TELREVAN.Кабель_основная()
+        Try
+            Dim doc = FromTemplate()
+            Dim block As Object = Nothing
+            WithPicks({"100,0"}, Sub() k.RISOVANIEG(doc, New Double() {0, 0, 0}, Nothing, "", block))
+            Assert.Equal(CDbl(k.RAZgnb), CDbl(block.GetAttributes()(10).Height))
+        Finally
+            k.Dispose()
+        End Try
+    End Sub
+
     ' A direction button of the coupling page turns over at each click.
     <Fact>
     Public Sub CouplingDirectionButtonTurnsOver()
