@@ -61,6 +61,27 @@ Public Class MechanicsJ11bPoleWeightTests
             IO.File.Delete(work)
         End Try
     End Sub
+
+    ' J11: the loads window of a pole with no wire placed on it still gives the pole's own weight.
+    <Fact>
+    Public Sub LoadsOfPoleWithoutWireGivePoleWeight()
+        Dim work As String = Nothing
+        Dim m = TELREVAN.My.MyProject.Forms.Механика
+        Try
+            Using p = MechanicsJ11PoleMarkTests.Редактор(2, work)
+            End Using
+            m.ToolStripButton3.PerformClick()
+            Using f = Application.OpenForms.OfType(Of TELREVAN.Механика_нагрузки)().Single()
+                For Each box In {f.TextBox2, f.TextBox6, f.TextBox7, f.TextBox8, f.TextBox9, f.TextBox10, f.TextBox11, f.TextBox13, f.TextBox14}
+                    box.Text = "1"
+                Next
+                Assert.Equal("7357,50", f.TextBoxP1.Text)
+            End Using
+        Finally
+            m.Dispose()
+            IO.File.Delete(work)
+        End Try
+    End Sub
 End Class
 
 Public Class MechanicsJ11bPoleProjectTests
