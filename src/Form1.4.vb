@@ -1682,10 +1682,11 @@ Partial Public Class Form1
                             kolBLOK = 2
 
                             If Activdoc.PickfirstSelectionSet.Count > 1 Then
-                                ' A multi-selection is read again only when the number of selected
-                                ' objects changes. KOLObhandle is reset only when the selection
-                                ' becomes empty; passing through a single pick does not reset it.
-                                If KOLObhandle <> Activdoc.PickfirstSelectionSet.Count Then
+                                ' A multi-selection is read again when the number of selected
+                                ' objects or their handles change. KOLObhandle is reset only when
+                                ' the selection becomes empty; passing through a single pick does not
+                                ' reset it.
+                                If KOLObhandle <> Activdoc.PickfirstSelectionSet.Count Or KOLSelHandles <> PickfirstHandles() Then
 
                                     TabShow(TabControl2, TabPage4, True, 0)
                                     TabShow(TabControl2, TabPage5, True, 1)
@@ -1782,6 +1783,7 @@ Partial Public Class Form1
                                     svoistva(8) = "-1"
 
                                     KOLObhandle = Activdoc.PickfirstSelectionSet.Count
+                                    KOLSelHandles = PickfirstHandles()
 
 
                                     Dim Obhandlehhhhh As String = ""
