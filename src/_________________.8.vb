@@ -146,10 +146,13 @@ Public Class Освещение_разбить
                     End If
                 Next
             Catch ex As Exception
+                MsgBox(ex.Message, vbCritical + vbOKOnly + TopMostMsg, "Ошибка")
+                Exit Sub
             End Try
             ' kol22 makes promtoch22 keep the start of the first span processed; tonaprva ends up
             ' at the end of the last span processed. Together they form the zoom window.
             Dim kolonc2 As Integer = 0
+            Dim bezOshibok As Boolean = True
             Dim kol22 As Integer = 0
             Dim promtoch22(2), tonaprva(2) As Double
             Dim p0 As Integer = Освещение.DataGridView1.RowCount - 1
@@ -584,6 +587,8 @@ KonecRazbivki:
                     End If
                 Next
             Catch ex As Exception
+                bezOshibok = False
+                MsgBox(ex.Message, vbCritical + vbOKOnly + TopMostMsg, "Ошибка")
             End Try
             ' Renumbers every row 1..N in table order, in both the grid and attribute 0 of each
             ' block; a row whose block cannot be read keeps only the grid number.
@@ -611,8 +616,10 @@ KonecRazbivki:
             Освещение.DataGridView1.ClearSelection()
             Me.Close()
             Try
-                Dim newForm As New ToastForm(rng.Next(2000, 2000), "Команда выполнена успешно!") With {.Height = rng.Next(100, 100)}
-                newForm.Show()
+                If bezOshibok Then
+                    Dim newForm As New ToastForm(rng.Next(2000, 2000), "Команда выполнена успешно!") With {.Height = rng.Next(100, 100)}
+                    newForm.Show()
+                End If
             Catch ex As Exception
             End Try
 
