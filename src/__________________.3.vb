@@ -650,15 +650,15 @@ Public Class Электрика_нагрузки
                                         If ComboBox2.SelectedIndex = 2 Then
                                             If lip = 3 Then lip = 0
                                             If lip = 2 Then
-                                                TEXT1 = TextBox1.Text + " (1ф.№3);" + CStr(Электрика.LINIA + 1)
+                                                TEXT1 = TextBox1.Text + " (1ф.№3);" + CStr(Электрика.LINIA1 + 1)
                                                 lip = lip + 1
                                             End If
                                             If lip = 1 Then
-                                                TEXT1 = TextBox1.Text + " (1ф.№2);" + CStr(Электрика.LINIA + 1)
+                                                TEXT1 = TextBox1.Text + " (1ф.№2);" + CStr(Электрика.LINIA1 + 1)
                                                 lip = lip + 1
                                             End If
                                             If lip = 0 Then
-                                                TEXT1 = TextBox1.Text + " (1ф.№1);" + CStr(Электрика.LINIA + 1)
+                                                TEXT1 = TextBox1.Text + " (1ф.№1);" + CStr(Электрика.LINIA1 + 1)
                                                 lip = lip + 1
                                             End If
                                         End If
@@ -724,15 +724,15 @@ Public Class Электрика_нагрузки
                                         If ComboBox2.SelectedIndex = 2 Then
                                             If lip = 3 Then lip = 0
                                             If lip = 2 Then
-                                                TEXT1 = TextBox1.Text + " (1ф.№3);" + CStr(Электрика.LINIA + 1)
+                                                TEXT1 = TextBox1.Text + " (1ф.№3);" + CStr(Электрика.LINIA1 + 1)
                                                 lip = lip + 1
                                             End If
                                             If lip = 1 Then
-                                                TEXT1 = TextBox1.Text + " (1ф.№2);" + CStr(Электрика.LINIA + 1)
+                                                TEXT1 = TextBox1.Text + " (1ф.№2);" + CStr(Электрика.LINIA1 + 1)
                                                 lip = lip + 1
                                             End If
                                             If lip = 0 Then
-                                                TEXT1 = TextBox1.Text + " (1ф.№1);" + CStr(Электрика.LINIA + 1)
+                                                TEXT1 = TextBox1.Text + " (1ф.№1);" + CStr(Электрика.LINIA1 + 1)
                                                 lip = lip + 1
                                             End If
                                         End If
@@ -802,15 +802,15 @@ Public Class Электрика_нагрузки
                             If ComboBox2.SelectedIndex = 2 Then
                                 If lip = 3 Then lip = 0
                                 If lip = 2 Then
-                                    TEXT1 = TextBox1.Text + " (1ф.№3);" + CStr(Электрика.LINIA + 1)
+                                    TEXT1 = TextBox1.Text + " (1ф.№3);" + CStr(Электрика.LINIA1 + 1)
                                     lip = lip + 1
                                 End If
                                 If lip = 1 Then
-                                    TEXT1 = TextBox1.Text + " (1ф.№2);" + CStr(Электрика.LINIA + 1)
+                                    TEXT1 = TextBox1.Text + " (1ф.№2);" + CStr(Электрика.LINIA1 + 1)
                                     lip = lip + 1
                                 End If
                                 If lip = 0 Then
-                                    TEXT1 = TextBox1.Text + " (1ф.№1);" + CStr(Электрика.LINIA + 1)
+                                    TEXT1 = TextBox1.Text + " (1ф.№1);" + CStr(Электрика.LINIA1 + 1)
                                     lip = lip + 1
                                 End If
                             End If
