@@ -160,6 +160,26 @@ Public Class RouteEditorTests
         editor.DataGridView1.Rows.Clear()
     End Sub
 
+    ' J7, checking the poles: a pole erased from the drawing meanwhile can't be updated there, so
+    ' Заменить says so and keeps its row in the check window.
+    <Fact>
+    Public Sub ReplacingErasedPoleKeepsCheckedRow()
+        Dim doc As Object = ProfilesTests.OpenDrawing("ENTITY" & vbTab & "E1" & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=0" & vbTab & "Name=Блок_Опора_Нилед" & vbLf)
+        doc.HandleToObject("E1").Delete()
+        Dim editor = TELREVAN.My.MyProject.Forms.Редактор
+        editor.Activdoc = doc
+        Dim r = Опора(editor, "1", "0; 0", "1; 0", "1")
+        editor.DataGridView1.Item(0, r).Value = "E1"
+        editor.DataGridView1.Item(0, r).Tag = "Блок_Опора_Нилед"
+        Dim check = TELREVAN.My.MyProject.Forms.Редактор_проверка
+        check.DataGridView1.RowCount = 1
+        check.DataGridView1.Item(0, 0).Tag = r
+        ProfilesTests.Answering(Sub() GetType(DataGridView).GetMethod("OnCellContentClick", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance).Invoke(check.DataGridView1, {New DataGridViewCellEventArgs(3, 0)}))
+        Assert.Equal(1, check.DataGridView1.RowCount)
+        check.DataGridView1.RowCount = 0
+        editor.DataGridView1.Rows.Clear()
+    End Sub
+
     ' J7, "Применить к опорам": a one-row specification reaches each ticked pole as
     ' "mark*plant*count*unit", and an empty wire sign as "", the forms that the editor reads back
     ' when the pole is opened again.
