@@ -73,6 +73,35 @@ Public Class MainWindowSelectionTests
         End Using
     End Sub
 
+    ' Another selection of as many poles as the one before is read again: the tab takes the poles
+    ' now selected, not those selected before.
+    <Fact>
+    Public Sub SameSizeSelectionOfOtherPolesIsReadAgain()
+        Dim block As New Text.StringBuilder("BLOCK" & vbTab & "Блок_Опора_Нилед" & vbLf)
+        For i As Integer = 0 To 19
+            block.Append(vbTab & "ATTDEF" & vbTab & "ОПОРА" & i & vbTab & vbTab & vbLf)
+        Next
+        For i As Integer = 0 To 64
+            block.Append(vbTab & "DYNPROP" & vbTab & "Параметр" & i & vbTab & "0" & vbLf)
+        Next
+        Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_sel_" & Guid.NewGuid().ToString("N") & ".dwg")
+        IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & block.ToString())
+        Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(file)
+        IO.File.Delete(file)
+        Dim h = Enumerable.Range(0, 4).Select(Function(i) CStr(doc.ModelSpace.InsertBlock(New Double() {100 * i, 0, 0}, "Блок_Опора_Нилед", 1, 1, 1, 0).Handle)).ToArray()
+
+        Using main As New TELREVAN.Form1()
+            main.progIDstr = "AutoCAD.Application"
+            Dim tabs = CType(main.Controls.Find("TabControl1", True).Single(), TabControl)
+            tabs.SelectedIndex = 1
+            Dim tick = Sub() GetType(TELREVAN.Form1).GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, {Nothing, EventArgs.Empty})
+            MainWindowTests.WithPicks({"PICKFIRST " & h(0) & " " & h(1)}, tick)
+            Assert.Equal(h(0) & "^" & h(1), main.Obhandle)
+            MainWindowTests.WithPicks({"PICKFIRST " & h(2) & " " & h(3)}, tick)
+            Assert.Equal(h(2) & "^" & h(3), main.Obhandle)
+        End Using
+    End Sub
+
     ' The pole check on the "Корректировка" tab: a mark that the chosen project lacks is named so
     ' in red, also when the catalogue's last row is another project's; the type of the mark shown
     ' before does not stay.
