@@ -694,10 +694,9 @@ Partial Public Class Корректировка_новая
                                                 xRegValue(0) = "KVL_proekt"
                                                 xRegValue(1) = eData2(1)
                                                 xRegValue(2) = eData2(2)
-                                                ' String Replace swaps every occurrence of the old
-                                                ' handle text inside the '^' list, not just a whole
-                                                ' entry.
-                                                xRegValue(3) = eData2(3).ToString.Replace(masBLOCK2023(Form1.kolBLOK, 8), newblockHANDL)
+                                                ' Only a whole entry of the '^' list equal to the old
+                                                ' handle is swapped.
+                                                xRegValue(3) = ZamenitHandle(eData2(3).ToString, masBLOCK2023(Form1.kolBLOK, 8), newblockHANDL)
                                                 xRegValue(4) = eData2(4)
                                                 xRegValue(5) = eData2(5)
 
@@ -717,7 +716,7 @@ Partial Public Class Корректировка_новая
                                         Try
                                             For j As Integer = 1 To Kolvl
                                                 If masBLOCK2023(501, 21) = masBLOCK2023(j, 8) Then
-                                                    masBLOCK2023(j, 23) = masBLOCK2023(j, 23).Replace(masBLOCK2023(Form1.kolBLOK, 8), newblockHANDL)
+                                                    masBLOCK2023(j, 23) = ZamenitHandle(masBLOCK2023(j, 23), masBLOCK2023(Form1.kolBLOK, 8), newblockHANDL)
                                                     Exit For
                                                 End If
                                             Next
