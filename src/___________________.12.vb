@@ -49,9 +49,9 @@ Partial Public Class Корректировка_новая
                         ComboBox4V.Items.Clear()
                         For i = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1
                             Dim stroka As String = Первоначальная_База.DataGridView3.Item(3, i).Value
-                            ' Only the first character of a count such as "3+1" is compared, so
+                            ' Only the part before "+" of a count such as "3+1" is compared, so
                             ' "3+1" matches a row count of "3".
-                            If stroka.Contains("+") Then stroka = stroka.Substring(0, 1)
+                            If stroka.Contains("+") Then stroka = stroka.Split("+")(0)
                             ' Pole types are listed only where column 11 equals the selected wire
                             ' and the count equals the new row count.
                             If Первоначальная_База.DataGridView3.Item(11, i).Value = ComboBox3V.Text And stroka = ii Then
