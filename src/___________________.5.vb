@@ -135,6 +135,7 @@ pereschet:
                                 If (rez1(U * 3 + 2) = "5" Or rez1(U * 3 + 2) = "4") And dopm.Contains("TELREVAN-2") Then   'поиск жил в TELREVAN
                                     Try
                                         Dim marker As Integer = 0
+                                        Dim nachalo As Integer = controlsipov.Length
                                         Dim zna4HCH As String = "" 'Искомая величина
                                         Dim providch As String = ""
                                         '1Проходим по периметру таблицы шаблона и ищем все строки с нужным проводом
@@ -258,7 +259,7 @@ pereschet:
                                                                 ' after this pass.
                                                                 t1 = vChODOV.Length - 1
                                                             Else
-                                                                controlsipov = ""
+                                                                controlsipov = controlsipov.Substring(0, nachalo)
                                                                 marker = 0
                                                             End If
                                                         End If
@@ -291,7 +292,7 @@ pereschet:
                                                             If marker = 2 Then
                                                                 t1 = vChODOV.Length - 1
                                                             Else
-                                                                controlsipov = ""
+                                                                controlsipov = controlsipov.Substring(0, nachalo)
                                                                 marker = 0
                                                             End If
                                                         End If
@@ -314,11 +315,13 @@ pereschet:
                                                                 End If
                                                                 marker += 1
                                                             End If
-                                                            ' Unlike the other branches, a single match is not
-                                                            ' cleared here. marker and controlsipov carry into
-                                                            ' the next connector in the list.
+                                                            ' As in the other branches, a single match is
+                                                            ' cleared here.
                                                             If marker = 2 Then
                                                                 t1 = vChODOV.Length - 1
+                                                            Else
+                                                                controlsipov = controlsipov.Substring(0, nachalo)
+                                                                marker = 0
                                                             End If
                                                         End If
                                                         If secHKm <> "" And secHKo <> "" Then
@@ -345,7 +348,7 @@ pereschet:
                                                             If marker = 2 Then
                                                                 t1 = vChODOV.Length - 1
                                                             Else
-                                                                controlsipov = ""
+                                                                controlsipov = controlsipov.Substring(0, nachalo)
                                                                 marker = 0
                                                             End If
                                                         End If
@@ -439,6 +442,9 @@ nahising:
                                 Dim dopo As String = otvet1(t)          'ручной вариант
                                 If dopm.StartsWith(" ") Then            'если в начале стоит пробел, то удаляем его
                                     dopm = dopm.Remove(0, 1)
+                                End If
+                                If dopo.StartsWith(" ") Then
+                                    dopo = dopo.Remove(0, 1)
                                 End If
                                 If (rez1(U * 3 + 2) = "5" Or rez1(U * 3 + 2) = "4") And (dopm.Contains("TELREVAN-2") Or dopo.Contains("TELREVAN-2")) Then   'поиск жил в TELREVAN
                                     Try
