@@ -436,10 +436,10 @@ nahising:
                             otvet1 = otvet.Split(";")               'пользовательский выбор доп. обор.для автоматической корректировки
                             For t = 0 To prov1.Length - 1
                                 Dim dopm As String = prov1(t)           'автоматический вариант
-                                ' Automatic and manual names are paired by position. otvet must
-                                ' have at least as many ';' parts as prov. Otherwise the index
-                                ' error reaches the outermost Catch and the method stops.
-                                Dim dopo As String = otvet1(t)          'ручной вариант
+                                ' Automatic and manual names are paired by position. When otvet
+                                ' has fewer ';' parts than prov, the unpaired names carry no manual
+                                ' condition.
+                                Dim dopo As String = If(t < otvet1.Length, otvet1(t), "")          'ручной вариант
                                 If dopm.StartsWith(" ") Then            'если в начале стоит пробел, то удаляем его
                                     dopm = dopm.Remove(0, 1)
                                 End If
