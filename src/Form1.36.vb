@@ -144,6 +144,7 @@ nezamena:
                                 If (mas(i * 3 + 2) = "5" Or mas(i * 3 + 2) = "4") And name.Contains("TELREVAN-2") Then
                                     Try
                                         Dim index As Integer = 0
+                                        Dim nachalo As Integer = sostav.Length
                                         Dim sip_sech = ""
                                         Dim provod_sech = ""
                                         Try
@@ -251,12 +252,13 @@ nezamena:
                                                             End If
                                                             ' Two matches finish the search: raising regexIndex
                                                             ' to its last value ends the outer loop after the
-                                                            ' Exit For below. Fewer than two clears sostav
-                                                            ' entirely, and the next alternative is tried.
+                                                            ' Exit For below. Fewer than two removes this wire's
+                                                            ' entries from sostav, and the next alternative is
+                                                            ' tried.
                                                             If index = 2 Then
                                                                 regexIndex = regex.Length - 1
                                                             Else
-                                                                sostav = ""
+                                                                sostav = sostav.Substring(0, nachalo)
                                                                 index = 0
                                                             End If
                                                             'найдено значение
@@ -295,7 +297,7 @@ nezamena:
                                                             If index = 2 Then
                                                                 regexIndex = regex.Length - 1
                                                             Else
-                                                                sostav = ""
+                                                                sostav = sostav.Substring(0, nachalo)
                                                                 index = 0
                                                             End If
                                                         End If
@@ -326,7 +328,7 @@ nezamena:
                                                             If index = 2 Then
                                                                 regexIndex = regex.Length - 1
                                                             Else
-                                                                sostav = ""
+                                                                sostav = sostav.Substring(0, nachalo)
                                                                 index = 0
                                                             End If
                                                         End If
@@ -356,7 +358,7 @@ nezamena:
                                                             If index = 2 Then
                                                                 regexIndex = regex.Length - 1
                                                             Else
-                                                                sostav = ""
+                                                                sostav = sostav.Substring(0, nachalo)
                                                                 index = 0
                                                             End If
                                                         Else
@@ -458,11 +460,12 @@ nesechenie:
                             Dim otvet_2 = otvet.Split(";")
                             For random = 0 To otvet_1.Length - 1
                                 Dim name As String = otvet_1(random)
-                                ' Unlike name, otvet_3 keeps any leading space and is matched as
-                                ' it stands.
                                 Dim otvet_3 = otvet_2(random)
                                 If name.StartsWith(" ") Then
                                     name = name.Remove(0, 1)
+                                End If
+                                If otvet_3.StartsWith(" ") Then
+                                    otvet_3 = otvet_3.Remove(0, 1)
                                 End If
                                 ' The pair qualifies if either of its marks contains "TELREVAN-2".
                                 If (mas(i * 3 + 2) = "5" Or mas(i * 3 + 2) = "4") And (name.Contains("TELREVAN-2") Or otvet_3.Contains("TELREVAN-2")) Then
