@@ -454,13 +454,12 @@ nesechenie:
                         If Первоначальная_База.DataGridView2.Item(17, rr).Value <> "" And Первоначальная_База.DataGridView2.Item(17, rr).Value <> "0" And Первоначальная_База.DataGridView2.Item(16, rr).Value <> "" And Первоначальная_База.DataGridView2.Item(16, rr).Value <> "0" And otvet <> "" Then
 
                             Dim otvet_1 = prov.Split(";")
-                            ' prov and otvet are paired by position here. otvet needs at least as
-                            ' many entries as prov; otherwise otvet_2(random) throws and the whole
-                            ' method stops.
+                            ' prov and otvet are paired by position here. When otvet has fewer
+                            ' entries than prov, the unpaired ones carry no otvet condition.
                             Dim otvet_2 = otvet.Split(";")
                             For random = 0 To otvet_1.Length - 1
                                 Dim name As String = otvet_1(random)
-                                Dim otvet_3 = otvet_2(random)
+                                Dim otvet_3 = If(random < otvet_2.Length, otvet_2(random), "")
                                 If name.StartsWith(" ") Then
                                     name = name.Remove(0, 1)
                                 End If
