@@ -150,14 +150,14 @@ aa:
                             'проверка на указание лунки номенклатуры
                             For ss As Integer = 0 To proverka1.Length - 1
                                 Dim sumproverka As String = proverka1(ss)
-                                ' Entries of prov and otvet are paired by position. otvet needs at
-                                ' least as many entries as prov, or the index fails and the outer
-                                ' Catch leaves specif unchanged. Only the prov entry loses its
-                                ' leading space.
-                                Dim sumotv As String = otv1(ss)
+                                ' Entries of prov and otvet are paired by position. When otvet
+                                ' has fewer entries than prov, the unpaired ones carry no otvet
+                                ' condition. Both entries lose their leading space.
+                                Dim sumotv As String = If(ss < otv1.Length, otv1(ss), "")
                                 If sumproverka.StartsWith(" ") Then
                                     sumproverka = sumproverka.Remove(0, 1)
                                 End If
+                                If sumotv.StartsWith(" ") Then sumotv = sumotv.Remove(0, 1)
                                 ' Selection by cross-section runs only for a quantity of exactly
                                 ' "4" and a prov cable containing "TELREVAN-2". Other cases go to the
                                 ' variant search below.
