@@ -135,14 +135,13 @@ end1:
                             Dim otv_mass As String() = otvet.Split(";")
                             For jj = 0 To prov_mass.Length - 1
                                 Dim prov_i As String = prov_mass(jj)
-                                ' otvet must have at least as many ";" entries as prov. Otherwise
-                                ' this index throws, the outer handler ends the method, and specif
-                                ' is left as it was passed. Unlike prov_i, otv keeps any leading
-                                ' space.
-                                Dim otv As String = otv_mass(jj)
+                                ' When otvet has fewer ";" entries than prov, the unpaired ones
+                                ' carry no otvet condition. Both entries lose a leading space.
+                                Dim otv As String = If(jj < otv_mass.Length, otv_mass(jj), "")
                                 If prov_i.StartsWith(" ") Then
                                     prov_i = prov_i.Remove(0, 1)
                                 End If
+                                If otv.StartsWith(" ") Then otv = otv.Remove(0, 1)
                                 ' Four pieces of a TELREVAN-2 item are re-split among the analogs in
                                 ' column 14: 3 go to the one matching the first cross-section and
                                 ' 1 to the one matching the second.
