@@ -96,4 +96,26 @@ Public Class LinePropsJ6cSpecificationTests
         File.Delete(work)
         Assert.Equal("П1*Завод*0*0*Z 1 M*5*шт.", spec)
     End Sub
+
+    ' A fitting tied to three main wires and their branch wires, listed "; "-separated as usual,
+    ' keeps its quantity once the shares are merged (Корректировка_новая.SPECotv).
+    <Fact>
+    Public Sub BranchPiecesSharedOverThreeWiresKeepTheirQuantity()
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_share_" & Guid.NewGuid().ToString("N") & ".db")
+        File.Copy(Path.Combine(Papka, "База", "DatabaseLEPPRO.db"), work)
+        Using connection As New System.Data.SQLite.SQLiteConnection("Data Source=" & work), command As New System.Data.SQLite.SQLiteCommand("INSERT INTO Каталог (Номер, Позиция, Производитель, Еденица, Провод, Ответвление) VALUES (9001, 'Z 1', 'M', 'шт.', 'A;B;C', 'X;Y;Z')", connection)
+            connection.Open()
+            command.ExecuteNonQuery()
+        End Using
+        Dim start As TELREVAN.Первоначальная = TELREVAN.My.MyProject.Forms.Первоначальная
+        start.SQLite_DB = "Data Source=" & work
+        start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.marcaOPOR = ""
+        Dim spec As String = "П1*Завод*0*Z 1 M*5*шт."
+        main.SPECotv(spec, "A; B; C", "X; Y; Z")
+        System.Data.SQLite.SQLiteConnection.ClearAllPools()
+        File.Delete(work)
+        Assert.Equal("П1*Завод*0*Z 1 M*5*шт.", spec)
+    End Sub
 End Class
