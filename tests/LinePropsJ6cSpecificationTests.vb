@@ -118,4 +118,28 @@ Public Class LinePropsJ6cSpecificationTests
         File.Delete(work)
         Assert.Equal("П1*Завод*0*Z 1 M*5*шт.", spec)
     End Sub
+
+    ' Two TELREVAN-2 wires of different core sizes each get the clamp whose range holds both their
+    ' cores; the second wire's search past a clamp that does not fit keeps the first wire's
+    ' clamps (Корректировка_новая.SPECdop).
+    <Fact>
+    Public Sub EachWireKeepsItsClamps()
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_clamp_" & Guid.NewGuid().ToString("N") & ".db")
+        File.Copy(Path.Combine(Papka, "База", "DatabaseLEPPRO.db"), work)
+        Using connection As New System.Data.SQLite.SQLiteConnection("Data Source=" & work), command As New System.Data.SQLite.SQLiteCommand("INSERT INTO Провод (Номер, TELREVAN, [Марка провода], Sжилы, Sнес) VALUES (9001, 'TELREVAN-2', 'A', '16', '16'), (9002, 'TELREVAN-2', 'B', '50', '50'); " &
+                "INSERT INTO Каталог (Номер, Позиция, Производитель, Еденица, Провод, Аналог, Спецификация1, Спецификация2) VALUES (9101, 'K 1', 'M', 'шт.', 'TELREVAN-2 A;TELREVAN-2 B', 'C 1 M^D 1 M', '', ''), " &
+                "(9102, 'C 1', 'M', 'шт.', '', '', 'Сечение жилы, мм2', '10-22'), (9103, 'D 1', 'M', 'шт.', '', '', 'Сечение жилы, мм2', '35-70')", connection)
+            connection.Open()
+            command.ExecuteNonQuery()
+        End Using
+        Dim start As TELREVAN.Первоначальная = TELREVAN.My.MyProject.Forms.Первоначальная
+        start.SQLite_DB = "Data Source=" & work
+        start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+        TELREVAN.My.MyProject.Forms.Form1.marcaOPOR = ""
+        Dim spec As String = "П1*K 1 M*4*шт."
+        TELREVAN.My.MyProject.Forms.Корректировка_новая.SPECdop(spec, "TELREVAN-2 A; TELREVAN-2 B", "")
+        System.Data.SQLite.SQLiteConnection.ClearAllPools()
+        File.Delete(work)
+        Assert.Equal("П1*C 1 M*4*шт.*D 1 M*4*шт.", spec)
+    End Sub
 End Class
