@@ -59,9 +59,9 @@ Public Class Механика_провода
                 Try
                     ' The combo text is "<grade> - №<n>", so the match rebuilds that text for each
                     ' row of Механика.DataGridView8.
-                    Dim cellName As String = DataGridView50.CurrentCell.Value
+                    Dim cellName As String = CStr(DataGridView50.CurrentCell.EditedFormattedValue)
                     For ii As Integer = 0 To Механика.DataGridView8.RowCount - 1 Step +1
-                        If DataGridView50.CurrentCell.Value = Механика.DataGridView8(1, ii).Value + " - №" + CStr(ii + 1) Then
+                        If cellName = Механика.DataGridView8(1, ii).Value + " - №" + CStr(ii + 1) Then
                             For jj As Integer = 0 To Первоначальная_База.DataGridView5.Rows.Count - 1 Step +1
                                 ' The hidden type column gets column 1 of the first
                                 ' Первоначальная_База.DataGridView5 row whose columns 1 and 2,
@@ -125,9 +125,9 @@ Public Class Механика_провода
         Try
             If DataGridView51.CurrentCell.ColumnIndex = 0 Then
                 Try
-                    Dim cellName As String = DataGridView51.CurrentCell.Value
+                    Dim cellName As String = CStr(DataGridView51.CurrentCell.EditedFormattedValue)
                     For ii As Integer = 0 To Механика.DataGridView8.RowCount - 1 Step +1
-                        If DataGridView51.CurrentCell.Value = Механика.DataGridView8(1, ii).Value + " - №" + CStr(ii + 1) Then
+                        If cellName = Механика.DataGridView8(1, ii).Value + " - №" + CStr(ii + 1) Then
                             For jj As Integer = 0 To Первоначальная_База.DataGridView5.Rows.Count - 1 Step +1
                                 If Первоначальная_База.DataGridView5(1, jj).Value + " " + Первоначальная_База.DataGridView5(2, jj).Value = Механика.DataGridView8(1, ii).Value Then
                                     ' On the right the type column is 1.
