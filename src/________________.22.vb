@@ -383,7 +383,7 @@ Partial Public Class Редактор_траншеи
     ''' </summary>
     Private Sub DataGridView3g_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles DataGridView3G.CurrentCellDirtyStateChanged
         Try
-            If colum = 1 Then
+            If colum = 1 AndAlso DataGridView3G.CurrentCell IsNot Nothing AndAlso DataGridView3G.CurrentCell.ColumnIndex = 1 Then
                 DataGridView3G.ClearSelection()
                 DataGridView3G.CurrentCell = Nothing
             End If
