@@ -297,7 +297,7 @@ Partial Public Class Редактор_траншеи
         Try
             ' After an edit that began with a click in column 4, clearing the current cell ends
             ' editing straight away.
-            If stroka11 = 4 Then
+            If stroka11 = 4 AndAlso DataGridView1.CurrentCell IsNot Nothing AndAlso DataGridView1.CurrentCell.ColumnIndex = 4 Then
                 DataGridView1.ClearSelection()
                 DataGridView1.CurrentCell = Nothing
             End If
