@@ -141,7 +141,7 @@ Partial Public Class Редактор_траншеи
                                 Кабель_информация.PictureBox1.Visible = False
                             Else
                                 ' A bad image file makes FromFile throw. That is caught here, and
-                                ' the box keeps its previous image and visibility.
+                                ' the box is hidden.
                                 Try
                                     ' The file name is appended to put with no separator inserted.
                                     ' Any trailing separator must already be part of put.
@@ -157,6 +157,7 @@ Partial Public Class Редактор_траншеи
                                         Кабель_информация.PictureBox1.Visible = False
                                     End If
                                 Catch ex As Exception
+                                    Кабель_информация.PictureBox1.Visible = False
                                 End Try
                             End If
                             Кабель_информация.DataGridView1.Rows.Add()
@@ -182,6 +183,7 @@ Partial Public Class Редактор_траншеи
                     ' Every match adds rows, so an empty grid means no record matched the key.
                     If Кабель_информация.DataGridView1.Rows.Count = 0 Then
                         Кабель_информация.Text = "Такого кабеля нет в базе!!!"
+                        Кабель_информация.PictureBox1.Visible = False
                     Else
                         Кабель_информация.Text = "Информация"
                     End If
@@ -283,6 +285,7 @@ Partial Public Class Редактор_траншеи
                                         Кабель_информация.PictureBox1.Visible = False
                                     End If
                                 Catch ex As Exception
+                                    Кабель_информация.PictureBox1.Visible = False
                                 End Try
                             End If
 
@@ -330,6 +333,7 @@ Partial Public Class Редактор_траншеи
                     ' with a title saying the position is not in the base.
                     If Кабель_информация.DataGridView1.Rows.Count = 0 Then
                         Кабель_информация.Text = "Такой позиции нет в базе!!!"
+                        Кабель_информация.PictureBox1.Visible = False
                     Else
                         Кабель_информация.Text = "Информация"
                     End If

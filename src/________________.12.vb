@@ -187,6 +187,7 @@ Partial Public Class Редактор_траншеи
                                         Кабель_информация.PictureBox1.Visible = False
                                     End If
                                 Catch ex As Exception
+                                    Кабель_информация.PictureBox1.Visible = False
                                 End Try
                             End If
                             Кабель_информация.DataGridView1.Rows.Add()
@@ -213,6 +214,7 @@ Partial Public Class Редактор_траншеи
                     ' and the title reports that.
                     If Кабель_информация.DataGridView1.Rows.Count = 0 Then
                         Кабель_информация.Text = "Такого кабеля нет в базе!!!"
+                        Кабель_информация.PictureBox1.Visible = False
                     Else
                         Кабель_информация.Text = "Информация"
                     End If
@@ -306,6 +308,7 @@ Partial Public Class Редактор_траншеи
                                         Кабель_информация.PictureBox1.Visible = False
                                     End If
                                 Catch ex As Exception
+                                    Кабель_информация.PictureBox1.Visible = False
                                 End Try
                             End If
                             Кабель_информация.DataGridView1.Rows.Add()
@@ -340,6 +343,7 @@ Partial Public Class Редактор_траншеи
                     ' that.
                     If Кабель_информация.DataGridView1.Rows.Count = 0 Then
                         Кабель_информация.Text = "Такой позиции нет в базе!!!"
+                        Кабель_информация.PictureBox1.Visible = False
                     Else
                         Кабель_информация.Text = "Информация"
                     End If

@@ -206,6 +206,7 @@ Partial Public Class Редактор_траншеи
                                         Кабель_информация.PictureBox1.Visible = False
                                     End If
                                 Catch ex As Exception
+                                    Кабель_информация.PictureBox1.Visible = False
                                 End Try
                             End If
                             Кабель_информация.DataGridView1.Rows.Add()
@@ -328,6 +329,7 @@ Partial Public Class Редактор_траншеи
                                         Кабель_информация.PictureBox1.Visible = False
                                     End If
                                 Catch ex As Exception
+                                    Кабель_информация.PictureBox1.Visible = False
                                 End Try
                             End If
                             Кабель_информация.DataGridView1.Rows.Add()

@@ -193,8 +193,7 @@ Partial Public Class Редактор_траншеи
                                 Кабель_информация.PictureBox1.Visible = False
                             Else
                                 ' A missing file hides the picture. Errors while loading, such as
-                                ' a corrupt image, are swallowed, and the box keeps its previous
-                                ' image and visibility.
+                                ' a corrupt image, hide it too.
                                 Try
                                     If File.Exists(put + Кабель_основная.Database1DataSet1.Кабель.Rows(rr).Item(37)) Then
                                         Dim oldImage As Image = Кабель_информация.PictureBox1.Image
@@ -206,6 +205,7 @@ Partial Public Class Редактор_траншеи
                                         Кабель_информация.PictureBox1.Visible = False
                                     End If
                                 Catch ex As Exception
+                                    Кабель_информация.PictureBox1.Visible = False
                                 End Try
                             End If
 
@@ -238,6 +238,7 @@ Partial Public Class Редактор_траншеи
                     ' the item was not found. The window still opens.
                     If Кабель_информация.DataGridView1.Rows.Count = 0 Then
                         Кабель_информация.Text = "Такого кабеля нет в базе!!!"
+                        Кабель_информация.PictureBox1.Visible = False
                     Else
                         Кабель_информация.Text = "Информация"
                     End If
@@ -317,7 +318,7 @@ Partial Public Class Редактор_траншеи
                             Кабель_информация.DataGridView1.Item(1, 8).Value = Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(rr).Item(9)
                             ' Column 10 holds the catalogue picture file name. The handling
                             ' matches the cable branch: empty hides the box, a missing file clears
-                            ' and hides it, and load errors are ignored.
+                            ' and hides it, and a load error hides it.
                             If Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(rr).Item(10) = "" Then
                                 Кабель_информация.PictureBox1.Visible = False
                             Else
@@ -332,6 +333,7 @@ Partial Public Class Редактор_траншеи
                                         Кабель_информация.PictureBox1.Visible = False
                                     End If
                                 Catch ex As Exception
+                                    Кабель_информация.PictureBox1.Visible = False
                                 End Try
                             End If
                             Кабель_информация.DataGridView1.Rows.Add()

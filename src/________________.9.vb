@@ -185,6 +185,7 @@ Partial Public Class Редактор_траншеи
                     ' with only this title to say so.
                     If Кабель_информация.DataGridView1.Rows.Count = 0 Then
                         Кабель_информация.Text = "Такого кабеля нет в базе!!!"
+                        Кабель_информация.PictureBox1.Visible = False
                     Else
                         Кабель_информация.Text = "Информация"
                     End If
@@ -317,6 +318,7 @@ Partial Public Class Редактор_траншеи
                     ' window still opens with this title.
                     If Кабель_информация.DataGridView1.Rows.Count = 0 Then
                         Кабель_информация.Text = "Такой позиции нет в базе!!!"
+                        Кабель_информация.PictureBox1.Visible = False
                     Else
                         Кабель_информация.Text = "Информация"
                     End If
