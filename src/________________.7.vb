@@ -129,7 +129,7 @@ Partial Public Class Редактор_траншеи
                 BazaT(ComboBox2T.SelectedIndex, 6) = ZNAC
                 CPECIZMT()
             Catch ex As Exception
-
+                MsgBox("Изменения не сохранены: " + ex.Message, vbSystemModal + vbCritical, "Ошибка")
             End Try
         End If
     End Sub
