@@ -2,7 +2,7 @@ Partial Public Class Редактор_траншеи
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Any exception is swallowed. BazaD is written only at the end, so a failure part-way
+    ''' Any exception is shown. BazaD is written only at the end, so a failure part-way
     ''' leaves the stored string unchanged.
     ''' </summary>
     Private Sub DataGridView2D_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2D.CellValueChanged
@@ -67,6 +67,7 @@ Partial Public Class Редактор_траншеи
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
