@@ -450,10 +450,12 @@ Partial Public Class Редактор_траншеи
     ''' <summary>Изображение траншеи или узла: картинка и путь, который пишет сохранение.</summary>
     Private Sub ЗадатьФото(список As ComboBox, путь As String)
         Dim img As Image = If(путь = "", Nothing, Image.FromFile(путь))
+        Dim old As Image = If(список Is ComboBox1, PictureBox1, If(список Is ComboBox1D, PictureBox1D, If(список Is ComboBox1U, PictureBox1U, PictureBox100))).Image
         If список Is ComboBox1 Then PictureBox1.Image = img : Pamkartinka = путь
         If список Is ComboBox1D Then PictureBox1D.Image = img : PamkartinkaD = путь
         If список Is ComboBox1U Then PictureBox1U.Image = img : PamkartinkaU = путь
         If список Is ComboBox100 Then PictureBox100.Image = img : Pamkartinka100 = путь
+        If old IsNot Nothing Then old.Dispose()
     End Sub
 
     Private Sub Button10D_Click(sender As Object, e As EventArgs) Handles Button10D.Click, Button111.Click, Button10.Click, Button10U.Click
@@ -469,6 +471,7 @@ Partial Public Class Редактор_траншеи
             Dim dlg As New OpenFileDialog With {.Multiselect = False, .Filter = "Файлы изображения|*.jpg;*.gif;*.png;*.bmp;"}
             If dlg.ShowDialog() = DialogResult.OK Then ЗадатьФото(список, dlg.FileName)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
         End Try
     End Sub
 
@@ -759,9 +762,16 @@ Partial Public Class Редактор_траншеи
         End Try
     End Sub
 
+    Private Sub DataGridView1T_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles DataGridView1T.CellBeginEdit, DataGridView1D.CellBeginEdit
+        Dim g As DataGridView = sender
+        If e.ColumnIndex <> 3 Then Exit Sub
+        Dim p As String = If(g.Item(8, e.RowIndex).Value = "Плита", CStr(g.Item(3, e.RowIndex).Value), "")
+        If g Is DataGridView1T Then pamT = p Else pamD = p
+    End Sub
+
     Private Sub DataGridView1T_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles DataGridView1T.CurrentCellDirtyStateChanged, DataGridView1D.CurrentCellDirtyStateChanged
         Dim g As DataGridView = sender
-        If If(g Is DataGridView1T, stroka11T, stroka11D) = 4 Then
+        If If(g Is DataGridView1T, stroka11T, stroka11D) = 4 AndAlso g.CurrentCell IsNot Nothing AndAlso g.CurrentCell.ColumnIndex = 4 Then
             g.ClearSelection()
             g.CurrentCell = Nothing
         End If
