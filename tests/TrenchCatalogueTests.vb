@@ -56,4 +56,41 @@ Public Class TrenchCatalogueTests
             f.Close()
         End Try
     End Sub
+
+    ' A plate's quantity reached by keyboard after a click in another plate's quantity: the area
+    ' is rescaled by this row's own old quantity (2 -> 6 triples it).
+    <Fact>
+    Public Sub QuantityReachedByKeyboardRescalesByItsOwnRow()
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_trq_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(work)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchCatalogueTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
+        AppDomain.CurrentDomain.SetData("DataDirectory", work)
+        TELREVAN.My.MyProject.Forms.Кабель_основная = Nothing
+        Dim ds = TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1
+        Call New TELREVAN.Database1DataSet1TableAdapters.Каталог_для_КЛTableAdapter().Fill(ds.Каталог_для_КЛ)
+        Dim r = ds.Tables("Траншея").NewRow()
+        r(0) = 31 : r(1) = "Т-9" : r(2) = "Открытая траншея" : r(3) = "" : r(5) = ""
+        ds.Tables("Траншея").Rows.Add(r)
+        Dim f = TELREVAN.My.MyProject.Forms.Редактор_траншеи
+        Try
+            f.Show()
+            f.ComboBox1.SelectedItem = "Т-9"
+            f.Button5.PerformClick()
+            For Each n In {"4", "2"}
+                f.ComboBox6.SelectedItem = "ПЗК ЗаводПлит"
+                f.TextBox6.Text = n
+                f.Button9.PerformClick()
+            Next
+            Dim g = f.DataGridView1
+            Dim area As Double = CDbl(g.Item(2, 1).Value)
+            GetType(DataGridView).GetMethod("OnCellMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {New DataGridViewCellMouseEventArgs(3, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))})
+            g.CurrentCell = g.Item(3, 1)
+            g.BeginEdit(True)
+            g.EditingControl.Text = "6"
+            g.EndEdit()
+            Assert.Equal(area * 3, CDbl(g.Item(2, 1).Value), 9)
+        Finally
+            f.Close()
+        End Try
+    End Sub
 End Class
