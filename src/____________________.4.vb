@@ -414,10 +414,10 @@ Public Class Электрика_Результаты
                         End If
                         If CheckBox2.Checked Then
                             ' U at the pole = U − dU·U/100. For example, U "400" and dU "= 2.5"
-                            ' give 400 − 2.5·400/100 = 390.0. Dots become commas, and "=" and
-                            ' spaces are stripped from dU, before CDbl parses by the current
-                            ' culture.
-                            Dim SSS As String = Format(CDbl(DataGridView1(7, I).Value.ToString.Replace(".", ",")) - CDbl(DataGridView1(5, I).Value.ToString.Replace(".", ",").Replace("=", "").Replace(" ", "")) * CDbl(DataGridView1(7, I).Value.ToString.Replace(".", ",")) / 100, "0.0")
+                            ' give 400 − 2.5·400/100 = 390.0. Commas become dots, and "=" and
+                            ' spaces are stripped from dU, before the values are parsed with the
+                            ' invariant culture.
+                            Dim SSS As String = Format(Double.Parse(DataGridView1(7, I).Value.ToString.Replace(",", "."), Globalization.CultureInfo.InvariantCulture) - Double.Parse(DataGridView1(5, I).Value.ToString.Replace(",", ".").Replace("=", "").Replace(" ", ""), Globalization.CultureInfo.InvariantCulture) * Double.Parse(DataGridView1(7, I).Value.ToString.Replace(",", "."), Globalization.CultureInfo.InvariantCulture) / 100, "0.0")
                             If texte = "" Then
                                 texte = "U" + DataGridView1(3, I).Value + "= " + SSS + " В"
                             Else
@@ -442,6 +442,7 @@ Public Class Электрика_Результаты
                         as_Leader.TextString = texte
 
                     Catch ex As Exception
+                        MsgBox(ex.Message, vbCritical + vbSystemModal, Title:="Ошибка")
                     End Try
                     Try
                         ' Left-hand choices turn the dogleg to −X; right-hand choices leave it as
@@ -493,7 +494,7 @@ Public Class Электрика_Результаты
             End Try
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbCritical + vbSystemModal, Title:="Ошибка")
         End Try
 
     End Sub
