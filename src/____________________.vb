@@ -486,8 +486,8 @@ Public Class Редактор_Список_опор
                                         Редактор.DataGridView1.Item(37, ras).Value = False
                                         Редактор.DataGridView1.Item(38, ras).Value = False
                                         Редактор.DataGridView1.Item(39, ras).Value = False
-                                        ' This pass has no "20]" case, so on the target rows that
-                                        ' marker alone sets no column.
+                                        ' As in the current-row pass, "20]" sets columns 35 and
+                                        ' 37.
                                         If Редактор.DataGridView1.Item(21, ras).Value <> "" And Редактор.DataGridView1.Item(21, ras).Value <> "0" Then
                                             Dim li2 As String = Редактор.DataGridView1.Item(21, ras).Value.ToString
                                             Dim li3 As String() = li2.Split("^")
@@ -502,6 +502,10 @@ Public Class Редактор_Список_опор
                                                 If li3(li4).Contains("8]") = True Then Редактор.DataGridView1.Item(37, ras).Value = True
                                                 If li3(li4).Contains("9]") = True Then Редактор.DataGridView1.Item(38, ras).Value = True
                                                 If li3(li4).Contains("10]") = True Then Редактор.DataGridView1.Item(39, ras).Value = True
+                                                If li3(li4).Contains("20]") = True Then
+                                                    Редактор.DataGridView1.Item(35, ras).Value = True
+                                                    Редактор.DataGridView1.Item(37, ras).Value = True
+                                                End If
                                             Next
                                         End If
                                     Catch ex As Exception
@@ -515,22 +519,20 @@ Public Class Редактор_Список_опор
                                             Try
                                                 Form1.InfoBLOCK2023(d, 501)
                                                 ' For a 2023 block, masBLOCK2023 is filled from the
-                                                ' current row (stroka), not from ras. The target
-                                                ' block therefore gets the current pole's span,
-                                                ' branches, wires, material and tags, including its
-                                                ' column 24 value.
-                                                Form1.masBLOCK2023(501, 7) = Редактор.DataGridView1.Item(18, Редактор.stroka).Value 'ЛЭП пролёт
-                                                Form1.masBLOCK2023(501, 40) = Редактор.DataGridView1.Item(19, Редактор.stroka).Value 'ответвления
-                                                Form1.masBLOCK2023(501, 18) = Редактор.DataGridView1.Item(13, Редактор.stroka).Tag 'ВыносныенастройкиОДИН
-                                                Form1.masBLOCK2023(501, 16) = Редактор.DataGridView1.Item(21, Редактор.stroka).Value 'Проволоки
-                                                Form1.masBLOCK2023(501, 37) = Редактор.DataGridView1.Item(24, Редактор.stroka).Value 'Материал-опоры
-                                                Form1.masBLOCK2023(501, 19) = Редактор.DataGridView1.Item(11, Редактор.stroka).Tag
-                                                Form1.masBLOCK2023(501, 17) = Редактор.DataGridView1.Item(19, Редактор.stroka).Tag
+                                                ' target row (ras), as the attributes below are;
+                                                ' column 24 stays the target's own.
+                                                Form1.masBLOCK2023(501, 7) = Редактор.DataGridView1.Item(18, ras).Value 'ЛЭП пролёт
+                                                Form1.masBLOCK2023(501, 40) = Редактор.DataGridView1.Item(19, ras).Value 'ответвления
+                                                Form1.masBLOCK2023(501, 18) = Редактор.DataGridView1.Item(13, ras).Tag 'ВыносныенастройкиОДИН
+                                                Form1.masBLOCK2023(501, 16) = Редактор.DataGridView1.Item(21, ras).Value 'Проволоки
+                                                Form1.masBLOCK2023(501, 37) = Редактор.DataGridView1.Item(24, ras).Value 'Материал-опоры
+                                                Form1.masBLOCK2023(501, 19) = Редактор.DataGridView1.Item(11, ras).Tag
+                                                Form1.masBLOCK2023(501, 17) = Редактор.DataGridView1.Item(19, ras).Tag
                                                 Form1.SOHRAN2023(d, 501)
                                             Catch ex As Exception
                                             End Try
                                         Else
-                                            ' Unlike the 2023 branch above, these attributes are
+                                            ' Like the 2023 branch above, these attributes are
                                             ' read from the target row. Columns 18, 11 Tag and 13
                                             ' Tag were copied into it in the first pass; columns
                                             ' 24 and 7 stay the target's own.
