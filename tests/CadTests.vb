@@ -53,6 +53,23 @@ Public Class CadTests
         doc.Close(False)
     End Sub
 
+    ' A frame in model space, with model space active, gets the picture there, on its row.
+    <Fact>
+    Public Sub StampPlacesSignaturePictureInModelSpaceFrame()
+        Dim doc As Object = OpenDrawing(Frame.Replace("*Paper_Space", "*Model_Space"))
+        doc.ActiveSpace = 1
+        Using stamp As New TELREVAN.Редактирование_штампа()
+            stamp.Podpisi = Signatures("Орехов")
+            stamp.ComboBox7.Text = "Да"
+            stamp.ComboBox22.Text = "Орехов"
+            stamp.PODPIC2(doc, doc.HandleToObject("1A0"), 0)
+        End Using
+        Dim pictures = CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbRasterImage").ToList()
+        Assert.Single(pictures)
+        Assert.Equal({350.0, 50.0}, CType(pictures(0).InsertionPoint, Double()).Take(2).ToArray())
+        doc.Close(False)
+    End Sub
+
     ' A signer without a picture file is reported through pod, and the other rows still get theirs.
     <Fact>
     Public Sub StampReportsMissingSignaturePicture()
