@@ -201,6 +201,33 @@ Public Class RouteEditorTests
         editor.DataGridView1.Rows.Clear()
     End Sub
 
+    ' J7, "Применить к опорам": an entry marked 20] in the pole's list ticks columns 35 and 37 on
+    ' every ticked pole, as on the pole whose specification is open.
+    <Fact>
+    Public Sub ApplyingEntryMarked20TicksItsColumnsOnEveryPole()
+        Каталог()
+        Dim spec = TELREVAN.My.MyProject.Forms.Спецификация
+        spec.DataGridView1.Rows.Clear()
+        spec.DataGridView1.Rows.Add("СВ95-3 НИЛЕД", "2", "шт.")
+        spec.DataGridView2.Rows.Clear()
+        spec.DataGridView2.Rows.Add("Светильник")
+        spec.otvetv = "20]Светильник*ЖКУ*1*шт."
+        Dim editor = TELREVAN.My.MyProject.Forms.Редактор
+        Dim r = Опора(editor, "1", "0; 0", "1; 0", "1")
+        Dim r2 = Опора(editor, "2", "1; 0", "2; 0", "1")
+        editor.stroka = r
+        Dim list = TELREVAN.My.MyProject.Forms.Редактор_Список_опор
+        list.CheckedListBox1.Items.Clear()
+        list.CheckedListBox1.Items.Add("N-1", True)
+        list.CheckedListBox1.Items.Add("N-2", True)
+        list.MASOP(0) = r : list.MASOP(1) = r2
+        GetType(Button).GetMethod("OnClick", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance).Invoke(list.Button1, {EventArgs.Empty})
+        Assert.Equal({True, True, True, True}, {CBool(editor.DataGridView1.Item(35, r).Value), CBool(editor.DataGridView1.Item(37, r).Value), CBool(editor.DataGridView1.Item(35, r2).Value), CBool(editor.DataGridView1.Item(37, r2).Value)})
+        editor.DataGridView1.Rows.Clear()
+        spec.DataGridView2.Rows.Clear()
+        spec.otvetv = ""
+    End Sub
+
     ' J16, equipment on a pole: ticking an equipment cell of a ticked pole opens Оборудование with
     ' the catalogue entries of that kind for the pole's brand and project; the one chosen goes into
     ' the pole's specification (column 21), the cell stays ticked and the row is marked for saving.
