@@ -228,6 +228,53 @@ Public Class RouteEditorTests
         spec.otvetv = ""
     End Sub
 
+    ' J7, "Применить к опорам" on 2023 poles drawn from the start: the other ticked pole's block
+    ' is saved with its own row's values (column 24 here), not with those of the open pole.
+    <Fact>
+    Public Sub Applying2023PoleSavesOtherPoleWithItsOwnValues()
+        Dim baza As String = IO.Path.GetDirectoryName(GetType(RouteEditorTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(baza, "База")
+        Using start As New TELREVAN.Первоначальная()
+            start.Show()
+            Application.DoEvents()
+            Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(IO.Path.Combine(baza, "Файлы", "Шаблон файла ВЛ.dwg"))
+            Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+            main.BLOCK2023 = 1
+            main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+            main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+            main.TextBox1.Text = "VL1" : main.ПрефОоры.Text = "N-" : main.НомОпоры.Text = "1"
+            main.ComboBox19.Text = "трос"
+            MainWindowTests.WithPicks({"0,0", "100,0", ""}, Sub() main.ToolStripButton4.PerformClick())
+            TELREVAN.My.MyProject.Forms.Меню.Hide()
+            Dim spec = TELREVAN.My.MyProject.Forms.Спецификация
+            spec.DataGridView1.Rows.Clear()
+            spec.DataGridView1.Rows.Add("СВ95-3 НИЛЕД", "2", "шт.")
+            spec.DataGridView2.Rows.Clear()
+            Dim editor = TELREVAN.My.MyProject.Forms.Редактор
+            editor.Activdoc = doc
+            Dim list = TELREVAN.My.MyProject.Forms.Редактор_Список_опор
+            list.CheckedListBox1.Items.Clear()
+            editor.DataGridView1.Rows.Clear()
+            For Each x In {0, 100}
+                Dim r = Опора(editor, CStr(x \ 100 + 1), x & "; 0", x + 100 & "; 0", "100")
+                Dim pole = CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().First(Function(b) b.ObjectName = "AcDbBlockReference" AndAlso CDbl(b.InsertionPoint(0)) = x)
+                editor.DataGridView1.Item(0, r).Value = pole.Handle
+                editor.DataGridView1.Item(0, r).Tag = "Блок_ЛЭП_ПРО_Опора2023"
+                editor.DataGridView1.Item(24, r).Value = "ЛЭП-" & x
+                editor.DataGridView1.Item(25, r).Value = "Основная трасса"
+                list.CheckedListBox1.Items.Add("N-" & r + 1, True)
+                list.MASOP(r) = r
+            Next
+            editor.stroka = 0
+            GetType(Button).GetMethod("OnClick", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance).Invoke(list.Button1, {EventArgs.Empty})
+            main.InfoBLOCK2023(doc.HandleToObject(editor.DataGridView1.Item(0, 1).Value), 300)
+            Assert.Equal("ЛЭП-100", main.masBLOCK2023(300, 37))
+            editor.DataGridView1.Rows.Clear()
+            main.Hide()
+            doc.Close(False)
+        End Using
+    End Sub
+
     ' J16, equipment on a pole: ticking an equipment cell of a ticked pole opens Оборудование with
     ' the catalogue entries of that kind for the pole's brand and project; the one chosen goes into
     ' the pole's specification (column 21), the cell stays ticked and the row is marked for saving.
