@@ -23,4 +23,31 @@ Public Class ElectricsJ12ResultsTests
             el.Dispose()
         End Try
     End Sub
+
+    ' "РАССТАВИТЬ" with U ticked, under a culture whose decimal separator is a dot: the pole's
+    ' leader shows U − dU·U/100 = 400 − 2.5·400/100 = 390.0, not a dU read ten times larger.
+    <Fact>
+    Public Sub VoltageLeaderUnderDotCulture()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "el_" & Guid.NewGuid().ToString("N") & ".dwg")
+        IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & "ENTITY" & vbTab & "2A" & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=0" & vbTab & "Name=Опора" & vbTab & "InsertionPoint=100,50,0" & vbLf)
+        Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(file)
+        Dim el = TELREVAN.My.MyProject.Forms.Электрика
+        el.progIDstr = "AutoCAD.Application" : el.AcadApp = app : el.Activdoc = doc
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            Using f As New TELREVAN.Электрика_Результаты()
+                f.Show()
+                f.DataGridView1.Rows.Add(True, "N-1", "2A", "", "= 1", "= 2.5", "= 1", "400")
+                f.CheckBox2.Checked = True
+                ProfilesTests.Answering(Sub() f.Button2.PerformClick())
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            el.Dispose()
+        End Try
+        Assert.Equal("U= 390.0 В", CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Single(Function(e) e.ObjectName = "AcDbMLeader").TextString)
+        doc.Close(False)
+    End Sub
 End Class
