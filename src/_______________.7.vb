@@ -1097,7 +1097,7 @@ Partial Public Class Кабель_основная
                                             ' leaves all five boxes off. The lists overlap: option
                                             ' 8 turns on all five boxes. Properties 38/41 feed
                                             ' TextBox18/Button5 for options 4 and 6, but
-                                            ' TextBox17/Button4 for options 8, 12 and 13.
+                                            ' TextBox17/Button4 for options 8, 11, 12 and 13.
                                             If vardynamicblockpropertiesBl(8).value = "2) 1 Линия с ВОЛС" Or vardynamicblockpropertiesBl(8).value = "8) 3 Линии с ВОЛС" Or vardynamicblockpropertiesBl(8).value = "10) 3 Линии с ВОЛС (1 шт. ср)" Or vardynamicblockpropertiesBl(8).value = "12) 3 Линии с ВОЛС (2 шт.нет в)" Or vardynamicblockpropertiesBl(8).value = "14) 3 Линии с ВОЛС (2 шт.нет н)" Then
                                                 CheckBox10.Checked = True
                                                 TextBox18.Text = CStr(vardynamicblockpropertiesBl(13).value).Replace(".", ",")
@@ -1157,7 +1157,7 @@ Partial Public Class Кабель_основная
                                                 End If
                                             End If
 
-                                            If vardynamicblockpropertiesBl(8).value = "8) 3 Линии с ВОЛС" Or vardynamicblockpropertiesBl(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or vardynamicblockpropertiesBl(8).value = "14) 3 Линии с ВОЛС (2 шт.нет н)" Then
+                                            If vardynamicblockpropertiesBl(8).value = "8) 3 Линии с ВОЛС" Or vardynamicblockpropertiesBl(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or vardynamicblockpropertiesBl(8).value = "14) 3 Линии с ВОЛС (2 шт.нет н)" Or vardynamicblockpropertiesBl(8).value = "9) 3 Линии с ВОЛС (1 шт. в)" Then
                                                 CheckBox9.Checked = True
                                                 TextBox19.Text = CStr(vardynamicblockpropertiesBl(32).value).Replace(".", ",")
                                                 If TextBox19.Text.Contains("99999") Or TextBox19.Text.Contains("0000") Then TextBox19.Text = Math.Round(CDbl(TextBox19.Text), 1)
@@ -1169,7 +1169,7 @@ Partial Public Class Кабель_основная
                                                     Button6.Tag = "1"
                                                 End If
                                             End If
-                                            If vardynamicblockpropertiesBl(8).value = "8) 3 Линии с ВОЛС" Or vardynamicblockpropertiesBl(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or vardynamicblockpropertiesBl(8).value = "12) 3 Линии с ВОЛС (2 шт.нет в)" Then
+                                            If vardynamicblockpropertiesBl(8).value = "8) 3 Линии с ВОЛС" Or vardynamicblockpropertiesBl(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or vardynamicblockpropertiesBl(8).value = "12) 3 Линии с ВОЛС (2 шт.нет в)" Or vardynamicblockpropertiesBl(8).value = "11) 3 Линии с ВОЛС (1 шт. н)" Then
                                                 CheckBox8.Checked = True
                                                 TextBox17.Text = CStr(vardynamicblockpropertiesBl(38).value).Replace(".", ",")
                                                 If TextBox17.Text.Contains("99999") Or TextBox17.Text.Contains("0000") Then TextBox17.Text = Math.Round(CDbl(TextBox17.Text), 1)
