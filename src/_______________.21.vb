@@ -274,7 +274,7 @@ Partial Public Class Кабель_основная
                         End If
                         ' Type 8 passes through this block, the next one and the one at 178, so
                         ' all three fibre controls are filled for it.
-                        If atr2(8).value = "8) 3 Линии с ВОЛС" Or atr2(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or atr2(8).value = "14) 3 Линии с ВОЛС (2 шт.нет н)" Then 'все возможные типы
+                        If atr2(8).value = "8) 3 Линии с ВОЛС" Or atr2(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or atr2(8).value = "14) 3 Линии с ВОЛС (2 шт.нет н)" Or atr2(8).value = "9) 3 Линии с ВОЛС (1 шт. в)" Then 'все возможные типы
                             CheckBox5M.Checked = True
                             TextBox6M.Text = CStr(atr2(32).value).Replace(".", ",")
                             If atr2(40).value = 1 Then
@@ -285,7 +285,7 @@ Partial Public Class Кабель_основная
                                 Button1M.Tag = "1"
                             End If
                         End If
-                        If atr2(8).value = "8) 3 Линии с ВОЛС" Or atr2(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or atr2(8).value = "12) 3 Линии с ВОЛС (2 шт.нет в)" Then 'все возможные типы
+                        If atr2(8).value = "8) 3 Линии с ВОЛС" Or atr2(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or atr2(8).value = "12) 3 Линии с ВОЛС (2 шт.нет в)" Or atr2(8).value = "11) 3 Линии с ВОЛС (1 шт. н)" Then 'все возможные типы
                             CheckBox6M.Checked = True
                             TextBox8M.Text = CStr(atr2(38).value).Replace(".", ",")
                             If atr2(41).value = 1 Then
@@ -369,7 +369,7 @@ Partial Public Class Кабель_основная
                                 Button2.Tag = "1"
                             End If
                         End If
-                        If atr2(8).value = "8) 3 Линии с ВОЛС" Or atr2(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or atr2(8).value = "14) 3 Линии с ВОЛС (2 шт.нет н)" Then 'все возможные типы
+                        If atr2(8).value = "8) 3 Линии с ВОЛС" Or atr2(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or atr2(8).value = "14) 3 Линии с ВОЛС (2 шт.нет н)" Or atr2(8).value = "9) 3 Линии с ВОЛС (1 шт. в)" Then 'все возможные типы
                             CheckBox5.Checked = True
                             TextBox6.Text = CStr(atr2(32).value).Replace(".", ",")
                             If atr2(40).value = 1 Then
@@ -380,7 +380,7 @@ Partial Public Class Кабель_основная
                                 Button1.Tag = "1"
                             End If
                         End If
-                        If atr2(8).value = "8) 3 Линии с ВОЛС" Or atr2(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or atr2(8).value = "12) 3 Линии с ВОЛС (2 шт.нет в)" Then 'все возможные типы
+                        If atr2(8).value = "8) 3 Линии с ВОЛС" Or atr2(8).value = "13) 3 Линии с ВОЛС (2 шт.нет ср)" Or atr2(8).value = "12) 3 Линии с ВОЛС (2 шт.нет в)" Or atr2(8).value = "11) 3 Линии с ВОЛС (1 шт. н)" Then 'все возможные типы
                             CheckBox6.Checked = True
                             TextBox8.Text = CStr(atr2(38).value).Replace(".", ",")
                             If atr2(41).value = 1 Then
