@@ -291,11 +291,10 @@ Partial Public Class Кабель_основная
                                     Else
                                         cons = ""
                                     End If
-                                    ' The prefix must contain '^'. Without it, arrr(1) fails and
-                                    ' the rest of this row, including pipe matching, is skipped.
+                                    ' The prefix splits at '^'. Without one, diam stays empty.
                                     Dim arrr() As String = cons.Split("^")
                                     cons = arrr(0)
-                                    diam = arrr(1)
+                                    diam = If(arrr.Length > 1, arrr(1), "")
                                     DataGridView2(18, DataGridView2.RowCount - 1).Value = xt
                                     DataGridView2(24, DataGridView2.RowCount - 1).Value = cons
                                     DataGridView2(25, DataGridView2.RowCount - 1).Value = diam
