@@ -331,13 +331,11 @@ Partial Public Class Кабель_основная
                                             ATDIS = ""
                                         End If
 
-                                        ' DISMAS(1) needs a "^" in the text before "#". Without
-                                        ' one, this throws and the rest of the row is skipped,
-                                        ' including pipe matching. The row stays in the grid with
-                                        ' only the columns filled so far.
+                                        ' Without a "^" in the text before "#", the cable number
+                                        ' stays empty.
                                         DISMAS = ATDIS.Split("^")
                                         N_MUFT = DISMAS(0)
-                                        N_CABEL = DISMAS(1)
+                                        N_CABEL = If(DISMAS.Length > 1, DISMAS(1), "")
 
                                         DataGridView2(18, DataGridView2.RowCount - 1).Value = NAIMEN
                                         DataGridView2(24, DataGridView2.RowCount - 1).Value = N_MUFT
