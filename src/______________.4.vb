@@ -316,14 +316,11 @@ Partial Public Class Исполнительная
                                         Else
                                             perue2 = ""
                                         End If
-                                        ' The text before "#" must split at "^" into at least two
-                                        ' pieces. Otherwise writelist(1) throws, and the row keeps
-                                        ' only the columns filled so far, with no pipes attached.
-                                        ' Without "#", perue2 is empty, which also gives one
-                                        ' piece.
+                                        ' The text before "#" splits at "^" into two pieces. Without
+                                        ' a "^", or without "#", the second piece stays empty.
                                         Dim writelist() As String = perue2.Split(New Char() {"^"c})
                                         perue2 = writelist(0)
-                                        perue3 = writelist(1)
+                                        perue3 = If(writelist.Length > 1, writelist(1), "")
 
                                         DataGridView20(18, DataGridView20.RowCount - 1).Value = perue
                                         DataGridView20(24, DataGridView20.RowCount - 1).Tag = perue2
