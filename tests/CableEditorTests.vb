@@ -134,6 +134,34 @@ Public Class CableEditorTests
         doc.Close(False)
     End Sub
 
+    ' A coupling that can't be inserted (the drawing lacks its block and the template is out of
+    ' reach) leaves the cable line at its full length instead of cut at the coupling's distance.
+    <Fact>
+    Public Sub CouplingNotInsertedLeavesLineWhole()
+        Dim doc As Object = Чертеж(Линия("2A0", "КЛ1", 0, "1) 1 Линия"))
+        doc.HandleToObject("2A0").GetDynamicBlockProperties()(3).Value = 100.0
+        Форма("Кабель_основная").progIDstr = "AutoCAD.Application"
+        Dim editor As TELREVAN.Кабель_редактор = Форма("Кабель_редактор")
+        editor.Show()
+        Ответить(2)
+        editor.ToolStripButton1.PerformClick()
+        Dim mufta As TELREVAN.Кабель_редактор8 = Форма("Кабель_редактор8")
+        Try
+            editor.stroka = 0
+            mufta.Show()
+            mufta.TextBox1.Text = "60"
+            mufta.TextBox2.Text = "1"
+            mufta.TextBox3.Text = "1"
+            Ответить(2)
+            mufta.Button2.PerformClick()
+            Assert.Equal(100.0, CDbl(doc.HandleToObject("2A0").GetDynamicBlockProperties()(3).Value))
+        Finally
+            mufta.Dispose()
+            editor.Close()
+            doc.Close(False)
+        End Try
+    End Sub
+
     ' Each layout read into the parameter form comes back as the same column 17 text, the fibre
     ' lines and their sides included (schemes 9 and 11 tick the fibre line of their side).
     <Theory>
