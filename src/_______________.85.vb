@@ -188,7 +188,7 @@ Partial Public Class Экспресс_панель
                                                             ' third part is the post count, and empty or "0"
                                                             ' yields "0".
                                                             Dim fngjhng() As String = DataGridView10.Item(18, n_st).Value.ToString.Split("*")
-                                                            If fngjhng.Length > 1 Then
+                                                            If fngjhng.Length > 2 Then
                                                                 mass(schet, 5) = fngjhng(2)
                                                             Else
                                                                 mass(schet, 5) = "0"
@@ -311,7 +311,7 @@ Partial Public Class Экспресс_панель
                                                     Try
                                                         If DataGridView10.Item(18, n_st).Value <> "" And DataGridView10.Item(18, n_st).Value <> "0" Then
                                                             Dim fngjhng() As String = DataGridView10.Item(18, n_st).Value.ToString.Split("*")
-                                                            If fngjhng.Length > 1 Then
+                                                            If fngjhng.Length > 2 Then
                                                                 mass(schet, 5) = fngjhng(2)
                                                             Else
                                                                 mass(schet, 5) = "0"
@@ -476,7 +476,7 @@ ljkllkllk:
                                 End If
                                 ' Only rows named "Ответвление от опоры", or rows with a real span
                                 ' and no "--//--" in column 3, add to the section length.
-                                If mass(ghj, 2) = "Ответвление от опоры" Or (mass(ghj, 6) <> "--//--" And mass(ghj, 6) <> "" And mass(ghj, 3) <> "--//--") Then
+                                If (mass(ghj, 2) = "Ответвление от опоры" And mass(ghj, 6) <> "--//--") Or (mass(ghj, 6) <> "--//--" And mass(ghj, 6) <> "" And mass(ghj, 3) <> "--//--") Then
                                     sModel2GL2 = sModel2GL2 + CDbl(mass(ghj, 6))
                                 End If
                             Next
