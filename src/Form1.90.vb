@@ -390,7 +390,7 @@ Partial Public Class Form1
                                                         ' column, e.g. "a*b*2" gives 2. An empty value or
                                                         ' "0" gives "0".
                                                         Dim mps() As String = DataGridView10(18, r).Value.ToString.Split("*")
-                                                        If mps.Length > 1 Then
+                                                        If mps.Length > 2 Then
                                                             TCHPOSTR(RRR, 5) = mps(2)
                                                         Else
                                                             TCHPOSTR(RRR, 5) = "0"
