@@ -404,7 +404,7 @@ Partial Public Class Form1
                                                     ' gives "0".
                                                     If DataGridView10(18, i).Value <> "" And DataGridView10(18, i).Value <> "0" Then
                                                         Dim vvodmas As String() = DataGridView10(18, i).Value.ToString.Split("*")
-                                                        If vvodmas.Length > 1 Then
+                                                        If vvodmas.Length > 2 Then
 
                                                             MASS(INDEX_MASS, 5) = vvodmas(2)
                                                         Else
