@@ -562,7 +562,7 @@ lmpf:
                                                             Try
                                                                 If DataGridView10.Item(18, i).Value <> "" And DataGridView10.Item(18, i).Value <> "0" Then
                                                                     Dim spt As String() = DataGridView10.Item(18, i).Value.ToString.Split("*")
-                                                                    If spt.Length > 1 Then
+                                                                    If spt.Length > 2 Then
                                                                         ' Column 5 takes the third "*" field of column 18.
                                                                         ' An empty value or "0" gives "0".
                                                                         massiv1(ssstrmass, 5) = spt(2)
