@@ -409,13 +409,11 @@ Partial Public Class Form1
                                         If obj(7).TextString.ToString <> "" And obj(7).TextString.ToString <> "0" Then
                                             Dim pok As String = obj(7).TextString.ToString
                                             Dim kfk As String() = pok.Split("*"c)
-                                            ' Indices 0, 1 and 2 must all exist. With only two
-                                            ' parts, kfk(2) throws, the Catch ends this Try, and
-                                            ' the support is left out of the brace list. kfk(2)
-                                            ' must also be a whole number because it goes into an
+                                            ' With only two parts the count kfk(2) stays 0. kfk(2)
+                                            ' must be a whole number because it goes into an
                                             ' Integer.
                                             If kfk.Length >= 2 Then
-                                                myCity2 = kfk(2)
+                                                If kfk.Length >= 3 Then myCity2 = kfk(2)
                                                 myCity = kfk(0) + " " + kfk(1)
                                             End If
                                         End If
@@ -708,11 +706,10 @@ perehod:
                             End If
                         Next
                         Try
-                            For q = 1 To TabOb.Rows.Count() - 1
+                            For q = 1 To TabOb.Rows.Count()
                                 ' An empty Word cell reads as Chr(13) + Chr(7), the end-of-cell
                                 ' mark. Rows whose third cell is empty are the heading rows, and
-                                ' merging cells 1 to 11 gives them a full-width heading. The last
-                                ' table row is never checked.
+                                ' merging cells 1 to 11 gives them a full-width heading.
                                 If TabOb.Cell(q, 3).Range.Text = Chr(13) + Chr(7) Or TabOb.Cell(q, 3).Range.Text = "" Then
                                     Dim auf76 As Object = TabOb.Cell(q, 1)
                                     auf76.Merge(TabOb.Cell(q, 11))
@@ -722,7 +719,13 @@ perehod:
                         End Try
                         ' SaveAs writes to the chosen path, so the template file itself is not
                         ' overwritten.
-                        Doc.SaveAs(SaveFileDialog1.FileName)
+                        Try
+                            Doc.SaveAs(SaveFileDialog1.FileName)
+                        Catch ex As Exception
+                            ds.Visible = True
+                            MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                            GoTo ter
+                        End Try
                         Doc.Activate()
                         ds.Visible = True
                         Try
