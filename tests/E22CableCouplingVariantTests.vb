@@ -34,4 +34,35 @@ Public Class E22CableCouplingVariantTests
             doc.Close(False)
         End Try
     End Sub
+
+    ' A coupling inserted by hand from the template, its naming attribute still empty, is read on
+    ' the element page as one with no variant chosen.
+    <Fact>
+    Public Sub HandInsertedCouplingReadsAsNoVariant()
+        Dim папка As String = Path.GetDirectoryName(GetType(E22CableCouplingVariantTests).Assembly.Location)
+        AppDomain.CurrentDomain.SetData("DataDirectory", папка)
+        Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(Path.Combine(папка, "Файлы", "Шаблон_кабель.dwg"), True)
+        app.ActiveDocument = doc
+        TELREVAN.My.MyProject.Forms.Кабель_основная = Nothing
+        Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
+        Try
+            k.Show()
+            k.progIDstr = "AutoCAD.Application"
+            Dim муфта As Object = doc.ModelSpace.InsertBlock(New Double() {0, 0, 0}, "Муфта", 1, 1, 1, 0)
+            k.TabControl1.SelectedIndex = 1
+            MainWindowTests.WithPicks({"PICKFIRST " & CStr(муфта.Handle)},
+                Sub()
+                    Dim limit = DateTime.Now.AddSeconds(10)
+                    While k.GroupBox21.Text <> "Не выбран вариант!!!" AndAlso DateTime.Now < limit
+                        Application.DoEvents()
+                        Threading.Thread.Sleep(20)
+                    End While
+                End Sub)
+            Assert.Equal("Не выбран вариант!!!", k.GroupBox21.Text)
+        Finally
+            k.Dispose()
+            doc.Close(False)
+        End Try
+    End Sub
 End Class
