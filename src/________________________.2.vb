@@ -47,10 +47,14 @@ Partial Public Class Первоначальная_настройки
                     If Not My.Computer.FileSystem.DirectoryExists(путь & "\Сохраненные базы") Then My.Computer.FileSystem.CreateDirectory(путь & "\Сохраненные базы")
                     ффофо = путь & "\Сохраненные базы\DatabaseLEPPRO" & Format(Now, "dd.MM.yyyy_HH.mm.ss") & ".db"
                     ' This backup must run before the copy below, because that copy overwrites the
-                    ' same DatabaseLEPPRO.db. Any failure here is swallowed, so the replacement
-                    ' still goes ahead.
+                    ' same DatabaseLEPPRO.db. If the copy fails while a user database exists, the
+                    ' replacement is abandoned.
                     FileCopy(путь & "\DatabaseLEPPRO.db", ффофо)
                 Catch ex As Exception
+                    If My.Computer.FileSystem.FileExists(путь & "\DatabaseLEPPRO.db") Then
+                        MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, zag)
+                        GoTo Конец
+                    End If
                 End Try
 
                 'Копируем базу из директории программы в папку БАЗЫ 
@@ -136,11 +140,11 @@ Partial Public Class Первоначальная_настройки
 
                 'Выводим первые записи 
                 Try
-                    Первоначальная_База.DataGridView1.CurrentCell = Первоначальная_База.DataGridView1(1, 1)
-                    Первоначальная_База.DataGridView2.CurrentCell = Первоначальная_База.DataGridView2(1, 1)
-                    Первоначальная_База.DataGridView3.CurrentCell = Первоначальная_База.DataGridView3(1, 1)
-                    Первоначальная_База.DataGridView4.CurrentCell = Первоначальная_База.DataGridView4(1, 1)
-                    Первоначальная_База.DataGridView5.CurrentCell = Первоначальная_База.DataGridView5(1, 1)
+                    Первоначальная_База.DataGridView1.CurrentCell = Первоначальная_База.DataGridView1(1, 0)
+                    Первоначальная_База.DataGridView2.CurrentCell = Первоначальная_База.DataGridView2(1, 0)
+                    Первоначальная_База.DataGridView3.CurrentCell = Первоначальная_База.DataGridView3(1, 0)
+                    Первоначальная_База.DataGridView4.CurrentCell = Первоначальная_База.DataGridView4(1, 0)
+                    Первоначальная_База.DataGridView5.CurrentCell = Первоначальная_База.DataGridView5(1, 0)
 
                 Catch ex As Exception
                 End Try
@@ -180,7 +184,7 @@ Partial Public Class Первоначальная_настройки
                     ' This reads the timestamped backup made above, not the file that was just
                     ' replaced.
                     Dim строка As String = "Data Source=" & ффофо
-                    Dim connect As New SQLiteConnection(строка)
+                    Using connect As New SQLiteConnection(строка)
                     connect.Open()
 
                     'Таблица Проект 
@@ -231,6 +235,7 @@ Partial Public Class Первоначальная_настройки
                     Первоначальная_База.DataGridView51.DataSource = dsПровод.Tables(0).DefaultView
 
                     connect.Close()
+                    End Using
 
 
                     'Выводим первые записи 
@@ -267,7 +272,7 @@ Partial Public Class Первоначальная_настройки
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
         End Try
 
 Конец:
