@@ -79,12 +79,14 @@ Partial Public Class Первоначальная_настройки
             Catch ex As Exception
             End Try
 
-            ' The match is case-sensitive, so only a lower-case ".db" takes the SQLite branch.
+            ' The match ignores case, so ".db" in any case takes the SQLite branch.
             ' Every other file chosen through the filter is opened as SQL Server Compact.
-            If OldBASE.EndsWith(".db") Then 'Если старая БД sqlite
+            If OldBASE.EndsWith(".db", StringComparison.OrdinalIgnoreCase) Then 'Если старая БД sqlite
 
 
-                ' Any exception in this branch ends the import silently. Grids already filled keep
+                Dim connectionString As String = "Data Source=" & OldBASE
+                Dim connection As New System.Data.SQLite.SQLiteConnection(connectionString)
+                ' Any exception in this branch ends the import with a message. Grids already filled keep
                 ' the rows from the old file.
                 Try
 
@@ -103,8 +105,6 @@ Partial Public Class Первоначальная_настройки
                     Dim dsProvodA4 As New DataSet
                     Dim adapterProvodA4 As New System.Data.SQLite.SQLiteDataAdapter
 
-                    Dim connectionString As String = "Data Source=" & OldBASE
-                    Dim connection As New System.Data.SQLite.SQLiteConnection(connectionString)
                     connection.Open()
 
                     Dim selectSQL As String
@@ -174,6 +174,9 @@ Partial Public Class Первоначальная_настройки
                     Catch ex As Exception
                     End Try
                 Catch ex As Exception
+                    connection.Close()
+                    If IAZIK = 0 Then MsgBox("Не удалось загрузить пользовательскую базу!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
+                    If IAZIK = 1 Then MsgBox("Failed to load the user database!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Error")
                 End Try
 
             Else
@@ -251,6 +254,8 @@ Partial Public Class Первоначальная_настройки
                         ' The connection is closed here only when a step inside this branch fails
                         ' after it was opened.
                         connection.Close()
+                        If IAZIK = 0 Then MsgBox("Не удалось загрузить пользовательскую базу!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
+                        If IAZIK = 1 Then MsgBox("Failed to load the user database!!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Error")
                     End Try
                 Catch ex As Exception
                 End Try
