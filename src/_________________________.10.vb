@@ -28,7 +28,7 @@ Partial Public Class ПрофильГНБ_корректировка
             Try
                 ' Tries a running instance by the configured ProgID, then by the fixed version
                 ' ProgID, and only then starts a new one. A new instance is looked up again by the
-                ' configured ProgID; if that lookup throws, the launch is reported as failed.
+                ' configured ProgID; if that lookup throws, the created instance is kept.
                 AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
             Catch
                 Try
@@ -37,7 +37,10 @@ Partial Public Class ПрофильГНБ_корректировка
                     Try
                         Dim acType As Type = Type.GetTypeFromProgID("AutoCAD.Application")
                         AcadApp = Activator.CreateInstance(acType, True)
-                        AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
+                        Try
+                            AcadApp = Marshal.GetActiveObject(Кабель_основная.progIDstr)
+                        Catch
+                        End Try
                         Профиль.Activdoc10 = AcadApp.ActiveDocument
                         idfacad = 1
                     Catch
@@ -347,17 +350,20 @@ Partial Public Class ПрофильГНБ_корректировка
                             Профиль.Activdoc10.Application.ZoomWindow(trmin_1, trmax_1)
                         End If
                     Catch ex As Exception
-
+                        MsgBox("Не удалось изменить профиль по введенным значениям!!!!!!", +MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                        Exit Sub
                     End Try
 
-                    ' Save errors are swallowed, and the success message below is shown either
-                    ' way.
+                    ' A save error is reported and ends the handler before the success message
+                    ' below.
                     Try
                         Профиль.Activdoc10.Activate()
                         Профиль.Activdoc10.SaveAs(SaveFileDialog1.FileName)
                         Профиль.Label42.Text = "Активный файл: " + Профиль.Activdoc10.Name
 
                     Catch ex As Exception
+                        MsgBox("Не удалось сохранить файл!!!!!!", +MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                        Exit Sub
                     End Try
 
                     Me.Hide()
