@@ -82,9 +82,9 @@ Partial Public Class Редактор
         If ZNA = 1 Then
             Try 'удаляем сокол на всех моделях
                 Dim ii As Integer = 0
-                ' If ii comes back as 1, the handler stops here.
+                ' If ii comes back as 1, the drawing is left as it is.
                 Form1.FunCADminus(ii, AcadApp)
-                If ii = 1 Then Exit Sub
+                If ii = 1 Then GoTo ra
                 Try
                     Activdoc.Activate()
                 Catch ex As Exception
