@@ -132,9 +132,8 @@ Partial Public Class Механика_редактор_профиля
                 End If
             Catch ex As Exception
             End Try
-            ' The grid writes come after the inner Try. If reading a neighbour's coordinates
-            ' fails, whatever text the boxes still hold is written into the span and elevation
-            ' cells.
+            ' The grid writes sit inside each Try. If reading a neighbour's coordinates fails,
+            ' the span and elevation cells keep their values.
             If ToolStripComboBox1.SelectedIndex = 0 Then
                 Try
                     Dim InsertionPointBl2(2) As Double
@@ -147,11 +146,11 @@ Partial Public Class Механика_редактор_профиля
                     ' gives "100.00". Elevation is TextBox18 plus Y times MASHv.
                     TextBox4.Text = Format((InsertionPointBl2(0) - InsertionPointPAM(0)) * MASHg, "0.00")
                     TextBox5.Text = Format(CDbl(Механика.TextBox18.Text) + CDbl(InsertionPointPAM(1) * MASHv), "0.00")
+                    Механика.DataGridView2P.Item(Nom + 1, 8).Value = TextBox4.Text
+                    Механика.DataGridView2P.Item(Nom, 12).Value = TextBox5.Text
                 Catch ex As Exception
                 End Try
 
-                Механика.DataGridView2P.Item(Nom + 1, 8).Value = TextBox4.Text
-                Механика.DataGridView2P.Item(Nom, 12).Value = TextBox5.Text
                 TrackBar1.Value = DISTANCE
             End If
             If ToolStripComboBox1.SelectedIndex = ToolStripComboBox1.Items.Count - 1 Then
@@ -162,10 +161,10 @@ Partial Public Class Механика_редактор_профиля
                     TextBox1.Text = Format((InsertionPointPAM(0) - InsertionPointBl1(0)) * MASHg, "0.00")
                     TextBox4.Text = ""
                     TextBox5.Text = Format(CDbl(Механика.TextBox18.Text) + CDbl(InsertionPointPAM(1) * MASHv), "0.00")
+                    Механика.DataGridView2P.Item(Nom - 1, 8).Value = TextBox1.Text
+                    Механика.DataGridView2P.Item(Nom, 12).Value = TextBox5.Text
                 Catch ex As Exception
                 End Try
-                Механика.DataGridView2P.Item(Nom - 1, 8).Value = TextBox1.Text
-                Механика.DataGridView2P.Item(Nom, 12).Value = TextBox5.Text
                 TrackBar1.Value = 0
             End If
             If ToolStripComboBox1.SelectedIndex <> 0 And ToolStripComboBox1.SelectedIndex <> ToolStripComboBox1.Items.Count - 1 Then
@@ -177,16 +176,15 @@ Partial Public Class Механика_редактор_профиля
                     TextBox1.Text = Format((InsertionPointPAM(0) - InsertionPointBl1(0)) * MASHg, "0.00")
                     TextBox4.Text = Format((InsertionPointBl2(0) - InsertionPointPAM(0)) * MASHg, "0.00")
                     TextBox5.Text = Format(CDbl(Механика.TextBox18.Text) + CDbl(InsertionPointPAM(1) * MASHv), "0.00")
+                    Механика.DataGridView2P.Item(Nom - 1, 8).Value = TextBox1.Text
+                    Механика.DataGridView2P.Item(Nom + 1, 8).Value = TextBox4.Text
+                    Механика.DataGridView2P.Item(Nom, 12).Value = TextBox5.Text
+                    ' The slider shows where this support sits between its neighbours on a 0–10 scale.
+                    ' With spans of 60 and 40 it shows 6. With both spans 0 the ratio is NaN and CInt
+                    ' throws; this Try catches it, so the ground mark search still runs.
+                    TrackBar1.Value = CInt(10 * CDbl(TextBox1.Text) / (CDbl(TextBox1.Text) + CDbl(TextBox4.Text)))
                 Catch ex As Exception
                 End Try
-                Механика.DataGridView2P.Item(Nom - 1, 8).Value = TextBox1.Text
-                Механика.DataGridView2P.Item(Nom + 1, 8).Value = TextBox4.Text
-                Механика.DataGridView2P.Item(Nom, 12).Value = TextBox5.Text
-                ' The slider shows where this support sits between its neighbours on a 0–10 scale.
-                ' With spans of 60 and 40 it shows 6. With both spans 0 the ratio is NaN and CInt
-                ' throws. Empty span boxes make CDbl throw. Either way control jumps to the outer
-                ' Catch and the ground mark search is skipped.
-                TrackBar1.Value = CInt(10 * CDbl(TextBox1.Text) / (CDbl(TextBox1.Text) + CDbl(TextBox4.Text)))
                 ' Lpriv is only refreshed for intermediate supports. At either end it keeps its
                 ' previous value.
                 Lpriv = Механика.DataGridView2P.Item(Nom - 1, 9).Value
@@ -283,8 +281,8 @@ Partial Public Class Механика_редактор_профиля
                     End If
                 End If
             Catch ex As Exception
-                ' If the failure happened before InsertionPointPAM1 was set, indexing it here
-                ' throws. That jumps to the outer Catch, which skips Button1.PerformClick.
+                ' If the failure happened before InsertionPointPAM1 was set, the scan is skipped.
+                If InsertionPointPAM1 Is Nothing Then Exit Try
                 Dim objModelSpaceJMR = Механика.Activdoc99.ModelSpace
                 For i = 0 To objModelSpaceJMR.Count - 1 Step 1
                     If objModelSpaceJMR.Item(i).ObjectName = "AcDbBlockReference" Then
