@@ -88,6 +88,7 @@ Partial Public Class Механика_редактор_профиля
                 ' The move carries both the new chainage and the ground height.
                 BlockPAM.Move(TCHMKT0, TCHMKT1)
                 BlockPAM.Update()
+                Dim spansOk As Boolean = False
                 Try
                     Dim P21BL1 As Double() = New Double(2) {}
                     Dim P21BL2 As Double() = New Double(2) {}
@@ -97,6 +98,7 @@ Partial Public Class Механика_редактор_профиля
                     ' 60.00.
                     TextBox1.Text = Format((TCHMKT1(0) - P21BL1(0)) * MASHg, "0.00")
                     TextBox4.Text = Format((P21BL2(0) - TCHMKT1(0)) * MASHg, "0.00")
+                    spansOk = True
                     ' Перелом(1) stays 0 when no design line spans the new spot. A real design
                     ' level of exactly 0 is therefore taken as absent, and the ground level is
                     ' used.
@@ -110,6 +112,7 @@ Partial Public Class Механика_редактор_профиля
                 Catch ex As Exception
                 End Try
                 Try
+                    If Not spansOk Then Throw New InvalidOperationException()
                     Механика.DataGridView2P.Item(Nom - 1, 8).Value = TextBox1.Text
                     Механика.DataGridView2P.Item(Nom + 1, 8).Value = TextBox4.Text
                     Механика.DataGridView2P.Item(Nom, 12).Value = TextBox5.Text
@@ -146,7 +149,7 @@ Partial Public Class Механика_редактор_профиля
                                 ' m, gives 1275 and the mark "ПК12+75".
                                 Rast0 = str_num7(0) * 100 + str_num7(1)
                                 PKT0 = (TCHMKT1(0) - ins99X(0)) * MASHg
-                                Zamena = Pik0 & Math.Truncate((Rast0 + PKT0) / 100) & "+" & Format((Rast0 + PKT0) - Math.Truncate((Rast0 + PKT0) / 100) * 100, "00")
+                                Zamena = Pik0 & Math.Truncate(Math.Round(Rast0 + PKT0, MidpointRounding.AwayFromZero) / 100) & "+" & Format(Math.Round(Rast0 + PKT0, MidpointRounding.AwayFromZero) - Math.Truncate(Math.Round(Rast0 + PKT0, MidpointRounding.AwayFromZero) / 100) * 100, "00")
                             End If
                             If str_num7(1).Length = 3 Then
                                 ' With a three-digit second part, "1" and "235" give 1235 m, and
@@ -179,7 +182,7 @@ Partial Public Class Механика_редактор_профиля
                         Variab16(2).value = TCHMKT1(1)
                         ' Half of the left span in drawing units.
                         Variab16(21).value = Math.Abs(TCHMKT1(0) - insBL1(0)) / 2
-                        Variab14(4).TextString = TextBox1.Text & " / " & Lpriv
+                        If spansOk Then Variab14(4).TextString = TextBox1.Text & " / " & Lpriv
                         If Перелом(1) <> 0 Then
                             Variab16(4).value = "5). С красными отметками"
                             Variab16(18).value = Перелом(1)
@@ -216,7 +219,7 @@ Partial Public Class Механика_редактор_профиля
                         Variab17 = OTM1.GetDynamicBlockProperties
                         ' Half the distance from the right span label to the moved pole.
                         Variab17(21).value = Math.Abs(TCHMKT1(0) - TCHMKT0(0)) / 2
-                        Variab15(4).TextString = TextBox4.Text & " / " & Lpriv
+                        If spansOk Then Variab15(4).TextString = TextBox4.Text & " / " & Lpriv
                         OTM1.Update()
                     End If
                 Catch ex As Exception
