@@ -62,6 +62,7 @@ Partial Public Class Механика_редактор_профиля
                 Dim GlobPicket = ""
                 Dim Xg_otmetki As Double = 0
                 Dim Xg_otmetki2 As Double = 0
+                Dim Xg_staroe_opory As Double = 0
 
                 Dim kolvo_opor_s_provodami As Integer = 1
                 ' The first and last poles border one anchor span. An intermediate anchor pole
@@ -168,6 +169,7 @@ Partial Public Class Механика_редактор_профиля
                                     ' starts at the nearest anchor before it.
                                     vozvrat_2 = vozvrat_3
                                     Xg_otmetki2 = CDbl(Механика.DataGridView2P(vozvrat_2, 6).Tag) - 0.1
+                                    Xg_staroe_opory = Xg_otmetki2
                                     For i = vozvrat_3 - 2 To 1 Step -2
                                         'если нашли стойку
                                         If Механика.DataGridView2P(i, 4).Value = "А" Then
@@ -195,7 +197,7 @@ Partial Public Class Механика_редактор_профиля
                                     ' On the second pass the span starts at the selected pole and
                                     ' ends at the nearest anchor after it.
                                     vozvrat_1 = vozvrat_3
-                                    Xg_otmetki = CDbl(Механика.DataGridView2P(vozvrat_1, 6).Tag) - 0.1
+                                    Xg_otmetki = Xg_staroe_opory
 
                                     Dim MASKEY As String() = Механика.DataGridView2P(vozvrat_1, 16).Tag.Split("^")
                                     GlobPicket = MASKEY(1)
@@ -318,7 +320,7 @@ Partial Public Class Механика_редактор_профиля
                                             ' (TEXT214), not from the anchor, because PICKET0 is
                                             ' that pole's picket.
                                             shirina_profilia1 = (TEXTOCNOV(0) - TEXT214(0)) * MASHg
-                                            picketG = PRED1 + CStr(Fix((smeh_PRED + shirina_profilia1) / 100)) + "+" + Format((smeh_PRED + shirina_profilia1) - Fix((smeh_PRED + shirina_profilia1) / 100) * 100, "00")
+                                            picketG = PRED1 + CStr(Fix(Math.Round(smeh_PRED + shirina_profilia1, MidpointRounding.AwayFromZero) / 100)) + "+" + Format(Math.Round(smeh_PRED + shirina_profilia1, MidpointRounding.AwayFromZero) - Fix(Math.Round(smeh_PRED + shirina_profilia1, MidpointRounding.AwayFromZero) / 100) * 100, "00")
                                         End If
                                         '============если три единицы измерения, то 6 знаков
                                         If asd(1).Length = 3 Then
@@ -328,7 +330,7 @@ Partial Public Class Механика_редактор_профиля
                                             smeh_PRED = (asd(0)) * 1000 + asd(1)
                                             shirina_profilia1 = (TEXTOCNOV(0) - TEXT214(0)) * MASHg
 
-                                            picketG = PRED1 + CStr(Fix((smeh_PRED + shirina_profilia1) / 1000)) + "+" + Format((smeh_PRED + shirina_profilia1) - Fix((smeh_PRED + shirina_profilia1) / 1000) * 1000, "000")
+                                            picketG = PRED1 + CStr(Fix(Math.Round(smeh_PRED + shirina_profilia1, MidpointRounding.AwayFromZero) / 1000)) + "+" + Format(Math.Round(smeh_PRED + shirina_profilia1, MidpointRounding.AwayFromZero) - Fix(Math.Round(smeh_PRED + shirina_profilia1, MidpointRounding.AwayFromZero) / 1000) * 1000, "000")
                                         End If
                                     End If
                                 End If
