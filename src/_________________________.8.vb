@@ -78,9 +78,6 @@ Partial Public Class Механика_редактор_профиля
                     ' Elevation is the base in TextBox18 plus Y times MASHv. For example, base
                     ' 100, Y 55 and MASHv 0.1 give "105.50".
                     TextBox5.Text = Format(CDbl(Механика.TextBox18.Text) + InsertionPointD(1) * MASHv, "0.00")
-                Catch ex As Exception
-                End Try
-                Try
                     Механика.DataGridView2P(Nom, 12).Value = TextBox5.Text
                 Catch ex As Exception
                 End Try
