@@ -53,10 +53,6 @@ Partial Public Class Механика_редактор_профиля
                     ' Uses the block's new Y, not the offset. For example, TextBox18 "120", new Y
                     ' 45 and MASHv 100 give "4620.00".
                     Me.TextBox5.Text = Format(CDbl(Механика.TextBox18.Text) + p2(1) * MASHv, "0.00")
-                Catch ex As Exception
-
-                End Try
-                Try
                     Механика.DataGridView2P(Nom, 12).Value = TextBox5.Text
                 Catch ex As Exception
 
