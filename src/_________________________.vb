@@ -287,13 +287,15 @@ Partial Public Class Корректировка_новая
                     ' Only TextBox18V is parsed here. TextBox19V is parsed for each block inside
                     ' the loop.
                     Try
-                        Dim ss4 As Double = TextBox18V.Text
+                        If TextBox18V.Text <> "***" Then
+                            Dim ss4 As Double = TextBox18V.Text
+                        End If
                     Catch ex As Exception
                         flag21 = 1
                     End Try
 
                     ' The batch run starts only when both boxes hold something other than "", "0"
-                    ' or "0," and TextBox18V parsed as a number. Otherwise no block is touched.
+                    ' or "0," and TextBox18V parsed as a number or held "***". Otherwise no block is touched.
                     If TextBox18V.Text <> "" And TextBox19V.Text <> "" And TextBox18V.Text <> "0" And TextBox19V.Text <> "0" And TextBox18V.Text <> "0," And TextBox19V.Text <> "0," And flag21 = 0 Then
 
                         ProgressBar1.Visible = True
