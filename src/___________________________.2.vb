@@ -287,7 +287,9 @@ Public Class Редактор_спецификация
                             ii = i
                         End If
                     Next
-                    Редактор.DataGridView1(Редактор.stroka1, ii).Value = True
+                    If flag = 1 Then
+                        Редактор.DataGridView1(Редактор.stroka1, ii).Value = True
+                    End If
                 Catch ex As Exception
 
                 End Try
@@ -315,7 +317,9 @@ Public Class Редактор_спецификация
                             ii = i
                         End If
                     Next
-                    Редактор.DataGridView1(Редактор.stroka1, ii).Value = True
+                    If flag = 1 Then
+                        Редактор.DataGridView1(Редактор.stroka1, ii).Value = True
+                    End If
                 Catch ex As Exception
 
                 End Try
@@ -337,7 +341,9 @@ Public Class Редактор_спецификация
                             ii = i
                         End If
                     Next
-                    Редактор.DataGridView1(Редактор.stroka1, ii).Value = True
+                    If flag = 1 Then
+                        Редактор.DataGridView1(Редактор.stroka1, ii).Value = True
+                    End If
                 Catch ex As Exception
 
                 End Try
@@ -1404,10 +1410,9 @@ Public Class Редактор_спецификация
 
                             End If
                         End If
-                        ' Kind 9: editor column 38, dialog row i*10 + 8, prefix "9]". Unlike kinds
-                        ' 1 to 8, this condition has no Tag test on the stroka1 cell, so a pole
-                        ' whose stroka1 cell has Tag 1 is still processed here.
-                        If Редактор.DataGridView1(38, j).Value = True And (Редактор.stroka1 = 38 Or Редактор.REDSPEC = 5) Then
+                        ' Kind 9: editor column 38, dialog row i*10 + 8, prefix "9]", with the same
+                        ' Tag test on the stroka1 cell as kinds 1 to 8.
+                        If Редактор.DataGridView1(38, j).Value = True And (Редактор.stroka1 = 38 Or Редактор.REDSPEC = 5) And Редактор.DataGridView1(Редактор.stroka1, j).Tag <> 1 Then
                             If DataGridView1(2, i * 10 + 8).Value = Nothing Or DataGridView1(2, i * 10 + 8).Value = "" Then
                                 Редактор.DataGridView1(38, j).Value = False
                             Else
@@ -1483,7 +1488,7 @@ Public Class Редактор_спецификация
                                                                 strrr = ""
                                                                 Form1.SPECdop(strrr1, zzz, strrr)
                                                                 If strrr1.Contains("]") Then
-                                                                    strrr1 = strrr1.Remove(0, 2)
+                                                                    strrr1 = strrr1.Remove(0, strrr1.IndexOf("]") + 1)
                                                                 End If
                                                                 strrr1 = "9]" + strrr1
                                                                 If Редактор.DataGridView1(21, j).Value <> "" Or Редактор.DataGridView1(21, j).Value <> "0" Then
@@ -1527,8 +1532,8 @@ Public Class Редактор_спецификация
                             End If
                         End If
                         ' Kind 10: editor column 39, dialog row i*10 + 9, prefix "10]". Like kind
-                        ' 9, this condition has no Tag test on the stroka1 cell.
-                        If Редактор.DataGridView1(39, j).Value = True And (Редактор.stroka1 = 39 Or Редактор.REDSPEC = 5) Then
+                        ' 9, this condition has the same Tag test on the stroka1 cell.
+                        If Редактор.DataGridView1(39, j).Value = True And (Редактор.stroka1 = 39 Or Редактор.REDSPEC = 5) And Редактор.DataGridView1(Редактор.stroka1, j).Tag <> 1 Then
                             If DataGridView1(2, i * 10 + 9).Value = Nothing Or DataGridView1(2, i * 10 + 9).Value = "" Then
                                 Редактор.DataGridView1(39, j).Value = False
                             Else
