@@ -253,11 +253,12 @@ Partial Public Class Редактор_опоры_дополнительно
                     Catch
                     End Try
 
+                    Dim Stroka301 As Boolean = False
                     Try
                         ' Only the first catalogue row whose column 11 equals the parent's column
                         ' 3 and whose column 1 equals the chosen brand is used, and the Exit For
-                        ' stops there. Row 301 is filled only inside that match, but it is saved
-                        ' below whether or not a row matched.
+                        ' stops there. Row 301 is filled only inside that match, and it is saved
+                        ' below only when that fill completed.
                         For i = 0 To Первоначальная_База.DataGridView3.Rows.Count - 1 Step 1
                             If Первоначальная_База.DataGridView3.Item(11, i).Value = Form1.masBLOCK2023(300, 3) Then
                                 If Первоначальная_База.DataGridView3.Item(1, i).Value = ComboBox1.Text Then
@@ -771,6 +772,7 @@ Partial Public Class Редактор_опоры_дополнительно
                                     Form1.masBLOCK2023(301, 41) = ""
                                     Form1.masBLOCK2023(301, 42) = Mas9(2)
                                     Form1.masBLOCK2023(301, 43) = Form1.masBLOCK2023(300, 43)
+                                    Stroka301 = True
 
                                     Exit For
 
@@ -779,6 +781,9 @@ Partial Public Class Редактор_опоры_дополнительно
                         Next
                     Catch
                     End Try
+                    If Not Stroka301 Then
+                        Throw New InvalidOperationException()
+                    End If
                     'Сохраняем
                     Form1.SOHRAN2023(Block10, 300)
                     Form1.SOHRAN2023(BlockPAM, 301)
@@ -1650,7 +1655,7 @@ Partial Public Class Редактор_опоры_дополнительно
                                         Trrrr7(1) = Block10.Handle
                                         Trrrr7(2) = "0"
                                         Trrrr7(3) = "0"
-                                        If Trrrr(4) = "0" Then
+                                        If Trrrr7(4) = "0" Then
                                             Trrrr7(4) = "0"
                                         Else
                                             Trrrr7(4) = ""
