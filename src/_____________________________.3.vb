@@ -192,16 +192,13 @@ Partial Public Class Корректировка_новая_геометрия
                                     ' From here rrr and rrr2 are recomputed from the text boxes,
                                     ' and an entry under the limit becomes 0. The values parsed
                                     ' above survive only if a comparison here throws. An empty
-                                    ' TextBox2 throws at the second comparison. The label,
-                                    ' parameter 18 and the ComboBox6/TextBox7 state are then left
-                                    ' as they were, and only columns 38 and 39 are written, with
-                                    ' rrr2 = 0.
+                                    ' TextBox2 counts as a second brace of 0.
                                     If TextBox1.Text < TextBox5.Text * 500 + pp * 500 Then
                                         rrr = 0
                                     Else
                                         rrr = CDbl(TextBox1.Text) * Form1.MASHTAB / 1000
                                     End If
-                                    If TextBox2.Text < TextBox5.Text * 500 + pp * 500 Then
+                                    If TextBox2.Text = "" OrElse TextBox2.Text < TextBox5.Text * 500 + pp * 500 Then
                                         rrr2 = 0
                                     Else
                                         rrr2 = CDbl(TextBox2.Text) * Form1.MASHTAB / 1000
@@ -511,10 +508,10 @@ Partial Public Class Корректировка_новая_геометрия
                                                 ' same first brace and keeps its own second. An
                                                 ' empty column 39 throws here, which skips the label
                                                 ' and parameter 18 for that block.
-                                                If rrr2 < ccr2 * 500 + pp * 500 Then
+                                                If CDbl(rrr2) / Form1.MASHTAB < CDbl(ccr2) * 500 + CDbl(pp) * 500 Then
                                                     rrr2N = 0
                                                 Else
-                                                    rrr2N = CDbl(rrr2) * Form1.MASHTAB / 1000
+                                                    rrr2N = CDbl(rrr2) / 1000
                                                 End If
                                                 If rrrN < 0.1 And rrr2N < 0.1 Then
                                                     ComboBox6.Enabled = False
@@ -606,7 +603,9 @@ Partial Public Class Корректировка_новая_геометрия
                             Корректировка_новая.ProgressBar1.Visible = False
                             Корректировка_новая.ProgressBar1.Value = 0
                         Catch ex As Exception
-
+                            Form1.kolBLOK = 2
+                            Корректировка_новая.ProgressBar1.Visible = False
+                            Корректировка_новая.ProgressBar1.Value = 0
                         End Try
                     End If
 
