@@ -18,7 +18,7 @@ Partial Public Class Корректировка_новая_геометрия
                         Mozhno = 1
                         ' l and the TextBox texts are strings that become numbers only when
                         ' multiplied by MASHTAB. Non-numeric text throws at the first such use and
-                        ' lands in the empty Catch below.
+                        ' lands in the Catch below, which tells the user.
                         Try
                             Dim l = TextBox7.Text
                             Dim Vibor = ComboBox6.SelectedIndex
@@ -247,9 +247,9 @@ Partial Public Class Корректировка_новая_геометрия
                             End If
 
                         Catch ex As Exception
-
+                            MsgBox("Размер задан неверно, изменены не все параметры блока: " & ex.Message)
                         End Try
-                        ' The inner Catch swallows every error, so Mozhno always returns to 0
+                        ' The inner Catch handles every error, so Mozhno always returns to 0
                         ' here. If a conversion fails halfway, the properties written before the
                         ' failing line stay changed and the rest are skipped.
                         Mozhno = 0
@@ -259,11 +259,12 @@ Partial Public Class Корректировка_новая_геометрия
                         Dim Fmat As String = ""
                         Dim Diametr As Double = 1
                         Try
-                            ' If TextBox5 is not numeric, the conversion throws before assignment
-                            ' and Diametr stays 1. The size written below is then 0.5 × MASHTAB.
+                            ' If TextBox5 is not numeric, the conversion throws before assignment.
+                            ' The user is told and nothing is written to the block.
                             Diametr = TextBox5.Text
                         Catch ex As Exception
-
+                            MsgBox("Размер задан неверно: " & ex.Message)
+                            Exit Sub
                         End Try
 
                         If ComboBox4.SelectedIndex = 0 Then
