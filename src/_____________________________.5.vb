@@ -10,10 +10,9 @@ Partial Public Class Корректировка_новая_геометрия
     ''' writes to TextBox7 and back to 0 afterwards.
     ''' </summary>
     Private Sub TextBox5_TextChanged(sender As Object, e As EventArgs) Handles TextBox5.TextChanged
-        ' Any exception ends the whole handler in the outer Catch, which only hides and resets the
-        ' progress bar. This includes an exception from one block inside the loop. Blocks after
-        ' the failing one are not processed, and kolBLOK keeps the failing block's index because
-        ' the reset to 2 is skipped.
+        ' Any exception outside the all-blocks loop ends the whole handler in the outer Catch,
+        ' which only hides and resets the progress bar. An exception from one block inside the
+        ' loop ends only that block's pass, and the loop goes on with the next block.
         Try
             If Mozhno = 0 Then
 
@@ -407,6 +406,7 @@ Partial Public Class Корректировка_новая_геометрия
                     ' blocks skipped by Continue For still advance the bar. With Kolvl 0 the loop
                     ' body never runs.
                     For i = 1 To Корректировка_новая.Kolvl
+                        Try
                         ' kolBLOK serves as the row index into masBLOCK2023 and also as the mode
                         ' switch tested at the top of this handler. It is overwritten on every
                         ' pass and only restored after the loop.
@@ -468,6 +468,7 @@ Partial Public Class Корректировка_новая_геометрия
 
 
                             If (Form1.vardynamicblockpropertiesBlPAM(15).value < 0.1) And (Form1.vardynamicblockpropertiesBlPAM(13).value < 0.1) Then
+                                razmer = voltYGOL0
                             Else
 
                                 Mozhno = 1
@@ -832,6 +833,9 @@ Partial Public Class Корректировка_новая_геометрия
 
                         ' This line is reached only for blocks not skipped by Continue For.
                         Form1.BlockPAM.Update()
+                        Catch ex As Exception
+                            Mozhno = 0
+                        End Try
                     Next
 
                     ' PROVERKA runs once after the whole loop, not once per block.
