@@ -285,7 +285,9 @@ Partial Public Class Корректировка_новая_геометрия
                                         nf.Height = rng.Next(100, 100)
                                         nf.Show() : Catch ex As Exception : End Try
 
+                                    Mozhno = 1
                                     TextBox7.Text = TextBox5.Text
+                                    Mozhno = 0
                                 End If
 
                                 If Form1.vardynamicblockpropertiesBlPAM(18).value > 0.1 Then
