@@ -240,11 +240,11 @@ Partial Public Class Первоначальная_настройки
 
                     'Выводим первые записи 
                     Try
-                        Первоначальная_База.DataGridView11.CurrentCell = Первоначальная_База.DataGridView11(1, 1)
-                        Первоначальная_База.DataGridView21.CurrentCell = Первоначальная_База.DataGridView21(1, 1)
-                        Первоначальная_База.DataGridView31.CurrentCell = Первоначальная_База.DataGridView31(1, 1)
-                        Первоначальная_База.DataGridView41.CurrentCell = Первоначальная_База.DataGridView41(1, 1)
-                        Первоначальная_База.DataGridView51.CurrentCell = Первоначальная_База.DataGridView51(1, 1)
+                        Первоначальная_База.DataGridView11.CurrentCell = Первоначальная_База.DataGridView11(1, 0)
+                        Первоначальная_База.DataGridView21.CurrentCell = Первоначальная_База.DataGridView21(1, 0)
+                        Первоначальная_База.DataGridView31.CurrentCell = Первоначальная_База.DataGridView31(1, 0)
+                        Первоначальная_База.DataGridView41.CurrentCell = Первоначальная_База.DataGridView41(1, 0)
+                        Первоначальная_База.DataGridView51.CurrentCell = Первоначальная_База.DataGridView51(1, 0)
                     Catch ex As Exception
 
                     End Try
