@@ -148,14 +148,13 @@ Partial Public Class Первоначальная_настройки
 
                     ' The old file is closed before BAZA receives its path.
                     connection.Close()
-                    ' Selecting cell (1, 1) needs at least two rows and two columns in each grid.
-                    ' A smaller table throws, and the remaining grids are left unselected.
+                    ' Cell (1, 0) is the first row's; a table with one row is selected too.
                     Try
-                        Первоначальная_База.DataGridView11.CurrentCell = Первоначальная_База.DataGridView11(1, 1)
-                        Первоначальная_База.DataGridView21.CurrentCell = Первоначальная_База.DataGridView21(1, 1)
-                        Первоначальная_База.DataGridView31.CurrentCell = Первоначальная_База.DataGridView31(1, 1)
-                        Первоначальная_База.DataGridView41.CurrentCell = Первоначальная_База.DataGridView41(1, 1)
-                        Первоначальная_База.DataGridView51.CurrentCell = Первоначальная_База.DataGridView51(1, 1)
+                        Первоначальная_База.DataGridView11.CurrentCell = Первоначальная_База.DataGridView11(1, 0)
+                        Первоначальная_База.DataGridView21.CurrentCell = Первоначальная_База.DataGridView21(1, 0)
+                        Первоначальная_База.DataGridView31.CurrentCell = Первоначальная_База.DataGridView31(1, 0)
+                        Первоначальная_База.DataGridView41.CurrentCell = Первоначальная_База.DataGridView41(1, 0)
+                        Первоначальная_База.DataGridView51.CurrentCell = Первоначальная_База.DataGridView51(1, 0)
                     Catch ex As Exception
                     End Try
 
@@ -233,11 +232,11 @@ Partial Public Class Первоначальная_настройки
                         connection.Close()
 
                         Try
-                            Первоначальная_База.DataGridView11.CurrentCell = Первоначальная_База.DataGridView11(1, 1)
-                            Первоначальная_База.DataGridView21.CurrentCell = Первоначальная_База.DataGridView21(1, 1)
-                            Первоначальная_База.DataGridView31.CurrentCell = Первоначальная_База.DataGridView31(1, 1)
-                            Первоначальная_База.DataGridView41.CurrentCell = Первоначальная_База.DataGridView41(1, 1)
-                            Первоначальная_База.DataGridView51.CurrentCell = Первоначальная_База.DataGridView51(1, 1)
+                            Первоначальная_База.DataGridView11.CurrentCell = Первоначальная_База.DataGridView11(1, 0)
+                            Первоначальная_База.DataGridView21.CurrentCell = Первоначальная_База.DataGridView21(1, 0)
+                            Первоначальная_База.DataGridView31.CurrentCell = Первоначальная_База.DataGridView31(1, 0)
+                            Первоначальная_База.DataGridView41.CurrentCell = Первоначальная_База.DataGridView41(1, 0)
+                            Первоначальная_База.DataGridView51.CurrentCell = Первоначальная_База.DataGridView51(1, 0)
                         Catch ex As Exception
                         End Try
                         ' BAZACE gets the path only after the connection above is closed.
