@@ -10,6 +10,12 @@ Public Class CatalogueImportTests
         Assert.Equal({"СИП-2 3х50+1х54,6"}, Import(".db"))
     End Sub
 
+    ' J17: an older SQLite catalogue whose extension is written in capitals takes the .db branch.
+    <Fact>
+    Public Sub ImportAddsNewWireFromDbCatalogueNamedInCapitals()
+        Assert.Equal({"СИП-2 3х50+1х54,6"}, Import(".DB"))
+    End Sub
+
     ' J17, .sdf branch: the same through the SQL Server Compact stand-in, whose file names the wire
     ' and post tables "Провода Zalnonix" and "Стойка ж/б".
     <Fact>
