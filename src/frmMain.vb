@@ -89,9 +89,10 @@ Partial Public Class Редактор
 
             Dim ss As Integer = 0
             Try
-            ' A failure anywhere in the Опора2023 branch has no inner handler. It ends the whole
-            ' loop, so the remaining entities are skipped, but the sort below still runs.
+            ' A failure while reading one entity skips the rest of that entity only; the loop
+            ' goes on with the remaining entities, and the sort below still runs.
             For Each el In ssa
+                Try
                 ToolStripProgressBar1.PerformStep()
                 If el.ObjectName = "AcDbBlockReference" Then
                     ' Hidden block references produce no row.
@@ -346,18 +347,17 @@ Partial Public Class Редактор
 
                             lopora1 = el.Insertionpoint
 
-                            ' The layout is decided once per call, from the first Nilead block
-                            ' met: 60 or more dynamic properties means the newer layout. Later
-                            ' blocks reuse that choice even if their own property count differs,
-                            ' and NOVIYBlock keeps the value after this method returns.
+                            ' The layout is decided for each Nilead block: 60 or more dynamic
+                            ' properties means the newer layout. NOVIYBlock keeps the value of
+                            ' the last Nilead block after this method returns.
+                            If k.Length >= 60 Then
+                                NOVIYBlock = 1
+                            Else
+                                NOVIYBlock = 0
+
+                            End If
+
                             If ss = 0 Then
-                                If k.Length >= 60 Then
-                                    NOVIYBlock = 1
-                                Else
-                                    NOVIYBlock = 0
-
-                                End If
-
                                 ss = 1
 
                             End If
@@ -684,6 +684,9 @@ Partial Public Class Редактор
                         End If
                     End If
                 End If
+                Catch ex As Exception
+
+                End Try
             Next
             Catch ex As Exception
 
