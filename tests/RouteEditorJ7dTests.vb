@@ -58,4 +58,24 @@ Public Class RouteEditorJ7d
         f.Hide()
         main.Hide()
     End Sub
+
+    ' J7, ЗАГРУЗИТЬ: a 2023 pole whose record is lost (a block copied in by hand) is left out, and
+    ' the poles met after it are still listed.
+    <Fact>
+    Public Sub LoadListsPolesAfterOneWithoutRecord()
+        Dim main As TELREVAN.Form1 = Nothing
+        Dim f = Redaktor(main)
+        Dim count = f.DataGridView1.RowCount
+        Dim space As Object = main.Activdoc.ModelSpace
+        For i = 0 To space.Count - 1
+            If space.Item(i).ObjectName = "AcDbBlockReference" AndAlso space.Item(i).EffectiveName = "Блок_ЛЭП_ПРО_Опора2023" Then
+                space.Item(i).GetExtensionDictionary().GetObject(TELREVAN.Form1.MyPropertyKey).Delete()
+                Exit For
+            End If
+        Next
+        ProfilesTests.Answering(Sub() f.ToolStripButton1.PerformClick())
+        Assert.Equal(count - 1, f.DataGridView1.RowCount)
+        f.Hide()
+        main.Hide()
+    End Sub
 End Class
