@@ -375,6 +375,13 @@ Partial Public Class Редактор
                         DataGridView1(39, j).Value = DataGridView1(25, j).Value
                     End If
                     If imablok = "Блок_Опора_Нилед" Then
+                        ' The layout is this block's own: 60 or more dynamic properties means
+                        ' the newer layout.
+                        If DynProps.Length >= 60 Then
+                            NOVIYBlock = 1
+                        Else
+                            NOVIYBlock = 0
+                        End If
                         Dim provnap As String = DynProps(23).value
                         kluch = varAttribute(1).TextString
                         ' shkala keeps the attribute text as read, before any stripping. Column 10
