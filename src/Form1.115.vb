@@ -455,6 +455,13 @@ Partial Public Class Редактор
                             ' read by index, instead of an XML record, so attribute and property
                             ' order are part of the format.
                             If ИмяБлока = "Блок_Опора_Нилед" Then
+                                ' The layout is this block's own: 60 or more dynamic properties
+                                ' means the newer layout.
+                                If свойстваДбл.Length >= 60 Then
+                                    NOVIYBlock = 1
+                                Else
+                                    NOVIYBlock = 0
+                                End If
                                 Dim STROKA11 As String = свойстваДбл(23).value
                                 'ДОБАВЛЯЕМ ПЕРЕМЕННЫЮ ДЛЯ АВТОЗАПОЛНЕНИЯ ТАБЛИЦЫ
                                 TextAtr = Атрибуты(1).TextString
