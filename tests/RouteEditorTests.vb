@@ -423,4 +423,27 @@ Public Class RouteEditorTests
         f.Hide()
         main.Hide()
     End Sub
+
+    ' J7, loading a line that mixes an older Нилед pole (under 60 dynamic properties) with a newer
+    ' one: each pole is read in its own layout, so the newer pole met after the older keeps its
+    ' fitting tags (attributes 18 and 19).
+    <Fact>
+    Public Sub LoadReadsEachNiledPoleInItsOwnLayout()
+        Dim опора = Function(handle As String, свойства As Integer, атрибуты As Integer)
+                        Dim s As New System.Text.StringBuilder("ENTITY" & vbTab & handle & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=VL1" & vbTab & "Name=Блок_Опора_Нилед" & vbLf)
+                        For i = 0 To атрибуты - 1
+                            s.Append(vbTab & "ATTRIB" & vbTab & "A" & i & vbTab & "К" & i & vbLf)
+                        Next
+                        For i = 0 To свойства - 1
+                            s.Append(vbTab & "DYNPROP" & vbTab & "P" & i & vbTab & "0" & vbLf)
+                        Next
+                        Return s.ToString()
+                    End Function
+        Using f As New TELREVAN.Редактор()
+            f.Activdoc = ProfilesTests.OpenDrawing("LAYER" & vbTab & "VL1" & vbLf & опора("B1", 30, 18) & опора("B2", 62, 20))
+            f.MASSIV("VL1", 0)
+            Dim r = f.DataGridView2.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells(0).Value) = "B2")
+            Assert.Equal({"К18", "К19"}, {r.Cells(15).Tag, r.Cells(16).Tag})
+        End Using
+    End Sub
 End Class
