@@ -156,7 +156,7 @@ Partial Public Class Механика_редактор_профиля
                                 ' the result is split at 1000 with three digits after the plus.
                                 Rast0 = str_num7(0) * 1000 + str_num7(1)
                                 PKT0 = (TCHMKT1(0) - ins99X(0)) * MASHg
-                                Zamena = Pik0 & Math.Truncate((Rast0 + PKT0) / 1000) & "+" & Format((Rast0 + PKT0) - Math.Truncate((Rast0 + PKT0) / 1000) * 1000, "000")
+                                Zamena = Pik0 & Math.Truncate(Math.Round(Rast0 + PKT0, MidpointRounding.AwayFromZero) / 1000) & "+" & Format(Math.Round(Rast0 + PKT0, MidpointRounding.AwayFromZero) - Math.Truncate(Math.Round(Rast0 + PKT0, MidpointRounding.AwayFromZero) / 1000) * 1000, "000")
                             End If
                         End If
                     End If
