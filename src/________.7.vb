@@ -104,6 +104,7 @@ Partial Public Class Механика_редактор_профиля
                     BlockPAM.Move(p1LeftUp, p0)
                 End If
                 BlockPAM.Update()
+                Dim spansOk As Boolean = False
                 Try
                     Dim P1Left_Block(2) As Double
                     Dim p1Enda_Block(2) As Double
@@ -112,6 +113,7 @@ Partial Public Class Механика_редактор_профиля
                     ' Span lengths to the neighbouring poles are drawing distances times MASHg.
                     TextBox1.Text = Format(((p1Right(0) - P1Left_Block(0)) * MASHg), "0.00")
                     TextBox4.Text = Format(((p1Enda_Block(0) - p1Right(0)) * MASHg), "0.00")
+                    spansOk = True
                     If p0(1) = 0 Then
                         ' The elevation is the base value from TextBox18 plus the drawing y times
                         ' MASHv. For example, 100 + 12*0.5 gives 106.00.
@@ -127,6 +129,7 @@ Partial Public Class Механика_редактор_профиля
                 ' Each write can fail without stopping the rest, so the table may end up partly
                 ' updated.
                 Try
+                    If Not spansOk Then Throw New InvalidOperationException()
                     Механика.DataGridView2P(Nom - 1, 8).Value = TextBox1.Text
                     Механика.DataGridView2P(Nom + 1, 8).Value = TextBox4.Text
                     Механика.DataGridView2P(Nom, 12).Value = TextBox5.Text
@@ -227,7 +230,7 @@ Partial Public Class Механика_редактор_профиля
                         Else
                             vardynamicblockproperties(4).value = ("1). Без бордюра") 'стиль оформления надписей
                         End If
-                        varAttribut1Otmetki(4).TextString = TextBox1.Text & " / " & Lpriv
+                        If spansOk Then varAttribut1Otmetki(4).TextString = TextBox1.Text & " / " & Lpriv
 
                         If StrokaPK <> "" Then varAttribut1Otmetki(1).TextString = StrokaPK
                         OTM.Update()
@@ -262,7 +265,7 @@ Partial Public Class Механика_редактор_профиля
                         vardynamicblockproperties = OTM1.GetDynamicBlockProperties()
                         ' This is half the distance between OTM1 and the new position.
                         vardynamicblockproperties(21).value = (Math.Abs((p1Right(0)) - p1LeftUp(0)) / 2)
-                        varAttribut1Otmetki(4).TextString = TextBox4.Text & " / " & Lpriv
+                        If spansOk Then varAttribut1Otmetki(4).TextString = TextBox4.Text & " / " & Lpriv
                         OTM1.Update()
                     End If
                 Catch es As Exception
