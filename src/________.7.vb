@@ -173,7 +173,7 @@ Partial Public Class Механика_редактор_профиля
                                 PicketPerexod = CDbl(nums(0)) * 100 + CDbl(nums(1))
                                 PK = ((p1Right(0)) - PointBlock1(0)) * MASHg
 
-                                StrokaPK = Stroka11 & Math.Truncate((PicketPerexod + PK) / 100) & "+" & Format(PicketPerexod + PK - Math.Truncate((PicketPerexod + PK) / 100) * 100, "00")
+                                StrokaPK = Stroka11 & Math.Truncate(Math.Round(PicketPerexod + PK, MidpointRounding.AwayFromZero) / 100) & "+" & Format(Math.Round(PicketPerexod + PK, MidpointRounding.AwayFromZero) - Math.Truncate(Math.Round(PicketPerexod + PK, MidpointRounding.AwayFromZero) / 100) * 100, "00")
 
 
                             End If
@@ -183,7 +183,7 @@ Partial Public Class Механика_редактор_профиля
                             If nums(1).Length = 3 Then   'если расстояние между пикетами больше 100 м. до блока измерения расстояния до заземлителя
                                 PicketPerexod = CDbl(nums(0)) * 1000 + CDbl(nums(1))
                                 PK = ((p1Right(0)) - PointBlock1(0)) * MASHg
-                                StrokaPK = Stroka11 & Math.Truncate((PicketPerexod + PK) / 1000) & "+" & Format(PicketPerexod + PK - Math.Truncate((PicketPerexod + PK) / 1000) * 1000, "000")
+                                StrokaPK = Stroka11 & Math.Truncate(Math.Round(PicketPerexod + PK, MidpointRounding.AwayFromZero) / 1000) & "+" & Format(Math.Round(PicketPerexod + PK, MidpointRounding.AwayFromZero) - Math.Truncate(Math.Round(PicketPerexod + PK, MidpointRounding.AwayFromZero) / 1000) * 1000, "000")
                             End If
                         End If
                     End If
