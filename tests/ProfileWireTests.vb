@@ -105,4 +105,48 @@ Public Class ProfileWireTests
             IO.File.Delete(work)
         End Try
     End Sub
+
+    ' J11: an intermediate anchor pole (УА1 at 130 m) moved 10 m to the right with "Вправо" and
+    ' its sections rebuilt again: the wire of its right span is drawn from 140 m and the one drawn
+    ' from 130 m before goes (it stayed beside the new one).
+    <Fact>
+    Public Sub RebuildAfterMovingAnchorPoleDropsItsOldWire()
+        Dim work As String = Nothing
+        Dim m = Линия({New Object() {0.0, "А1", "N-1"}, New Object() {80.0, "П1", "N-2"}, New Object() {130.0, "УА1", "N-3"}, New Object() {170.0, "П1", "N-4"}, New Object() {220.0, "А1", "N-5"}}, work)
+        Try
+            Перестроить(m, 2)
+            m.ToolStripButton4.PerformClick()
+            Using pr = Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single()
+                pr.ToolStripComboBox1.SelectedIndex = 2
+                pr.ToolStripComboBox2.Text = "10"
+                pr.Button2.PerformClick()
+            End Using
+            Перестроить(m, 2)
+            Assert.Equal({0.0, 80.0, 140.0, 170.0}, Провода(m).Select(Function(w) w(0)).ToArray())
+        Finally
+            m.Dispose()
+            IO.File.Delete(work)
+        End Try
+    End Sub
+
+    ' J11: a pole at 109,7 m from the first pole (ПК0+00) moved 10 m to the left with "Влево" is
+    ' at 99,7 m: its picket is ПК1+00 (it was ПК0+100).
+    <Fact>
+    Public Sub PoleMovedBelowFullHundredTakesNextPicket()
+        Dim work As String = Nothing
+        Dim m = Линия({New Object() {0.0, "А1", "N-1"}, New Object() {109.7, "П1", "N-2"}, New Object() {200.0, "А1", "N-3"}}, work)
+        Try
+            m.DataGridView2P.Item(1, 1).Value = "ПК0+00"
+            m.ToolStripButton4.PerformClick()
+            Using pr = Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single()
+                pr.ToolStripComboBox1.SelectedIndex = 1
+                pr.ToolStripComboBox2.Text = "10"
+                pr.Button5.PerformClick()
+            End Using
+            Assert.Equal("ПК1+00", CStr(m.DataGridView2P.Item(3, 1).Value))
+        Finally
+            m.Dispose()
+            IO.File.Delete(work)
+        End Try
+    End Sub
 End Class
