@@ -347,6 +347,8 @@ Public Class Корректировка_новая_Выбор
                                     Else
                                         Try
                                             'Получаем список всех атрибутов блока и нужные поочереди перебираем
+                                            Корректировка_новая.masBLOCK2023(301, 8) = ""
+                                            Корректировка_новая.masBLOCK2023(301, 0) = ""
                                             Dim attributes As Object = selectedObject.GetAttributes
                                             ' Attributes 0, 1, 2, 18 and 19 and dynamic property
                                             ' 23 are taken by position. Reordering the block
@@ -595,6 +597,8 @@ Public Class Корректировка_новая_Выбор
                                 Else
                                     Try
                                         'Получаем список всех атрибутов блока и нужные поочереди перебираем
+                                        Корректировка_новая.masBLOCK2023(301, 8) = ""
+                                        Корректировка_новая.masBLOCK2023(301, 0) = ""
                                         Dim attributes As Object = selectedObject.GetAttributes
                                         Dim DynBlkProps As Object = selectedObject.GetDynamicBlockProperties
                                         Dim otvetvl As String = DynBlkProps(23).value
