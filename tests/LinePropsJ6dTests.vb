@@ -61,4 +61,37 @@ Public Class LinePropsJ6dTests
         main.ToolStripButton24.PerformClick()
         Assert.Equal("СВ95-3*НИЛЕД*1*шт.*SO 158 НИЛЕД*3*шт.", opora.GetAttributes()(7).TextString)
     End Sub
+
+    ' Two older poles of a subscriber branch with different loads show "***" for the load; a cos
+    ' typed then reaches both poles, and each keeps its own load.
+    <Fact>
+    Public Sub CosTypedForPolesOfDifferentLoadsReachesEach()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_j6cos_" & Guid.NewGuid().ToString("N") & ".dwg")
+        IO.File.Copy(Path.Combine(Papka, "Файлы", "Шаблон файла ВЛ.dwg"), file)
+        Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(file)
+        IO.File.Delete(file)
+        app.ActiveDocument = doc
+        Dim poles As New List(Of Object)
+        For i As Integer = 1 To 2
+            Dim pole As Object = doc.ModelSpace.InsertBlock(New Double() {100 * i, 0, 0}, "Блок_Опора_Нилед", 1, 1, 1, 0)
+            pole.Layer = "VL1"
+            pole.GetAttributes()(1).TextString = "{\LОтв. №" & i & "}\PП1"
+            pole.GetDynamicBlockProperties()(23).Value = "3. Ответвление"
+            pole.GetAttributes()(11).TextString = "СИП-2 3х35+1х54,6"
+            pole.GetAttributes()(10).TextString = (3 * i + 2) & " (3ф.);1"
+            pole.GetAttributes()(12).TextString = "0,9"
+            poles.Add(pole)
+        Next
+        TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
+        Dim k = TELREVAN.My.MyProject.Forms.Корректировка_новая
+        k.Show()
+        doc.SendCommand("_SELECT" & vbCr & "(handent """ & poles(0).Handle & """)" & vbCr & "(handent """ & poles(1).Handle & """)" & vbCr)
+        k.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k, {k, EventArgs.Empty})
+        Assert.Equal("***", k.TextBox18V.Text)
+        k.TextBox19V.Text = "0,8"
+        Assert.Equal({"5 (3ф.);1", "0,8", "8 (3ф.);1", "0,8"}, {poles(0).GetAttributes()(10).TextString, poles(0).GetAttributes()(12).TextString, poles(1).GetAttributes()(10).TextString, poles(1).GetAttributes()(12).TextString})
+        k.Hide()
+        doc.Close(False)
+    End Sub
 End Class
