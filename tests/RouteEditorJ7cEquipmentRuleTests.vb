@@ -49,4 +49,31 @@ Public Class RouteEditorJ7cEquipmentRuleTests
         f.Hide()
         main.Hide()
     End Sub
+
+    ' The ends rule when no pole qualifies (only a branch row ticked) marks no pole at all.
+    <Fact>
+    Public Sub EndsRuleWithNoQualifyingPoleMarksNone()
+        Dim f = TELREVAN.My.MyProject.Forms.Редактор
+        f.DataGridView1.Rows.Clear()
+        f.ComboBox1.Items.Clear()
+        f.ComboBox1.Items.AddRange({"!Все", "ВЛ-1"})
+        f.ComboBox1.Text = "ВЛ-1"
+        f.DataGridView1.Rows.Add()
+        Dim r = f.DataGridView1.Rows.Add()
+        f.DataGridView1(1, r).Value = True
+        f.DataGridView1(2, r).Value = "Отв. №"
+        f.stroka1 = 33
+        Using timer As New Timer With {.Interval = 300}
+            AddHandler timer.Tick, Sub()
+                                       Dim okno = Application.OpenForms.OfType(Of TELREVAN.Редактор_спецификация).FirstOrDefault()
+                                       If okno Is Nothing Then Exit Sub
+                                       timer.Stop()
+                                       ProfilesTests.Answering(Sub() okno.Button5.PerformClick())
+                                   End Sub
+            timer.Start()
+            f.ToolStripMenuItem37.PerformClick()
+        End Using
+        Assert.False(CBool(f.DataGridView1(33, 0).Value))
+        f.DataGridView1.Rows.Clear()
+    End Sub
 End Class
