@@ -200,10 +200,9 @@ Partial Public Class Корректировка_новая_геометрия
                                         nf.Height = rng.Next(100, 100)
                                         nf.Show() : Catch ex As Exception : End Try
 
-                                    ' Assigning Text here raises TextChanged again in the middle
-                                    ' of the loop, with Form1.kolBLOK already set to the current
-                                    ' ib, so the nested call picks its branch from that value.
+                                    Mozhno = 1
                                     TextBox7.Text = TextBox5.Text
+                                    Mozhno = 0
                                 End If
 
                                 If Form1.vardynamicblockpropertiesBlPAM(15).value > 0.1 Then
