@@ -52,4 +52,24 @@ Public Class E21LineProperties2023Tests
                     Assert.Equal("Высокое напряжение", CStr(opora.GetDynamicBlockProperties()(51).value))
                 End Sub)
     End Sub
+
+    ' The geometry page: a first brace typed while the second brace box is empty reaches the block
+    ' (brace length, property 18, and the pole's kind, property 5), as the record's column 38 does.
+    <Fact>
+    Public Sub FirstBraceWithSecondEmptyReachesTheBlock()
+        Pokazat(Sub(k, opora)
+                    Dim zakryt As New Timer With {.Interval = 300}
+                    AddHandler zakryt.Tick, Sub()
+                                                zakryt.Stop()
+                                                Dim g = TELREVAN.My.MyProject.Forms.Корректировка_новая_геометрия
+                                                g.TextBox2.Text = ""
+                                                g.TextBox1.Text = "3000"
+                                                g.DialogResult = DialogResult.Cancel
+                                            End Sub
+                    zakryt.Start()
+                    k.ToolStripButton2.PerformClick()
+                    Dim p = opora.GetDynamicBlockProperties()
+                    Assert.Equal({"3000", "2. Стойка + 1 подкос", "3"}, {CStr(k.masBLOCK2023(1, 38)), CStr(p(5).value), CStr(p(18).value)})
+                End Sub)
+    End Sub
 End Class
