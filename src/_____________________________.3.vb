@@ -506,9 +506,8 @@ Partial Public Class Корректировка_новая_геометрия
                                                 ' column 39, not from TextBox2. Only the first brace
                                                 ' takes the typed value, so every block gets the
                                                 ' same first brace and keeps its own second. An
-                                                ' empty column 39 throws here, which skips the label
-                                                ' and parameter 18 for that block.
-                                                If CDbl(rrr2) / Form1.MASHTAB < CDbl(ccr2) * 500 + CDbl(pp) * 500 Then
+                                                ' empty column 39 counts as a second brace of 0.
+                                                If rrr2 = "" OrElse CDbl(rrr2) / Form1.MASHTAB < CDbl(ccr2) * 500 + CDbl(pp) * 500 Then
                                                     rrr2N = 0
                                                 Else
                                                     rrr2N = CDbl(rrr2) / 1000
