@@ -72,4 +72,38 @@ Public Class E21LineProperties2023Tests
                     Assert.Equal({"3000", "2. Стойка + 1 подкос", "3"}, {CStr(k.masBLOCK2023(1, 38)), CStr(p(5).value), CStr(p(18).value)})
                 End Sub)
     End Sub
+
+    ' At a drawing scale of 2 a pole's second brace (column 39, kept scaled) stays as it is when a
+    ' first brace is typed for several poles at once; it was scaled again at each such edit.
+    <Fact>
+    Public Sub SecondBraceStaysWhenSeveralPolesChange()
+        Pokazat(Sub(k, opora)
+                    Dim main = TELREVAN.My.MyProject.Forms.Form1
+                    main.ComboBox14.SelectedIndex = 2
+                    Dim vybrat = Sub(opory As Object())
+                                     main.Activdoc.SendCommand("_SELECT" & vbCr & String.Join(vbCr, opory.Select(Function(e) "(handent """ & e.Handle & """)")) & vbCr)
+                                     k.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k, {k, EventArgs.Empty})
+                                 End Sub
+                    Dim vvesti = Sub(texts As String())
+                                     Dim zakryt As New Timer With {.Interval = 300}
+                                     AddHandler zakryt.Tick, Sub()
+                                                                 zakryt.Stop()
+                                                                 Dim g = TELREVAN.My.MyProject.Forms.Корректировка_новая_геометрия
+                                                                 g.TextBox1.Text = texts(0)
+                                                                 If texts.Length > 1 Then g.TextBox2.Text = texts(1)
+                                                                 g.DialogResult = DialogResult.Cancel
+                                                             End Sub
+                                     zakryt.Start()
+                                     k.ToolStripButton2.PerformClick()
+                                 End Sub
+                    Dim vse = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbBlockReference").ToArray()
+                    For Each o In vse
+                        vybrat({o})
+                        vvesti({"3000", "3500"})
+                    Next
+                    vybrat(vse)
+                    vvesti({"4000"})
+                    Assert.Equal({"8000", "7000", "7000"}, {CStr(k.masBLOCK2023(1, 38)), CStr(k.masBLOCK2023(1, 39)), CStr(k.masBLOCK2023(2, 39))})
+                End Sub)
+    End Sub
 End Class
