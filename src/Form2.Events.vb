@@ -155,7 +155,7 @@ Partial Public Class Form2
                 MsgBox("Выполни расчет!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 Exit Sub
             End If
-            Dim otvet As MsgBoxResult = MsgBox("Вы уверены, что хотите сохранить механический РАСЧЕТ в Word???", MsgBoxStyle.YesNoCancel + 32 + TopMostMsg, "Сообщение")
+            Dim otvet As MsgBoxResult = MsgBox("Вы уверены, что хотите сохранить механический РАСЧЕТ в Word???", MsgBoxStyle.YesNoCancel + MsgBoxStyle.Question + TopMostMsg, "Сообщение")
             If otvet <> MsgBoxResult.Yes Then Exit Sub
             Dim shablon As String = put + "Механический расчет.docx"
             If Not File.Exists(shablon) Then shablon = Application.StartupPath + "\Файлы\Механический расчет.docx"

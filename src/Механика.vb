@@ -600,14 +600,14 @@ Public Class Механика
         Dim text_err As String = ""
         PROVERKIRASCHETALINIA(text_err)
         If text_err <> "" Then
-            MsgBox(text_err, 16 + 4096, "Ошибка")
+            MsgBox(text_err, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
             Exit Sub
         End If
         Dim vozvrat As Integer
         СТРЕЛЫ()
         RASCHETPROVOD1(1, DataGridView2P.ColumnCount - 1, vozvrat)
         TabControl1.SelectedIndex = 3
-        If vozvrat = 1 Then MsgBox("Напряжение в проводе превышает допустимое!!!", 16 + 4096, "Сообщение")
+        If vozvrat = 1 Then MsgBox("Напряжение в проводе превышает допустимое!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Сообщение")
     End Sub
 
     ''' <summary>Sets the wires of the pole (PictureBox1/10) or of the next one (PictureBox2/20);
