@@ -38,7 +38,7 @@ Partial Public Class ПРОЕКТ
 
     ' Digits, comma, period and backspace only, as in TextBox102; the pole number takes digits.
     Private Sub Число_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox11.KeyPress, TextBox12.KeyPress, НомОпоры.KeyPress
-        If Char.IsDigit(e.KeyChar) Or e.KeyChar = Chr(8) Then Exit Sub
+        If Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back Then Exit Sub
         If sender Is НомОпоры Or (e.KeyChar <> "," And e.KeyChar <> ".") Then e.Handled = True
     End Sub
 
