@@ -1,4 +1,4 @@
-' Under Mono a tab page that the pole check's page buttons (Form2.89.vb) take out of TabControl4 and
+' Under Mono a tab page that the pole check's page buttons (Form2.TabShow-Button18_Click.vb) take out of TabControl4 and
 ' put back, selected while the control is hidden, stays hidden and undrawn; it is shown again when
 ' the control is. Under Mono the items aligned to the strip's far end also cover ToolStrip2's overflow
 ' button, save for a sliver, so the older electric calculation's 'Дополнительные функции' that the

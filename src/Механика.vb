@@ -510,7 +510,7 @@ Public Class Механика
                 Next
             Next
             ' What its labels take from the catalogue, as the calculations window reads a post
-            ' (Form2.83): the posts of the pole type ("mark*code" in column 4, counts in 5, depths
+            ' (Form2.ComboBox30_SelectedIndexChanged): the posts of the pole type ("mark*code" in column 4, counts in 5, depths
             ' in 7, mm) with their length (3, mm), mass (5, t) and moment (6, t·m) in
             ' Первоначальная_База.DataGridView4; the first post gives the boxes, all the pole's mass.
             For Each r As DataGridViewRow In Первоначальная_База.DataGridView3.Rows
