@@ -54,7 +54,7 @@ Partial Public Class Form1
     Private Sub ComboBox20_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox20.SelectedIndexChanged
         Try
             If ComboBox20.SelectedIndex < 0 Or ComboBox20.SelectedIndex > 3 Then Exit Sub
-            Dim cvet As String = CStr(MAScolor(ComboBox20.SelectedIndex, 1) & "")
+            Dim cvet As String = MAScolor(ComboBox20.SelectedIndex, 1) & ""
             If IsNumeric(cvet) Then Button11.ForeColor = Color.FromArgb(255, Color.FromArgb(CInt(cvet)))
         Catch ex As Exception
         End Try

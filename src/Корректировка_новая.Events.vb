@@ -151,7 +151,7 @@ Partial Public Class Корректировка_новая
         If koff <> 0 Or ComboBox18V.Text = "*РАЗНЫЕ*" Then Exit Sub
         Try
             For b As Integer = 1 To Kolvl
-                Dim chasti() As String = CStr(masBLOCK2023(b, 12) & "").Split(";"c)
+                Dim chasti() As String = (masBLOCK2023(b, 12) & "").Split(";"c)
                 chasti(0) = ComboBox18V.Text
                 masBLOCK2023(b, 12) = String.Join(";", chasti)
                 If Form1.koffBL = 5 Then Blok(b, 52)(18).TextString = masBLOCK2023(b, 12)
@@ -278,7 +278,7 @@ Partial Public Class Корректировка_новая
             v.ComboBox4.Items.AddRange({"Проектируемая опора", "Существующая опора", "Демонтируемая опора", "Замена опоры"})
             For k As Integer = 1 To Kolvl
                 For n As Integer = 0 To spiski.Length - 1
-                    Dim znach As String = CStr(masBLOCK2023(k, kolonki(n)) & "")
+                    Dim znach As String = masBLOCK2023(k, kolonki(n)) & ""
                     If kolonki(n) = 12 Then znach = znach.Split(";"c)(0)
                     If znach <> "" And znach <> "0" And Not spiski(n).Items.Contains(znach) Then spiski(n).Items.Add(znach)
                 Next
