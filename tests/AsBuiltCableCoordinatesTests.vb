@@ -1,10 +1,10 @@
 ' J14: the cable line's coordinate sheet ("8. Ведомость координат КЛ" of the "ДОБАВИТЬ документ"
 ' menu) is formed from its own template, whose table ЗАПОЛНИТЬ (VIBORdoc 23) fills from the fourth row
 ' with each section of the ticked cable line: its name and start point (Y, then X).
-Public Class AsBuiltJ14CableCoordinatesTests
+Public Class AsBuiltCableCoordinatesTests
     <Fact>
     Public Sub FillWritesSectionsOfTickedCableLine()
-        Dim bin As String = Path.GetDirectoryName(GetType(AsBuiltJ14CableCoordinatesTests).Assembly.Location)
+        Dim bin As String = Path.GetDirectoryName(GetType(AsBuiltCableCoordinatesTests).Assembly.Location)
         Dim project As String = Path.Combine(Path.GetTempPath(), "telrevan_ab_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(project)
         Dim a As String() = Enumerable.Repeat("", 21).ToArray
