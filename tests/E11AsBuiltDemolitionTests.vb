@@ -45,7 +45,7 @@ Public Class E11AsBuiltDemolitionTests
             Dim rows = doc.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableRow).Select(Function(r) r.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableCell).Select(Function(c) c.InnerText).ToArray).ToList
             Assert.Equal({"СИП-2 3х35+1х54,6", "Трос ТК-9"}, rows.Skip(2).Select(Function(r) r(2)))
             ' The row added for the rope takes over the template's numbered first column.
-            Assert.Equal({"1.", "2."}, doc.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableRow).Skip(2).Select(Function(r) AsBuiltJ14WireSheetsTests.Номер(doc, r)))
+            Assert.Equal({"1.", "2."}, doc.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableRow).Skip(2).Select(Function(r) AsBuiltWireSheetsTests.Номер(doc, r)))
         End Using
     End Sub
 End Class

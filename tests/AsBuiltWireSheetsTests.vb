@@ -1,7 +1,7 @@
 ' J14: the as-built sheets that list a line's wires. A document added from the "ДОБАВИТЬ документ" menu
 ' is copied from its own template; ЗАПОЛНИТЬ reads the ticked line's poles from the drawing, and each
 ' pole's wire adds its span (PROVOD1), a dismantled pole's (state "2") kept out of these sheets.
-Public Class AsBuiltJ14WireSheetsTests
+Public Class AsBuiltWireSheetsTests
     Private Shared Function Опора(handle As String, number As String, span As String, state As String) As String
         Dim a As String() = Enumerable.Repeat("", 21).ToArray
         a(0) = "СИП-2 3х35+1х54,6" : a(1) = "{\L" & number & "}\PА1" : a(2) = "ВЛИ 0,4кВ СИП" : a(9) = "0" : a(19) = state
@@ -18,7 +18,7 @@ Public Class AsBuiltJ14WireSheetsTests
     <InlineData(37, "00_Ведомость оборудования ВЛ.docx", 1)>
     <InlineData(41, "00_Паспорт проекта ВЛ.docx", 2)>
     Public Sub FillSumsWiresOfTickedLine(item As Integer, name As String, tables As Integer)
-        Dim bin As String = Path.GetDirectoryName(GetType(AsBuiltJ14WireSheetsTests).Assembly.Location)
+        Dim bin As String = Path.GetDirectoryName(GetType(AsBuiltWireSheetsTests).Assembly.Location)
         Dim project As String = Path.Combine(Path.GetTempPath(), "telrevan_ab_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(project)
         Dim dwg As String = Path.Combine(project, "Линия.dwg")
