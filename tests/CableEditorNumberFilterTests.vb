@@ -1,6 +1,6 @@
 ' J5: the cable route editor's "4. Фильтрация номеров" (ComboBox3) with its range boxes "От точки №"
 ' (TextBox1) and "До точки №" (TextBox2), through the editor's own filter handlers.
-Public Class CableEditorJ5cNumberFilterTests
+Public Class CableEditorNumberFilterTests
     ' The table as ЗАГРУЗИТЬ leaves it: every filter at "!Все", one row a route element.
     Private Shared Function Редактор(rows As String()()) As TELREVAN.Кабель_редактор
         Dim editor As TELREVAN.Кабель_редактор = TELREVAN.My.MyProject.Forms.Кабель_редактор
