@@ -1,11 +1,11 @@
 ' J4: the cable line catalogue's second page ("Каталог"): its buttons run the routines written for
 ' them, so "Добавить" opens a new cable's card, its number rows take digits only, and "К списку"
 ' returns to the list.
-Public Class CableJ4CatalogueTests
+Public Class CableCatalogueButtonsTests
 
     <Fact>
     Public Sub AddOpensNewCableCardAndBackToList()
-        Dim папка As String = Path.GetDirectoryName(GetType(CableJ4CatalogueTests).Assembly.Location)
+        Dim папка As String = Path.GetDirectoryName(GetType(CableCatalogueButtonsTests).Assembly.Location)
         AppDomain.CurrentDomain.SetData("DataDirectory", папка)
         Using kat As New TELREVAN.Кабель_каталог()
             kat.Show()
