@@ -1,9 +1,9 @@
 ' J4: "Расставить пикеты" of the cable window takes the choice of the pickets dialog (Пикет) and
 ' marks the chosen line with the cable template's blocks "Пикет" (every 100 m) and "Пикетаж".
-Public Class CableJ4PicketTests
+Public Class CablePicketTests
     <Fact>
     Public Sub PicketsMarkTheCableLine()
-        Dim папка As String = Path.GetDirectoryName(GetType(CableJ4PicketTests).Assembly.Location)
+        Dim папка As String = Path.GetDirectoryName(GetType(CablePicketTests).Assembly.Location)
         AppDomain.CurrentDomain.SetData("DataDirectory", папка)
         Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
