@@ -1,6 +1,6 @@
 ' J4, the cable project window (Кабель_проект2): "Открыть спецификацию" on a laying method of the
 ' chosen variant opens its trench in the trench editor and tells the user that the command is done.
-Public Class CableJ4cProjectSpecificationTests
+Public Class CableProjectSpecificationTests
 
     <Fact>
     Public Sub OpenSpecificationOpensTrenchAndTellsDone()
