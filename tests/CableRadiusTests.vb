@@ -1,10 +1,10 @@
 ' J4, the cable window's "Сглаживание углов" (ComboBox1): a smoothing by radius shows the line's
 ' radius box (TextBox9, "Радиус КЛ, м:"), which the building reads for the bend and asks to be set.
-Public Class CableJ4cRadiusTests
+Public Class CableRadiusTests
 
     <Fact>
     Public Sub SmoothingByRadiusShowsTheRadius()
-        AppDomain.CurrentDomain.SetData("DataDirectory", Path.GetDirectoryName(GetType(CableJ4cRadiusTests).Assembly.Location))
+        AppDomain.CurrentDomain.SetData("DataDirectory", Path.GetDirectoryName(GetType(CableRadiusTests).Assembly.Location))
         Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
         Try
             k.Show()
