@@ -1,12 +1,12 @@
 ' J4, the cable window's "Сглаживание углов" = "Сопряжение по радиусу": the corner of the route
 ' gets a bend of the line's radius (TextBox9), which SOPR draws from the conductor's start and end
 ' points (dynamic properties 43 and 45 of "Кабельная линия").
-Public Class CableJ4dSmoothingTests
+Public Class CableSmoothingTests
 
     ' 0,0 → 100,0 → 100,60 with radius 5: one arc of radius 5 centred at (95, 5), tangent to both spans.
     <Fact>
     Public Sub CornerGetsBendOfTheRadius()
-        Dim папка As String = Path.GetDirectoryName(GetType(CableJ4dSmoothingTests).Assembly.Location)
+        Dim папка As String = Path.GetDirectoryName(GetType(CableSmoothingTests).Assembly.Location)
         AppDomain.CurrentDomain.SetData("DataDirectory", папка)
         Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
         Try
