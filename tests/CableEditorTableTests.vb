@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ' J5, the cable route editor's table: a right click on the tick column opens that column's menu
 ' (its own, as the first commit gives it), whose "1. Выбрать ВСЕ" ticks every row shown.
-Public Class CableJ4dEditorTableTests
+Public Class CableEditorTableTests
     <Fact>
     Public Sub TickColumnMenuTicksAllRows()
         Dim ed = TELREVAN.My.MyProject.Forms.Кабель_редактор
