@@ -1,4 +1,4 @@
-Public Class CalculationsJ3ElectricReportTests
+Public Class CalculationsElectricReportTests
     ' J3, "Электрический расчет (старый)": two spans added in the span window (30 m with 20 kW
     ' 3ф. cos 0,8, then 50 m with 10 kW cos 0,9) on СИП-2 3х35+1х54,6, 380 V, calculated and saved
     ' to Word. The report's first table takes the pole, the load, cos φ, the span to the pole (0,
@@ -7,7 +7,7 @@ Public Class CalculationsJ3ElectricReportTests
     <Fact>
     Public Sub SavedReportHeadsTheColumnsItWrites()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(CalculationsJ3ElectricReportTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(CalculationsElectricReportTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
@@ -65,7 +65,7 @@ Public Class CalculationsJ3ElectricReportTests
     Public Sub ZeroStartingShortCircuitLeavesTheLineImpedance()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         TELREVAN.My.MyProject.Forms.Form2 = Nothing
-        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(CalculationsJ3ElectricReportTests).Assembly.Location), "База")
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(CalculationsElectricReportTests).Assembly.Location), "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
         Application.DoEvents()
