@@ -1,9 +1,9 @@
-Public Class CalculationsJ3cTests
+Public Class CalculationsSpecificationTests
     ' J3, final specification "Сохранить в DWG": the template's table takes the specification's
     ' rows under its header row (Поз., Наименование, Тип/марка, Код, Завод, Ед. изм., Кол., ...).
     <Fact>
     Public Sub SpecificationSavedToDwgFillsTheTemplateTable()
-        Dim papka = Path.GetDirectoryName(GetType(CalculationsJ3cTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(CalculationsSpecificationTests).Assembly.Location)
         Dim file = Path.Combine(Path.GetTempPath(), "telrevan_spec_" & Guid.NewGuid().ToString("N") & ".dwg")
         TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
         Using f As New TELREVAN.Form2()
@@ -23,7 +23,7 @@ Public Class CalculationsJ3cTests
     ' rows in rr and left it past the wire list).
     <Fact>
     Public Sub WirePickedAfterSpecificationSavedToWordIsTaken()
-        Dim papka = Path.GetDirectoryName(GetType(CalculationsJ3cTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(CalculationsSpecificationTests).Assembly.Location)
         Dim file = Path.Combine(Path.GetTempPath(), "telrevan_spec_" & Guid.NewGuid().ToString("N") & ".docx")
         Using f As New TELREVAN.Form2()
             f.Show()
