@@ -4,7 +4,7 @@ Imports System.Reflection
 ' J10: the database editor (Редактор_БАЗЫ) loads a user's .sdf catalogue with its "ЗАГРУЗИТЬ Базу
 ' Данных" button; the loaded posts' grid keeps each field at the index the comparison and the merge
 ' read (the category after the photo), as the grid is shown.
-Public Class CatalogueJ10EditorLoadTests
+Public Class CatalogueEditorLoadTests
     Private Shared Function Форма(name As String) As Object
         Dim my As Type = GetType(TELREVAN.Каталог).Assembly.GetType("TELREVAN.My.MyProject")
         Dim forms As Object = my.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
@@ -13,7 +13,7 @@ Public Class CatalogueJ10EditorLoadTests
 
     <Fact>
     Public Sub LoadedPostKeepsCategoryAfterPhoto()
-        Dim here As String = Path.GetDirectoryName(GetType(CatalogueJ10EditorLoadTests).Assembly.Location)
+        Dim here As String = Path.GetDirectoryName(GetType(CatalogueEditorLoadTests).Assembly.Location)
         Dim dir As String = Path.Combine(Path.GetTempPath(), "telrevan_edload_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim user As String = Path.Combine(dir, "user.sdf")
@@ -52,7 +52,7 @@ Public Class CatalogueJ10EditorLoadTests
     ' Opens the editor on a working catalogue prepared by workSql and, when userSql is given, loads
     ' a user's catalogue prepared by it, as the "ЗАГРУЗИТЬ Базу Данных" button does.
     Private Shared Function Редактор(dir As String, workSql As String, userSql As String) As TELREVAN.Редактор_БАЗЫ
-        Dim here As String = Path.GetDirectoryName(GetType(CatalogueJ10EditorLoadTests).Assembly.Location)
+        Dim here As String = Path.GetDirectoryName(GetType(CatalogueEditorLoadTests).Assembly.Location)
         Dim user As String = Path.Combine(dir, "user.sdf")
         For Each pair In {(Path.Combine(dir, "Database1.sdf"), workSql), (user, userSql)}
             File.Copy(Path.Combine(here, "Database1.sdf"), pair.Item1)
