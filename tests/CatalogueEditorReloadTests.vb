@@ -3,7 +3,7 @@ Imports System.Reflection
 
 ' J10: a second load in the database editor (Редактор_БАЗЫ), which rebuilds the form, shows the loaded
 ' projects' fields before the status columns, at the indexes the comparison reads.
-Public Class CatalogueJ10EditorReloadTests
+Public Class CatalogueEditorReloadTests
     Private Shared Function Форма(name As String) As Object
         Dim my As Type = GetType(TELREVAN.Каталог).Assembly.GetType("TELREVAN.My.MyProject")
         Dim forms As Object = my.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
@@ -12,7 +12,7 @@ Public Class CatalogueJ10EditorReloadTests
 
     <Fact>
     Public Sub SecondLoadKeepsProjectFieldsInPlace()
-        Dim here As String = Path.GetDirectoryName(GetType(CatalogueJ10EditorReloadTests).Assembly.Location)
+        Dim here As String = Path.GetDirectoryName(GetType(CatalogueEditorReloadTests).Assembly.Location)
         Dim dir As String = Path.Combine(Path.GetTempPath(), "telrevan_edreload_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim user As String = Path.Combine(dir, "user.sdf")
