@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ' J10: editing the first post of the catalogue in its card (Инфо) reaches the catalogue file, and
 ' the poles that carry it take its new mark.
-Public Class CatalogueJ10FirstRowTests
+Public Class CatalogueFirstRowTests
     Implements IDisposable
 
     Private ReadOnly work As String = Path.Combine(Path.GetTempPath(), "telrevan_catfirst_" & Guid.NewGuid().ToString("N") & ".db")
@@ -14,7 +14,7 @@ Public Class CatalogueJ10FirstRowTests
     End Function
 
     Public Sub New()
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueJ10FirstRowTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueFirstRowTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
         Dim start As TELREVAN.Первоначальная = Форма("Первоначальная")
         start.SQLite_DB = "Data Source=" & work
         start.Загрузка(Форма("Первоначальная_База"))
