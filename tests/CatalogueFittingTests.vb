@@ -1,10 +1,10 @@
 ' J3 over the shipped catalogue: the preliminary general specification of the typical project lists
 ' the catalogue's fitting SO 158 under "Линейная арматура", the category its readers key on.
-Public Class CatalogueJ10FittingTests
+Public Class CatalogueFittingTests
     <Fact>
     Public Sub PreliminarySpecificationListsTheFittingUnderLineFittings()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(CatalogueJ10FittingTests).Assembly.Location), "База")
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(CatalogueFittingTests).Assembly.Location), "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
         Application.DoEvents()
