@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ' J10: the picker (Добавить) offers the posts' categories only where it lists posts; the card's kit
 ' (mode 100) lists fittings alone.
-Public Class CatalogueJ10PickerCategoryTests
+Public Class CataloguePickerCategoryTests
     Implements IDisposable
 
     Private ReadOnly work As String = Path.Combine(Path.GetTempPath(), "telrevan_catpick_" & Guid.NewGuid().ToString("N") & ".db")
@@ -14,7 +14,7 @@ Public Class CatalogueJ10PickerCategoryTests
     End Function
 
     Public Sub New()
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueJ10PickerCategoryTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CataloguePickerCategoryTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
         Dim start As TELREVAN.Первоначальная = Форма("Первоначальная")
         start.SQLite_DB = "Data Source=" & work
         start.Загрузка(Форма("Первоначальная_База"))
