@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ' J10: on the catalogue window's "Каталог" tab, "Только позиции пользователя" keeps only the items
 ' the user added or edited, as on the posts' tab.
-Public Class CatalogueJ10UserOnlyTests
+Public Class CatalogueUserOnlyTests
     Implements IDisposable
 
     Private ReadOnly work As String = Path.Combine(Path.GetTempPath(), "telrevan_catuser_" & Guid.NewGuid().ToString("N") & ".db")
@@ -14,7 +14,7 @@ Public Class CatalogueJ10UserOnlyTests
     End Function
 
     Public Sub New()
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueJ10UserOnlyTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueUserOnlyTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
         ' The shipped item under another maker, as an imported catalogue brings it: not the user's.
         Using cn As New System.Data.SQLite.SQLiteConnection("Data Source=" & work), cmd As New System.Data.SQLite.SQLiteCommand("UPDATE Каталог SET Производитель = @z", cn)
             cn.Open()
