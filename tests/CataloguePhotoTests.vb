@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ' J10: a photo loaded into a new entry's card is copied into the catalogue's photo folder beside
 ' the program and named in the entry's column 11, even where that folder does not exist yet.
-Public Class CatalogueJ10bPhotoTests
+Public Class CataloguePhotoTests
     Private Shared Function Форма(name As String) As Object
         Dim my As Type = GetType(TELREVAN.Каталог).Assembly.GetType("TELREVAN.My.MyProject")
         Dim forms As Object = my.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
@@ -13,7 +13,7 @@ Public Class CatalogueJ10bPhotoTests
     Public Sub NewEntryKeepsItsPhoto()
         Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_photo_" & Guid.NewGuid().ToString("N") & ".db")
         Dim photo As String = Path.Combine(Path.GetTempPath(), "telrevan_" & Guid.NewGuid().ToString("N") & ".png")
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueJ10bPhotoTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CataloguePhotoTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
         Using b As New System.Drawing.Bitmap(4, 4)
             b.Save(photo)
         End Using
@@ -59,12 +59,12 @@ Public Class CatalogueJ10bPhotoTests
 End Class
 
 ' J10: opening an entry whose photo lies in the catalogue's photo folder shows the photo on its card.
-Public Class CatalogueJ10bPhotoCardTests
+Public Class CataloguePhotoCardTests
     <Fact>
     Public Sub OpenedEntryShowsItsPhoto()
         Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_photo_" & Guid.NewGuid().ToString("N") & ".db")
         Dim name As String = "telrevan_" & Guid.NewGuid().ToString("N") & ".png"
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueJ10bPhotoCardTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CataloguePhotoCardTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
         Using c As New System.Data.SQLite.SQLiteConnection("Data Source=" & work), q As New System.Data.SQLite.SQLiteCommand("UPDATE Каталог SET Файл = @f WHERE Позиция = 'SO 158'", c)
             q.Parameters.AddWithValue("@f", name)
             c.Open()
@@ -94,12 +94,12 @@ Public Class CatalogueJ10bPhotoCardTests
 End Class
 
 ' J10: an entry with a photo, opened from the catalogue and saved again, keeps a photo.
-Public Class CatalogueJ10bPhotoEditTests
+Public Class CataloguePhotoEditTests
     <Fact>
     Public Sub EditedEntryKeepsItsPhoto()
         Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_photo_" & Guid.NewGuid().ToString("N") & ".db")
         Dim name As String = "telrevan_" & Guid.NewGuid().ToString("N") & ".png"
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueJ10bPhotoEditTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CataloguePhotoEditTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
         Using c As New System.Data.SQLite.SQLiteConnection("Data Source=" & work), q As New System.Data.SQLite.SQLiteCommand("UPDATE Каталог SET Файл = @f, Производитель = 'ZAVOD2' WHERE Позиция = 'SO 158'", c)
             q.Parameters.AddWithValue("@f", name)
             c.Open()
