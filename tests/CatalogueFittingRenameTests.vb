@@ -3,7 +3,7 @@ Imports System.Data.SQLite
 
 ' J10: a fitting renamed in its card (Инфо) is renamed in the specifications of the poles that
 ' carry it ("mark maker*qty*unit"), so they still find it in the catalogue.
-Public Class CatalogueJ10cRenameTests
+Public Class CatalogueFittingRenameTests
     Implements IDisposable
 
     Private ReadOnly work As String = Path.Combine(Path.GetTempPath(), "telrevan_catrename_" & Guid.NewGuid().ToString("N") & ".db")
@@ -15,7 +15,7 @@ Public Class CatalogueJ10cRenameTests
     End Function
 
     Public Sub New()
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueJ10cRenameTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueFittingRenameTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
         Using connection As New SQLiteConnection("Data Source=" & work), command As New SQLiteCommand(
             "INSERT INTO Каталог (Номер, Позиция, Имя, Тип, Производитель, Еденица, Аналог, ДОП2) VALUES (2, 'ПС-1', 'Зажим плашечный', 'Линейная арматура', 'Свой', 'шт.', 'ПС-1 Свой', '^^2');" &
             "UPDATE Опора SET Спецификация = @spec WHERE Имя = 'П1'", connection)
