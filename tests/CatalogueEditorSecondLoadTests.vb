@@ -3,7 +3,7 @@ Imports System.Reflection
 
 ' J10: the database editor (Редактор_БАЗЫ) loads a second user catalogue after a first, which rebuilds
 ' the form: the program stays open and the working catalogue's projects are compared again.
-Public Class CatalogueJ10dEditorSecondLoadTests
+Public Class CatalogueEditorSecondLoadTests
     Implements IDisposable
 
     Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "telrevan_j10d_" & Guid.NewGuid().ToString("N"))
@@ -11,7 +11,7 @@ Public Class CatalogueJ10dEditorSecondLoadTests
 
     ' The working catalogue holds the project ВЛИ-2; the user's file holds the same project and a fitting.
     Public Sub New()
-        Dim here As String = Path.GetDirectoryName(GetType(CatalogueJ10dEditorSecondLoadTests).Assembly.Location)
+        Dim here As String = Path.GetDirectoryName(GetType(CatalogueEditorSecondLoadTests).Assembly.Location)
         Directory.CreateDirectory(dir)
         Dim user As String = Path.Combine(dir, "user.sdf")
         For Each file In {Path.Combine(dir, "Database1.sdf"), user}
