@@ -1,11 +1,11 @@
 ' J2/J6: on the main window's "Корректировка" tab, another mark chosen for the pole shown is taken
 ' into the drawing (attribute 1 "{\L<number>}\P<mark>"); the next tick no longer puts the old one back.
 ' Its "Вид опоры" list offers the pole shapes.
-Public Class CorrectionTabJ2MarkTests
+Public Class CorrectionTabMarkTests
 
     ' The README line drawn from the start and its pole N-2 (П1) shown on the tab by a tick.
     Private Shared Function Shown(ByRef opora As Object, ByRef tick As Action) As TELREVAN.Form1
-        Dim papka As String = Path.GetDirectoryName(GetType(CorrectionTabJ2MarkTests).Assembly.Location)
+        Dim papka As String = Path.GetDirectoryName(GetType(CorrectionTabMarkTests).Assembly.Location)
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
