@@ -1,10 +1,10 @@
 ' J14: the dismantled equipment sheet. "4. Ведомость демонтажа ВЛ" of the "ДОБАВИТЬ документ" menu forms
 ' it from its own template under the name the document list gives it, so that its editor (VIBORdoc 4)
 ' opens with it; ЗАПОЛНИТЬ lists each wire of the ticked line's dismantled poles (state "2").
-Public Class E11AsBuiltDemolitionTests
+Public Class AsBuiltDemolitionTests
     <Fact>
     Public Sub FillListsEveryWireOfDismantledPoles()
-        Dim bin As String = Path.GetDirectoryName(GetType(E11AsBuiltDemolitionTests).Assembly.Location)
+        Dim bin As String = Path.GetDirectoryName(GetType(AsBuiltDemolitionTests).Assembly.Location)
         Dim project As String = Path.Combine(Path.GetTempPath(), "telrevan_ab_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(project)
         Dim a As String() = Enumerable.Repeat("", 21).ToArray
