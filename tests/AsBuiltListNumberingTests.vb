@@ -1,9 +1,9 @@
 ' J14: "Добавить список документов в проект!" (Исполнительная_список, СФОРМИРОВАТЬ) adds the list's
 ' documents after those the project holds, numbered on from them, as "ДОБАВИТЬ документ" does.
-Public Class E11AsBuiltListNumberingTests
+Public Class AsBuiltListNumberingTests
     <Fact>
     Public Sub ListIsNumberedAfterProjectDocuments()
-        Dim bin As String = Path.GetDirectoryName(GetType(E11AsBuiltListNumberingTests).Assembly.Location)
+        Dim bin As String = Path.GetDirectoryName(GetType(AsBuiltListNumberingTests).Assembly.Location)
         Dim project As String = Path.Combine(Path.GetTempPath(), "telrevan_ab_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(project)
         File.Copy(Path.Combine(bin, "Файлы", "Ведомость опор ВЛ.docx"), Path.Combine(project, "00_Обложка.docx"))
