@@ -1,6 +1,6 @@
 ' J12: the electrics window's Ko table below 1000 V starts as Form2 fills the same table (6 loads:
 ' 0,51); it started empty, so any number of loads took Ko 1.
-Public Class E12ElectricsKoTableTests
+Public Class ElectricsLowVoltageKoTableTests
     <Fact>
     Public Sub SixLoadsTakeTheKoOfTheStartingTable()
         Using el As New TELREVAN.Электрика()
