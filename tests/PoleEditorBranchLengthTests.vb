@@ -1,11 +1,11 @@
 ' J7, a subscriber branch added from the pole editor (Редактор_опоры, ДОБАВИТЬ) to a 2023 pole
 ' with its end picked beyond the line's branch span (DLINAPROLET(11)): the branch is drawn as
 ' long as its row says, the span limit along the direction picked, as on the older pole.
-Public Class E14PoleEditorBranchLength
+Public Class PoleEditorBranchLengthTests
     <Fact>
     Public Sub PickedBranchBeyondLimitIsDrawnAtLimit()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = IO.Path.GetDirectoryName(GetType(E14PoleEditorBranchLength).Assembly.Location)
+        Dim papka = IO.Path.GetDirectoryName(GetType(PoleEditorBranchLengthTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
