@@ -2,7 +2,7 @@
 ' first section goes to the start of the second, so "Вставить муфту в файл" offers it 0 m from
 ' point 2; at 100,0 m of the 100 m section the insertion refused it ("Расстояние от точки д.б.
 ' меньше участка трассы!!!").
-Public Class E15CouplingAtSectionEnd
+Public Class CouplingAtSectionEndTests
     <Fact>
     Public Sub CouplingAtSectionEndGoesToNextSectionStart()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
