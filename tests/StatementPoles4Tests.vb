@@ -1,11 +1,11 @@
 ' J18: the express panel's "Ведомость опор №4 в Word" (Линия > Ведомости > Ведомость опор) names
 ' above its table the columns it fills: pole number, post, embedded part, X, Y, span, bracket, lamp,
 ' lamp count, phase, grounding; the line's poles follow with their post, coordinates and spans.
-Public Class E16StatementPoles4
+Public Class StatementPoles4Tests
     <Fact>
     Public Sub HeadingNamesTheColumnsFilled()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(E16StatementPoles4).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(StatementPoles4Tests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
