@@ -2,7 +2,7 @@
 ' that pole keeps its own handle in its record: the properties' timer, ticking while the branch wire
 ' window is open, puts the shown pole's handle in Form1.Obhandle, and the record took that one, so
 ' "Выбор / поиск опоры!" on the whole route selected the main pole in the branch's place.
-Public Class E21BranchRecordHandleTests
+Public Class BranchRecordHandleTests
 
     <Fact>
     Public Sub BranchRecordKeepsItsOwnHandle()
@@ -12,7 +12,7 @@ Public Class E21BranchRecordHandleTests
     End Sub
 
     Private Shared Sub Narisovat(tri As DialogResult)
-        Dim baza As String = Path.GetDirectoryName(GetType(E21BranchRecordHandleTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(BranchRecordHandleTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
