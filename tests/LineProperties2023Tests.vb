@@ -1,9 +1,9 @@
 ' J6: the line properties (Корректировка_новая) of a 2023 pole drawn from the start and chosen in
 ' the drawing.
-Public Class E21LineProperties2023Tests
+Public Class LineProperties2023Tests
 
     Private Shared Sub Pokazat(action As Action(Of TELREVAN.Корректировка_новая, Object))
-        Dim baza As String = Path.GetDirectoryName(GetType(E21LineProperties2023Tests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(LineProperties2023Tests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
