@@ -1,10 +1,10 @@
 ' J4: the coupling variant chosen on the cable window's "Муфта" page gives the coupling its length and width,
 ' transposition well, callout prefix and count of couplings from its record, as the route
 ' editor's coupling dialog takes them; the coupling built carries them.
-Public Class E22CableCouplingVariantTests
+Public Class CableCouplingVariantTests
     <Fact>
     Public Sub ChosenVariantSizesTheCoupling()
-        Dim папка As String = Path.GetDirectoryName(GetType(E22CableCouplingVariantTests).Assembly.Location)
+        Dim папка As String = Path.GetDirectoryName(GetType(CableCouplingVariantTests).Assembly.Location)
         AppDomain.CurrentDomain.SetData("DataDirectory", папка)
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(Path.Combine(папка, "Файлы", "Шаблон_кабель.dwg"), True)
@@ -39,7 +39,7 @@ Public Class E22CableCouplingVariantTests
     ' the element page as one with no variant chosen.
     <Fact>
     Public Sub HandInsertedCouplingReadsAsNoVariant()
-        Dim папка As String = Path.GetDirectoryName(GetType(E22CableCouplingVariantTests).Assembly.Location)
+        Dim папка As String = Path.GetDirectoryName(GetType(CableCouplingVariantTests).Assembly.Location)
         AppDomain.CurrentDomain.SetData("DataDirectory", папка)
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(Path.Combine(папка, "Файлы", "Шаблон_кабель.dwg"), True)
