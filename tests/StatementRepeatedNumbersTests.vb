@@ -2,11 +2,11 @@
 ' "ЗАПОЛНИТЬ", on a line whose poles repeat their numbers: the question each asks names each repeated
 ' number once (the menu's other statements share the same guard); the as-built cable coordinates
 ' sheet's "ЗАПОЛНИТЬ" names a cable line's repeated section.
-Public Class E27StatementRepeatedNumbersTests
+Public Class StatementRepeatedNumbersTests
     <Fact>
     Public Sub StatementNamesRepeatedNumbersOnce()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(E27StatementRepeatedNumbersTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(StatementRepeatedNumbersTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
@@ -62,7 +62,7 @@ Public Class E27StatementRepeatedNumbersTests
     ' Fills the as-built document (a template copied into a new project) from the drawing's blocks,
     ' each a line of attributes, on the line ticked in the grid of its kind.
     Private Shared Function Заполнить(template As String, blocks As String(), kabel As Boolean) As List(Of String)
-        Dim papka = Path.GetDirectoryName(GetType(E27StatementRepeatedNumbersTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(StatementRepeatedNumbersTests).Assembly.Location)
         Dim project As String = Path.Combine(Path.GetTempPath(), "telrevan_e27_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(project)
         File.Copy(Path.Combine(papka, "Файлы", template), Path.Combine(project, "05 " & template))
