@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ' J10: the catalogue window closed while a position's card is open closes the card with it, so the
 ' catalogue opened again shows a new card on "Создать позицию" (and its tool strip comes back).
-Public Class E28CatalogueCardOwnerTests
+Public Class CatalogueCardOwnerTests
     Implements IDisposable
 
     Private ReadOnly work As String = Path.Combine(Path.GetTempPath(), "telrevan_catcard_" & Guid.NewGuid().ToString("N") & ".db")
@@ -14,7 +14,7 @@ Public Class E28CatalogueCardOwnerTests
     End Function
 
     Public Sub New()
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(E28CatalogueCardOwnerTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueCardOwnerTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
         Dim start As TELREVAN.Первоначальная = Форма("Первоначальная")
         start.SQLite_DB = "Data Source=" & work
         start.Загрузка(Форма("Первоначальная_База"))
