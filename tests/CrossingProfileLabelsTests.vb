@@ -1,11 +1,11 @@
 ' J13: the shipped closed-crossing profile corrected to another horizontal scale (1:100 to 1:200,
 ' the exit point from x 65 to 32,5): the entry and exit points' numbers and the entry rod's slope
 ' label go with their blocks (they stood at the origin and were moved by the blocks' shift).
-Public Class E29CrossingProfileLabelsTests
+Public Class CrossingProfileLabelsTests
     <Fact>
     Public Sub LabelsStayOnTheirPoints()
         Dim cad As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
-        Dim doc As Object = cad.Documents.Open(Path.Combine(Path.GetDirectoryName(GetType(E29CrossingProfileLabelsTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), True)
+        Dim doc As Object = cad.Documents.Open(Path.Combine(Path.GetDirectoryName(GetType(CrossingProfileLabelsTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), True)
         cad.ActiveDocument = doc
         TELREVAN.My.MyProject.Forms.Кабель_основная.progIDstr = "AutoCAD.Application"
         Using f As New TELREVAN.ПрофильГНБ_корректировка()
