@@ -1,7 +1,7 @@
 ' J12 "Нагрузки" on a drawn line with a subscriber branch: the branch's own load, read from its
 ' record, shows "--/--" as the load dialog shows it, so the distribution leaves it (it put 2 kW over
 ' the branch's 15 kW).
-Public Class E30ElectricsSubscriberLoadTests
+Public Class ElectricsSubscriberLoadTests
     <Fact>
     Public Sub DistributionKeepsTheLoadOfASubscriberBranch()
         Dim block As New Text.StringBuilder("BLOCK" & vbTab & "Блок_ЛЭП_ПРО_Опора2023" & vbLf)
