@@ -1,10 +1,10 @@
 ' J7, the pole editor (Редактор_опоры) opened again on an older pole (Блок_Опора_Нилед) lists the
 ' branches its XData "KVL_proekt" links, so a branch added then is numbered on and joins them.
-Public Class E31OlderPoleBranchesReopenedTests
+Public Class OlderPoleBranchesReopenedTests
     <Fact>
     Public Sub ReopenedEditorKeepsEarlierBranch()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = IO.Path.GetDirectoryName(GetType(E31OlderPoleBranchesReopenedTests).Assembly.Location)
+        Dim papka = IO.Path.GetDirectoryName(GetType(OlderPoleBranchesReopenedTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
