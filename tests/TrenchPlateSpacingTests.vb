@@ -1,12 +1,12 @@
 ' J9: a road crossing's plate chosen again in the trench editor keeps its spacing ("Через, м") as
 ' the editor and its unit menu leave it: open for a plate in "шт.", closed for one laid in a pipe
 ' block ("шт./тр.бл.").
-Public Class E32TrenchPlateSpacingTests
+Public Class TrenchPlateSpacingTests
     <Fact>
     Public Sub PlateSpacingStaysEditableAfterTheCrossingIsChosenAgain()
         Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_e32_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(work)
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(E32TrenchPlateSpacingTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchPlateSpacingTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
         AppDomain.CurrentDomain.SetData("DataDirectory", work)
         TELREVAN.My.MyProject.Forms.Кабель_основная = Nothing
         Dim ds = TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1
