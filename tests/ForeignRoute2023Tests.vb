@@ -1,11 +1,11 @@
 ' J16: a line of 2023 poles built over a foreign route ("Построить ВЛ") ends as the main window's
 ' line ends: the end pole has no span of its own, and the route's table keeps its points, so the
 ' line can be built again over the same poles.
-Public Class E33ForeignRoute2023Tests
+Public Class ForeignRoute2023Tests
 
     <Fact>
     Public Sub EndPoleKeepsNoSpanAndRouteKeepsItsPoints()
-        Dim papka = Path.GetDirectoryName(GetType(E33ForeignRoute2023Tests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(ForeignRoute2023Tests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
