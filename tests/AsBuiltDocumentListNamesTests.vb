@@ -2,10 +2,10 @@
 ' "Ведомость технической документации" from its template; opened, it gets the "Содержание" editor page
 ' (VIBORdoc 7), whose ЗАПОЛНИТЬ writes each ticked document of the project with its number of pages, named
 ' without the number ("NN_") that the program's files of the set carry.
-Public Class E34AsBuiltDocumentListNamesTests
+Public Class AsBuiltDocumentListNamesTests
     <Fact>
     Public Sub FillListsTickedDocumentsWithPages()
-        Dim bin As String = Path.GetDirectoryName(GetType(E34AsBuiltDocumentListNamesTests).Assembly.Location)
+        Dim bin As String = Path.GetDirectoryName(GetType(AsBuiltDocumentListNamesTests).Assembly.Location)
         Dim project As String = Path.Combine(Path.GetTempPath(), "telrevan_ab_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(project)
         ' The program looks up its templates beside the running program (here the test runner).
