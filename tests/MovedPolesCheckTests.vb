@@ -1,11 +1,11 @@
 ' J6 and J8: older poles moved to another line with "Список линий!" in the line properties carry
 ' that line's name in attribute 4 as well as in their layer, so the express panel's "Проверить
 ' линию" of the new line finds no "Слой не соответствует имени линии!".
-Public Class E35MovedPolesCheckTests
+Public Class MovedPolesCheckTests
     <Fact>
     Public Sub MovedPolesPassTheNewLinesCheck()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(E35MovedPolesCheckTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(MovedPolesCheckTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
