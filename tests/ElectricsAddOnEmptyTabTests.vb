@@ -1,7 +1,7 @@
 ' J12 "ВЛ 0,4 кВ" with no route while a line is loaded on the 6-10 kV tab: "Добавить участок" there
 ' made a new design whose segment's record went over the loaded line's first pole (its handle
 ' dropped, its load the segment's), which "РАСЧЁТ" on the 6-10 kV tab then read.
-Public Class E36ElectricsAddOnEmptyTabTests
+Public Class ElectricsAddOnEmptyTabTests
     <Fact>
     Public Sub AddOnTheEmptyLowVoltageTabKeepsTheLineOfTheOtherTab()
         Dim block As New Text.StringBuilder("BLOCK" & vbTab & "Блок_ЛЭП_ПРО_Опора2023" & vbLf)
