@@ -1,9 +1,9 @@
 ' The cable window's "Оформление трассы" → "1. Параметры трассы/длина" through the program's own
 ' code: the route table it reads for the line chosen is read again when another line is chosen, and
 ' the report stands on its own lines.
-Public Class E37CableRouteParametersLineTests
+Public Class CableRouteParametersLineTests
 
-    Private Shared ReadOnly Папка As String = Path.GetDirectoryName(GetType(E37CableRouteParametersLineTests).Assembly.Location)
+    Private Shared ReadOnly Папка As String = Path.GetDirectoryName(GetType(CableRouteParametersLineTests).Assembly.Location)
 
     Public Sub New()
         AppDomain.CurrentDomain.SetData("DataDirectory", Папка)
