@@ -1,12 +1,12 @@
 ' J18/J2: "Пересечение" on a 2023 pole, then "Сохранить": the crossings went into the record's field 23,
 ' the pole's branches ("Ответвления"), so its branch list was lost and its crossings ("Пересечения",
 ' field 41, which the line properties and the conversion of an older pole read) stayed as they were.
-Public Class E39CrossingsRecordFieldTests
+Public Class CrossingsRecordFieldTests
 
     <Fact>
     Public Sub CrossingsSavedInTheirOwnField()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim baza As String = Path.GetDirectoryName(GetType(E39CrossingsRecordFieldTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(CrossingsRecordFieldTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
