@@ -1,4 +1,4 @@
-' J14: the cable line's coordinate sheet ("8. Ведомость координат КЛ" of the "ДОБАВИТЬ документ"
+' The cable line's coordinate sheet ("8. Ведомость координат КЛ" of the "ДОБАВИТЬ документ"
 ' menu) is formed from its own template, whose table ЗАПОЛНИТЬ (VIBORdoc 23) fills from the fourth row
 ' with each section of the ticked cable line: its name and start point (Y, then X).
 Public Class AsBuiltCableCoordinatesTests

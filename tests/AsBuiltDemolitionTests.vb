@@ -1,4 +1,4 @@
-' J14: the dismantled equipment sheet. "4. Ведомость демонтажа ВЛ" of the "ДОБАВИТЬ документ" menu forms
+' The dismantled equipment sheet. "4. Ведомость демонтажа ВЛ" of the "ДОБАВИТЬ документ" menu forms
 ' it from its own template under the name the document list gives it, so that its editor (VIBORdoc 4)
 ' opens with it; ЗАПОЛНИТЬ lists each wire of the ticked line's dismantled poles (state "2").
 Public Class AsBuiltDemolitionTests

@@ -1,4 +1,4 @@
-' J14: the list of the set's documents. "02. Ведомость документации" of the "ДОБАВИТЬ документ" menu forms
+' The list of the set's documents. "02. Ведомость документации" of the "ДОБАВИТЬ документ" menu forms
 ' "Ведомость технической документации" from its template; opened, it gets the "Содержание" editor page
 ' (VIBORdoc 7), whose ЗАПОЛНИТЬ writes each ticked document of the project with its number of pages, named
 ' without the number ("NN_") that the program's files of the set carry.

@@ -1,4 +1,4 @@
-' J14: "Добавить список документов в проект!" (Исполнительная_список, СФОРМИРОВАТЬ) adds the list's
+' "Добавить список документов в проект!" (Исполнительная_список, СФОРМИРОВАТЬ) adds the list's
 ' documents after those the project holds, numbered on from them, as "ДОБАВИТЬ документ" does.
 Public Class AsBuiltListNumberingTests
     <Fact>

@@ -1,7 +1,7 @@
 Imports iTextSharp.text
 Imports iTextSharp.text.pdf
 
-' J14: the as-built set's print step (Исполнительная_печать) glues the exported documents into one
+' The as-built set's print step (Исполнительная_печать) glues the exported documents into one
 ' PDF, and the file list (Исполнительная) marks what goes into the set.
 Public Class AsBuiltTests
     Private Shared Function Pdf(pages As Integer) As String

@@ -1,4 +1,4 @@
-' J14: the as-built sheets that list a line's wires. A document added from the "ДОБАВИТЬ документ" menu
+' The as-built sheets that list a line's wires. A document added from the "ДОБАВИТЬ документ" menu
 ' is copied from its own template; ЗАПОЛНИТЬ reads the ticked line's poles from the drawing, and each
 ' pole's wire adds its span (PROVOD1), a dismantled pole's (state "2") kept out of these sheets.
 Public Class AsBuiltWireSheetsTests
