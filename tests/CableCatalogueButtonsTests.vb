@@ -1,4 +1,4 @@
-' J4: the cable line catalogue's second page ("Каталог"): its buttons run the routines written for
+' The cable line catalogue's second page ("Каталог"): its buttons run the routines written for
 ' them, so "Добавить" opens a new cable's card, its number rows take digits only, and "К списку"
 ' returns to the list.
 Public Class CableCatalogueButtonsTests

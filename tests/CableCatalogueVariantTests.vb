@@ -1,4 +1,4 @@
-' J4, the cable line catalogue (Кабель_каталог): a variant named in the card's variant list and added
+' The cable line catalogue (Кабель_каталог): a variant named in the card's variant list and added
 ' with its button joins the list, and the user is told so.
 Public Class CableCatalogueVariantTests
 

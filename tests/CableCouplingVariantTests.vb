@@ -1,4 +1,4 @@
-' J4: the coupling variant chosen on the cable window's "Муфта" page gives the coupling its length and width,
+' The coupling variant chosen on the cable window's "Муфта" page gives the coupling its length and width,
 ' transposition well, callout prefix and count of couplings from its record, as the route
 ' editor's coupling dialog takes them; the coupling built carries them.
 Public Class CableCouplingVariantTests

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J5: a line named in the route editor's "Наименование" window for an element that had none is
+' A line named in the route editor's "Наименование" window for an element that had none is
 ' written as the cable window's correction writes it (name*length), so "Длина трассы КЛ" with that
 ' line chosen in "2. Наименование линий/цепей" reads it and reports the route's length.
 Public Class CableEditorNamesTests

@@ -1,4 +1,4 @@
-' J5: the cable route editor's "4. Фильтрация номеров" (ComboBox3) with its range boxes "От точки №"
+' The cable route editor's "4. Фильтрация номеров" (ComboBox3) with its range boxes "От точки №"
 ' (TextBox1) and "До точки №" (TextBox2), through the editor's own filter handlers.
 Public Class CableEditorNumberFilterTests
     ' The table as ЗАГРУЗИТЬ leaves it: every filter at "!Все", one row a route element.

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J5, the cable route editor's table: a right click on the tick column opens that column's menu
+' The cable route editor's table: a right click on the tick column opens that column's menu
 ' (its own, as the first commit gives it), whose "1. Выбрать ВСЕ" ticks every row shown.
 Public Class CableEditorTableTests
     <Fact>

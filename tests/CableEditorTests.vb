@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J5: the cable route editor (Кабель_редактор) and its parameter forms, through the program's
+' The cable route editor (Кабель_редактор) and its parameter forms, through the program's
 ' own code on the CAD stand-in (stubs/CAD). The forms write into the editor's default instance,
 ' as in the program.
 Public Class CableEditorTests
@@ -72,7 +72,7 @@ Public Class CableEditorTests
         Return doc
     End Function
 
-    ' J5: the route drawn in the CAD is loaded, the line's layout changed in its parameter form
+    ' The route drawn in the CAD is loaded, the line's layout changed in its parameter form
     ' (two lines, 1,5 m apart) and saved: the block in the drawing takes the new scheme. A
     ' connecting coupling placed one construction length on is inserted into the drawing, and
     ' the line ends at it.

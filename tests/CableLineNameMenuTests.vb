@@ -1,4 +1,4 @@
-' J4, the cable window's line name boxes: under Mono a right click lists the lines named in the
+' The cable window's line name boxes: under Mono a right click lists the lines named in the
 ' drawing's "ПРОЕКТ" (the menu the window builds on the press), not Mono's own edit menu.
 Public Class CableLineNameMenuTests
     <Fact>

@@ -1,4 +1,4 @@
-' The cable window's maximum section length (J4): the length box shows while its tick is on, and
+' The cable window's maximum section length: the length box shows while its tick is on, and
 ' "Построить КЛ" splits each picked span into equal sections no longer than that length.
 Public Class CableMaxLengthTests
 

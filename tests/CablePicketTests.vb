@@ -1,4 +1,4 @@
-' J4: "Расставить пикеты" of the cable window takes the choice of the pickets dialog (Пикет) and
+' "Расставить пикеты" of the cable window takes the choice of the pickets dialog (Пикет) and
 ' marks the chosen line with the cable template's blocks "Пикет" (every 100 m) and "Пикетаж".
 Public Class CablePicketTests
     <Fact>

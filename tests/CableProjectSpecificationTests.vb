@@ -1,4 +1,4 @@
-' J4, the cable project window (Кабель_проект2): "Открыть спецификацию" on a laying method of the
+' The cable project window (Кабель_проект2): "Открыть спецификацию" on a laying method of the
 ' chosen variant opens its trench in the trench editor and tells the user that the command is done.
 Public Class CableProjectSpecificationTests
 

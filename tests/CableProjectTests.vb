@@ -1,4 +1,4 @@
-' J4, the cable project window (Кабель_проект2, "Проект"): a line, its variants and chains named
+' The cable project window (Кабель_проект2, "Проект"): a line, its variants and chains named
 ' there and a laying specification chosen are written into the drawing's "ПРОЕКТ", from which the
 ' cable window lists the variants, lays a section in one and shows that variant's specification.
 Public Class CableProjectTests

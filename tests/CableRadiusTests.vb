@@ -1,4 +1,4 @@
-' J4, the cable window's "Сглаживание углов" (ComboBox1): a smoothing by radius shows the line's
+' The cable window's "Сглаживание углов" (ComboBox1): a smoothing by radius shows the line's
 ' radius box (TextBox9, "Радиус КЛ, м:"), which the building reads for the bend and asks to be set.
 Public Class CableRadiusTests
 

@@ -1,4 +1,4 @@
-' J4, the cable window's "Сглаживание углов" = "Сопряжение по радиусу": the corner of the route
+' The cable window's "Сглаживание углов" = "Сопряжение по радиусу": the corner of the route
 ' gets a bend of the line's radius (TextBox9), which SOPR draws from the conductor's start and end
 ' points (dynamic properties 43 and 45 of "Кабельная линия").
 Public Class CableSmoothingTests

@@ -1,4 +1,4 @@
-' J4: the cable line's specification window (Кабель_спецификация): the final specification of a
+' The cable line's specification window (Кабель_спецификация): the final specification of a
 ' route variant's trench, and a catalogue position picked in Добавить_КЛ from the window.
 Public Class CableSpecificationTests
     Private Shared Function Base() As DataSet

@@ -1,4 +1,4 @@
-' The cable line's jobs (J4) through the program's own code: a cable line laid out from points
+' The cable line's jobs through the program's own code: a cable line laid out from points
 ' picked in the CAD stand-in (their picks come from the file TELREVAN_CAD_PICKS names) on a drawing
 ' made from the program's cable template, and read back as the window's list of lines; a ground
 ' mark taken from three picked points and returned to the cable window; the catalogue of the
@@ -51,7 +51,7 @@ Public Class CableTests
         End While
     End Sub
 
-    ' J4: "Построить КЛ" on three picked points lays two sections of line КЛ-1 with its circuits;
+    ' "Построить КЛ" on three picked points lays two sections of line КЛ-1 with its circuits;
     ' "Обновить файл" lists the line, and choosing it gives its circuits to the circuit filter.
     <Fact>
     Public Sub CableLineLaidFromPicksIsListedWithItsCircuits()
@@ -101,7 +101,7 @@ Public Class CableTests
         End Try
     End Sub
 
-    ' J4: the ground mark button beside TextBox15 (Button9) takes the first point; the plane
+    ' The ground mark button beside TextBox15 (Button9) takes the first point; the plane
     ' through (0,0,10), (10,0,12) and (0,10,15) gives 13,50 at (5,5); the three edges are drawn
     ' and the height goes to the cable window's mark.
     <Fact>
@@ -192,7 +192,7 @@ Public Class CableTests
         End Try
     End Sub
 
-    ' J4: the catalogue lists the positions of the chosen maker, those with no maker, and those
+    ' The catalogue lists the positions of the chosen maker, those with no maker, and those
     ' whose name holds the search text; a position opens on its card.
     <Fact>
     Public Sub CatalogueFiltersPositions()

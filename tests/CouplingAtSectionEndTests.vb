@@ -1,4 +1,4 @@
-' J5: connecting couplings 100 m apart on sections of 100 and 60 m: the point at the end of the
+' Connecting couplings 100 m apart on sections of 100 and 60 m: the point at the end of the
 ' first section goes to the start of the second, so "Вставить муфту в файл" offers it 0 m from
 ' point 2; at 100,0 m of the 100 m section the insertion refused it ("Расстояние от точки д.б.
 ' меньше участка трассы!!!").
