@@ -1,5 +1,5 @@
 Public Class CalculationsElectricReportTests
-    ' J3, "Электрический расчет (старый)": two spans added in the span window (30 m with 20 kW
+    ' "Электрический расчет (старый)": two spans added in the span window (30 m with 20 kW
     ' 3ф. cos 0,8, then 50 m with 10 kW cos 0,9) on СИП-2 3х35+1х54,6, 380 V, calculated and saved
     ' to Word. The report's first table takes the pole, the load, cos φ, the span to the pole (0,
     ' then 30), the wire, its R0, X0 and Iдоп, under those headings; the currents are
@@ -58,7 +58,7 @@ Public Class CalculationsElectricReportTests
         End Using
     End Sub
 
-    ' J3, "Электрический расчет (старый)": a starting Iкз typed as "Iн=0", with "ПРОДОЛЖИТЬ???"
+    ' "Электрический расчет (старый)": a starting Iкз typed as "Iн=0", with "ПРОДОЛЖИТЬ???"
     ' answered Yes, takes the system's impedance as 0 Ом, so the far pole's short-circuit current is
     ' the line's own, 380/(√3·0,03·|0,868+j0,0802|)/1000 = 8,39 кА; it was 0,00 (Kt = 380/0).
     <Fact>

@@ -1,5 +1,5 @@
 Public Class CalculationsJobTests
-    ' J3, grounding ("Расчет заземления"): a contour 10 x 5 m of rods 14 mm x 1,5 m (k1 = 1,5) in
+    ' Grounding ("Расчет заземления"): a contour 10 x 5 m of rods 14 mm x 1,5 m (k1 = 1,5) in
     ' soil of 100 over 60 Ом·м (upper layer 1 m, depth 0,5 m), strip 50 mm (k2 = 2), Rн = 10 Ом:
     ' ρ = 69,23, Rв = 62,47, Rг = 30,39 (nг = 0,27), rods' share 30,39·10/20,39 = 14,90 Ом. Their
     ' count takes the rods' contour coefficient: 10 rods, nв = 0,55 (10·0,55·14,90 > 62,47), so
@@ -21,7 +21,7 @@ Public Class CalculationsJobTests
         End Using
     End Sub
 
-    ' J3, mechanical calculation after the final specification: the line drawn from the start (one
+    ' Mechanical calculation after the final specification: the line drawn from the start (one
     ' wire, СИП-2 3х35+1х54,6), its general specification formed, then "ЗАПОЛНИТЬ" gives the wire's
     ' parameters in full: 17,5 kN over the 54,6 mm² neutral, 0,4·17500/54,6 = 128,21 MPa. Forming
     ' the specification leaves the wire row chosen in the list (rr) as it was. The drawn poles

@@ -1,5 +1,5 @@
 Public Class CalculationsSpecificationTests
-    ' J3, final specification "Сохранить в DWG": the template's table takes the specification's
+    ' Final specification "Сохранить в DWG": the template's table takes the specification's
     ' rows under its header row (Поз., Наименование, Тип/марка, Код, Завод, Ед. изм., Кол., ...).
     <Fact>
     Public Sub SpecificationSavedToDwgFillsTheTemplateTable()
@@ -18,7 +18,7 @@ Public Class CalculationsSpecificationTests
         Assert.Equal({"3.1", "Зажим анкерный", "SO 158", "НИЛЕД", "шт", "4"}, {"1,0", "1,1", "1,2", "1,4", "1,5", "1,6"}.Select(Function(k) cells.First(Function(c) c.StartsWith(k & vbTab)).Substring(k.Length + 1)).ToArray())
     End Sub
 
-    ' J3: saving the general specification to Word leaves the wire row chosen in the list (rr) as
+    ' Saving the general specification to Word leaves the wire row chosen in the list (rr) as
     ' it was, so a wire picked afterwards is still taken and ticked (the save counted its table
     ' rows in rr and left it past the wire list).
     <Fact>
@@ -43,7 +43,7 @@ Public Class CalculationsSpecificationTests
         End Using
     End Sub
 
-    ' J3, mechanical calculation: "info" beside the wire in the list opens the wire's catalogue
+    ' Mechanical calculation: "info" beside the wire in the list opens the wire's catalogue
     ' card (Информация1, as the final specification's wire list does), with its mass 480 kg/km; it
     ' looked the wire up among the fittings and showed nothing.
     <Fact>
@@ -64,7 +64,7 @@ Public Class CalculationsSpecificationTests
         End Using
     End Sub
 
-    ' J3, the specification's settings: the window opens wide enough for its tool strip, so
+    ' The specification's settings: the window opens wide enough for its tool strip, so
     ' "Сохранить", which writes the sections, categories and sort choices back, is not put away in
     ' the overflow.
     <Fact>
@@ -77,7 +77,7 @@ Public Class CalculationsSpecificationTests
         End Using
     End Sub
 
-    ' J3, final specification: "info" beside a wire of the line opens its catalogue card, named as
+    ' Final specification: "info" beside a wire of the line opens its catalogue card, named as
     ' the list names it, wire and maker ("СИП-2 3х35+1х54,6 НИЛЕД"): mass 480 kg/km.
     <Fact>
     Public Sub LineWireInfoOpensTheWireCard()
@@ -96,7 +96,7 @@ Public Class CalculationsSpecificationTests
         End Using
     End Sub
 
-    ' J3, bill of works by sections ("Ведомость объёмов работ"): a pole's subscriber list counts
+    ' Bill of works by sections ("Ведомость объёмов работ"): a pole's subscriber list counts
     ' each subscriber branch and the metering node, as the flat bill does (the list was read as
     ' one branch spec, so a bogus branch was counted and the two branches lost).
     <Fact>
@@ -114,7 +114,7 @@ Public Class CalculationsSpecificationTests
         End Using
     End Sub
 
-    ' J3, general specification "Сортировка": a group closed by a section row (pink) at the end of
+    ' General specification "Сортировка": a group closed by a section row (pink) at the end of
     ' the table is sorted without it; the section row's name was sorted in among the items.
     <Fact>
     Public Sub SortLeavesClosingSectionRowInPlace()
@@ -131,7 +131,7 @@ Public Class CalculationsSpecificationTests
         End Using
     End Sub
 
-    ' J3, the three final specifications (general, per pole, by pole type): "Нет" to "СФОРМИРОВАТЬ
+    ' The three final specifications (general, per pole, by pole type): "Нет" to "СФОРМИРОВАТЬ
     ' спецификацию?" keeps the one formed before; it was cleared first.
     <Fact>
     Public Sub DecliningToFormKeepsTheSpecification()
@@ -148,7 +148,7 @@ Public Class CalculationsSpecificationTests
     End Sub
 
     ' Runs the action, answering its message boxes Yes and its save dialog with the file.
-    ' J3, general specification by sections with numbered headings: with the unnamed part of the
+    ' General specification by sections with numbered headings: with the unnamed part of the
     ' section list moved below section "А", "А" takes 3 and the unnamed block 4 with its rows 4.1;
     ' the unnamed block took 3 again, so two blocks read 3.1.
     <Fact>
@@ -168,7 +168,7 @@ Public Class CalculationsSpecificationTests
         End Using
     End Sub
 
-    ' J3, the wires of a line of older poles: a cable on two poles adds each pole's span at the
+    ' The wires of a line of older poles: a cable on two poles adds each pole's span at the
     ' drawing's scale (2 here: 100 and 100 give 100,0); the second added the first again divided by
     ' the scale.
     <Fact>
@@ -195,7 +195,7 @@ Public Class CalculationsSpecificationTests
         End Try
     End Sub
 
-    ' J3, per-pole specification: a quantity pasted or deleted in a row other than the current
+    ' Per-pole specification: a quantity pasted or deleted in a row other than the current
     ' cell's gives that row its total, quantities times the pole counts of row 0 (2 × 5 = 10).
     <Fact>
     Public Sub QuantityChangedInAnotherRowTotalsThatRow()
@@ -210,7 +210,7 @@ Public Class CalculationsSpecificationTests
         End Using
     End Sub
 
-    ' J3, the general specification and the final one by sections with numbered headings
+    ' The general specification and the final one by sections with numbered headings
     ' (VIVOD1, VIVOD2): after section "А" (3, rows 3.1) the unnamed block takes 4 with its rows 4.1;
     ' it took 3 again, so two blocks read 3.1.
     <Fact>
@@ -235,7 +235,7 @@ Public Class CalculationsSpecificationTests
         End Using
     End Sub
 
-    ' J3, the line's wires (Provod2): a 2023 pole drawn as "(только опора)" lists its wire with no
+    ' The line's wires (Provod2): a 2023 pole drawn as "(только опора)" lists its wire with no
     ' length; the next pole of that wire adds its 40 m, and the second wire of its list is listed too
     ' (the empty length hint threw, and the rest of the pole's wires were lost).
     <Fact>

@@ -1,6 +1,6 @@
 Public Class CalculationsTests
 
-    ' J3: after a calculation the string loads come from its results: suspension string
+    ' After a calculation the string loads come from its results: suspension string
     ' 2,5·(Gг + Gи) and 5·(Gn + Gи) with Gг, Gn = specific load · section · wind span, tension string
     ' 2,5·Gp1·F and 5·σсг·F; the string's weight entered afterwards counts at once.
     <Fact>
@@ -199,7 +199,7 @@ Public Class CalculationsTests
             Assert.Same(TryCast(f.DataGridView2(3, 0).InheritedStyle.NullValue, Drawing.Image), f.DataGridView2(3, 0).FormattedValue)
         End Using
     End Sub
-    ' J3, final specification: the poles of a line drawn through the program (2023 blocks, their
+    ' Final specification: the poles of a line drawn through the program (2023 blocks, their
     ' data in the block's record) are read by the line's name: the line heads its poles in the
     ' pole list, and the wire, over the span lengths the CAD derives from the poles' end grips,
     ' heads to the wire list.

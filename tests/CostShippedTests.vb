@@ -1,5 +1,5 @@
 Public Class CostShippedTests
-    ' J3, final specification, "Стоимость" (the НИЛЕД fittings' cost, as on the preliminary
+    ' Final specification, "Стоимость" (the НИЛЕД fittings' cost, as on the preliminary
     ' specification): the general specification's НИЛЕД rows are priced from the shipped
     ' catalogue's "Стоимость, руб.": 4 x SO 158 at 212,6 give 850,40 and, with VAT,
     ' 4 x 255,12 = 1020,48.

@@ -1,5 +1,5 @@
 Public Class OldElectricColumnGroupsTests
-    ' J3, "Электрический расчет (старый)": the tool strip's "Параметры провода" shows the wire's Ro,
+    ' "Электрический расчет (старый)": the tool strip's "Параметры провода" shows the wire's Ro,
     ' Xo and Iдоп (columns 5-7) and turns green; "Результат", green once РАСЧЕТ shows columns 11-14,
     ' hides them; "Параметры сети" hides the load, cos φ, length and wire. Nothing handled the three.
     <Fact>

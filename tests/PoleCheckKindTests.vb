@@ -1,5 +1,5 @@
 Public Class PoleCheckKindTests
-    ' J3, old mechanical calculation, "Проверка опоры": the pole kind chosen on the page of the check
+    ' Old mechanical calculation, "Проверка опоры": the pole kind chosen on the page of the check
     ' without ice (ComboBox20) is the one both checks take (ПРОВЕРКА reads Кп from ComboBox14): steel
     ' single-post poles, Кп 0,5, give 0,5 · 910,00 Н (0,65 · 500 · 1,4 · 2), not 0,8 · 910,00 beside
     ' the page's "Кп ... равный 0,5".
