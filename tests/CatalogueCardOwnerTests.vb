@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J10: the catalogue window closed while a position's card is open closes the card with it, so the
+' The catalogue window closed while a position's card is open closes the card with it, so the
 ' catalogue opened again shows a new card on "Создать позицию" (and its tool strip comes back).
 Public Class CatalogueCardOwnerTests
     Implements IDisposable

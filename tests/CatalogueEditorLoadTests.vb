@@ -1,7 +1,7 @@
 Imports System.Data.SQLite
 Imports System.Reflection
 
-' J10: the database editor (Редактор_БАЗЫ) loads a user's .sdf catalogue with its "ЗАГРУЗИТЬ Базу
+' The database editor (Редактор_БАЗЫ) loads a user's .sdf catalogue with its "ЗАГРУЗИТЬ Базу
 ' Данных" button; the loaded posts' grid keeps each field at the index the comparison and the merge
 ' read (the category after the photo), as the grid is shown.
 Public Class CatalogueEditorLoadTests

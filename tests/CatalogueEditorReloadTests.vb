@@ -1,7 +1,7 @@
 Imports System.Data.SQLite
 Imports System.Reflection
 
-' J10: a second load in the database editor (Редактор_БАЗЫ), which rebuilds the form, shows the loaded
+' A second load in the database editor (Редактор_БАЗЫ), which rebuilds the form, shows the loaded
 ' projects' fields before the status columns, at the indexes the comparison reads.
 Public Class CatalogueEditorReloadTests
     Private Shared Function Форма(name As String) As Object

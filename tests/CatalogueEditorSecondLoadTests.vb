@@ -1,7 +1,7 @@
 Imports System.Data.SQLite
 Imports System.Reflection
 
-' J10: the database editor (Редактор_БАЗЫ) loads a second user catalogue after a first, which rebuilds
+' The database editor (Редактор_БАЗЫ) loads a second user catalogue after a first, which rebuilds
 ' the form: the program stays open and the working catalogue's projects are compared again.
 Public Class CatalogueEditorSecondLoadTests
     Implements IDisposable

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J10: editing the first post of the catalogue in its card (Инфо) reaches the catalogue file, and
+' Editing the first post of the catalogue in its card (Инфо) reaches the catalogue file, and
 ' the poles that carry it take its new mark.
 Public Class CatalogueFirstRowTests
     Implements IDisposable

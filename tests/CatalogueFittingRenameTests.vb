@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports System.Data.SQLite
 
-' J10: a fitting renamed in its card (Инфо) is renamed in the specifications of the poles that
+' A fitting renamed in its card (Инфо) is renamed in the specifications of the poles that
 ' carry it ("mark maker*qty*unit"), so they still find it in the catalogue.
 Public Class CatalogueFittingRenameTests
     Implements IDisposable

@@ -1,4 +1,4 @@
-' J3 over the shipped catalogue: the preliminary general specification of the typical project lists
+' Over the shipped catalogue: the preliminary general specification of the typical project lists
 ' the catalogue's fitting SO 158 under "Линейная арматура", the category its readers key on.
 Public Class CatalogueFittingTests
     <Fact>

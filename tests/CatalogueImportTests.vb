@@ -3,20 +3,20 @@ Imports System.Data.SQLite
 Public Class CatalogueImportTests
     Private Shared ReadOnly Каталог As String = Path.Combine(Path.GetDirectoryName(GetType(CatalogueImportTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
 
-    ' J17, .db branch: a wire marked new (status "2") in an older SQLite catalogue is added to the
+    ' The .db branch: a wire marked new (status "2") in an older SQLite catalogue is added to the
     ' current catalogue file.
     <Fact>
     Public Sub ImportAddsNewWireFromDbCatalogue()
         Assert.Equal({"СИП-2 3х50+1х54,6"}, Import(".db"))
     End Sub
 
-    ' J17: an older SQLite catalogue whose extension is written in capitals takes the .db branch.
+    ' An older SQLite catalogue whose extension is written in capitals takes the .db branch.
     <Fact>
     Public Sub ImportAddsNewWireFromDbCatalogueNamedInCapitals()
         Assert.Equal({"СИП-2 3х50+1х54,6"}, Import(".DB"))
     End Sub
 
-    ' J17, .sdf branch: the same through the SQL Server Compact stand-in, whose file names the wire
+    ' The .sdf branch: the same through the SQL Server Compact stand-in, whose file names the wire
     ' and post tables "Провода Zalnonix" and "Стойка ж/б".
     <Fact>
     Public Sub ImportAddsNewWireFromSdfCatalogue()

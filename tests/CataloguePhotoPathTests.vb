@@ -1,4 +1,4 @@
-' J3/J10: the read-only card that the calculations open (Form1.INFOKATALOG) shows the photo kept in
+' The read-only card that the calculations open (Form1.INFOKATALOG) shows the photo kept in
 ' the catalogue's photo folder (База_данных.put), which the image loader reads under Mono too.
 Public Class CataloguePhotoPathTests
     <Fact>
@@ -29,7 +29,7 @@ Public Class CataloguePhotoPathTests
         End Try
     End Sub
 
-    ' J3/J10: the card shows the kit of the entry it opens for, not the kit of the entry before.
+    ' The card shows the kit of the entry it opens for, not the kit of the entry before.
     <Fact>
     Public Sub CalculationsCardShowsOnlyItsOwnKit()
         Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_kit_" & Guid.NewGuid().ToString("N") & ".db")

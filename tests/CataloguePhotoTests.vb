@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J10: a photo loaded into a new entry's card is copied into the catalogue's photo folder beside
+' A photo loaded into a new entry's card is copied into the catalogue's photo folder beside
 ' the program and named in the entry's column 11, even where that folder does not exist yet.
 Public Class CataloguePhotoTests
     Private Shared Function Форма(name As String) As Object
@@ -58,7 +58,7 @@ Public Class CataloguePhotoTests
     End Sub
 End Class
 
-' J10: opening an entry whose photo lies in the catalogue's photo folder shows the photo on its card.
+' Opening an entry whose photo lies in the catalogue's photo folder shows the photo on its card.
 Public Class CataloguePhotoCardTests
     <Fact>
     Public Sub OpenedEntryShowsItsPhoto()
@@ -93,7 +93,7 @@ Public Class CataloguePhotoCardTests
     End Sub
 End Class
 
-' J10: an entry with a photo, opened from the catalogue and saved again, keeps a photo.
+' An entry with a photo, opened from the catalogue and saved again, keeps a photo.
 Public Class CataloguePhotoEditTests
     <Fact>
     Public Sub EditedEntryKeepsItsPhoto()

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J10: the picker (Добавить) offers the posts' categories only where it lists posts; the card's kit
+' The picker (Добавить) offers the posts' categories only where it lists posts; the card's kit
 ' (mode 100) lists fittings alone.
 Public Class CataloguePickerCategoryTests
     Implements IDisposable

@@ -1,7 +1,7 @@
 Imports System.Data.SQLite
 
 Public Class CatalogueSdfMergeTests
-    ' J17, .sdf branch on the shipped older catalogue, whose tables hold photo (image) fields: a post
+    ' The .sdf branch on the shipped older catalogue, whose tables hold photo (image) fields: a post
     ' (status "2" in column 8) and a fitting (third part "2" of column 21) added to a copy of
     ' Database1.sdf reach the current catalogue file through the settings window's merge.
     <Fact>

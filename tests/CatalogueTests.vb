@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J10: the catalogue window (Каталог), an entry's card (Инфо) and the picker (Добавить), run on the
+' The catalogue window (Каталог), an entry's card (Инфо) and the picker (Добавить), run on the
 ' default forms the program itself uses, over a copy of the shipped catalogue.
 Public Class CatalogueTests
     Implements IDisposable

@@ -1,7 +1,7 @@
 Imports System.Data.SQLite
 
 Public Class CatalogueUpdateTests
-    ' J1, J17: with ПутьБД unset the start works on the user's own copy of the program's catalogue,
+    ' With ПутьБД unset the start works on the user's own copy of the program's catalogue,
     ' and "Обновить базу данных до версии программы" backs it up, puts the program's catalogue in
     ' its place and adds back the wire the user had added (status "2"). The user's folder is a
     ' temporary one (XDG_CONFIG_HOME, where Mono puts the application data); the program's
@@ -56,7 +56,7 @@ Public Class CatalogueUpdateTests
         End Try
     End Sub
 
-    ' J17: when the backup can't be made (a file stands where the backups' folder goes), the update
+    ' When the backup can't be made (a file stands where the backups' folder goes), the update
     ' stops and the user's catalogue, with the wire the user added, is not replaced by the program's.
     <Fact>
     Public Sub UpdateWithoutBackupKeepsUserCatalogue()

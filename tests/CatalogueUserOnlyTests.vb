@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J10: on the catalogue window's "Каталог" tab, "Только позиции пользователя" keeps only the items
+' On the catalogue window's "Каталог" tab, "Только позиции пользователя" keeps only the items
 ' the user added or edited, as on the posts' tab.
 Public Class CatalogueUserOnlyTests
     Implements IDisposable

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J10: the catalogue window (База_данных) lists the items of the maker last chosen in the picker
+' The catalogue window (База_данных) lists the items of the maker last chosen in the picker
 ' (Добавить); the picker's "!Все" stands for every maker.
 Public Class CatalogueWindowMakerTests
     Implements IDisposable
