@@ -1,4 +1,4 @@
-' J2/J6: a subscriber branch (one or three phases) drawn ("Ответвление") from a 2023 pole while the line properties show
+' A subscriber branch (one or three phases) drawn ("Ответвление") from a 2023 pole while the line properties show
 ' that pole keeps its own handle in its record: the properties' timer, ticking while the branch wire
 ' window is open, puts the shown pole's handle in Form1.Obhandle, and the record took that one, so
 ' "Выбор / поиск опоры!" on the whole route selected the main pole in the branch's place.

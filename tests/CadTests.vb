@@ -25,7 +25,7 @@ Public Class CadTests
         Return dir
     End Function
 
-    ' J15: the stamp's signature pictures. Old pictures on Слой_Подписи in the frame's corner go,
+    ' The stamp's signature pictures. Old pictures on Слой_Подписи in the frame's corner go,
     ' other entities stay, and the signer's picture lands in paper space on its row.
     <Fact>
     Public Sub StampPlacesSignaturePictureInFrame()

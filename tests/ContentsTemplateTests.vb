@@ -2,7 +2,7 @@ Imports DocumentFormat.OpenXml.Packaging
 Imports W = DocumentFormat.OpenXml.Wordprocessing
 
 Public Class ContentsTemplateTests
-    ' J15: the contents template shipped beside the program (Файлы\Содержание.docx), copied into the
+    ' The contents template shipped beside the program (Файлы\Содержание.docx), copied into the
     ' project folder, is found by its keyword; "Вставить в содержание (WORD)" fills its table with the
     ' contents rows (an appendix above its designation) and the document Word shows is saved there.
     <Fact>

@@ -1,4 +1,4 @@
-' J2/J6: on the main window's "Корректировка" tab, another mark chosen for the pole shown is taken
+' On the main window's "Корректировка" tab, another mark chosen for the pole shown is taken
 ' into the drawing (attribute 1 "{\L<number>}\P<mark>"); the next tick no longer puts the old one back.
 ' Its "Вид опоры" list offers the pole shapes.
 Public Class CorrectionTabMarkTests

@@ -1,4 +1,4 @@
-' J13: the shipped closed-crossing profile corrected to another horizontal scale (1:100 to 1:200,
+' The shipped closed-crossing profile corrected to another horizontal scale (1:100 to 1:200,
 ' the exit point from x 65 to 32,5): the entry and exit points' numbers and the entry rod's slope
 ' label go with their blocks (they stood at the origin and were moved by the blocks' shift).
 Public Class CrossingProfileLabelsTests

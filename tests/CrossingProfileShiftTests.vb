@@ -1,4 +1,4 @@
-' J13: the closed-crossing profile corrected twice with a vertical shift, as the user moves it up
+' The closed-crossing profile corrected twice with a vertical shift, as the user moves it up
 ' in steps: the reference level stored with a dot by the first correction is read back by the
 ' second.
 Public Class CrossingProfileShiftTests

@@ -1,4 +1,4 @@
-' J13: "5. Создать файл профиля закрытого перехода" from the shipped template, with marks of the
+' "5. Создать файл профиля закрытого перехода" from the shipped template, with marks of the
 ' user's own.
 Public Class CrossingProfileTests
     Private Shared Function Всё(c As Control) As IEnumerable(Of Control)

@@ -1,4 +1,4 @@
-' J18/J2: "Пересечение" on a 2023 pole, then "Сохранить": the crossings went into the record's field 23,
+' "Пересечение" on a 2023 pole, then "Сохранить": the crossings went into the record's field 23,
 ' the pole's branches ("Ответвления"), so its branch list was lost and its crossings ("Пересечения",
 ' field 41, which the line properties and the conversion of an older pole read) stayed as they were.
 Public Class CrossingsRecordFieldTests

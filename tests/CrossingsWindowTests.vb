@@ -1,4 +1,4 @@
-' J2, "Пересечение" on the main window: the crossings of the chosen pole open in their own window,
+' "Пересечение" on the main window: the crossings of the chosen pole open in their own window,
 ' which disables the main window while it is open; closing it gives the main window back.
 Public Class CrossingsWindowTests
     <Fact>

@@ -29,7 +29,7 @@ Public Class DrawnLineReadBackTests
         Return main
     End Function
 
-    ' J3: the calculations list the older line and "ЗАПОЛНИТЬ" fills the section T-5 to T-10 from
+    ' The calculations list the older line and "ЗАПОЛНИТЬ" fills the section T-5 to T-10 from
     ' its poles: span, pole type and post of the start pole, post of the end pole.
     <Fact>
     Public Sub CalculationsFillFromOlderLine()
@@ -60,7 +60,7 @@ Public Class DrawnLineReadBackTests
         f.Hide()
     End Sub
 
-    ' J18: the statements read a drawn 2023 line through MASSIVPAM: each pole's posts (its
+    ' The statements read a drawn 2023 line through MASSIVPAM: each pole's posts (its
     ' record's, not the wire in its attribute 7) and its span's direction, from which the
     ' placement statement takes the turn (0,6435 rad, 36° 52', at T-8).
     <Fact>
@@ -76,7 +76,7 @@ Public Class DrawnLineReadBackTests
         Assert.Equal({0.0, 0.0, 0.0, 0.6435, 0.6435}, Enumerable.Range(0, 5).Select(Function(r) Math.Round(CDbl(g(1, r).Value(1).value), 4)).ToArray())
     End Sub
 
-    ' J7: the pole editor lays out a 2023 pole's number and type labels after its mark changed; the
+    ' The pole editor lays out a 2023 pole's number and type labels after its mark changed; the
     ' number stays in attribute 6.
     <Fact>
     Public Sub PoleLabelsLaidOutKeepNumber()
@@ -90,7 +90,7 @@ Public Class DrawnLineReadBackTests
         Assert.Equal({"T-6", "УА1"}, {CStr(opora.GetAttributes(6).TextString), CStr(opora.GetAttributes(5).TextString)})
     End Sub
 
-    ' J6: three straight poles of a drawn 2023 line chosen in the drawing and changed to the anchor
+    ' Three straight poles of a drawn 2023 line chosen in the drawing and changed to the anchor
     ' pole in the line properties: the three take the new grade, the others keep theirs, and every
     ' pole keeps its number.
     <Fact>
@@ -122,7 +122,7 @@ Public Class DrawnLineReadBackTests
         k.Close()
     End Sub
 
-    ' J16 on an older line (BLOCK2023 = 0): poles laid out along the lighting points are the older
+    ' On an older line (BLOCK2023 = 0): poles laid out along the lighting points are the older
     ' pole on the line's layer, one a point, numbered on, the end pole without a span.
     <Fact>
     Public Sub LightingOnOlderLineDrawsOlderPoles()

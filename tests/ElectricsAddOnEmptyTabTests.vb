@@ -1,4 +1,4 @@
-' J12 "ВЛ 0,4 кВ" with no route while a line is loaded on the 6-10 kV tab: "Добавить участок" there
+' "ВЛ 0,4 кВ" with no route while a line is loaded on the 6-10 kV tab: "Добавить участок" there
 ' made a new design whose segment's record went over the loaded line's first pole (its handle
 ' dropped, its load the segment's), which "РАСЧЁТ" on the 6-10 kV tab then read.
 Public Class ElectricsAddOnEmptyTabTests

@@ -1,4 +1,4 @@
-' J12: the electrics window's Ko table below 1000 V starts as Form2 fills the same table (6 loads:
+' The electrics window's Ko table below 1000 V starts as Form2 fills the same table (6 loads:
 ' 0,51); it started empty, so any number of loads took Ko 1.
 Public Class ElectricsLowVoltageKoTableTests
     <Fact>

@@ -1,4 +1,4 @@
-' J12 "Нагрузки" on a drawn line with a subscriber branch: the branch's own load, read from its
+' "Нагрузки" on a drawn line with a subscriber branch: the branch's own load, read from its
 ' record, shows "--/--" as the load dialog shows it, so the distribution leaves it (it put 2 kW over
 ' the branch's 15 kW).
 Public Class ElectricsSubscriberLoadTests

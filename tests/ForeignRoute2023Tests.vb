@@ -1,4 +1,4 @@
-' J16: a line of 2023 poles built over a foreign route ("Построить ВЛ") ends as the main window's
+' A line of 2023 poles built over a foreign route ("Построить ВЛ") ends as the main window's
 ' line ends: the end pole has no span of its own, and the route's table keeps its points, so the
 ' line can be built again over the same poles.
 Public Class ForeignRoute2023Tests

@@ -1,4 +1,4 @@
-' J6: the line properties (Корректировка_новая) of a 2023 pole drawn from the start and chosen in
+' The line properties (Корректировка_новая) of a 2023 pole drawn from the start and chosen in
 ' the drawing.
 Public Class LineProperties2023Tests
 

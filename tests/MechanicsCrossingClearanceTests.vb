@@ -1,5 +1,5 @@
 Public Class MechanicsCrossingClearanceTests
-    ' J11: a crossing added in the pole editor ("Опора...", "Добавить пересечение") takes the
+    ' A crossing added in the pole editor ("Опора...", "Добавить пересечение") takes the
     ' permissible clearance of its kind for the class of the pole's project (ВЛ 0,4кВ: road 7 m,
     ' river 6 m); the editor was never told the class, so the column stayed empty.
     <Fact>

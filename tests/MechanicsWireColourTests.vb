@@ -1,5 +1,5 @@
 Public Class MechanicsWireColourTests
-    ' J11: the colour chosen with "Цвет" for "Цвет 1" paints the wires that the profile editor's
+    ' The colour chosen with "Цвет" for "Цвет 1" paints the wires that the profile editor's
     ' "Перестроить анкерный пролёт" draws (it was kept as a number, which the rebuild's test
     ' against "" refused, so each wire stayed black).
     <Fact>

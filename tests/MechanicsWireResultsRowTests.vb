@@ -1,5 +1,5 @@
 Public Class MechanicsWireResultsRowTests
-    ' J11: wires set on a pole (its pictures, "ПРИМЕНИТЬ (обе)") clear the check of the span that
+    ' Wires set on a pole (its pictures, "ПРИМЕНИТЬ (обе)") clear the check of the span that
     ' pole begins, and no other: after "Проверка провода" on N-1, N-2, N-3, wires set on N-2 leave
     ' the row of N-1 - N-2 and mark its own (they wrote "N-2" over the first row, N-1 - N-2, and
     ' cleared its check).

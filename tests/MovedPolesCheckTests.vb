@@ -1,4 +1,4 @@
-' J6 and J8: older poles moved to another line with "Список линий!" in the line properties carry
+' Older poles moved to another line with "Список линий!" in the line properties carry
 ' that line's name in attribute 4 as well as in their layer, so the express panel's "Проверить
 ' линию" of the new line finds no "Слой не соответствует имени линии!".
 Public Class MovedPolesCheckTests

@@ -1,4 +1,4 @@
-' J7, the pole editor (Редактор_опоры) opened again on an older pole (Блок_Опора_Нилед) lists the
+' The pole editor (Редактор_опоры) opened again on an older pole (Блок_Опора_Нилед) lists the
 ' branches its XData "KVL_proekt" links, so a branch added then is numbered on and joins them.
 Public Class OlderPoleBranchesReopenedTests
     <Fact>

@@ -1,4 +1,4 @@
-' J7, a subscriber branch added from the pole editor (Редактор_опоры, ДОБАВИТЬ) to a 2023 pole
+' A subscriber branch added from the pole editor (Редактор_опоры, ДОБАВИТЬ) to a 2023 pole
 ' with its end picked beyond the line's branch span (DLINAPROLET(11)): the branch is drawn as
 ' long as its row says, the span limit along the direction picked, as on the older pole.
 Public Class PoleEditorBranchLengthTests

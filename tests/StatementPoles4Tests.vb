@@ -1,4 +1,4 @@
-' J18: the express panel's "Ведомость опор №4 в Word" (Линия > Ведомости > Ведомость опор) names
+' The express panel's "Ведомость опор №4 в Word" (Линия > Ведомости > Ведомость опор) names
 ' above its table the columns it fills: pole number, post, embedded part, X, Y, span, bracket, lamp,
 ' lamp count, phase, grounding; the line's poles follow with their post, coordinates and spans.
 Public Class StatementPoles4Tests

@@ -1,4 +1,4 @@
-' J18, the main window's "Ведомости" → "Ведомость опор №3 (Word)", and J14, the as-built pole sheet's
+' The main window's "Ведомости" → "Ведомость опор №3 (Word)", and the as-built pole sheet's
 ' "ЗАПОЛНИТЬ", on a line whose poles repeat their numbers: the question each asks names each repeated
 ' number once (the menu's other statements share the same guard); the as-built cable coordinates
 ' sheet's "ЗАПОЛНИТЬ" names a cable line's repeated section.

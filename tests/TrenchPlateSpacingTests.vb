@@ -1,4 +1,4 @@
-' J9: a road crossing's plate chosen again in the trench editor keeps its spacing ("Через, м") as
+' A road crossing's plate chosen again in the trench editor keeps its spacing ("Через, м") as
 ' the editor and its unit menu leave it: open for a plate in "шт.", closed for one laid in a pipe
 ' block ("шт./тр.бл.").
 Public Class TrenchPlateSpacingTests
