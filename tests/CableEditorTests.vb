@@ -219,7 +219,7 @@ Public Class CableEditorTests
         Using f As New TELREVAN.Кабель_редактор9()
             f.RASSTANOVKA(500)
         End Using
-        Assert.Equal("", CStr(g(19, 0).ToolTipText))
+        Assert.Equal("", g(19, 0).ToolTipText)
         Assert.Equal("Муфту соединительную ставим на расстоянии, м - " & Format(170, "0.0") & " от начала участка!", g(19, 1).ToolTipText)
         Assert.Equal("Муфту соединительную ставим на расстоянии, м - " & Format(0, "0.0") & " от начала участка!", g(19, 3).ToolTipText)
     End Sub
@@ -239,7 +239,7 @@ Public Class CableEditorTests
     ' work is done, and the window goes with the thread.
     <Fact>
     Public Sub WaitWindowClosesWithItsThread()
-        Dim r As TELREVAN.Кабель_редактор = CType(Форма("Кабель_редактор"), TELREVAN.Кабель_редактор)
+        Dim r As TELREVAN.Кабель_редактор = Форма("Кабель_редактор")
         r.F2 = Nothing
         Dim t As New Threading.Thread(AddressOf r.Task_A) With {.IsBackground = True}
         t.SetApartmentState(Threading.ApartmentState.STA)
