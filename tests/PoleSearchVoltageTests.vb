@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ' J10: the pole search (База данных → Поиск опор) with "10кВ" ticked lists the 10 kV project's pole
 ' and not the 110 kV one, whose project name holds "10кВ" inside "110кВ".
-Public Class E40PoleSearchVoltageTests
+Public Class PoleSearchVoltageTests
     Implements IDisposable
 
     Private ReadOnly work As String = Path.Combine(Path.GetTempPath(), "telrevan_e40_" & Guid.NewGuid().ToString("N") & ".db")
@@ -14,7 +14,7 @@ Public Class E40PoleSearchVoltageTests
     End Function
 
     Public Sub New()
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(E40PoleSearchVoltageTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(PoleSearchVoltageTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
         Using cn As New System.Data.SQLite.SQLiteConnection("Data Source=" & work), cmd As New System.Data.SQLite.SQLiteCommand("INSERT INTO Опора (Номер, Имя, Тип, Проект) VALUES (@n, @i, @t, @p)", cn)
             cn.Open()
             For Each opora In {({"5", "П10", "ВЛЗ 10кВ"}), ({"6", "П110", "ВЛ 110кВ"})}
