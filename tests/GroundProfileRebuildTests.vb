@@ -3,7 +3,7 @@
 ' corrected (121) takes the table's length and numbers (the exit point at 15 + 60, numbered 6; the
 ' new linking window refused "Заполните значения отметок земли и длину ЗП!!!!!!"), and "Вставить
 ' отметку" still finds the crossing (it answered "Не запущен AutoCAD или закрыт загруженный файл!!!").
-Public Class E41GroundProfileRebuildTests
+Public Class GroundProfileRebuildTests
     <Fact>
     Public Sub TableKeepsCrossingAfterProfileBuilt()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
@@ -11,7 +11,7 @@ Public Class E41GroundProfileRebuildTests
         Dim files = {1, 2}.Select(Function(i) Path.Combine(Path.GetTempPath(), "telrevan_rebuild_" & Guid.NewGuid().ToString("N") & ".dwg")).ToArray()
         Dim template As String = Path.Combine(Application.StartupPath, "Файлы", "Профиль ГНБ.dwg")
         Directory.CreateDirectory(Path.GetDirectoryName(template))
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(E41GroundProfileRebuildTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), template, True)
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(GroundProfileRebuildTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), template, True)
         Dim plan As Object = ProfilesTests.OpenDrawing("ENTITY" & vbTab & "3A" & vbTab & "AcDbPolyline" & vbTab & "*Model_Space" & vbTab & "Layer=0" & vbTab & "Coordinates=0,0,60,0" & vbLf)
         Dim link = TELREVAN.My.MyProject.Forms.ПрофильГНБ_корректировка
         link.Show()
