@@ -3,12 +3,12 @@ Imports System.Data.SQLite
 ' J2: "Нарисовать ВЛ" with a rope (Трос tab) on a line of older poles: each pole whose catalogue
 ' circuit (Цепь) holds "+1" carries the rope in attribute 18, as the branch routines (MAGOTVETV,
 ' SUCHOTVETV) write it and the rope's readers (wire lengths, calculations) read it.
-Public Class E43RopeOnOlderPolesTests
+Public Class RopeOnOlderPolesTests
     <Fact>
     Public Sub DrawnOlderPolesCarryTheRope()
         Dim baza As String = Path.Combine(Path.GetTempPath(), "telrevan_e43rope_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(baza)
-        Dim exe As String = Path.GetDirectoryName(GetType(E43RopeOnOlderPolesTests).Assembly.Location)
+        Dim exe As String = Path.GetDirectoryName(GetType(RopeOnOlderPolesTests).Assembly.Location)
         File.Copy(Path.Combine(exe, "База", "DatabaseLEPPRO.db"), Path.Combine(baza, "DatabaseLEPPRO.db"))
         Using connection As New SQLiteConnection("Data Source=" & Path.Combine(baza, "DatabaseLEPPRO.db")), command As New SQLiteCommand("UPDATE Опора SET Цепь = '1+1'", connection)
             connection.Open()
