@@ -3,7 +3,7 @@ Imports System.Data.SQLite
 
 ' J10: a kit part held by its name alone (as older catalogues hold it, read by the main window's card
 ' as 1 шт.) shows in the catalogue card and stays in the kit when the card is saved.
-Public Class E47CatalogueKitNameOnlyTests
+Public Class CatalogueKitNameOnlyTests
     Implements IDisposable
 
     Private ReadOnly work As String = Path.Combine(Path.GetTempPath(), "telrevan_catkit_" & Guid.NewGuid().ToString("N") & ".db")
@@ -15,7 +15,7 @@ Public Class E47CatalogueKitNameOnlyTests
     End Function
 
     Public Sub New()
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(E47CatalogueKitNameOnlyTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueKitNameOnlyTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
         Using connection As New SQLiteConnection("Data Source=" & work), command As New SQLiteCommand(
             "INSERT INTO Каталог (Номер, Позиция, Имя, Тип, Производитель, Еденица, Аналог, ДОП1, ДОП2) VALUES (2, 'AB 7', 'Bolt', 'Материалы', 'YY', 'шт.', 'AB 7 YY', @kit, '^^2')", connection)
             command.Parameters.AddWithValue("@kit", "SO 158 НИЛЕД")
