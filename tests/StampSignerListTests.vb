@@ -1,7 +1,7 @@
 ' J15: the stamp editor's surname lists hold each signer of its list whole, an initial with its
 ' surname ("Зимин А.", "Зимин В."), so the one chosen goes into the frame's ФАМИЛИЯ1 as it stands
 ' (the lists were split at every space: "Зимин" twice and "А." on its own).
-Public Class E48StampSignerListTests
+Public Class StampSignerListTests
     <Fact>
     Public Sub SignerWithInitialGoesWholeIntoFrame()
         Dim file As String = Path.Combine(Path.GetTempPath(), "e48_" & Guid.NewGuid().ToString("N") & ".dwg")
