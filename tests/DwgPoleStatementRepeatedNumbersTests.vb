@@ -1,10 +1,10 @@
 ' J8, "Ведомость опор в DWG" on a line whose poles repeat their numbers: the question it asks names
 ' each repeated number once, as the panel's other line commands do.
-Public Class E49DwgPoleStatementRepeatedNumbersTests
+Public Class DwgPoleStatementRepeatedNumbersTests
     <Fact>
     Public Sub DwgStatementNamesRepeatedNumbersOnce()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(E49DwgPoleStatementRepeatedNumbersTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(DwgPoleStatementRepeatedNumbersTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
