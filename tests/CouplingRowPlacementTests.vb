@@ -2,7 +2,7 @@
 ' from the coupling on, which "Вставить муфту в файл" splits as a cable line) takes the next
 ' coupling one construction length after it; it was passed over like a crossing, so a 200 m line
 ' with a coupling at 80 m never got its second one at 160 m.
-Public Class E50CouplingRowPlacementTests
+Public Class CouplingRowPlacementTests
     <Fact>
     Public Sub NextCouplingCountedFromCouplingRow()
         Dim g As DataGridView = TELREVAN.My.MyProject.Forms.Кабель_редактор.DataGridView1
