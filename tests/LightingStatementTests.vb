@@ -1,10 +1,10 @@
 ' J16: the lighting statement formed after more lighting poles are placed on the chosen line lists
 ' those poles too.
-Public Class E51LightingStatementTests
+Public Class LightingStatementTests
     <Fact>
     Public Sub StatementAfterNewLightingPolesListsThem()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(E51LightingStatementTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(LightingStatementTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
