@@ -1,11 +1,11 @@
-Public Class E52EstimateWizardDataTests
+Public Class EstimateWizardDataTests
     ' J3, final specification "СметаWIZARD": each ticked pole of the line gets its data (an XML
     ' description) in its extension dictionary; the write asks the pole for its Database first,
     ' which the CAD stand-in lacked, so nothing was stored while the window said it succeeded.
     <Fact>
     Public Sub EstimateWizardStoresThePoleData()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(E52EstimateWizardDataTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(EstimateWizardDataTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
