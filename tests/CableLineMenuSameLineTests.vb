@@ -1,9 +1,9 @@
 ' J4: the line already in the cable window's line name box, chosen again in its menu after a variant
 ' was added to the drawing's "ПРОЕКТ", lists the variants the project now holds.
-Public Class E53CableLineMenuSameLineTests
+Public Class CableLineMenuSameLineTests
     <Fact>
     Public Sub SameLineChosenAgainListsItsVariantsAgain()
-        AppDomain.CurrentDomain.SetData("DataDirectory", Path.GetDirectoryName(GetType(E53CableLineMenuSameLineTests).Assembly.Location))
+        AppDomain.CurrentDomain.SetData("DataDirectory", Path.GetDirectoryName(GetType(CableLineMenuSameLineTests).Assembly.Location))
         Dim doc As Object = ProfilesTests.OpenDrawing("SUMMARY" & vbTab & "ПРОЕКТ" & vbTab & "KL1^V1*****^" & vbLf)
         TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").ActiveDocument = doc
         Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
