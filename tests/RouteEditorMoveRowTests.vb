@@ -1,6 +1,6 @@
 ' J7: "Переместить строку ВНИЗ" on the last row has nowhere to move it; the table's filters
 ' ("5. Номер опоры:" here) still work afterwards.
-Public Class E54RouteEditorMoveRowTests
+Public Class RouteEditorMoveRowTests
     <Fact>
     Public Sub MoveDownOnLastRowKeepsFilters()
         Using f As New TELREVAN.Редактор()
