@@ -1,11 +1,11 @@
 ' J6: in the line properties (Корректировка_новая) of an older pole, "H" in the wire leader's
 ' parameters sizes the wire and length labels (attributes 0 and 5); it sized the ground mark.
-Public Class E55WireLeaderHeightTests
+Public Class WireLeaderHeightTests
 
     <Fact>
     Public Sub WireLeaderHeightSizesTheWireLabels()
         Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_leader_" & Guid.NewGuid().ToString("N") & ".dwg")
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(E55WireLeaderHeightTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(WireLeaderHeightTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(file)
         IO.File.Delete(file)
