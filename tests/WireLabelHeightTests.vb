@@ -1,10 +1,10 @@
 ' J2: "Нарисовать ВЛ" on a line of older poles gives each pole's wire and span labels (attributes 0
 ' and 5) the wire label height RAZprovod, as the branch routines and "Оформить трассу" do and as
 ' "Продолжить ВЛ" reads it back from the pole picked.
-Public Class E58WireLabelHeightTests
+Public Class WireLabelHeightTests
     <Fact>
     Public Sub DrawnOlderPolesTakeTheWireLabelHeight()
-        Dim exe As String = Path.GetDirectoryName(GetType(E58WireLabelHeightTests).Assembly.Location)
+        Dim exe As String = Path.GetDirectoryName(GetType(WireLabelHeightTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(exe, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
