@@ -1,10 +1,10 @@
 ' J16: a statement formed after poles are built over a foreign route on the chosen line lists those
 ' poles too.
-Public Class E59ForeignRouteStatementTests
+Public Class ForeignRouteStatementTests
     <Fact>
     Public Sub StatementAfterForeignRoutePolesListsThem()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(E59ForeignRouteStatementTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(ForeignRouteStatementTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
