@@ -1,6 +1,6 @@
 ' J14: the cable line's rows for the as-built coordinate sheet (MASSIVtab, then SORTIROVCAKL) follow the
 ' route: a section that starts where another ends comes right after it, whatever its number.
-Public Class E60AsBuiltCableRouteOrderTests
+Public Class AsBuiltCableRouteOrderTests
     <Fact>
     Public Sub SectionsFollowTheRoute()
         Assert.Equal({"Участок 1", "Участок 3", "Участок 2"}, RouteRows({"1 0", "2 200", "3 100"}))
