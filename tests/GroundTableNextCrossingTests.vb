@@ -2,7 +2,7 @@
 ' stays after a profile is built) gets the table's start and end columns alone; the end's column was
 ' added again each time, so the marks went under the first crossing's end number (5-23), which
 ' "Построить профиль" gave the exit point of the second (7-31 → 7-32).
-Public Class E62GroundTableNextCrossingTests
+Public Class GroundTableNextCrossingTests
     <Fact>
     Public Sub SecondCrossingTakesItsOwnEndColumn()
         TELREVAN.My.MyProject.Forms.Кабель_основная.progIDstr = "AutoCAD.Application"
