@@ -1,10 +1,10 @@
-Public Class E63EstimateWizardGuyWireTests
+Public Class EstimateWizardGuyWireTests
     ' J3, "СметаWIZARD": a pole's "Наличие оттяжки" comes from its own catalogue row (column 15,
     ' Оттяжка); it was read from the catalogue row with the pole list's row number instead.
     <Fact>
     Public Sub GuyWireIsReadFromThePolesCatalogueRow()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(E63EstimateWizardGuyWireTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(EstimateWizardGuyWireTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
