@@ -1,11 +1,11 @@
 ' J2: the main window's span mode (ComboBox7, beside "L="), which the branch routines read by its
 ' index: a subscriber branch chosen "Без ограничения" keeps the length picked, "Ограничение" cuts
 ' it to the span to the subscriber (20 m).
-Public Class E68BranchSpanModeTests
+Public Class BranchSpanModeTests
 
     <Fact>
     Public Sub SubscriberBranchFollowsTheSpanModeChosen()
-        Dim baza As String = Path.GetDirectoryName(GetType(E68BranchSpanModeTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(BranchSpanModeTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
