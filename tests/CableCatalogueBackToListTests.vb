@@ -1,6 +1,6 @@
 ' J4, the cable catalogue (Кабель_каталог): a position opened and "К списку" pressed give the list
 ' back with the whole page, so its filters ("Назначение") and columns can be seen and used again.
-Public Class E70CatalogueBackToListTests
+Public Class CableCatalogueBackToListTests
 
     <Fact>
     Public Sub BackToListGivesListWholePage()
