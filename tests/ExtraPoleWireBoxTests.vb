@@ -4,13 +4,13 @@ Imports System.Reflection
 ' J7, an extra pole on an older branch: "С проводом (ответвление)" cleared and ticked again left the
 ' pole marked as a branch ("3. Ответвление"), which the branch row's "Опоры" walk skips, so the
 ' pole was no longer listed when the window opened again.
-Public Class E71ExtraPoleWireBoxTests
+Public Class ExtraPoleWireBoxTests
     <Fact>
     Public Sub RetickedExtraPoleStaysListed()
         Dim start = TELREVAN.My.MyProject.Forms.Первоначальная
-        start.SQLite_DB = "Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(E71ExtraPoleWireBoxTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
+        start.SQLite_DB = "Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(ExtraPoleWireBoxTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
         start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
-        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(E71ExtraPoleWireBoxTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
+        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(ExtraPoleWireBoxTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
         Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(template)
         Dim pole = doc.ModelSpace.InsertBlock(New Double() {200, 0, 0}, "Блок_Опора_Нилед", 1, 1, 1, 0)
         pole.GetAttributes()(2).TextString = "ВЛИ 0,4кВ СИП"
