@@ -1,11 +1,11 @@
 ' J2: a 2023 line continued from its end pole ("Продолжить ВЛ") at a turn: that pole takes the new
 ' span as every pole takes its own, its wire labels (attributes 2 and 7) along the span and its span
 ' leader (properties 34/35) at the span's middle.
-Public Class E74ContinuedPoleLabelsTests
+Public Class ContinuedPoleLabelsTests
 
     <Fact>
     Public Sub ContinuedEndPoleTurnsItsLabelsToTheNewSpan()
-        Dim baza As String = Path.GetDirectoryName(GetType(E74ContinuedPoleLabelsTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(ContinuedPoleLabelsTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
