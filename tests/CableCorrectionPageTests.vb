@@ -1,10 +1,10 @@
 ' J4: the correction page of the cable window shows the pages of the element chosen; under Mono a
 ' page that the timer puts back where the shown one stood (a coupling chosen after a pipe) was
 ' left undrawn, a blank page.
-Public Class E75CableCorrectionPageTests
+Public Class CableCorrectionPageTests
     <Fact>
     Public Sub PagePutBackInFrontIsShown()
-        Dim папка As String = Path.GetDirectoryName(GetType(E75CableCorrectionPageTests).Assembly.Location)
+        Dim папка As String = Path.GetDirectoryName(GetType(CableCorrectionPageTests).Assembly.Location)
         AppDomain.CurrentDomain.SetData("DataDirectory", папка)
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(Path.Combine(папка, "Файлы", "Шаблон_кабель.dwg"), True)
