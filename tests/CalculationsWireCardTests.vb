@@ -2,11 +2,11 @@ Imports System.Reflection
 
 ' J10 from the calculations (J3): the info picture beside a wire of the preliminary specification's
 ' wire list opens the wire's catalogue card (Информация1), as the main window's wire grid does.
-Public Class E78CalculationsWireCardTests
+Public Class CalculationsWireCardTests
     <Fact>
     Public Sub WireInfoPictureShowsTheWireCard()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(E78CalculationsWireCardTests).Assembly.Location), "База")
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(CalculationsWireCardTests).Assembly.Location), "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
         Application.DoEvents()
