@@ -1,10 +1,10 @@
 ' J7, the pole editor's "Добавить опору в пролёт" with the span table ("Пролёты") loaded: the new
 ' pole goes into the table after the editor's pole, with the two halves of the span.
-Public Class E80SpanTableNewPoleTests
+Public Class SpanTableNewPoleTests
     <Fact>
     Public Sub NewPoleJoinsSpanTable()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = IO.Path.GetDirectoryName(GetType(E80SpanTableNewPoleTests).Assembly.Location)
+        Dim papka = IO.Path.GetDirectoryName(GetType(SpanTableNewPoleTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
