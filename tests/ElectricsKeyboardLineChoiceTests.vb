@@ -1,7 +1,7 @@
 ' J12 "Электрический расчёт": under Mono a line chosen with the arrow keys in the closed line list
 ' raises no SelectionChangeCommitted, so the list showed the line while its route stayed empty (and
 ' "Добавить участок" then began a new design). The key that leaves the line chosen reads its poles.
-Public Class E81ElectricsKeyboardLineChoiceTests
+Public Class ElectricsKeyboardLineChoiceTests
     <Fact>
     Public Sub ALineChosenWithTheArrowKeyReadsItsRoute()
         Dim block As New Text.StringBuilder("BLOCK" & vbTab & "Блок_ЛЭП_ПРО_Опора2023" & vbLf)
