@@ -2,12 +2,12 @@
 ' the catalogue's positions and narrows the positions to the maker chosen, so its caption names the
 ' maker. A cable chosen there keeps its area cell open, as a cable row read back or added with
 ' "Кабель" has it.
-Public Class E82TrenchPickerMakerTests
+Public Class TrenchPickerMakerTests
     <Fact>
     Public Sub SecondListOfThePickerIsTheMaker()
         Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_e82_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(work)
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(E82TrenchPickerMakerTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchPickerMakerTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
         AppDomain.CurrentDomain.SetData("DataDirectory", work)
         TELREVAN.My.MyProject.Forms.Кабель_основная = Nothing
         Dim ds As DataSet = TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1
@@ -36,7 +36,7 @@ Public Class E82TrenchPickerMakerTests
     Public Sub CableFromThePickerKeepsItsAreaOpen()
         Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_e82_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(work)
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(E82TrenchPickerMakerTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchPickerMakerTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
         AppDomain.CurrentDomain.SetData("DataDirectory", work)
         TELREVAN.My.MyProject.Forms.Кабель_основная = Nothing
         Dim ds As DataSet = TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1
