@@ -1,7 +1,7 @@
 ' J15, the stamp editor's change rows: under Mono a right click on a row's "Лист" box opens the
 ' marks menu (Изм., Зам., Нов., Всё), not Mono's own edit menu, and the mark chosen goes with the
 ' stamp into the drawing's change table.
-Public Class E83StampChangeMarkTests
+Public Class StampChangeMarkTests
     <Fact>
     Public Sub RightClickMarkGoesIntoChangeTable()
         Dim file As String = Path.Combine(Path.GetTempPath(), "e83_" & Guid.NewGuid().ToString("N") & ".dwg")
