@@ -1,6 +1,6 @@
 ' J8, the project data window (ПРОЕКТ): "Освещение" (CheckBox13) ticked alone and saved reaches the
 ' main window's "Освещение", by which a lighting line is drawn.
-Public Class E85ProjectLightingTests
+Public Class ProjectLightingTests
     <Fact>
     Public Sub LightingTickedAloneIsSaved()
         Dim main = TELREVAN.My.MyProject.Forms.Form1
