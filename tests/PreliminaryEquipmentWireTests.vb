@@ -4,11 +4,11 @@ Imports System.Reflection
 ' wire list ("Выбор провод"), so the picture of a pole's row shows that pole's equipment for the
 ' wire's line (branches, lighting, with their counts) to be set; the list stayed empty and so did
 ' the equipment.
-Public Class E88PreliminaryEquipmentWireTests
+Public Class PreliminaryEquipmentWireTests
     <Fact>
     Public Sub PoleEquipmentShownForTheWireChosen()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(E88PreliminaryEquipmentWireTests).Assembly.Location), "База")
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(PreliminaryEquipmentWireTests).Assembly.Location), "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
         Application.DoEvents()
@@ -29,7 +29,7 @@ Public Class E88PreliminaryEquipmentWireTests
     <Fact>
     Public Sub MaterialUnitTypedIsStored()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(E88PreliminaryEquipmentWireTests).Assembly.Location), "База")
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(PreliminaryEquipmentWireTests).Assembly.Location), "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
         Application.DoEvents()
