@@ -1,4 +1,4 @@
-Public Class E90MechanicsGroundLayersTests
+Public Class MechanicsGroundLayersTests
     ' J11: the layers typed in the mechanics window's "Отметка" dialog (Профиль_отметка), which it
     ' saves as the setting Профильслой, are its list again when the window is opened anew.
     <Fact>
