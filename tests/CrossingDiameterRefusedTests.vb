@@ -1,12 +1,12 @@
 ' J13: the closed-crossing profile's correction refused for a bore diameter ticked but left empty
 ' ("Установите диаметр скважины!!!") leaves the profile as it was: its vertical scale, its stored
 ' diameter and its entry point.
-Public Class E91CrossingDiameterRefusedTests
+Public Class CrossingDiameterRefusedTests
     <Fact>
     Public Sub EmptyDiameterChangesNothing()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
-        Dim doc As Object = app.Documents.Open(Path.Combine(Path.GetDirectoryName(GetType(E91CrossingDiameterRefusedTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), True)
+        Dim doc As Object = app.Documents.Open(Path.Combine(Path.GetDirectoryName(GetType(CrossingDiameterRefusedTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), True)
         app.ActiveDocument = doc
         TELREVAN.My.MyProject.Forms.Кабель_основная.progIDstr = "AutoCAD.Application"
         Using f As New TELREVAN.ПрофильГНБ_корректировка()
