@@ -1,10 +1,10 @@
-Public Class E94ProjectPolesTests
+Public Class MainWindowProjectPolesTests
     ' J2: another project chosen after the line's wire takes that project's poles; the poles of the
     ' project chosen first were drawn, while the poles said they belonged to the second.
     <Fact>
     Public Sub ProjectChosenAfterTheWireTakesItsOwnPoles()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(E94ProjectPolesTests).Assembly.Location), "База")
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(MainWindowProjectPolesTests).Assembly.Location), "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
         Application.DoEvents()
