@@ -1,11 +1,11 @@
 ' J14: the equipment sheet of a line the program draws with the 2023 pole. Such a pole keeps its
 ' wires in its record (its attribute 0 may hold the type label), so ЗАПОЛНИТЬ sums the record's wire
 ' over the spans of the ticked line.
-Public Class E96AsBuilt2023WiresTests
+Public Class AsBuilt2023WiresTests
     <Fact>
     Public Sub EquipmentSheetSumsWiresOf2023Poles()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim bin = Path.GetDirectoryName(GetType(E96AsBuilt2023WiresTests).Assembly.Location)
+        Dim bin = Path.GetDirectoryName(GetType(AsBuilt2023WiresTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(bin, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
