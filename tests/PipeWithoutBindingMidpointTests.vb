@@ -1,9 +1,9 @@
 ' The cable window's pipe page, "БЕЗ ПРИВЯЗКИ" with "Добавить по краям трубы": both ends are
 ' lengthened, and the block's middle (dynamic properties 3 and 4) is the middle of the longer pipe;
 ' a length that is no number draws no pipe, and the window comes back, as with a binding.
-Public Class E97PipeWithoutBindingMidpointTests
+Public Class PipeWithoutBindingMidpointTests
 
-    Private Shared ReadOnly Папка As String = Path.GetDirectoryName(GetType(E97PipeWithoutBindingMidpointTests).Assembly.Location)
+    Private Shared ReadOnly Папка As String = Path.GetDirectoryName(GetType(PipeWithoutBindingMidpointTests).Assembly.Location)
 
     ' Draws a pipe 10,0 / 40,0 with the ends lengthened by удлинение; the Труба drawn, or Nothing.
     Private Shared Function Нарисовать(k As Кабель_основная, удлинение As String) As Object
