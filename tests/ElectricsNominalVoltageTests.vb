@@ -1,5 +1,5 @@
 ' J12 "Напряжение": the voltage applied in the dialog shows in the line's "Uн, В" column.
-Public Class ElectricsJ12NominalVoltageTests
+Public Class ElectricsNominalVoltageTests
 
     <Fact>
     Public Sub AppliedVoltageShowsInTheLinesGrid()
