@@ -1,6 +1,6 @@
 ' J12 "Результаты на трассу": the results window lists the poles of the drawing, the rows it puts a
 ' leader at; a segment added in the electrics window has no pole, and ticking it stopped the run.
-Public Class ElectricsJ12ResultsTests
+Public Class ElectricsRouteResultsTests
 
     <Fact>
     Public Sub ResultsListOnlyThePolesOfTheDrawing()
