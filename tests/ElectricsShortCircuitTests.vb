@@ -1,7 +1,7 @@
 ' J12 "РАСЧЁТ" on a drawn line: Iкз is taken over the phase-neutral loop of the route's wire. The
 ' route's columns 9 and 10 hold the catalogue's numbers of main and connecting wires (4 and 0 for the
 ' shipped СИП-2), which were read as Ro0 and Xo0 in Ом/км and cut Iкз to a third.
-Public Class ElectricsJ12bShortCircuitTests
+Public Class ElectricsShortCircuitTests
 
     <Fact>
     Public Sub ShortCircuitCurrentIsNotTakenFromTheWireCounts()
@@ -24,7 +24,7 @@ End Class
 ' J12 on a line with a subscriber branch: the branch pole ("Ответвительная линия") is a side row (Tag 1,
 ' as Электрика_нагрузки takes it) of its own span; it carried the loads of the line beyond it, and its
 ' span and drop were added to the line's poles after it.
-Public Class ElectricsJ12bSubscriberBranchTests
+Public Class ElectricsSubscriberBranchTests
 
     <Fact>
     Public Sub SubscriberBranchIsASideRowOfTheLine()
