@@ -1,6 +1,6 @@
 ' J12 "Таблица Ко": the table applied in the electrics window is read as Form2 reads the same table,
 ' linear between its rows; 7 loads between the rows (5; 0,8) and (10; 0,6) took 0,8, not 0,72.
-Public Class ElectricsJ12cKoTests
+Public Class ElectricsKoInterpolationTests
 
     <Fact>
     Public Sub KoIsInterpolatedBetweenTheRowsOfTheTable()
@@ -28,7 +28,7 @@ End Class
 
 ' J12: Ko is taken by the number of loads on each phase, a three-phase load counting on all three,
 ' as Form2 counts them; three one-phase loads, one a phase, took the Ko of three loads on each.
-Public Class ElectricsJ12cKoPerPhaseTests
+Public Class ElectricsKoPerPhaseTests
 
     <Fact>
     Public Sub KoCountsTheLoadsOfEachPhase()
