@@ -1,7 +1,7 @@
 ' J12 "ВЛ 6-10 кВ", "Добавить участок": a segment added to the line chosen on that tab goes into its
 ' route; it went to the 0,4 kV tab as "Новая линия!", and the poles after it read the records of
 ' the poles before them.
-Public Class ElectricsJ12dTests
+Public Class ElectricsOtherTabSegmentTests
 
     <Fact>
     Public Sub SegmentAddedOnTheOtherTabGoesIntoItsRoute()
