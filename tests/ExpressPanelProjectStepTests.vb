@@ -1,6 +1,6 @@
 ' J8, the project data's "Оформление" page: the picket step presets that ComboBox106's handler
 ' maps by index reach the step box (TextBox107) and mark the page as edited.
-Public Class ExpressPanelJ8ProjectStepTests
+Public Class ExpressPanelProjectStepTests
     <Fact>
     Public Sub StepPresetFillsTheStep()
         TELREVAN.My.MyProject.Forms.Экспресс_панель.ToolStripButton24.PerformClick()
