@@ -1,10 +1,10 @@
 ' J8: "Развернуть трассу" on a panel just opened: its mode starts at "Вся трасса", the only mode
 ' the command takes, so the drawn line is turned round (its first pole takes the last number).
-Public Class ExpressPanelJ8TurnRouteTests
+Public Class ExpressPanelTurnRouteTests
     <Fact>
     Public Sub FreshPanelTurnsTheWholeLine()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(ExpressPanelJ8TurnRouteTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(ExpressPanelTurnRouteTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
