@@ -1,6 +1,6 @@
 ' J8: the project data window (ПРОЕКТ) holds the main window's wire grid and its added lines'
 ' grid; it names them as the main window does.
-Public Class ExpressPanelJ8bProjectGridsTests
+Public Class ExpressPanelProjectGridsTests
     <Fact>
     Public Sub WireGridIsNamedAsInTheMainWindow()
         Dim main = TELREVAN.My.MyProject.Forms.Form1
