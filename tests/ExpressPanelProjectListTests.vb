@@ -1,6 +1,6 @@
 ' J8: the project data window's left-hand list (ПРОЕКТ.DataGridView1) heads its image columns with
 ' nothing, as its other grids do, not with their designer names.
-Public Class ExpressPanelJ8cProjectListTests
+Public Class ExpressPanelProjectListTests
     <Fact>
     Public Sub ListShowsNoDesignerNames()
         TELREVAN.My.MyProject.Forms.Экспресс_панель.ToolStripButton24.PerformClick()
