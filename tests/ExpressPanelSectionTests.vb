@@ -1,10 +1,10 @@
 ' J8, "Выделить участок" on a line whose poles repeat their numbers: the question it asks first
 ' names each repeated number once.
-Public Class ExpressPanelJ8cSectionTests
+Public Class ExpressPanelSectionTests
     <Fact>
     Public Sub RepeatedNumbersAreNamedOnce()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(ExpressPanelJ8cSectionTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(ExpressPanelSectionTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
