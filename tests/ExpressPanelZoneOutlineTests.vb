@@ -1,10 +1,10 @@
 ' J8, the protection zone of a line drawn from the start, its ends cut at the end poles (the
 ' default): the outline holds whole vertices, both edges of the zone and nothing after them.
-Public Class ExpressPanelJ8cZoneOutlineTests
+Public Class ExpressPanelZoneOutlineTests
     <Fact>
     Public Sub CutZoneOutlineHoldsWholeVertices()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(ExpressPanelJ8cZoneOutlineTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(ExpressPanelZoneOutlineTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
