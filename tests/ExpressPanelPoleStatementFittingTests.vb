@@ -1,10 +1,10 @@
 ' J8, "Ведомость расстановки опор и фундаментов": a fitting that a pole carries twice is written
 ' once in the pole's row, with its count.
-Public Class ExpressPanelJ8dTests
+Public Class ExpressPanelPoleStatementFittingTests
     <Fact>
     Public Sub StatementTotalsAFittingFoundTwice()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(ExpressPanelJ8dTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(ExpressPanelPoleStatementFittingTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
