@@ -1,4 +1,4 @@
-Public Class F2OldElectricAutoLoadCosTests
+Public Class OldElectricAutoLoadCosTests
     ' J3, "Электрический расчет (старый)": with "Установить Cos φ" 0,9 ticked, the loads that
     ' "Автоматическое добавление нагрузки" puts on two spans with no load take that cos φ, as a typed
     ' load does, so РАСЧЕТ gives 10000/(√3·380·0,9) = 16,88 A at the far pole and 33,76 A at the first;
@@ -6,7 +6,7 @@ Public Class F2OldElectricAutoLoadCosTests
     <Fact>
     Public Sub AutoLoadTakesTheSetCosPhi()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(F2OldElectricAutoLoadCosTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(OldElectricAutoLoadCosTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
