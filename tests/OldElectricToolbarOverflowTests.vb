@@ -1,4 +1,4 @@
-Public Class G1Form2OverflowTests
+Public Class OldElectricToolbarOverflowTests
     ' J3, "Электрический расчет (старый)" as it opens on a 1600-wide screen (1592) and in a 1280-wide
     ' window: "Автоматическое добавление нагрузки" and "Расставить результат расчета по трассе" must
     ' be seen on the strip or under its overflow button, which must stay clear of the items at the
@@ -6,7 +6,7 @@ Public Class G1Form2OverflowTests
     ' placeholders, so an icon alone shows nothing.
     <Fact>
     Public Sub OverflowButtonStaysClear()
-        Dim papka = Path.GetDirectoryName(GetType(G1Form2OverflowTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(OldElectricToolbarOverflowTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
