@@ -1,10 +1,10 @@
 ' J14: the as-built list of documents ("Ведомость технической документации", ЗАПОЛНИТЬ on its
 ' "Содержание" page) lists the ticked documents of the project; filled again with fewer ticked, it
 ' keeps no row of the earlier fill.
-Public Class H10AsBuiltDocumentListRefillTests
+Public Class AsBuiltDocumentListRefillTests
     <Fact>
     Public Sub RefillWithFewerDocumentsDropsTheirRows()
-        Dim bin As String = Path.GetDirectoryName(GetType(H10AsBuiltDocumentListRefillTests).Assembly.Location)
+        Dim bin As String = Path.GetDirectoryName(GetType(AsBuiltDocumentListRefillTests).Assembly.Location)
         Dim project As String = Path.Combine(Path.GetTempPath(), "telrevan_ab_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(project)
         File.Copy(Path.Combine(bin, "Файлы", "Ведомость координат ВЛ.docx"), Path.Combine(project, "00_Ведомость координат ВЛ.docx"))
