@@ -1,10 +1,10 @@
 ' J2: "Ответвление" → main branch (a new line) draws every pole of it as a main line
 ' ("Магистральная линия"), also after "Продолжить ВЛ" went on with a subscriber branch, which
 ' leaves the window on a branch line.
-Public Class H14MainBranchLineKindTests
+Public Class MainBranchLineKindTests
     <Fact>
     Public Sub MainBranchAfterContinuedBranchIsMainLine()
-        Dim baza As String = Path.GetDirectoryName(GetType(H14MainBranchLineKindTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(MainBranchLineKindTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
