@@ -1,7 +1,7 @@
 ' J3: the final specification's "Запас провода" (TextBox19) voids the final specification built with
 ' it and leaves the preliminary one alone; it cleared the preliminary general specification and
 ' kept the final one with the older margin's wire length.
-Public Class H15FinalWireMarginTests
+Public Class FinalWireMarginTests
     <Fact>
     Public Sub FinalMarginVoidsTheFinalSpecificationOnly()
         Using f As New TELREVAN.Form2()
