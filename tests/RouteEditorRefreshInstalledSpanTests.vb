@@ -1,12 +1,12 @@
 Imports System.IO
 
-Public Class H17RouteEditorRefreshInstalledSpanTests
+Public Class RouteEditorRefreshInstalledSpanTests
     ' J7, "Обновление таблицы": a pole's installed span (XData "KVL_proekt" item 4, as the line
     ' properties write it and ЗАГРУЗИТЬ reads it) stays in "Длина, м" when the table is refreshed.
     <Fact>
     Public Sub RefreshKeepsInstalledSpan()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(H17RouteEditorRefreshInstalledSpanTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(RouteEditorRefreshInstalledSpanTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
