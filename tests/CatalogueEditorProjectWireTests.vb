@@ -3,10 +3,10 @@ Imports System.Reflection
 
 ' J10: the database editor (Редактор_БАЗЫ) adds a loaded project to a working catalogue that holds no
 ' project yet but holds the project's wire: the wire's project flags become that one project's list.
-Public Class H19CatalogueEditorProjectWireTests
+Public Class CatalogueEditorProjectWireTests
     <Fact>
     Public Sub ProjectAddedToEmptyCatalogueListsItsWire()
-        Dim here As String = Path.GetDirectoryName(GetType(H19CatalogueEditorProjectWireTests).Assembly.Location)
+        Dim here As String = Path.GetDirectoryName(GetType(CatalogueEditorProjectWireTests).Assembly.Location)
         Dim dir As String = Path.Combine(Path.GetTempPath(), "telrevan_h19_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim work As String = Path.Combine(dir, "Database1.sdf"), user As String = Path.Combine(dir, "user.sdf")
