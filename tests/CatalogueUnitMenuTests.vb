@@ -3,7 +3,7 @@ Imports System.Reflection
 ' J10: in a position's card the unit chosen from the unit cell's menu is the one saved, also when the
 ' cell was current: Mono begins editing the current cell on a right click, and that edit, ended by the
 ' save, put the former unit back.
-Public Class H1CatalogueUnitMenuTests
+Public Class CatalogueUnitMenuTests
     Implements IDisposable
 
     Private ReadOnly work As String = Path.Combine(Path.GetTempPath(), "telrevan_catunit_" & Guid.NewGuid().ToString("N") & ".db")
@@ -15,7 +15,7 @@ Public Class H1CatalogueUnitMenuTests
     End Function
 
     Public Sub New()
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(H1CatalogueUnitMenuTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueUnitMenuTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
         Dim start As TELREVAN.Первоначальная = Форма("Первоначальная")
         start.SQLite_DB = "Data Source=" & work
         start.Загрузка(Форма("Первоначальная_База"))
