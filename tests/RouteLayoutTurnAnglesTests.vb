@@ -1,11 +1,11 @@
 ' J2: the main window's "Оформить трассу" with "Углы поворота" on a line drawn from the origin (as the
 ' README's example is) dimensions the turn at the second pole too: the first pass was told from a
 ' pole whose X is 0, so that turn lost its angle.
-Public Class H20RouteLayoutTurnAnglesTests
+Public Class RouteLayoutTurnAnglesTests
     <Fact>
     Public Sub TurnAfterPoleAtOriginIsDimensioned()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(H20RouteLayoutTurnAnglesTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(RouteLayoutTurnAnglesTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
