@@ -4,13 +4,13 @@ Imports System.IO
 ' the links under TALLEVO_proekt, which nothing else writes, so neither the branch nor the new pole
 ' got a link (KVL_proekt), and deleting the branch in the pole editor, which follows the branch's
 ' item 2, left the added pole in the drawing.
-Public Class H21ExtraPoleLinkTests
+Public Class ExtraPoleLinkTests
     <Fact>
     Public Sub AddedPoleIsLinkedToTheBranch()
         Dim start = TELREVAN.My.MyProject.Forms.Первоначальная
-        start.SQLite_DB = "Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(H21ExtraPoleLinkTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
+        start.SQLite_DB = "Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(ExtraPoleLinkTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
         start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
-        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(H21ExtraPoleLinkTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
+        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(ExtraPoleLinkTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
         Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(template)
         Dim pole = doc.ModelSpace.InsertBlock(New Double() {200, 0, 0}, "Блок_Опора_Нилед", 1, 1, 1, 0)
         pole.GetAttributes()(2).TextString = "ВЛИ 0,4кВ СИП"
@@ -40,9 +40,9 @@ Public Class H21ExtraPoleLinkTests
     <Fact>
     Public Sub PoleAddedToAShortLinkedBranchLinksBack()
         Dim start = TELREVAN.My.MyProject.Forms.Первоначальная
-        start.SQLite_DB = "Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(H21ExtraPoleLinkTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
+        start.SQLite_DB = "Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(ExtraPoleLinkTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
         start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
-        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(H21ExtraPoleLinkTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
+        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(ExtraPoleLinkTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
         Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(template)
         Dim pole = doc.ModelSpace.InsertBlock(New Double() {200, 0, 0}, "Блок_Опора_Нилед", 1, 1, 1, 0)
         pole.GetAttributes()(2).TextString = "ВЛИ 0,4кВ СИП"
