@@ -1,10 +1,10 @@
 ' The main window's "Спецификация" on a subscriber branch of an older line: a power and phase changed
 ' on its "Ответвления" page land in the branch's attribute 10 too, which the branch editor and the
 ' route labels read, as well as in its specification (attribute 8).
-Public Class H23BranchSpecificationTests
+Public Class BranchSpecificationTests
     <Fact>
     Public Sub BranchPowerAndPhaseLandInAttribute10()
-        Dim papka As String = Path.GetDirectoryName(GetType(H23BranchSpecificationTests).Assembly.Location)
+        Dim papka As String = Path.GetDirectoryName(GetType(BranchSpecificationTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
