@@ -1,10 +1,10 @@
 ' J8, the protection zone of a line drawn from the start towards the west with a turn at N-2: the
 ' wire stays on one side of the poles, as the zone's side test reads the cross-arm in [0, 2π).
-Public Class H24ZoneWireSideTests
+Public Class ZoneWireSideTests
     <Fact>
     Public Sub WireKeepsItsSideAtEveryPole()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(H24ZoneWireSideTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(ZoneWireSideTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
