@@ -1,13 +1,13 @@
 ' J15, the stamp written again: in a drawing made from the shipped ВЛ template, "Записать в рамку"
 ' writes the stamp editor's change rows into the template's change table, and "Штамп" (Form10)
 ' reads them back with the frame's attributes, so writing the stamp again keeps them.
-Public Class H2StampChangeTableTests
+Public Class StampChangeTableTests
     <Fact>
     Public Sub RewrittenStampKeepsChangeTable()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "h2_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim file As String = Path.Combine(dir, "01 План.dwg")
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(H2StampChangeTableTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(StampChangeTableTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
         Dim doc As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(file)
         IO.File.WriteAllText(Path.Combine(dir, "picks.txt"), "F0" & vbLf & "F0")
         Environment.SetEnvironmentVariable("TELREVAN_CAD_PICKS", Path.Combine(dir, "picks.txt"))
