@@ -1,11 +1,11 @@
 ' J8, "Разбить профиль ВЛ" on a line profile made from the shipped template: every block it
 ' breaks gives its first attribute, so the sheet border no longer ends the command, and a pole's
 ' label (its "Опора" attribute, as the profile build writes it) is left as text.
-Public Class H4ExpressPanelProfileExplodeTests
+Public Class ExpressPanelProfileExplodeTests
     <Fact>
     Public Sub ProfileBlocksAreBrokenIntoTexts()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(H4ExpressPanelProfileExplodeTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(ExpressPanelProfileExplodeTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
@@ -31,7 +31,7 @@ Public Class H4ExpressPanelProfileExplodeTests
     <Fact>
     Public Sub AreaWithoutAttributesAndLeaderValuesAreBroken()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(H4ExpressPanelProfileExplodeTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(ExpressPanelProfileExplodeTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
