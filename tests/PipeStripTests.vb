@@ -1,10 +1,10 @@
 ' J4, the cable window's pipe page at the size it opens with: "БЕЗ ПРИВЯЗКИ" stands on ToolStrip5
 ' beside "С ПРИВЯЗКОЙ", where a click reaches it (under Mono it fell into the strip's overflow,
 ' white on white).
-Public Class H5PipeStripTests
+Public Class PipeStripTests
     <Fact>
     Public Sub WithoutBindingButtonTakesTheClick()
-        AppDomain.CurrentDomain.SetData("DataDirectory", Path.GetDirectoryName(GetType(H5PipeStripTests).Assembly.Location))
+        AppDomain.CurrentDomain.SetData("DataDirectory", Path.GetDirectoryName(GetType(PipeStripTests).Assembly.Location))
         Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
         Try
             k.Show()
