@@ -1,4 +1,4 @@
-' J12 on a drawn line, through the electrics window's own buttons: the loads the poles keep reach
+' On a drawn line, through the electrics window's own buttons: the loads the poles keep reach
 ' the load-distribution dialog, and the Ko table can be opened and filled.
 Public Class ElectricsJobTests
 

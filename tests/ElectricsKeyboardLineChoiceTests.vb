@@ -1,4 +1,4 @@
-' J12 "Электрический расчёт": under Mono a line chosen with the arrow keys in the closed line list
+' "Электрический расчёт": under Mono a line chosen with the arrow keys in the closed line list
 ' raises no SelectionChangeCommitted, so the list showed the line while its route stayed empty (and
 ' "Добавить участок" then began a new design). The key that leaves the line chosen reads its poles.
 Public Class ElectricsKeyboardLineChoiceTests

@@ -1,4 +1,4 @@
-' J12 "Таблица Ко": the table applied in the electrics window is read as Form2 reads the same table,
+' "Таблица Ко": the table applied in the electrics window is read as Form2 reads the same table,
 ' linear between its rows; 7 loads between the rows (5; 0,8) and (10; 0,6) took 0,8, not 0,72.
 Public Class ElectricsKoInterpolationTests
 
@@ -26,7 +26,7 @@ Public Class ElectricsKoInterpolationTests
     End Sub
 End Class
 
-' J12: Ko is taken by the number of loads on each phase, a three-phase load counting on all three,
+' Ko is taken by the number of loads on each phase, a three-phase load counting on all three,
 ' as Form2 counts them; three one-phase loads, one a phase, took the Ko of three loads on each.
 Public Class ElectricsKoPerPhaseTests
 

@@ -1,4 +1,4 @@
-' J12 "Напряжение": the voltage applied in the dialog shows in the line's "Uн, В" column.
+' "Напряжение": the voltage applied in the dialog shows in the line's "Uн, В" column.
 Public Class ElectricsNominalVoltageTests
 
     <Fact>

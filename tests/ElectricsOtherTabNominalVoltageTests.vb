@@ -1,4 +1,4 @@
-' J12 "ВЛ 6-10 кВ": a line chosen on that tab is calculated at its own nominal voltage; the voltage
+' "ВЛ 6-10 кВ": a line chosen on that tab is calculated at its own nominal voltage; the voltage
 ' applied to the line of the 0,4 kV tab (400 V) stayed and was taken for it.
 Public Class ElectricsOtherTabNominalVoltageTests
 

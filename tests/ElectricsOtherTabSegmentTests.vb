@@ -1,4 +1,4 @@
-' J12 "ВЛ 6-10 кВ", "Добавить участок": a segment added to the line chosen on that tab goes into its
+' "ВЛ 6-10 кВ", "Добавить участок": a segment added to the line chosen on that tab goes into its
 ' route; it went to the 0,4 kV tab as "Новая линия!", and the poles after it read the records of
 ' the poles before them.
 Public Class ElectricsOtherTabSegmentTests

@@ -1,4 +1,4 @@
-' J12 "Результаты на трассу": the results window lists the poles of the drawing, the rows it puts a
+' "Результаты на трассу": the results window lists the poles of the drawing, the rows it puts a
 ' leader at; a segment added in the electrics window has no pole, and ticking it stopped the run.
 Public Class ElectricsRouteResultsTests
 

@@ -1,4 +1,4 @@
-' J12 "РАСЧЁТ" on a drawn line: Iкз is taken over the phase-neutral loop of the route's wire. The
+' "РАСЧЁТ" on a drawn line: Iкз is taken over the phase-neutral loop of the route's wire. The
 ' route's columns 9 and 10 hold the catalogue's numbers of main and connecting wires (4 and 0 for the
 ' shipped СИП-2), which were read as Ro0 and Xo0 in Ом/км and cut Iкз to a third.
 Public Class ElectricsShortCircuitTests
@@ -21,7 +21,7 @@ Public Class ElectricsShortCircuitTests
     End Sub
 End Class
 
-' J12 on a line with a subscriber branch: the branch pole ("Ответвительная линия") is a side row (Tag 1,
+' On a line with a subscriber branch: the branch pole ("Ответвительная линия") is a side row (Tag 1,
 ' as Электрика_нагрузки takes it) of its own span; it carried the loads of the line beyond it, and its
 ' span and drop were added to the line's poles after it.
 Public Class ElectricsSubscriberBranchTests

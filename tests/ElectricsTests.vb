@@ -21,7 +21,7 @@ Public Class ElectricsTests
         f.DataGridView100.Item(20, ii).Value = cos
     End Sub
 
-    ' J12: a load saved on a segment through the load dialog gives its current and voltage drop.
+    ' A load saved on a segment through the load dialog gives its current and voltage drop.
     <Fact>
     Public Sub SavedLoadGivesCurrentAndVoltageDrop()
         Dim el = TELREVAN.My.MyProject.Forms.Электрика
@@ -99,7 +99,7 @@ Public Class ElectricsTests
         End Using
     End Sub
 
-    ' J12: a segment added through the add dialog takes its wire's data from the catalogue, and its
+    ' A segment added through the add dialog takes its wire's data from the catalogue, and its
     ' row shows the delete icon as an image.
     <Fact>
     Public Sub AddedSegmentTakesWireFromCatalogue()
@@ -163,7 +163,7 @@ Public Class ElectricsTests
         End Using
     End Sub
 
-    ' J12 on a drawn line: the line chosen in the window lists its poles in order, each with the span
+    ' On a drawn line: the line chosen in the window lists its poles in order, each with the span
     ' from the pole before and the load it keeps, and a load saved on a pole goes into its record.
     <Fact>
     Public Sub ChosenLineListsItsPolesAndSavedLoadReachesThePole()
@@ -223,7 +223,7 @@ Public Class ElectricsTests
         End Try
     End Sub
 
-    ' J12 on a drawn line: a load removed from a pole leaves none in the pole's branch record (field
+    ' On a drawn line: a load removed from a pole leaves none in the pole's branch record (field
     ' 40) either, as in fields 14 and 15.
     <Fact>
     Public Sub RemovedLoadLeavesNoneInTheBranchRecord()

@@ -1,5 +1,5 @@
 Public Class OldElectricAutoLoadCosTests
-    ' J3, "Электрический расчет (старый)": with "Установить Cos φ" 0,9 ticked, the loads that
+    ' "Электрический расчет (старый)": with "Установить Cos φ" 0,9 ticked, the loads that
     ' "Автоматическое добавление нагрузки" puts on two spans with no load take that cos φ, as a typed
     ' load does, so РАСЧЕТ gives 10000/(√3·380·0,9) = 16,88 A at the far pole and 33,76 A at the first;
     ' the cos φ stayed empty and РАСЧЕТ stopped at "Заполни Cosφ у нагрузки!!!".

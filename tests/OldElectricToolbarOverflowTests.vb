@@ -1,5 +1,5 @@
 Public Class OldElectricToolbarOverflowTests
-    ' J3, "Электрический расчет (старый)" as it opens on a 1600-wide screen (1592) and in a 1280-wide
+    ' "Электрический расчет (старый)" as it opens on a 1600-wide screen (1592) and in a 1280-wide
     ' window: "Автоматическое добавление нагрузки" and "Расставить результат расчета по трассе" must
     ' be seen on the strip or under its overflow button, which must stay clear of the items at the
     ' strip's far end ("СОХРАНИТЬ" covered it but for a sliver under Mono); their icons are blank
