@@ -1,4 +1,4 @@
-' J8, "Ведомость опор в DWG" on a line whose poles repeat their numbers: the question it asks names
+' "Ведомость опор в DWG" on a line whose poles repeat their numbers: the question it asks names
 ' each repeated number once, as the panel's other line commands do.
 Public Class DwgPoleStatementRepeatedNumbersTests
     <Fact>

@@ -1,4 +1,4 @@
-' J8: what the panel's "Линия" menu and the project data window name is what their code reads.
+' What the panel's "Линия" menu and the project data window name is what their code reads.
 Public Class ExpressPanelCaptionsTests
     ' The poles filter (ToolStripComboBox6) is read by index: 1 drops subscriber branches, 2 keeps
     ' only them; its choices say so, under their own label.

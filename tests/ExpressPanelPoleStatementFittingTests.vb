@@ -1,4 +1,4 @@
-' J8, "Ведомость расстановки опор и фундаментов": a fitting that a pole carries twice is written
+' "Ведомость расстановки опор и фундаментов": a fitting that a pole carries twice is written
 ' once in the pole's row, with its count.
 Public Class ExpressPanelPoleStatementFittingTests
     <Fact>

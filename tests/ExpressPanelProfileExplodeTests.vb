@@ -1,4 +1,4 @@
-' J8, "Разбить профиль ВЛ" on a line profile made from the shipped template: every block it
+' "Разбить профиль ВЛ" on a line profile made from the shipped template: every block it
 ' breaks gives its first attribute, so the sheet border no longer ends the command, and a pole's
 ' label (its "Опора" attribute, as the profile build writes it) is left as text.
 Public Class ExpressPanelProfileExplodeTests

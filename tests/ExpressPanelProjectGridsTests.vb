@@ -1,4 +1,4 @@
-' J8: the project data window (ПРОЕКТ) holds the main window's wire grid and its added lines'
+' The project data window (ПРОЕКТ) holds the main window's wire grid and its added lines'
 ' grid; it names them as the main window does.
 Public Class ExpressPanelProjectGridsTests
     <Fact>

@@ -1,4 +1,4 @@
-' J8: the project data window's left-hand list (ПРОЕКТ.DataGridView1) heads its image columns with
+' The project data window's left-hand list (ПРОЕКТ.DataGridView1) heads its image columns with
 ' nothing, as its other grids do, not with their designer names.
 Public Class ExpressPanelProjectListTests
     <Fact>

@@ -1,4 +1,4 @@
-' J8, the project data's "Оформление" page: the picket step presets that ComboBox106's handler
+' The project data's "Оформление" page: the picket step presets that ComboBox106's handler
 ' maps by index reach the step box (TextBox107) and mark the page as edited.
 Public Class ExpressPanelProjectStepTests
     <Fact>

@@ -1,4 +1,4 @@
-' J8, "Выделить участок" on a line whose poles repeat their numbers: the question it asks first
+' "Выделить участок" on a line whose poles repeat their numbers: the question it asks first
 ' names each repeated number once.
 Public Class ExpressPanelSectionTests
     <Fact>

@@ -1,4 +1,4 @@
-' J8: the express panel (Экспресс_панель) and the dialogs it opens, run through the panel's own
+' The express panel (Экспресс_панель) and the dialogs it opens, run through the panel's own
 ' menu items on the program's default instances.
 Public Class ExpressPanelTests
     ' Answers the modal dialog that the click opens, then returns what the answer read from it.
@@ -128,7 +128,7 @@ Public Class ExpressPanelTests
         End Using
     End Sub
 
-    ' J8, choosing the line: the main window's line list holds the layers of the drawing's pole
+    ' Choosing the line: the main window's line list holds the layers of the drawing's pole
     ' blocks once its route tab is opened, and the panel's "Выберите линию!" offers them.
     <Fact>
     Public Sub PanelOffersTheDrawingsLines()
@@ -155,7 +155,7 @@ Public Class ExpressPanelTests
         panel.ToolStripDropDownButton3.DropDownItems(1).PerformClick()
         Assert.Equal("ВЛ-2", panel.Namelinii)
     End Sub
-    ' J8: opening the panel refills the main window's line list and keeps the line chosen there.
+    ' Opening the panel refills the main window's line list and keeps the line chosen there.
     <Fact>
     Public Sub OpeningThePanelKeepsTheChosenLine()
         Dim drawing = Path.Combine(Path.GetTempPath(), "telrevan_ep_" & Guid.NewGuid().ToString("N") & ".dwg")
@@ -183,7 +183,7 @@ Public Class ExpressPanelTests
         Assert.Equal("ВЛ-2", main.ComboBox6.Text)
         Assert.Equal("ВЛ-2", main.Namelinii)
     End Sub
-    ' J8, the project's data: the panel's "ПРОЕКТ" opens it, and it opens again at the size it was
+    ' The project's data: the panel's "ПРОЕКТ" opens it, and it opens again at the size it was
     ' closed at.
     <Fact>
     Public Sub ProjectDataOpensAtTheSizeItWasClosedAt()
@@ -199,7 +199,7 @@ Public Class ExpressPanelTests
         TELREVAN.My.MyProject.Forms.ПРОЕКТ.Close()
     End Sub
 
-    ' J8, adding a span: "Добавить пролёт" of the electric calculation heads an empty table with
+    ' Adding a span: "Добавить пролёт" of the electric calculation heads an empty table with
     ' circuit 1, and the span with a three-phase load on its pole takes its wire's data from the
     ' catalogue and is numbered.
     <Fact>

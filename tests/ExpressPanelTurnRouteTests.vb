@@ -1,4 +1,4 @@
-' J8: "Развернуть трассу" on a panel just opened: its mode starts at "Вся трасса", the only mode
+' "Развернуть трассу" on a panel just opened: its mode starts at "Вся трасса", the only mode
 ' the command takes, so the drawn line is turned round (its first pole takes the last number).
 Public Class ExpressPanelTurnRouteTests
     <Fact>

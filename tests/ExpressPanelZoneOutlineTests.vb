@@ -1,4 +1,4 @@
-' J8, the protection zone of a line drawn from the start, its ends cut at the end poles (the
+' The protection zone of a line drawn from the start, its ends cut at the end poles (the
 ' default): the outline holds whole vertices, both edges of the zone and nothing after them.
 Public Class ExpressPanelZoneOutlineTests
     <Fact>

@@ -1,4 +1,4 @@
-' J8, the project data window (ПРОЕКТ): "Освещение" (CheckBox13) ticked alone and saved reaches the
+' The project data window (ПРОЕКТ): "Освещение" (CheckBox13) ticked alone and saved reaches the
 ' main window's "Освещение", by which a lighting line is drawn.
 Public Class ProjectLightingTests
     <Fact>

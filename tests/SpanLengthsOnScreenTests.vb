@@ -1,4 +1,4 @@
-' J8: "Новая линия" → "Длины пролётов..." opens the span lengths where they can be seen: the panel
+' "Новая линия" → "Длины пролётов..." opens the span lengths where they can be seen: the panel
 ' is a strip at the top of the screen, and the dialog centred on it stood half above the screen
 ' (its title and first spans out of reach).
 Public Class SpanLengthsOnScreenTests

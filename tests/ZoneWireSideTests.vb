@@ -1,4 +1,4 @@
-' J8, the protection zone of a line drawn from the start towards the west with a turn at N-2: the
+' The protection zone of a line drawn from the start towards the west with a turn at N-2: the
 ' wire stays on one side of the poles, as the zone's side test reads the cross-arm in [0, 2π).
 Public Class ZoneWireSideTests
     <Fact>
