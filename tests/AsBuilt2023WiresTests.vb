@@ -1,4 +1,4 @@
-' J14: the equipment sheet of a line the program draws with the 2023 pole. Such a pole keeps its
+' The equipment sheet of a line the program draws with the 2023 pole. Such a pole keeps its
 ' wires in its record (its attribute 0 may hold the type label), so ЗАПОЛНИТЬ sums the record's wire
 ' over the spans of the ticked line.
 Public Class AsBuilt2023WiresTests

@@ -1,4 +1,4 @@
-' J14: the cable line's rows for the as-built coordinate sheet (MASSIVtab, then SORTIROVCAKL) follow the
+' The cable line's rows for the as-built coordinate sheet (MASSIVtab, then SORTIROVCAKL) follow the
 ' route: a section that starts where another ends comes right after it, whatever its number.
 Public Class AsBuiltCableRouteOrderTests
     <Fact>
@@ -6,7 +6,7 @@ Public Class AsBuiltCableRouteOrderTests
         Assert.Equal({"Участок 1", "Участок 3", "Участок 2"}, RouteRows({"1 0", "2 200", "3 100"}))
     End Sub
 
-    ' Issue 88: the route starts at a section numbered after others (7, 8, then 1, 2): the start goes on top.
+    ' The route starts at a section numbered after others (7, 8, then 1, 2): the start goes on top.
     <Fact>
     Public Sub RouteStartNotTheLowestNumberGoesFirst()
         Assert.Equal({"Участок 7", "Участок 8", "Участок 1", "Участок 2"}, RouteRows({"1 200", "2 300", "7 0", "8 100"}))

@@ -1,4 +1,4 @@
-' J14: the as-built list of documents ("Ведомость технической документации", ЗАПОЛНИТЬ on its
+' The as-built list of documents ("Ведомость технической документации", ЗАПОЛНИТЬ on its
 ' "Содержание" page) lists the ticked documents of the project; filled again with fewer ticked, it
 ' keeps no row of the earlier fill.
 Public Class AsBuiltDocumentListRefillTests
