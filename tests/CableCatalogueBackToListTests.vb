@@ -1,4 +1,4 @@
-' J4, the cable catalogue (Кабель_каталог): a position opened and "К списку" pressed give the list
+' The cable catalogue (Кабель_каталог): a position opened and "К списку" pressed give the list
 ' back with the whole page, so its filters ("Назначение") and columns can be seen and used again.
 Public Class CableCatalogueBackToListTests
 

@@ -1,4 +1,4 @@
-' J4: the correction page of the cable window shows the pages of the element chosen; under Mono a
+' The correction page of the cable window shows the pages of the element chosen; under Mono a
 ' page that the timer puts back where the shown one stood (a coupling chosen after a pipe) was
 ' left undrawn, a blank page.
 Public Class CableCorrectionPageTests

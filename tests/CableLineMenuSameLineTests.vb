@@ -1,4 +1,4 @@
-' J4: the line already in the cable window's line name box, chosen again in its menu after a variant
+' The line already in the cable window's line name box, chosen again in its menu after a variant
 ' was added to the drawing's "ПРОЕКТ", lists the variants the project now holds.
 Public Class CableLineMenuSameLineTests
     <Fact>

@@ -1,4 +1,4 @@
-' J4: the cable window's route table (MASSIVtab, then SORTIROVCA), which "Построить полилинию по оси КЛ",
+' The cable window's route table (MASSIVtab, then SORTIROVCA), which "Построить полилинию по оси КЛ",
 ' "Ведомость координат" and the chainage read, follows the route when its first section is not the lowest number.
 Public Class CableRouteSortTests
     ' Sections 7, 8, then 1, 2, each 100 long along X on layer KL1, joined end to start from X = 0.

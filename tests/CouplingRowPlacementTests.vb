@@ -1,4 +1,4 @@
-' J5: "Расстановка соединительных муфт" after a coupling was inserted: the coupling row (the cable
+' "Расстановка соединительных муфт" after a coupling was inserted: the coupling row (the cable
 ' from the coupling on, which "Вставить муфту в файл" splits as a cable line) takes the next
 ' coupling one construction length after it; it was passed over like a crossing, so a 200 m line
 ' with a coupling at 80 m never got its second one at 160 m.

@@ -1,4 +1,4 @@
-' J4, the cable window's pipe page at the size it opens with: "БЕЗ ПРИВЯЗКИ" stands on ToolStrip5
+' The cable window's pipe page at the size it opens with: "БЕЗ ПРИВЯЗКИ" stands on ToolStrip5
 ' beside "С ПРИВЯЗКОЙ", where a click reaches it (under Mono it fell into the strip's overflow,
 ' white on white).
 Public Class PipeStripTests

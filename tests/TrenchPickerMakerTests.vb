@@ -1,4 +1,4 @@
-' J9: the catalogue picker (Добавить_КЛ) of the open trench: its second list holds the makers of
+' The catalogue picker (Добавить_КЛ) of the open trench: its second list holds the makers of
 ' the catalogue's positions and narrows the positions to the maker chosen, so its caption names the
 ' maker. A cable chosen there keeps its area cell open, as a cable row read back or added with
 ' "Кабель" has it.
