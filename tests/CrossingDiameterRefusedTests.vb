@@ -1,4 +1,4 @@
-' J13: the closed-crossing profile's correction refused for a bore diameter ticked but left empty
+' The closed-crossing profile's correction refused for a bore diameter ticked but left empty
 ' ("Установите диаметр скважины!!!") leaves the profile as it was: its vertical scale, its stored
 ' diameter and its entry point.
 Public Class CrossingDiameterRefusedTests

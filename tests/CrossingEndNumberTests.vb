@@ -1,4 +1,4 @@
-' J13: "Привязать закрытый переход" on a crossing numbered Г-21 with nothing at its end: the end point
+' "Привязать закрытый переход" on a crossing numbered Г-21 with nothing at its end: the end point
 ' takes the crossing's number with its last number part plus one, Г-22 (it took 1, Val("Г-21") + 1;
 ' before that 3, the default 2 plus one); "Привязать другой переход" on it renumbered Г-9 gives Г-10.
 Public Class CrossingEndNumberTests

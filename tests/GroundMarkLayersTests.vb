@@ -1,4 +1,4 @@
-' J13: "Отметки земли из чертежа" on a crossing linked in the plan (a polyline from (0;0) to
+' "Отметки земли из чертежа" on a crossing linked in the plan (a polyline from (0;0) to
 ' (50;0)); in Профиль_отметка the layer list is extended with Enter (the key's WM_CHAR, which
 ' ends the line in LF alone under Mono) and OTM_GEO: the start takes its label on Горизонтали
 ' (98,4), the end its label on OTM_GEO (97,1).

@@ -1,4 +1,4 @@
-' J13: "Построить профиль" refused for an empty end mark ("Заполните значения отметок земли и длину
+' "Построить профиль" refused for an empty end mark ("Заполните значения отметок земли и длину
 ' ЗП!!!!!!") leaves the crossing linked (its handle 3A), so "Отметки земли из чертежа" can read the
 ' marks again.
 Public Class GroundProfileLinkTests

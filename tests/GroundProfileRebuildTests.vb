@@ -1,4 +1,4 @@
-' J13: the ground table of a crossing linked in the plan (a polyline 60 long, points 5 and 6) after a
+' The ground table of a crossing linked in the plan (a polyline 60 long, points 5 and 6) after a
 ' profile was built from it, which closes the linking window: building again with the end mark
 ' corrected (121) takes the table's length and numbers (the exit point at 15 + 60, numbered 6; the
 ' new linking window refused "Заполните значения отметок земли и длину ЗП!!!!!!"), and "Вставить

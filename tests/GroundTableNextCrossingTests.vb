@@ -1,4 +1,4 @@
-' J13: a second crossing linked ("Создать") while the ground table of the first is still open (as it
+' A second crossing linked ("Создать") while the ground table of the first is still open (as it
 ' stays after a profile is built) gets the table's start and end columns alone; the end's column was
 ' added again each time, so the marks went under the first crossing's end number (5-23), which
 ' "Построить профиль" gave the exit point of the second (7-31 → 7-32).

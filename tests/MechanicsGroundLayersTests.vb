@@ -1,5 +1,5 @@
 Public Class MechanicsGroundLayersTests
-    ' J11: the layers typed in the mechanics window's "Отметка" dialog (Профиль_отметка), which it
+    ' The layers typed in the mechanics window's "Отметка" dialog (Профиль_отметка), which it
     ' saves as the setting Профильслой, are its list again when the window is opened anew.
     <Fact>
     Public Sub TypedLayersStandWhenWindowOpensAgain()
