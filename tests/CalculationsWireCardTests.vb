@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J10 from the calculations (J3): the info picture beside a wire of the preliminary specification's
+' From the calculations: the info picture beside a wire of the preliminary specification's
 ' wire list opens the wire's catalogue card (Информация1), as the main window's wire grid does.
 Public Class CalculationsWireCardTests
     <Fact>

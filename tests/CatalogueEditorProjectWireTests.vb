@@ -1,7 +1,7 @@
 Imports System.Data.SQLite
 Imports System.Reflection
 
-' J10: the database editor (Редактор_БАЗЫ) adds a loaded project to a working catalogue that holds no
+' The database editor (Редактор_БАЗЫ) adds a loaded project to a working catalogue that holds no
 ' project yet but holds the project's wire: the wire's project flags become that one project's list.
 Public Class CatalogueEditorProjectWireTests
     <Fact>

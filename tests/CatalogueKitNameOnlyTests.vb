@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports System.Data.SQLite
 
-' J10: a kit part held by its name alone (as older catalogues hold it, read by the main window's card
+' A kit part held by its name alone (as older catalogues hold it, read by the main window's card
 ' as 1 шт.) shows in the catalogue card and stays in the kit when the card is saved.
 Public Class CatalogueKitNameOnlyTests
     Implements IDisposable

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J10: in a position's card the unit chosen from the unit cell's menu is the one saved, also when the
+' In a position's card the unit chosen from the unit cell's menu is the one saved, also when the
 ' cell was current: Mono begins editing the current cell on a right click, and that edit, ended by the
 ' save, put the former unit back.
 Public Class CatalogueUnitMenuTests

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J10: the pole search (База данных → Поиск опор) with "10кВ" ticked lists the 10 kV project's pole
+' The pole search (База данных → Поиск опор) with "10кВ" ticked lists the 10 kV project's pole
 ' and not the 110 kV one, whose project name holds "10кВ" inside "110кВ".
 Public Class PoleSearchVoltageTests
     Implements IDisposable
