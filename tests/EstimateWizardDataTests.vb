@@ -1,5 +1,5 @@
 Public Class EstimateWizardDataTests
-    ' J3, final specification "СметаWIZARD": each ticked pole of the line gets its data (an XML
+    ' Final specification "СметаWIZARD": each ticked pole of the line gets its data (an XML
     ' description) in its extension dictionary; the write asks the pole for its Database first,
     ' which the CAD stand-in lacked, so nothing was stored while the window said it succeeded.
     <Fact>

@@ -1,5 +1,5 @@
 Public Class EstimateWizardGuyWireTests
-    ' J3, "СметаWIZARD": a pole's "Наличие оттяжки" comes from its own catalogue row (column 15,
+    ' "СметаWIZARD": a pole's "Наличие оттяжки" comes from its own catalogue row (column 15,
     ' Оттяжка); it was read from the catalogue row with the pole list's row number instead.
     <Fact>
     Public Sub GuyWireIsReadFromThePolesCatalogueRow()

@@ -1,4 +1,4 @@
-' J3: the final specification's "Запас провода" (TextBox19) voids the final specification built with
+' The final specification's "Запас провода" (TextBox19) voids the final specification built with
 ' it and leaves the preliminary one alone; it cleared the preliminary general specification and
 ' kept the final one with the older margin's wire length.
 Public Class FinalWireMarginTests

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J3, preliminary specification: the wire chosen after the project goes into the equipment page's
+' Preliminary specification: the wire chosen after the project goes into the equipment page's
 ' wire list ("Выбор провод"), so the picture of a pole's row shows that pole's equipment for the
 ' wire's line (branches, lighting, with their counts) to be set; the list stayed empty and so did
 ' the equipment.
@@ -23,7 +23,7 @@ Public Class PreliminaryEquipmentWireTests
                      f.DataGridView60.Rows.Cast(Of DataGridViewRow).Take(3).Select(Function(r) r.Cells(0).Value & "|" & r.Cells(1).Value).ToArray())
     End Sub
 
-    ' J3, preliminary specification: a unit typed into a material of a pole's equipment (the
+    ' Preliminary specification: a unit typed into a material of a pole's equipment (the
     ' branch's "Зажим ответвительный", шт. to компл.) is stored in the pole's equipment; only a
     ' changed name or count was stored, and the unit typed was lost.
     <Fact>
