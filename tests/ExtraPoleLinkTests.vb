@@ -1,6 +1,6 @@
 Imports System.IO
 
-' J7, an extra pole on an older branch: ДОБАВИТЬ in Редактор_опоры_дополнительно read and wrote
+' An extra pole on an older branch: ДОБАВИТЬ in Редактор_опоры_дополнительно read and wrote
 ' the links under TALLEVO_proekt, which nothing else writes, so neither the branch nor the new pole
 ' got a link (KVL_proekt), and deleting the branch in the pole editor, which follows the branch's
 ' item 2, left the added pole in the drawing.

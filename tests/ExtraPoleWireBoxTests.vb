@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Reflection
 
-' J7, an extra pole on an older branch: "С проводом (ответвление)" cleared and ticked again left the
+' An extra pole on an older branch: "С проводом (ответвление)" cleared and ticked again left the
 ' pole marked as a branch ("3. Ответвление"), which the branch row's "Опоры" walk skips, so the
 ' pole was no longer listed when the window opened again.
 Public Class ExtraPoleWireBoxTests

@@ -1,5 +1,5 @@
 Public Class PoleListVisibleRowsTests
-    ' J7, "Применить к опорам..." in a pole's specification: the pole list offers the rows the route
+    ' "Применить к опорам..." in a pole's specification: the pole list offers the rows the route
     ' editor shows and works on (visible, ticked), each mapped by MASOP to its row, the current pole
     ' ticked; a pole of a line filtered out of the editor is not offered.
     <Fact>

@@ -1,4 +1,4 @@
-' J7: "Переместить строку ВНИЗ" / "ВВЕРХ" skip a row whose tick (column 1) is off and trade places
+' "Переместить строку ВНИЗ" / "ВВЕРХ" skip a row whose tick (column 1) is off and trade places
 ' with the next active row, also when that row is the last or the first.
 Public Class RouteEditorMoveOverInactiveRowTests
     Private Shared Function Переместить(кнопка As Func(Of TELREVAN.Редактор, ToolStripButton), строка As Integer) As String

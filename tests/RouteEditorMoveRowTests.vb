@@ -1,4 +1,4 @@
-' J7: "Переместить строку ВНИЗ" on the last row has nowhere to move it; the table's filters
+' "Переместить строку ВНИЗ" on the last row has nowhere to move it; the table's filters
 ' ("5. Номер опоры:" here) still work afterwards.
 Public Class RouteEditorMoveRowTests
     <Fact>

@@ -1,7 +1,7 @@
 Imports System.IO
 
 Public Class RouteEditorRefreshInstalledSpanTests
-    ' J7, "Обновление таблицы": a pole's installed span (XData "KVL_proekt" item 4, as the line
+    ' "Обновление таблицы": a pole's installed span (XData "KVL_proekt" item 4, as the line
     ' properties write it and ЗАГРУЗИТЬ reads it) stays in "Длина, м" when the table is refreshed.
     <Fact>
     Public Sub RefreshKeepsInstalledSpan()

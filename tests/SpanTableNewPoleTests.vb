@@ -1,4 +1,4 @@
-' J7, the pole editor's "Добавить опору в пролёт" with the span table ("Пролёты") loaded: the new
+' The pole editor's "Добавить опору в пролёт" with the span table ("Пролёты") loaded: the new
 ' pole goes into the table after the editor's pole, with the two halves of the span.
 Public Class SpanTableNewPoleTests
     <Fact>
