@@ -1,4 +1,4 @@
-' J15, the stamp editor's change rows: under Mono a right click on a row's "Лист" box opens the
+' The stamp editor's change rows: under Mono a right click on a row's "Лист" box opens the
 ' marks menu (Изм., Зам., Нов., Всё), not Mono's own edit menu, and the mark chosen goes with the
 ' stamp into the drawing's change table.
 Public Class StampChangeMarkTests

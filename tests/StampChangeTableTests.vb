@@ -1,4 +1,4 @@
-' J15, the stamp written again: in a drawing made from the shipped ВЛ template, "Записать в рамку"
+' The stamp written again: in a drawing made from the shipped ВЛ template, "Записать в рамку"
 ' writes the stamp editor's change rows into the template's change table, and "Штамп" (Form10)
 ' reads them back with the frame's attributes, so writing the stamp again keeps them.
 Public Class StampChangeTableTests

@@ -1,4 +1,4 @@
-' J15: the stamp editor's surname lists hold each signer of its list whole, an initial with its
+' The stamp editor's surname lists hold each signer of its list whole, an initial with its
 ' surname ("Зимин А.", "Зимин В."), so the one chosen goes into the frame's ФАМИЛИЯ1 as it stands
 ' (the lists were split at every space: "Зимин" twice and "А." on its own).
 Public Class StampSignerListTests
