@@ -1,4 +1,4 @@
-' J2: the main window's span mode (ComboBox7, beside "L="), which the branch routines read by its
+' The main window's span mode (ComboBox7, beside "L="), which the branch routines read by its
 ' index: a subscriber branch chosen "Без ограничения" keeps the length picked, "Ограничение" cuts
 ' it to the span to the subscriber (20 m).
 Public Class BranchSpanModeTests

@@ -1,4 +1,4 @@
-' J2: a 2023 line continued from its end pole ("Продолжить ВЛ") at a turn: that pole takes the new
+' A 2023 line continued from its end pole ("Продолжить ВЛ") at a turn: that pole takes the new
 ' span as every pole takes its own, its wire labels (attributes 2 and 7) along the span and its span
 ' leader (properties 34/35) at the span's middle.
 Public Class ContinuedPoleLabelsTests

@@ -1,4 +1,4 @@
-' J6: in the line properties (Корректировка_новая) with several poles selected, the number height
+' In the line properties (Корректировка_новая) with several poles selected, the number height
 ' typed under "H" beside "Префикс:" reaches each pole, as the main window's height box does; it
 ' changed none of them.
 Public Class LinePropertiesHeightTests

@@ -1,4 +1,4 @@
-' J2: "Ответвление" → main branch (a new line) draws every pole of it as a main line
+' "Ответвление" → main branch (a new line) draws every pole of it as a main line
 ' ("Магистральная линия"), also after "Продолжить ВЛ" went on with a subscriber branch, which
 ' leaves the window on a branch line.
 Public Class MainBranchLineKindTests

@@ -1,5 +1,5 @@
 Public Class MainWindowProjectPolesTests
-    ' J2: another project chosen after the line's wire takes that project's poles; the poles of the
+    ' Another project chosen after the line's wire takes that project's poles; the poles of the
     ' project chosen first were drawn, while the poles said they belonged to the second.
     <Fact>
     Public Sub ProjectChosenAfterTheWireTakesItsOwnPoles()

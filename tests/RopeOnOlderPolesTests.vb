@@ -1,6 +1,6 @@
 Imports System.Data.SQLite
 
-' J2: "Нарисовать ВЛ" with a rope (Трос tab) on a line of older poles: each pole whose catalogue
+' "Нарисовать ВЛ" with a rope (Трос tab) on a line of older poles: each pole whose catalogue
 ' circuit (Цепь) holds "+1" carries the rope in attribute 18, as the branch routines (MAGOTVETV,
 ' SUCHOTVETV) write it and the rope's readers (wire lengths, calculations) read it.
 Public Class RopeOnOlderPolesTests

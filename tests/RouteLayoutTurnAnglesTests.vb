@@ -1,4 +1,4 @@
-' J2: the main window's "Оформить трассу" with "Углы поворота" on a line drawn from the origin (as the
+' The main window's "Оформить трассу" with "Углы поворота" on a line drawn from the origin (as the
 ' README's example is) dimensions the turn at the second pole too: the first pass was told from a
 ' pole whose X is 0, so that turn lost its angle.
 Public Class RouteLayoutTurnAnglesTests

@@ -1,4 +1,4 @@
-' J1 settings: the template folder that older settings hold (field 3 of Первоначальныенастройки,
+' Settings: the template folder that older settings hold (field 3 of Первоначальныенастройки,
 ' read at start) is the one "Новый файл ВЛ" takes its drawing template from, as the main window's
 ' load and the calculations window take it.
 Public Class TemplateFolderSettingTests

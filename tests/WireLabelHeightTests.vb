@@ -1,4 +1,4 @@
-' J2: "Нарисовать ВЛ" on a line of older poles gives each pole's wire and span labels (attributes 0
+' "Нарисовать ВЛ" on a line of older poles gives each pole's wire and span labels (attributes 0
 ' and 5) the wire label height RAZprovod, as the branch routines and "Оформить трассу" do and as
 ' "Продолжить ВЛ" reads it back from the pole picked.
 Public Class WireLabelHeightTests

@@ -1,4 +1,4 @@
-' J6: in the line properties (Корректировка_новая) of an older pole, "H" in the wire leader's
+' In the line properties (Корректировка_новая) of an older pole, "H" in the wire leader's
 ' parameters sizes the wire and length labels (attributes 0 and 5); it sized the ground mark.
 Public Class WireLeaderHeightTests
 
