@@ -1,4 +1,4 @@
-' J16: a statement formed after poles are built over a foreign route on the chosen line lists those
+' A statement formed after poles are built over a foreign route on the chosen line lists those
 ' poles too.
 Public Class ForeignRouteStatementTests
     <Fact>

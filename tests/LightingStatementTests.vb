@@ -1,4 +1,4 @@
-' J16: the lighting statement formed after more lighting poles are placed on the chosen line lists
+' The lighting statement formed after more lighting poles are placed on the chosen line lists
 ' those poles too.
 Public Class LightingStatementTests
     <Fact>
