@@ -1,12 +1,12 @@
 ' In the line properties (Корректировка_новая) with several poles selected, the number height
 ' typed under "H" beside "Префикс:" reaches each pole, as the main window's height box does; it
 ' changed none of them.
-Public Class LinePropertiesHeightTests
+Public Class LinePropertiesSeveralPolesHeightTests
 
     <Fact>
     Public Sub HeightTypedForSeveralPolesReachesEachNumber()
         Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_height_" & Guid.NewGuid().ToString("N") & ".dwg")
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(LinePropertiesHeightTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(LinePropertiesSeveralPolesHeightTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(file)
         IO.File.Delete(file)
@@ -37,7 +37,7 @@ Public Class LinePropertiesHeightTests
     <Fact>
     Public Sub PolesOfTwoLinesKeepTheirLayers()
         Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_layers_" & Guid.NewGuid().ToString("N") & ".dwg")
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(LinePropertiesHeightTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(LinePropertiesSeveralPolesHeightTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(file)
         IO.File.Delete(file)
