@@ -22,7 +22,7 @@ Public Class AsBuiltCableRouteOrderTests
     ' Sections "number x" 100 long on layer KL1, x along the angle from 360,0; the rows MASSIVtab leaves in DataGridView20.
     ' A route at an angle gets it in property 4 in the CAD, and the drawing is saved and opened again.
     Private Shared Function RouteRows(sections As String(), Optional angle As Double = 0) As String()
-        Dim dwg As String = Path.Combine(Path.GetTempPath(), "telrevan_e60_" & Guid.NewGuid().ToString("N") & ".dwg")
+        Dim dwg As String = Path.Combine(Path.GetTempPath(), "telrevan_asbuilt_route_" & Guid.NewGuid().ToString("N") & ".dwg")
         Dim text As String = "TELREVAN CAD stand-in drawing" & vbLf
         For Each s In sections
             Dim a As String() = Enumerable.Repeat("", 21).ToArray

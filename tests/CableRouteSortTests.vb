@@ -4,7 +4,7 @@ Public Class CableRouteSortTests
     ' Sections 7, 8, then 1, 2, each 100 long along X on layer KL1, joined end to start from X = 0.
     <Fact>
     Public Sub RouteStartNotTheLowestNumberGoesFirst()
-        Dim dwg As String = Path.Combine(Path.GetTempPath(), "telrevan_e86_" & Guid.NewGuid().ToString("N") & ".dwg")
+        Dim dwg As String = Path.Combine(Path.GetTempPath(), "telrevan_cable_route_" & Guid.NewGuid().ToString("N") & ".dwg")
         Dim text As String = "TELREVAN CAD stand-in drawing" & vbLf
         For Each s In {"1 200", "2 300", "7 0", "8 100"}
             Dim a As String() = Enumerable.Repeat("", 21).ToArray
@@ -29,7 +29,7 @@ Public Class CableRouteSortTests
     ' A pipe exactly on a section (7.3 long from 0,0 along X, pipe at 0.7,0) is bound to it when the table is read from a selection.
     <Fact>
     Public Sub PipeExactlyOnTheSectionIsBound()
-        Dim dwg As String = Path.Combine(Path.GetTempPath(), "telrevan_e86_" & Guid.NewGuid().ToString("N") & ".dwg")
+        Dim dwg As String = Path.Combine(Path.GetTempPath(), "telrevan_cable_route_" & Guid.NewGuid().ToString("N") & ".dwg")
         Dim a As String() = Enumerable.Repeat("#", 21).ToArray : a(0) = "Участок 1"
         Dim d As String() = Enumerable.Repeat("0", 60).ToArray : d(3) = "7.3" : d(5) = "1) На 1 ЛИНИЮ" : d(8) = "1) Линия"
         Dim text As String = "TELREVAN CAD stand-in drawing" & vbLf

@@ -7,7 +7,7 @@ Public Class CatalogueEditorProjectWireTests
     <Fact>
     Public Sub ProjectAddedToEmptyCatalogueListsItsWire()
         Dim here As String = Path.GetDirectoryName(GetType(CatalogueEditorProjectWireTests).Assembly.Location)
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "telrevan_h19_" & Guid.NewGuid().ToString("N"))
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "telrevan_catalogue_editor_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim work As String = Path.Combine(dir, "Database1.sdf"), user As String = Path.Combine(dir, "user.sdf")
         For Each file1 In {work, user}

@@ -40,7 +40,7 @@ Public Class ExpressPanelProfileExplodeTests
         Dim app As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(Path.Combine(papka, "Файлы", "Профиль ВЛ.dwg"))
         app.ActiveDocument = doc
-        Dim blocks = Path.Combine(Path.GetTempPath(), "telrevan_h4_" & Guid.NewGuid().ToString("N") & ".dwg")
+        Dim blocks = Path.Combine(Path.GetTempPath(), "telrevan_profile_blocks_" & Guid.NewGuid().ToString("N") & ".dwg")
         File.WriteAllText(blocks, "TELREVAN CAD stand-in drawing" & vbLf & "BLOCK" & vbTab & "Невидимая область" & vbLf &
                           "BLOCK" & vbTab & "Выноска" & vbLf & vbTab & "ATTDEF" & vbTab & "МАРКА" & vbTab & vbLf & vbTab & "ATTDEF" & vbTab & "ДЛИНА" & vbTab & vbLf)
         doc.ModelSpace.InsertBlock(New Double() {0, 0, 0}, blocks, 1, 1, 1, 0).Delete()

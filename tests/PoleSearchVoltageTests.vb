@@ -5,7 +5,7 @@ Imports System.Reflection
 Public Class PoleSearchVoltageTests
     Implements IDisposable
 
-    Private ReadOnly work As String = Path.Combine(Path.GetTempPath(), "telrevan_e40_" & Guid.NewGuid().ToString("N") & ".db")
+    Private ReadOnly work As String = Path.Combine(Path.GetTempPath(), "telrevan_polesearch_" & Guid.NewGuid().ToString("N") & ".db")
 
     Private Shared Function Форма(name As String) As Object
         Dim my As Type = GetType(TELREVAN.Каталог).Assembly.GetType("TELREVAN.My.MyProject")

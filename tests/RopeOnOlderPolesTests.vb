@@ -6,7 +6,7 @@ Imports System.Data.SQLite
 Public Class RopeOnOlderPolesTests
     <Fact>
     Public Sub DrawnOlderPolesCarryTheRope()
-        Dim baza As String = Path.Combine(Path.GetTempPath(), "telrevan_e43rope_" & Guid.NewGuid().ToString("N"))
+        Dim baza As String = Path.Combine(Path.GetTempPath(), "telrevan_rope_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(baza)
         Dim exe As String = Path.GetDirectoryName(GetType(RopeOnOlderPolesTests).Assembly.Location)
         File.Copy(Path.Combine(exe, "База", "DatabaseLEPPRO.db"), Path.Combine(baza, "DatabaseLEPPRO.db"))

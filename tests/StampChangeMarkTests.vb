@@ -4,7 +4,7 @@
 Public Class StampChangeMarkTests
     <Fact>
     Public Sub RightClickMarkGoesIntoChangeTable()
-        Dim file As String = Path.Combine(Path.GetTempPath(), "e83_" & Guid.NewGuid().ToString("N") & ".dwg")
+        Dim file As String = Path.Combine(Path.GetTempPath(), "stamp_mark_" & Guid.NewGuid().ToString("N") & ".dwg")
         IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & PrintingTests.Рамка("1C0", "План", "ТЛ-01", "1") &
             "ENTITY" & vbTab & "1D0" & vbTab & "AcDbTable" & vbTab & "*Model_Space" & vbTab & "Layer=ОКЛ_Рамка" & vbTab & "Rows=4" & vbTab & "Columns=6" & vbLf)
         Dim doc As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(file)

@@ -4,7 +4,7 @@
 Public Class StampChangeTableTests
     <Fact>
     Public Sub RewrittenStampKeepsChangeTable()
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "h2_" & Guid.NewGuid().ToString("N"))
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "stamp_table_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim file As String = Path.Combine(dir, "01 План.dwg")
         IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(StampChangeTableTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)

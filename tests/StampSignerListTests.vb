@@ -4,7 +4,7 @@
 Public Class StampSignerListTests
     <Fact>
     Public Sub SignerWithInitialGoesWholeIntoFrame()
-        Dim file As String = Path.Combine(Path.GetTempPath(), "e48_" & Guid.NewGuid().ToString("N") & ".dwg")
+        Dim file As String = Path.Combine(Path.GetTempPath(), "stamp_signer_" & Guid.NewGuid().ToString("N") & ".dwg")
         IO.File.WriteAllText(file, "TELREVAN CAD stand-in drawing" & vbLf & PrintingTests.Рамка("1C0", "План", "ТЛ-01", "1"))
         Dim doc As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").Documents.Open(file)
         TELREVAN.My.MyProject.Forms.Form10.ramka = doc.HandleToObject("1C0")

@@ -5,7 +5,7 @@
 Public Class TrenchPickerMakerTests
     <Fact>
     Public Sub SecondListOfThePickerIsTheMaker()
-        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_e82_" & Guid.NewGuid().ToString("N"))
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_trench_picker_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(work)
         File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchPickerMakerTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
         AppDomain.CurrentDomain.SetData("DataDirectory", work)
@@ -34,7 +34,7 @@ Public Class TrenchPickerMakerTests
 
     <Fact>
     Public Sub CableFromThePickerKeepsItsAreaOpen()
-        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_e82_" & Guid.NewGuid().ToString("N"))
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_trench_picker_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(work)
         File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchPickerMakerTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
         AppDomain.CurrentDomain.SetData("DataDirectory", work)
