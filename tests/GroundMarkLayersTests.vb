@@ -22,7 +22,7 @@ Public Class GroundMarkLayersTests
                                        For Each d In Application.OpenForms.OfType(Of TELREVAN.Профиль_отметка)().ToList()
                                            timer.Stop()
                                            d.TextBox1.Select(d.TextBox1.TextLength, 0)
-                                           GetType(TextBox).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d.TextBox1, {Message.Create(d.TextBox1.Handle, &H102, New IntPtr(13), IntPtr.Zero)})
+                                           GetType(TextBox).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d.TextBox1, {Message.Create(d.TextBox1.Handle, &H102, New IntPtr(Keys.Enter), IntPtr.Zero)})
                                            d.TextBox1.SelectedText = "OTM_GEO"
                                            d.Button1.PerformClick()
                                        Next
