@@ -1,4 +1,4 @@
-Public Class I75MechanicsTypedProfileTests
+Public Class MechanicsTypedProfileTests
     ' J11: a ground mark and a span typed into the "Профиль" grid after the profile was built are
     ' those of the profile that "Профиль..." builds next: its editor shows them at that pole and
     ' leaves them in the grid, its own writes keeping its profile (it reopened the older profile
@@ -8,10 +8,10 @@ Public Class I75MechanicsTypedProfileTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            MechanicsPoleMarkTests.Редактор(1, work).Dispose()
             Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
-            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(I75MechanicsTypedProfileTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsTypedProfileTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
             m.ToolStripButton4.PerformClick()
             Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single().Dispose()
             m.TabControl1.SelectedIndex = 0

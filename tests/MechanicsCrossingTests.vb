@@ -1,11 +1,11 @@
-Public Class MechanicsJ11CrossingTests
+Public Class MechanicsCrossingTests
     ' J11: each crossed object the pole editor offers is one that "Добавить пересечение" adds,
     ' with its kind code (0 road … 6 other).
     <Fact>
     Public Sub EachOfferedCrossingIsAdded()
         Dim work As String = Nothing
         Try
-            Using p = MechanicsJ11PoleMarkTests.Редактор(1, work)
+            Using p = MechanicsPoleMarkTests.Редактор(1, work)
                 For k As Integer = 0 To p.ComboBox6.Items.Count - 1
                     p.ComboBox6.SelectedIndex = k
                     p.Button12.PerformClick()

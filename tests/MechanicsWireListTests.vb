@@ -1,4 +1,4 @@
-Public Class MechanicsJ11dWireListTests
+Public Class MechanicsWireListTests
     ' J11: the wires dialog of a pole ("Провода на опоре") offers each wire of the line once in a
     ' row's list, as its first row's own list is filled.
     <Fact>
@@ -7,7 +7,7 @@ Public Class MechanicsJ11dWireListTests
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Dim names As String() = Nothing
         Try
-            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            MechanicsPoleMarkTests.Редактор(1, work).Dispose()
             Using timer As New Timer With {.Interval = 300}
                 AddHandler timer.Tick, Sub()
                                            For Each d In Application.OpenForms.OfType(Of TELREVAN.Механика_провода)().ToList()
@@ -28,7 +28,7 @@ Public Class MechanicsJ11dWireListTests
     End Sub
 End Class
 
-Public Class MechanicsJ11dPoleFixingTests
+Public Class MechanicsPoleFixingTests
     ' J11: a pole of the drawn line holds its catalogue post (row 14) and that post's height Hст
     ' (row 6), so the pole editor shows the П1 pole's fixing СВ95-3 НИЛЕД and marks neither it nor
     ' the height red as missing from the catalogue.
@@ -36,7 +36,7 @@ Public Class MechanicsJ11dPoleFixingTests
     Public Sub PoleEditorTakesCataloguePost()
         Dim work As String = Nothing
         Try
-            Using p = MechanicsJ11PoleMarkTests.Редактор(2, work)
+            Using p = MechanicsPoleMarkTests.Редактор(2, work)
                 Assert.Equal({"СВ95-3 НИЛЕД", "0"}, {p.ComboBox4.Text, p.TextBox1.Text})
                 Assert.NotEqual(System.Drawing.Color.Red, p.Label4.BackColor)
                 Assert.NotEqual(System.Drawing.Color.Red, p.Label5.BackColor)

@@ -1,4 +1,4 @@
-Public Class MechanicsJ11PoleMarkTests
+Public Class MechanicsPoleMarkTests
     ' A drawn line of 2023 poles А1 N-1, П1 N-2, А1 N-3 (0, 100, 160 m) carrying СИП-2 3х35+1х54,6,
     ' with the shipped catalogue loaded; the mechanics window shown on it and the pole editor
     ' opened at pole number n.
@@ -16,7 +16,7 @@ Public Class MechanicsJ11PoleMarkTests
             b.GetAttributes()(6).TextString = pole(2)
         Next
         work = IO.Path.Combine(IO.Path.GetTempPath(), "telrevan_j11_" & Guid.NewGuid().ToString("N") & ".db")
-        IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsJ11PoleMarkTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsPoleMarkTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
         TELREVAN.My.MyProject.Forms.Первоначальная.SQLite_DB = "Data Source=" & work
         TELREVAN.My.MyProject.Forms.Первоначальная.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
         TELREVAN.My.MyProject.Forms.Form1.Activdoc = doc

@@ -1,4 +1,4 @@
-Public Class MechanicsJ11cFixingLabelTests
+Public Class MechanicsFixingLabelTests
     ' J11: the profile editor's list of the pole's posts (catalogue column "Стойка", kept in row 14
     ' as the pole editor's "Закрепление") is captioned "Закрепление:".
     <Fact>
@@ -6,10 +6,10 @@ Public Class MechanicsJ11cFixingLabelTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            MechanicsPoleMarkTests.Редактор(1, work).Dispose()
             Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
-            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsJ11cFixingLabelTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsFixingLabelTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
             m.ToolStripButton4.PerformClick()
             Using pr = Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single()
                 Assert.Contains("СВ95-3 НИЛЕД", pr.ComboBox3.Items.Cast(Of String)())
@@ -22,7 +22,7 @@ Public Class MechanicsJ11cFixingLabelTests
     End Sub
 End Class
 
-Public Class MechanicsJ11cNextPoleWiresTests
+Public Class MechanicsNextPoleWiresTests
     ' J11: wires set for the next pole ("Провода на опоре 2") reach that pole and leave the
     ' selected pole's own wires as they are.
     <Fact>
@@ -30,7 +30,7 @@ Public Class MechanicsJ11cNextPoleWiresTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            MechanicsPoleMarkTests.Редактор(1, work).Dispose()
             m.DataGridView1P.Item(1, 5).Tag = "Крюк*7000*300*1^"
             Using timer As New Timer With {.Interval = 300}
                 AddHandler timer.Tick, Sub()
@@ -54,7 +54,7 @@ Public Class MechanicsJ11cNextPoleWiresTests
     End Sub
 End Class
 
-Public Class MechanicsJ11cProfileTypesTests
+Public Class MechanicsProfileTypesTests
     ' J11: the profile editor offers the catalogue's projects as the pole's type (as the pole
     ' editor does), not the drawing's line VL1.
     <Fact>
@@ -62,10 +62,10 @@ Public Class MechanicsJ11cProfileTypesTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            MechanicsPoleMarkTests.Редактор(1, work).Dispose()
             Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
-            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsJ11cProfileTypesTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsProfileTypesTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
             m.ToolStripButton4.PerformClick()
             Using pr = Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single()
                 Assert.Equal({"ВЛИ 0,4кВ СИП"}, pr.ComboBox1.Items.Cast(Of String)().ToArray())

@@ -1,4 +1,4 @@
-Public Class MechanicsJ11RightWireTests
+Public Class MechanicsRightWireTests
     ' J11: a wire placed on the right side of each pole ("^type*H*S*n", as the pole editor adds
     ' it) is drawn in each span of the anchor section by "Перестроить анкерный пролёт".
     <Fact>
@@ -6,11 +6,11 @@ Public Class MechanicsJ11RightWireTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            MechanicsPoleMarkTests.Редактор(1, work).Dispose()
             TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
             Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
-            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsJ11RightWireTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsRightWireTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
             m.PROVOD1 = "^Крюк*9000*0*1"
             m.PROVOD2 = m.PROVOD1
             For c As Integer = 1 To m.DataGridView2P.ColumnCount - 1 Step 4

@@ -1,4 +1,4 @@
-Public Class I80MechanicsOpenProfileEditorTests
+Public Class MechanicsOpenProfileEditorTests
     ' J11: a span typed into the "Профиль" grid while the profile editor is open drops the profile
     ' it edits; stepping that editor (as the user would, were it still open) wrote the previous
     ' pole's span and mark into the grid. The span stays as typed, and the editor that "Профиль..."
@@ -8,10 +8,10 @@ Public Class I80MechanicsOpenProfileEditorTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            MechanicsPoleMarkTests.Редактор(1, work).Dispose()
             Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
-            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(I80MechanicsOpenProfileEditorTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsOpenProfileEditorTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
             m.ToolStripButton4.PerformClick()
             Dim open = Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single()
             m.TabControl1.SelectedIndex = 0

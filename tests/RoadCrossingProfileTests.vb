@@ -1,10 +1,10 @@
-Public Class I74CrossingProfileTests
+Public Class RoadCrossingProfileTests
     ' The "Профиль" tab of the older mechanical calculation: span 13-14 of 50 m, marks 152,4 and
     ' 149,7, a wire 7 m up on both poles (γ 0,2, σ 100), scales 1:100 and 1:200, and a road 8 m wide
     ' at 20 m, mark 150,5; "ПОСТРОИТЬ ПРОФИЛЬ ПЕРЕСЕЧЕНИЯ" saves the profile to the file.
     Private Shared Function Профиль(f As TELREVAN.Form2) As Object
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim here As String = IO.Path.GetDirectoryName(GetType(I74CrossingProfileTests).Assembly.Location)
+        Dim here As String = IO.Path.GetDirectoryName(GetType(RoadCrossingProfileTests).Assembly.Location)
         IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, "Файлы"))
         IO.File.Copy(IO.Path.Combine(here, "Файлы", "Профиль ВЛ.dwg"), IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg"), True)
         TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"

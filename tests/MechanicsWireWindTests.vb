@@ -1,4 +1,4 @@
-Public Class MechanicsJ11WireWindTests
+Public Class MechanicsWireWindTests
     ' J11: the loads on a pole take the wind on a wire without ice from the wire's load record
     ' (field 2): СИП-2 (26 mm) at 25 m/s, 390,625·0,026 = 10,156 N/m over the wind span 25 m of
     ' the end pole of a 50 m span gives 253,90 N, not the span alone.

@@ -1,4 +1,4 @@
-Public Class MechanicsJ11PoleApplyTests
+Public Class MechanicsPoleApplyTests
     ' J11: "ПРИМЕНИТЬ" of the pole editor writes the pole to the profile grid as well, where the
     ' profile editor's rebuild and the wire check read its mark and the wires placed on it.
     <Fact>
@@ -6,7 +6,7 @@ Public Class MechanicsJ11PoleApplyTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            Using p = MechanicsJ11PoleMarkTests.Редактор(2, work)
+            Using p = MechanicsPoleMarkTests.Редактор(2, work)
                 p.ComboBox2.Text = "УП1"
                 p.ToolStripButton2.PerformClick()
                 p.DataGridView51.Item(0, 0).Value = CType(p.DataGridView51.Item(0, 0), DataGridViewComboBoxCell).Items(0)

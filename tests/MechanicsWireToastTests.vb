@@ -1,10 +1,10 @@
-Public Class MechanicsJ11ToastTests
+Public Class MechanicsWireToastTests
     ' J11: adding a wire in the pole editor shows its confirmation ("Провод добавлен!!!").
     <Fact>
     Public Sub AddedWireIsConfirmed()
         Dim work As String = Nothing
         Try
-            Using p = MechanicsJ11PoleMarkTests.Редактор(1, work)
+            Using p = MechanicsPoleMarkTests.Редактор(1, work)
                 p.ToolStripButton2.PerformClick()
                 Assert.Equal(1, p.DataGridView51.RowCount)
                 Assert.Single(Application.OpenForms.OfType(Of TELREVAN.ToastForm)())

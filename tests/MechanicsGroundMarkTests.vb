@@ -1,4 +1,4 @@
-Public Class MechanicsJ11bGroundMarkTests
+Public Class MechanicsGroundMarkTests
     ' J11: "Отметка" of the mechanics window gives each pole of the drawn line the ground mark of
     ' the nearest label on the dialog's layers (Горизонтали), as the ground profile reads one.
     <Fact>
@@ -36,7 +36,7 @@ Public Class MechanicsJ11bGroundMarkTests
     End Sub
 End Class
 
-Public Class MechanicsJ11bPoleWeightTests
+Public Class MechanicsPoleWeightTests
     ' J11: the loads window of a drawn П1 pole takes its post СВ95-3 from the catalogue (9500 mm,
     ' 0,75 t, 3 t·m, 2000 mm in the ground): above ground 0,75·7500/9500 t = 592 kg, 29,43 kN·m,
     ' 7,5 m and 2 m, and the pole's own weight 9,81·750 = 7357,5 N.
@@ -45,7 +45,7 @@ Public Class MechanicsJ11bPoleWeightTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            Using p = MechanicsJ11PoleMarkTests.Редактор(2, work)
+            Using p = MechanicsPoleMarkTests.Редактор(2, work)
             End Using
             m.DataGridView1P.Item(3, 5).Tag = "Крюк*7000*300*1^"
             m.ToolStripButton3.PerformClick()
@@ -68,7 +68,7 @@ Public Class MechanicsJ11bPoleWeightTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            Using p = MechanicsJ11PoleMarkTests.Редактор(2, work)
+            Using p = MechanicsPoleMarkTests.Редактор(2, work)
             End Using
             m.ToolStripButton3.PerformClick()
             Using f = Application.OpenForms.OfType(Of TELREVAN.Механика_нагрузки)().Single()
@@ -84,14 +84,14 @@ Public Class MechanicsJ11bPoleWeightTests
     End Sub
 End Class
 
-Public Class MechanicsJ11bPoleProjectTests
+Public Class MechanicsPoleProjectTests
     ' J11: the pole editor lists the catalogue's projects, so a drawn pole of the shipped project
     ' ВЛИ 0,4кВ СИП is not marked red as a project missing from the catalogue.
     <Fact>
     Public Sub PoleEditorListsCatalogueProjects()
         Dim work As String = Nothing
         Try
-            Using p = MechanicsJ11PoleMarkTests.Редактор(2, work)
+            Using p = MechanicsPoleMarkTests.Редактор(2, work)
                 Assert.Equal({"ВЛИ 0,4кВ СИП"}, p.ComboBox1.Items.Cast(Of String)().ToArray())
                 Assert.NotEqual(System.Drawing.Color.Red, p.Label1.BackColor)
             End Using
@@ -102,7 +102,7 @@ Public Class MechanicsJ11bPoleProjectTests
     End Sub
 End Class
 
-Public Class MechanicsJ11bFirstPoleMarkTests
+Public Class MechanicsFirstPoleMarkTests
     ' J11: raising the first pole in the profile editor by 1 m takes its ground mark (a mark
     ' "1). Без бордюра") to the pole's new point, as at every other pole.
     <Fact>
@@ -110,11 +110,11 @@ Public Class MechanicsJ11bFirstPoleMarkTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            Using p = MechanicsJ11PoleMarkTests.Редактор(1, work)
+            Using p = MechanicsPoleMarkTests.Редактор(1, work)
             End Using
             Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
-            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsJ11bFirstPoleMarkTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsFirstPoleMarkTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
             m.ToolStripButton4.PerformClick()
             Using pr = Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single()
                 pr.ToolStripComboBox2.Text = "1"

@@ -1,4 +1,4 @@
-Public Class MechanicsJ11LastPoleTests
+Public Class MechanicsLastPoleTests
     ' J11: the pole editor at the last pole reads the wires of the span before it (there is no
     ' span after), so it shows the pole's mark and the line's wire, and "ПРИМЕНИТЬ" keeps the mark.
     <Fact>
@@ -6,7 +6,7 @@ Public Class MechanicsJ11LastPoleTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            Using p = MechanicsJ11PoleMarkTests.Редактор(3, work)
+            Using p = MechanicsPoleMarkTests.Редактор(3, work)
                 Assert.Equal("А1", p.ComboBox2.Text)
                 Assert.Equal({1, "1"}, {m.DataGridView81.RowCount, m.DataGridView81.Item(4, 0).Value})
                 p.Button2.PerformClick()
