@@ -1,6 +1,6 @@
 ' J13: a ground mark still being typed in the ground table when "Построить профиль" is pressed
 ' (a tool strip button takes no focus, so the cell stays in edit) is the one the profile is built from.
-Public Class ProfilesJ13dTypedMarkTests
+Public Class ProfilesTypedMarkTests
     <Fact>
     Public Sub TypedMarkReachesTheProfile()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")

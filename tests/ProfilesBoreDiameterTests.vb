@@ -1,11 +1,11 @@
 ' J13: the closed-crossing profile corrected with a bore diameter of its own: 500 mm on the
 ' profile's vertical scale 1:100 is 0,5 drawing units, as the bore window lays 300 mm as 0,3.
-Public Class ProfilesJ13cBoreDiameterTests
+Public Class ProfilesBoreDiameterTests
     <Fact>
     Public Sub DiameterFollowsTheVerticalScale()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
-        Dim doc As Object = app.Documents.Open(Path.Combine(Path.GetDirectoryName(GetType(ProfilesJ13cBoreDiameterTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), True)
+        Dim doc As Object = app.Documents.Open(Path.Combine(Path.GetDirectoryName(GetType(ProfilesBoreDiameterTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), True)
         app.ActiveDocument = doc
         TELREVAN.My.MyProject.Forms.Кабель_основная.progIDstr = "AutoCAD.Application"
         Using f As New TELREVAN.ПрофильГНБ_корректировка()

@@ -2,12 +2,12 @@
 ' "Расставить отметки ЗП": the crossing's entry and exit points (точка ГНБ shown "С ТОЧКОЙ", at
 ' x 15 and 65) bound the profile, so the first plan point of a crossing 50 long takes the bore's
 ' mark at the entry, 20 above the reference level 100.
-Public Class ProfilesJ13eMarksAlongCrossingTests
+Public Class ProfilesMarksAlongCrossingTests
     <Fact>
     Public Sub CrossingMarksComeFromTheTemplateProfile()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         Dim profile As String = Path.Combine(Path.GetTempPath(), "telrevan_zp_" & Guid.NewGuid().ToString("N") & ".dwg")
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(ProfilesJ13eMarksAlongCrossingTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), profile)
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(ProfilesMarksAlongCrossingTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), profile)
         Dim crossing As String = "BLOCK" & vbTab & "Пикетаж" & vbLf & vbTab & "ATTDEF" & vbTab & "A0" & vbTab & "" & vbLf &
             "ENTITY" & vbTab & "7F" & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=КЛ1" & vbTab & "Name=ГНБ" & vbTab & "InsertionPoint=0,0,0" & vbLf
         For i = 0 To 5

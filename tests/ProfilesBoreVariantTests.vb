@@ -2,7 +2,7 @@
 ' crossing's variant number (attribute 7 before "#") is looked up in the drawing's project
 ' (groups of six fields, the number first, the closed crossing fifth) among the catalogue's closed
 ' crossings.
-Public Class ProfilesJ13cBoreVariantTests
+Public Class ProfilesBoreVariantTests
     <Fact>
     Public Sub LinkedCrossingTakesItsVariant()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")

@@ -1,12 +1,12 @@
 ' J13: the closed-crossing profile corrected to a new horizontal scale (1:100 to 1:200): the bore's
 ' rods move with the ground, so the entry rod still starts at the entry point (x 15 to 7,5), and its
 ' label stays 6 above its start (y 20), at 26.
-Public Class ProfilesJ13RodRescaleTests
+Public Class ProfilesRodRescaleTests
     <Fact>
     Public Sub HorizontalRescaleKeepsBoreOnEntryPoint()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
-        Dim doc As Object = app.Documents.Open(Path.Combine(Path.GetDirectoryName(GetType(ProfilesJ13RodRescaleTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), True)
+        Dim doc As Object = app.Documents.Open(Path.Combine(Path.GetDirectoryName(GetType(ProfilesRodRescaleTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), True)
         app.ActiveDocument = doc
         doc.HandleToObject("21").GetDynamicBlockProperties()(5).Value = 26.0
         TELREVAN.My.MyProject.Forms.Кабель_основная.progIDstr = "AutoCAD.Application"

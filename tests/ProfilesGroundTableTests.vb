@@ -1,7 +1,7 @@
 ' J13: a crossing linked in the plan (a polyline 50 long) fills the ground table; with the marks
 ' 112,4 and 108,7 in it, "Построить профиль" creates the crossing's profile from the template: the
 ' ground runs from (15; 20,4) to (65; 16,7) above the reference level 92.
-Public Class ProfilesJ13GroundTableTests
+Public Class ProfilesGroundTableTests
     Friend Shared Function Всё(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Всё(x)))
     End Function
@@ -13,7 +13,7 @@ Public Class ProfilesJ13GroundTableTests
         Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_ground_" & Guid.NewGuid().ToString("N") & ".dwg")
         Dim template As String = Path.Combine(Application.StartupPath, "Файлы", "Профиль ГНБ.dwg")
         Directory.CreateDirectory(Path.GetDirectoryName(template))
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(ProfilesJ13GroundTableTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), template, True)
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(ProfilesGroundTableTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), template, True)
         Dim plan As Object = ProfilesTests.OpenDrawing("ENTITY" & vbTab & "3A" & vbTab & "AcDbPolyline" & vbTab & "*Model_Space" & vbTab & "Layer=0" & vbTab & "Coordinates=0,0,50,0" & vbLf)
         Dim link = TELREVAN.My.MyProject.Forms.ПрофильГНБ_корректировка
         link.Show()
