@@ -1,6 +1,6 @@
 ' J15: the project window (Form10) shows every button of its tool strip, "Штамп" among them, at its
 ' default size, none left in the overflow.
-Public Class PrintingJ15bToolbarTests
+Public Class PrintingProjectToolbarTests
     <Fact>
     Public Sub EveryProjectButtonOnStrip()
         Using f As New TELREVAN.Form10()

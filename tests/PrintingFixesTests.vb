@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ' J14: the as-built document list's "Сохранить вариант" stores every document of the set as the
 ' code the list reads back, the acts and protocols of its example set among them.
-Public Class PrintingJ15cAsBuiltSetSaveTests
+Public Class PrintingAsBuiltSetSaveTests
     <Fact>
     Public Sub SavedSetKeepsEveryDocument()
         TELREVAN.My.MySettings.Default.Исполнительная = "Вариант*ИД2*ИД10*ИД22*ИД30"
@@ -16,7 +16,7 @@ Public Class PrintingJ15cAsBuiltSetSaveTests
 End Class
 
 ' J15: the stamp editor's tool strip shows no button that does nothing.
-Public Class PrintingJ15cStampToolbarTests
+Public Class PrintingStampToolbarTests
     <Fact>
     Public Sub EveryShownButtonActs()
         Dim key As Object = GetType(ToolStripItem).GetFields(BindingFlags.NonPublic Or BindingFlags.Static).First(Function(f) f.Name = "ClickEvent" Or f.Name = "EventClick").GetValue(Nothing)
@@ -32,7 +32,7 @@ End Class
 
 ' J14, J15: a right click on a cell of the print list or the as-built document list opens its
 ' column's menu under Mono (printer, signatures, marking the as-built documents), and the menu acts.
-Public Class PrintingJ15cColumnMenuTests
+Public Class PrintingColumnMenuTests
     Private Shared Sub RightClick(grid As DataGridView, column As Integer)
         Dim right As New DataGridViewCellMouseEventArgs(column, 0, 5, 5, New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
         For Each m In {"OnCellMouseDown", "OnCellMouseUp", "OnCellMouseClick"}

@@ -1,5 +1,5 @@
 ' J15: the stamp editor names beside each box the frame attribute that "Записать в рамку" fills from it.
-Public Class PrintingJ15bStampLabelTests
+Public Class PrintingStampLabelTests
     <Fact>
     Public Sub EachStampBoxHasLabelOfItsAttribute()
         Using f As New TELREVAN.Редактирование_штампа()

@@ -2,12 +2,12 @@ Imports System.Reflection
 
 ' J15: the print list (Печать) puts a drawing's sheet out as PDF: the frame of the shipped template,
 ' filled as the stamp editor fills it (code in attribute 5, sheet in 26), is found and plotted.
-Public Class PrintingJ15dSheetTests
+Public Class PrintingSheetPdfTests
     <Fact>
     Public Sub DrawingSheetOfTemplateFrameGoesToPdf()
         Dim project As String = Path.Combine(Path.GetTempPath(), "telrevan_print_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(project)
-        Dim drawing As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(GetType(PrintingJ15dSheetTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"))
+        Dim drawing As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(GetType(PrintingSheetPdfTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"))
         Dim frame As Integer = drawing.IndexOf("ENTITY" & vbTab & "F0")
         drawing = drawing.Substring(0, frame) & drawing.Substring(frame).Replace(vbTab & "ОБОЗНАЧЕНИЕ" & vbTab, vbTab & "ОБОЗНАЧЕНИЕ" & vbTab & "ТЛ-01.ЭС").Replace(vbTab & "ЛИСТ" & vbTab, vbTab & "ЛИСТ" & vbTab & "2")
         File.WriteAllText(Path.Combine(project, "01 План.dwg"), drawing)
@@ -50,7 +50,7 @@ Public Class PrintingJ15dSheetTests
 End Class
 
 ' J15: the set assembly (Form40) shows no tool strip button whose click does nothing.
-Public Class PrintingJ15dAssemblyToolbarTests
+Public Class PrintingAssemblyToolbarTests
     <Fact>
     Public Sub EveryShownButtonActs()
         Dim key As Object = GetType(ToolStripItem).GetFields(BindingFlags.NonPublic Or BindingFlags.Static).First(Function(f) f.Name = "ClickEvent" Or f.Name = "EventClick").GetValue(Nothing)
