@@ -2,13 +2,13 @@ Imports System.Data.SQLite
 
 ' J2: a line saved with its rope (Трос) is taken up with that rope: "Линии" - "Загрузить" chooses
 ' the saved rope mark in the rope list (ComboBox19), which holds the catalogue's ropes.
-Public Class OverheadLineJ2cRopeTests
+Public Class OverheadLineRopeTests
     <Fact>
     Public Sub SavedLineKeepsItsRope()
         Dim baza As String = Path.Combine(Path.GetTempPath(), "telrevan_rope_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(baza)
         Dim db As String = Path.Combine(baza, "DatabaseLEPPRO.db")
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(OverheadLineJ2cRopeTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), db)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(OverheadLineRopeTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), db)
         Using connection As New SQLiteConnection("Data Source=" & db), command As New SQLiteCommand("INSERT INTO Провод (Номер, TELREVAN, [Марка провода], Изготовитель, Проект) VALUES (7, 'Трос', 'ТК-50', 'ЗаводТросов', '1')", connection)
             connection.Open()
             command.ExecuteNonQuery()

@@ -1,11 +1,11 @@
 ' J2: "ВЛ по полилинии" on a line that draws the 2023 pole (BLOCK2023 1, as a saved line's record
 ' sets it) puts a 2023 pole on each vertex of the polyline picked, numbered on from the window's
 ' number, as it puts the older pole on an older line.
-Public Class OverheadLineJ2bPolylineTests
+Public Class OverheadLinePolylineTests
 
     <Fact>
     Public Sub PolylineLineDraws2023Poles()
-        Dim baza As String = Path.GetDirectoryName(GetType(OverheadLineJ2bPolylineTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(OverheadLinePolylineTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
@@ -38,7 +38,7 @@ Public Class OverheadLineJ2bPolylineTests
     ' that scale, as a lightweight polyline does: its 350 units get two anchors, every 116.7 units.
     <Fact>
     Public Sub Polyline2DAnchorsTakeTheDrawingScale()
-        Dim baza As String = Path.GetDirectoryName(GetType(OverheadLineJ2bPolylineTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(OverheadLinePolylineTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()

@@ -1,9 +1,9 @@
 ' J2: "Продолжить ВЛ" goes on with the line of the pole picked, whatever line the window names:
 ' the line's saved parameters are taken up (LINVIBOR), as the line name box's menu takes them.
-Public Class OverheadLineJ2dTests
+Public Class OverheadLineContinuedLineTests
     <Fact>
     Public Sub ContinuedLineIsThePickedPolesLine()
-        Dim baza As String = Path.GetDirectoryName(GetType(OverheadLineJ2dTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(OverheadLineContinuedLineTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()

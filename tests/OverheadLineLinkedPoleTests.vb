@@ -1,7 +1,7 @@
 ' J2: a subscriber branch's pole holds its main pole's handle (XData "KVL_proekt" item 1, as
 ' ABOTVETV writes it); chosen in the drawing, it shows "Вверх", hidden while nothing linked is
 ' chosen, and "Вверх" selects the main pole in the drawing, which the window then shows.
-Public Class OverheadLineJ2LinkedPoleTests
+Public Class OverheadLineLinkedPoleTests
 
     <Fact>
     Public Sub UpSelectsTheMainPoleOfABranchPole()

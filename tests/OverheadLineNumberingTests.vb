@@ -1,7 +1,7 @@
 ' J2: the main window's check box for the numbering of the subscribers' span labels ("L<n>=", the
 ' setting Нумерация that the branch labels and callouts read) is captioned "Нумерация" and keeps
 ' the setting; it was captioned "Траверса".
-Public Class OverheadLineJ2cNumberingTests
+Public Class OverheadLineNumberingTests
 
     <Fact>
     Public Sub NumberingBoxKeepsTheSetting()

@@ -1,6 +1,6 @@
 ' J2: a pole chosen in the drawing shows its number on the "Корректировка" tab's "Опора" page,
 ' which Timer1 takes out and puts back (TabShow); the page put back is drawn with its fields.
-Public Class OverheadLineJ2ShownPolePageTests
+Public Class OverheadLineShownPolePageTests
 
     <Fact>
     Public Sub ChosenPoleShowsOnAPageThatIsDrawn()

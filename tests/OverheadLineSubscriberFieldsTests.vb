@@ -1,7 +1,7 @@
 ' J2: a subscriber branch's pole shows its phase, cos φ (TextBox19, as Timer1 fills it) and power
 ' (TextBox18) on the "Корректировка" tab; each field's caption stands right of it on its row, as
 ' "Провод №:" does, so that cos φ is not read as the power.
-Public Class OverheadLineJ2SubscriberFieldsTests
+Public Class OverheadLineSubscriberFieldsTests
 
     <Fact>
     Public Sub EachSubscriberFieldHasItsCaptionBesideIt()
