@@ -1,5 +1,5 @@
 ' J10: the database editor (Редактор_БАЗЫ) tells the user that its "4. Добавить новые Стойки!" is done.
-Public Class LeftJ10J6dCatalogueToastTests
+Public Class CatalogueNewPostsToastTests
 
     <Fact>
     Public Sub AddingNewPostsTellsDone()
@@ -22,11 +22,11 @@ End Class
 
 ' J6: on the main window's "Корректировка", the "Стойка" page of a subscriber branch's pole: the power
 ' and cos φ typed there reach the pole when "Применить" is pressed.
-Public Class LeftJ10J6dPoleApplyTests
+Public Class BranchPolePageApplyTests
 
     <Fact>
     Public Sub ApplyWritesPowerAndCosToThePole()
-        Dim papka As String = Path.GetDirectoryName(GetType(LeftJ10J6dPoleApplyTests).Assembly.Location)
+        Dim papka As String = Path.GetDirectoryName(GetType(BranchPolePageApplyTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()

@@ -1,6 +1,6 @@
 ' J6: the specification (".СО") of the poles corrected in the line properties.
-Public Class LinePropsJ6cSpecificationTests
-    Private Shared ReadOnly Papka As String = Path.GetDirectoryName(GetType(LinePropsJ6cSpecificationTests).Assembly.Location)
+Public Class LinePropsSpecificationTests
+    Private Shared ReadOnly Papka As String = Path.GetDirectoryName(GetType(LinePropsSpecificationTests).Assembly.Location)
 
     ' The start: settings and catalogue loaded, the main window open on the line template.
     Private Shared Function Nachat() As TELREVAN.Form1

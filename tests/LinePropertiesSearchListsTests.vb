@@ -1,6 +1,6 @@
 ' J6: in the search window that "Выбор / поиск опоры!" opens, a mark chosen in a list takes its
 ' "- все!" box off, so the search keeps to that mark.
-Public Class LinePropertiesJ6SearchListsTests
+Public Class LinePropertiesSearchListsTests
 
     <Fact>
     Public Sub ChosenMarkTakesAllOff()

@@ -1,7 +1,7 @@
 ' J6: the line properties and the main window's "Корректировка" tab for a pole of a line drawn from
 ' the start (the older pole, Блок_Опора_Нилед).
-Public Class LinePropsJ6dTests
-    Private Shared ReadOnly Papka As String = Path.GetDirectoryName(GetType(LinePropsJ6dTests).Assembly.Location)
+Public Class LinePropsOlderPoleTests
+    Private Shared ReadOnly Papka As String = Path.GetDirectoryName(GetType(LinePropsOlderPoleTests).Assembly.Location)
 
     ' The start, the line 0,0 - 100,0 - 200,0 drawn, and its pole at 100,0 (N-2, П1).
     Private Shared Function Narisovat(ByRef opora As Object) As TELREVAN.Form1
