@@ -1,13 +1,13 @@
 ' J7, "Автоматически" in the pole editor (Редактор_опоры, ДОБАВИТЬ) on a middle pole of a line
 ' drawn westward, 2023 and older (whose next span heads into the lower half): each branch drawn keeps
 ' at least π/4 from both spans and from the branches already on the pole, as the search allows.
-Public Class I89BranchDirectionTests
+Public Class AutomaticBranchDirectionTests
     <Theory>
     <InlineData(False, 1900, 300, 1812, 252, 1724, 204)>
     <InlineData(True, 880, 614, 800, 600, 740, 565)>
     Public Sub AutomaticBranchesKeepClearOfSpansAndBranch(older As Boolean, x0 As Double, y0 As Double, x1 As Double, y1 As Double, x2 As Double, y2 As Double)
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = IO.Path.GetDirectoryName(GetType(I89BranchDirectionTests).Assembly.Location)
+        Dim papka = IO.Path.GetDirectoryName(GetType(AutomaticBranchDirectionTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()

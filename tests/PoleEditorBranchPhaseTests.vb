@@ -1,12 +1,12 @@
 ' J7, subscriber branches added from the pole editor (Редактор_опоры, ДОБАВИТЬ) to a 2023 pole:
 ' the phase chosen in the kind list is the one the branch's record and specification take, and
 ' the editor opened again on the pole lists each branch as it showed it just after drawing it.
-Public Class I76PoleEditorBranchTests
+Public Class PoleEditorBranchPhaseTests
     ' Line LB3 of 2023 poles at 0 / 70 / 140; the editor opened on the pole at 70 adds a branch of
     ' each kind given (the list's index), to the point given; returns the pole.
     Private Shared Function Vetvi(main As TELREVAN.Form1, vidy As Integer(), tochki As String(), ByRef stroki As String()) As Object
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = IO.Path.GetDirectoryName(GetType(I76PoleEditorBranchTests).Assembly.Location)
+        Dim papka = IO.Path.GetDirectoryName(GetType(PoleEditorBranchPhaseTests).Assembly.Location)
         main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(IO.Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
         main.TextBox1.Text = "LB3" : main.ПрефОоры.Text = "T-" : main.НомОпоры.Text = "1"
         main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
@@ -35,7 +35,7 @@ Public Class I76PoleEditorBranchTests
     End Function
 
     Private Shared Function Start() As TELREVAN.Form1
-        Dim papka = IO.Path.GetDirectoryName(GetType(I76PoleEditorBranchTests).Assembly.Location)
+        Dim papka = IO.Path.GetDirectoryName(GetType(PoleEditorBranchPhaseTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(papka, "База")
         Dim pervonach As New TELREVAN.Первоначальная()
         pervonach.Show()

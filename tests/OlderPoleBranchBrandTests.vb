@@ -1,10 +1,10 @@
 ' J7, a branch added in the pole editor (Редактор_опоры, ДОБАВИТЬ) to an older pole (Блок_Опора_Нилед)
 ' takes the pole's brand, so its catalogue row gives the branch its brand, specification, wire and cos φ.
-Public Class I79OlderPoleBranchBrandTests
+Public Class OlderPoleBranchBrandTests
     <Fact>
     Public Sub BranchCarriesPoleBrandAndSpecification()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = IO.Path.GetDirectoryName(GetType(I79OlderPoleBranchBrandTests).Assembly.Location)
+        Dim papka = IO.Path.GetDirectoryName(GetType(OlderPoleBranchBrandTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()

@@ -1,11 +1,11 @@
 ' J7, "Добавить опору в пролёт" in the pole editor (Редактор_опоры) opened on a middle older pole
 ' (Блок_Опора_Нилед): the span part shows the next pole and both spans, and a pole goes midway in
 ' the span to the next pole.
-Public Class I83SpanPoleTests
+Public Class PoleEditorSpanPoleTests
     <Fact>
     Public Sub PoleAddedMidwayInNextSpan()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = IO.Path.GetDirectoryName(GetType(I83SpanPoleTests).Assembly.Location)
+        Dim papka = IO.Path.GetDirectoryName(GetType(PoleEditorSpanPoleTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()

@@ -1,12 +1,12 @@
 ' J18/J2: "Пересечение" on an older pole, then "Сохранить": the edit went only into a 2023 record made
 ' on that pole, so its attribute 14 (read by the main window, the window reopened and the crossings
 ' statement) and the line properties' copy kept the old crossing.
-Public Class I85CrossingsAttributeTests
+Public Class OlderPoleCrossingsAttributeTests
 
     <Fact>
     Public Sub OlderPoleKeepsEditInAttribute14()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim baza As String = Path.GetDirectoryName(GetType(I85CrossingsAttributeTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(OlderPoleCrossingsAttributeTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
