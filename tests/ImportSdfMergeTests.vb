@@ -2,8 +2,8 @@ Imports System.Data.SQLite
 
 ' J17: the settings window's merge of older catalogues, an .sdf whose tables hold fewer fields than
 ' the current catalogue's (the shipped Database1.sdf's own layout) among them.
-Public Class ImportJ17dSdfTests
-    Private Shared ReadOnly Here As String = Path.GetDirectoryName(GetType(ImportJ17dSdfTests).Assembly.Location)
+Public Class ImportSdfMergeTests
+    Private Shared ReadOnly Here As String = Path.GetDirectoryName(GetType(ImportSdfMergeTests).Assembly.Location)
 
     ' A project, a wire and a pole marked new (status "2") in a copy of the shipped Database1.sdf
     ' are added to the current catalogue file.

@@ -1,7 +1,7 @@
 Imports System.Data.SQLite
 
 ' J17: what the settings window's merge of an older .db catalogue writes into the current file.
-Public Class ImportJ17MergeTests
+Public Class ImportDbMergeTests
 
     ' An older catalogue's changed values of a wire the current one holds (its first row, the
     ' grid's current row) are saved.
@@ -57,7 +57,7 @@ Public Class ImportJ17MergeTests
         Directory.CreateDirectory(folder)
         Dim work As String = Path.Combine(folder, "DatabaseLEPPRO.db")
         Dim old As String = Path.Combine(folder, "old.db")
-        Dim shipped As String = Path.Combine(Path.GetDirectoryName(GetType(ImportJ17MergeTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
+        Dim shipped As String = Path.Combine(Path.GetDirectoryName(GetType(ImportDbMergeTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
         File.Copy(shipped, work)
         File.Copy(shipped, old)
         Try
