@@ -1,10 +1,10 @@
 ' J16: the lighting layout with the symbol setting (CheckBox12) on and its placement "По оси дороги"
 ' (Form1.ComboBox21 index 3) asks for the road axis and reads its segments.
-Public Class LightingJ16cTests
+Public Class LightingRoadAxisTests
     <Fact>
     Public Sub RoadAxisIsReadForSymbolAlongRoad()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(LightingJ16cTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(LightingRoadAxisTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()

@@ -1,9 +1,9 @@
 ' J16, a pole's subscribers: "Абоненты опоры" on a pole of a line drawn with the older poles
 ' (Блок_Опора_Нилед) lists the subscriber branch drawn from it, with its number and phase.
-Public Class LightingJ16dTests
+Public Class LightingOlderPoleSubscribersTests
     <Fact>
     Public Sub PoleListsSubscriberBranchOfOlderLine()
-        Dim papka As String = Path.GetDirectoryName(GetType(LightingJ16dTests).Assembly.Location)
+        Dim papka As String = Path.GetDirectoryName(GetType(LightingOlderPoleSubscribersTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
