@@ -1,12 +1,12 @@
 ' J13 (issue 67): "Расставить отметки ЗП" on a polyline crossing sends "_.measure (handent …)⏎_Y⏎step⏎";
 ' the CAD stand-in's MEASURE takes that form too, so a crossing 90 long (a bend at 40) with step 30
 ' gets its "Пикетаж" marks at its start, at 30 and 60 along it, and at its end.
-Public Class Issue67CrossingMarksTests
+Public Class PolylineCrossingMarksTests
     <Fact>
     Public Sub PolylineCrossingGetsMarksAtEveryStep()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         Dim profile As String = Path.Combine(Path.GetTempPath(), "telrevan_zp_" & Guid.NewGuid().ToString("N") & ".dwg")
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(Issue67CrossingMarksTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), profile)
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(PolylineCrossingMarksTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), profile)
         Dim plan As Object = ProfilesTests.OpenDrawing("BLOCK" & vbTab & "Пикетаж" & vbLf & vbTab & "ATTDEF" & vbTab & "A0" & vbTab & "" & vbLf &
             "ENTITY" & vbTab & "7F" & vbTab & "AcDbPolyline" & vbTab & "*Model_Space" & vbTab & "Layer=0" & vbTab & "Coordinates=0,0,40,0,40,50" & vbLf)
         TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").ActiveDocument = plan
@@ -43,7 +43,7 @@ Public Class Issue67CrossingMarksTests
     Public Sub PolylinePickedAtItsFarEndIsMarkedFromThatEnd()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         Dim profile As String = Path.Combine(Path.GetTempPath(), "telrevan_zp_" & Guid.NewGuid().ToString("N") & ".dwg")
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(Issue67CrossingMarksTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), profile)
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(PolylineCrossingMarksTests).Assembly.Location), "Файлы", "Профиль ГНБ.dwg"), profile)
         Dim plan As Object = ProfilesTests.OpenDrawing("BLOCK" & vbTab & "Пикетаж" & vbLf & vbTab & "ATTDEF" & vbTab & "A0" & vbTab & "" & vbLf &
             "ENTITY" & vbTab & "7F" & vbTab & "AcDbPolyline" & vbTab & "*Model_Space" & vbTab & "Layer=0" & vbTab & "Coordinates=0,0,40,0,40,50" & vbLf)
         TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").ActiveDocument = plan

@@ -1,6 +1,6 @@
 ' J12 "ВЛ 6-10 кВ" with no line chosen there, while a line is loaded on the 0,4 kV tab: an empty
 ' 6-10 kV list alone made a new design of it, and a segment added there went into the loaded line.
-Public Class Issue68ElectricsTests
+Public Class ElectricsEmptyOtherTabTests
 
     ' The line Л1 (N-1, N-2 with 10 kW) drawn and loaded on the 0,4 kV tab, then the 6-10 kV tab shown.
     Private Shared Function ЗагрузитьЛинию() As TELREVAN.Электрика

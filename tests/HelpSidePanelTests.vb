@@ -1,6 +1,6 @@
 ' J19: the project volume's help (Form20) and its side panel, whose buttons each choose their
 ' command's page.
-Public Class HelpJ19SidePanelTests
+Public Class HelpSidePanelTests
 
     ' The side panel's buttons stand one beside another, so that each can be clicked.
     <Fact>
