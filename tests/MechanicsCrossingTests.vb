@@ -1,5 +1,5 @@
 Public Class MechanicsCrossingTests
-    ' J11: each crossed object the pole editor offers is one that "Добавить пересечение" adds,
+    ' Each crossed object the pole editor offers is one that "Добавить пересечение" adds,
     ' with its kind code (0 road … 6 other).
     <Fact>
     Public Sub EachOfferedCrossingIsAdded()

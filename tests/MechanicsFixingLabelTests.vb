@@ -1,5 +1,5 @@
 Public Class MechanicsFixingLabelTests
-    ' J11: the profile editor's list of the pole's posts (catalogue column "Стойка", kept in row 14
+    ' The profile editor's list of the pole's posts (catalogue column "Стойка", kept in row 14
     ' as the pole editor's "Закрепление") is captioned "Закрепление:".
     <Fact>
     Public Sub ProfileEditorNamesFixing()
@@ -23,7 +23,7 @@ Public Class MechanicsFixingLabelTests
 End Class
 
 Public Class MechanicsNextPoleWiresTests
-    ' J11: wires set for the next pole ("Провода на опоре 2") reach that pole and leave the
+    ' Wires set for the next pole ("Провода на опоре 2") reach that pole and leave the
     ' selected pole's own wires as they are.
     <Fact>
     Public Sub NextPoleWiresKeepThisPole()
@@ -55,7 +55,7 @@ Public Class MechanicsNextPoleWiresTests
 End Class
 
 Public Class MechanicsProfileTypesTests
-    ' J11: the profile editor offers the catalogue's projects as the pole's type (as the pole
+    ' The profile editor offers the catalogue's projects as the pole's type (as the pole
     ' editor does), not the drawing's line VL1.
     <Fact>
     Public Sub ProfileEditorListsProjects()

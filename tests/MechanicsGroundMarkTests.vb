@@ -1,5 +1,5 @@
 Public Class MechanicsGroundMarkTests
-    ' J11: "Отметка" of the mechanics window gives each pole of the drawn line the ground mark of
+    ' "Отметка" of the mechanics window gives each pole of the drawn line the ground mark of
     ' the nearest label on the dialog's layers (Горизонтали), as the ground profile reads one.
     <Fact>
     Public Sub PolesTakeNearestGroundMark()
@@ -37,7 +37,7 @@ Public Class MechanicsGroundMarkTests
 End Class
 
 Public Class MechanicsPoleWeightTests
-    ' J11: the loads window of a drawn П1 pole takes its post СВ95-3 from the catalogue (9500 mm,
+    ' The loads window of a drawn П1 pole takes its post СВ95-3 from the catalogue (9500 mm,
     ' 0,75 t, 3 t·m, 2000 mm in the ground): above ground 0,75·7500/9500 t = 592 kg, 29,43 kN·m,
     ' 7,5 m and 2 m, and the pole's own weight 9,81·750 = 7357,5 N.
     <Fact>
@@ -62,7 +62,7 @@ Public Class MechanicsPoleWeightTests
         End Try
     End Sub
 
-    ' J11: the loads window of a pole with no wire placed on it still gives the pole's own weight.
+    ' The loads window of a pole with no wire placed on it still gives the pole's own weight.
     <Fact>
     Public Sub LoadsOfPoleWithoutWireGivePoleWeight()
         Dim work As String = Nothing
@@ -85,7 +85,7 @@ Public Class MechanicsPoleWeightTests
 End Class
 
 Public Class MechanicsPoleProjectTests
-    ' J11: the pole editor lists the catalogue's projects, so a drawn pole of the shipped project
+    ' The pole editor lists the catalogue's projects, so a drawn pole of the shipped project
     ' ВЛИ 0,4кВ СИП is not marked red as a project missing from the catalogue.
     <Fact>
     Public Sub PoleEditorListsCatalogueProjects()
@@ -103,7 +103,7 @@ Public Class MechanicsPoleProjectTests
 End Class
 
 Public Class MechanicsFirstPoleMarkTests
-    ' J11: raising the first pole in the profile editor by 1 m takes its ground mark (a mark
+    ' Raising the first pole in the profile editor by 1 m takes its ground mark (a mark
     ' "1). Без бордюра") to the pole's new point, as at every other pole.
     <Fact>
     Public Sub GroundMarkFollowsFirstPole()

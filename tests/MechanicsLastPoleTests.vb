@@ -1,5 +1,5 @@
 Public Class MechanicsLastPoleTests
-    ' J11: the pole editor at the last pole reads the wires of the span before it (there is no
+    ' The pole editor at the last pole reads the wires of the span before it (there is no
     ' span after), so it shows the pole's mark and the line's wire, and "ПРИМЕНИТЬ" keeps the mark.
     <Fact>
     Public Sub LastPoleKeepsItsMark()

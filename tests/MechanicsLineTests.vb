@@ -1,5 +1,5 @@
 Public Class MechanicsLineTests
-    ' J11: the wind load on the pole (item 1 of the loads) follows the wind of the mechanics
+    ' The wind load on the pole (item 1 of the loads) follows the wind of the mechanics
     ' window: q = qn·F·Kv·Nkr, F = W/4 at least 160, W = v²/1,6 or the pressure typed.
     <Fact>
     Public Sub WindLoadFollowsWindOfWindow()
@@ -31,7 +31,7 @@ Public Class MechanicsLineTests
         End Try
     End Sub
 
-    ' J11: "Проверка провода" lists each span's wire with its sag, stress and verdict. The
+    ' "Проверка провода" lists each span's wire with its sag, stress and verdict. The
     ' wire (СИП-2 of the catalogue: 480 kg/km, 26 mm, neutral 54,6 mm², 17,5 kN) is strung at
     ' its allowed stress 0,4·17500/54,6 = 128,21 MPa under the window's wind in the longest
     ' span 55 m: 25 m/s gives f = 0,605 m there, 0,605·(45/55)² = 0,41 m in the 45 m span, and

@@ -1,5 +1,5 @@
 Public Class MechanicsOpenProfileEditorTests
-    ' J11: a span typed into the "Профиль" grid while the profile editor is open drops the profile
+    ' A span typed into the "Профиль" grid while the profile editor is open drops the profile
     ' it edits; stepping that editor (as the user would, were it still open) wrote the previous
     ' pole's span and mark into the grid. The span stays as typed, and the editor that "Профиль..."
     ' opens next shows it.

@@ -1,5 +1,5 @@
 Public Class MechanicsPoleApplyTests
-    ' J11: "ПРИМЕНИТЬ" of the pole editor writes the pole to the profile grid as well, where the
+    ' "ПРИМЕНИТЬ" of the pole editor writes the pole to the profile grid as well, where the
     ' profile editor's rebuild and the wire check read its mark and the wires placed on it.
     <Fact>
     Public Sub AppliedPoleReachesProfileGrid()

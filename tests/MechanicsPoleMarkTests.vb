@@ -28,7 +28,7 @@ Public Class MechanicsPoleMarkTests
         Return Application.OpenForms.OfType(Of TELREVAN.Механика_Редактор_опоры)().Single()
     End Function
 
-    ' J11: a pole of the drawn line holds its catalogue project in row 2 and its type in row 3, as
+    ' A pole of the drawn line holds its catalogue project in row 2 and its type in row 3, as
     ' the pole editor reads them, so the editor lists the marks of the project for one wire and
     ' the chosen pole's fixing (catalogue column "Стойка"); the wires it hands to the loads window
     ' keep their mark.

@@ -1,5 +1,5 @@
 Public Class MechanicsRightWireTests
-    ' J11: a wire placed on the right side of each pole ("^type*H*S*n", as the pole editor adds
+    ' A wire placed on the right side of each pole ("^type*H*S*n", as the pole editor adds
     ' it) is drawn in each span of the anchor section by "Перестроить анкерный пролёт".
     <Fact>
     Public Sub RightSideWireIsDrawn()

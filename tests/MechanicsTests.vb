@@ -11,7 +11,7 @@ Public Class MechanicsTests
         m.MASPROVODP(0) = "100^10^50^0^-50^50^-20^0^0^10^^^^^^СИП-2^" & sag
     End Sub
 
-    ' J11: wires placed on a pole through the wires dialog are stored on the pole and its row of
+    ' Wires placed on a pole through the wires dialog are stored on the pole and its row of
     ' results is restated.
     <Fact>
     Public Sub WiresPlacedOnPoleAreStored()
@@ -40,7 +40,7 @@ Public Class MechanicsTests
         End Try
     End Sub
 
-    ' J11 from a drawn line: the window opens on the main window's drawing and reads its poles,
+    ' From a drawn line: the window opens on the main window's drawing and reads its poles,
     ' spans and wire (with the catalogue's data); the loads window of a pole with a wire placed on
     ' it gets its wind span and the wire's loads, and computes the moments.
     <Fact>

@@ -1,5 +1,5 @@
 Public Class MechanicsTypedProfileTests
-    ' J11: a ground mark and a span typed into the "Профиль" grid after the profile was built are
+    ' A ground mark and a span typed into the "Профиль" grid after the profile was built are
     ' those of the profile that "Профиль..." builds next: its editor shows them at that pole and
     ' leaves them in the grid, its own writes keeping its profile (it reopened the older profile
     ' and wrote 0,00 and 60,00 back).

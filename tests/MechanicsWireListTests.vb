@@ -1,5 +1,5 @@
 Public Class MechanicsWireListTests
-    ' J11: the wires dialog of a pole ("Провода на опоре") offers each wire of the line once in a
+    ' The wires dialog of a pole ("Провода на опоре") offers each wire of the line once in a
     ' row's list, as its first row's own list is filled.
     <Fact>
     Public Sub WireDialogListsEachWireOnce()
@@ -29,7 +29,7 @@ Public Class MechanicsWireListTests
 End Class
 
 Public Class MechanicsPoleFixingTests
-    ' J11: a pole of the drawn line holds its catalogue post (row 14) and that post's height Hст
+    ' A pole of the drawn line holds its catalogue post (row 14) and that post's height Hст
     ' (row 6), so the pole editor shows the П1 pole's fixing СВ95-3 НИЛЕД and marks neither it nor
     ' the height red as missing from the catalogue.
     <Fact>

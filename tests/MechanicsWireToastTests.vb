@@ -1,5 +1,5 @@
 Public Class MechanicsWireToastTests
-    ' J11: adding a wire in the pole editor shows its confirmation ("Провод добавлен!!!").
+    ' Adding a wire in the pole editor shows its confirmation ("Провод добавлен!!!").
     <Fact>
     Public Sub AddedWireIsConfirmed()
         Dim work As String = Nothing

@@ -1,5 +1,5 @@
 Public Class MechanicsWireWindTests
-    ' J11: the loads on a pole take the wind on a wire without ice from the wire's load record
+    ' The loads on a pole take the wind on a wire without ice from the wire's load record
     ' (field 2): СИП-2 (26 mm) at 25 m/s, 390,625·0,026 = 10,156 N/m over the wind span 25 m of
     ' the end pole of a 50 m span gives 253,90 N, not the span alone.
     <Fact>
@@ -28,7 +28,7 @@ Public Class MechanicsWireWindTests
         End Try
     End Sub
 
-    ' J11: a wire of conductor 10 placed on the pole is listed once in its loads, not also under
+    ' A wire of conductor 10 placed on the pole is listed once in its loads, not also under
     ' conductor 1, whose number begins the same.
     <Fact>
     Public Sub WireOfConductorTenIsNotTakenForOne()

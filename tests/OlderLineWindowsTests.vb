@@ -1,7 +1,7 @@
 ' A line drawn from the start (older poles, Блок_Опора_Нилед, BLOCK2023 = 0) is read by the
 ' mechanical and the electrical calculation.
 Public Class OlderLineWindowsTests
-    ' J11, J12: the mechanical calculation lists the line with its poles, types and spans and its
+    ' The mechanical calculation lists the line with its poles, types and spans and its
     ' wire; the electrical one lists it, reads its poles through the express panel's MASSIVPAM with
     ' the load kept in the last pole (attribute 10), and computes: 10 kW / (√3 · 380 V) = 15,19 A.
     <Fact>

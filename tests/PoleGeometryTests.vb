@@ -1,4 +1,4 @@
-' J3: the shipped poles carry their wire's geometry ("Провод": type*H*S^…), so the mechanical
+' The shipped poles carry their wire's geometry ("Провод": type*H*S^…), so the mechanical
 ' calculation of a line drawn from the start has it: choosing the pole type fills the geometry
 ' grid and numbers its row for the line's wire, and "РАСЧЕТ (F5)" hangs the wire at H = 7 m.
 Public Class PoleGeometryTests

@@ -1,4 +1,4 @@
-' J13 from the windows the user opens: ground marks from the drawing into Профиль_земля, the
+' From the windows the user opens: ground marks from the drawing into Профиль_земля, the
 ' bore laid in the shipped crossing template from Профиль, and the shipped open-laying profile
 ' template corrected.
 Public Class ProfileJobsTests

@@ -60,7 +60,7 @@ Public Class ProfileWireTests
         Return CType(m.Activdoc99.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.Layer = "Профиль ВЛ_Провод").Select(Function(e) CType(e.Coordinates, Double())).OrderBy(Function(c) c(0)).ToList()
     End Function
 
-    ' J11: "Перестроить анкерный пролёт" in the profile editor draws the wire of each span of the
+    ' "Перестроить анкерный пролёт" in the profile editor draws the wire of each span of the
     ' anchor section. Poles А1, П1, А1 at 0, 60 and 130 m; at 25 m/s (γ = 11,195/54,6 N/(m·mm²)) it is
     ' strung at 128,21 MPa in the longest span, f = 0,980 m at 70 m and 0,980·(60/70)² = 0,72 m
     ' at 60 m: the curves sag so far at mid-span.
@@ -81,7 +81,7 @@ Public Class ProfileWireTests
         End Try
     End Sub
 
-    ' J11: a wire is strung in each anchor section at its own longest span, and "Проверка провода"
+    ' A wire is strung in each anchor section at its own longest span, and "Проверка провода"
     ' and the rebuilt profile give each span the same sag. Sections А1 П1 УА1 (45, 55 m) and УА1 П1
     ' А1 (60, 80 m) at 25 m/s: f = 0,20503·55²/(8·128,21) = 0,605 m and 0,20503·80²/(8·128,21) =
     ' 1,280 m, so 0,41 m at 45 m and 0,72 m at 60 m.
@@ -106,7 +106,7 @@ Public Class ProfileWireTests
         End Try
     End Sub
 
-    ' J11: an intermediate anchor pole (УА1 at 130 m) moved 10 m to the right with "Вправо" and
+    ' An intermediate anchor pole (УА1 at 130 m) moved 10 m to the right with "Вправо" and
     ' its sections rebuilt again: the wire of its right span is drawn from 140 m and the one drawn
     ' from 130 m before goes (it stayed beside the new one).
     <Fact>
@@ -129,7 +129,7 @@ Public Class ProfileWireTests
         End Try
     End Sub
 
-    ' J11: a pole at 109,7 m from the first pole (ПК0+00) moved 10 m to the left with "Влево" is
+    ' A pole at 109,7 m from the first pole (ПК0+00) moved 10 m to the left with "Влево" is
     ' at 99,7 m: its picket is ПК1+00 (it was ПК0+100).
     <Fact>
     Public Sub PoleMovedBelowFullHundredTakesNextPicket()

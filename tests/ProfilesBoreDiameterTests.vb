@@ -1,4 +1,4 @@
-' J13: the closed-crossing profile corrected with a bore diameter of its own: 500 mm on the
+' The closed-crossing profile corrected with a bore diameter of its own: 500 mm on the
 ' profile's vertical scale 1:100 is 0,5 drawing units, as the bore window lays 300 mm as 0,3.
 Public Class ProfilesBoreDiameterTests
     <Fact>

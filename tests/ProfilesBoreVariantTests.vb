@@ -1,4 +1,4 @@
-' J13: "Привязать закрытый переход" on a crossing of the plan takes its bore variant: the
+' "Привязать закрытый переход" on a crossing of the plan takes its bore variant: the
 ' crossing's variant number (attribute 7 before "#") is looked up in the drawing's project
 ' (groups of six fields, the number first, the closed crossing fifth) among the catalogue's closed
 ' crossings.

@@ -1,4 +1,4 @@
-' J13: "Вставить отметку" in the ground table of a crossing linked in the plan (a polyline from
+' "Вставить отметку" in the ground table of a crossing linked in the plan (a polyline from
 ' (0;0)): three ground points picked around its start, (-10;-5) 95, (10;-5) 96 and (0;10) 97, give
 ' Отметка's plane, whose height at (0;0) is 96, written into the start's mark cell.
 Public Class ProfilesGroundMarkTests

@@ -1,4 +1,4 @@
-' J13: a crossing linked in the plan (a polyline 50 long) fills the ground table; with the marks
+' A crossing linked in the plan (a polyline 50 long) fills the ground table; with the marks
 ' 112,4 and 108,7 in it, "Построить профиль" creates the crossing's profile from the template: the
 ' ground runs from (15; 20,4) to (65; 16,7) above the reference level 92.
 Public Class ProfilesGroundTableTests

@@ -1,4 +1,4 @@
-' J13: the closed-crossing profile made from the shipped template is read by the cable window's
+' The closed-crossing profile made from the shipped template is read by the cable window's
 ' "Расставить отметки ЗП": the crossing's entry and exit points (точка ГНБ shown "С ТОЧКОЙ", at
 ' x 15 and 65) bound the profile, so the first plan point of a crossing 50 long takes the bore's
 ' mark at the entry, 20 above the reference level 100.

@@ -1,4 +1,4 @@
-' J13: the closed-crossing profile corrected to a new horizontal scale (1:100 to 1:200): the bore's
+' The closed-crossing profile corrected to a new horizontal scale (1:100 to 1:200): the bore's
 ' rods move with the ground, so the entry rod still starts at the entry point (x 15 to 7,5), and its
 ' label stays 6 above its start (y 20), at 26.
 Public Class ProfilesRodRescaleTests

@@ -1,4 +1,4 @@
-' J13: the closed-crossing (drilling) profile and the ground profile, run through the program's
+' The closed-crossing (drilling) profile and the ground profile, run through the program's
 ' own forms on the CAD stand-in (stubs/CAD) and its default instances.
 Public Class ProfilesTests
     Private Const Rod As String = "Скважина ГНБ"
@@ -64,7 +64,7 @@ Public Class ProfilesTests
         Return doc
     End Function
 
-    ' J13: linking a crossing (here a polyline) and pressing Создать fills the ground table of
+    ' Linking a crossing (here a polyline) and pressing Создать fills the ground table of
     ' Профиль_земля: start and end points, the crossing's length and both marks.
     <Fact>
     Public Sub LinkedCrossingFillsGroundTable()
@@ -87,7 +87,7 @@ Public Class ProfilesTests
         doc.Close(False)
     End Sub
 
-    ' J13: a rod laid toward a steep point keeps within the allowed change of slope: from a level
+    ' A rod laid toward a steep point keeps within the allowed change of slope: from a level
     ' rod with a 5-point limit the new rod rises at 5 %, starts at the old rod's end and is counted.
     <Fact>
     Public Sub RodSlopeChangeIsLimited()
@@ -205,7 +205,7 @@ Public Class ProfilesTests
         doc.Close(False)
     End Sub
 
-    ' J13: the route profile's correction: a new vertical scale moves the profile's lines and is
+    ' The route profile's correction: a new vertical scale moves the profile's lines and is
     ' stored; a drawing without a route profile's values marks the window as not a profile.
     <Fact>
     Public Sub RouteProfileCorrectionRescalesAndRefusesOtherDrawings()

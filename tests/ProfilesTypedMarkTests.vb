@@ -1,4 +1,4 @@
-' J13: a ground mark still being typed in the ground table when "Построить профиль" is pressed
+' A ground mark still being typed in the ground table when "Построить профиль" is pressed
 ' (a tool strip button takes no focus, so the cell stays in edit) is the one the profile is built from.
 Public Class ProfilesTypedMarkTests
     <Fact>

@@ -26,7 +26,7 @@ Public Class RoadCrossingProfileTests
         Return CreateObject("AutoCAD.Application").ActiveDocument
     End Function
 
-    ' J13: the road crossing stands at its distance (20 m at 1:200 from the first pole at x 5) and
+    ' The road crossing stands at its distance (20 m at 1:200 from the first pole at x 5) and
     ' mark (150,5 over the datum 145), 4 wide, with the ground from each pole to its edges; the
     ' grid takes the title and the wire captions, and both paper-space tables are filled.
     <Fact>
@@ -49,7 +49,7 @@ Public Class RoadCrossingProfileTests
         End Using
     End Sub
 
-    ' J13: "ПРОВЕРИТЬ ГАБАРИТ" on the profile built, the wire picked: the smallest clearance to the
+    ' "ПРОВЕРИТЬ ГАБАРИТ" on the profile built, the wire picked: the smallest clearance to the
     ' ground and to the road, each shown as a dimension from the ground or road up to the wire.
     <Fact>
     Public Sub ClearanceCheckMeasuresGroundAndRoadUnderTheWire()
