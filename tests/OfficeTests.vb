@@ -2,7 +2,7 @@ Imports DocumentFormat.OpenXml.Packaging
 Imports W = DocumentFormat.OpenXml.Wordprocessing
 
 Public Class OfficeTests
-    ' J14/J18: the as-built set's PDF step opens a project document in Word, numbers its pages on
+    ' The as-built set's PDF step opens a project document in Word, numbers its pages on
     ' from the pages before it and exports it to PDF in a new folder under the project.
     <Fact>
     Public Sub AsBuiltDocumentIsNumberedAndExportedToPdf()

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J14: the as-built document list's "Сохранить вариант" stores every document of the set as the
+' The as-built document list's "Сохранить вариант" stores every document of the set as the
 ' code the list reads back, the acts and protocols of its example set among them.
 Public Class PrintingAsBuiltSetSaveTests
     <Fact>
@@ -15,7 +15,7 @@ Public Class PrintingAsBuiltSetSaveTests
     End Sub
 End Class
 
-' J15: the stamp editor's tool strip shows no button that does nothing.
+' The stamp editor's tool strip shows no button that does nothing.
 Public Class PrintingStampToolbarTests
     <Fact>
     Public Sub EveryShownButtonActs()
@@ -30,7 +30,7 @@ Public Class PrintingStampToolbarTests
     End Sub
 End Class
 
-' J14, J15: a right click on a cell of the print list or the as-built document list opens its
+' A right click on a cell of the print list or the as-built document list opens its
 ' column's menu under Mono (printer, signatures, marking the as-built documents), and the menu acts.
 Public Class PrintingColumnMenuTests
     Private Shared Sub RightClick(grid As DataGridView, column As Integer)

@@ -1,4 +1,4 @@
-' J15: the project window (Form10) shows every button of its tool strip, "Штамп" among them, at its
+' The project window (Form10) shows every button of its tool strip, "Штамп" among them, at its
 ' default size, none left in the overflow.
 Public Class PrintingProjectToolbarTests
     <Fact>

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J15: the print list (Печать) puts a drawing's sheet out as PDF: the frame of the shipped template,
+' The print list (Печать) puts a drawing's sheet out as PDF: the frame of the shipped template,
 ' filled as the stamp editor fills it (code in attribute 5, sheet in 26), is found and plotted.
 Public Class PrintingSheetPdfTests
     <Fact>
@@ -49,7 +49,7 @@ Public Class PrintingSheetPdfTests
     End Sub
 End Class
 
-' J15: the set assembly (Form40) shows no tool strip button whose click does nothing.
+' The set assembly (Form40) shows no tool strip button whose click does nothing.
 Public Class PrintingAssemblyToolbarTests
     <Fact>
     Public Sub EveryShownButtonActs()

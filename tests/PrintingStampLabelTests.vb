@@ -1,4 +1,4 @@
-' J15: the stamp editor names beside each box the frame attribute that "Записать в рамку" fills from it.
+' The stamp editor names beside each box the frame attribute that "Записать в рамку" fills from it.
 Public Class PrintingStampLabelTests
     <Fact>
     Public Sub EachStampBoxHasLabelOfItsAttribute()

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports DocumentFormat.OpenXml.Packaging
 Imports W = DocumentFormat.OpenXml.Wordprocessing
 
-' J15: the contents list (Содержание) of a project set, run on the program's own default forms over
+' The contents list (Содержание) of a project set, run on the program's own default forms over
 ' a project folder of Word documents made here.
 Public Class PrintingTests
     Private ReadOnly project As String = Path.Combine(Path.GetTempPath(), "telrevan_set_" & Guid.NewGuid().ToString("N"))
