@@ -1,4 +1,4 @@
-' J16 from the main window after the start (project and wire chosen, line L7 on the line template):
+' From the main window after the start (project and wire chosen, line L7 on the line template):
 ' the lighting layout along a polyline and a line built over a foreign route.
 Public Class LightingJobTests
     Private Shared Function Glavnoe() As TELREVAN.Form1
@@ -39,7 +39,7 @@ Public Class LightingJobTests
             Select(Function(p) New Double() {Math.Round(CDbl(p.InsertionPoint(0)), 2), Math.Round(CDbl(p.InsertionPoint(1)), 2)}).ToArray
     End Function
 
-    ' J16: points laid out on a street turning 45° at its last-but-one point, all with the straight
+    ' Points laid out on a street turning 45° at its last-but-one point, all with the straight
     ' pole П1 (no turn allowed): placing the poles warns that the turn is too large for the pole.
     <Fact>
     Public Sub TurnAtLastButOnePointIsChecked()
@@ -55,7 +55,7 @@ Public Class LightingJobTests
         osv.Hide()
     End Sub
 
-    ' J16: lighting points on a 90 m street picked at its far end with a 40 m step are laid out
+    ' Lighting points on a 90 m street picked at its far end with a 40 m step are laid out
     ' from that end: 40 m apart from the picked end, the short span at the start of the street.
     <Fact>
     Public Sub LayoutStepsFromPickedEnd()
@@ -71,7 +71,7 @@ Public Class LightingJobTests
         osv.Hide()
     End Sub
 
-    ' J16: a line built over the three poles of a foreign route stands on those poles, the last one
+    ' A line built over the three poles of a foreign route stands on those poles, the last one
     ' too.
     <Fact>
     Public Sub LineOverForeignRouteEndsOnLastPole()
@@ -88,7 +88,7 @@ Public Class LightingJobTests
         f.Hide()
     End Sub
 
-    ' J16: a line over a foreign route turning 5° at a pole whose mark is not in the project, the next
+    ' A line over a foreign route turning 5° at a pole whose mark is not in the project, the next
     ' pole's mark in it: the turn is judged by the project's limits, and no warning comes up.
     <Fact>
     Public Sub TurnAtPoleOutsideProjectIsJudgedByProjectLimits()

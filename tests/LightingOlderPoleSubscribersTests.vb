@@ -1,4 +1,4 @@
-' J16, a pole's subscribers: "Абоненты опоры" on a pole of a line drawn with the older poles
+' A pole's subscribers: "Абоненты опоры" on a pole of a line drawn with the older poles
 ' (Блок_Опора_Нилед) lists the subscriber branch drawn from it, with its number and phase.
 Public Class LightingOlderPoleSubscribersTests
     <Fact>

@@ -1,4 +1,4 @@
-' J16: the lighting layout with the symbol setting (CheckBox12) on and its placement "По оси дороги"
+' The lighting layout with the symbol setting (CheckBox12) on and its placement "По оси дороги"
 ' (Form1.ComboBox21 index 3) asks for the road axis and reads its segments.
 Public Class LightingRoadAxisTests
     <Fact>

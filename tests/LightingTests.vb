@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J16: equipment and loads on the poles of the pole list (Опора), through the program's own
+' Equipment and loads on the poles of the pole list (Опора), through the program's own
 ' forms, which write into the default instance of Опора as in the program.
 Public Class LightingTests
     Private Shared Function Форма(name As String) As Object
@@ -26,7 +26,7 @@ Public Class LightingTests
         t.Start()
     End Sub
 
-    ' J16: a ticked item of the pole's specification is added to the pole as equipment, with the
+    ' A ticked item of the pole's specification is added to the pole as equipment, with the
     ' ticked column's number, and the pole shows it as added.
     <Fact>
     Public Sub TickedEquipmentIsAddedToPole()
@@ -60,9 +60,9 @@ Public Class LightingTests
         Assert.Equal("", опора.DataGridView1(7, 1).Value)
     End Sub
 
-    ' J16: the metering-node window lists the variants kept in the settings, one row each with its
+    ' The metering-node window lists the variants kept in the settings, one row each with its
     ' counts of three- and one-phase subscribers.
-    ' J16: the metering node is opened from the main window's "Ведомости" list. Under Mono a split
+    ' The metering node is opened from the main window's "Ведомости" list. Under Mono a split
     ' button's arrow opens its list only while the button lies on the first row of its strip.
     <Fact>
     Public Sub StatementListsLieOnFirstRowOfStrip()
@@ -94,7 +94,7 @@ Public Class LightingTests
             vbTab & "ATTRIB" & vbTab & "МАРКА" & vbTab & mark & vbLf
     End Function
 
-    ' J16: a foreign route is read from the poles picked in the drawing: every pole with its handle,
+    ' A foreign route is read from the poles picked in the drawing: every pole with its handle,
     ' each kind of block once with its first two attributes offered as number and mark, each layer once.
     <Fact>
     Public Sub ForeignRouteListsPickedPoles()
@@ -113,7 +113,7 @@ Public Class LightingTests
         Assert.Equal("Чужие", f.DataGridView3.Item(1, 0).Value)
     End Sub
 
-    ' J16: splitting a part removes the points strictly between its ends with their blocks in the
+    ' Splitting a part removes the points strictly between its ends with their blocks in the
     ' drawing; a point fixed in the point editor stays.
     <Fact>
     Public Sub SplitKeepsFixedPoint()
@@ -147,7 +147,7 @@ Public Class LightingTests
         Assert.Equal("B2", osv.Activdoc.HandleToObject("B2").Handle)
     End Sub
 
-    ' J16: lighting laid out on a polyline picked near its far end is numbered from that end; each
+    ' Lighting laid out on a polyline picked near its far end is numbered from that end; each
     ' point is a "Промежуточная точка" block on its own layer, numbered, with the main window's pole mark.
     <Fact>
     Public Sub LayoutNumbersPointsFromPickedEnd()

@@ -1,5 +1,5 @@
 Public Class MeteringUnitChoiceTests
-    ' J16: a subscriber branch's specification offers the metering units that the "Узлы учёта
+    ' A subscriber branch's specification offers the metering units that the "Узлы учёта
     ' абонентов" window keeps; the one chosen goes into the subscriber record that Form2 reads.
     <Fact>
     Public Sub SpecificationOffersTheKeptMeteringUnits()
