@@ -1,4 +1,4 @@
-' J10: the database editor (Редактор_БАЗЫ) tells the user that its "4. Добавить новые Стойки!" is done.
+' The database editor (Редактор_БАЗЫ) tells the user that its "4. Добавить новые Стойки!" is done.
 Public Class CatalogueNewPostsToastTests
 
     <Fact>
@@ -20,7 +20,7 @@ Public Class CatalogueNewPostsToastTests
     End Sub
 End Class
 
-' J6: on the main window's "Корректировка", the "Стойка" page of a subscriber branch's pole: the power
+' On the main window's "Корректировка", the "Стойка" page of a subscriber branch's pole: the power
 ' and cos φ typed there reach the pole when "Применить" is pressed.
 Public Class BranchPolePageApplyTests
 

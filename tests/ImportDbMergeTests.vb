@@ -1,6 +1,6 @@
 Imports System.Data.SQLite
 
-' J17: what the settings window's merge of an older .db catalogue writes into the current file.
+' What the settings window's merge of an older .db catalogue writes into the current file.
 Public Class ImportDbMergeTests
 
     ' An older catalogue's changed values of a wire the current one holds (its first row, the

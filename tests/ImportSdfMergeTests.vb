@@ -1,6 +1,6 @@
 Imports System.Data.SQLite
 
-' J17: the settings window's merge of older catalogues, an .sdf whose tables hold fewer fields than
+' The settings window's merge of older catalogues, an .sdf whose tables hold fewer fields than
 ' the current catalogue's (the shipped Database1.sdf's own layout) among them.
 Public Class ImportSdfMergeTests
     Private Shared ReadOnly Here As String = Path.GetDirectoryName(GetType(ImportSdfMergeTests).Assembly.Location)

@@ -1,4 +1,4 @@
-' J6: "Список линий!" in the line properties moves the poles selected in the drawing to the line
+' "Список линий!" in the line properties moves the poles selected in the drawing to the line
 ' ticked in the list of lines.
 Public Class LineOfPolesTests
     <Fact>

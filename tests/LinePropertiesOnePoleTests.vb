@@ -1,4 +1,4 @@
-' J6: the line properties (Корректировка_новая) show one pole selected after several with the
+' The line properties (Корректировка_новая) show one pole selected after several with the
 ' one-pole fields again: its number, its ground mark, its electrics and its specification; the
 ' fields cleared between the two leave the poles' marks alone.
 Public Class LinePropertiesOnePoleTests

@@ -1,4 +1,4 @@
-' J6: in the search window that "Выбор / поиск опоры!" opens, a mark chosen in a list takes its
+' In the search window that "Выбор / поиск опоры!" opens, a mark chosen in a list takes its
 ' "- все!" box off, so the search keeps to that mark.
 Public Class LinePropertiesSearchListsTests
 

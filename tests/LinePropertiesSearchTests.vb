@@ -1,4 +1,4 @@
-' J6: "Выбор / поиск опоры!" on the whole route selects the poles found, and the line properties
+' "Выбор / поиск опоры!" on the whole route selects the poles found, and the line properties
 ' show them even when they are as many as the poles shown before; a wire mark chosen there finds the
 ' poles that carry it with another wire, as their wire text is listed.
 Public Class LinePropertiesSearchTests

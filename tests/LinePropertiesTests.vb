@@ -16,7 +16,7 @@ Public Class LinePropertiesTests
         Return s
     End Function
 
-    ' J6: the corrected specification goes back to the pole being corrected and its block, in
+    ' The corrected specification goes back to the pole being corrected and its block, in
     ' the formats that the block keeps (a stand "mark*maker*qty*unit", works four fields a row,
     ' branches with the chosen phase and count).
     <Fact>
@@ -134,7 +134,7 @@ Public Class LinePropertiesTests
         k.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k, {k, EventArgs.Empty})
     End Sub
 
-    ' J6: the pole selected in the drawing is read into the line properties; its grade, ground
+    ' The pole selected in the drawing is read into the line properties; its grade, ground
     ' mark, installed length and wire leader corrected there reach the pole, and the drawing
     ' saved and opened again keeps them.
     <Fact>

@@ -1,4 +1,4 @@
-' J6: the line properties and the main window's "Корректировка" tab for a pole of a line drawn from
+' The line properties and the main window's "Корректировка" tab for a pole of a line drawn from
 ' the start (the older pole, Блок_Опора_Нилед).
 Public Class LinePropsOlderPoleTests
     Private Shared ReadOnly Papka As String = Path.GetDirectoryName(GetType(LinePropsOlderPoleTests).Assembly.Location)

@@ -1,4 +1,4 @@
-' J6: the specification (".СО") of the poles corrected in the line properties.
+' The specification (".СО") of the poles corrected in the line properties.
 Public Class LinePropsSpecificationTests
     Private Shared ReadOnly Papka As String = Path.GetDirectoryName(GetType(LinePropsSpecificationTests).Assembly.Location)
 
@@ -44,7 +44,7 @@ Public Class LinePropsSpecificationTests
         k.Hide()
     End Sub
 
-    ' J6: ".СО" of a subscriber branch pole lists its branch record (power, line and cos, as the
+    ' ".СО" of a subscriber branch pole lists its branch record (power, line and cos, as the
     ' branch drawing writes it) under the columns that name them.
     <Fact>
     Public Sub BranchColumnsNameWhatTheRecordHolds()
