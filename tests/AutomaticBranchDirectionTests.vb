@@ -1,4 +1,4 @@
-' J7, "Автоматически" in the pole editor (Редактор_опоры, ДОБАВИТЬ) on a middle pole of a line
+' "Автоматически" in the pole editor (Редактор_опоры, ДОБАВИТЬ) on a middle pole of a line
 ' drawn westward, 2023 and older (whose next span heads into the lower half): each branch drawn keeps
 ' at least π/4 from both spans and from the branches already on the pole, as the search allows.
 Public Class AutomaticBranchDirectionTests

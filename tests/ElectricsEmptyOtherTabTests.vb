@@ -1,4 +1,4 @@
-' J12 "ВЛ 6-10 кВ" with no line chosen there, while a line is loaded on the 0,4 kV tab: an empty
+' "ВЛ 6-10 кВ" with no line chosen there, while a line is loaded on the 0,4 kV tab: an empty
 ' 6-10 kV list alone made a new design of it, and a segment added there went into the loaded line.
 Public Class ElectricsEmptyOtherTabTests
 

@@ -1,4 +1,4 @@
-' J19: the project volume's help (Form20) and its side panel, whose buttons each choose their
+' The project volume's help (Form20) and its side panel, whose buttons each choose their
 ' command's page.
 Public Class HelpSidePanelTests
 

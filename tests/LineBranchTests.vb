@@ -1,4 +1,4 @@
-' J2 from a drawn line: "Продолжить ВЛ" continues it from the pole picked, and the branch routines
+' From a drawn line: "Продолжить ВЛ" continues it from the pole picked, and the branch routines
 ' draw from a pole; the picks come from the file that TELREVAN_CAD_PICKS names.
 Public Class LineBranchTests
     Private Shared Function Control(Of T As Control)(form As Form, name As String) As T

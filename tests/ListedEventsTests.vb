@@ -1,7 +1,7 @@
 Imports System.Drawing
 Imports System.Reflection
 
-' Handlers of listed events whose captions say what they do (issue 36): the main window's pole
+' Handlers of listed events whose captions say what they do: the main window's pole
 ' status, colour by layer and wire list; the calculations window's wire list; the correction
 ' window's list of lines.
 Public Class ListedEventsTests

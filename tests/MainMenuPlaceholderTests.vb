@@ -1,4 +1,4 @@
-' Issue 53: the main window's tool strips and right-click menus show no entry that the first commit
+' The main window's tool strips and right-click menus show no entry that the first commit
 ' gives neither a caption nor an action ("Пункт N"); such items stay declared for the theme code.
 Public Class MainMenuPlaceholderTests
     <Fact>

@@ -1,6 +1,6 @@
 ' The main window's jobs, through the program's own code: the start loads the catalogue and the
-' window lists its projects (J1); a line is drawn pole by pole on points picked in the CAD
-' stand-in, whose picks come from the file that TELREVAN_CAD_PICKS names (J2); the statements read
+' window lists its projects; a line is drawn pole by pole on points picked in the CAD
+' stand-in, whose picks come from the file that TELREVAN_CAD_PICKS names; the statements read
 ' the drawn poles of a line.
 Public Class MainWindowTests
     Private Const PoleBlock As String = "Блок_ЛЭП_ПРО_Опора2023"
@@ -41,7 +41,7 @@ Public Class MainWindowTests
         End Try
     End Sub
 
-    ' J1: after the start has loaded the catalogue, the main window lists the catalogue's project
+    ' After the start has loaded the catalogue, the main window lists the catalogue's project
     ' that has poles, the scale list is ready, and the wire chosen for a line loads its poles.
     <Fact>
     Public Sub MainWindowListsCatalogueProjects()
@@ -64,7 +64,7 @@ Public Class MainWindowTests
         End Using
     End Sub
 
-    ' J2: three picked points give a pole at each, numbered from 1, of the type its turn asks for;
+    ' Three picked points give a pole at each, numbered from 1, of the type its turn asks for;
     ' cancelling ends the line.
     <Fact>
     Public Sub DrawingLinePutsNumberedPoleOnEachPickedPoint()
@@ -184,7 +184,7 @@ Public Class MainWindowTests
         End Using
     End Sub
 
-    ' J2: in label mode 4 a span's length rounds up once its fraction reaches a tenth, so 12.1 m
+    ' In label mode 4 a span's length rounds up once its fraction reaches a tenth, so 12.1 m
     ' reads 13.
     <Fact>
     Public Sub SpanLabelModeFourRoundsUpFromATenth()

@@ -1,4 +1,4 @@
-' J3, final specification of a line of older poles (Блок_Опора_Нилед) drawn from the start: the
+' Final specification of a line of older poles (Блок_Опора_Нилед) drawn from the start: the
 ' poles are listed from their attributes, and "Поопорная №2" gives each pole's post the shipped
 ' catalogue's mass (0,75 t as 750 kg) and standard.
 Public Class OlderLineSpecificationTests

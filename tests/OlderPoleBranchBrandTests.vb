@@ -1,4 +1,4 @@
-' J7, a branch added in the pole editor (Редактор_опоры, ДОБАВИТЬ) to an older pole (Блок_Опора_Нилед)
+' A branch added in the pole editor (Редактор_опоры, ДОБАВИТЬ) to an older pole (Блок_Опора_Нилед)
 ' takes the pole's brand, so its catalogue row gives the branch its brand, specification, wire and cos φ.
 Public Class OlderPoleBranchBrandTests
     <Fact>

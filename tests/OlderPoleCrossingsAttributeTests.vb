@@ -1,4 +1,4 @@
-' J18/J2: "Пересечение" on an older pole, then "Сохранить": the edit went only into a 2023 record made
+' "Пересечение" on an older pole, then "Сохранить": the edit went only into a 2023 record made
 ' on that pole, so its attribute 14 (read by the main window, the window reopened and the crossings
 ' statement) and the line properties' copy kept the old crossing.
 Public Class OlderPoleCrossingsAttributeTests

@@ -67,7 +67,7 @@ Public Class OlderPoleSpecificationTests
         Assert.Equal("55", f.DataGridView13.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(2).Value) = "СВ95-3").Cells(5).Value)
     End Sub
 
-    ' J3, the per-pole-type specification: splitting the assembly on the last row puts its parts
+    ' The per-pole-type specification: splitting the assembly on the last row puts its parts
     ' (3 SO 158 an assembly, 2 assemblies) under the pole's category; the parts were lost.
     <Fact>
     Public Sub SplittingTheLastAssemblyListsItsParts()

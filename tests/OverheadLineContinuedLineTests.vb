@@ -1,4 +1,4 @@
-' J2: "Продолжить ВЛ" goes on with the line of the pole picked, whatever line the window names:
+' "Продолжить ВЛ" goes on with the line of the pole picked, whatever line the window names:
 ' the line's saved parameters are taken up (LINVIBOR), as the line name box's menu takes them.
 Public Class OverheadLineContinuedLineTests
     <Fact>

@@ -1,4 +1,4 @@
-' J2: a subscriber branch's pole holds its main pole's handle (XData "KVL_proekt" item 1, as
+' A subscriber branch's pole holds its main pole's handle (XData "KVL_proekt" item 1, as
 ' ABOTVETV writes it); chosen in the drawing, it shows "Вверх", hidden while nothing linked is
 ' chosen, and "Вверх" selects the main pole in the drawing, which the window then shows.
 Public Class OverheadLineLinkedPoleTests

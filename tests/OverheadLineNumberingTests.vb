@@ -1,4 +1,4 @@
-' J2: the main window's check box for the numbering of the subscribers' span labels ("L<n>=", the
+' The main window's check box for the numbering of the subscribers' span labels ("L<n>=", the
 ' setting Нумерация that the branch labels and callouts read) is captioned "Нумерация" and keeps
 ' the setting; it was captioned "Траверса".
 Public Class OverheadLineNumberingTests

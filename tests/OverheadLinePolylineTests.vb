@@ -1,4 +1,4 @@
-' J2: "ВЛ по полилинии" on a line that draws the 2023 pole (BLOCK2023 1, as a saved line's record
+' "ВЛ по полилинии" on a line that draws the 2023 pole (BLOCK2023 1, as a saved line's record
 ' sets it) puts a 2023 pole on each vertex of the polyline picked, numbered on from the window's
 ' number, as it puts the older pole on an older line.
 Public Class OverheadLinePolylineTests

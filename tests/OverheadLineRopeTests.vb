@@ -1,6 +1,6 @@
 Imports System.Data.SQLite
 
-' J2: a line saved with its rope (Трос) is taken up with that rope: "Линии" - "Загрузить" chooses
+' A line saved with its rope (Трос) is taken up with that rope: "Линии" - "Загрузить" chooses
 ' the saved rope mark in the rope list (ComboBox19), which holds the catalogue's ropes.
 Public Class OverheadLineRopeTests
     <Fact>

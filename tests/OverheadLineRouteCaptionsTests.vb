@@ -1,4 +1,4 @@
-' J2: the main window shows no button that no code handles: "Шрифт", "Сохранить" and "Цвет" of the
+' The main window shows no button that no code handles: "Шрифт", "Сохранить" and "Цвет" of the
 ' tool strip and "Применить" and "Сброс" of the route parameters ("Оформить трасса" reads their
 ' check boxes) stay hidden.
 Public Class OverheadLineRouteCaptionsTests

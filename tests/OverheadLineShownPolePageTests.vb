@@ -1,4 +1,4 @@
-' J2: a pole chosen in the drawing shows its number on the "Корректировка" tab's "Опора" page,
+' A pole chosen in the drawing shows its number on the "Корректировка" tab's "Опора" page,
 ' which Timer1 takes out and puts back (TabShow); the page put back is drawn with its fields.
 Public Class OverheadLineShownPolePageTests
 

@@ -1,4 +1,4 @@
-' J2: a subscriber branch's pole shows its phase, cos φ (TextBox19, as Timer1 fills it) and power
+' A subscriber branch's pole shows its phase, cos φ (TextBox19, as Timer1 fills it) and power
 ' (TextBox18) on the "Корректировка" tab; each field's caption stands right of it on its row, as
 ' "Провод №:" does, so that cos φ is not read as the power.
 Public Class OverheadLineSubscriberFieldsTests

@@ -1,4 +1,4 @@
-' J7, subscriber branches added from the pole editor (Редактор_опоры, ДОБАВИТЬ) to a 2023 pole:
+' Subscriber branches added from the pole editor (Редактор_опоры, ДОБАВИТЬ) to a 2023 pole:
 ' the phase chosen in the kind list is the one the branch's record and specification take, and
 ' the editor opened again on the pole lists each branch as it showed it just after drawing it.
 Public Class PoleEditorBranchPhaseTests

@@ -1,6 +1,6 @@
 Imports System.IO
 
-' Issue 34: the route and pole editor, the express panel, lighting and the start window, through
+' The route and pole editor, the express panel, lighting and the start window, through
 ' the program's own forms.
 Public Class PoleEditorPanelTests
     ' Line VL7 of five 2023 poles on the points given, each pole's end grip (properties 61, 62) on
@@ -39,7 +39,7 @@ Public Class PoleEditorPanelTests
 
     Private Shared ReadOnly VL7 As Double()() = {New Double() {5, 5}, New Double() {85, 5}, New Double() {165, 5}, New Double() {225, 85}, New Double() {305, 85}}
 
-    ' J8, the protected zone from the express panel: a line whose poles hold their wire twice
+    ' The protected zone from the express panel: a line whose poles hold their wire twice
     ' (two conductors of one kind, as the main window records them) lists that wire once.
     <Fact>
     Public Sub ProtectedZoneListsEachWireOnce()
@@ -63,7 +63,7 @@ Public Class PoleEditorPanelTests
         Assert.Equal({"СИП-2 3х35+1х54,6"}, wires)
     End Sub
 
-    ' J7, "Расставить равномерно" from S-12 to S-14 on the line 5,5 / 85,5 / 165,5 / 225,85 /
+    ' "Расставить равномерно" from S-12 to S-14 on the line 5,5 / 85,5 / 165,5 / 225,85 /
     ' 305,85: the turn pole S-13 goes halfway, and both spans, as the CAD derives them from the end
     ' grips, are the table's 80,62.
     <Fact>
@@ -84,7 +84,7 @@ Public Class PoleEditorPanelTests
         End Using
     End Sub
 
-    ' J16: laying the lighting points out again on the polyline replaces the earlier points: the
+    ' Laying the lighting points out again on the polyline replaces the earlier points: the
     ' drawing holds only the new layout's point blocks.
     <Fact>
     Public Sub LayingPointsOutAgainReplacesOldPoints()
@@ -103,7 +103,7 @@ Public Class PoleEditorPanelTests
         Assert.Equal(osv.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(1).Tag)).OrderBy(Function(h) h), points.Select(Function(e) CStr(e.Handle)).OrderBy(Function(h) h))
     End Sub
 
-    ' J1: the start window goes out of sight once the main window is up; after a failed catalogue
+    ' The start window goes out of sight once the main window is up; after a failed catalogue
     ' open it stays and says the load failed.
     <Fact>
     Public Sub StartWindowGoesOnceMainWindowIsUp()
@@ -122,7 +122,7 @@ Public Class PoleEditorPanelTests
         Next
     End Sub
 
-    ' J8: the express panel lists the drawing's lines when it opens, without the main window's
+    ' The express panel lists the drawing's lines when it opens, without the main window's
     ' "Трасса" tab.
     <Fact>
     Public Sub ExpressPanelListsDrawingLinesWhenItOpens()
@@ -141,7 +141,7 @@ Public Class PoleEditorPanelTests
         End Using
     End Sub
 
-    ' J16: the shipped catalogue gives each pole an equipment entry: a pole's lighting cell in the
+    ' The shipped catalogue gives each pole an equipment entry: a pole's lighting cell in the
     ' route editor offers it in the picker, and the one chosen goes to the pole's specification.
     <Fact>
     Public Sub ShippedCatalogueOffersEquipmentForPole()
@@ -166,7 +166,7 @@ Public Class PoleEditorPanelTests
         Assert.Equal("4]Светильник;1*Светильник уличный*1*шт.", editor.DataGridView1.Item(21, r).Value)
     End Sub
 
-    ' J8, "ПРОЕКТ" from the express panel: it opens on the main window's drawing panel (line name,
+    ' "ПРОЕКТ" from the express panel: it opens on the main window's drawing panel (line name,
     ' prefix, number, project, wire grid), and "Сохранить" hands an edit back to the main window.
     <Fact>
     Public Sub ProjectWindowMirrorsAndSavesMainWindowData()
@@ -190,9 +190,9 @@ Public Class PoleEditorPanelTests
     End Sub
 End Class
 
-' J16 in a process of its own: the main window chooses the project from the shipped catalogue.
+' In a process of its own: the main window chooses the project from the shipped catalogue.
 Public Class LightingLayoutTests
-    ' J16: poles laid out along the lighting points: the end pole has no span, so the spans the
+    ' Poles laid out along the lighting points: the end pole has no span, so the spans the
     ' CAD derives from the poles' end grips add up to the polyline's length.
     <Fact>
     Public Sub LightingEndPoleHasNoSpan()

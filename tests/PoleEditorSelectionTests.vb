@@ -1,4 +1,4 @@
-' J7, issue 46: "Редактор опоры" opens the pole selected in the drawing, though drawing a line
+' "Редактор опоры" opens the pole selected in the drawing, though drawing a line
 ' has left the main window's Obhandle on the last pole drawn.
 Public Class PoleEditorSelectionTests
     <Fact>

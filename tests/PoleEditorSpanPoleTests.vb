@@ -1,4 +1,4 @@
-' J7, "Добавить опору в пролёт" in the pole editor (Редактор_опоры) opened on a middle older pole
+' "Добавить опору в пролёт" in the pole editor (Редактор_опоры) opened on a middle older pole
 ' (Блок_Опора_Нилед): the span part shows the next pole and both spans, and a pole goes midway in
 ' the span to the next pole.
 Public Class PoleEditorSpanPoleTests

@@ -1,4 +1,4 @@
-' J2: a pole number that is not a whole number ("y7") is kept on every older pole, as the 2023
+' A pole number that is not a whole number ("y7") is kept on every older pole, as the 2023
 ' pole keeps it, and "Нарисовать ВЛ" draws the whole line and offers the specification window,
 ' whose choice brings the main window back.
 Public Class PoleNumberLetterTests

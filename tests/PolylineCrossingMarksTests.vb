@@ -1,4 +1,4 @@
-' J13 (issue 67): "Расставить отметки ЗП" on a polyline crossing sends "_.measure (handent …)⏎_Y⏎step⏎";
+' "Расставить отметки ЗП" on a polyline crossing sends "_.measure (handent …)⏎_Y⏎step⏎";
 ' the CAD stand-in's MEASURE takes that form too, so a crossing 90 long (a bend at 40) with step 30
 ' gets its "Пикетаж" marks at its start, at 30 and 60 along it, and at its end.
 Public Class PolylineCrossingMarksTests
