@@ -1,12 +1,12 @@
 ' "Выбор / поиск опоры!" on the whole route selects the poles found, and the line properties
 ' show them even when they are as many as the poles shown before; a wire mark chosen there finds the
 ' poles that carry it with another wire, as their wire text is listed.
-Public Class LinePropertiesSearchTests
+Public Class LinePropertiesPoleSearchTests
 
     <Fact>
     Public Sub FoundPolesReplaceTheShownOnes()
         Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_j6s_" & Guid.NewGuid().ToString("N") & ".dwg")
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(LinePropertiesSearchTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(LinePropertiesPoleSearchTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(file)
         IO.File.Delete(file)
@@ -38,7 +38,7 @@ Public Class LinePropertiesSearchTests
     <Fact>
     Public Sub WireOfTwoWirePolesFindsThem()
         Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_j6w_" & Guid.NewGuid().ToString("N") & ".dwg")
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(LinePropertiesSearchTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(LinePropertiesPoleSearchTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(file)
         IO.File.Delete(file)
@@ -72,7 +72,7 @@ Public Class LinePropertiesSearchTests
     <Fact>
     Public Sub PoleWithoutForestLineTakesNoNumberOfTheOneBefore()
         Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_j6n_" & Guid.NewGuid().ToString("N") & ".dwg")
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(LinePropertiesSearchTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(LinePropertiesPoleSearchTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(file)
         IO.File.Delete(file)
