@@ -8,9 +8,9 @@ Public Class OverheadLineNumberingTests
         Using main As New TELREVAN.Form1()
             Dim nomer = main.Controls.Find("TableLayoutPanel10", True).Single().Controls.OfType(Of CheckBox)().Single(Function(c) c.Text = "Нумерация")
             nomer.Checked = True
-            Assert.Equal(1, CInt(TELREVAN.My.Settings.Нумерация))
+            Assert.Equal(1, TELREVAN.My.Settings.Нумерация)
             nomer.Checked = False
-            Assert.Equal(0, CInt(TELREVAN.My.Settings.Нумерация))
+            Assert.Equal(0, TELREVAN.My.Settings.Нумерация)
         End Using
     End Sub
 End Class
