@@ -1,7 +1,7 @@
 ' J7, a branch from the pole editor (Редактор_опоры, ДОБАВИТЬ): the kind chooser offers the kinds
 ' that the command writes into the branch grid's "Фазность" column, three-phase first (index 0,
 ' the 4x16 cable), and that column lists them, so a row of either kind can be shown.
-Public Class RouteEditorJ7BranchKindTests
+Public Class RouteEditorBranchKindTests
     <Fact>
     Public Sub KindChooserOffersThreePhaseFirstAndGridListsEachKind()
         Using editor As New TELREVAN.Редактор_опоры()
