@@ -1,12 +1,12 @@
 Imports System.IO
 
-Public Class RouteEditorJ7ChangedRowTests
+Public Class RouteEditorChangedRowTests
     ' J7, saving changes only: a pole number typed into the route editor's table marks its row as
     ' changed, and "2. Только изменения" writes it into the pole in the drawing.
     <Fact>
     Public Sub TypedNumberIsSavedByChangesOnly()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(RouteEditorJ7ChangedRowTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(RouteEditorChangedRowTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
