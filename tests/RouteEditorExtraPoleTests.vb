@@ -4,13 +4,13 @@ Imports System.Reflection
 ' J7, an extra pole on a branch: a click on the branch row's "Опоры" cell (column 14) in the pole
 ' editor opens Редактор_опоры_дополнительно built, with the branch number and the catalogue's
 ' brands for the line's project, on an older pole (Блок_Опора_Нилед).
-Public Class RouteEditorJ7ExtraPoleTests
+Public Class RouteEditorExtraPoleTests
     <Fact>
     Public Sub BranchPolesCellOpensExtraPoleWindow()
         Dim start = TELREVAN.My.MyProject.Forms.Первоначальная
-        start.SQLite_DB = "Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(RouteEditorJ7ExtraPoleTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
+        start.SQLite_DB = "Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(RouteEditorExtraPoleTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
         start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
-        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(RouteEditorJ7ExtraPoleTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
+        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(RouteEditorExtraPoleTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
         Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(template)
         Dim pole = doc.ModelSpace.InsertBlock(New Double() {200, 0, 0}, "Блок_Опора_Нилед", 1, 1, 1, 0)
         pole.GetAttributes()(2).TextString = "ВЛИ 0,4кВ СИП"
@@ -47,9 +47,9 @@ Public Class RouteEditorJ7ExtraPoleTests
     <Fact>
     Public Sub BrandOutsideTheCatalogueAddsNoPoleWithAnotherPolesRecord()
         Dim start = TELREVAN.My.MyProject.Forms.Первоначальная
-        start.SQLite_DB = "Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(RouteEditorJ7ExtraPoleTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
+        start.SQLite_DB = "Data Source=" & Path.Combine(Path.GetDirectoryName(GetType(RouteEditorExtraPoleTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
         start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
-        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(RouteEditorJ7ExtraPoleTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
+        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(RouteEditorExtraPoleTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
         Dim app As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(template)
         Dim branch = doc.ModelSpace.InsertBlock(New Double() {200, 0, 0}, "Блок_ЛЭП_ПРО_Опора2023", 1, 1, 1, 0)
