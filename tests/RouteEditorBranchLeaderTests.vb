@@ -4,10 +4,10 @@ Imports System.Reflection
 ' J7, a branch's leader: the "Редактирование" cell (column 13) of the pole editor's branch grid
 ' opens the leader window (Редактор_опры_Выноска) built, its boxes cleared for a branch drawn
 ' without the wire leader.
-Public Class RouteEditorJ7LeaderTests
+Public Class RouteEditorBranchLeaderTests
     <Fact>
     Public Sub EditingCellOpensLeaderWindow()
-        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(RouteEditorJ7LeaderTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
+        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(RouteEditorBranchLeaderTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
         Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(template)
         Dim branch = doc.ModelSpace.InsertBlock(New Double() {200, 0, 0}, "Блок_Опора_Нилед", 1, 1, 1, 0)
         branch.GetDynamicBlockProperties()(23).Value = "6. Ответвление (без выноски провода)"
@@ -39,7 +39,7 @@ Public Class RouteEditorJ7LeaderTests
     ' block's visibility (property 5) take "11. Ответвление (выноска)", as the branch drawing sets it.
     <Fact>
     Public Sub LeaderButtonTurnsBranchLeaderOn()
-        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(RouteEditorJ7LeaderTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
+        Dim template As String = Path.Combine(Path.GetDirectoryName(GetType(RouteEditorBranchLeaderTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg")
         Dim doc As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(template)
         Dim branch = doc.ModelSpace.InsertBlock(New Double() {200, 0, 0}, "Блок_ЛЭП_ПРО_Опора2023", 1, 1, 1, 0)
         branch.GetDynamicBlockProperties()(5).Value = "4. Ответвление"
