@@ -1,7 +1,7 @@
 ' J7: the pole editor (Редактор_опоры) offers no button or menu item that no code answers:
 ' "Удалить строку" on the branch grid, "Отмена" beside "Добавить опору в пролёт", the two
 ' "Обновить" and the equipment tab's "Применить" carry no caption and stay hidden.
-Public Class RouteEditorJ7PoleEditorButtonsTests
+Public Class RouteEditorPoleEditorButtonsTests
     <Fact>
     Public Sub UnansweredControlsCarryNoCaption()
         Using editor As New TELREVAN.Редактор_опоры()
