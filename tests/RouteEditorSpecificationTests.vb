@@ -1,12 +1,12 @@
 Imports System.IO
 
-Public Class RouteEditorJ7bSpecificationTests
+Public Class RouteEditorSpecificationTests
     ' J7, a pole's specification: a count changed in the specification window of a route editor
     ' row marks the row as changed, so "2. Только изменения" writes it into the pole in the drawing.
     <Fact>
     Public Sub SpecificationSavedInWindowIsSavedByChangesOnly()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(RouteEditorJ7bSpecificationTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(RouteEditorSpecificationTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
@@ -43,7 +43,7 @@ Public Class RouteEditorJ7bSpecificationTests
     End Sub
 End Class
 
-Public Class RouteEditorJ7bColumnMenuTests
+Public Class RouteEditorRowMarkingMenuTests
     ' J7: a right click on a pole's tick opens the row-marking menu, whose "1. Выбрать все" ticks
     ' every shown pole and counts the route's length.
     <Fact>
@@ -68,14 +68,14 @@ Public Class RouteEditorJ7bColumnMenuTests
     End Sub
 End Class
 
-Public Class RouteEditorJ7bBranchLoadTests
+Public Class RouteEditorBranchLoadTests
     ' J7, a subscriber branch added from the pole editor (ДОБАВИТЬ) on a drawn pole: its row shows
     ' the branch's load and cos φ, which the command writes into columns 6 and 7, under their own
     ' headings.
     <Fact>
     Public Sub AddedBranchRowShowsItsLoad()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = IO.Path.GetDirectoryName(GetType(RouteEditorJ7bBranchLoadTests).Assembly.Location)
+        Dim papka = IO.Path.GetDirectoryName(GetType(RouteEditorBranchLoadTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
@@ -104,14 +104,14 @@ Public Class RouteEditorJ7bBranchLoadTests
     End Sub
 End Class
 
-Public Class RouteEditorJ7bOlderSpansTests
+Public Class RouteEditorOlderSpansTests
     ' J7, the spans of a line of older poles (as "Нарисовать ВЛ" draws it) in the pole editor:
     ' "Загрузить пролёты" lists the line from its first pole, each next pole found along the
     ' pole's own span, and "Расставить равномерно" from N-1 to N-3 puts N-2 halfway.
     <Fact>
     Public Sub OlderLineSpansAreListedAndEvened()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = IO.Path.GetDirectoryName(GetType(RouteEditorJ7bOlderSpansTests).Assembly.Location)
+        Dim papka = IO.Path.GetDirectoryName(GetType(RouteEditorOlderSpansTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
