@@ -1,13 +1,13 @@
 Imports System.IO
 
-Public Class RouteEditorJ7cEquipmentRuleTests
+Public Class RouteEditorEquipmentRuleTests
     ' J7, equipment by rule: "5. В начале и в конце" in an equipment column's menu opens the
     ' specification window for that column, and ДОБАВИТЬ puts the chosen street light on the first
     ' and last pole of the line only.
     <Fact>
     Public Sub EndsRuleAddsLightToFirstAndLastPole()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(RouteEditorJ7cEquipmentRuleTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(RouteEditorEquipmentRuleTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
