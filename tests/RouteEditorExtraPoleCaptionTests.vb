@@ -1,6 +1,6 @@
 ' J7: the extra pole window (Редактор_опоры_дополнительно) shows no "Выноска провода" switch:
 ' ДОБАВИТЬ draws the wire leader from the line's settings and no code reads CheckBox1.
-Public Class RouteEditorJ7cExtraPoleCaptionTests
+Public Class RouteEditorExtraPoleCaptionTests
     <Fact>
     Public Sub UnreadSwitchCarriesNoCaption()
         Using f As New TELREVAN.Редактор_опоры_дополнительно()
