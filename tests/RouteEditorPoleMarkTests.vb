@@ -1,13 +1,13 @@
 Imports System.IO
 
-Public Class RouteEditorJ7cPoleMarkTests
+Public Class RouteEditorPoleMarkTests
     ' J7: a straight pole of a drawn 2023 line changed to the angle anchor pole in the pole editor
     ' keeps its span label ("выноска"), so the route editor still lists its 70 m span; only a pole
     ' without a wire becomes "только опора", which has no span.
     <Fact>
     Public Sub MarkChangeKeepsSpanOfPoleWithWire()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(RouteEditorJ7cPoleMarkTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(RouteEditorPoleMarkTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
