@@ -1,10 +1,10 @@
 Imports System.IO
 
-Public Class RouteEditorJ7d
+Public Class RouteEditor2023LineTests
     ' A 2023 line (L7, T-5 to T-7) drawn on the line template and listed by ЗАГРУЗИТЬ.
     Private Shared Function Redaktor(ByRef main As TELREVAN.Form1) As TELREVAN.Редактор
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(RouteEditorJ7d).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(RouteEditor2023LineTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
