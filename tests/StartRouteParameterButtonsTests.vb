@@ -3,7 +3,7 @@ Imports System.Reflection
 
 ' J1: the main window as it opens. Its "Трасса" parameters (TabPage9) show no button whose caption
 ' promises an action that no click answers (the install angle is read when a line is drawn).
-Public Class StartHelpJ19dTests
+Public Class StartRouteParameterButtonsTests
     <Fact>
     Public Sub RouteParametersShowNoCaptionWithoutAction()
         Dim clickKey As Object = GetType(Control).GetField("ClickEvent", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
