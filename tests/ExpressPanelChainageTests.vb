@@ -1,10 +1,10 @@
 ' J8: the express panel's "Пикетаж" on a drawn line puts the line template's blocks "Пикетаж" (the
 ' chainage at each pole) and "Пикет" (a mark every 100 m) into the drawing.
-Public Class StatementsJ18ChainageTests
+Public Class ExpressPanelChainageTests
     <Fact>
     Public Sub ChainageMarksTheDrawnLine()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(StatementsJ18ChainageTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(ExpressPanelChainageTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
