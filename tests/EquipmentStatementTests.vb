@@ -1,12 +1,12 @@
 ' J18, J8: the express panel's "Ведомость оборудования в Word" lists, per kind the user ticks in
 ' its dialog, the poles that carry it: from a pole's equipment entries "n]" (attribute 9) and from
 ' the digits of its catalogue row's "Оборудование" column.
-Public Class StatementsJ18EquipmentTests
+Public Class EquipmentStatementTests
     ' Draws a line L of four poles (5 to 8), forms the statement with the kinds ticked and returns
     ' its table's rows.
     Private Shared Function Statement(kinds As String(), attribute9 As String, catalogueP1 As String) As String()()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(StatementsJ18EquipmentTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(EquipmentStatementTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
