@@ -1,11 +1,11 @@
 ' J18: the main window's "Ведомость пересечений (Word)" lists, under the line's heading, each
 ' crossing a pole keeps (attribute 14, the crossings window's fields joined by "*"), its fields in
 ' the columns that the statement's template heads with their names.
-Public Class StatementsJ18bCrossingsTests
+Public Class CrossingsStatementTests
     <Fact>
     Public Sub CrossingFieldsStandUnderTheirHeadings()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(StatementsJ18bCrossingsTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(CrossingsStatementTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
