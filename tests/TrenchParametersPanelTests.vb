@@ -1,6 +1,6 @@
 ' J9: the open trench page's button beside the trench picture (Button12) folds and unfolds the
 ' route-building parameters next to it, as the same button of the road crossing page does.
-Public Class TrenchJ9PanelTests
+Public Class TrenchParametersPanelTests
     <Fact>
     Public Sub OpenTrenchParametersFoldAndUnfold()
         Dim f As New TELREVAN.Редактор_траншеи()
