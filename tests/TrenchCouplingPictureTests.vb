@@ -1,11 +1,11 @@
 ' J9: the picture of a coupling pit (Муфты page), taken off with "Удалить изображение траншеи!"
 ' (Button10U) and saved: the saved coupling keeps no picture.
-Public Class TrenchJ9PictureTests
+Public Class TrenchCouplingPictureTests
     <Fact>
     Public Sub CouplingPictureRemovedIsSavedWithout()
         Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_trp_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(work)
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchJ9PictureTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchCouplingPictureTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
         AppDomain.CurrentDomain.SetData("DataDirectory", work)
         Dim picture As String = Path.Combine(work, "pit.png")
         Using b As New System.Drawing.Bitmap(4, 4)
