@@ -1,11 +1,11 @@
 ' J9: "Первоначальное состояние" of the open trench (Button13 of the first page) brings back the
 ' saved trench after its section was changed, as the same button of the crossing pages does.
-Public Class TrenchJ9RestoreTests
+Public Class TrenchRestoreTests
     <Fact>
     Public Sub OpenTrenchChangedSectionRestoredAsSaved()
         Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_trj9_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(work)
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchJ9RestoreTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchRestoreTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
         AppDomain.CurrentDomain.SetData("DataDirectory", work)
         TELREVAN.My.MyProject.Forms.Кабель_основная = Nothing
         Dim ds = TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1
