@@ -1,10 +1,10 @@
 ' J9: the trench editor on the shipped older catalogue (Database1.sdf): its positions read as the
 ' editor's readers expect them, and its grids take what the user types as their siblings do.
-Public Class TrenchJ9dTests
+Public Class TrenchOlderCatalogueTests
     Private Shared Function Редактор() As TELREVAN.Редактор_траншеи
         Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_j9d_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(work)
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchJ9dTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchOlderCatalogueTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
         AppDomain.CurrentDomain.SetData("DataDirectory", work)
         TELREVAN.My.MyProject.Forms.Кабель_основная = Nothing
         Dim ds = TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1
