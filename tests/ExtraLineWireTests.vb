@@ -1,10 +1,10 @@
 ' J2: "Нарисовать ВЛ" with a line added on the "Добавить" tab: the wire chosen in its grid reaches the
 ' poles' added lines (the first commit's DataGridView22_CurrentCellDirtyStateChanged, which Mono
 ' never raises for a combo cell), so each drawn pole carries it in attribute 13.
-Public Class W1ExtraLineTests
+Public Class ExtraLineWireTests
     <Fact>
     Public Sub DrawnPolesCarryTheAddedLine()
-        Dim exe As String = Path.GetDirectoryName(GetType(W1ExtraLineTests).Assembly.Location)
+        Dim exe As String = Path.GetDirectoryName(GetType(ExtraLineWireTests).Assembly.Location)
         Using start As New TELREVAN.Первоначальная()
             start.Show()
             Application.DoEvents()
