@@ -1,10 +1,10 @@
 ' J16, "Поделить участок" with spans by pole type (no single step): a span between two fixed points
 ' whose own spans are both shorter than an equal split keeps each end pole's span.
-Public Class X3LightingSplitTests
+Public Class LightingSplitTests
     <Fact>
     Public Sub SpanBetweenFixedPolesKeepsEachEndSpan()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(X3LightingSplitTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(LightingSplitTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
