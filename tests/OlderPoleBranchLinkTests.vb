@@ -1,11 +1,11 @@
 ' J2/J6: a pole drawn from the start (the older pole, Блок_Опора_Нилед) keeps its links (XData
 ' "KVL_proekt"), so a subscriber branch drawn from it is listed on it; the line properties then
 ' renumber the branch with the pole ("Отв. №1-1" to "Отв. №10-1").
-Public Class XK1BranchLinkTests
+Public Class OlderPoleBranchLinkTests
 
     <Fact>
     Public Sub BranchOfADrawnPoleFollowsItsNumber()
-        Dim baza As String = Path.GetDirectoryName(GetType(XK1BranchLinkTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(OlderPoleBranchLinkTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
@@ -48,7 +48,7 @@ Public Class XK1BranchLinkTests
     ' (column 21).
     <Fact>
     Public Sub PoleWithTwoBranchesMadeA2023PoleKeepsItsLinks()
-        Dim baza As String = Path.GetDirectoryName(GetType(XK1BranchLinkTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(OlderPoleBranchLinkTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
