@@ -1,11 +1,11 @@
 ' J6: in the line properties (Корректировка_новая) with several poles selected, a prefix typed in
 ' "Префикс:" and taken with Enter goes before each pole's number; nothing handled the box's Enter.
-Public Class XK1LinePropertiesPrefixTests
+Public Class LinePropertiesPrefixTests
 
     <Fact>
     Public Sub PrefixTypedForSeveralPolesReachesEachNumber()
         Dim file As String = Path.Combine(Path.GetTempPath(), "telrevan_prefix_" & Guid.NewGuid().ToString("N") & ".dwg")
-        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(XK1LinePropertiesPrefixTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
+        IO.File.Copy(Path.Combine(Path.GetDirectoryName(GetType(LinePropertiesPrefixTests).Assembly.Location), "Файлы", "Шаблон файла ВЛ.dwg"), file)
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(file)
         IO.File.Delete(file)
