@@ -1,8 +1,8 @@
 ' J4, the cable window's correction page: a cable section selected in the CAD offers no apply
 ' button until a field is changed; the installed length and the ground marks typed for it show the
 ' button, which writes them into the block's attributes 1, 3 and 4.
-Public Class XK3CableCorrectionTests
-    Private Shared ReadOnly папка As String = Path.GetDirectoryName(GetType(XK3CableCorrectionTests).Assembly.Location)
+Public Class CableCorrectionApplyTests
+    Private Shared ReadOnly папка As String = Path.GetDirectoryName(GetType(CableCorrectionApplyTests).Assembly.Location)
 
     ' The cable window reads its catalogue from the program's Database1.sdf.
     Public Sub New()
