@@ -1,9 +1,9 @@
 ' J4: a line chosen in the cable window's line name menu (the lines named in the drawing's "ПРОЕКТ",
 ' opened by a right click) goes into the box the menu was opened on, which lists its variants.
-Public Class XK3CableLineMenuTests
+Public Class CableLineMenuChoiceTests
     <Fact>
     Public Sub ChosenLineGoesIntoTheBox()
-        AppDomain.CurrentDomain.SetData("DataDirectory", Path.GetDirectoryName(GetType(XK3CableLineMenuTests).Assembly.Location))
+        AppDomain.CurrentDomain.SetData("DataDirectory", Path.GetDirectoryName(GetType(CableLineMenuChoiceTests).Assembly.Location))
         Dim doc As Object = ProfilesTests.OpenDrawing("SUMMARY" & vbTab & "ПРОЕКТ" & vbTab & "KL1^V1*****^#KL2^V2******V3*****^" & vbLf)
         TELREVAN.Marshal.GetActiveObject("AutoCAD.Application").ActiveDocument = doc
         Dim k = TELREVAN.My.MyProject.Forms.Кабель_основная
