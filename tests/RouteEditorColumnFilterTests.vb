@@ -1,6 +1,6 @@
 ' J7: the route editor's "Фильтр столбцов": clearing "Столбец-Марка провода" hides the wire
 ' column, ticking "Столбец-Длина, м" shows the span length.
-Public Class XK4RouteEditorColumnFilterTests
+Public Class RouteEditorColumnFilterTests
     <Fact>
     Public Sub ColumnItemsShowAndHideTheirColumns()
         Using f As New TELREVAN.Редактор()
