@@ -1,6 +1,6 @@
 ' J7: the route editor's number filter, "5. Номер опоры:" with its boxes "От опоры №" and
 ' "До опоры №", keeps the rows whose pole number lies in the range (the table as its load leaves it).
-Public Class XK4RouteEditorNumberFilterTests
+Public Class RouteEditorNumberFilterTests
     <Fact>
     Public Sub NumberRangeKeepsRowsWithin()
         Using f As New TELREVAN.Редактор()
