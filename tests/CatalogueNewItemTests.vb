@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ' J10: a position created from the catalogue window's "Создать позицию" while the НИЛЕД tab is
 ' open comes up on the "Каталог" tab, where the card's save writes its row (mark, name, maker).
-Public Class XK6CatalogueNewItemTests
+Public Class CatalogueNewItemTests
     Implements IDisposable
 
     Private ReadOnly work As String = Path.Combine(Path.GetTempPath(), "telrevan_catnew_" & Guid.NewGuid().ToString("N") & ".db")
@@ -14,7 +14,7 @@ Public Class XK6CatalogueNewItemTests
     End Function
 
     Public Sub New()
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(XK6CatalogueNewItemTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(CatalogueNewItemTests).Assembly.Location), "База", "DatabaseLEPPRO.db"), work)
         Dim start As TELREVAN.Первоначальная = Форма("Первоначальная")
         start.SQLite_DB = "Data Source=" & work
         start.Загрузка(Форма("Первоначальная_База"))
