@@ -3,13 +3,13 @@ Imports System.Reflection
 ' J9: a right click on a position's works cell in the trench editor opens the column's menu of
 ' that position's works (a cable laid in the trench or pulled through a pipe; a coupling mounted
 ' or assembled), which the grid under Mono doesn't show itself.
-Public Class XK6TrenchWorksMenuTests
+Public Class TrenchWorksMenuTests
     ' A copy of Database1.sdf for the run; a cable and a coupling of two works each, an empty open
     ' trench Т-5 and an empty coupling М-5 in the editor's data set.
     Private Shared Function Редактор() As TELREVAN.Редактор_траншеи
         Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_trw_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(work)
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(XK6TrenchWorksMenuTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchWorksMenuTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
         AppDomain.CurrentDomain.SetData("DataDirectory", work)
         TELREVAN.My.MyProject.Forms.Кабель_основная = Nothing
         Dim ds As DataSet = TELREVAN.My.MyProject.Forms.Кабель_основная.Database1DataSet1
