@@ -1,6 +1,6 @@
 ' J12 "Таблица Ко" on the "ВЛ 6-10 кВ" tab: "ПРИМЕНИТЬ" recalculates that tab's route with the new
 ' Ko; it recalculated only when the 0,4 kV route had rows, so the 6-10 kV currents stayed as before.
-Public Class XK7ElectricsKoTabTests
+Public Class ElectricsKoHighVoltageTabTests
     <Fact>
     Public Sub KoTableRecalculatesTheHighVoltageRoute()
         Dim el = TELREVAN.My.MyProject.Forms.Электрика
