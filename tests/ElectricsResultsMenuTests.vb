@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ' J12 "Результаты на трассу": a right click on the tick column opens its menu, whose "Выделить все
 ' линии" ticks every pole for the leaders; Mono's grid showed no column menu.
-Public Class XK7ElectricsResultsMenuTests
+Public Class ElectricsResultsMenuTests
     <Fact>
     Public Sub TickColumnMenuTicksAllPoles()
         Using f As New TELREVAN.Электрика_Результаты()
