@@ -1,11 +1,11 @@
 ' J2: a 2023 line drawn from the start shows each pole's number once: attribute 6 carries it, and
 ' attribute 1, which the code fills too at the end pole and shows only when the label settings move
 ' the number there (VSTAVKABLock2023), stays hidden as the line template defines it.
-Public Class XM1PoleNumberLabelTests
+Public Class PoleNumberLabelTests
 
     <Fact>
     Public Sub EachPoleShowsItsNumberOnce()
-        Dim baza As String = Path.GetDirectoryName(GetType(XM1PoleNumberLabelTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(PoleNumberLabelTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
