@@ -1,10 +1,10 @@
 ' J4, "Оформление трассы" → "Дополнительные команды" → "3. Разбить трассу": the route's blocks are
 ' exploded and their shown labels kept as texts, found by the tags the command reads (the cable
 ' line's НОМЕР, the pipe's ТРУБА, ДЛИНА, ФУТЛЯР); no block or attribute definition is left.
-Public Class XM2CableSplitRouteTests
+Public Class CableSplitRouteTests
     <Fact>
     Public Sub SplitRouteKeepsLabelsAsTexts()
-        Dim папка As String = Path.GetDirectoryName(GetType(XM2CableSplitRouteTests).Assembly.Location)
+        Dim папка As String = Path.GetDirectoryName(GetType(CableSplitRouteTests).Assembly.Location)
         AppDomain.CurrentDomain.SetData("DataDirectory", папка)
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(Path.Combine(папка, "Файлы", "Шаблон_кабель.dwg"), True)
