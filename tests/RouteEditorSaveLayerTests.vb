@@ -1,12 +1,12 @@
 Imports System.IO
 
-Public Class XM4RouteEditorSaveLayerTests
+Public Class RouteEditorSaveLayerTests
     ' J7, saving with the number filter on: "2. Только изменения" and "1. ВСЕ" keep each pole on its
     ' line's layer (column "Слой линии"), whatever "От опоры №" holds.
     <Fact>
     Public Sub SavingWithNumberFilterKeepsPolesOnLineLayer()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(XM4RouteEditorSaveLayerTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(RouteEditorSaveLayerTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
