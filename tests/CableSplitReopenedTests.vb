@@ -1,10 +1,10 @@
 ' J4, "3. Разбить трассу" on a drawing saved and opened again: each shown label of the route (a
 ' section's number, the coupling's callout) becomes a text at the point where its attribute stood,
 ' and the coupling's hidden data gives no text.
-Public Class XN1CableSplitReopenedTests
+Public Class CableSplitReopenedTests
     <Fact>
     Public Sub SplitOfReopenedRouteKeepsLabelsInPlace()
-        Dim папка As String = Path.GetDirectoryName(GetType(XN1CableSplitReopenedTests).Assembly.Location)
+        Dim папка As String = Path.GetDirectoryName(GetType(CableSplitReopenedTests).Assembly.Location)
         AppDomain.CurrentDomain.SetData("DataDirectory", папка)
         Dim app As Object = TELREVAN.Marshal.GetActiveObject("AutoCAD.Application")
         Dim doc As Object = app.Documents.Open(Path.Combine(папка, "Файлы", "Шаблон_кабель.dwg"), True)
