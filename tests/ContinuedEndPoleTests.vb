@@ -1,11 +1,11 @@
 ' J2: a 2023 line continued from its end pole ("Продолжить ВЛ") shows the span out of that pole: the
 ' end pole, drawn as a copy of the line's first pole, keeps its "only pole" kind in its record as in
 ' its block, so PRODOL2023 turns it back into a pole with a span.
-Public Class XN2ContinuedEndPoleTests
+Public Class ContinuedEndPoleTests
 
     <Fact>
     Public Sub ContinuedEndPoleDrawsItsSpan()
-        Dim baza As String = Path.GetDirectoryName(GetType(XN2ContinuedEndPoleTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(ContinuedEndPoleTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
