@@ -2,11 +2,11 @@
 ' own: its first new pole is the straight pole its turn asks for, not a copy of the pole it goes on
 ' from, because each run starts without the last run's span (RISOVANIE2023, as the other callers of
 ' RISOVANIEpol2023 start).
-Public Class XN2ContinuedSpanPoleTests
+Public Class ContinuedSpanPoleTests
 
     <Fact>
     Public Sub FirstContinuedPoleIsItsOwn()
-        Dim baza As String = Path.GetDirectoryName(GetType(XN2ContinuedSpanPoleTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(ContinuedSpanPoleTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
