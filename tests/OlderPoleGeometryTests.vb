@@ -1,12 +1,12 @@
 ' J6: the geometry page ("Геометрия опоры!") of an older pole drawn from the start shows the pole
 ' book's outline: the drawn pole has its outline (OPORANILED, as MAGOTVETV draws it), so the page
 ' finds it as the catalogue gives it and offers no "СООТВЕТСТВИЕ БАЗЕ ДАННЫХ!".
-Public Class XN2OlderPoleGeometryTests
+Public Class OlderPoleGeometryTests
 
     <Fact>
     Public Sub GeometryPageShowsThePoleBookOutline()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka As String = Path.GetDirectoryName(GetType(XN2OlderPoleGeometryTests).Assembly.Location)
+        Dim papka As String = Path.GetDirectoryName(GetType(OlderPoleGeometryTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
