@@ -1,4 +1,4 @@
-Public Class XN3PoleCheckPagesTests
+Public Class PoleCheckPagesTests
     ' J3, old mechanical calculation, "Проверка опоры": "Следующая страница" shows the next page of
     ' the check; under Mono the page put back into the strip stayed hidden, a blank page until
     ' another tab was chosen.
