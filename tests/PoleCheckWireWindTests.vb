@@ -1,4 +1,4 @@
-Public Class XN3PoleCheckWireWindTests
+Public Class PoleCheckWireWindTests
     ' J3, old mechanical calculation, "ПРОВЕРКА" → "Проверка опоры": the wind on the wire that the
     ' pole takes (ПУЭ 2.5.62) counts the line's reliability factor for the wind load (1,1), as the
     ' calculation's own wire loads do, not the pole structure's 1,3. СИП-2 (26 mm, 15 mm of ice) in a
