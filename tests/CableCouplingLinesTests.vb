@@ -1,6 +1,6 @@
 ' J5: the route editor's "Расстановка соединительных муфт" with two lines in the table: each line
 ' is counted from its own start (KL2's first coupling 90 m on along KL2, not along KL1 and KL2).
-Public Class XN4CableCouplingLinesTests
+Public Class CableCouplingLinesTests
     <Fact>
     Public Sub EachLineCountedFromItsStart()
         Dim g As DataGridView = TELREVAN.My.MyProject.Forms.Кабель_редактор.DataGridView1
