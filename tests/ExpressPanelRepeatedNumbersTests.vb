@@ -1,10 +1,10 @@
 ' J8, "Пикетаж" on a line whose poles repeat their numbers: the question it asks names each
 ' repeated number once (the panel's other line commands share the same guard).
-Public Class XN5ExpressPanelRepeatedNumbersTests
+Public Class ExpressPanelRepeatedNumbersTests
     <Fact>
     Public Sub ChainageNamesRepeatedNumbersOnce()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(XN5ExpressPanelRepeatedNumbersTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(ExpressPanelRepeatedNumbersTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
