@@ -1,8 +1,8 @@
 ' The cable window's "Нумерация точек КЛ" on a route with a closed crossing (ГНБ), through the
 ' program's own code: the crossing is one of the route's points, as the building numbers it.
-Public Class XN7CableNumberingCrossingTests
+Public Class CableNumberingCrossingTests
 
-    Private Shared ReadOnly Папка As String = Path.GetDirectoryName(GetType(XN7CableNumberingCrossingTests).Assembly.Location)
+    Private Shared ReadOnly Папка As String = Path.GetDirectoryName(GetType(CableNumberingCrossingTests).Assembly.Location)
 
     Public Sub New()
         AppDomain.CurrentDomain.SetData("DataDirectory", Папка)
