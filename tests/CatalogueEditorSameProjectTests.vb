@@ -3,7 +3,7 @@ Imports System.Reflection
 
 ' J10: the database editor (Редактор_БАЗЫ) compares a loaded .sdf catalogue with the working one; a
 ' project that both hold alike, its pole too, is marked as matching.
-Public Class XN8CatalogueEditorSameProjectTests
+Public Class CatalogueEditorSameProjectTests
     Private Shared Function Форма(name As String) As Object
         Dim my As Type = GetType(TELREVAN.Каталог).Assembly.GetType("TELREVAN.My.MyProject")
         Dim forms As Object = my.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
@@ -30,7 +30,7 @@ Public Class XN8CatalogueEditorSameProjectTests
     ''' <summary>Opens the editor on a working catalogue and loads a user's .sdf, both holding one
     ''' project with one pole, the user's changed by <paramref name="change"/>.</summary>
     Private Shared Function Загрузить(change As String) As TELREVAN.Редактор_БАЗЫ
-        Dim here As String = Path.GetDirectoryName(GetType(XN8CatalogueEditorSameProjectTests).Assembly.Location)
+        Dim here As String = Path.GetDirectoryName(GetType(CatalogueEditorSameProjectTests).Assembly.Location)
         Dim dir As String = Path.Combine(Path.GetTempPath(), "telrevan_edsame_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Dim user As String = Path.Combine(dir, "user.sdf")
