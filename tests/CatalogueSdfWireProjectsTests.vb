@@ -3,8 +3,8 @@ Imports System.Data.SQLite
 ' J10/J17: a project and its wire, new in a user's .sdf catalogue, merged in the settings window
 ' ("Добавить изменения из пользовательской базы"): the wire is listed for that project, at the
 ' project's place in the current catalogue, and for no other.
-Public Class XN8CatalogueSdfWireProjectsTests
-    Private Shared ReadOnly Here As String = Path.GetDirectoryName(GetType(XN8CatalogueSdfWireProjectsTests).Assembly.Location)
+Public Class CatalogueSdfWireProjectsTests
+    Private Shared ReadOnly Here As String = Path.GetDirectoryName(GetType(CatalogueSdfWireProjectsTests).Assembly.Location)
 
     <Fact>
     Public Sub NewWireIsListedForItsNewProject()
