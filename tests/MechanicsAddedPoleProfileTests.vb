@@ -1,4 +1,4 @@
-Public Class XN9MechanicsAddedPoleProfileTests
+Public Class MechanicsAddedPoleProfileTests
     ' J11: a pole added with "Добавить опору" after the profile was built is in the profile that
     ' "Профиль..." opens next, so the profile editor shows and moves that pole: 50 m after N-3
     ' (it opened the older profile again, took another pole's block for the new one and wrote a
@@ -11,7 +11,7 @@ Public Class XN9MechanicsAddedPoleProfileTests
             MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
             Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
-            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(XN9MechanicsAddedPoleProfileTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsAddedPoleProfileTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
             m.ToolStripButton4.PerformClick()
             Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single().Dispose()
             m.ToolStripButton1.PerformClick()
@@ -27,7 +27,7 @@ Public Class XN9MechanicsAddedPoleProfileTests
     End Sub
 End Class
 
-Public Class XN9MechanicsProfileScaleTests
+Public Class MechanicsProfileScaleTests
     ' J11: with the horizontal scale set to 1:2000 after the profile was built at 1:1000,
     ' "Профиль..." builds it again, so the profile editor reads the 100 m span as 100 m (it read
     ' the older profile at 1:2000: 200 m, written over the span).
@@ -39,7 +39,7 @@ Public Class XN9MechanicsProfileScaleTests
             MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
             Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
-            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(XN9MechanicsProfileScaleTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsProfileScaleTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
             m.ToolStripButton4.PerformClick()
             Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single().Dispose()
             m.ComboBox7.SelectedIndex = 1
@@ -54,7 +54,7 @@ Public Class XN9MechanicsProfileScaleTests
     End Sub
 End Class
 
-Public Class XN9MechanicsProfileMarkTests
+Public Class MechanicsProfileMarkTests
     ' J11: ground marks that "Отметка" gives the poles after the profile was built are those of
     ' the profile that "Профиль..." opens next (it opened the older one, at 0, and its editor
     ' wrote 0,00 back over the first pole's 152,3).
@@ -72,7 +72,7 @@ Public Class XN9MechanicsProfileMarkTests
         TELREVAN.My.MyProject.Forms.Form1.Activdoc = doc
         Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
-        IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(XN9MechanicsProfileMarkTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+        IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsProfileMarkTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
             m.Show()
@@ -96,7 +96,7 @@ Public Class XN9MechanicsProfileMarkTests
     End Sub
 End Class
 
-Public Class XN9MechanicsPoleEditorMarkTests
+Public Class MechanicsPoleEditorMarkTests
     ' J11: a ground mark set in the pole editor after the profile was built is the one in the
     ' profile that "Профиль..." opens next (its editor wrote the older profile's 0,00 back).
     <Fact>
@@ -107,7 +107,7 @@ Public Class XN9MechanicsPoleEditorMarkTests
             MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
             Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
-            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(XN9MechanicsPoleEditorMarkTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsPoleEditorMarkTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
             m.ToolStripButton4.PerformClick()
             Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single().Dispose()
             m.ToolStripButton2.PerformClick()
@@ -134,7 +134,7 @@ Public Class XN9MechanicsPoleEditorMarkTests
             MechanicsJ11PoleMarkTests.Редактор(2, work).Dispose()
             Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
-            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(XN9MechanicsPoleEditorMarkTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
+            IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsPoleEditorMarkTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
             m.ToolStripButton4.PerformClick()
             Application.OpenForms.OfType(Of TELREVAN.Механика_редактор_профиля)().Single().Dispose()
             m.ToolStripButton2.PerformClick()
