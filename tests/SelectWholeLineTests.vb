@@ -1,6 +1,6 @@
 ' J2, the main window's "Выбор" menu: "Все опоры" is ticked by a click, so "Выбрать линию" then
 ' selects every pole of the line, its subscriber branch ("Отв. №…") too; unticked, it leaves the branch out.
-Public Class XP1SelectWholeLineTests
+Public Class SelectWholeLineTests
 
     ' Runs the action, answering its message boxes with the given answer and other dialogs with their OK button.
     Private Shared Sub Answering(answer As DialogResult, action As Action)
@@ -17,7 +17,7 @@ Public Class XP1SelectWholeLineTests
 
     <Fact>
     Public Sub AllPolesTickedSelectsTheBranchToo()
-        Dim baza As String = Path.GetDirectoryName(GetType(XP1SelectWholeLineTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(SelectWholeLineTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
@@ -49,7 +49,7 @@ Public Class XP1SelectWholeLineTests
     ' "Отв. №1-…", numbered by a main number and one sub-number, lies inside it and is the one selected.
     <Fact>
     Public Sub RangeOfThreeNumbersTakesPoleWithOneSubNumber()
-        Dim baza As String = Path.GetDirectoryName(GetType(XP1SelectWholeLineTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(SelectWholeLineTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
