@@ -1,6 +1,6 @@
 ' J16: every command of the lighting window can be reached: a toolbar item laid on the strip stands
 ' clear of the others (under Mono "Поделить ещё" was laid under the step box, in neither place).
-Public Class XP2LightingToolbar
+Public Class LightingToolbarTests
     <Fact>
     Public Sub EveryItemOnStripStandsClear()
         Dim osv = TELREVAN.My.MyProject.Forms.Освещение
