@@ -1,11 +1,11 @@
-Public Class Y2PoleListSameNumberTests
+Public Class PoleListSameNumberTests
     ' J7, "Применить к опорам..." with two lines shown in the route editor: VL1 and VL2 both have a
     ' pole N-2; only the pole whose specification is open is ticked, so applying it leaves the other
     ' line's N-2 as it was (under Mono the list ticked every item of the same text).
     <Fact>
     Public Sub SpecificationReachesOnlyTheTickedPole()
         Dim start = TELREVAN.My.MyProject.Forms.Первоначальная
-        start.SQLite_DB = "Data Source=" & IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Y2PoleListSameNumberTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
+        start.SQLite_DB = "Data Source=" & IO.Path.Combine(IO.Path.GetDirectoryName(GetType(PoleListSameNumberTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
         start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
         Dim editor = TELREVAN.My.MyProject.Forms.Редактор
         editor.DataGridView1.Rows.Clear()
