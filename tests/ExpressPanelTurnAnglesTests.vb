@@ -1,11 +1,11 @@
 ' J8: the express panel's "Оформить трассу..." with only the turn angles of the main line ticked, on a
 ' line drawn from the origin (as the README's example is), dimensions each turn: the first pass was
 ' told from a pole whose X is 0, and the angle pass was told by the span leaders' box.
-Public Class Y3ExpressPanelTurnAnglesTests
+Public Class ExpressPanelTurnAnglesTests
     <Fact>
     Public Sub TurnAfterPoleAtOriginIsDimensioned()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
-        Dim papka = Path.GetDirectoryName(GetType(Y3ExpressPanelTurnAnglesTests).Assembly.Location)
+        Dim papka = Path.GetDirectoryName(GetType(ExpressPanelTurnAnglesTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
         Dim start As New TELREVAN.Первоначальная()
         start.Show()
