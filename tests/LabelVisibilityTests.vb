@@ -1,10 +1,10 @@
 ' The main window's "Трасса" tab: ticking "Видимость подписей" brings up the three labels that
 ' "Оформить трассу" keeps visible ("Номер и марка", "Провод", "Длина"), where the user sees them.
-Public Class Z2LabelVisibilityTests
+Public Class LabelVisibilityTests
 
     <Fact>
     Public Sub LabelChoicesShowBesideTheVisibilityOption()
-        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(Z2LabelVisibilityTests).Assembly.Location), "База")
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(Path.GetDirectoryName(GetType(LabelVisibilityTests).Assembly.Location), "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
             Application.DoEvents()
