@@ -1,5 +1,5 @@
 Public Class PoleListSameNumberTests
-    ' J7, "Применить к опорам..." with two lines shown in the route editor: VL1 and VL2 both have a
+    ' "Применить к опорам..." with two lines shown in the route editor: VL1 and VL2 both have a
     ' pole N-2; only the pole whose specification is open is ticked, so applying it leaves the other
     ' line's N-2 as it was (under Mono the list ticked every item of the same text).
     <Fact>

@@ -26,7 +26,7 @@ Public Class RouteEditor2023LineTests
         Return f
     End Function
 
-    ' J7, "1. ВСЕ" on a 2023 line: a number changed in the table reaches the pole's record, which
+    ' "1. ВСЕ" on a 2023 line: a number changed in the table reaches the pole's record, which
     ' the load reads back, and its number label; the wire label (attribute 7) keeps the wire.
     <Fact>
     Public Sub SavingAllWritesNumberInto2023PoleRecord()
@@ -42,7 +42,7 @@ Public Class RouteEditor2023LineTests
         main.Hide()
     End Sub
 
-    ' J7, "2. Только изменения" on a 2023 line: a number typed into the table marks the row as
+    ' "2. Только изменения" on a 2023 line: a number typed into the table marks the row as
     ' changed, so the save writes it into the pole's record.
     <Fact>
     Public Sub TypedNumberOf2023PoleIsSavedByChangesOnly()
@@ -59,7 +59,7 @@ Public Class RouteEditor2023LineTests
         main.Hide()
     End Sub
 
-    ' J7, ЗАГРУЗИТЬ: a 2023 pole whose record is lost (a block copied in by hand) is left out, and
+    ' ЗАГРУЗИТЬ: a 2023 pole whose record is lost (a block copied in by hand) is left out, and
     ' the poles met after it are still listed.
     <Fact>
     Public Sub LoadListsPolesAfterOneWithoutRecord()

@@ -1,4 +1,4 @@
-' J7, a branch from the pole editor (Редактор_опоры, ДОБАВИТЬ): the kind chooser offers the kinds
+' A branch from the pole editor (Редактор_опоры, ДОБАВИТЬ): the kind chooser offers the kinds
 ' that the command writes into the branch grid's "Фазность" column, three-phase first (index 0,
 ' the 4x16 cable), and that column lists them, so a row of either kind can be shown.
 Public Class RouteEditorBranchKindTests

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Reflection
 
-' J7, a branch's leader: the "Редактирование" cell (column 13) of the pole editor's branch grid
+' A branch's leader: the "Редактирование" cell (column 13) of the pole editor's branch grid
 ' opens the leader window (Редактор_опры_Выноска) built, its boxes cleared for a branch drawn
 ' without the wire leader.
 Public Class RouteEditorBranchLeaderTests

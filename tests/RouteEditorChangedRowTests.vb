@@ -1,7 +1,7 @@
 Imports System.IO
 
 Public Class RouteEditorChangedRowTests
-    ' J7, saving changes only: a pole number typed into the route editor's table marks its row as
+    ' Saving changes only: a pole number typed into the route editor's table marks its row as
     ' changed, and "2. Только изменения" writes it into the pole in the drawing.
     <Fact>
     Public Sub TypedNumberIsSavedByChangesOnly()

@@ -1,4 +1,4 @@
-' J7: the route editor's "Фильтр столбцов": clearing "Столбец-Марка провода" hides the wire
+' The route editor's "Фильтр столбцов": clearing "Столбец-Марка провода" hides the wire
 ' column, ticking "Столбец-Длина, м" shows the span length.
 Public Class RouteEditorColumnFilterTests
     <Fact>

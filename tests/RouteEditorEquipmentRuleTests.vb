@@ -1,7 +1,7 @@
 Imports System.IO
 
 Public Class RouteEditorEquipmentRuleTests
-    ' J7, equipment by rule: "5. В начале и в конце" in an equipment column's menu opens the
+    ' Equipment by rule: "5. В начале и в конце" in an equipment column's menu opens the
     ' specification window for that column, and ДОБАВИТЬ puts the chosen street light on the first
     ' and last pole of the line only.
     <Fact>

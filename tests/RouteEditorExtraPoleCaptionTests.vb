@@ -1,4 +1,4 @@
-' J7: the extra pole window (Редактор_опоры_дополнительно) shows no "Выноска провода" switch:
+' The extra pole window (Редактор_опоры_дополнительно) shows no "Выноска провода" switch:
 ' ДОБАВИТЬ draws the wire leader from the line's settings and no code reads CheckBox1.
 Public Class RouteEditorExtraPoleCaptionTests
     <Fact>

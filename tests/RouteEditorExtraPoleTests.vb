@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Reflection
 
-' J7, an extra pole on a branch: a click on the branch row's "Опоры" cell (column 14) in the pole
+' An extra pole on a branch: a click on the branch row's "Опоры" cell (column 14) in the pole
 ' editor opens Редактор_опоры_дополнительно built, with the branch number and the catalogue's
 ' brands for the line's project, on an older pole (Блок_Опора_Нилед).
 Public Class RouteEditorExtraPoleTests

@@ -1,4 +1,4 @@
-' J7: the route editor's number filter, "5. Номер опоры:" with its boxes "От опоры №" and
+' The route editor's number filter, "5. Номер опоры:" with its boxes "От опоры №" and
 ' "До опоры №", keeps the rows whose pole number lies in the range (the table as its load leaves it).
 Public Class RouteEditorNumberFilterTests
     <Fact>

@@ -1,4 +1,4 @@
-' J7: the pole editor (Редактор_опоры) offers no button or menu item that no code answers:
+' The pole editor (Редактор_опоры) offers no button or menu item that no code answers:
 ' "Удалить строку" on the branch grid, "Отмена" beside "Добавить опору в пролёт", the two
 ' "Обновить" and the equipment tab's "Применить" carry no caption and stay hidden.
 Public Class RouteEditorPoleEditorButtonsTests

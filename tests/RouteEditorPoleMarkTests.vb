@@ -1,7 +1,7 @@
 Imports System.IO
 
 Public Class RouteEditorPoleMarkTests
-    ' J7: a straight pole of a drawn 2023 line changed to the angle anchor pole in the pole editor
+    ' A straight pole of a drawn 2023 line changed to the angle anchor pole in the pole editor
     ' keeps its span label ("выноска"), so the route editor still lists its 70 m span; only a pole
     ' without a wire becomes "только опора", which has no span.
     <Fact>

@@ -1,7 +1,7 @@
 Imports System.IO
 
 Public Class RouteEditorSaveLayerTests
-    ' J7, saving with the number filter on: "2. Только изменения" and "1. ВСЕ" keep each pole on its
+    ' Saving with the number filter on: "2. Только изменения" and "1. ВСЕ" keep each pole on its
     ' line's layer (column "Слой линии"), whatever "От опоры №" holds.
     <Fact>
     Public Sub SavingWithNumberFilterKeepsPolesOnLineLayer()

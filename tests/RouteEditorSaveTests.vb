@@ -1,5 +1,5 @@
 Public Class RouteEditorSaveTests
-    ' J7, saving: once ЗАГРУЗИТЬ has listed a drawn line, СОХРАНИТЬ is shown, and its "1. ВСЕ"
+    ' Saving: once ЗАГРУЗИТЬ has listed a drawn line, СОХРАНИТЬ is shown, and its "1. ВСЕ"
     ' writes a number changed in the grid into the pole in the drawing, the pole staying on its line's layer.
     <Fact>
     Public Sub SavingAllWritesChangedNumberToPole()

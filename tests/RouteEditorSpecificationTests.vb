@@ -1,7 +1,7 @@
 Imports System.IO
 
 Public Class RouteEditorSpecificationTests
-    ' J7, a pole's specification: a count changed in the specification window of a route editor
+    ' A pole's specification: a count changed in the specification window of a route editor
     ' row marks the row as changed, so "2. Только изменения" writes it into the pole in the drawing.
     <Fact>
     Public Sub SpecificationSavedInWindowIsSavedByChangesOnly()
@@ -44,7 +44,7 @@ Public Class RouteEditorSpecificationTests
 End Class
 
 Public Class RouteEditorRowMarkingMenuTests
-    ' J7: a right click on a pole's tick opens the row-marking menu, whose "1. Выбрать все" ticks
+    ' A right click on a pole's tick opens the row-marking menu, whose "1. Выбрать все" ticks
     ' every shown pole and counts the route's length.
     <Fact>
     Public Sub RightClickOnTickOpensRowMarkingMenu()
@@ -69,7 +69,7 @@ Public Class RouteEditorRowMarkingMenuTests
 End Class
 
 Public Class RouteEditorBranchLoadTests
-    ' J7, a subscriber branch added from the pole editor (ДОБАВИТЬ) on a drawn pole: its row shows
+    ' A subscriber branch added from the pole editor (ДОБАВИТЬ) on a drawn pole: its row shows
     ' the branch's load and cos φ, which the command writes into columns 6 and 7, under their own
     ' headings.
     <Fact>
@@ -105,7 +105,7 @@ Public Class RouteEditorBranchLoadTests
 End Class
 
 Public Class RouteEditorOlderSpansTests
-    ' J7, the spans of a line of older poles (as "Нарисовать ВЛ" draws it) in the pole editor:
+    ' The spans of a line of older poles (as "Нарисовать ВЛ" draws it) in the pole editor:
     ' "Загрузить пролёты" lists the line from its first pole, each next pole found along the
     ' pole's own span, and "Расставить равномерно" from N-1 to N-3 puts N-2 halfway.
     <Fact>

@@ -24,7 +24,7 @@ Public Class RouteEditorTests
         start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
     End Sub
 
-    ' J7: marking the visible rows recounts the route's total length from the ticked spans.
+    ' Marking the visible rows recounts the route's total length from the ticked spans.
     <Fact>
     Public Sub MarkingAllRowsShowsTotalLength()
         Using f As New TELREVAN.Редактор()
@@ -122,7 +122,7 @@ Public Class RouteEditorTests
         End Using
     End Sub
 
-    ' J7, checking the poles: Заменить in the check window writes the catalogue's specification
+    ' Checking the poles: Заменить in the check window writes the catalogue's specification
     ' back to the editor's row and into the pole block in the drawing, and drops the checked row.
     <Fact>
     Public Sub ReplacingCheckedPoleUpdatesRowAndBlock()
@@ -160,7 +160,7 @@ Public Class RouteEditorTests
         editor.DataGridView1.Rows.Clear()
     End Sub
 
-    ' J7, checking the poles: a pole erased from the drawing meanwhile can't be updated there, so
+    ' Checking the poles: a pole erased from the drawing meanwhile can't be updated there, so
     ' Заменить says so and keeps its row in the check window.
     <Fact>
     Public Sub ReplacingErasedPoleKeepsCheckedRow()
@@ -180,7 +180,7 @@ Public Class RouteEditorTests
         editor.DataGridView1.Rows.Clear()
     End Sub
 
-    ' J7, "Применить к опорам": a one-row specification reaches each ticked pole as
+    ' "Применить к опорам": a one-row specification reaches each ticked pole as
     ' "mark*plant*count*unit", and an empty wire sign as "", the forms that the editor reads back
     ' when the pole is opened again.
     <Fact>
@@ -201,7 +201,7 @@ Public Class RouteEditorTests
         editor.DataGridView1.Rows.Clear()
     End Sub
 
-    ' J7, "Применить к опорам": an entry marked 20] in the pole's list ticks columns 35 and 37 on
+    ' "Применить к опорам": an entry marked 20] in the pole's list ticks columns 35 and 37 on
     ' every ticked pole, as on the pole whose specification is open.
     <Fact>
     Public Sub ApplyingEntryMarked20TicksItsColumnsOnEveryPole()
@@ -228,7 +228,7 @@ Public Class RouteEditorTests
         spec.otvetv = ""
     End Sub
 
-    ' J7, "Применить к опорам" on 2023 poles drawn from the start: the other ticked pole's block
+    ' "Применить к опорам" on 2023 poles drawn from the start: the other ticked pole's block
     ' is saved with its own row's values (column 24 here), not with those of the open pole.
     <Fact>
     Public Sub Applying2023PoleSavesOtherPoleWithItsOwnValues()
@@ -275,7 +275,7 @@ Public Class RouteEditorTests
         End Using
     End Sub
 
-    ' J16, equipment on a pole: ticking an equipment cell of a ticked pole opens Оборудование with
+    ' Equipment on a pole: ticking an equipment cell of a ticked pole opens Оборудование with
     ' the catalogue entries of that kind for the pole's brand and project; the one chosen goes into
     ' the pole's specification (column 21), the cell stays ticked and the row is marked for saving.
     <Fact>
@@ -307,7 +307,7 @@ Public Class RouteEditorTests
         editor.DataGridView1.Rows.Clear()
     End Sub
 
-    ' J16, equipment into the drawing: after the picker, "Добавить дополнительное оборудование в
+    ' Equipment into the drawing: after the picker, "Добавить дополнительное оборудование в
     ' спецификацию" and ДОБАВИТЬ write the pole's specification (column 21) into its block's record
     ' (field 16), the block type being the one that the load left on the row.
     <Fact>
@@ -359,7 +359,7 @@ Public Class RouteEditorTests
         editor.DataGridView1.Rows.Clear()
     End Sub
 
-    ' J7, a pole's spans: "Загрузить пролёты" lays out the open pole's whole line from its first
+    ' A pole's spans: "Загрузить пролёты" lays out the open pole's whole line from its first
     ' pole, following the records (field 21 the previous pole, 22 the next), with the spans between.
     <Fact>
     Public Sub LoadingSpansListsLineFromFirstPole()
@@ -393,7 +393,7 @@ Public Class RouteEditorTests
             Assert.Equal(2, f.ToolStripComboBox7.SelectedIndex)
         End Using
     End Sub
-    ' J7 on a line "Нарисовать ВЛ" draws (older poles, no saved record): ЗАГРУЗИТЬ scans the
+    ' On a line "Нарисовать ВЛ" draws (older poles, no saved record): ЗАГРУЗИТЬ scans the
     ' drawing and lists its poles with the line's length.
     <Fact>
     Public Sub LoadingDrawnLineListsItsPoles()
@@ -424,7 +424,7 @@ Public Class RouteEditorTests
         main.Hide()
     End Sub
 
-    ' J7, loading a line that mixes an older Нилед pole (under 60 dynamic properties) with a newer
+    ' Loading a line that mixes an older Нилед pole (under 60 dynamic properties) with a newer
     ' one: each pole is read in its own layout, so the newer pole met after the older keeps its
     ' fitting tags (attributes 18 and 19).
     <Fact>
