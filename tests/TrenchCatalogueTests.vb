@@ -1,4 +1,4 @@
-' J9 on the shipped cable catalogue Database1.sdf: its plate, pipe and coupling are offered by the
+' On the shipped cable catalogue Database1.sdf: its plate, pipe and coupling are offered by the
 ' trench editor, and the first commit's adders take them with their sizes and works.
 Public Class TrenchCatalogueTests
     <Fact>

@@ -1,4 +1,4 @@
-' J9: the picture of a coupling pit (Муфты page), taken off with "Удалить изображение траншеи!"
+' The picture of a coupling pit (Муфты page), taken off with "Удалить изображение траншеи!"
 ' (Button10U) and saved: the saved coupling keeps no picture.
 Public Class TrenchCouplingPictureTests
     <Fact>

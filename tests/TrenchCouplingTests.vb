@@ -1,4 +1,4 @@
-' J9: a coupling pit (Муфты page of the trench editor) with a cable whose catalogue entry lists
+' A coupling pit (Муфты page of the trench editor) with a cable whose catalogue entry lists
 ' several kinds of work ("^" between them), saved and chosen again.
 Public Class TrenchCouplingTests
     <Fact>

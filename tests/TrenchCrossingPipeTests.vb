@@ -1,4 +1,4 @@
-' J9 with J4: the pipe block of a communications crossing, typed and saved in the trench editor, is
+' The pipe block of a communications crossing, typed and saved in the trench editor, is
 ' what the cable line window takes for the route variant's crossing with a casing.
 Public Class TrenchCrossingPipeTests
     <Fact>

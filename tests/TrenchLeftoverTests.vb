@@ -1,4 +1,4 @@
-' J9: a trench section with a leftover (Остаток) row, saved and chosen again in the trench editor.
+' A trench section with a leftover (Остаток) row, saved and chosen again in the trench editor.
 Public Class TrenchLeftoverTests
     <Fact>
     Public Sub TrapezoidSectionWithLeftoverComesBackUnchanged()

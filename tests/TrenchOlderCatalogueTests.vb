@@ -1,4 +1,4 @@
-' J9: the trench editor on the shipped older catalogue (Database1.sdf): its positions read as the
+' The trench editor on the shipped older catalogue (Database1.sdf): its positions read as the
 ' editor's readers expect them, and its grids take what the user types as their siblings do.
 Public Class TrenchOlderCatalogueTests
     Private Shared Function Редактор() As TELREVAN.Редактор_траншеи

@@ -1,4 +1,4 @@
-' J9: the open trench page's button beside the trench picture (Button12) folds and unfolds the
+' The open trench page's button beside the trench picture (Button12) folds and unfolds the
 ' route-building parameters next to it, as the same button of the road crossing page does.
 Public Class TrenchParametersPanelTests
     <Fact>

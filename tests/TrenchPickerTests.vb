@@ -1,4 +1,4 @@
-' J9: the catalogue picker (Добавить_КЛ) of the trench editor's crossing page, opened a second time
+' The catalogue picker (Добавить_КЛ) of the trench editor's crossing page, opened a second time
 ' after a position was added: the page fills its section list only at the first opening.
 Public Class TrenchPickerTests
     <Fact>

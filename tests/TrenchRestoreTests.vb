@@ -1,4 +1,4 @@
-' J9: "Первоначальное состояние" of the open trench (Button13 of the first page) brings back the
+' "Первоначальное состояние" of the open trench (Button13 of the first page) brings back the
 ' saved trench after its section was changed, as the same button of the crossing pages does.
 Public Class TrenchRestoreTests
     <Fact>

@@ -1,4 +1,4 @@
-' J9: the trench editor (Редактор_траншеи) over the cable database Database1.sdf, whose tables the
+' The trench editor (Редактор_траншеи) over the cable database Database1.sdf, whose tables the
 ' cable line window (Кабель_основная) holds; Добавить_КЛ picks catalogue positions for it.
 Public Class TrenchTests
     ' A copy of Database1.sdf for the run, one cable in the catalogue and an empty open trench.

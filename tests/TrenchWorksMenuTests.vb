@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J9: a right click on a position's works cell in the trench editor opens the column's menu of
+' A right click on a position's works cell in the trench editor opens the column's menu of
 ' that position's works (a cable laid in the trench or pulled through a pipe; a coupling mounted
 ' or assembled), which the grid under Mono doesn't show itself.
 Public Class TrenchWorksMenuTests
