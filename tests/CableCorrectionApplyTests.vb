@@ -1,4 +1,4 @@
-' J4, the cable window's correction page: a cable section selected in the CAD offers no apply
+' The cable window's correction page: a cable section selected in the CAD offers no apply
 ' button until a field is changed; the installed length and the ground marks typed for it show the
 ' button, which writes them into the block's attributes 1, 3 and 4.
 Public Class CableCorrectionApplyTests

@@ -1,4 +1,4 @@
-' J5: the route editor's "Расстановка соединительных муфт" with two lines in the table: each line
+' The route editor's "Расстановка соединительных муфт" with two lines in the table: each line
 ' is counted from its own start (KL2's first coupling 90 m on along KL2, not along KL1 and KL2).
 Public Class CableCouplingLinesTests
     <Fact>

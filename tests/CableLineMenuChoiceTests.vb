@@ -1,4 +1,4 @@
-' J4: a line chosen in the cable window's line name menu (the lines named in the drawing's "ПРОЕКТ",
+' A line chosen in the cable window's line name menu (the lines named in the drawing's "ПРОЕКТ",
 ' opened by a right click) goes into the box the menu was opened on, which lists its variants.
 Public Class CableLineMenuChoiceTests
     <Fact>

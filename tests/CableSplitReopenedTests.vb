@@ -1,4 +1,4 @@
-' J4, "3. Разбить трассу" on a drawing saved and opened again: each shown label of the route (a
+' "3. Разбить трассу" on a drawing saved and opened again: each shown label of the route (a
 ' section's number, the coupling's callout) becomes a text at the point where its attribute stood,
 ' and the coupling's hidden data gives no text.
 Public Class CableSplitReopenedTests

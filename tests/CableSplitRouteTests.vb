@@ -1,4 +1,4 @@
-' J4, "Оформление трассы" → "Дополнительные команды" → "3. Разбить трассу": the route's blocks are
+' "Оформление трассы" → "Дополнительные команды" → "3. Разбить трассу": the route's blocks are
 ' exploded and their shown labels kept as texts, found by the tags the command reads (the cable
 ' line's НОМЕР, the pipe's ТРУБА, ДЛИНА, ФУТЛЯР); no block or attribute definition is left.
 Public Class CableSplitRouteTests
