@@ -1,5 +1,5 @@
 Public Class ClimateRegionTests
-    ' J3, old mechanical calculation: a city chosen under "Выбрать регион" sets its wind and ice
+    ' Old mechanical calculation: a city chosen under "Выбрать регион" sets its wind and ice
     ' regions (ПУЭ), and they give the wind speed, pressure and ice wall the calculation reads
     ' (Мурманск: wind VI, 45 m/s, 1250 Pa; ice III, 20 mm); without them it asked for the ice wall.
     <Fact>

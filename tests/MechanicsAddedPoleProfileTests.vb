@@ -1,5 +1,5 @@
 Public Class MechanicsAddedPoleProfileTests
-    ' J11: a pole added with "Добавить опору" after the profile was built is in the profile that
+    ' A pole added with "Добавить опору" after the profile was built is in the profile that
     ' "Профиль..." opens next, so the profile editor shows and moves that pole: 50 m after N-3
     ' (it opened the older profile again, took another pole's block for the new one and wrote a
     ' wrong length over its span, 116,62 m in a run).
@@ -28,7 +28,7 @@ Public Class MechanicsAddedPoleProfileTests
 End Class
 
 Public Class MechanicsProfileScaleTests
-    ' J11: with the horizontal scale set to 1:2000 after the profile was built at 1:1000,
+    ' With the horizontal scale set to 1:2000 after the profile was built at 1:1000,
     ' "Профиль..." builds it again, so the profile editor reads the 100 m span as 100 m (it read
     ' the older profile at 1:2000: 200 m, written over the span).
     <Fact>
@@ -55,7 +55,7 @@ Public Class MechanicsProfileScaleTests
 End Class
 
 Public Class MechanicsProfileMarkTests
-    ' J11: ground marks that "Отметка" gives the poles after the profile was built are those of
+    ' Ground marks that "Отметка" gives the poles after the profile was built are those of
     ' the profile that "Профиль..." opens next (it opened the older one, at 0, and its editor
     ' wrote 0,00 back over the first pole's 152,3).
     <Fact>
@@ -97,7 +97,7 @@ Public Class MechanicsProfileMarkTests
 End Class
 
 Public Class MechanicsPoleEditorMarkTests
-    ' J11: a ground mark set in the pole editor after the profile was built is the one in the
+    ' A ground mark set in the pole editor after the profile was built is the one in the
     ' profile that "Профиль..." opens next (its editor wrote the older profile's 0,00 back).
     <Fact>
     Public Sub ProfileTakesPoleEditorMark()
@@ -124,7 +124,7 @@ Public Class MechanicsPoleEditorMarkTests
         End Try
     End Sub
 
-    ' J11: so is a pole made anchor in the pole editor: the profile shows N-2 as an anchor
+    ' So is a pole made anchor in the pole editor: the profile shows N-2 as an anchor
     ' ("2. Угловая"; the older profile kept "1. Промежуточная").
     <Fact>
     Public Sub ProfileTakesPoleEditorKind()

@@ -1,5 +1,5 @@
 Public Class MechanicsGridMarkTests
-    ' J11: a ground mark set on the "Профиль" tab (DataGridView2P, typed there or written by the
+    ' A ground mark set on the "Профиль" tab (DataGridView2P, typed there or written by the
     ' profile editor) is the pole's mark that the pole editor shows and applies (it reads the
     ' "Опоры" tab, DataGridView1P); it showed 0,00 and ПРИМЕНИТЬ wrote that over the mark.
     <Fact>

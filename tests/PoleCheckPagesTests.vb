@@ -1,5 +1,5 @@
 Public Class PoleCheckPagesTests
-    ' J3, old mechanical calculation, "Проверка опоры": "Следующая страница" shows the next page of
+    ' Old mechanical calculation, "Проверка опоры": "Следующая страница" shows the next page of
     ' the check; under Mono the page put back into the strip stayed hidden, a blank page until
     ' another tab was chosen.
     <Fact>

@@ -1,5 +1,5 @@
 Public Class PoleCheckWireWindTests
-    ' J3, old mechanical calculation, "ПРОВЕРКА" → "Проверка опоры": the wind on the wire that the
+    ' Old mechanical calculation, "ПРОВЕРКА" → "Проверка опоры": the wind on the wire that the
     ' pole takes (ПУЭ 2.5.62) counts the line's reliability factor for the wind load (1,1), as the
     ' calculation's own wire loads do, not the pole structure's 1,3. СИП-2 (26 mm, 15 mm of ice) in a
     ' 100 m span, 500 Па (αw 0,71), terrain B: with ice 0,71·1,1·0,65·1,1·200·0,056·0,8·1·1,1·100 =

@@ -1,5 +1,5 @@
 Public Class WireSagCheckTests
-    ' J11: "Проверка провода" keeps the sag the line holds (field 16, as the profile editor writes
+    ' "Проверка провода" keeps the sag the line holds (field 16, as the profile editor writes
     ' it). A 60 m span of СИП-2 3х35+1х54,6 (480 kg/km, 26 mm, neutral 54,6 mm², 17,5 kN) at
     ' 20 m/s, weight 4,709 N/m and wind 250·0,026 = 6,5 N/m, is strung at 128,21 MPa with
     ' f = 8,027/54,6·60²/(8·128,21) = 0,516 m; tightened to 0,50 m it holds
