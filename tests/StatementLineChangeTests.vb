@@ -1,4 +1,4 @@
-' J18 (issue 52): a statement formed after another line is chosen in the main window's line list,
+' A statement formed after another line is chosen in the main window's line list,
 ' or after several lines are chosen in the list of lines, lists the poles of the lines chosen, and
 ' the same line formed again still lists them.
 Public Class StatementLineChangeTests

@@ -1,4 +1,4 @@
-' J1, issue 46: the colour theme chosen in "Настройки" is saved in Первоначальныенастройки and
+' The colour theme chosen in "Настройки" is saved in Первоначальныенастройки and
 ' kept over a restart. Mono saves the user settings under XDG_DATA_HOME, a temporary folder here.
 Public Class ThemeSettingTests
     <Fact>
