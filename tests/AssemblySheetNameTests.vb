@@ -1,4 +1,4 @@
-' J15: the set assembly (Form40, "Печать в PDF") names a drawing's sheet PDF by the sheet number its
+' The set assembly (Form40, "Печать в PDF") names a drawing's sheet PDF by the sheet number its
 ' frame holds (attribute 26, ЛИСТ), as the print list (Печать) names it: sheet 2 of "01 План.dwg" is
 ' "01 План_л.2.pdf".
 Public Class AssemblySheetNameTests

@@ -1,7 +1,7 @@
 Imports System.Data.SQLite
 Imports System.Reflection
 
-' J10: the database editor (Редактор_БАЗЫ) compares a loaded .sdf catalogue with the working one; a
+' The database editor (Редактор_БАЗЫ) compares a loaded .sdf catalogue with the working one; a
 ' project that both hold alike, its pole too, is marked as matching.
 Public Class CatalogueEditorSameProjectTests
     Private Shared Function Форма(name As String) As Object

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J10: a position created from the catalogue window's "Создать позицию" while the НИЛЕД tab is
+' A position created from the catalogue window's "Создать позицию" while the НИЛЕД tab is
 ' open comes up on the "Каталог" tab, where the card's save writes its row (mark, name, maker).
 Public Class CatalogueNewItemTests
     Implements IDisposable

@@ -1,6 +1,6 @@
 Imports System.Data.SQLite
 
-' J10/J17: a project and its wire, new in a user's .sdf catalogue, merged in the settings window
+' A project and its wire, new in a user's .sdf catalogue, merged in the settings window
 ' ("Добавить изменения из пользовательской базы"): the wire is listed for that project, at the
 ' project's place in the current catalogue, and for no other.
 Public Class CatalogueSdfWireProjectsTests

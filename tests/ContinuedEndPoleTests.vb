@@ -1,4 +1,4 @@
-' J2: a 2023 line continued from its end pole ("Продолжить ВЛ") shows the span out of that pole: the
+' A 2023 line continued from its end pole ("Продолжить ВЛ") shows the span out of that pole: the
 ' end pole, drawn as a copy of the line's first pole, keeps its "only pole" kind in its record as in
 ' its block, so PRODOL2023 turns it back into a pole with a span.
 Public Class ContinuedEndPoleTests

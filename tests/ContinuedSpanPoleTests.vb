@@ -1,4 +1,4 @@
-' J2: a 2023 line continued ("Продолжить ВЛ") along the same spans as it was drawn gets poles of its
+' A 2023 line continued ("Продолжить ВЛ") along the same spans as it was drawn gets poles of its
 ' own: its first new pole is the straight pole its turn asks for, not a copy of the pole it goes on
 ' from, because each run starts without the last run's span (RISOVANIE2023, as the other callers of
 ' RISOVANIEpol2023 start).

@@ -1,4 +1,4 @@
-' J18: the main window's "Ведомость пересечений (Word)" lists, under the line's heading, each
+' The main window's "Ведомость пересечений (Word)" lists, under the line's heading, each
 ' crossing a pole keeps (attribute 14, the crossings window's fields joined by "*"), its fields in
 ' the columns that the statement's template heads with their names.
 Public Class CrossingsStatementTests

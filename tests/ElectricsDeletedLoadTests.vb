@@ -1,4 +1,4 @@
-' J12 on a drawn line: a pole whose load was deleted keeps "0" in its record (Электрика_нагрузка
+' On a drawn line: a pole whose load was deleted keeps "0" in its record (Электрика_нагрузка
 ' writes it so), which is no load; the window took "0" for a load entry, so "Нагрузки" in the mode
 ' "Без изменения фазности" gave that pole no load where an empty pole takes the phase chosen.
 Public Class ElectricsDeletedLoadTests

@@ -1,4 +1,4 @@
-' J12 "Таблица Ко" on the "ВЛ 6-10 кВ" tab: "ПРИМЕНИТЬ" recalculates that tab's route with the new
+' "Таблица Ко" on the "ВЛ 6-10 кВ" tab: "ПРИМЕНИТЬ" recalculates that tab's route with the new
 ' Ko; it recalculated only when the 0,4 kV route had rows, so the 6-10 kV currents stayed as before.
 Public Class ElectricsKoHighVoltageTabTests
     <Fact>

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' J12 "Результаты на трассу": a right click on the tick column opens its menu, whose "Выделить все
+' "Результаты на трассу": a right click on the tick column opens its menu, whose "Выделить все
 ' линии" ticks every pole for the leaders; Mono's grid showed no column menu.
 Public Class ElectricsResultsMenuTests
     <Fact>

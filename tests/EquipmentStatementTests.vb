@@ -1,4 +1,4 @@
-' J18, J8: the express panel's "Ведомость оборудования в Word" lists, per kind the user ticks in
+' The express panel's "Ведомость оборудования в Word" lists, per kind the user ticks in
 ' its dialog, the poles that carry it: from a pole's equipment entries "n]" (attribute 9) and from
 ' the digits of its catalogue row's "Оборудование" column.
 Public Class EquipmentStatementTests

@@ -1,4 +1,4 @@
-' J8: the express panel's "Пикетаж" on a drawn line puts the line template's blocks "Пикетаж" (the
+' The express panel's "Пикетаж" on a drawn line puts the line template's blocks "Пикетаж" (the
 ' chainage at each pole) and "Пикет" (a mark every 100 m) into the drawing.
 Public Class ExpressPanelChainageTests
     <Fact>

@@ -1,4 +1,4 @@
-' J8, "Пикетаж" on a line whose poles repeat their numbers: the question it asks names each
+' "Пикетаж" on a line whose poles repeat their numbers: the question it asks names each
 ' repeated number once (the panel's other line commands share the same guard).
 Public Class ExpressPanelRepeatedNumbersTests
     <Fact>

@@ -1,4 +1,4 @@
-' J8: the express panel's "Оформить трассу..." with only the turn angles of the main line ticked, on a
+' The express panel's "Оформить трассу..." with only the turn angles of the main line ticked, on a
 ' line drawn from the origin (as the README's example is), dimensions each turn: the first pass was
 ' told from a pole whose X is 0, and the angle pass was told by the span leaders' box.
 Public Class ExpressPanelTurnAnglesTests

@@ -1,4 +1,4 @@
-' J2: "Нарисовать ВЛ" with a line added on the "Добавить" tab: the wire chosen in its grid reaches the
+' "Нарисовать ВЛ" with a line added on the "Добавить" tab: the wire chosen in its grid reaches the
 ' poles' added lines (the first commit's DataGridView22_CurrentCellDirtyStateChanged, which Mono
 ' never raises for a combo cell), so each drawn pole carries it in attribute 13.
 Public Class ExtraLineWireTests

@@ -1,4 +1,4 @@
-' J16, "Поделить участок" with spans by pole type (no single step): a span between two fixed points
+' "Поделить участок" with spans by pole type (no single step): a span between two fixed points
 ' whose own spans are both shorter than an equal split keeps each end pole's span.
 Public Class LightingSplitTests
     <Fact>

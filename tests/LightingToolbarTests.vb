@@ -1,4 +1,4 @@
-' J16: every command of the lighting window can be reached: a toolbar item laid on the strip stands
+' Every command of the lighting window can be reached: a toolbar item laid on the strip stands
 ' clear of the others (under Mono "Поделить ещё" was laid under the step box, in neither place).
 Public Class LightingToolbarTests
     <Fact>

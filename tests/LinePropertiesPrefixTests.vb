@@ -1,4 +1,4 @@
-' J6: in the line properties (Корректировка_новая) with several poles selected, a prefix typed in
+' In the line properties (Корректировка_новая) with several poles selected, a prefix typed in
 ' "Префикс:" and taken with Enter goes before each pole's number; nothing handled the box's Enter.
 Public Class LinePropertiesPrefixTests
 

@@ -1,4 +1,4 @@
-' J2/J6: a pole drawn from the start (the older pole, Блок_Опора_Нилед) keeps its links (XData
+' A pole drawn from the start (the older pole, Блок_Опора_Нилед) keeps its links (XData
 ' "KVL_proekt"), so a subscriber branch drawn from it is listed on it; the line properties then
 ' renumber the branch with the pole ("Отв. №1-1" to "Отв. №10-1").
 Public Class OlderPoleBranchLinkTests
@@ -43,7 +43,7 @@ Public Class OlderPoleBranchLinkTests
         End Using
     End Sub
 
-    ' J6: an older pole with two subscriber branches made a 2023 pole ("Воздушная линия 2025") with
+    ' An older pole with two subscriber branches made a 2023 pole ("Воздушная линия 2025") with
     ' them: the new pole lists both new branches (column 23), and each new branch names the new pole
     ' (column 21).
     <Fact>

@@ -1,4 +1,4 @@
-' J6: the geometry page ("Геометрия опоры!") of an older pole drawn from the start shows the pole
+' The geometry page ("Геометрия опоры!") of an older pole drawn from the start shows the pole
 ' book's outline: the drawn pole has its outline (OPORANILED, as MAGOTVETV draws it), so the page
 ' finds it as the catalogue gives it and offers no "СООТВЕТСТВИЕ БАЗЕ ДАННЫХ!".
 Public Class OlderPoleGeometryTests

@@ -1,4 +1,4 @@
-' J2: a 2023 line drawn from the start shows each pole's number once: attribute 6 carries it, and
+' A 2023 line drawn from the start shows each pole's number once: attribute 6 carries it, and
 ' attribute 1, which the code fills too at the end pole and shows only when the label settings move
 ' the number there (VSTAVKABLock2023), stays hidden as the line template defines it.
 Public Class PoleNumberLabelTests

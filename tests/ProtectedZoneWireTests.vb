@@ -1,4 +1,4 @@
-' J8, the protection zone of a line drawn from the start (older poles): the wire is laid across
+' The protection zone of a line drawn from the start (older poles): the wire is laid across
 ' each pole's cross-arm, at a turn across the bisector of its spans, not along the line.
 Public Class ProtectedZoneWireTests
     <Fact>

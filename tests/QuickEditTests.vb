@@ -1,4 +1,4 @@
-' J2, the quick-edit window (Быстро, "Быстрая правка" from the main window): its Timer1 shows the
+' The quick-edit window (Быстро, "Быстрая правка" from the main window): its Timer1 shows the
 ' pole selected in the CAD stand-in in its boxes (number, mark, label height), and an edited box
 ' reaches the pole's label.
 Public Class QuickEditTests

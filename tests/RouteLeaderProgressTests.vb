@@ -1,4 +1,4 @@
-' J18: a route command ended early (no line chosen) after a statement left the main window's progress
+' A route command ended early (no line chosen) after a statement left the main window's progress
 ' bar at 0 of 0 puts the bar back without failing, so the program goes on.
 Public Class RouteLeaderProgressTests
     <Fact>

@@ -1,4 +1,4 @@
-' J2: "Линии" on the main window's "Добавить" tab lists the lines saved in the drawing; a line
+' "Линии" on the main window's "Добавить" tab lists the lines saved in the drawing; a line
 ' deleted there leaves the saved record of every other line (Form1.Button2_Click, LINIAVIB 2).
 Public Class SavedLinesDialogTests
     <Fact>

@@ -1,4 +1,4 @@
-' J2, the main window's "Выбор" menu: "Все опоры" is ticked by a click, so "Выбрать линию" then
+' The main window's "Выбор" menu: "Все опоры" is ticked by a click, so "Выбрать линию" then
 ' selects every pole of the line, its subscriber branch ("Отв. №…") too; unticked, it leaves the branch out.
 Public Class SelectWholeLineTests
 

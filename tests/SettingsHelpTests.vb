@@ -1,8 +1,8 @@
-' The windows that the settings and help buttons open (J19), and the name dialog of a cable
+' The windows that the settings and help buttons open, and the name dialog of a cable
 ' project's lists, as Кабель_проект2 opens it.
 Public Class SettingsHelpTests
 
-    ' J19: the main window's "Справка" opens the help on its topics, and a topic leaves its page;
+    ' The main window's "Справка" opens the help on its topics, and a topic leaves its page;
     ' the cable window's "Справка" (F1) names the help file; the project volume's "Справка" opens
     ' the help on its pages.
     <Fact>

@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports System.Reflection
 
-' J1: the main window as it opens. Its "Трасса" parameters (TabPage9) show no button whose caption
+' The main window as it opens. Its "Трасса" parameters (TabPage9) show no button whose caption
 ' promises an action that no click answers (the install angle is read when a line is drawn).
 Public Class StartRouteParameterButtonsTests
     <Fact>

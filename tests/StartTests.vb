@@ -1,7 +1,7 @@
 Public Class StartTests
     Private Shared ReadOnly Каталог As String = Path.Combine(Path.GetDirectoryName(GetType(StartTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
 
-    ' J1: the start loads the shipped catalogue into the data sets and into the grids 1-5 of
+    ' The start loads the shipped catalogue into the data sets and into the grids 1-5 of
     ' Первоначальная_База, with adapters that write grid edits back to the file.
     <Fact>
     Public Sub StartLoadsCatalogueIntoDataSetsAndGrids()
