@@ -25,7 +25,7 @@ Public Class OlderPoleBranchLinkTests
             Dim otvet As New Timer With {.Interval = 200}
             AddHandler otvet.Tick, Sub()
                                        For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso o.Modal).ToList()
-                                           If okno.GetType().Name <> "MessageBoxForm" Then CType(okno.AcceptButton, Button).PerformClick() Else okno.DialogResult = DialogResult.No
+                                           If okno.GetType().Name <> "MessageBoxForm" Then okno.AcceptButton.PerformClick() Else okno.DialogResult = DialogResult.No
                                        Next
                                    End Sub
             otvet.Start()
@@ -65,7 +65,7 @@ Public Class OlderPoleBranchLinkTests
             Dim otvet As New Timer With {.Interval = 200}
             AddHandler otvet.Tick, Sub()
                                        For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso o.Modal).ToList()
-                                           If okno.GetType().Name <> "MessageBoxForm" Then CType(okno.AcceptButton, Button).PerformClick() Else okno.DialogResult = DialogResult.No
+                                           If okno.GetType().Name <> "MessageBoxForm" Then okno.AcceptButton.PerformClick() Else okno.DialogResult = DialogResult.No
                                        Next
                                    End Sub
             otvet.Start()

@@ -7,7 +7,7 @@ Public Class SelectWholeLineTests
         Using otvet As New Timer With {.Interval = 200}
             AddHandler otvet.Tick, Sub()
                                        For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Visible AndAlso o.Modal).ToList()
-                                           If okno.GetType().Name <> "MessageBoxForm" Then CType(okno.AcceptButton, Button).PerformClick() Else okno.DialogResult = answer
+                                           If okno.GetType().Name <> "MessageBoxForm" Then okno.AcceptButton.PerformClick() Else okno.DialogResult = answer
                                        Next
                                    End Sub
             otvet.Start()
