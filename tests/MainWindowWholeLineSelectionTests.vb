@@ -1,6 +1,6 @@
 ' The main window's "Выбор" menu: "Все опоры" is ticked by a click, so "Выбрать линию" then
 ' selects every pole of the line, its subscriber branch ("Отв. №…") too; unticked, it leaves the branch out.
-Public Class SelectWholeLineTests
+Public Class MainWindowWholeLineSelectionTests
 
     ' Runs the action, answering its message boxes with the given answer and other dialogs with their OK button.
     Private Shared Sub Answering(answer As DialogResult, action As Action)
@@ -17,7 +17,7 @@ Public Class SelectWholeLineTests
 
     <Fact>
     Public Sub AllPolesTickedSelectsTheBranchToo()
-        Dim baza As String = Path.GetDirectoryName(GetType(SelectWholeLineTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(MainWindowWholeLineSelectionTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
@@ -49,7 +49,7 @@ Public Class SelectWholeLineTests
     ' "Отв. №1-…", numbered by a main number and one sub-number, lies inside it and is the one selected.
     <Fact>
     Public Sub RangeOfThreeNumbersTakesPoleWithOneSubNumber()
-        Dim baza As String = Path.GetDirectoryName(GetType(SelectWholeLineTests).Assembly.Location)
+        Dim baza As String = Path.GetDirectoryName(GetType(MainWindowWholeLineSelectionTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
         Using start As New TELREVAN.Первоначальная()
             start.Show()
