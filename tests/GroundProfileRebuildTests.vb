@@ -27,7 +27,7 @@ Public Class GroundProfileRebuildTests
                                        For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
                                            If box.GetType().Name = "MessageBoxForm" Then box.DialogResult = DialogResult.Yes
                                            If box.GetType().Name = "DialogForm" Then
-                                               Dim all = ProfilesJ13GroundTableTests.Всё(box)
+                                               Dim all = ProfilesGroundTableTests.Всё(box)
                                                all.OfType(Of ComboBox).First(Function(c) c.Text = "Профиль закрытого перехода").Text = files.First(Function(f) Not IO.File.Exists(f))
                                                all.OfType(Of Button).First(Function(b) b.Text.Contains("Save")).PerformClick()
                                            End If

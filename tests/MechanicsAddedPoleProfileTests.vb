@@ -8,7 +8,7 @@ Public Class MechanicsAddedPoleProfileTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            MechanicsPoleMarkTests.Редактор(1, work).Dispose()
             Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
             IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsAddedPoleProfileTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
@@ -36,7 +36,7 @@ Public Class MechanicsProfileScaleTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            MechanicsPoleMarkTests.Редактор(1, work).Dispose()
             Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
             IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsProfileScaleTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
@@ -104,7 +104,7 @@ Public Class MechanicsPoleEditorMarkTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            MechanicsJ11PoleMarkTests.Редактор(1, work).Dispose()
+            MechanicsPoleMarkTests.Редактор(1, work).Dispose()
             Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
             IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsPoleEditorMarkTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)
@@ -131,7 +131,7 @@ Public Class MechanicsPoleEditorMarkTests
         Dim work As String = Nothing
         Dim m = TELREVAN.My.MyProject.Forms.Механика
         Try
-            MechanicsJ11PoleMarkTests.Редактор(2, work).Dispose()
+            MechanicsPoleMarkTests.Редактор(2, work).Dispose()
             Dim template As String = IO.Path.Combine(Application.StartupPath, "Файлы", "Профиль ВЛ.dwg")
             IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(template))
             IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(MechanicsPoleEditorMarkTests).Assembly.Location), "Файлы", "Профиль ВЛ.dwg"), template, True)

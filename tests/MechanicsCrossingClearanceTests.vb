@@ -5,7 +5,7 @@ Public Class MechanicsCrossingClearanceTests
     <Fact>
     Public Sub CrossingTakesProjectClearance()
         Dim work As String = Nothing
-        Using f = MechanicsJ11PoleMarkTests.Редактор(2, work)
+        Using f = MechanicsPoleMarkTests.Редактор(2, work)
             Try
                 For Each kind In {"Автодорога", "Река"}
                     f.ComboBox6.Text = kind

@@ -6,7 +6,7 @@ Public Class MechanicsGridMarkTests
     Public Sub ProfileMarkReachesPoleEditor()
         Dim work As String = Nothing
         Try
-            MechanicsJ11PoleMarkTests.Редактор(2, work).Close()
+            MechanicsPoleMarkTests.Редактор(2, work).Close()
             Dim m = TELREVAN.My.MyProject.Forms.Механика
             m.DataGridView2P.Item(3, 12).Value = "102,5"
             m.ToolStripButton2.PerformClick()
