@@ -28,7 +28,7 @@ Public Class CatalogueSdfWireProjectsTests
     ''' the wire <paramref name="wire"/> into a copy of the shipped catalogue, first updated from the
     ''' program's catalogue if <paramref name="update"/>; returns its wires' flags.</summary>
     Private Shared Function Merge(wire As String, Optional update As Boolean = False) As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "telrevan_xn8sdf_" & Guid.NewGuid().ToString("N"))
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "telrevan_sdf_wire_projects_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim work As String = Path.Combine(folder, "DatabaseLEPPRO.db")
         Dim old As String = Path.Combine(folder, "old.sdf")

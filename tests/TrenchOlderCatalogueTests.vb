@@ -2,7 +2,7 @@
 ' editor's readers expect them, and its grids take what the user types as their siblings do.
 Public Class TrenchOlderCatalogueTests
     Private Shared Function Редактор() As TELREVAN.Редактор_траншеи
-        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_j9d_" & Guid.NewGuid().ToString("N"))
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_trench_older_catalogue_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(work)
         File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchOlderCatalogueTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
         AppDomain.CurrentDomain.SetData("DataDirectory", work)

@@ -3,7 +3,7 @@
 Public Class TrenchRestoreTests
     <Fact>
     Public Sub OpenTrenchChangedSectionRestoredAsSaved()
-        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_trj9_" & Guid.NewGuid().ToString("N"))
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_trench_restore_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(work)
         File.Copy(Path.Combine(Path.GetDirectoryName(GetType(TrenchRestoreTests).Assembly.Location), "Database1.sdf"), Path.Combine(work, "Database1.sdf"))
         AppDomain.CurrentDomain.SetData("DataDirectory", work)
