@@ -5,7 +5,7 @@ Public Class RouteLeaderProgressTests
     Public Sub RouteLeaderStoppedAfterStatementKeepsRunning()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
-        ' As each statement leaves it when it ends (Form1.100.vb and the others).
+        ' As each statement leaves it when it ends (Form1.ToolStripMenuItem19_Click.vb and the others).
         main.ToolStripProgressBar1.Value = 0 : main.ToolStripProgressBar1.Maximum = 0
         main.ComboBox6.Text = "" : main.linii = 0
         Dim soobshcheniya As New List(Of String)
