@@ -423,7 +423,7 @@ Partial Public Class Form1
                                         ' the offset when above 1, and item 17 is the
                                         ' direction in radians.
                                         Point0 = DataGridView10.Item(11, stolb12).Value
-                                        TPpoint2 = DataGridView10.Item(11, stolb12).Value
+                                        TPpoint2 = DataGridView10.Item(11, stolb12).Value.Clone
                                         PoinP0 = DataGridView10.Item(1, stolb12).Value
                                         ' When both widths are below 1, this draws a square of
                                         ' half-side smeni, centred on the support and turned
