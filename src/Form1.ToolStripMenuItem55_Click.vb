@@ -1016,7 +1016,7 @@ Partial Public Class Form1
                                 For g2 As Integer = 3 To Охранная_зона.DataGridView2.ColumnCount - 1 Step 1
                                     Dim n2 As String = ""
                                     For g1 As Integer = 0 To Охранная_зона.DataGridView1.RowCount - 1 Step 1
-                                        If Охранная_зона.DataGridView2.Columns(g2).HeaderText.Contains(Охранная_зона.DataGridView1.Item(2, g1).Value) And Охранная_зона.DataGridView2.Item(2, l).Tag.ToString.Contains(Охранная_зона.DataGridView1.Item(1, g1).Value) Then
+                                        If Охранная_зона.DataGridView2.Columns(g2).HeaderText.Contains(Охранная_зона.DataGridView1.Item(2, g1).Value) And Convert.ToString(Охранная_зона.DataGridView2.Item(2, l).Tag).Contains(Охранная_зона.DataGridView1.Item(1, g1).Value) Then
                                             n2 = Охранная_зона.DataGridView1.Item(1, g1).Value
                                             Exit For
                                         End If

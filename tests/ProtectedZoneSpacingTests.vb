@@ -1,0 +1,50 @@
+' The main window's "Охранная зона" for a line drawn from the start fills the spacing cells of
+' every pole group, a group whose poles carry no wire included.
+Public Class ProtectedZoneSpacingTests
+    <Fact>
+    Public Sub GroupWithoutWiresGetsSpacingCells()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim papka = Path.GetDirectoryName(GetType(ProtectedZoneSpacingTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+        main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+        main.progIDstr = "AutoCAD.Application"
+        main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+        main.TextBox1.Text = "PZ2" : main.ПрефОоры.Text = "N-" : main.НомОпоры.Text = "1"
+        main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+        main.UGOL = 1000 : main.RIS = 0
+        MainWindowTests.WithPicks({"100,0", "200,0", "300,60", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
+        ' The last pole's wire list is cleared in the drawing, as a user may do.
+        Dim opory = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(b) b.ObjectName = "AcDbBlockReference" AndAlso b.HasAttributes AndAlso b.GetAttributes()(0).TextString = "СИП-2 3х35+1х54,6").ToList()
+        opory.Last.GetAttributes()(0).TextString = ""
+        main.ComboBox6.Text = "PZ2" : main.Namelinii = "PZ2" : main.linii = 0 : main.OKOF = 0
+        main.RadioButton1.Checked = True
+        Dim zone = TELREVAN.My.MyProject.Forms.Охранная_зона
+        Dim gruppy As New List(Of String)
+        Dim otvet As New Timer With {.Interval = 300}
+        AddHandler otvet.Tick, Sub()
+                                   For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm").ToList()
+                                       okno.DialogResult = DialogResult.Yes
+                                   Next
+                                   If zone.Visible Then
+                                       For r = 0 To zone.DataGridView2.RowCount - 1
+                                           Dim s = CStr(zone.DataGridView2.Item(2, r).Tag)
+                                           For c = 3 To zone.DataGridView2.ColumnCount - 1
+                                               s &= "|" & CStr(zone.DataGridView2.Item(c, r).Value)
+                                           Next
+                                           gruppy.Add(s)
+                                       Next
+                                       zone.Close()
+                                   End If
+                               End Sub
+        otvet.Start()
+        main.ToolStripMenuItem55.PerformClick()
+        otvet.Stop()
+        ' A group with no wire gets "-//-" in every spacing cell.
+        Assert.Equal({"СИП-2 3х35+1х54,6|300", "СИП-2 3х35+1х54,6|300", "СИП-2 3х35+1х54,6|300", "|-//-"}, gruppy.ToArray())
+    End Sub
+End Class
