@@ -267,7 +267,7 @@ Partial Public Class Form1
         ' intervals already passed, and jj2 is the drawing distance of the next picket. For
         ' example, NACH=250, PICKETL=100 and MASHTAB=1 give jj1=2 and jj2=300.
         rasstoyanie = NACH * MASHTAB
-        Dim jj1 As Int32 = Int(rasstoyanie / PICKETL)
+        Dim jj1 As Int32 = Int(rasstoyanie / (PICKETL * MASHTAB))
         Dim jj2 As Double
         jj2 = PICKETL * MASHTAB + jj1 * PICKETL * MASHTAB
         Try
