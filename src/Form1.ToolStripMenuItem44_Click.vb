@@ -708,7 +708,7 @@ n12:
                                         If stroka(k13, 1) <> Nothing Then
                                             modelspace1.SetText(k13 + 1, 0, stroka(k13, 1))
                                         End If
-                                        If stroka(k13, 2) <> Nothing Then
+                                        If stroka(k13, 5) <> Nothing Then
                                             modelspace1.SetText(k13 + 1, 1, stroka(k13, 5))
                                         End If
                                         If stroka(k13, 2) <> Nothing Then
