@@ -612,7 +612,7 @@ Partial Public Class Form2
                                     Try
                                         ' A non-positive height above ground skips the existing
                                         ' line in the same way.
-                                        If (CDbl(TextBox55.Text) - (infor1(1) + CDbl(ko))) / fact1 <= 0 Then
+                                        If (CDbl(TextBox55.Text) - (infor1(1) * fact1 + CDbl(ko))) / fact1 <= 0 Then
                                             ob = 1
                                             GoTo fff
                                         End If
@@ -633,7 +633,7 @@ Partial Public Class Form2
                                 If RadioButton7.Checked = True Then
                                     dim1(0).value = (CDbl(TextBox55.Text) - CDbl(TextBox51.Text)) / fact1
                                 Else
-                                    dim1(0).value = (CDbl(TextBox55.Text) - (infor1(1) + CDbl(ko))) / fact1
+                                    dim1(0).value = (CDbl(TextBox55.Text) - (infor1(1) * fact1 + CDbl(ko))) / fact1
                                 End If
                                 dim1(11).value = "2) Действующая"
                             End If

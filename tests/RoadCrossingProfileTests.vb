@@ -2,7 +2,7 @@ Public Class RoadCrossingProfileTests
     ' The "Профиль" tab of the older mechanical calculation: span 13-14 of 50 m, marks 152,4 and
     ' 149,7, a wire 7 m up on both poles (γ 0,2, σ 100), scales 1:100 and 1:200, and a road 8 m wide
     ' at 20 m, mark 150,5; "ПОСТРОИТЬ ПРОФИЛЬ ПЕРЕСЕЧЕНИЯ" saves the profile to the file.
-    Private Shared Function Профиль(f As TELREVAN.Form2) As Object
+    Private Shared Function Профиль(f As TELREVAN.Form2, Optional before As Action = Nothing) As Object
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         Dim here As String = IO.Path.GetDirectoryName(GetType(RoadCrossingProfileTests).Assembly.Location)
         IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, "Файлы"))
@@ -21,6 +21,7 @@ Public Class RoadCrossingProfileTests
         f.DataGridView50.Rows.Add(Nothing, "0", "", "1")
         f.ComboBox28.SelectedIndex = 1
         f.TextBox47.Text = "150,5" : f.TextBox48.Text = "20" : f.TextBox52.Text = "8"
+        If before IsNot Nothing Then before()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "i74_" & Guid.NewGuid().ToString("N") & ".dwg")
         Answering(file, Sub() Нажать(f, "Button19"))
         Return CreateObject("AutoCAD.Application").ActiveDocument
@@ -66,6 +67,22 @@ Public Class RoadCrossingProfileTests
             End Try
             Dim dims = CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbRotatedDimension").Select(Function(e) Math.Round(e.Measurement, 2)).ToArray()
             Assert.Equal({6.74, 6.77}, dims)
+            doc.Close(False)
+        End Using
+    End Sub
+
+    ' An existing 0,4 kV line over the ground 10 m from the first pole, mark 160, at the vertical
+    ' scale 1:200: the ground there stands 3,225 up on the drawing, 3,225 · 2 + 145 = 151,45 m, so
+    ' the line is 8,55 m over it, 4,275 on the drawing.
+    <Fact>
+    Public Sub ExistingLineOverGroundTakesTheVerticalScale()
+        Using f As New TELREVAN.Form2()
+            Dim doc As Object = Профиль(f, Sub()
+                                              f.ComboBox27.SelectedIndex = 1
+                                              f.ComboBox32.SelectedIndex = 0 : f.TextBox56.Text = "10" : f.TextBox55.Text = "160"
+                                          End Sub)
+            Dim line = CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Single(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.Name = "Коммуникация")
+            Assert.Equal(4.275, Math.Round(CDbl(line.GetDynamicBlockProperties()(0).Value), 3))
             doc.Close(False)
         End Using
     End Sub
