@@ -197,7 +197,8 @@ Partial Public Class Form2
                     Fp = DataGridView14.Item(1, 13).Value.ToString.Replace(".", ",")
                 End If
             Catch ex As Exception
-
+                MsgBox("Заполни площадь проекции!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                Exit Sub
             End Try
             'аэродинамический коэффициент опоры
             Try
