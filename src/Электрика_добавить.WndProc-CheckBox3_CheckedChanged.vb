@@ -497,7 +497,7 @@ Public Class Электрика_добавить
                                                 Электрика.DataGridView100.Item(24, LINIA100).Value = Электрика.DataGridView100.Item(24, LINIA100).Value + "^" + Электрика.DataGridView1.Item(9, IND).Value
                                                 Электрика.DataGridView100.Item(25, LINIA100).Value = Электрика.DataGridView100.Item(25, LINIA100).Value + "^" + Электрика.DataGridView1.Item(10, IND).Value
                                                 Электрика.DataGridView100.Item(26, LINIA100).Value = Электрика.DataGridView100.Item(26, LINIA100).Value + "^" + Электрика.DataGridView1.Item(7, IND).Value
-                                                Электрика.DataGridView100.Item(6, LINIA100).Value = Электрика.DataGridView100.Item(6, LINIA100).Value + "^" + ОПОРАORA
+                                                Электрика.DataGridView100.Item(6, LINIA100).Value = Электрика.DataGridView100.Item(6, LINIA100).Value & "^" & ОПОРАORA
                                             End If
                                         Next
                                     Else
@@ -647,7 +647,7 @@ Public Class Электрика_добавить
                                                 Электрика.DataGridView100.Item(24, LINIA100).Value = Электрика.DataGridView100.Item(24, LINIA100).Value + "^" + Электрика.DataGridView11.Item(9, IND).Value
                                                 Электрика.DataGridView100.Item(25, LINIA100).Value = Электрика.DataGridView100.Item(25, LINIA100).Value + "^" + Электрика.DataGridView11.Item(10, IND).Value
                                                 Электрика.DataGridView100.Item(26, LINIA100).Value = Электрика.DataGridView100.Item(26, LINIA100).Value + "^" + Электрика.DataGridView11.Item(7, IND).Value
-                                                Электрика.DataGridView100.Item(6, LINIA100).Value = Электрика.DataGridView100.Item(6, LINIA100).Value + "^" + ОПОРАORA
+                                                Электрика.DataGridView100.Item(6, LINIA100).Value = Электрика.DataGridView100.Item(6, LINIA100).Value & "^" & ОПОРАORA
                                             End If
                                         Next
                                     Else
