@@ -122,7 +122,7 @@ Partial Class Экспресс_панель
                 ' the start, and NEXT_DISTANCE the position of the next picket. Example with
                 ' MASHTAB 1, NACH 250 and PICKETL 100: nnn 250, nnn1 2, NEXT_DISTANCE 300.
                 Dim nnn As Double = Form1.NACH * Form1.MASHTAB
-                Dim nnn1 As Integer = Int(nnn / Form1.PICKETL)
+                Dim nnn1 As Integer = Int(nnn / (Form1.PICKETL * Form1.MASHTAB))
                 Dim NEXT_DISTANCE As Double = Form1.PICKETL * Form1.MASHTAB + nnn1 * Form1.PICKETL * Form1.MASHTAB
                 Dim b As Integer
                 For b = 0 To DataGridView10.RowCount - 1
