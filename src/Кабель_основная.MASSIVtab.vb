@@ -230,8 +230,8 @@ Partial Public Class Кабель_основная
                                     Dim xt As String = ""
                                     Dim cons As String = ""
                                     xt = oAtrs6(5).TextString
-                                    ' Column 18 gets the text after the first '#' and column 24
-                                    ' the text before it, or empty when there is no '#'.
+                                    ' Column 18 gets the text after the first '#' and column 24's
+                                    ' Tag the text before it, or empty when there is no '#'.
                                     xt = xt.Remove(0, xt.IndexOf("#") + 1)
 
                                     If oAtrs6(5).TextString.ToString.Contains("#") = True Then
@@ -242,7 +242,7 @@ Partial Public Class Кабель_основная
 
                                     DataGridView2(18, DataGridView2.RowCount - 1).Value = xt
 
-                                    DataGridView2(24, DataGridView2.RowCount - 1).Value = cons
+                                    DataGridView2(24, DataGridView2.RowCount - 1).Tag = cons
                                 End If
                                 If oEnt.EffectiveName = "Муфта" Then
                                     DataGridView2(6, DataGridView2.RowCount - 1).Value = oEnt.EffectiveName
@@ -296,8 +296,8 @@ Partial Public Class Кабель_основная
                                     cons = arrr(0)
                                     diam = If(arrr.Length > 1, arrr(1), "")
                                     DataGridView2(18, DataGridView2.RowCount - 1).Value = xt
-                                    DataGridView2(24, DataGridView2.RowCount - 1).Value = cons
-                                    DataGridView2(25, DataGridView2.RowCount - 1).Value = diam
+                                    DataGridView2(24, DataGridView2.RowCount - 1).Tag = cons
+                                    DataGridView2(25, DataGridView2.RowCount - 1).Tag = diam
                                     ' The twelve attributes from index 6 to 17 are joined in index
                                     ' order with '^'.
                                     DataGridView2(23, DataGridView2.RowCount - 1).Value = oAtrs6(6).TextString + "^" + oAtrs6(7).TextString + "^" + oAtrs6(8).TextString + "^" + oAtrs6(9).TextString + "^" + oAtrs6(DISTANCE).TextString + "^" + oAtrs6(11).TextString + "^" + oAtrs6(12).TextString + "^" + oAtrs6(13).TextString + "^" + oAtrs6(14).TextString + "^" + oAtrs6(15).TextString + "^" + oAtrs6(16).TextString + "^" + oAtrs6(17).TextString
@@ -342,7 +342,7 @@ Partial Public Class Кабель_основная
                                         cons = ""
                                     End If
                                     DataGridView2(18, DataGridView2.RowCount - 1).Value = xt
-                                    DataGridView2(24, DataGridView2.RowCount - 1).Value = cons
+                                    DataGridView2(24, DataGridView2.RowCount - 1).Tag = cons
 
 
                                     If oDynBlkProperties6(13).value = "7) Кривое ГНБ" Then
@@ -468,8 +468,7 @@ Partial Public Class Кабель_основная
 
                                 ' These are the ';'-joined lists of the attached pipes' columns 5,
                                 ' 6, DISTANCE and handles, and they are empty when nothing
-                                ' matched. They replace the values written to columns 24 and 25
-                                ' above.
+                                ' matched. The Tags set on columns 24 and 25 above stay.
                                 DataGridView2(24, DataGridView2.RowCount - 1).Value = pipes
                                 DataGridView2(25, DataGridView2.RowCount - 1).Value = conss
                                 DataGridView2(26, DataGridView2.RowCount - 1).Value = diams
