@@ -282,6 +282,7 @@ Partial Class Кабель_редактор
                         Кабель_редактор2.Show(Me)
                         Кабель_редактор2.Location = New Point(Cursor.Position.X, Cursor.Position.Y)
                         If DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(3).Value <> "" Then Кабель_редактор2.Text = "Параметры трассы (т." + DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(3).Value + ")"
+                        Me.Enabled = False
                     End If
                     ' The Cells(6) tests are separate Ifs, but each type string is different, so
                     ' at most one editor opens.
@@ -321,6 +322,7 @@ Partial Class Кабель_редактор
                         Кабель_редактор3.Show(Me)
                         Кабель_редактор3.Location = New Point(Cursor.Position.X, Cursor.Position.Y)
                         If DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(3).Value <> "" Then Кабель_редактор3.Text = "Параметры трассы (т." + DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(3).Value + ")"
+                        Me.Enabled = False
                     End If
                     If DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(6).Value = "Трубный блок" Or DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(6).Value = "Труба под дорогой" Or DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(6).Value = "Труба с футляром" Then
                         Dim str As String() = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(17).Value.ToString.Split(CChar(CStr("^")))
@@ -353,8 +355,8 @@ Partial Class Кабель_редактор
                         Кабель_редактор4.Show(Me)
                         Кабель_редактор4.Location = New Point(Cursor.Position.X, Cursor.Position.Y)
                         Кабель_редактор4.vid = DataGridView1.Rows(DataGridView1.CurrentCell.RowIndex).Cells(6).Value
+                        Me.Enabled = False
                     End If
-                    Me.Enabled = False
                 Else
                     MsgBox("Только для активной строки!!!", MsgBoxStyle.Information Or MsgBoxStyle.SystemModal, "Сообщение")
 
