@@ -5,8 +5,8 @@ Partial Public Class Редактор_БАЗЫ
 
     ''' <summary>
     ''' Handles clicks on the imported stands grid. Column 15 opens the comparison window. Column 16
-    ''' adds the stand, but only when column 14's Tag is "2". Every exception is swallowed, and
-    ''' control always ends at en.
+    ''' adds the stand, but only when column 14's Tag is "2". A failed save is reported and the
+    ''' stand is left new; every other exception is swallowed, and control always ends at en.
     ''' </summary>
     Private Sub DataGridView40_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView40.CellClick
         Try
@@ -254,7 +254,21 @@ Partial Public Class Редактор_БАЗЫ
                     ' every row in the table unchanged.
                     If aa = 1 Then
                         Me.DataGridView4.Update()
-                        Me.Стойка_ж_бTableAdapter.Update(Me.Database1DataSet1._Стойка_ж_б)
+                        Try
+                            Me.Стойка_ж_бTableAdapter.Update(Me.Database1DataSet1._Стойка_ж_б)
+                        Catch ex As Exception
+                            For gfd = Me.Database1DataSet1._Стойка_ж_б.Rows.Count - 1 To 0 Step -1
+                                If Me.Database1DataSet1._Стойка_ж_б.Rows(gfd).RowState = DataRowState.Added AndAlso Me.Database1DataSet1._Стойка_ж_б.Rows(gfd).Item(0) = i Then Me.Database1DataSet1._Стойка_ж_б.Rows(gfd).RejectChanges()
+                            Next
+                            Me.DataGridView40.Item(14, e.RowIndex).Tag = "2"
+                            Me.DataGridView40.Item(14, e.RowIndex).Value = My.Resources.Плюс
+                            Me.DataGridView40.Item(14, e.RowIndex).ToolTipText = "Новая стойка!!!"
+                            Me.DataGridView40.Item(2, e.RowIndex).Style.ForeColor = Color.Red
+                            Me.DataGridView40.Item(0, e.RowIndex).Style.ForeColor = Color.Red
+                            Me.DataGridView40.Item(12, e.RowIndex).Style.ForeColor = Color.Red
+                            MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
+                            GoTo en
+                        End Try
 
                         Me.Database1DataSet1._Стойка_ж_б.AcceptChanges()
 
