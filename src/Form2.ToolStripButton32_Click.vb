@@ -187,16 +187,19 @@ Partial Public Class Form2
                     Dim str_sech As String = ""
                     Dim str_izol As String = ""
                     Dim str_umn As String = ""
+                    ' Table row of the next written grid row: rows are added only for written rows.
+                    Dim stroka As Integer = 1
                     Try
                         For i1 = 1 To DataGridView1.RowCount - 1 Step 1
                             If DataGridView1.Rows(i1).Cells(17).Value <> Nothing Then
                                 If DataGridView1.Rows(i1).Cells(17).Value <> "" And DataGridView1.Rows(i1).Cells(0).Value.ToString.Contains("-") = False Then
                                     ' The label joins the previous written row's name with this
                                     ' one. Dash rows are skipped and do not move pretext.
-                                    Tbl.Cell(i1 + 1, 1).Range.Text = pretext + " - " + DataGridView1.Rows(i1).Cells(0).Value
-                                    Tbl2.Cell(i1 + 1, 1).Range.Text = pretext + " - " + DataGridView1.Rows(i1).Cells(0).Value
+                                    stroka += 1
+                                    Tbl.Cell(stroka, 1).Range.Text = pretext + " - " + DataGridView1.Rows(i1).Cells(0).Value
+                                    Tbl2.Cell(stroka, 1).Range.Text = pretext + " - " + DataGridView1.Rows(i1).Cells(0).Value
                                     pretext = DataGridView1.Rows(i1).Cells(0).Value
-                                    Tbl.Cell(i1 + 1, 2).Range.Text = DataGridView1.Rows(i1).Cells(11).Value
+                                    Tbl.Cell(stroka, 2).Range.Text = DataGridView1.Rows(i1).Cells(11).Value
                                     Try
                                         ' Keeps the row with the largest column 11 value and its
                                         ' columns 7, 4 and 15 for the bookmarks. Only a strictly
@@ -212,8 +215,8 @@ Partial Public Class Form2
                                     End Try
                                     ' Column 14 is a percentage of TextBox12. Example: 5 and 380
                                     ' give 19.00.
-                                    Tbl2.Cell(i1 + 1, 2).Range.Text = Format(CDbl(DataGridView1.Rows(i1).Cells(14).Value) * CDbl(TextBox12.Text) / 100, "0.00")
-                                    Tbl2.Cell(i1 + 1, 3).Range.Text = DataGridView1.Rows(i1).Cells(14).Value
+                                    Tbl2.Cell(stroka, 2).Range.Text = Format(CDbl(DataGridView1.Rows(i1).Cells(14).Value) * CDbl(TextBox12.Text) / 100, "0.00")
+                                    Tbl2.Cell(stroka, 3).Range.Text = DataGridView1.Rows(i1).Cells(14).Value
                                     ' Overwritten on every written row, so the condition bookmark
                                     ' gets the last row's column 14.
                                     str_umn = DataGridView1.Rows(i1).Cells(14).Value
