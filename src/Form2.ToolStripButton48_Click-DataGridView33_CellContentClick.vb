@@ -215,7 +215,7 @@ Partial Public Class Form2
         Try
             Dim gg As Integer = DataGridView33.CurrentRow.Index
             Dim delimetr As String() = {"."}
-            Dim Split As String() = DataGridView33.Item(0, gg).Value.ToString.Split(delimetr, StringSplitOptions.None)
+            Dim Split As String() = Convert.ToString(DataGridView33.Item(0, gg).Value).Split(delimetr, StringSplitOptions.None)
             If DataGridView33.Item(1, gg).Style.BackColor <> Color.FromArgb(255, 192, 192) And DataGridView33.Item(1, gg).Style.BackColor <> Color.Yellow Then
                 With DataGridView33
                     Dim LastRow = .Rows.Count
@@ -256,7 +256,7 @@ Partial Public Class Form2
         Try
             Dim gg As Integer = DataGridView33.CurrentRow.Index
             Dim delimetr As String() = {"."}
-            Dim Split As String() = DataGridView33.Item(0, gg).Value.ToString.Split(delimetr, StringSplitOptions.None)
+            Dim Split As String() = Convert.ToString(DataGridView33.Item(0, gg).Value).Split(delimetr, StringSplitOptions.None)
             If DataGridView33.Item(1, gg).Style.BackColor <> Color.FromArgb(255, 192, 192) And DataGridView33.Item(1, gg).Style.BackColor <> Color.Yellow Then
                 With DataGridView33
                     Dim LastRow = .Rows.Count
@@ -306,12 +306,12 @@ Partial Public Class Form2
             If DataGridView33.Item(1, DataGridView33.CurrentRow.Index).Style.BackColor <> Color.Yellow And DataGridView33.Item(1, DataGridView33.CurrentRow.Index).Style.BackColor <> Color.FromArgb(255, 192, 192) Then
                 Dim gg As Integer = DataGridView33.CurrentRow.Index
                 Dim delimetr As String() = {"."}
-                Dim Split As String() = DataGridView33.Item(0, gg).Value.ToString.Split(delimetr, StringSplitOptions.None)
+                Dim Split As String() = Convert.ToString(DataGridView33.Item(0, gg).Value).Split(delimetr, StringSplitOptions.RemoveEmptyEntries)
                 DataGridView33.Rows.RemoveAt(DataGridView33.CurrentRow.Index)
                 ' Renumbering starts from the deleted row's own number and raises only its last
                 ' part. Deleting 2.3 from 2.1–2.5 turns 2.4 into 2.3 and 2.5 into 2.4. Numbers
-                ' with more than three parts are left as they were. A non-numeric part ends the
-                ' loop in the outer Catch after the row is already gone.
+                ' after one with more than three parts, or none, are left as they were. A
+                ' non-numeric part ends the loop in the outer Catch after the row is already gone.
                 For j = gg To DataGridView33.Rows.Count - 1
                     If DataGridView33.Item(1, j).Style.BackColor = Color.Yellow Or DataGridView33.Item(1, j).Style.BackColor = Color.FromArgb(255, 192, 192) Then Exit For
                     If Split.Length = 1 Then
@@ -398,7 +398,7 @@ Partial Public Class Form2
                 If DataGridView33.Item(1, DataGridView33.CurrentRow.Index).Style.BackColor <> Color.Yellow And DataGridView33.Item(1, DataGridView33.CurrentRow.Index).Style.BackColor <> Color.FromArgb(255, 192, 192) Then
                     Dim gg As Integer = DataGridView33.CurrentRow.Index
                     Dim delimetr As String() = {"."}
-                    Dim Split As String() = DataGridView33.Item(0, gg).Value.ToString.Split(delimetr, StringSplitOptions.None)
+                    Dim Split As String() = Convert.ToString(DataGridView33.Item(0, gg).Value).Split(delimetr, StringSplitOptions.RemoveEmptyEntries)
                     DataGridView33.Rows.RemoveAt(DataGridView33.CurrentRow.Index)
                     For j = gg To DataGridView33.Rows.Count - 1
                         If DataGridView33.Item(1, j).Style.BackColor = Color.Yellow Or DataGridView33.Item(1, j).Style.BackColor = Color.FromArgb(255, 192, 192) Then Exit For
