@@ -257,8 +257,8 @@ Partial Public Class Кабель_основная
                                         Dim KOD_OBJECT As String = ""
                                         PROEKT = objBlockatrs(5).TextString
                                         ' The text after "#" goes to column 18 and the text before
-                                        ' it goes to column 24. Without "#", column 18 gets the
-                                        ' whole text and column 24 is empty.
+                                        ' it goes to column 24's Tag. Without "#", column 18 gets
+                                        ' the whole text and that Tag is empty.
                                         PROEKT = PROEKT.Remove(0, PROEKT.IndexOf("#") + 1)
                                         If objBlockatrs(5).TextString.ToString().Contains("#") Then
                                             KOD_OBJECT = objBlockatrs(5).TextString.Substring(0, objBlockatrs(5).TextString.IndexOf("#"))
@@ -267,7 +267,7 @@ Partial Public Class Кабель_основная
                                         End If
 
                                         DataGridView2(18, DataGridView2.RowCount - 1).Value = PROEKT
-                                        DataGridView2(24, DataGridView2.RowCount - 1).Value = KOD_OBJECT
+                                        DataGridView2(24, DataGridView2.RowCount - 1).Tag = KOD_OBJECT
                                     End If
 
 
@@ -338,8 +338,8 @@ Partial Public Class Кабель_основная
                                         N_CABEL = If(DISMAS.Length > 1, DISMAS(1), "")
 
                                         DataGridView2(18, DataGridView2.RowCount - 1).Value = NAIMEN
-                                        DataGridView2(24, DataGridView2.RowCount - 1).Value = N_MUFT
-                                        DataGridView2(25, DataGridView2.RowCount - 1).Value = N_CABEL
+                                        DataGridView2(24, DataGridView2.RowCount - 1).Tag = N_MUFT
+                                        DataGridView2(25, DataGridView2.RowCount - 1).Tag = N_CABEL
                                         ' Column 23 joins attributes 6 to 17 in index order with
                                         ' "^" between them.
                                         DataGridView2(23, DataGridView2.RowCount - 1).Value = objBlockatrs(6).TextString _
@@ -402,7 +402,7 @@ Partial Public Class Кабель_основная
                                         End If
 
                                         DataGridView2(18, DataGridView2.RowCount - 1).Value = DISTANCE3
-                                        DataGridView2(24, DataGridView2.RowCount - 1).Value = NGNB
+                                        DataGridView2(24, DataGridView2.RowCount - 1).Tag = NGNB
                                         If objBlockprops(13).value = "7) Кривое ГНБ" Then
                                             ' For curved drilling, attribute 5 has the width code
                                             ' "\W0.8000;" removed and "\P" paragraph breaks turned
