@@ -1050,7 +1050,27 @@ Partial Public Class Редактор_БАЗЫ
 
 
                             DataGridView3.Update()
-                            ОпораTableAdapter.Update(Database1DataSet1.Опора)
+                            Try
+                                ОпораTableAdapter.Update(Database1DataSet1.Опора)
+                            Catch ex As Exception
+                                For gfd = Database1DataSet1.Опора.Rows.Count - 1 To 0 Step -1
+                                    If Database1DataSet1.Опора.Rows(gfd).RowState = DataRowState.Added Then
+                                        For n = 0 To DataGridView30.RowCount - 1
+                                            If Convert.ToString(DataGridView30.Item(2, n).Value) = Convert.ToString(Database1DataSet1.Опора.Rows(gfd).Item(1)) And Convert.ToString(DataGridView30.Item(12, n).Value) = Convert.ToString(Database1DataSet1.Опора.Rows(gfd).Item(11)) Then
+                                                DataGridView30(27, n).Tag = "2"
+                                                DataGridView30(27, n).Value = My.Resources.Плюс
+                                                DataGridView30(27, n).ToolTipText = "Новая опора!!!"
+                                                DataGridView30(2, n).Style.ForeColor = Color.Red
+                                                DataGridView30(0, n).Style.ForeColor = Color.Red
+                                                DataGridView30(3, n).Style.ForeColor = Color.Red
+                                                DataGridView30(12, n).Style.ForeColor = Color.Red
+                                            End If
+                                        Next
+                                        Database1DataSet1.Опора.Rows(gfd).RejectChanges()
+                                    End If
+                                Next
+                                MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
+                            End Try
                             Database1DataSet1.Опора.AcceptChanges()
 
                             Try
@@ -1126,7 +1146,26 @@ Partial Public Class Редактор_БАЗЫ
                         End If
                         If p = 1 Then
                             DataGridView4.Update()
-                            Стойка_ж_бTableAdapter.Update(Database1DataSet1._Стойка_ж_б)
+                            Try
+                                Стойка_ж_бTableAdapter.Update(Database1DataSet1._Стойка_ж_б)
+                            Catch ex As Exception
+                                For gfd = Database1DataSet1._Стойка_ж_б.Rows.Count - 1 To 0 Step -1
+                                    If Database1DataSet1._Стойка_ж_б.Rows(gfd).RowState = DataRowState.Added Then
+                                        For n = 0 To DataGridView40.RowCount - 1
+                                            If Convert.ToString(DataGridView40.Item(2, n).Value) = Convert.ToString(Database1DataSet1._Стойка_ж_б.Rows(gfd).Item(1)) And Convert.ToString(DataGridView40.Item(12, n).Value) = Convert.ToString(Database1DataSet1._Стойка_ж_б.Rows(gfd).Item(11)) Then
+                                                DataGridView40(14, n).Tag = "2"
+                                                DataGridView40(14, n).Value = My.Resources.Плюс
+                                                DataGridView40(14, n).ToolTipText = "Новая стойка!!!"
+                                                DataGridView40(2, n).Style.ForeColor = Color.Red
+                                                DataGridView40(0, n).Style.ForeColor = Color.Red
+                                                DataGridView40(12, n).Style.ForeColor = Color.Red
+                                            End If
+                                        Next
+                                        Database1DataSet1._Стойка_ж_б.Rows(gfd).RejectChanges()
+                                    End If
+                                Next
+                                MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
+                            End Try
                             Database1DataSet1._Стойка_ж_б.AcceptChanges()
                             Try
                                 For i = 0 To DataGridView4.RowCount - 1
@@ -1187,7 +1226,27 @@ Partial Public Class Редактор_БАЗЫ
                         If w = 1 Then
 
                             DataGridView5.Update()
-                            КаталогTableAdapter.Update(Database1DataSet1.Каталог)
+                            Try
+                                КаталогTableAdapter.Update(Database1DataSet1.Каталог)
+                            Catch ex As Exception
+                                For gfd = Database1DataSet1.Каталог.Rows.Count - 1 To 0 Step -1
+                                    If Database1DataSet1.Каталог.Rows(gfd).RowState = DataRowState.Added Then
+                                        For n = 0 To DataGridView50.RowCount - 1
+                                            If Convert.ToString(DataGridView50.Item(2, n).Value) = Convert.ToString(Database1DataSet1.Каталог.Rows(gfd).Item(1)) And Convert.ToString(DataGridView50.Item(11, n).Value) = Convert.ToString(Database1DataSet1.Каталог.Rows(gfd).Item(10)) Then
+                                                DataGridView50(24, n).Tag = "2"
+                                                DataGridView50(24, n).Value = My.Resources.Плюс
+                                                DataGridView50(24, n).ToolTipText = "Новая позиция арматуры!!!"
+                                                DataGridView50(2, n).Style.ForeColor = Color.Red
+                                                DataGridView50(3, n).Style.ForeColor = Color.Red
+                                                DataGridView50(0, n).Style.ForeColor = Color.Red
+                                                DataGridView50(11, n).Style.ForeColor = Color.Red
+                                            End If
+                                        Next
+                                        Database1DataSet1.Каталог.Rows(gfd).RejectChanges()
+                                    End If
+                                Next
+                                MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
+                            End Try
                             Database1DataSet1.Каталог.AcceptChanges()
                             Try
                                 For i = 0 To DataGridView5.RowCount - 1

@@ -1,0 +1,55 @@
+Imports System.Data.SQLite
+Imports System.Reflection
+
+' The database editor (Редактор_БАЗЫ) adds a loaded project with its poles to the working catalogue
+' with the add column of the loaded projects' grid.
+Public Class CatalogueEditorProjectPoleSaveTests
+    Private Shared Sub Выполнить(file As String, sql As String)
+        Using connection As New SQLiteConnection("Data Source=" & file), command As New SQLiteCommand(sql, connection)
+            connection.Open()
+            command.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ' Another program stored a pole under the number the editor gives the project's pole: the
+    ' pole's save fails, and the loaded pole stays new.
+    <Fact>
+    Public Sub FailedPoleSaveLeavesPoleNew()
+        Dim here As String = Path.GetDirectoryName(GetType(CatalogueEditorProjectPoleSaveTests).Assembly.Location)
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "telrevan_polesave_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim work As String = Path.Combine(dir, "Database1.sdf"), user As String = Path.Combine(dir, "user.sdf")
+        File.Copy(Path.Combine(here, "Database1.sdf"), work)
+        File.Copy(Path.Combine(here, "Database1.sdf"), user)
+        Выполнить(user, "INSERT INTO Проект VALUES (1, 'ВЛИ-2', 'Проектирование ВЛ', '0,4кВ', '1*4,5', '', '', '')")
+        Dim pole As String = "INSERT INTO Опора VALUES (1, 'П10-1', 'Промежуточная', '1', '', '', '', '', '', '', NULL, 'ВЛИ-2', '', '', '', '', '', '', '', '', '', '', '', '', '', '')"
+        Выполнить(user, pole)
+        AppDomain.CurrentDomain.SetData("DataDirectory", dir)
+        Dim ed As TELREVAN.Редактор_БАЗЫ = TELREVAN.My.MyProject.Forms.Редактор_БАЗЫ
+        Try
+            Using answer As New Timer() With {.Interval = 300}
+                AddHandler answer.Tick, Sub()
+                                            For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
+                                                If dialog.GetType().Name = "MessageBoxForm" Then
+                                                    dialog.DialogResult = DialogResult.Yes
+                                                Else
+                                                    dialog.Controls.OfType(Of ComboBox).First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = user
+                                                    dialog.Controls.OfType(Of Button).First(Function(button) button.Text = "Open").PerformClick()
+                                                End If
+                                            Next
+                                        End Sub
+                answer.Start()
+                ed.Show()
+                ed.ToolStripButton14.PerformClick()
+                Assert.Equal("2", CStr(ed.DataGridView30.Item(27, 0).Tag))
+                Выполнить(work, pole.Replace("П10-1", "П10-2"))
+                GetType(TELREVAN.Редактор_БАЗЫ).GetMethod("DataGridView10_CellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ed, {ed.DataGridView10, New DataGridViewCellEventArgs(11, 0)})
+            End Using
+            Assert.Equal("2", CStr(ed.DataGridView30.Item(27, 0).Tag))
+        Finally
+            ed.Dispose()
+            SQLiteConnection.ClearAllPools()
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+End Class
