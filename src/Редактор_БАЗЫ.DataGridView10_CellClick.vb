@@ -220,7 +220,13 @@ Partial Public Class Редактор_БАЗЫ
                     End With
                     Database1DataSet1.Проект.Rows.Add(tensro)
 
-                    ПроектTableAdapter1.Update(Database1DataSet1.Проект)
+                    Try
+                        ПроектTableAdapter1.Update(Database1DataSet1.Проект)
+                    Catch ex As Exception
+                        tensro.RejectChanges()
+                        MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
+                        GoTo en
+                    End Try
                     Database1DataSet1.Проект.AcceptChanges()
                     ' The code relies on the newly added project appearing as the last row of
                     ' DataGridView1.
@@ -1331,7 +1337,7 @@ Partial Public Class Редактор_БАЗЫ
         Catch ex As Exception
 
         End Try
-
+en:
         ' Runs after every click in any column, including after Exit Try or a caught exception. It
         ' undoes the toolbar state set before the add.
         ToolStripTextBox1.Visible = False
