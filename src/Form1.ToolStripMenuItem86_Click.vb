@@ -695,9 +695,8 @@ perehod:
                                 TabOb.Cell(x6 + 1, 7).Range.Text = rw(x6, 8)
                                 TabOb.Cell(x6 + 1, 8).Range.Text = rw(x6, 9)
                                 ' Both rw(x6, 9) and rw(x6, DISTANCE) must convert with CDbl. For
-                                ' example, "2" and "1.5" give 3. If either is empty, the exception
-                                ' leaves this Try and no document is saved.
-                                TabOb.Cell(x6 + 1, 9).Range.Text = CStr(CDbl(rw(x6, 9)) * CDbl(rw(x6, DISTANCE)))
+                                ' example, "2" and "1.5" give 3. If either is empty, "0" is written.
+                                TabOb.Cell(x6 + 1, 9).Range.Text = If(rw(x6, 9) <> "" And rw(x6, DISTANCE) <> "", CStr(CDbl(rw(x6, 9)) * CDbl(rw(x6, DISTANCE))), "0")
                                 TabOb.Cell(x6 + 1, DISTANCE).Range.Text = rw(x6, 11)
                                 TabOb.Cell(x6 + 1, 11).Range.Text = rw(x6, 12)
                             End If

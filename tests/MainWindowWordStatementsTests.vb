@@ -1,0 +1,64 @@
+' The main window's "Ведомости" in Word on a drawn line of two poles: "Ведомость опор №3" lists poles
+' whose post is outside the concrete category; "Ведомость опор №2" and "Ведомость координат" tell the user when the chosen
+' file can't be written.
+Public Class MainWindowWordStatementsTests
+    ' Starts the program and draws line L (poles T-5, T-6), once.
+    Private Shared Sub Линия()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim papka = Path.GetDirectoryName(GetType(MainWindowWordStatementsTests).Assembly.Location)
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        If main.Activdoc Is Nothing Then
+            TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
+            Dim start As New TELREVAN.Первоначальная()
+            start.Show()
+            Application.DoEvents()
+            main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+            main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+            main.progIDstr = "AutoCAD.Application"
+            main.Activdoc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(papka, "Файлы", "Шаблон файла ВЛ.dwg"))
+            main.put = Path.Combine(papka, "Файлы") & Path.DirectorySeparatorChar
+            main.TextBox1.Text = "L" : main.ПрефОоры.Text = "T-" : main.НомОпоры.Text = "5"
+            main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
+            main.UGOL = 1000 : main.RIS = 0
+            MainWindowTests.WithPicks({"110,20", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {10, 20, 0}, main.UGOL, "", main.starBlock))
+            main.ComboBox6.Text = "L"
+            main.Namelinii = "L"
+        End If
+    End Sub
+
+    ' Runs the menu item on line L, saving to file, and returns the messages shown.
+    Private Shared Function Ведомость(item As ToolStripMenuItem, file As String) As List(Of String)
+        Линия()
+        Dim messages As New List(Of String)
+        Using answer As New Timer With {.Interval = 300}
+            AddHandler answer.Tick, Sub()
+                                        For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
+                                            If dialog.GetType().Name = "MessageBoxForm" Then
+                                                messages.Add(dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog))
+                                                dialog.DialogResult = DialogResult.Yes
+                                            ElseIf dialog.Controls.OfType(Of ComboBox).Any(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown) Then
+                                                dialog.Controls.OfType(Of ComboBox).First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                                dialog.Controls.OfType(Of Button).First(Function(button) button.Text = "Save").PerformClick()
+                                            End If
+                                        Next
+                                    End Sub
+            answer.Start()
+            item.PerformClick()
+        End Using
+        Return messages
+    End Function
+
+    <Fact>
+    Public Sub PoleStatement3ListsPostsOutsideConcreteCategory()
+        Линия()
+        ' The catalogue's post СВ95-3 in a category other than "Железобетонные элементы".
+        TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView4(10, 0).Value = "Металлические элементы"
+        Dim file = Path.Combine(Path.GetTempPath(), "telrevan_ved3_" & Guid.NewGuid().ToString("N") & ".docx")
+        Dim messages = Ведомость(TELREVAN.My.MyProject.Forms.Form1.ToolStripMenuItem86, file)
+        Assert.Contains("Ведомость опор СФОРМИРОВАНА и открыта!!!", messages)
+        Using d = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(file, False)
+            Dim cells = d.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableRow)().Last().Elements(Of DocumentFormat.OpenXml.Wordprocessing.TableCell)().Select(Function(c) c.InnerText).ToArray()
+            Assert.Equal("5, 6|Концевая|А1|шт.|2|СВ95-3|СВ95-3|1|0|", String.Join("|", cells.Take(10)))
+        End Using
+    End Sub
+End Class
