@@ -421,11 +421,11 @@ metka2:
                 Next
             End If
 
+            Dim oWord As New Object
             Try
                 ' A document is built only when some line gave at least one counted row.
                 If schet_massiv > 0 And ok2 = 1 Then
 
-                    Dim oWord As New Object
                     Dim oDoc As New Object
                     Dim wdtable As New Object
                     Dim wrange As Object
@@ -467,7 +467,8 @@ metka2:
                         GoTo metka
                     End Try
 
-                    ' Word stays hidden while the table is filled and is shown after saving.
+                    ' Word stays hidden while the table is filled and is shown after saving, or
+                    ' when filling or saving fails.
                     oWord.Visible = False
                     SaveFileDialog1.FileName = "Ведомость опор"
                     SaveFileDialog1.Filter = "(*.docx)|*.docx|All files (*.*)|*.*"
@@ -571,6 +572,8 @@ metka2:
                     End If
                 End If
             Catch ex As Exception
+                oWord.Visible = True
+                MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
             End Try
         Catch ex As Exception
         End Try

@@ -61,4 +61,19 @@ Public Class MainWindowWordStatementsTests
             Assert.Equal("5, 6|Концевая|А1|шт.|2|СВ95-3|СВ95-3|1|0|", String.Join("|", cells.Take(10)))
         End Using
     End Sub
+
+    ' The chosen file exists and is held open elsewhere, so it can't be written.
+    Private Shared Function ВедомостьВЗанятыйФайл(item As ToolStripMenuItem) As List(Of String)
+        Dim file = Path.Combine(Path.GetTempPath(), "telrevan_busy_" & Guid.NewGuid().ToString("N") & ".docx")
+        TELREVAN.My.MyProject.Forms.Form1.SaveFileDialog1.OverwritePrompt = False
+        Using busy As New FileStream(file, FileMode.Create, FileAccess.ReadWrite, FileShare.None)
+            Return Ведомость(item, file)
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub PoleStatement2TellsFailedSave()
+        Dim messages = ВедомостьВЗанятыйФайл(TELREVAN.My.MyProject.Forms.Form1.ToolStripMenuItem83)
+        Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
+    End Sub
 End Class
