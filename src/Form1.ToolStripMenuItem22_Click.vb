@@ -382,11 +382,11 @@ Partial Public Class Form1
                     ToolStripProgressBar1.Value = ToolStripProgressBar1.Maximum
                 Next
             End If
+            Dim w1 As New Object
             Try
                 If k7 > 0 And iio = 1 Then
                     'есть что искать
                     Dim w As New Object
-                    Dim w1 As New Object
                     Dim w2 As New Object
                     Dim com11 As Integer = 0
                     Try
@@ -422,7 +422,8 @@ Partial Public Class Form1
                         MsgBox("Программа не может ОТКРЫТЬ WORD!!!", vbOKOnly + MsgBoxStyle.Critical + vbSystemModal, "Ошибка")
                         GoTo Выход
                     End Try
-                    ' Word stays hidden while the table is filled and is shown only after saving.
+                    ' Word stays hidden while the table is filled and is shown after saving, or
+                    ' when filling or saving fails.
                     w1.Visible = False
                     SaveFileDialog1.FileName = "Ведомость координат"
                     SaveFileDialog1.Filter = "(*.docx)|*.docx|All files (*.*)|*.*"
@@ -495,6 +496,8 @@ Partial Public Class Form1
                     End If
                 End If
             Catch ex As Exception
+                w1.Visible = True
+                MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, vbOKOnly + MsgBoxStyle.Critical + vbSystemModal, "Ошибка")
             End Try
         Catch ex As Exception
         End Try
