@@ -608,11 +608,11 @@ zzz:
             End Try
 
 
+            Dim wordAppp As New Object
             Try
                 ' Word is only opened if at least one line produced rows.
                 If ogd > 0 And proverkalin = 1 Then
                     Dim TableProekt As New Object
-                    Dim wordAppp As New Object
                     Dim wordb As New Object
                     Dim proverka456 As Integer = 0
                     Try
@@ -649,7 +649,8 @@ zzz:
                     End Try
 
 
-                    ' Hidden while the table is filled so the user cannot edit it midway.
+                    ' Hidden while the table is filled so the user cannot edit it midway, and
+                    ' shown after saving, or when filling or saving fails.
                     wordAppp.Visible = False
 
 
@@ -808,6 +809,8 @@ zzz:
                     End If
                 End If
             Catch ex As Exception
+                wordAppp.Visible = True
+                MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, vbCritical + vbSystemModal, "Ошибка")
             End Try
         Catch ex As Exception
 

@@ -1,6 +1,6 @@
 ' The main window's "Ведомости" in Word on a drawn line of two poles: "Ведомость опор №3" lists poles
-' whose post is outside the concrete category; "Ведомость опор №2" and "Ведомость координат" tell the user when the chosen
-' file can't be written.
+' whose post is outside the concrete category; "Ведомость опор №2", "Ведомость координат" and
+' "Ведомость оборудования" tell the user when the chosen file can't be written.
 Public Class MainWindowWordStatementsTests
     ' Starts the program and draws line L (poles T-5, T-6), once.
     Private Shared Sub Линия()
@@ -36,6 +36,8 @@ Public Class MainWindowWordStatementsTests
                                             If dialog.GetType().Name = "MessageBoxForm" Then
                                                 messages.Add(dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog))
                                                 dialog.DialogResult = DialogResult.Yes
+                                            ElseIf TypeOf dialog Is TELREVAN.Ведомость_оборудования Then
+                                                dialog.AcceptButton.PerformClick()
                                             ElseIf dialog.Controls.OfType(Of ComboBox).Any(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown) Then
                                                 dialog.Controls.OfType(Of ComboBox).First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = file
                                                 dialog.Controls.OfType(Of Button).First(Function(button) button.Text = "Save").PerformClick()
@@ -80,6 +82,12 @@ Public Class MainWindowWordStatementsTests
     <Fact>
     Public Sub CoordinatesStatementTellsFailedSave()
         Dim messages = ВедомостьВЗанятыйФайл(TELREVAN.My.MyProject.Forms.Form1.ToolStripMenuItem22)
+        Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
+    End Sub
+
+    <Fact>
+    Public Sub EquipmentStatementTellsFailedSave()
+        Dim messages = ВедомостьВЗанятыйФайл(TELREVAN.My.MyProject.Forms.Form1.ToolStripMenuItem24)
         Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
     End Sub
 End Class
