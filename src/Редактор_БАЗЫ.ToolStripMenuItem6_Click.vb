@@ -19,7 +19,7 @@ Partial Public Class Редактор_БАЗЫ
     ''' throughout: "0" shows the not-equal icon, "1" the equal icon and "2" the plus icon for a new
     ''' entry. Incoming rows are read from DataGridView10 (projects), 20 (wires), 30 (supports), 40
     ''' (posts) and 50 (fittings), and local rows from DataGridView1 to DataGridView5 in the same
-    ''' order.
+    ''' order. A failed save is reported, and the entries it did not store stay new.
     ''' </summary>
     Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem6.Click
 
@@ -1558,10 +1558,16 @@ starting:
 
 
                 ' Each table is saved only if this run added rows to it. AcceptChanges then marks
-                ' every row unchanged, so a later Update does not send them again.
+                ' every row unchanged, so a later Update does not send them again. A failed save
+                ' is reported, and the tables not yet saved go back at nesohraneno.
                 If flag1 = 1 Then
                     DataGridView1.Update()
-                    Me.ПроектTableAdapter1.Update(Me.Database1DataSet1.Проект)
+                    Try
+                        Me.ПроектTableAdapter1.Update(Me.Database1DataSet1.Проект)
+                    Catch ex As Exception
+                        MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
+                        GoTo nesohraneno
+                    End Try
                     Database1DataSet1.Проект.AcceptChanges()
                     Try
                         ' Column 0 is renumbered 1..N. Tags and colours saved before the writes
@@ -1629,7 +1635,12 @@ starting:
                 ' existing wire's column 10 got a new flag.
                 If flag2 = 1 Or flag1 = 1 Then
                     DataGridView2.Update()
-                    Me.Провода_ZalnonixTableAdapter.Update(Me.Database1DataSet1.Провода_Zalnonix)
+                    Try
+                        Me.Провода_ZalnonixTableAdapter.Update(Me.Database1DataSet1.Провода_Zalnonix)
+                    Catch ex As Exception
+                        MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
+                        GoTo nesohraneno
+                    End Try
                     Database1DataSet1.Провода_Zalnonix.AcceptChanges()
                     For m = 0 To DataGridView2.RowCount - 1 Step +1
                         DataGridView2.Item(0, m).Value = CStr(m + 1)
@@ -1686,7 +1697,12 @@ starting:
 
                 If flag3 = 1 Then
                     DataGridView3.Update()
-                    Me.ОпораTableAdapter.Update(Me.Database1DataSet1.Опора)
+                    Try
+                        Me.ОпораTableAdapter.Update(Me.Database1DataSet1.Опора)
+                    Catch ex As Exception
+                        MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
+                        GoTo nesohraneno
+                    End Try
                     Database1DataSet1.Опора.AcceptChanges()
                     Try
                         For m = 0 To DataGridView3.RowCount - 1 Step +1
@@ -1750,7 +1766,12 @@ starting:
 
                 If flag4 = 1 Then
                     DataGridView4.Update()
-                    Me.Стойка_ж_бTableAdapter.Update(Me.Database1DataSet1._Стойка_ж_б)
+                    Try
+                        Me.Стойка_ж_бTableAdapter.Update(Me.Database1DataSet1._Стойка_ж_б)
+                    Catch ex As Exception
+                        MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
+                        GoTo nesohraneno
+                    End Try
                     Database1DataSet1._Стойка_ж_б.AcceptChanges()
                     Try
                         For m = 0 To DataGridView4.RowCount - 1 Step +1
@@ -1810,7 +1831,12 @@ starting:
 
                 If flag6 = 1 Then
                     DataGridView5.Update()
-                    Me.КаталогTableAdapter.Update(Me.Database1DataSet1.Каталог)
+                    Try
+                        Me.КаталогTableAdapter.Update(Me.Database1DataSet1.Каталог)
+                    Catch ex As Exception
+                        MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
+                        GoTo nesohraneno
+                    End Try
                     Database1DataSet1.Каталог.AcceptChanges()
                     Try
                         For m = 0 To DataGridView5.RowCount - 1 Step +1
@@ -1886,6 +1912,91 @@ starting:
                 ' the toolbar is still restored below.
                 DataGridView1.CurrentCell = DataGridView1.Item(0, DataGridView1.RowCount - 1)
                 DataGridView1.Item(0, DataGridView1.RowCount - 1).Selected = True
+                Exit Try
+
+nesohraneno:
+                ' A save failed. Rows of this run still marked added reached no database: the
+                ' loaded entries they came from are marked new again, and every change not saved
+                ' is undone, so nothing unsaved shows as added. Tables saved before hold no such
+                ' rows and stay as they are.
+                For Each row As DataRow In Database1DataSet1.Проект.Rows
+                    If row.RowState = DataRowState.Added Then
+                        For n = 0 To DataGridView10.RowCount - 1
+                            If Convert.ToString(DataGridView10.Item(2, n).Value) = Convert.ToString(row.Item(1)) Then
+                                DataGridView10(9, n).Tag = "2"
+                                DataGridView10(9, n).Value = My.Resources.Плюс
+                                DataGridView10(9, n).ToolTipText = "Новый типовой проект!!!"
+                                DataGridView10(2, n).Style.ForeColor = Color.Red
+                                DataGridView10(0, n).Style.ForeColor = Color.Red
+                                DataGridView10(4, n).Style.ForeColor = Color.Red
+                            End If
+                        Next
+                    End If
+                Next
+                Database1DataSet1.Проект.RejectChanges()
+                For Each row As DataRow In Database1DataSet1.Провода_Zalnonix.Rows
+                    If row.RowState = DataRowState.Added Then
+                        For n = 0 To DataGridView20.RowCount - 1
+                            If Convert.ToString(DataGridView20.Item(2, n).Value) = Convert.ToString(row.Item(1)) And Convert.ToString(DataGridView20.Item(3, n).Value) = Convert.ToString(row.Item(2)) And Convert.ToString(DataGridView20.Item(8, n).Value) = Convert.ToString(row.Item(7)) Then
+                                DataGridView20(29, n).Tag = "2"
+                                DataGridView20(29, n).Value = My.Resources.Плюс
+                                DataGridView20(29, n).ToolTipText = "Новый провод!!!"
+                                DataGridView20(2, n).Style.ForeColor = Color.Red
+                                DataGridView20(0, n).Style.ForeColor = Color.Red
+                                DataGridView20(3, n).Style.ForeColor = Color.Red
+                                DataGridView20(8, n).Style.ForeColor = Color.Red
+                            End If
+                        Next
+                    End If
+                Next
+                Database1DataSet1.Провода_Zalnonix.RejectChanges()
+                For Each row As DataRow In Database1DataSet1.Опора.Rows
+                    If row.RowState = DataRowState.Added Then
+                        For n = 0 To DataGridView30.RowCount - 1
+                            If Convert.ToString(DataGridView30.Item(2, n).Value) = Convert.ToString(row.Item(1)) And Convert.ToString(DataGridView30.Item(12, n).Value) = Convert.ToString(row.Item(11)) Then
+                                DataGridView30(27, n).Tag = "2"
+                                DataGridView30(27, n).Value = My.Resources.Плюс
+                                DataGridView30(27, n).ToolTipText = "Новая опора!!!"
+                                DataGridView30(2, n).Style.ForeColor = Color.Red
+                                DataGridView30(0, n).Style.ForeColor = Color.Red
+                                DataGridView30(3, n).Style.ForeColor = Color.Red
+                                DataGridView30(12, n).Style.ForeColor = Color.Red
+                            End If
+                        Next
+                    End If
+                Next
+                Database1DataSet1.Опора.RejectChanges()
+                For Each row As DataRow In Database1DataSet1._Стойка_ж_б.Rows
+                    If row.RowState = DataRowState.Added Then
+                        For n = 0 To DataGridView40.RowCount - 1
+                            If Convert.ToString(DataGridView40.Item(2, n).Value) = Convert.ToString(row.Item(1)) And Convert.ToString(DataGridView40.Item(12, n).Value) = Convert.ToString(row.Item(11)) Then
+                                DataGridView40(14, n).Tag = "2"
+                                DataGridView40(14, n).Value = My.Resources.Плюс
+                                DataGridView40(14, n).ToolTipText = "Новая стойка!!!"
+                                DataGridView40(2, n).Style.ForeColor = Color.Red
+                                DataGridView40(0, n).Style.ForeColor = Color.Red
+                                DataGridView40(12, n).Style.ForeColor = Color.Red
+                            End If
+                        Next
+                    End If
+                Next
+                Database1DataSet1._Стойка_ж_б.RejectChanges()
+                For Each row As DataRow In Database1DataSet1.Каталог.Rows
+                    If row.RowState = DataRowState.Added Then
+                        For n = 0 To DataGridView50.RowCount - 1
+                            If Convert.ToString(DataGridView50.Item(2, n).Value) = Convert.ToString(row.Item(1)) And Convert.ToString(DataGridView50.Item(11, n).Value) = Convert.ToString(row.Item(10)) Then
+                                DataGridView50(24, n).Tag = "2"
+                                DataGridView50(24, n).Value = My.Resources.Плюс
+                                DataGridView50(24, n).ToolTipText = "Новая позиция арматуры!!!"
+                                DataGridView50(2, n).Style.ForeColor = Color.Red
+                                DataGridView50(3, n).Style.ForeColor = Color.Red
+                                DataGridView50(0, n).Style.ForeColor = Color.Red
+                                DataGridView50(11, n).Style.ForeColor = Color.Red
+                            End If
+                        Next
+                    End If
+                Next
+                Database1DataSet1.Каталог.RejectChanges()
 
             End If
         Catch ex As Exception
