@@ -484,9 +484,9 @@ ACABRA:
                     ToolStripProgressBar1.Value = ToolStripProgressBar1.Maximum
                 Next
             End If
+            Dim WordApp As New Object
             Try
                 If RRR > 0 And otok = 1 Then
-                    Dim WordApp As New Object
                     Dim WordDoc As New Object
                     Dim TABL As New Object
                     Dim MenPDF As Integer = 0
@@ -522,7 +522,8 @@ ACABRA:
                         MsgBox("Программа не может ОТКРЫТЬ WORD!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                         GoTo ACABRA1
                     End Try
-                    ' Word stays hidden while the table is filled and is shown only after saving.
+                    ' Word stays hidden while the table is filled and is shown after saving, or
+                    ' when filling or saving fails.
                     WordApp.Visible() = False
                     SaveFileDialog1.FileName = "Ведомость опор"
                     SaveFileDialog1.Filter = "(*.docx)|*.docx|All files (*.*)|*.*"
@@ -578,6 +579,8 @@ ACABRA:
                     End If
                 End If
             Catch ex As Exception
+                WordApp.Visible() = True
+                MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
             End Try
         Catch ex As Exception
         End Try
