@@ -501,13 +501,13 @@ metka1:
 
                 Next
             End If
+            Dim objWB1 As New Object
             Try
                 ' Word is opened only when at least one row was buffered and at least one line was
                 ' processed.
                 If comment > 0 And ALLTRASSA = 1 Then
 
                     Dim objWB As New Object
-                    Dim objWB1 As New Object
                     Dim objWB2 As New Object
 
                     Dim exFlagNotOpen As Integer = 0
@@ -542,7 +542,8 @@ metka1:
                     End Try
 
 
-                    ' Word stays hidden while the table is filled.
+                    ' Word stays hidden while the table is filled, and is shown after saving or
+                    ' when filling or saving fails.
                     objWB1.Visible = False
                     SaveFileDialog1.FileName = "Ведомость пересечений"
                     SaveFileDialog1.Filter = "(*.docx)|*.docx|All files (*.*)|*.*"
@@ -623,7 +624,9 @@ metka1:
                     ' This message also appears when the save dialog was cancelled.
                     MsgBox("Команда выполнена УСПЕШНО!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
                 End If
-            Catch
+            Catch ex As Exception
+                objWB1.Visible = True
+                MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
             End Try
         Catch
         End Try

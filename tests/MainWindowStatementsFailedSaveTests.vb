@@ -1,5 +1,5 @@
-' The main window's "Ведомость опор" in Word on a drawn line of two poles tells the user when the
-' chosen file can't be written.
+' The main window's "Ведомость опор" and "Ведомость пересечений" in Word on a drawn line of two
+' poles tell the user when the chosen file can't be written.
 Public Class MainWindowStatementsFailedSaveTests
     ' Starts the program and draws line L (poles T-5, T-6), once.
     Private Shared Sub Линия()
@@ -60,5 +60,12 @@ Public Class MainWindowStatementsFailedSaveTests
     Public Sub PoleStatementTellsFailedSave()
         Dim messages = ВедомостьВЗанятыйФайл(TELREVAN.My.MyProject.Forms.Form1.ToolStripMenuItem15)
         Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
+    End Sub
+
+    <Fact>
+    Public Sub CrossingsStatementTellsFailedSave()
+        Dim messages = ВедомостьВЗанятыйФайл(TELREVAN.My.MyProject.Forms.Form1.ToolStripMenuItem18)
+        Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
+        Assert.DoesNotContain("Команда выполнена УСПЕШНО!!!", messages)
     End Sub
 End Class
