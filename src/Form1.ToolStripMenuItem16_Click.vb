@@ -679,7 +679,7 @@ SLED_LINIYA:
                         End Try
 
 
-                        ' A failure here falls to the outer catch, and no result message is shown.
+                        ' A failure here falls to the outer catch, which tells the user.
                         Doc.SaveAs(SaveFileDialog1.FileName)
 
                         Try
@@ -694,7 +694,7 @@ SLED_LINIYA:
                 End If
 
             Catch ex As Exception
-
+                MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, vbCritical + TopMostMsg, "Ошибка")
             End Try
 
         Catch ex As Exception

@@ -1,5 +1,5 @@
-' The main window's "Ведомость опор" and "Ведомость пересечений" in Word on a drawn line of two
-' poles tell the user when the chosen file can't be written.
+' The main window's "Ведомость опор" (Word and CAD) and "Ведомость пересечений" on a drawn line of
+' two poles tell the user when the chosen file can't be written.
 Public Class MainWindowStatementsFailedSaveTests
     ' Starts the program and draws line L (poles T-5, T-6), once.
     Private Shared Sub Линия()
@@ -67,5 +67,12 @@ Public Class MainWindowStatementsFailedSaveTests
         Dim messages = ВедомостьВЗанятыйФайл(TELREVAN.My.MyProject.Forms.Form1.ToolStripMenuItem18)
         Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
         Assert.DoesNotContain("Команда выполнена УСПЕШНО!!!", messages)
+    End Sub
+
+    ' The drawing refuses an existing file, so it is pointed at a folder where no file can be made.
+    <Fact>
+    Public Sub PoleDrawingStatementTellsFailedSave()
+        Dim messages = Ведомость(TELREVAN.My.MyProject.Forms.Form1.ToolStripMenuItem16, "/proc/telrevan_" & Guid.NewGuid().ToString("N") & ".dwg")
+        Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
     End Sub
 End Class
