@@ -404,11 +404,11 @@ Partial Public Class Form1
                     ToolStripProgressBar1.Value = ToolStripProgressBar1.Maximum
                 Next
             End If
+            Dim ssS As New Object
             Try
                 ' Word is opened only when at least one line produced rows.
                 If LINlIN > 0 And flll = 1 Then
                     Dim www1w As New Object
-                    Dim ssS As New Object
                     Dim mnumn As New Object
                     Dim vcccx As Integer = 0
                     Try
@@ -444,7 +444,7 @@ Partial Public Class Form1
                         GoTo 99999
                     End Try
                     ' Word is kept hidden while the table is filled and shown again after saving
-                    ' or cancelling.
+                    ' or cancelling, or when filling or saving fails.
                     ssS.Visible = False
                     SaveFileDialog1.FileName = "Ведомость координат"
                     SaveFileDialog1.Filter = "(*.docx)|*.docx|All files (*.*)|*.*"
@@ -505,6 +505,8 @@ Partial Public Class Form1
                     End If
                 End If
             Catch ex As Exception
+                ssS.Visible = True
+                MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, vbCritical + vbSystemModal, "Ошибка")
                 GoTo 99999
             End Try
         Catch ex As Exception
