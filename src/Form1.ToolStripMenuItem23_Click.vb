@@ -651,6 +651,7 @@ met1:
                     End If
                 End If
             Catch ex As Exception
+                MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, vbSystemModal + vbCritical, "Ошибка")
             End Try
         Catch ex As Exception
         End Try

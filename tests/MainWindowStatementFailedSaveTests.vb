@@ -25,14 +25,12 @@ Public Class MainWindowStatementFailedSaveTests
         End If
     End Sub
 
-    ' Runs the menu item on line L, saving to a file that exists and is held open elsewhere, and
-    ' returns the messages shown.
-    Private Shared Function ВедомостьВЗанятыйФайл(item As ToolStripMenuItem) As List(Of String)
+    ' Runs the menu item on line L, saving to file, and returns the messages shown.
+    Private Shared Function Ведомость(item As ToolStripMenuItem, file As String) As List(Of String)
         Линия()
-        Dim file = Path.Combine(Path.GetTempPath(), "telrevan_busy_" & Guid.NewGuid().ToString("N") & ".docx")
         TELREVAN.My.MyProject.Forms.Form1.SaveFileDialog1.OverwritePrompt = False
         Dim messages As New List(Of String)
-        Using busy As New FileStream(file, FileMode.Create, FileAccess.ReadWrite, FileShare.None), answer As New Timer With {.Interval = 300}
+        Using answer As New Timer With {.Interval = 300}
             AddHandler answer.Tick, Sub()
                                         For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
                                             If dialog.GetType().Name = "MessageBoxForm" Then
@@ -50,9 +48,25 @@ Public Class MainWindowStatementFailedSaveTests
         Return messages
     End Function
 
+    ' A drawing statement saved into a folder where no file can be made (/proc).
+    Private Shared Function ВедомостьВНедоступнуюПапку(item As ToolStripMenuItem) As List(Of String)
+        Return Ведомость(item, "/proc/telrevan_" & Guid.NewGuid().ToString("N") & ".dwg")
+    End Function
+
     <Fact>
     Public Sub PicketCoordinatesStatementTellsFailedSave()
-        Dim messages = ВедомостьВЗанятыйФайл(TELREVAN.My.MyProject.Forms.Form1.ToolStripMenuItem43)
+        ' The chosen file exists and is held open elsewhere, so it can't be written.
+        Dim file = Path.Combine(Path.GetTempPath(), "telrevan_busy_" & Guid.NewGuid().ToString("N") & ".docx")
+        Dim messages As List(Of String)
+        Using busy As New FileStream(file, FileMode.Create, FileAccess.ReadWrite, FileShare.None)
+            messages = Ведомость(TELREVAN.My.MyProject.Forms.Form1.ToolStripMenuItem43, file)
+        End Using
+        Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
+    End Sub
+
+    <Fact>
+    Public Sub DrawingCoordinatesStatementTellsFailedSave()
+        Dim messages = ВедомостьВНедоступнуюПапку(TELREVAN.My.MyProject.Forms.Form1.ToolStripMenuItem23)
         Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
     End Sub
 End Class
