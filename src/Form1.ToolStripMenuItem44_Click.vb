@@ -758,7 +758,7 @@ n12:
                     End If
                 End If
             Catch ff As Exception
-
+                MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ff.Message, 16 + 4096, "Ошибка")
             End Try
         Catch dd As Exception
 
