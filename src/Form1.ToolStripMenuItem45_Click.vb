@@ -703,6 +703,7 @@ Partial Public Class Form1
                 End If
 
             Catch ex As Exception
+                MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
             End Try
 
         Catch ex As Exception

@@ -75,4 +75,10 @@ Public Class MainWindowStatementFailedSaveTests
         Dim messages = ВедомостьВНедоступнуюПапку(TELREVAN.My.MyProject.Forms.Form1.ToolStripMenuItem44)
         Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
     End Sub
+
+    <Fact>
+    Public Sub DrawingPoleStatement2TellsFailedSave()
+        Dim messages = ВедомостьВНедоступнуюПапку(TELREVAN.My.MyProject.Forms.Form1.ToolStripMenuItem45)
+        Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
+    End Sub
 End Class
