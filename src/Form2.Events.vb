@@ -198,6 +198,8 @@ Partial Public Class Form2
             App.Visible = True
             MsgBox("Механический расчет СФОРМИРОВАН и открыт!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
         Catch ex As Exception
+            App.Visible = True
+            MsgBox("Не удалось СОХРАНИТЬ механический расчет: " + ex.Message, vbOKOnly + MsgBoxStyle.Critical + vbSystemModal, "Ошибка")
         End Try
     End Sub
 
