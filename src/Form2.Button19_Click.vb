@@ -1179,7 +1179,8 @@ fff:
                         doc1.Activate()
                         doc1.SaveAs(SaveFileDialog1.FileName)
                     Catch ex As Exception
-
+                        MsgBox("Не удалось СОХРАНИТЬ профиль: " + ex.Message, vbCritical + MsgBoxStyle.SystemModal, "Ошибка")
+                        GoTo konec
                     End Try
 
 
