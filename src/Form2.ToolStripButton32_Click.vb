@@ -68,7 +68,8 @@ Partial Public Class Form2
                 GoTo Finish
             End Try
 
-            ' Word stays hidden while the template is filled and is shown only after saving.
+            ' Word stays hidden while the template is filled and is shown after saving, or when
+            ' saving fails.
             App.Visible = False 'Убираем видимость самого текстового редактора
             Try
                 SaveFileDialog1.FileName = "Электрический расчет"
@@ -275,7 +276,9 @@ Partial Public Class Form2
                         App.Quit()
                     End If
                 End If
-            Catch
+            Catch ex As Exception
+                App.Visible = True
+                MsgBox("Не удалось СОХРАНИТЬ электрический расчет: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
             End Try
         Catch
         End Try
