@@ -171,10 +171,11 @@ Public Class Освещение_ведомость
     ''' <summary>
     ''' Builds the Word schedule. OSVFUN 2 uses the pole and foundation layout template with one
     ''' fittings column; OSVFUN 1 uses the lighting template with four. Any other value does nothing
-    ''' after the confirmation. Exceptions not caught inside end in the outer Catch without a
-    ''' message.
+    ''' after the confirmation. Exceptions not caught inside, such as a failed save, end in the
+    ''' outer Catch, which shows Word and tells the user.
     ''' </summary>
     Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
+        Dim vWrdApp1 As New Object
         Try
 
             Dim msg As String
@@ -187,7 +188,6 @@ Public Class Освещение_ведомость
             End If
             If Form1.OSVFUN = 2 Then
                 Dim vWrdTable As New Object
-                Dim vWrdApp1 As New Object
                 Dim vWrdDoc As New Object
                 Dim ik As Integer = 0
                 Try
@@ -408,7 +408,6 @@ Public Class Освещение_ведомость
             End If
             If Form1.OSVFUN = 1 Then
                 Dim vWrdTable As New Object
-                Dim vWrdApp1 As New Object
                 Dim vWrdDoc As New Object
                 Dim ik As Integer = 0
                 Try
@@ -793,7 +792,8 @@ Public Class Освещение_ведомость
                 End If
             End If
         Catch ex As Exception
-
+            vWrdApp1.Visible = True
+            MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, vbOKOnly + vbCritical + vbSystemModal, "Ошибка")
         End Try
     End Sub
 End Class
