@@ -308,10 +308,10 @@ NextLine:
                         Next
                         Form4.ProgressBar1.Value = Form4.ProgressBar1.Maximum
                     Next
+                    Dim misApp As New Object()
                     Try
                         If schet > 0 And ANTISEK = 1 Then
                             Dim misSheet As New Object()
-                            Dim misApp As New Object()
                             Dim misWB As New Object()
                             Dim Timers As Integer = 0
 
@@ -357,8 +357,8 @@ NextLine:
                             Catch ex As Exception
 
                             End Try
-                            ' Word stays hidden while the table is filled and is shown only after
-                            ' saving.
+                            ' Word stays hidden while the table is filled and is shown after
+                            ' saving, or when filling or saving fails.
                             misApp.Visible = False
                             SaveFileDialog1.FileName = "Ведомость координат"
                             SaveFileDialog1.Filter = "(*.docx)|*.docx|All files (*.*)|*.*"
@@ -426,7 +426,8 @@ NextLine:
                             End If
                         End If
                     Catch ex As Exception
-
+                        misApp.Visible = True
+                        MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
                     End Try
                 Catch ex As Exception
 
