@@ -364,13 +364,13 @@ Partial Public Class Экспресс_панель
                 Catch ex As Exception
 
                 End Try
+                Dim wordTable1 As Object = New Object
                 Try
                     ' The document is built only when at least one Linii row exists and at least
                     ' one line was found.
                     If vyk > 0 And Nomer_linii = 1 Then
-                        Dim wordBookmark1, wordTable1, wdDoc1 As Object
+                        Dim wordBookmark1, wdDoc1 As Object
                         wordBookmark1 = New Object
-                        wordTable1 = New Object
                         wdDoc1 = New Object
                         Dim word_ = 0
                         Try
@@ -421,8 +421,8 @@ Partial Public Class Экспресс_панель
                         Catch ex As Exception
 
                         End Try
-                        ' Word stays hidden while the table is filled and is shown only after
-                        ' saving or on cancel.
+                        ' Word stays hidden while the table is filled and is shown after saving,
+                        ' on cancel, or when filling or saving fails.
                         wordTable1.Visible = False
 
                         SaveFileDialog1.FileName = "Ведомость оборудования"
@@ -581,7 +581,8 @@ Partial Public Class Экспресс_панель
                     End If
 
                 Catch ex As Exception
-
+                    wordTable1.Visible = True
+                    MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 End Try
             Catch ex As Exception
 

@@ -61,4 +61,10 @@ Public Class ExpressPanelStatementFailedSaveTests
         Dim messages = ВедомостьВЗанятыйФайл(Function(p) p.ToolStripMenuItem50)
         Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
     End Sub
+
+    <Fact>
+    Public Sub EquipmentStatementTellsFailedSave()
+        Dim messages = ВедомостьВЗанятыйФайл(Function(p) p.ToolStripMenuItem54)
+        Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
+    End Sub
 End Class
