@@ -413,11 +413,11 @@ Partial Public Class Экспресс_панель
                 Form4.Close()
             Catch ex As Exception
             End Try
+            Dim fWord As New Object
             Try
                 Form1.AcadApp.Update()
                 Dim TabOfWord1 As New Object
                 Dim DOC2 As New Object
-                Dim fWord As New Object
                 Dim kopir As Integer = 0
                 Try
                     ' The template is looked for in Form1.put first and then in the Файлы folder
@@ -528,6 +528,8 @@ Partial Public Class Экспресс_панель
                 End If
 
             Catch ex As Exception
+                fWord.Visible = True
+                MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, vbCritical + vbSystemModal, "Ошибка")
             End Try
         Catch ex As Exception
         End Try

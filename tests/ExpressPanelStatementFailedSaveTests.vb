@@ -67,4 +67,13 @@ Public Class ExpressPanelStatementFailedSaveTests
         Dim messages = ВедомостьВЗанятыйФайл(Function(p) p.ToolStripMenuItem54)
         Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
     End Sub
+
+    <Fact>
+    Public Sub PolylineCoordinatesStatementTellsFailedSave()
+        Линия()
+        Dim parcel = TELREVAN.My.MyProject.Forms.Form1.Activdoc.ModelSpace.AddLightWeightPolyline(New Double() {0, 0, 30, 0, 30, 40})
+        Dim messages As List(Of String) = Nothing
+        MainWindowTests.WithPicks({CStr(parcel.Handle)}, Sub() messages = ВедомостьВЗанятыйФайл(Function(p) p.ToolStripMenuItem66))
+        Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
+    End Sub
 End Class
