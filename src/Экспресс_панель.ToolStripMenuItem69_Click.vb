@@ -713,10 +713,10 @@ metka1:
                     Form4.ProgressBar1.Value = Form4.ProgressBar1.Maximum
                 Next
                 '================================Формирование и заполнение ведомости spesific
+                Dim objWord As Object = New Object()
                 Try
                     If p3 > 0 And vstavka = 1 Then
                         Dim objTable1 As Object = New Object()
-                        Dim objWord As Object = New Object()
                         Dim objDoc As Object = New Object()
                         Dim met1 As Integer = 0
                         Try
@@ -750,7 +750,8 @@ metka1:
                             GoTo metka2
                         End Try
 
-                        ' Word stays hidden while the table is being filled.
+                        ' Word stays hidden while the table is being filled, and is shown when
+                        ' filling or saving fails.
                         objWord.Visible = False
                         For i4 As Integer = 0 To 200
                             Form4.ProgressBar1.PerformStep()
@@ -841,8 +842,8 @@ metka1:
                                 ' itself is not written unless that same path is picked.
                                 objDoc.SaveAs(.FileName)
                                 objDoc.Activate()
-                                ' Word is shown only after saving, so the user sees the finished
-                                ' file and not the filling.
+                                ' Word is shown after saving, so the user sees the finished file
+                                ' and not the filling.
                                 objWord.Visible = True
                                 MsgBox("Ведомость опор СФОРМИРОВАНА и открыта!!!", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "Сообщение")
                             Else
@@ -859,7 +860,8 @@ metka1:
                         End With
                     End If
                 Catch ex As System.Exception
-
+                    objWord.Visible = True
+                    MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 End Try
             Catch ex1 As System.Exception
 

@@ -76,4 +76,10 @@ Public Class ExpressPanelStatementFailedSaveTests
         MainWindowTests.WithPicks({CStr(parcel.Handle)}, Sub() messages = ВедомостьВЗанятыйФайл(Function(p) p.ToolStripMenuItem66))
         Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
     End Sub
+
+    <Fact>
+    Public Sub PoleStatement4TellsFailedSave()
+        Dim messages = ВедомостьВЗанятыйФайл(Function(p) p.ToolStripMenuItem69)
+        Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
+    End Sub
 End Class
