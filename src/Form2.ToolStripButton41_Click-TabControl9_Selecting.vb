@@ -82,8 +82,8 @@ Partial Public Class Form2
                 C2 = TextBox69.Text
             End If
 
-            ' Any exception in this block leaves the remaining result labels unchanged, and the
-            ' toast below still appears.
+            ' Any exception in this block leaves the remaining result labels unchanged, shows the
+            ' error and ends the handler before the toast.
             Try
                 'Определяем расчётное удельное сопротивление грунта
                 Dim Pp As Double = 0
@@ -379,7 +379,8 @@ ely:
                 Label236.Text = Format(Rv, "0.00") & " Ом"
                 Label236.Visible = True
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                Exit Sub
             End Try
 
 

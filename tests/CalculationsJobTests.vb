@@ -21,6 +21,34 @@ Public Class CalculationsJobTests
         End Using
     End Sub
 
+    ' A climatic coefficient that is no number ("2,,5" passes the box's filter of digits and
+    ' commas) stops the grounding calculation with its error; no "РАСЧЕТ выполнен!!!" toast.
+    <Fact>
+    Public Sub GroundingCoefficientThatIsNoNumberShowsTheErrorAndNoToast()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.ComboBox35.SelectedIndex = 0 : f.ComboBox36.SelectedIndex = 0 : f.ComboBox350.SelectedIndex = 0
+            f.TextBox60.Text = "10" : f.TextBox61.Text = "1" : f.TextBox62.Text = "100" : f.TextBox63.Text = "60"
+            f.TextBox64.Text = "14" : f.TextBox70.Text = "1,5" : f.TextBox65.Text = "1,5"
+            f.TextBox67.Text = "50" : f.TextBox68.Text = "0,5" : f.TextBox66.Text = "2,,5"
+            f.TextBox71.Text = "10" : f.TextBox69.Text = "5"
+            Dim toasts = Application.OpenForms.OfType(Of TELREVAN.ToastForm)().Count()
+            Dim captions As New List(Of String)
+            Using answer As New Timer With {.Interval = 300}
+                AddHandler answer.Tick, Sub()
+                                            For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal).ToList()
+                                                captions.Add(box.Text) : box.DialogResult = DialogResult.OK
+                                            Next
+                                        End Sub
+                answer.Start()
+                f.ToolStripButton41.PerformClick()
+            End Using
+            Assert.Equal({"Ошибка"}, captions)
+            Assert.Equal(toasts, Application.OpenForms.OfType(Of TELREVAN.ToastForm)().Count())
+        End Using
+    End Sub
+
     ' Mechanical calculation after the final specification: the line drawn from the start (one
     ' wire, СИП-2 3х35+1х54,6), its general specification formed, then "ЗАПОЛНИТЬ" gives the wire's
     ' parameters in full: 17,5 kN over the 54,6 mm² neutral, 0,4·17500/54,6 = 128,21 MPa. Forming
