@@ -528,6 +528,9 @@ Partial Public Class Form2
                                     arr(p, 0) = arr(p, 0) & " (ф." & p + 1 & ")"
                                 Next
                             End If
+                        Catch ex As InvalidCastException
+                            MsgBox("Не заполнена геометрия расположения провода относительно опоры!!!", MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                            Exit Sub
                         Catch ex As Exception
                         End Try
                         ' Each point adds one entry to each list in the same order that masgor and

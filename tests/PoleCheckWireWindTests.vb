@@ -63,4 +63,36 @@ Public Class PoleCheckWireWindTests
             Assert.Equal("=", f.Label92.Text)
         End Using
     End Sub
+
+    ' A wire's offset that is no number ("5-0" passes the cell's filter of digits and minus) stops
+    ' the check with the message of an unfilled geometry; the wire is not left out of the moments.
+    <Fact>
+    Public Sub WireOffsetThatIsNoNumberStopsTheCheck()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Using f As New TELREVAN.Form2()
+            f.TextBox24.Text = "70000" : f.TextBox33.Text = "70000"
+            f.TextBox5.Text = "500" : f.TextBox6.Text = "15" : f.TextBox32.Text = "100" : f.TextBox20.Text = "9"
+            f.ComboBox1.SelectedIndex = 1 : f.ComboBox14.SelectedIndex = 0
+            f.DataGridView14.RowCount = 19
+            For Each r In {"1=0,8", "2=1", "3=1,1", "4=0,8", "5=1", "6=1,3", "9=29,43", "10=7,5", "11=2", "13=1,5", "14=1,4", "15=0,0097", "16=0,01", "17=3,5", "18=592"}
+                f.DataGridView14(1, CInt(r.Split("="c)(0))).Value = r.Split("="c)(1)
+            Next
+            f.DataGridView8.RowCount = 1 : f.DataGridView8(0, 0).Value = "СИП-2 3х35+1х54,6" : f.DataGridView8(3, 0).Value = "1"
+            f.DataGridView50.RowCount = 1
+            f.DataGridView50(1, 0).Value = "5-0" : f.DataGridView50(2, 0).Value = "0,3" : f.DataGridView50(3, 0).Value = "1"
+            f.MASPROVOD(0) = "480^26"
+            Dim captions As New List(Of String)
+            Using answer As New Timer With {.Interval = 300}
+                AddHandler answer.Tick, Sub()
+                                            For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal).ToList()
+                                                captions.Add(box.Text) : box.DialogResult = DialogResult.OK
+                                            Next
+                                        End Sub
+                answer.Start()
+                f.ToolStripButton8.PerformClick()
+            End Using
+            Assert.Equal({"Ошибка"}, captions)
+            Assert.Equal("=", f.Label92.Text)
+        End Using
+    End Sub
 End Class
