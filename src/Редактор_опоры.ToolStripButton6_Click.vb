@@ -68,6 +68,9 @@ Partial Public Class Редактор_опоры
                 ' move below uses the vector from B_COR to C_COR.
                 B_obj = DataGridView3.Item(ToolStripComboBox6.SelectedIndex * 2 + 2, 1).Value
                 B_COR = B_obj.InsertionPoint
+                ' From here DX runs from the start pole to this pole's old position; it sets the
+                ' sign of rasst below.
+                DX = Math.Sqrt((A_COR(0) - B_COR(0)) * (A_COR(0) - B_COR(0)) + (A_COR(1) - B_COR(1)) * (A_COR(1) - B_COR(1)))
                 ' Moved objects land at Z = 0.
                 C_COR(2) = 0
                 Try
@@ -372,6 +375,9 @@ Partial Public Class Редактор_опоры
 
                 B_obj = DataGridView3.Item(ToolStripComboBox6.SelectedIndex * 2 + 2, 1).Value
                 B_COR = B_obj.InsertionPoint
+                ' From here DX runs from the start pole to this pole's old position; it sets the
+                ' sign of rasst below.
+                DX = Math.Sqrt((A_COR(0) - B_COR(0)) * (A_COR(0) - B_COR(0)) + (A_COR(1) - B_COR(1)) * (A_COR(1) - B_COR(1)))
 
 
                 ' The next pole goes DDX along the angle in property 1. With A=(0,0), DDX=100 and
@@ -497,6 +503,8 @@ Partial Public Class Редактор_опоры
                     B_obj = DataGridView3.Item(I * 2, 1).Value
                     A_COR = A_obj.InsertionPoint
                     B_COR = B_obj.InsertionPoint
+                    ' DX runs from the previous pole's new position to this pole's old one.
+                    DX = Math.Sqrt((A_COR(0) - B_COR(0)) * (A_COR(0) - B_COR(0)) + (A_COR(1) - B_COR(1)) * (A_COR(1) - B_COR(1)))
 
                     ADinProperties = A_obj.GetDynamicBlockProperties
                     atr = A_obj.GetAttributes

@@ -84,6 +84,29 @@ Public Class PoleEditorPanelTests
         End Using
     End Sub
 
+    ' "Расставить равномерно" from S-11 to S-14 on a straight line 0 / 80 / 130 / 300 / 400: S-12
+    ' goes 20 forward, and its chainage mark ПК0+80 becomes ПК1+00.
+    <Fact>
+    Public Sub EvenSpansMoveChainageMarkForward()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim doc = Чертёж()
+        Dim poles = Линия(doc, {New Double() {0, 0}, New Double() {80, 0}, New Double() {130, 0}, New Double() {300, 0}, New Double() {400, 0}})
+        Dim mark = doc.ModelSpace.InsertBlock(New Double() {80, 0, 0}, "Пикетаж", 1, 1, 1, 0)
+        mark.GetAttributes()(0).TextString = "ПК0+80"
+        TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
+        TELREVAN.My.MyProject.Forms.Form1.MASHTAB = 1
+        Using f As New TELREVAN.Редактор_опоры(), user As New Ответчик(DialogResult.Yes)
+            f.BlockPAM = poles(2)
+            f.ImaBlocka = "Блок_ЛЭП_ПРО_Опора2023"
+            f.ToolStripButton5.PerformClick()
+            f.ToolStripComboBox6.SelectedIndex = 0
+            f.ToolStripComboBox7.SelectedIndex = 3
+            f.ToolStripButton6.PerformClick()
+        End Using
+        Assert.Equal({100.0, 0.0}, {CDbl(mark.InsertionPoint(0)), CDbl(mark.InsertionPoint(1))})
+        Assert.Equal("ПК1+00", mark.GetAttributes()(0).TextString)
+    End Sub
+
     ' Laying the lighting points out again on the polyline replaces the earlier points: the
     ' drawing holds only the new layout's point blocks.
     <Fact>

@@ -105,11 +105,9 @@ Public Class RouteEditorBranchLoadTests
 End Class
 
 Public Class RouteEditorOlderSpansTests
-    ' The spans of a line of older poles (as "Нарисовать ВЛ" draws it) in the pole editor:
-    ' "Загрузить пролёты" lists the line from its first pole, each next pole found along the
-    ' pole's own span, and "Расставить равномерно" from N-1 to N-3 puts N-2 halfway.
-    <Fact>
-    Public Sub OlderLineSpansAreListedAndEvened()
+    ' Line VL1 of older poles from 0,0 over the picked points, as "Нарисовать ВЛ" draws it, with
+    ' its second pole selected.
+    Private Shared Function Линия(picks As String()) As List(Of Object)
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         Dim papka = IO.Path.GetDirectoryName(GetType(RouteEditorOlderSpansTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = IO.Path.Combine(papka, "База")
@@ -127,9 +125,18 @@ Public Class RouteEditorOlderSpansTests
         For i As Integer = 0 To 200
             main.MassivPAM99(i, 0) = "" : main.MassivPAM99(i, 1) = 0
         Next
-        MainWindowTests.WithPicks({"60,0", "200,0", "300,0", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
+        MainWindowTests.WithPicks(picks, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
         Dim poles = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(b) b.ObjectName = "AcDbBlockReference" AndAlso b.Layer = "VL1").ToList()
         main.Activdoc.PickfirstSelectionSet.AddItems(New Object() {poles(1)})
+        Return poles
+    End Function
+
+    ' The spans of a line of older poles in the pole editor: "Загрузить пролёты" lists the line
+    ' from its first pole, each next pole found along the pole's own span, and "Расставить
+    ' равномерно" from N-1 to N-3 puts N-2 halfway.
+    <Fact>
+    Public Sub OlderLineSpansAreListedAndEvened()
+        Dim poles = Линия({"60,0", "200,0", "300,0", ""})
         Using editor As New TELREVAN.Редактор_опоры()
             editor.Show()
             editor.ToolStripButton5.PerformClick()
@@ -141,6 +148,27 @@ Public Class RouteEditorOlderSpansTests
             Assert.Equal({100.0, 0.0}, {Math.Round(CDbl(poles(1).InsertionPoint(0)), 2), Math.Round(CDbl(poles(1).InsertionPoint(1)), 2)})
             Assert.Equal({"100,00", "100,00"}, {editor.DataGridView3(1, 0).Value, editor.DataGridView3(3, 0).Value})
         End Using
-        main.Hide()
+        TELREVAN.My.MyProject.Forms.Form1.Hide()
+    End Sub
+
+    ' "Расставить равномерно" from N-1 to N-5 on older poles at 0 / 60 / 230 / 300 / 400: N-2 goes
+    ' 40 forward and N-3 30 back, and their chainage marks follow, ПК0+60 to ПК1+00 and ПК2+30
+    ' to ПК2+00.
+    <Fact>
+    Public Sub EvenedPolesMoveTheirChainageMarks()
+        Линия({"60,0", "230,0", "300,0", "400,0", ""})
+        Dim doc = TELREVAN.My.MyProject.Forms.Form1.Activdoc
+        TELREVAN.My.MyProject.Forms.Form1.MASHTAB = 1
+        Dim marks = {60.0, 230.0}.Select(Function(x) doc.ModelSpace.InsertBlock(New Double() {x, 0, 0}, "Пикетаж", 1, 1, 1, 0)).ToArray
+        marks(0).GetAttributes()(0).TextString = "ПК0+60" : marks(1).GetAttributes()(0).TextString = "ПК2+30"
+        Using editor As New TELREVAN.Редактор_опоры()
+            editor.Show()
+            editor.ToolStripButton5.PerformClick()
+            editor.ToolStripComboBox6.SelectedIndex = 0
+            editor.ToolStripComboBox7.SelectedIndex = 4
+            ProfilesTests.Answering(Sub() editor.ToolStripButton6.PerformClick())
+        End Using
+        TELREVAN.My.MyProject.Forms.Form1.Hide()
+        Assert.Equal({"ПК1+00", "ПК2+00"}, marks.Select(Function(m) CStr(m.GetAttributes()(0).TextString)).ToArray)
     End Sub
 End Class
