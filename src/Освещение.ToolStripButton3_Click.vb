@@ -387,7 +387,7 @@ Partial Public Class Освещение
 
                             If UG0L1 <> 1000 Then
 
-                                If DataGridView1.Item(2, i).Tag = "" Then
+                                If DataGridView1.Item(2, i - 1).Tag = "" Then
                                     ' These clauses select direction pairs where the plain
                                     ' difference is the turn. For example, 30° followed by 70°
                                     ' gives 40°.

@@ -55,6 +55,26 @@ Public Class LightingJobTests
         osv.Hide()
     End Sub
 
+    ' Points on a street turning 37° at a point whose mark is not in the project, the next point's
+    ' mark in it: the turn is judged by the project's limits (up to 90° for УА1), and no warning
+    ' comes up.
+    <Fact>
+    Public Sub TurnAtPointOutsideProjectIsJudgedByProjectLimits()
+        Dim main = Glavnoe()
+        Dim line = main.Activdoc.ModelSpace.AddLightWeightPolyline(New Double() {0, 0, 60, 0, 108, 36})
+        ProfilesTests.Picks(line.Handle & " 1,0")
+        Dim osv = TELREVAN.My.MyProject.Forms.Освещение
+        osv.ToolStripTextBox1.Text = "60"
+        osv.Show()
+        ProfilesTests.Answering(Sub() osv.ToolStripButton1.PerformClick())
+        osv.ToolStripTextBox1.Text = "30"
+        osv.DataGridView1.Item(2, 1).Value = "Х9"
+        Dim teksty = Soobshcheniya(Sub() osv.ToolStripButton3.PerformClick())
+        osv.Hide()
+        Assert.Contains("В таблице есть марки опор, не соответствующие проекту, продолжить???", teksty)
+        Assert.DoesNotContain("Угол поворота трассы больше допустимого для опоры, продолжить???", teksty)
+    End Sub
+
     ' Lighting points on a 90 m street picked at its far end with a 40 m step are laid out
     ' from that end: 40 m apart from the picked end, the short span at the start of the street.
     <Fact>
