@@ -603,12 +603,12 @@ perehod:
                     ToolStripProgressBar1.Value = ToolStripProgressBar1.Maximum
                 Next
             End If
+            Dim ds As Object = New Object()
             Try
                 ' A document is built only when at least one row was collected and at least one
                 ' line was found.
                 If celi2 > 0 And estLinii = 1 Then
                     Dim TabOb As Object = New Object()
-                    Dim ds As Object = New Object()
                     Dim Doc As Object = New Object()
                     Dim j9 As Integer = 0
                     Try
@@ -643,7 +643,7 @@ perehod:
                         GoTo ter
                     End Try
                     ' Word stays hidden while the table is filled and is shown again after saving
-                    ' or cancelling.
+                    ' or cancelling, or when filling or saving fails.
                     ds.Visible = False
                     SaveFileDialog1.FileName = "Ведомость опор"
                     SaveFileDialog1.Filter = "(*.docx)|*.docx|All files (*.*)|*.*"
@@ -742,6 +742,8 @@ perehod:
                     End If
                 End If
             Catch ex As Exception
+                ds.Visible = True
+                MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
             End Try
         Catch ex As Exception
         End Try

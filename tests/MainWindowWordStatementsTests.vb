@@ -1,6 +1,7 @@
 ' The main window's "Ведомости" in Word on a drawn line of two poles: "Ведомость опор №3" lists poles
 ' whose post is outside the concrete category; "Ведомость опор №2", "Ведомость координат" and
-' "Ведомость оборудования" tell the user when the chosen file can't be written.
+' "Ведомость оборудования" tell the user when the chosen file can't be written, and "Ведомость
+' опор №3" when its template's table can't be filled.
 Public Class MainWindowWordStatementsTests
     ' Starts the program and draws line L (poles T-5, T-6), once.
     Private Shared Sub Линия()
@@ -83,6 +84,24 @@ Public Class MainWindowWordStatementsTests
     Public Sub CoordinatesStatementTellsFailedSave()
         Dim messages = ВедомостьВЗанятыйФайл(TELREVAN.My.MyProject.Forms.Form1.ToolStripMenuItem22)
         Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
+    End Sub
+
+    ' The project folder's own template of the statement has a table of four columns, too few to fill.
+    <Fact>
+    Public Sub PoleStatement3TellsTableNotFilled()
+        Линия()
+        Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+        Dim put = main.put
+        Dim papka = Path.Combine(Path.GetTempPath(), "telrevan_ved3_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(papka)
+        File.Copy(Path.Combine(put, "Ведомость координат.docx"), Path.Combine(papka, "Ведомость опор №3.docx"))
+        main.put = papka & Path.DirectorySeparatorChar
+        Try
+            Dim messages = Ведомость(main.ToolStripMenuItem86, Path.Combine(papka, "ведомость.docx"))
+            Assert.Contains(messages, Function(m) m.StartsWith("Не удалось СОХРАНИТЬ ведомость: "))
+        Finally
+            main.put = put
+        End Try
     End Sub
 
     <Fact>
