@@ -294,8 +294,8 @@ Partial Public Class Form1
                                             ' row, and PerformStep keeps the bar in step with the
                                             ' skipped rows. strArr_3_2(1) needs at least two digit
                                             ' runs in the branch number. Otherwise the exception
-                                            ' reaches the outer Try, and the remaining lines are
-                                            ' not processed.
+                                            ' reaches the outer Try, which tells the user and clears
+                                            ' the grid.
                                             Do While DataGridView10(7, K - 1).Value <> "Магистральная линия"
                                                 ToolStripProgressBar1.PerformStep()
                                                 Y1 = DataGridView10(17, K - 1).Value
@@ -588,6 +588,9 @@ QQQ:
                 Next I
             End If
         Catch ex As Exception
+            ' A line left half done is cleared as at QQQ, so the next command reads the drawing again.
+            DataGridView10.RowCount = 0 : OKOF = 0
+            MsgBox("Не удалось развернуть трассу: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
         End Try
         ' Zoom and the success message only appear when at least one line had a main-line pole.
         If OTVET = 1 Then
