@@ -9,7 +9,7 @@ Partial Public Class Каталог
     ''' Rebuilds only the grid on the selected tab. Tabs 0 to 2 read
     ''' Первоначальная_База.DataGridView2 and tab 3 reads Первоначальная_База.DataGridView4. Grids
     ''' on the other tabs keep their previous rows until their tab is filtered. Any exception ends
-    ''' the method at that point, so KOLICHESTVO is not called.
+    ''' the filling at that point; the open tab's grid is then shown, counted and the error reported.
     ''' </summary>
     Sub FILTR()
         Try
@@ -370,10 +370,13 @@ Partial Public Class Каталог
                 DataGridView4.ClearSelection()
                 DataGridView4.Visible = True
             End If
-            ' The count runs once, after whichever tab was rebuilt, and only if no exception
-            ' occurred.
+            ' The count runs once, after whichever tab was rebuilt. After an exception the
+            ' grid is shown with the rows added so far, counted, and the user is told.
             KOLICHESTVO()
         Catch ex As Exception
+            DGV.Visible = True
+            KOLICHESTVO()
+            MsgBox("Не удалось отобрать позиции: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
         End Try
     End Sub
 End Class

@@ -58,6 +58,24 @@ Public Class CatalogueTests
         Assert.Equal({"SO 158", "НИЛЕД", "Линейная арматура"}, {kat.DataGridView3.Item(0, 0).Value, kat.DataGridView3.Item(2, 0).Value, kat.DataGridView3.Item(3, 0).Value})
     End Sub
 
+    ' An entry whose voltage range does not read as numbers stops the search: the rows found so far
+    ' are shown and counted, and the user is told.
+    <Fact>
+    Public Sub UnreadableVoltageRangeShowsRowsFound()
+        Dim baza As TELREVAN.Первоначальная_База = Форма("Первоначальная_База")
+        Dim t As DataTable = CType(baza.DataGridView2.DataSource, DataView).Table
+        Dim r As DataRow = t.NewRow() : r.ItemArray = t.Rows(0).ItemArray : r(0) = 2 : r(15) = "6-10 кВ" : t.Rows.Add(r)
+        Dim kat As TELREVAN.Каталог = Форма("Каталог")
+        kat.Show()
+        kat.TabControl1.SelectedIndex = 0
+        Using user As New Ответчик(DialogResult.OK)
+            kat.ToolStripComboBox1.Text = "0,4"
+            kat.FILTR()
+        End Using
+        Assert.True(kat.DataGridView1.Visible)
+        Assert.Equal("НИЛЕД (1)", kat.TabControl1.TabPages(0).Text)
+    End Sub
+
     ' Information: opening an entry fills its card in the rows the save reads back.
     <Fact>
     Public Sub OpeningEntryFillsCardRows()
