@@ -5,8 +5,8 @@ Partial Public Class Редактор_БАЗЫ
 
     ''' <summary>
     ''' Handles clicks on the imported stands grid. Column 15 opens the comparison window. Column 16
-    ''' adds the stand, but only when column 14's Tag is "2". A failed save is reported and the
-    ''' stand is left new; every other exception is swallowed, and control always ends at en.
+    ''' adds the stand, but only when column 14's Tag is "2". A failed add or save is reported and
+    ''' the stand is left new; every other exception is swallowed, and control always ends at en.
     ''' </summary>
     Private Sub DataGridView40_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView40.CellClick
         Try
@@ -246,7 +246,8 @@ Partial Public Class Редактор_БАЗЫ
                         Me.DataGridView40.Item(12, nomer).Style.ForeColor = Color.Black
 
                     Catch ex As Exception
-
+                        MsgBox(ex.Message, MsgBoxStyle.Critical + TopMostMsg, "Сообщение")
+                        GoTo en
                     End Try
 
 

@@ -59,4 +59,35 @@ Public Class CatalogueEditorStandAddTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    ' A loaded stand whose standard is longer than the catalogue holds can't be added: the user is
+    ' told, and no notice says the stand was added.
+    <Fact>
+    Public Sub StandThatDoesNotFitIsNotReportedAdded()
+        Dim here As String = Path.GetDirectoryName(GetType(CatalogueEditorStandAddTests).Assembly.Location)
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "telrevan_standadd_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim user As String = Path.Combine(dir, "user.sdf")
+        File.Copy(Path.Combine(here, "Database1.sdf"), Path.Combine(dir, "Database1.sdf"))
+        File.Copy(Path.Combine(here, "Database1.sdf"), user)
+        Выполнить(user, "INSERT INTO [Стойка ж/б] VALUES (1, 'СВ105-5', 'Стойка', '10500', '0,4', '1', '5', '', '', NULL, 'Железобетонные элементы', 'Свой', '" & String.Join(", ", Enumerable.Repeat("ГОСТ 26071-84", 8)) & "')")
+        AppDomain.CurrentDomain.SetData("DataDirectory", dir)
+        Dim ed As TELREVAN.Редактор_БАЗЫ = TELREVAN.My.MyProject.Forms.Редактор_БАЗЫ
+        Try
+            Using answer = Ответ(user)
+                ed.Show()
+                ed.ToolStripButton14.PerformClick()
+            End Using
+            Dim toasts As Integer = Application.OpenForms.OfType(Of TELREVAN.ToastForm).Count()
+            Using answer = Ответ(user)
+                GetType(TELREVAN.Редактор_БАЗЫ).GetMethod("DataGridView40_CellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ed, {ed.DataGridView40, New DataGridViewCellEventArgs(16, 0)})
+            End Using
+            Assert.Equal(toasts, Application.OpenForms.OfType(Of TELREVAN.ToastForm).Count())
+            Assert.Equal("2", CStr(ed.DataGridView40.Item(14, 0).Tag))
+            ed.Dispose()
+        Finally
+            SQLiteConnection.ClearAllPools()
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class
