@@ -1162,6 +1162,8 @@ Public Class Охранная_зона
                     ' Closing joins the last vertex back to the first and completes the outline.
                     polik11.Closed = True
                 Catch ex As Exception
+                    MsgBox("Не удалось ПОСТРОИТЬ охранную зону: " + ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
+                    Exit Sub
                 End Try
             End If
             Try
