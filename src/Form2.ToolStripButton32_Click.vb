@@ -102,6 +102,8 @@ Partial Public Class Form2
                     End Try
 
                     Dim itog As Double = 0
+                    ' Table row of the next written grid row: rows are added only for written rows.
+                    Dim stroka As Integer = 1
                     Try
                         For i1 = 1 To DataGridView1.RowCount - 1 Step 1
                             Try
@@ -114,50 +116,52 @@ Partial Public Class Form2
                             If DataGridView1.Rows(i1).Cells(1).Value <> Nothing Then
                                 If DataGridView1.Rows(i1).Cells(1).Value <> "" Then
                                     If DataGridView1.Rows(i1).Cells(0).Value.ToString.Contains("-") = False Then
-                                        ' Word table row i1 + 1 matches grid row i1 because table
-                                        ' row 1 is the header. Each write is followed by Rows.Add
-                                        ' so the next row exists; the surplus last row is deleted
-                                        ' after the loop.
-                                        Tbl.Cell(i1 + 1, 1).Range.Text = DataGridView1.Rows(i1).Cells(0).Value
-                                        Tbl.Cell(i1 + 1, 2).Range.Text = DataGridView1.Rows(i1).Cells(1).Value
-                                        Tbl.Cell(i1 + 1, 3).Range.Text = DataGridView1.Rows(i1).Cells(2).Value
+                                        ' Table row 1 is the header. Each write is followed by
+                                        ' Rows.Add so the next row exists; the surplus last row is
+                                        ' deleted after the loop.
+                                        stroka += 1
+                                        Tbl.Cell(stroka, 1).Range.Text = DataGridView1.Rows(i1).Cells(0).Value
+                                        Tbl.Cell(stroka, 2).Range.Text = DataGridView1.Rows(i1).Cells(1).Value
+                                        Tbl.Cell(stroka, 3).Range.Text = DataGridView1.Rows(i1).Cells(2).Value
                                         Try
-                                            Tbl.Cell(i1 + 1, 4).Range.Text = Format(itog - CDbl(DataGridView1.Rows(i1).Cells(3).Value), "0.00")
+                                            Tbl.Cell(stroka, 4).Range.Text = Format(itog - CDbl(DataGridView1.Rows(i1).Cells(3).Value), "0.00")
                                         Catch
                                         End Try
-                                        Tbl.Cell(i1 + 1, 5).Range.Text = DataGridView1.Rows(i1).Cells(4).Value
-                                        Tbl.Cell(i1 + 1, 6).Range.Text = DataGridView1.Rows(i1).Cells(5).Value
-                                        Tbl.Cell(i1 + 1, 7).Range.Text = DataGridView1.Rows(i1).Cells(6).Value
-                                        Tbl.Cell(i1 + 1, 8).Range.Text = DataGridView1.Rows(i1).Cells(7).Value
+                                        Tbl.Cell(stroka, 5).Range.Text = DataGridView1.Rows(i1).Cells(4).Value
+                                        Tbl.Cell(stroka, 6).Range.Text = DataGridView1.Rows(i1).Cells(5).Value
+                                        Tbl.Cell(stroka, 7).Range.Text = DataGridView1.Rows(i1).Cells(6).Value
+                                        Tbl.Cell(stroka, 8).Range.Text = DataGridView1.Rows(i1).Cells(7).Value
                                         Tbl.Rows.Add()
                                         itog = DataGridView1.Rows(i1).Cells(3).Value
                                     Else
                                         For ii = i1 To DataGridView1.RowCount - 1 Step 1
                                             If DataGridView1.Rows(ii).Cells(0).Value.ToString.Contains("-") Then
-                                                Tbl.Cell(ii + 1, 1).Range.Text = DataGridView1.Rows(ii).Cells(0).Value
-                                                Tbl.Cell(ii + 1, 2).Range.Text = DataGridView1.Rows(ii).Cells(1).Value
-                                                Tbl.Cell(ii + 1, 3).Range.Text = DataGridView1.Rows(ii).Cells(2).Value
-                                                Tbl.Cell(ii + 1, 4).Range.Text = DataGridView1.Rows(ii).Cells(3).Value
-                                                Tbl.Cell(ii + 1, 5).Range.Text = DataGridView1.Rows(ii).Cells(4).Value
-                                                Tbl.Cell(ii + 1, 6).Range.Text = DataGridView1.Rows(ii).Cells(5).Value
-                                                Tbl.Cell(ii + 1, 7).Range.Text = DataGridView1.Rows(ii).Cells(6).Value
-                                                Tbl.Cell(ii + 1, 8).Range.Text = DataGridView1.Rows(ii).Cells(7).Value
+                                                stroka += 1
+                                                Tbl.Cell(stroka, 1).Range.Text = DataGridView1.Rows(ii).Cells(0).Value
+                                                Tbl.Cell(stroka, 2).Range.Text = DataGridView1.Rows(ii).Cells(1).Value
+                                                Tbl.Cell(stroka, 3).Range.Text = DataGridView1.Rows(ii).Cells(2).Value
+                                                Tbl.Cell(stroka, 4).Range.Text = DataGridView1.Rows(ii).Cells(3).Value
+                                                Tbl.Cell(stroka, 5).Range.Text = DataGridView1.Rows(ii).Cells(4).Value
+                                                Tbl.Cell(stroka, 6).Range.Text = DataGridView1.Rows(ii).Cells(5).Value
+                                                Tbl.Cell(stroka, 7).Range.Text = DataGridView1.Rows(ii).Cells(6).Value
+                                                Tbl.Cell(stroka, 8).Range.Text = DataGridView1.Rows(ii).Cells(7).Value
                                                 Tbl.Rows.Add()
                                             Else
-                                                Tbl.Cell(ii + 1, 1).Range.Text = DataGridView1.Rows(ii).Cells(0).Value
-                                                Tbl.Cell(ii + 1, 2).Range.Text = DataGridView1.Rows(ii).Cells(1).Value
-                                                Tbl.Cell(ii + 1, 3).Range.Text = DataGridView1.Rows(ii).Cells(2).Value
+                                                stroka += 1
+                                                Tbl.Cell(stroka, 1).Range.Text = DataGridView1.Rows(ii).Cells(0).Value
+                                                Tbl.Cell(stroka, 2).Range.Text = DataGridView1.Rows(ii).Cells(1).Value
+                                                Tbl.Cell(stroka, 3).Range.Text = DataGridView1.Rows(ii).Cells(2).Value
                                                 Try
                                                     ' This row comes right after a run of dash rows that
                                                     ' never touched itog, so itog still holds the column
                                                     ' 3 value of the last row before the run.
-                                                    Tbl.Cell(ii + 1, 4).Range.Text = Format(itog, "0.00")
+                                                    Tbl.Cell(stroka, 4).Range.Text = Format(itog, "0.00")
                                                 Catch
                                                 End Try
-                                                Tbl.Cell(ii + 1, 5).Range.Text = DataGridView1.Rows(ii).Cells(4).Value
-                                                Tbl.Cell(ii + 1, 6).Range.Text = DataGridView1.Rows(ii).Cells(5).Value
-                                                Tbl.Cell(ii + 1, 7).Range.Text = DataGridView1.Rows(ii).Cells(6).Value
-                                                Tbl.Cell(ii + 1, 8).Range.Text = DataGridView1.Rows(ii).Cells(7).Value
+                                                Tbl.Cell(stroka, 5).Range.Text = DataGridView1.Rows(ii).Cells(4).Value
+                                                Tbl.Cell(stroka, 6).Range.Text = DataGridView1.Rows(ii).Cells(5).Value
+                                                Tbl.Cell(stroka, 7).Range.Text = DataGridView1.Rows(ii).Cells(6).Value
+                                                Tbl.Cell(stroka, 8).Range.Text = DataGridView1.Rows(ii).Cells(7).Value
                                                 Tbl.Rows.Add()
                                                 itog = DataGridView1.Rows(ii).Cells(3).Value
                                                 ' Assigning the loop counter moves the outer loop
@@ -188,8 +192,7 @@ Partial Public Class Form2
                     Dim str_sech As String = ""
                     Dim str_izol As String = ""
                     Dim str_umn As String = ""
-                    ' Table row of the next written grid row: rows are added only for written rows.
-                    Dim stroka As Integer = 1
+                    stroka = 1
                     Try
                         For i1 = 1 To DataGridView1.RowCount - 1 Step 1
                             If DataGridView1.Rows(i1).Cells(17).Value <> Nothing Then
