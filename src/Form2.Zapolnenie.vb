@@ -67,11 +67,9 @@ Partial Public Class Form2
                             ' bound once, when the loop starts. So a row appended inside the loop,
                             ' at index MATPROKATKol, is not visited again during this call.
                             For h = 0 To MATPROKATKol - 1
-                                ' Only column 1, the name, is compared here; the column 10 part of
-                                ' el is not. Two catalogue items that share a name but differ in
-                                ' column 10 therefore land on one row, and their quantities are
-                                ' summed.
-                                If MATPROKAT(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                ' The name and column 10 are compared, as in el. Two catalogue
+                                ' items that share a name but differ in column 10 keep two rows.
+                                If MATPROKAT(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value And MATPROKAT(h, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value Then
                                     ' Adds the new quantity to the stored one and writes the sum
                                     ' back as text. For example, "2" plus 3.5 gives "5.5". Both
                                     ' values are parsed by CDbl in the current culture. A
@@ -79,7 +77,7 @@ Partial Public Class Form2
                                     ' the routine through the outer Catch.
                                     MATPROKAT(h, 4) = CStr(CDbl(MATPROKAT(h, 4)) + CDbl(el1))
                                     Exit For
-                                ElseIf h = MATPROKATKol - 1 And MATPROKAT(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                ElseIf h = MATPROKATKol - 1 And (MATPROKAT(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Or MATPROKAT(h, 2) <> Первоначальная_База.DataGridView2.Item(10, i).Value) Then
                                     ' These lines repeat the fields of the first-row branch above.
                                     ' When the row layout changes, both copies must change
                                     ' together, and so must the copies in every other category.
@@ -142,13 +140,13 @@ Partial Public Class Form2
                             End If
                             ZHBKol += 1
                         Else
-                            ' Merges on the name alone, and the loop bound is fixed at entry, as
-                            ' in MATPROKAT.
+                            ' Merges on the name and column 10, and the loop bound is fixed at
+                            ' entry, as in MATPROKAT.
                             For h = 0 To ZHBKol - 1
-                                If ZHB(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                If ZHB(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value And ZHB(h, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value Then
                                     ZHB(h, 4) = CStr(CDbl(ZHB(h, 4)) + CDbl(el1))
                                     Exit For
-                                ElseIf h = ZHBKol - 1 And ZHB(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                ElseIf h = ZHBKol - 1 And (ZHB(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Or ZHB(h, 2) <> Первоначальная_База.DataGridView2.Item(10, i).Value) Then
                                     ZHB(ZHBKol, 0) = Первоначальная_База.DataGridView2.Item(2, i).Value
                                     ZHB(ZHBKol, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value
                                     ZHB(ZHBKol, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value
@@ -210,10 +208,10 @@ Partial Public Class Form2
                             ' An item already present has its quantity summed; otherwise it is
                             ' appended on the last pass.
                             For h = 0 To ARMKol - 1
-                                If ARM(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                If ARM(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value And ARM(h, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value Then
                                     ARM(h, 4) = CStr(CDbl(ARM(h, 4)) + CDbl(el1))
                                     Exit For
-                                ElseIf h = ARMKol - 1 And ARM(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                ElseIf h = ARMKol - 1 And (ARM(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Or ARM(h, 2) <> Первоначальная_База.DataGridView2.Item(10, i).Value) Then
                                     ARM(ARMKol, 0) = Первоначальная_База.DataGridView2.Item(2, i).Value
                                     ARM(ARMKol, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value
                                     ARM(ARMKol, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value
@@ -274,10 +272,10 @@ Partial Public Class Form2
                         Else
                             ' Matching and appending follow the same rules as MATPROKAT.
                             For h = 0 To STALKol - 1
-                                If STAL(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                If STAL(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value And STAL(h, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value Then
                                     STAL(h, 4) = CStr(CDbl(STAL(h, 4)) + CDbl(el1))
                                     Exit For
-                                ElseIf h = STALKol - 1 And STAL(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                ElseIf h = STALKol - 1 And (STAL(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Or STAL(h, 2) <> Первоначальная_База.DataGridView2.Item(10, i).Value) Then
                                     STAL(STALKol, 0) = Первоначальная_База.DataGridView2.Item(2, i).Value
                                     STAL(STALKol, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value
                                     STAL(STALKol, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value
@@ -338,12 +336,12 @@ Partial Public Class Form2
                             ELECTROTKol += 1
                         Else
                             For h = 0 To ELECTROTKol - 1
-                                If ELECTROT(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                If ELECTROT(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value And ELECTROT(h, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value Then
                                     ' This sum may combine quantities from both categories that
                                     ' feed this table.
                                     ELECTROT(h, 4) = CStr(CDbl(ELECTROT(h, 4)) + CDbl(el1))
                                     Exit For
-                                ElseIf h = ELECTROTKol - 1 And ELECTROT(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                ElseIf h = ELECTROTKol - 1 And (ELECTROT(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Or ELECTROT(h, 2) <> Первоначальная_База.DataGridView2.Item(10, i).Value) Then
                                     ELECTROT(ELECTROTKol, 0) = Первоначальная_База.DataGridView2.Item(2, i).Value
                                     ELECTROT(ELECTROTKol, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value
                                     ELECTROT(ELECTROTKol, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value
@@ -402,10 +400,10 @@ Partial Public Class Form2
                             MATERKol += 1
                         Else
                             For h = 0 To MATERKol - 1
-                                If MATER(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                If MATER(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value And MATER(h, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value Then
                                     MATER(h, 4) = CStr(CDbl(MATER(h, 4)) + CDbl(el1))
                                     Exit For
-                                ElseIf h = MATERKol - 1 And MATER(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                ElseIf h = MATERKol - 1 And (MATER(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Or MATER(h, 2) <> Первоначальная_База.DataGridView2.Item(10, i).Value) Then
                                     MATER(MATERKol, 0) = Первоначальная_База.DataGridView2.Item(2, i).Value
                                     MATER(MATERKol, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value
                                     MATER(MATERKol, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value
@@ -465,10 +463,10 @@ Partial Public Class Form2
                             STANDARTKol += 1
                         Else
                             For h = 0 To STANDARTKol - 1
-                                If STANDART(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                If STANDART(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value And STANDART(h, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value Then
                                     STANDART(h, 4) = CStr(CDbl(STANDART(h, 4)) + CDbl(el1))
                                     Exit For
-                                ElseIf h = STANDARTKol - 1 And STANDART(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                ElseIf h = STANDARTKol - 1 And (STANDART(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Or STANDART(h, 2) <> Первоначальная_База.DataGridView2.Item(10, i).Value) Then
                                     STANDART(STANDARTKol, 0) = Первоначальная_База.DataGridView2.Item(2, i).Value
                                     STANDART(STANDARTKol, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value
                                     STANDART(STANDARTKol, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value
@@ -528,10 +526,10 @@ Partial Public Class Form2
                             INSTRUMENTKol += 1
                         Else
                             For h = 0 To INSTRUMENTKol - 1
-                                If INSTRUMENT(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                If INSTRUMENT(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value And INSTRUMENT(h, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value Then
                                     INSTRUMENT(h, 4) = CStr(CDbl(INSTRUMENT(h, 4)) + CDbl(el1))
                                     Exit For
-                                ElseIf h = INSTRUMENTKol - 1 And INSTRUMENT(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                ElseIf h = INSTRUMENTKol - 1 And (INSTRUMENT(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Or INSTRUMENT(h, 2) <> Первоначальная_База.DataGridView2.Item(10, i).Value) Then
                                     INSTRUMENT(INSTRUMENTKol, 0) = Первоначальная_База.DataGridView2.Item(2, i).Value
                                     INSTRUMENT(INSTRUMENTKol, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value
                                     INSTRUMENT(INSTRUMENTKol, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value
@@ -591,10 +589,10 @@ Partial Public Class Form2
                             DEREVOKol += 1
                         Else
                             For h = 0 To DEREVOKol - 1
-                                If DEREVO(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                If DEREVO(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value And DEREVO(h, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value Then
                                     DEREVO(h, 4) = CStr(CDbl(DEREVO(h, 4)) + CDbl(el1))
                                     Exit For
-                                ElseIf h = DEREVOKol - 1 And DEREVO(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                ElseIf h = DEREVOKol - 1 And (DEREVO(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Or DEREVO(h, 2) <> Первоначальная_База.DataGridView2.Item(10, i).Value) Then
                                     DEREVO(DEREVOKol, 0) = Первоначальная_База.DataGridView2.Item(2, i).Value
                                     DEREVO(DEREVOKol, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value
                                     DEREVO(DEREVOKol, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value
@@ -654,10 +652,10 @@ Partial Public Class Form2
                             SBORUZELKol += 1
                         Else
                             For h = 0 To SBORUZELKol - 1
-                                If SBORUZEL(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                If SBORUZEL(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value And SBORUZEL(h, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value Then
                                     SBORUZEL(h, 4) = CStr(CDbl(SBORUZEL(h, 4)) + CDbl(el1))
                                     Exit For
-                                ElseIf h = SBORUZELKol - 1 And SBORUZEL(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Then
+                                ElseIf h = SBORUZELKol - 1 And (SBORUZEL(h, 1) <> Первоначальная_База.DataGridView2.Item(1, i).Value Or SBORUZEL(h, 2) <> Первоначальная_База.DataGridView2.Item(10, i).Value) Then
                                     SBORUZEL(SBORUZELKol, 0) = Первоначальная_База.DataGridView2.Item(2, i).Value
                                     SBORUZEL(SBORUZELKol, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value
                                     SBORUZEL(SBORUZELKol, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value
@@ -733,9 +731,9 @@ Partial Public Class Form2
                                     ' at once, the test below only runs on passes where no row has
                                     ' matched.
                                     Dim kal As Integer = 0
-                                    ' In this table a row counts as the same item only when both
-                                    ' the name and the stored category match.
-                                    If PROCHKATEG(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value And PROCHKATEG(h, 13) = Первоначальная_База.DataGridView2.Item(6, i).Value Then
+                                    ' In this table a row counts as the same item only when the
+                                    ' name, column 10 and the stored category all match.
+                                    If PROCHKATEG(h, 1) = Первоначальная_База.DataGridView2.Item(1, i).Value And PROCHKATEG(h, 2) = Первоначальная_База.DataGridView2.Item(10, i).Value And PROCHKATEG(h, 13) = Первоначальная_База.DataGridView2.Item(6, i).Value Then
                                         ' The quantity is summed only within the same category. A
                                         ' name that appears under two unlisted categories keeps
                                         ' two rows.

@@ -254,6 +254,35 @@ Public Class CalculationsSpecificationTests
         End Using
     End Sub
 
+    ' Specification: a catalogue item listed under one name by two makers (Зажим анкерный by
+    ' НИЛЕД, 4 pcs, and by ENSTO, 2 pcs) keeps a row for each maker with its own quantity; the
+    ' second was summed into the first maker's row.
+    <Fact>
+    Public Sub SameNameFromTwoMakersKeepsTwoRows()
+        Dim baza As DataGridView = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView2
+        Dim tablica = TryCast(baza.DataSource, DataView)
+        If tablica Is Nothing And baza.ColumnCount < 22 Then baza.ColumnCount = 22
+        For Each zavod In {"НИЛЕД", "ENSTO"}
+            Dim stroka = Enumerable.Range(0, 22).Select(Function(c) CObj(If(c = 1, "Зажим анкерный", If(c = 6, "Линейная арматура", If(c = 10, zavod, ""))))).ToArray()
+            If tablica Is Nothing Then
+                baza.Rows.Add(stroka)
+            Else
+                Dim r As DataRow = tablica.Table.NewRow
+                For c = 1 To 21
+                    r(c) = stroka(c)
+                Next
+                tablica.Table.Rows.Add(r)
+            End If
+        Next
+        Dim arm(1000, 13) As String, prochee(1000, 13) As String, n As Integer, m As Integer
+        Using f As New TELREVAN.Form2()
+            For Each el In {({"Зажим анкерный НИЛЕД", "4"}), ({"Зажим анкерный ENSTO", "2"})}
+                f.Zapolnenie(el(0), el(1), prochee, m, arm, n, prochee, m, prochee, m, prochee, m, prochee, m, prochee, m, prochee, m, prochee, m, prochee, m, prochee, m)
+            Next
+        End Using
+        Assert.Equal({"НИЛЕД 4", "ENSTO 2"}, Enumerable.Range(0, n).Select(Function(i) arm(i, 2) & " " & arm(i, 4)).ToArray())
+    End Sub
+
     Private Shared Sub Answering(file As String, action As Action, Optional otvet As DialogResult = DialogResult.Yes)
         Using answer As New Timer With {.Interval = 300}
             AddHandler answer.Tick, Sub()
