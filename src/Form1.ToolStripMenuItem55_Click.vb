@@ -1011,12 +1011,12 @@ Partial Public Class Form1
 
                                 End If
                                 ' For each spacing column, the owning wire is the first
-                                ' DataGridView1 row whose number appears in the header and whose
-                                ' name appears in this row's Tag.
+                                ' DataGridView1 row whose number the header carries after its "S"
+                                ' and whose name appears in this row's Tag.
                                 For g2 As Integer = 3 To Охранная_зона.DataGridView2.ColumnCount - 1 Step 1
                                     Dim n2 As String = ""
                                     For g1 As Integer = 0 To Охранная_зона.DataGridView1.RowCount - 1 Step 1
-                                        If Охранная_зона.DataGridView2.Columns(g2).HeaderText.Contains(Охранная_зона.DataGridView1.Item(2, g1).Value) And Convert.ToString(Охранная_зона.DataGridView2.Item(2, l).Tag).Contains(Охранная_зона.DataGridView1.Item(1, g1).Value) Then
+                                        If Охранная_зона.DataGridView2.Columns(g2).HeaderText Like "S" + Охранная_зона.DataGridView1.Item(2, g1).Value + "[,(]*" And Convert.ToString(Охранная_зона.DataGridView2.Item(2, l).Tag).Contains(Охранная_зона.DataGridView1.Item(1, g1).Value) Then
                                             n2 = Охранная_зона.DataGridView1.Item(1, g1).Value
                                             Exit For
                                         End If

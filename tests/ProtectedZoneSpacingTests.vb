@@ -3,6 +3,29 @@
 Public Class ProtectedZoneSpacingTests
     <Fact>
     Public Sub GroupWithoutWiresGetsSpacingCells()
+        ' The last pole's wire list is cleared in the drawing, as a user may do.
+        Dim gruppy = Zapolnenie(Sub(opory) opory.Last.GetAttributes()(0).TextString = "")
+        ' A group with no wire gets "-//-" in every spacing cell.
+        Assert.Equal({"СИП-2 3х35+1х54,6|300", "СИП-2 3х35+1х54,6|300", "СИП-2 3х35+1х54,6|300", "|-//-"}, gruppy)
+    End Sub
+
+    ' With twelve wires on the poles, the columns of wires 10 to 12 take their own wire's spacing,
+    ' not that of wire 1 whose number their header also holds.
+    <Fact>
+    Public Sub EachOfTwelveWiresGetsItsOwnSpacing()
+        Dim imena = Enumerable.Range(0, 12).Select(Function(i) ChrW(AscW("A"c) + i).ToString).ToArray()
+        Dim gruppy = Zapolnenie(Sub(opory)
+                                For Each o In opory : o.GetAttributes()(0).TextString = String.Join(";", imena) : Next
+                                For Each r As DataGridViewRow In TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView3.Rows
+                                    If Not r.IsNewRow Then r.Cells(17).Value = String.Join("*", imena.Select(Function(n, i) n & "*0*" & (i + 1))) & "^"
+                                Next
+                            End Sub)
+        Assert.Equal(Enumerable.Repeat(String.Join("; ", imena) & "|1|2|3|4|5|6|7|8|9|10|11|12", 3), gruppy)
+    End Sub
+
+    ' Draws a four-pole line, lets pravka change its poles, runs the menu item and returns each
+    ' pole group as "wire list|spacing|spacing…".
+    Private Shared Function Zapolnenie(pravka As Action(Of List(Of Object))) As String()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         Dim papka = Path.GetDirectoryName(GetType(ProtectedZoneSpacingTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
@@ -18,9 +41,8 @@ Public Class ProtectedZoneSpacingTests
         main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
         main.UGOL = 1000 : main.RIS = 0
         MainWindowTests.WithPicks({"100,0", "200,0", "300,60", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
-        ' The last pole's wire list is cleared in the drawing, as a user may do.
         Dim opory = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(b) b.ObjectName = "AcDbBlockReference" AndAlso b.HasAttributes AndAlso b.GetAttributes()(0).TextString = "СИП-2 3х35+1х54,6").ToList()
-        opory.Last.GetAttributes()(0).TextString = ""
+        pravka(opory)
         main.ComboBox6.Text = "PZ2" : main.Namelinii = "PZ2" : main.linii = 0 : main.OKOF = 0
         main.RadioButton1.Checked = True
         Dim zone = TELREVAN.My.MyProject.Forms.Охранная_зона
@@ -44,7 +66,6 @@ Public Class ProtectedZoneSpacingTests
         otvet.Start()
         main.ToolStripMenuItem55.PerformClick()
         otvet.Stop()
-        ' A group with no wire gets "-//-" in every spacing cell.
-        Assert.Equal({"СИП-2 3х35+1х54,6|300", "СИП-2 3х35+1х54,6|300", "СИП-2 3х35+1х54,6|300", "|-//-"}, gruppy.ToArray())
-    End Sub
+        Return gruppy.ToArray()
+    End Function
 End Class
