@@ -1285,12 +1285,12 @@ con:
                                         Dim proverkastolber = ""
                                         For hh = 0 To Охранная_зона.DataGridView1.RowCount - 1
                                             ' A column belongs to a wire when its header
-                                            ' contains that wire's DataGridView1 number (column
-                                            ' 2) and the pole type's wire string, kept in the
-                                            ' Tag of column 2, contains the wire name. A row
-                                            ' whose column 9 list was empty has no Tag and so
-                                            ' no wire.
-                                            If Охранная_зона.DataGridView2.Columns(kk).HeaderText.Contains(Охранная_зона.DataGridView1.Item(2, hh).Value) And Convert.ToString(Охранная_зона.DataGridView2.Item(2, m).Tag).Contains(Охранная_зона.DataGridView1.Item(1, hh).Value) Then
+                                            ' carries that wire's DataGridView1 number (column
+                                            ' 2) right after its "S", and the pole type's wire
+                                            ' string, kept in the Tag of column 2, contains the
+                                            ' wire name. A row whose column 9 list was empty
+                                            ' has no Tag and so no wire.
+                                            If Охранная_зона.DataGridView2.Columns(kk).HeaderText Like "S" + Охранная_зона.DataGridView1.Item(2, hh).Value + "[,(]*" And Convert.ToString(Охранная_зона.DataGridView2.Item(2, m).Tag).Contains(Охранная_зона.DataGridView1.Item(1, hh).Value) Then
                                                 proverkastolber = Охранная_зона.DataGridView1.Item(1, hh).Value
                                                 Exit For
                                             ElseIf Охранная_зона.DataGridView2.Columns(kk).HeaderText = "Трос" Then

@@ -3,6 +3,28 @@
 Public Class ExpressPanelZoneSpacingTests
     <Fact>
     Public Sub GroupWithoutWiresGetsSpacingCells()
+        ' The last pole's wire list is cleared in the drawing, as a user may do.
+        Dim gruppy = Zapolnenie(Sub(opory) opory.Last.GetAttributes()(0).TextString = "")
+        Assert.Equal({"СИП-2 3х35+1х54,6|300", "СИП-2 3х35+1х54,6|300", "СИП-2 3х35+1х54,6|300", "|-//-"}, gruppy)
+    End Sub
+
+    ' With twelve wires on the poles, the columns of wires 10 to 12 take their own wire's spacing,
+    ' not that of wire 1 whose number their header also holds.
+    <Fact>
+    Public Sub EachOfTwelveWiresGetsItsOwnSpacing()
+        Dim imena = Enumerable.Range(0, 12).Select(Function(i) ChrW(AscW("A"c) + i).ToString).ToArray()
+        Dim gruppy = Zapolnenie(Sub(opory)
+                                    For Each o In opory : o.GetAttributes()(0).TextString = String.Join(";", imena) : Next
+                                    For Each r As DataGridViewRow In TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView3.Rows
+                                        If Not r.IsNewRow Then r.Cells(17).Value = String.Join("*", imena.Select(Function(n, i) n & "*0*" & (i + 1))) & "^"
+                                    Next
+                                End Sub)
+        Assert.Equal(Enumerable.Repeat(String.Join("; ", imena) & "|1|2|3|4|5|6|7|8|9|10|11|12", 3), gruppy)
+    End Sub
+
+    ' Draws a four-pole line, lets pravka change its poles, runs the menu item and returns each
+    ' pole group as "wire list|spacing|spacing…".
+    Private Shared Function Zapolnenie(pravka As Action(Of List(Of Object))) As String()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         Dim papka = Path.GetDirectoryName(GetType(ExpressPanelZoneSpacingTests).Assembly.Location)
         TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
@@ -20,9 +42,8 @@ Public Class ExpressPanelZoneSpacingTests
         main.VINOSKA100(main.DataGridView2, main.ComboBox1.Text, 0)
         main.UGOL = 1000 : main.RIS = 0
         MainWindowTests.WithPicks({"100,0", "200,0", "300,60", ""}, Sub() main.RISOVANIE(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
-        ' The last pole's wire list is cleared in the drawing, as a user may do.
         Dim opory = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(b) b.ObjectName = "AcDbBlockReference" AndAlso b.HasAttributes AndAlso b.GetAttributes()(0).TextString = "СИП-2 3х35+1х54,6").ToList()
-        opory.Last.GetAttributes()(0).TextString = ""
+        pravka(opory)
         Dim panel = TELREVAN.My.MyProject.Forms.Экспресс_панель
         Dim zone = TELREVAN.My.MyProject.Forms.Охранная_зона
         panel.Namelinii = "PZ3"
@@ -44,6 +65,6 @@ Public Class ExpressPanelZoneSpacingTests
             closer.Start()
             panel.GetType().GetMethod("ToolStripMenuItem13_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(panel, {panel, EventArgs.Empty})
         End Using
-        Assert.Equal({"СИП-2 3х35+1х54,6|300", "СИП-2 3х35+1х54,6|300", "СИП-2 3х35+1х54,6|300", "|-//-"}, gruppy.ToArray())
-    End Sub
+        Return gruppy.ToArray()
+    End Function
 End Class
