@@ -232,9 +232,9 @@ Public Class Охранная_зона
                 If e.ColumnIndex = 0 Then
                     If DataGridView1.Item(1, e.RowIndex).Value <> Nothing And DataGridView1.Item(1, e.RowIndex).Value <> "" Then
                         For i = 3 To DataGridView2.ColumnCount - 1
-                            ' Matching is by substring. Any header whose text contains the wire
-                            ' number from column 2 is switched.
-                            If DataGridView2.Columns.Item(i).HeaderText.Contains(DataGridView1.Item(2, e.RowIndex).Value) Then
+                            ' A header that carries the wire number from column 2 right after
+                            ' its "S" is switched.
+                            If DataGridView2.Columns.Item(i).HeaderText Like "S" + DataGridView1.Item(2, e.RowIndex).Value + "[,(]*" Then
                                 If DataGridView1.Item(0, e.RowIndex).Value = True Then
                                     DataGridView2.Columns.Item(i).Visible = True
                                 Else
