@@ -22,9 +22,8 @@ Partial Public Class Form2
             ' matches. If the grid holds duplicate keys, only the first one is ever used.
             For yi = 0 To Первоначальная_База.DataGridView2.Rows.Count - 1
                 ' The caller must build el the same way: grid column 1, one space, then grid
-                ' column 10. For example, "X-1" and "2" give "X-1 2". Merging below compares only
-                ' the column 1 value, so two grid rows that differ only in column 10 end up in one
-                ' table row.
+                ' column 10. For example, "X-1" and "2" give "X-1 2". Merging below compares both
+                ' values, so two grid rows that differ only in column 10 keep two table rows.
                 If Первоначальная_База.DataGridView2.Item(1, yi).Value + " " + Первоначальная_База.DataGridView2.Item(10, yi).Value = el Then
                     ' Column 6 must equal the category text exactly. A row has one category, so at
                     ' most one table changes per call. This block fills the reinforced concrete
@@ -33,7 +32,7 @@ Partial Public Class Form2
                         ' An empty table takes the item as row 0 without searching.
                         If ZHBKol = 0 Then
                             ' Row layout, shared by all tables: 0 is grid column 2, 1 is grid
-                            ' column 1 (the merge key), 2 is grid column 10, 3 is grid column 13,
+                            ' column 1, 2 is grid column 10 (1 and 2 are the merge key), 3 is grid column 13,
                             ' 4 is the quantity, 5 is grid column 4 divided by 1000, 6 is grid
                             ' column 12, 8 is the first part of grid column 21, 9 is grid column
                             ' 20 and 10 is Razdel. Slot 7 is not written here, so it keeps
@@ -85,12 +84,12 @@ Partial Public Class Form2
                             ' The To bound is read once when the loop starts. Raising the count
                             ' inside the loop therefore does not add another pass.
                             For pi = 0 To ZHBKol - 1
-                                ' PSORT2 = "0" merges by grid column 1 alone, across all sections.
+                                ' PSORT2 = "0" merges by grid columns 1 and 10, across all sections.
                                 ' Any other value merges only within the same Razdel. In the "0"
                                 ' mode, a repeat from another section adds into a row whose slot
                                 ' 10 still names the first section it came from.
                                 If PSORT2 = "0" Then
-                                    If ZHB(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value Then
+                                    If ZHB(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And ZHB(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value Then
                                         ' Quantities are summed as Double and stored back as text,
                                         ' so "2" plus 1.5 gives "3.5". CDbl reads text by the
                                         ' current culture. If el1 or the stored quantity is not
@@ -102,7 +101,7 @@ Partial Public Class Form2
                                 Else
                                     ' Same match as above, but the section in slot 10 must also
                                     ' equal Razdel.
-                                    If ZHB(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And ZHB(pi, 10) = Razdel Then
+                                    If ZHB(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And ZHB(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value And ZHB(pi, 10) = Razdel Then
                                         ZHB(pi, 4) = CStr(CDbl(ZHB(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
@@ -111,7 +110,7 @@ Partial Public Class Form2
                                 ' matched, because a match leaves the loop first. The item is then
                                 ' appended at index ZHBKol. The slots written here repeat the
                                 ' first-entry branch and must stay in step with it.
-                                If pi = ZHBKol - 1 And (ZHB(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or ZHB(pi, 10) <> Razdel) Then
+                                If pi = ZHBKol - 1 And (ZHB(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or ZHB(pi, 2) <> Первоначальная_База.DataGridView2.Item(10, yi).Value Or ZHB(pi, 10) <> Razdel) Then
                                     ZHB(ZHBKol, 0) = Первоначальная_База.DataGridView2.Item(2, yi).Value
                                     ZHB(ZHBKol, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value
                                     ZHB(ZHBKol, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value
@@ -179,17 +178,17 @@ Partial Public Class Form2
                             ' including the PSORT2 switch.
                             For pi = 0 To ARMKol - 1
                                 If PSORT2 = "0" Then
-                                    If ARM(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value Then
+                                    If ARM(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And ARM(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value Then
                                         ARM(pi, 4) = CStr(CDbl(ARM(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 Else
-                                    If ARM(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And ARM(pi, 10) = Razdel Then
+                                    If ARM(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And ARM(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value And ARM(pi, 10) = Razdel Then
                                         ARM(pi, 4) = CStr(CDbl(ARM(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 End If
-                                If pi = ARMKol - 1 And (ARM(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or ARM(pi, 10) <> Razdel) Then
+                                If pi = ARMKol - 1 And (ARM(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or ARM(pi, 2) <> Первоначальная_База.DataGridView2.Item(10, yi).Value Or ARM(pi, 10) <> Razdel) Then
                                     ARM(ARMKol, 0) = Первоначальная_База.DataGridView2.Item(2, yi).Value
                                     ARM(ARMKol, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value
                                     ARM(ARMKol, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value
@@ -251,17 +250,17 @@ Partial Public Class Form2
                         Else
                             For pi = 0 To STALKol - 1
                                 If PSORT2 = "0" Then
-                                    If STAL(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value Then
+                                    If STAL(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And STAL(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value Then
                                         STAL(pi, 4) = CStr(CDbl(STAL(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 Else
-                                    If STAL(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And STAL(pi, 10) = Razdel Then
+                                    If STAL(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And STAL(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value And STAL(pi, 10) = Razdel Then
                                         STAL(pi, 4) = CStr(CDbl(STAL(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 End If
-                                If pi = STALKol - 1 And (STAL(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or STAL(pi, 10) <> Razdel) Then
+                                If pi = STALKol - 1 And (STAL(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or STAL(pi, 2) <> Первоначальная_База.DataGridView2.Item(10, yi).Value Or STAL(pi, 10) <> Razdel) Then
                                     STAL(STALKol, 0) = Первоначальная_База.DataGridView2.Item(2, yi).Value
                                     STAL(STALKol, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value
                                     STAL(STALKol, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value
@@ -324,17 +323,17 @@ Partial Public Class Form2
                         Else
                             For pi = 0 To ELECTROTKol - 1
                                 If PSORT2 = "0" Then
-                                    If ELECTROT(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value Then
+                                    If ELECTROT(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And ELECTROT(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value Then
                                         ELECTROT(pi, 4) = CStr(CDbl(ELECTROT(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 Else
-                                    If ELECTROT(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And ELECTROT(pi, 10) = Razdel Then
+                                    If ELECTROT(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And ELECTROT(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value And ELECTROT(pi, 10) = Razdel Then
                                         ELECTROT(pi, 4) = CStr(CDbl(ELECTROT(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 End If
-                                If pi = ELECTROTKol - 1 And (ELECTROT(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or ELECTROT(pi, 10) <> Razdel) Then
+                                If pi = ELECTROTKol - 1 And (ELECTROT(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or ELECTROT(pi, 2) <> Первоначальная_База.DataGridView2.Item(10, yi).Value Or ELECTROT(pi, 10) <> Razdel) Then
                                     ELECTROT(ELECTROTKol, 0) = Первоначальная_База.DataGridView2.Item(2, yi).Value
                                     ELECTROT(ELECTROTKol, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value
                                     ELECTROT(ELECTROTKol, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value
@@ -396,17 +395,17 @@ Partial Public Class Form2
                         Else
                             For pi = 0 To MATERKol - 1
                                 If PSORT2 = "0" Then
-                                    If MATER(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value Then
+                                    If MATER(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And MATER(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value Then
                                         MATER(pi, 4) = CStr(CDbl(MATER(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 Else
-                                    If MATER(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And MATER(pi, 10) = Razdel Then
+                                    If MATER(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And MATER(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value And MATER(pi, 10) = Razdel Then
                                         MATER(pi, 4) = CStr(CDbl(MATER(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 End If
-                                If pi = MATERKol - 1 And (MATER(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or MATER(pi, 10) <> Razdel) Then
+                                If pi = MATERKol - 1 And (MATER(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or MATER(pi, 2) <> Первоначальная_База.DataGridView2.Item(10, yi).Value Or MATER(pi, 10) <> Razdel) Then
                                     MATER(MATERKol, 0) = Первоначальная_База.DataGridView2.Item(2, yi).Value
                                     MATER(MATERKol, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value
                                     MATER(MATERKol, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value
@@ -468,17 +467,17 @@ Partial Public Class Form2
                         Else
                             For pi = 0 To STANDARTKol - 1
                                 If PSORT2 = "0" Then
-                                    If STANDART(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value Then
+                                    If STANDART(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And STANDART(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value Then
                                         STANDART(pi, 4) = CStr(CDbl(STANDART(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 Else
-                                    If STANDART(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And STANDART(pi, 10) = Razdel Then
+                                    If STANDART(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And STANDART(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value And STANDART(pi, 10) = Razdel Then
                                         STANDART(pi, 4) = CStr(CDbl(STANDART(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 End If
-                                If pi = STANDARTKol - 1 And (STANDART(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or STANDART(pi, 10) <> Razdel) Then
+                                If pi = STANDARTKol - 1 And (STANDART(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or STANDART(pi, 2) <> Первоначальная_База.DataGridView2.Item(10, yi).Value Or STANDART(pi, 10) <> Razdel) Then
                                     STANDART(STANDARTKol, 0) = Первоначальная_База.DataGridView2.Item(2, yi).Value
                                     STANDART(STANDARTKol, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value
                                     STANDART(STANDARTKol, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value
@@ -540,17 +539,17 @@ Partial Public Class Form2
                         Else
                             For pi = 0 To INSTRUMENTKol - 1
                                 If PSORT2 = "0" Then
-                                    If INSTRUMENT(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value Then
+                                    If INSTRUMENT(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And INSTRUMENT(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value Then
                                         INSTRUMENT(pi, 4) = CStr(CDbl(INSTRUMENT(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 Else
-                                    If INSTRUMENT(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And INSTRUMENT(pi, 10) = Razdel Then
+                                    If INSTRUMENT(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And INSTRUMENT(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value And INSTRUMENT(pi, 10) = Razdel Then
                                         INSTRUMENT(pi, 4) = CStr(CDbl(INSTRUMENT(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 End If
-                                If pi = INSTRUMENTKol - 1 And (INSTRUMENT(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or INSTRUMENT(pi, 10) <> Razdel) Then
+                                If pi = INSTRUMENTKol - 1 And (INSTRUMENT(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or INSTRUMENT(pi, 2) <> Первоначальная_База.DataGridView2.Item(10, yi).Value Or INSTRUMENT(pi, 10) <> Razdel) Then
                                     INSTRUMENT(INSTRUMENTKol, 0) = Первоначальная_База.DataGridView2.Item(2, yi).Value
                                     INSTRUMENT(INSTRUMENTKol, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value
                                     INSTRUMENT(INSTRUMENTKol, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value
@@ -612,17 +611,17 @@ Partial Public Class Form2
                         Else
                             For pi = 0 To DEREVOKol - 1
                                 If PSORT2 = "0" Then
-                                    If DEREVO(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value Then
+                                    If DEREVO(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And DEREVO(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value Then
                                         DEREVO(pi, 4) = CStr(CDbl(DEREVO(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 Else
-                                    If DEREVO(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And DEREVO(pi, 10) = Razdel Then
+                                    If DEREVO(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And DEREVO(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value And DEREVO(pi, 10) = Razdel Then
                                         DEREVO(pi, 4) = CStr(CDbl(DEREVO(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 End If
-                                If pi = DEREVOKol - 1 And (DEREVO(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or DEREVO(pi, 10) <> Razdel) Then
+                                If pi = DEREVOKol - 1 And (DEREVO(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or DEREVO(pi, 2) <> Первоначальная_База.DataGridView2.Item(10, yi).Value Or DEREVO(pi, 10) <> Razdel) Then
                                     DEREVO(DEREVOKol, 0) = Первоначальная_База.DataGridView2.Item(2, yi).Value
                                     DEREVO(DEREVOKol, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value
                                     DEREVO(DEREVOKol, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value
@@ -684,17 +683,17 @@ Partial Public Class Form2
                         Else
                             For pi = 0 To SBORUZELKol - 1
                                 If PSORT2 = "0" Then
-                                    If SBORUZEL(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value Then
+                                    If SBORUZEL(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And SBORUZEL(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value Then
                                         SBORUZEL(pi, 4) = CStr(CDbl(SBORUZEL(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 Else
-                                    If SBORUZEL(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And SBORUZEL(pi, 10) = Razdel Then
+                                    If SBORUZEL(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And SBORUZEL(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value And SBORUZEL(pi, 10) = Razdel Then
                                         SBORUZEL(pi, 4) = CStr(CDbl(SBORUZEL(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 End If
-                                If pi = SBORUZELKol - 1 And (SBORUZEL(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or SBORUZEL(pi, 10) <> Razdel) Then
+                                If pi = SBORUZELKol - 1 And (SBORUZEL(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or SBORUZEL(pi, 2) <> Первоначальная_База.DataGridView2.Item(10, yi).Value Or SBORUZEL(pi, 10) <> Razdel) Then
                                     SBORUZEL(SBORUZELKol, 0) = Первоначальная_База.DataGridView2.Item(2, yi).Value
                                     SBORUZEL(SBORUZELKol, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value
                                     SBORUZEL(SBORUZELKol, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value
@@ -756,17 +755,17 @@ Partial Public Class Form2
                         Else
                             For pi = 0 To MATPROKATKol - 1
                                 If PSORT2 = "0" Then
-                                    If MATPROKAT(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value Then
+                                    If MATPROKAT(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And MATPROKAT(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value Then
                                         MATPROKAT(pi, 4) = CStr(CDbl(MATPROKAT(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 Else
-                                    If MATPROKAT(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And MATPROKAT(pi, 10) = Razdel Then
+                                    If MATPROKAT(pi, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value And MATPROKAT(pi, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value And MATPROKAT(pi, 10) = Razdel Then
                                         MATPROKAT(pi, 4) = CStr(CDbl(MATPROKAT(pi, 4)) + CDbl(el1))
                                         Exit For
                                     End If
                                 End If
-                                If pi = MATPROKATKol - 1 And (MATPROKAT(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or MATPROKAT(pi, 10) <> Razdel) Then
+                                If pi = MATPROKATKol - 1 And (MATPROKAT(pi, 1) <> Первоначальная_База.DataGridView2.Item(1, yi).Value Or MATPROKAT(pi, 2) <> Первоначальная_База.DataGridView2.Item(10, yi).Value Or MATPROKAT(pi, 10) <> Razdel) Then
                                     MATPROKAT(MATPROKATKol, 0) = Первоначальная_База.DataGridView2.Item(2, yi).Value
                                     MATPROKAT(MATPROKATKol, 1) = Первоначальная_База.DataGridView2.Item(1, yi).Value
                                     MATPROKAT(MATPROKATKol, 2) = Первоначальная_База.DataGridView2.Item(10, yi).Value

@@ -275,12 +275,16 @@ Public Class CalculationsSpecificationTests
             End If
         Next
         Dim arm(1000, 13) As String, prochee(1000, 13) As String, n As Integer, m As Integer
+        Dim armr(1000, 13) As String, nr As Integer
         Using f As New TELREVAN.Form2()
             For Each el In {({"Зажим анкерный НИЛЕД", "4"}), ({"Зажим анкерный ENSTO", "2"})}
                 f.Zapolnenie(el(0), el(1), prochee, m, arm, n, prochee, m, prochee, m, prochee, m, prochee, m, prochee, m, prochee, m, prochee, m, prochee, m, prochee, m)
+                ' The specification by sections merges the same way.
+                f.PZapolnenie1("1", el(0), el(1), prochee, m, armr, nr, prochee, m, prochee, m, prochee, m, prochee, m, prochee, m, prochee, m, prochee, m, prochee, m)
             Next
         End Using
         Assert.Equal({"НИЛЕД 4", "ENSTO 2"}, Enumerable.Range(0, n).Select(Function(i) arm(i, 2) & " " & arm(i, 4)).ToArray())
+        Assert.Equal({"НИЛЕД 4", "ENSTO 2"}, Enumerable.Range(0, nr).Select(Function(i) armr(i, 2) & " " & armr(i, 4)).ToArray())
     End Sub
 
     Private Shared Sub Answering(file As String, action As Action, Optional otvet As DialogResult = DialogResult.Yes)
