@@ -81,12 +81,12 @@ Partial Public Class Form1
                             dynProps = entity.GetDynamicBlockProperties
                             InsertionPnt = entity.Insertionpoint
                             ' attr(1) holds the label before the first \P; the text after \P goes
-                            ' to field 6.
+                            ' to field 6, which stays empty for a label without \P.
                             Effname = attr(1).TextString
 
                             ' Cut at \P and strip the {\L...} underline formatting, e.g.
                             ' "{\LA12}\Pxyz" gives "A12".
-                            Effname = Effname.Remove(Effname.IndexOf("\P"), Effname.Length - Effname.IndexOf("\P")).Replace("{\L", "").Replace("}", "")
+                            Effname = If(Effname.Contains("\P"), Effname.Remove(Effname.IndexOf("\P"), Effname.Length - Effname.IndexOf("\P")), Effname).Replace("{\L", "").Replace("}", "")
 
 
                             ' These hosts give underlining as the %%U code instead.
@@ -129,7 +129,7 @@ Partial Public Class Form1
                                         ' properties and the insertion point.
                                         trassa(CInt(filtr(0)), 100, 4) = attr(7).TextString
                                         trassa(CInt(filtr(0)), 100, 5) = attr(8).TextString
-                                        trassa(CInt(filtr(0)), 100, 6) = attr(1).TextString.ToString.Remove(0, CInt(attr(1).TextString.ToString.IndexOf("\P") + 2))
+                                        trassa(CInt(filtr(0)), 100, 6) = If(attr(1).TextString.ToString.Contains("\P"), attr(1).TextString.ToString.Remove(0, CInt(attr(1).TextString.ToString.IndexOf("\P") + 2)), "")
                                         trassa(CInt(filtr(0)), 100, 7) = attr(9).TextString
                                         trassa(CInt(filtr(0)), 100, 8) = attr
                                         trassa(CInt(filtr(0)), 100, 9) = dynProps
@@ -141,7 +141,7 @@ Partial Public Class Form1
                                         trassa(CInt(filtr(0)), 100, 2) = filtr(0)
                                         trassa(CInt(filtr(0)), 100, 4) = attr(7).TextString
                                         trassa(CInt(filtr(0)), 100, 5) = attr(8).TextString
-                                        trassa(CInt(filtr(0)), 100, 6) = attr(1).TextString.ToString.Remove(0, CInt(attr(1).TextString.ToString.IndexOf("\P") + 2))
+                                        trassa(CInt(filtr(0)), 100, 6) = If(attr(1).TextString.ToString.Contains("\P"), attr(1).TextString.ToString.Remove(0, CInt(attr(1).TextString.ToString.IndexOf("\P") + 2)), "")
                                         trassa(CInt(filtr(0)), 100, 7) = attr(9).TextString
                                         trassa(CInt(filtr(0)), 100, 8) = attr
                                         trassa(CInt(filtr(0)), 100, 9) = dynProps
@@ -177,7 +177,7 @@ Partial Public Class Form1
                                         If progIDstr = "AutoCAD.Application" Then
                                             trassa(CInt(filtr(0)), CInt(filtr(1)), 4) = attr(7).TextString
                                             trassa(CInt(filtr(0)), CInt(filtr(1)), 5) = attr(8).TextString
-                                            trassa(CInt(filtr(0)), CInt(filtr(1)), 6) = attr(1).TextString.ToString.Remove(0, CInt(attr(1).TextString.ToString.IndexOf("\P") + 2))
+                                            trassa(CInt(filtr(0)), CInt(filtr(1)), 6) = If(attr(1).TextString.ToString.Contains("\P"), attr(1).TextString.ToString.Remove(0, CInt(attr(1).TextString.ToString.IndexOf("\P") + 2)), "")
                                             trassa(CInt(filtr(0)), CInt(filtr(1)), 7) = attr(9).TextString
                                             trassa(CInt(filtr(0)), CInt(filtr(1)), 8) = attr
                                             trassa(CInt(filtr(0)), CInt(filtr(1)), 9) = dynProps
@@ -188,7 +188,7 @@ Partial Public Class Form1
                                         If progIDstr = "NanoCAD.Application" Or progIDstr = "BricscadApp.AcadApplication" Then
                                             trassa(CInt(filtr(0)), CInt(filtr(1)), 4) = attr(7).TextString
                                             trassa(CInt(filtr(0)), CInt(filtr(1)), 5) = attr(8).TextString
-                                            trassa(CInt(filtr(0)), CInt(filtr(1)), 6) = attr(1).TextString.ToString.Remove(0, CInt(attr(1).TextString.ToString.IndexOf("\P") + 2))
+                                            trassa(CInt(filtr(0)), CInt(filtr(1)), 6) = If(attr(1).TextString.ToString.Contains("\P"), attr(1).TextString.ToString.Remove(0, CInt(attr(1).TextString.ToString.IndexOf("\P") + 2)), "")
                                             trassa(CInt(filtr(0)), CInt(filtr(1)), 7) = attr(9).TextString
                                             trassa(CInt(filtr(0)), CInt(filtr(1)), 8) = attr
                                             trassa(CInt(filtr(0)), CInt(filtr(1)), 9) = dynProps
@@ -229,7 +229,7 @@ Partial Public Class Form1
                                             trassa(CInt(filtr(1)), 100, 2) = If(input.IndexOf(filtr(0)) <> 0, input.Replace(input.Substring(0, input.IndexOf(filtr(0))), ""), input)
                                             trassa(CInt(filtr(1)), 100, 4) = attr(7).TextString
                                             trassa(CInt(filtr(1)), 100, 5) = attr(8).TextString
-                                            trassa(CInt(filtr(1)), 100, 6) = attr(1).TextString.ToString.Remove(0, CInt(attr(1).TextString.ToString.IndexOf("\P") + 2))
+                                            trassa(CInt(filtr(1)), 100, 6) = If(attr(1).TextString.ToString.Contains("\P"), attr(1).TextString.ToString.Remove(0, CInt(attr(1).TextString.ToString.IndexOf("\P") + 2)), "")
                                             trassa(CInt(filtr(1)), 100, 7) = attr(9).TextString
                                             trassa(CInt(filtr(1)), 100, 8) = attr
                                             trassa(CInt(filtr(1)), 100, 9) = dynProps
@@ -241,7 +241,7 @@ Partial Public Class Form1
                                             trassa(CInt(filtr(1)), 100, 2) = If(input.IndexOf(filtr(0)) <> 0, input.Replace(input.Substring(0, input.IndexOf(filtr(0))), ""), input)
                                             trassa(CInt(filtr(1)), 100, 4) = attr(7).TextString
                                             trassa(CInt(filtr(1)), 100, 5) = attr(8).TextString
-                                            trassa(CInt(filtr(1)), 100, 6) = attr(1).TextString.ToString.Remove(0, CInt(attr(1).TextString.ToString.IndexOf("\P") + 2))
+                                            trassa(CInt(filtr(1)), 100, 6) = If(attr(1).TextString.ToString.Contains("\P"), attr(1).TextString.ToString.Remove(0, CInt(attr(1).TextString.ToString.IndexOf("\P") + 2)), "")
                                             trassa(CInt(filtr(1)), 100, 7) = attr(9).TextString
                                             trassa(CInt(filtr(1)), 100, 8) = attr
                                             trassa(CInt(filtr(1)), 100, 9) = dynProps

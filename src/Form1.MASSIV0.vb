@@ -84,9 +84,8 @@ Partial Public Class Form1
                             Dim Insert = Doc.Insertionpoint
                             s = ResBuf3(1).TextString
                             ' Keeps the first line of the label and strips underline codes, e.g.
-                            ' "{\L12}\Ptext" becomes "12". A label without "\P" throws here, and
-                            ' the outer Catch ends the scan for all remaining blocks.
-                            s = s.Remove(s.IndexOf("\P"), s.Length - s.IndexOf("\P")).Replace("{\L", "").Replace("}", "")
+                            ' "{\L12}\Ptext" becomes "12". A label without "\P" is taken whole.
+                            s = If(s.Contains("\P"), s.Remove(s.IndexOf("\P"), s.Length - s.IndexOf("\P")), s).Replace("{\L", "").Replace("}", "")
                             If progIDstr = "NanoCAD.Application" Or progIDstr = "BricscadApp.AcadApplication" Then
                                 ' These hosts return underlining as "%%U" inside the text.
                                 s = s.Replace("%%U", "")
@@ -117,7 +116,7 @@ Partial Public Class Form1
                                     trassa(CInt(numbers(0)), 100, 5) = ResBuf3(8).TextString
                                     ' Slot 6 holds the attribute text after the first "\P". The +2
                                     ' skips both characters of that code.
-                                    trassa(CInt(numbers(0)), 100, 6) = ResBuf3(1).TextString.ToString.Remove(0, ResBuf3(1).TextString.ToString.IndexOf("\P") + 2)
+                                    trassa(CInt(numbers(0)), 100, 6) = If(ResBuf3(1).TextString.ToString.Contains("\P"), ResBuf3(1).TextString.ToString.Remove(0, ResBuf3(1).TextString.ToString.IndexOf("\P") + 2), "")
                                     trassa(CInt(numbers(0)), 100, 7) = ResBuf3(9).TextString
                                     trassa(CInt(numbers(0)), 100, 8) = ResBuf3
                                     trassa(CInt(numbers(0)), 100, 9) = coords
@@ -130,7 +129,7 @@ Partial Public Class Form1
                                     trassa(CInt(numbers(0)), 100, 2) = numbers(0)
                                     trassa(CInt(numbers(0)), 100, 4) = ResBuf3(7).TextString
                                     trassa(CInt(numbers(0)), 100, 5) = ResBuf3(8).TextString
-                                    trassa(CInt(numbers(0)), 100, 6) = ResBuf3(1).TextString.ToString.Remove(0, ResBuf3(1).TextString.ToString.IndexOf("\P") + 2)
+                                    trassa(CInt(numbers(0)), 100, 6) = If(ResBuf3(1).TextString.ToString.Contains("\P"), ResBuf3(1).TextString.ToString.Remove(0, ResBuf3(1).TextString.ToString.IndexOf("\P") + 2), "")
                                     trassa(CInt(numbers(0)), 100, 7) = ResBuf3(9).TextString
                                     trassa(CInt(numbers(0)), 100, 8) = ResBuf3
                                     trassa(CInt(numbers(0)), 100, 9) = coords
@@ -175,7 +174,7 @@ Partial Public Class Form1
 
                                         trassa(CInt(numbers(0)), CInt(numbers(1)), 4) = ResBuf3(7).TextString
                                         trassa(CInt(numbers(0)), CInt(numbers(1)), 5) = ResBuf3(8).TextString
-                                        trassa(CInt(numbers(0)), CInt(numbers(1)), 6) = ResBuf3(1).TextString.ToString.Remove(0, ResBuf3(1).TextString.ToString.IndexOf("\P") + 2)
+                                        trassa(CInt(numbers(0)), CInt(numbers(1)), 6) = If(ResBuf3(1).TextString.ToString.Contains("\P"), ResBuf3(1).TextString.ToString.Remove(0, ResBuf3(1).TextString.ToString.IndexOf("\P") + 2), "")
                                         trassa(CInt(numbers(0)), CInt(numbers(1)), 7) = ResBuf3(9).TextString
                                         trassa(CInt(numbers(0)), CInt(numbers(1)), 8) = ResBuf3
                                         trassa(CInt(numbers(0)), CInt(numbers(1)), 9) = coords
@@ -185,7 +184,7 @@ Partial Public Class Form1
 
                                         trassa(CInt(numbers(0)), CInt(numbers(1)), 4) = ResBuf3(7).TextString
                                         trassa(CInt(numbers(0)), CInt(numbers(1)), 5) = ResBuf3(8).TextString
-                                        trassa(CInt(numbers(0)), CInt(numbers(1)), 6) = ResBuf3(1).TextString.ToString.Remove(0, ResBuf3(1).TextString.ToString.IndexOf("\P") + 2)
+                                        trassa(CInt(numbers(0)), CInt(numbers(1)), 6) = If(ResBuf3(1).TextString.ToString.Contains("\P"), ResBuf3(1).TextString.ToString.Remove(0, ResBuf3(1).TextString.ToString.IndexOf("\P") + 2), "")
                                         trassa(CInt(numbers(0)), CInt(numbers(1)), 7) = ResBuf3(9).TextString
                                         trassa(CInt(numbers(0)), CInt(numbers(1)), 8) = ResBuf3
                                         trassa(CInt(numbers(0)), CInt(numbers(1)), 9) = coords
@@ -241,7 +240,7 @@ Partial Public Class Form1
                                         trassa(CInt(numbers(1)), 100, 2) = If(s.IndexOf(numbers(0)) <> 0, s.Replace(s.Substring(0, s.IndexOf(numbers(0))), ""), s)
                                         trassa(CInt(numbers(1)), 100, 4) = ResBuf3(7).TextString
                                         trassa(CInt(numbers(1)), 100, 5) = ResBuf3(8).TextString
-                                        trassa(CInt(numbers(1)), 100, 6) = ResBuf3(1).TextString.ToString.Remove(0, ResBuf3(1).TextString.ToString.IndexOf("\P") + 2)
+                                        trassa(CInt(numbers(1)), 100, 6) = If(ResBuf3(1).TextString.ToString.Contains("\P"), ResBuf3(1).TextString.ToString.Remove(0, ResBuf3(1).TextString.ToString.IndexOf("\P") + 2), "")
                                         trassa(CInt(numbers(1)), 100, 7) = ResBuf3(9).TextString
                                         trassa(CInt(numbers(1)), 100, 8) = ResBuf3
                                         trassa(CInt(numbers(1)), 100, 9) = coords
@@ -254,7 +253,7 @@ Partial Public Class Form1
                                         trassa(CInt(numbers(1)), 100, 2) = If(s.IndexOf(numbers(0)) <> 0, s.Replace(s.Substring(0, s.IndexOf(numbers(0))), ""), s)
                                         trassa(CInt(numbers(1)), 100, 4) = ResBuf3(7).TextString
                                         trassa(CInt(numbers(1)), 100, 5) = ResBuf3(8).TextString
-                                        trassa(CInt(numbers(1)), 100, 6) = ResBuf3(1).TextString.ToString.Remove(0, ResBuf3(1).TextString.ToString.IndexOf("\P") + 2)
+                                        trassa(CInt(numbers(1)), 100, 6) = If(ResBuf3(1).TextString.ToString.Contains("\P"), ResBuf3(1).TextString.ToString.Remove(0, ResBuf3(1).TextString.ToString.IndexOf("\P") + 2), "")
                                         trassa(CInt(numbers(1)), 100, 7) = ResBuf3(9).TextString
                                         trassa(CInt(numbers(1)), 100, 8) = ResBuf3
                                         trassa(CInt(numbers(1)), 100, 9) = coords

@@ -55,9 +55,8 @@ Partial Public Class Form1
                             Ima$ = atrt(1).TextString
                             ' The label is the first line of attribute 1, up to the MText break
                             ' "\P", with the "{\L" and "}" formatting codes removed. A label
-                            ' without "\P" makes Remove throw, and the outer Catch then silently
-                            ' ends the scan for all remaining objects.
-                            Ima$ = Ima$.Remove(Ima$.IndexOf("\P"), (Ima$.Length() - Ima$.IndexOf("\P"))).Replace("{\L", "").Replace("}", "")
+                            ' without "\P" is taken whole.
+                            Ima$ = If(Ima$.Contains("\P"), Ima$.Remove(Ima$.IndexOf("\P"), (Ima$.Length() - Ima$.IndexOf("\P"))), Ima$).Replace("{\L", "").Replace("}", "")
                             If progIDstr = "NanoCAD.Application" Or progIDstr = "BricscadApp.AcadApplication" Then
                                 ' The %%U code is removed only for these two hosts; under AutoCAD
                                 ' it stays in the label.
@@ -93,7 +92,7 @@ Partial Public Class Form1
                                         trassa(CInt(chmss(0)), 100, 2) = chmss(0)
                                         trassa(CInt(chmss(0)), 100, 4) = atrt(7).TextString
                                         trassa(CInt(chmss(0)), 100, 5) = atrt(8).TextString
-                                        trassa(CInt(chmss(0)), 100, 6) = atrt(1).TextString.ToString.Remove(0, atrt(1).TextString.ToString.IndexOf("\P") + 2)
+                                        trassa(CInt(chmss(0)), 100, 6) = If(atrt(1).TextString.ToString.Contains("\P"), atrt(1).TextString.ToString.Remove(0, atrt(1).TextString.ToString.IndexOf("\P") + 2), "")
                                         trassa(CInt(chmss(0)), 100, 7) = atrt(9).TextString
                                         trassa(CInt(chmss(0)), 100, 8) = atrt
                                         trassa(CInt(chmss(0)), 100, 9) = dinamicbloc
@@ -106,7 +105,7 @@ Partial Public Class Form1
                                         trassa(CInt(chmss(0)), 100, 2) = chmss(0)
                                         trassa(CInt(chmss(0)), 100, 4) = atrt(7).TextString
                                         trassa(CInt(chmss(0)), 100, 5) = atrt(8).TextString
-                                        trassa(CInt(chmss(0)), 100, 6) = atrt(1).TextString.ToString.Remove(0, atrt(1).TextString.ToString.IndexOf("\P") + 2)
+                                        trassa(CInt(chmss(0)), 100, 6) = If(atrt(1).TextString.ToString.Contains("\P"), atrt(1).TextString.ToString.Remove(0, atrt(1).TextString.ToString.IndexOf("\P") + 2), "")
                                         trassa(CInt(chmss(0)), 100, 7) = atrt(9).TextString
                                         trassa(CInt(chmss(0)), 100, 8) = atrt
                                         trassa(CInt(chmss(0)), 100, 9) = dinamicbloc
@@ -143,7 +142,7 @@ Partial Public Class Form1
                                             End If
                                             trassa(CInt(chmss(0)), CInt(chmss(1)), 4) = atrt(7).TextString
                                             trassa(CInt(chmss(0)), CInt(chmss(1)), 5) = atrt(8).TextString
-                                            trassa(CInt(chmss(0)), CInt(chmss(1)), 6) = atrt(1).TextString.ToString.Remove(0, atrt(1).TextString.ToString.IndexOf("\P") + 2)
+                                            trassa(CInt(chmss(0)), CInt(chmss(1)), 6) = If(atrt(1).TextString.ToString.Contains("\P"), atrt(1).TextString.ToString.Remove(0, atrt(1).TextString.ToString.IndexOf("\P") + 2), "")
                                             trassa(CInt(chmss(0)), CInt(chmss(1)), 7) = atrt(9).TextString
 
                                             trassa(CInt(chmss(0)), CInt(chmss(1)), 8) = atrt
@@ -160,7 +159,7 @@ Partial Public Class Form1
                                             End If
                                             trassa(CInt(chmss(0)), CInt(chmss(1)), 4) = atrt(7).TextString
                                             trassa(CInt(chmss(0)), CInt(chmss(1)), 5) = atrt(8).TextString
-                                            trassa(CInt(chmss(0)), CInt(chmss(1)), 6) = atrt(1).TextString.ToString.Remove(0, atrt(1).TextString.ToString.IndexOf("\P") + 2)
+                                            trassa(CInt(chmss(0)), CInt(chmss(1)), 6) = If(atrt(1).TextString.ToString.Contains("\P"), atrt(1).TextString.ToString.Remove(0, atrt(1).TextString.ToString.IndexOf("\P") + 2), "")
                                             trassa(CInt(chmss(0)), CInt(chmss(1)), 7) = atrt(9).TextString
 
                                             trassa(CInt(chmss(0)), CInt(chmss(1)), 8) = atrt
@@ -208,7 +207,7 @@ Partial Public Class Form1
                                             End If
                                             trassa(CInt(chmss(1)), 100, 4) = atrt(7).TextString
                                             trassa(CInt(chmss(1)), 100, 5) = atrt(8).TextString
-                                            trassa(CInt(chmss(1)), 100, 6) = atrt(1).TextString.ToString.Remove(0, atrt(1).TextString.ToString.IndexOf("\P") + 2)
+                                            trassa(CInt(chmss(1)), 100, 6) = If(atrt(1).TextString.ToString.Contains("\P"), atrt(1).TextString.ToString.Remove(0, atrt(1).TextString.ToString.IndexOf("\P") + 2), "")
                                             trassa(CInt(chmss(1)), 100, 7) = atrt(9).TextString
 
                                             trassa(CInt(chmss(1)), 100, 8) = atrt
@@ -225,7 +224,7 @@ Partial Public Class Form1
                                             End If
                                             trassa(CInt(chmss(1)), 100, 4) = atrt(7).TextString
                                             trassa(CInt(chmss(1)), 100, 5) = atrt(8).TextString
-                                            trassa(CInt(chmss(1)), 100, 6) = atrt(1).TextString.ToString.Remove(0, atrt(1).TextString.ToString.IndexOf("\P") + 2)
+                                            trassa(CInt(chmss(1)), 100, 6) = If(atrt(1).TextString.ToString.Contains("\P"), atrt(1).TextString.ToString.Remove(0, atrt(1).TextString.ToString.IndexOf("\P") + 2), "")
                                             trassa(CInt(chmss(1)), 100, 7) = atrt(9).TextString
 
                                             trassa(CInt(chmss(1)), 100, 8) = atrt
