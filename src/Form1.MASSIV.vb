@@ -69,8 +69,8 @@ Partial Public Class Form1
             Me.ToolStripButton2.Visible = False
             Me.ToolStripSeparator1.Visible = False
 
-            ' An exception on any block ends the whole loop without a message; poles stored before
-            ' it stay in trassa.
+            ' An exception on any block ends the whole loop with a message; poles stored before it
+            ' stay in trassa.
             Try
                 For Each ent As Object In SSet
                     If ent.ObjectName = "AcDbBlockReference" Then
@@ -260,7 +260,8 @@ Partial Public Class Form1
 
                     End If
                 Next
-            Catch
+            Catch ex As System.Exception
+                MsgBox("Не удалось прочитать опоры: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
             End Try
         Catch
         End Try

@@ -275,7 +275,7 @@ Partial Public Class Form1
                     End If
                 Next
             Catch ex As Exception
-
+                MsgBox("Не удалось прочитать опоры: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
             End Try
         Catch ex As Exception
 
