@@ -625,6 +625,7 @@ Partial Public Class ПрофильГНБ_корректировка
                                                             ' and the new one goes into 2.
                                                             a_dyn(18).value = ((((lin_trub(j, 4) - lin_trub(j, 2)) * (p_t(0) - lin_trub(j, 1))) / (lin_trub(j, 3) - lin_trub(j, 1))) + lin_trub(j, 2)) - Math.Abs(lin_trub(j, 5) / (Math.Cos(lin_trub(j, 6)) * 2))
                                                             If k66 = 1 Then a_dyn(4).value = "5) 2 прокола ( один под другим)" : a_dyn(18).value = a_dyn(2).value : a_dyn(2).value = ((((lin_trub(j, 4) - lin_trub(j, 2)) * (p_t(0) - lin_trub(j, 1))) / (lin_trub(j, 3) - lin_trub(j, 1))) + lin_trub(j, 2)) - Math.Abs(lin_trub(j, 5) / (Math.Cos(lin_trub(j, 6)) * 2))
+                                                            k66 += 1
                                                         End If
                                                     Else
                                                         If lin_trub(j, 1) >= p_t(0) And lin_trub(j, 3) <= p_t(0) Then
