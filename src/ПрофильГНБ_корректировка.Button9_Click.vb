@@ -412,17 +412,16 @@ Partial Public Class ПрофильГНБ_корректировка
                         Next
                     End If
                 Catch : End Try
-                ' Every ellipse is deleted after the rescale pass so the queued outlines can
-                ' replace them. After each delete the index resets and the collection is reread.
+                ' Every ellipse at X > 0, as queued in the rescale pass, is deleted so the queued
+                ' outlines can replace them. The walk runs from the end, so a delete moves no
+                ' entity still to be checked.
                 Try
                     If ComboBox1.Text.Replace("1:", "") <> CStr(Mv) Or ComboBox2.Text.Replace("1:", "") <> CStr(Mh) Or (TextBox5.Text <> "0" And TextBox5.Text <> "") Then
                         Try
                             Dim modelSpace = Activdoc0.ModelSpace
-                            For i1 As Object = 0 To modelSpace.Count - 1 Step 1
+                            For i1 As Object = modelSpace.Count - 1 To 0 Step -1
                                 If modelSpace.Item(i1).ObjectName = "AcDbEllipse" Then
-                                    modelSpace.Item(i1).Delete()
-                                    i1 = 0
-                                    modelSpace = Activdoc0.ModelSpace
+                                    If modelSpace.Item(i1).Center(0) > 0 Then modelSpace.Item(i1).Delete()
                                 End If
                             Next
                         Catch ee As Exception
