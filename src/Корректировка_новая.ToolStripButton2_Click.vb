@@ -15,10 +15,10 @@ Partial Public Class Корректировка_новая
             ' with it.
             Dim kolvo As Integer = Kolvl
             For qwer As Integer = 1 To kolvo
-                ' The property set is reloaded from the block's stored copy in column 53 only when
-                ' koffBL = 5 and several blocks are selected. With one block, the set Form1
-                ' already holds is used. The koffBL = 50 branch never reloads it per block.
-                If Form1.koffBL = 5 And Kolvl > 1 Then
+                ' The property set is reloaded from the block's stored copy in column 53 when
+                ' several blocks are selected. With one block, the set Form1 already holds is
+                ' used.
+                If (Form1.koffBL = 5 Or Form1.koffBL = 50) And Kolvl > 1 Then
                     Form1.vardynamicblockpropertiesBlPAM = masBLOCK2023(qwer, 53)
                 End If
                 ' Per-block values, in order: D, B, h, section shape index, section size a, brace
@@ -441,8 +441,7 @@ Partial Public Class Корректировка_новая
 
                         End Try
                     End If
-                    ' Values are read already converted, as for the first block. The property set
-                    ' is not reloaded for this branch.
+                    ' Values are read already converted, as for the first block.
                     If Form1.koffBL = 50 Then
                         v1popup = (masBLOCK2023(qwer, 38)) 'D
                         If v1popup < 300 Then

@@ -106,4 +106,34 @@ Public Class LineProperties2023Tests
                     Assert.Equal({"8000", "7000", "7000"}, {CStr(k.masBLOCK2023(1, 38)), CStr(k.masBLOCK2023(1, 39)), CStr(k.masBLOCK2023(2, 39))})
                 End Sub)
     End Sub
+
+    ' Several poles on the geometry page: each pole's brace is tested against its own stand
+    ' (properties 52 and 18), so a pole whose brace fits keeps its second brace B while one whose
+    ' brace takes the whole stand loses it.
+    <Fact>
+    Public Sub EachPoleKeepsOrDropsItsOwnSecondBrace()
+        Pokazat(Sub(k, opora)
+                    Dim main = TELREVAN.My.MyProject.Forms.Form1
+                    Dim vse = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbBlockReference").ToArray(), stoika As Object = Nothing
+                    For Each o In vse.Concat({Nothing})
+                        main.Activdoc.SendCommand("_SELECT" & vbCr & String.Join(vbCr, If(o Is Nothing, vse, {o}).Select(Function(e) "(handent """ & e.Handle & """)")) & vbCr)
+                        k.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(k, {k, EventArgs.Empty})
+                        Dim zakryt As New Timer With {.Interval = 300}
+                        AddHandler zakryt.Tick, Sub()
+                                                    zakryt.Stop()
+                                                    Dim g = TELREVAN.My.MyProject.Forms.Корректировка_новая_геометрия
+                                                    If o IsNot Nothing Then g.TextBox1.Text = "3000" : g.TextBox2.Text = "3500"
+                                                    g.DialogResult = DialogResult.Cancel
+                                                End Sub
+                        zakryt.Start()
+                        k.ToolStripButton2.PerformClick()
+                        If o Is vse(1) Then stoika = vse(0).GetDynamicBlockProperties()(52).Value : vse(0).GetDynamicBlockProperties()(52).Value = 10.0
+                    Next
+                    Dim b = Function(o As Object) CStr(k.masBLOCK2023(If(k.masBLOCK2023(1, 51).Handle = o.Handle, 1, 2), 39))
+                    Dim bs = {b(vse(0)), b(vse(1))}
+                    vse(0).GetDynamicBlockProperties()(52).Value = stoika
+                    main.Activdoc.SendCommand("_SELECT" & vbCr & vbCr) : main.KOLObhandle = 0
+                    Assert.Equal({"", "3500"}, bs)
+                End Sub)
+    End Sub
 End Class
