@@ -135,4 +135,21 @@ Public Class CatalogueEditorLoadTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    ' Wires both catalogues hold, with fields left empty (NULL) in each: every wire is compared and
+    ' marked, the last one too.
+    <Fact>
+    Public Sub WiresWithEmptyFieldsAreAllMarked()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "telrevan_edload_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim wires As String = Провода & "(1, 'АС', '50/8', 'Завод', ''), (2, 'СИП-2', '3х35', NULL, '')"
+            Dim ed = Редактор(dir, wires, wires)
+            Assert.Equal("1 1", CStr(ed.DataGridView20(29, 0).Tag) & " " & CStr(ed.DataGridView20(29, 1).Tag))
+            ed.Dispose()
+        Finally
+            SQLiteConnection.ClearAllPools()
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class
