@@ -6,8 +6,9 @@ Partial Public Class Первоначальная_настройки
         ' Merges the five imported grids (DataGridView11, 21, 31, 41, 51) into the current ones
         ' (1, 2, 3, 4, 5), one section per table. A row with the same key is overwritten in place;
         ' otherwise a row is appended with status "2". Each section has its own Try, so an
-        ' exception ends only the rest of that section and the next section still runs. This outer
-        ' Try also swallows a failure in the final saves, and then no message is shown.
+        ' exception ends only the rest of that section, its error is shown, and the next section
+        ' still runs. This outer Try also swallows a failure in the final saves, and then no
+        ' message is shown.
         Try
             ' One flag per target table: 1 lines (dsПроект), 2 wires (dsПровод), 3 supports
             ' (dsОпора), 4 catalog (dsКаталог), 5 posts (dsСтойка). A flag is set on any match or
@@ -96,7 +97,7 @@ Partial Public Class Первоначальная_настройки
                             ' The new id is the grid's last row column 0 plus one, e.g. 41 gives
                             ' 42, so the last row must hold the highest id. With an empty grid the
                             ' index is -1, the exception ends this whole section through its
-                            ' Catch, and no later wires are imported.
+                            ' Catch, which shows it, and no later wires are imported.
                             row1(0) = Первоначальная_База.DataGridView5.Item(0, Первоначальная_База.DataGridView5.Rows.Count - 1).Value + 1
                             row1(1) = Первоначальная_База.DataGridView51.Item(1, i).Value
                             row1(2) = Первоначальная_База.DataGridView51.Item(2, i).Value
@@ -149,7 +150,7 @@ Partial Public Class Первоначальная_настройки
 
                 Next
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
             End Try
 
             Try
@@ -323,7 +324,7 @@ Partial Public Class Первоначальная_настройки
                     End If
                 Next
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
             End Try
 
             Try
@@ -429,6 +430,7 @@ Partial Public Class Первоначальная_настройки
                     End If
                 Next
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
             End Try
 
             Try
@@ -594,6 +596,7 @@ m10:
                     End If
                 Next
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
             End Try
 
             Try
@@ -677,7 +680,7 @@ m10:
                     End If
                 Next
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
             End Try
 
             ' The overwrites inside the loops are not followed by an Update. These calls, made

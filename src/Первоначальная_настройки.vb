@@ -23,8 +23,8 @@ Partial Class Первоначальная_настройки
             ToolStripProgressBar1.Value = 0
             ToolStripProgressBar1.Step = 1
 
-            ' Each section has its own Try with an empty Catch. An exception ends that section
-            ' only, flags already set stay set, and the next section still runs.
+            ' Each section has its own Try whose Catch shows the error. An exception ends that
+            ' section only, flags already set stay set, and the next section still runs.
             Try
                 ' Only working rows with status "1", "2" or "3" in column 27 are merged. All other
                 ' rows are left alone.
@@ -161,6 +161,7 @@ Partial Class Первоначальная_настройки
                     End If
                 Next n
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
             End Try
 
             '-----------начинаем если изменился опора TELREVAN. Переносим новую НЕ изменять потому мы ее меняли ранее
@@ -336,6 +337,7 @@ Partial Class Первоначальная_настройки
                     End If
                 Next n
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
             End Try
             '--------------закончили если изменился опора TELREVAN. Переносим новую-----------
 
@@ -448,6 +450,7 @@ Partial Class Первоначальная_настройки
 ' progress step.
 i1:             Next n
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
             End Try
             '--------------закончили  перенос ТИПОВЫЕ ОПОРЫ 
 
@@ -610,6 +613,7 @@ i1:             Next n
 ' Rows whose column 21 is DBNull or empty jump here and are skipped.
 i2:             Next n
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
             End Try
             '--------------закончили  перенос КАТАЛОГ 
 
@@ -703,6 +707,7 @@ i2:             Next n
 ' Rows with DBNull in column 8 jump here and are skipped.
 i3:             Next n
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
             End Try
             '--------------закончили  c стойками
 

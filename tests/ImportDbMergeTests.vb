@@ -2,6 +2,8 @@ Imports System.Data.SQLite
 
 ' What the settings window's merge of an older .db catalogue writes into the current file.
 Public Class ImportDbMergeTests
+    ' The titles of the message boxes the last merge showed.
+    Private Shared ReadOnly Shown As New List(Of String)
 
     ' An older catalogue's changed values of a wire the current one holds (its first row, the
     ' grid's current row) are saved.
@@ -49,10 +51,18 @@ Public Class ImportDbMergeTests
                                                  "SELECT [Исходный шифр] FROM Проект WHERE Номер = 1"))
     End Sub
 
+    ' With no wire in the current catalogue the older catalogue's wire can't be numbered: the user is
+    ' told so.
+    <Fact>
+    Public Sub FailedWireMergeIsShown()
+        Merge("UPDATE Провод SET Статус = '2'", "SELECT count(*) FROM Провод", "DELETE FROM Провод")
+        Assert.Contains("Ошибка", Shown)
+    End Sub
+
     ''' <summary>Makes an older catalogue from the shipped one changed by <paramref name="change"/>,
     ''' merges it through the settings window's button as the program loads it, and returns what
     ''' <paramref name="query"/> reads from the current file.</summary>
-    Private Shared Function Merge(change As String, query As String) As String
+    Private Shared Function Merge(change As String, query As String, Optional current As String = "SELECT 1") As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "telrevan_j17_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim work As String = Path.Combine(folder, "DatabaseLEPPRO.db")
@@ -60,11 +70,14 @@ Public Class ImportDbMergeTests
         Dim shipped As String = Path.Combine(Path.GetDirectoryName(GetType(ImportDbMergeTests).Assembly.Location), "База", "DatabaseLEPPRO.db")
         File.Copy(shipped, work)
         File.Copy(shipped, old)
+        Shown.Clear()
         Try
-            Using connection As New SQLiteConnection("Data Source=" & old), command As New SQLiteCommand(change, connection)
-                connection.Open()
-                command.ExecuteNonQuery()
-            End Using
+            For Each pair In {(old, change), (work, current)}
+                Using connection As New SQLiteConnection("Data Source=" & pair.Item1), command As New SQLiteCommand(pair.Item2, connection)
+                    connection.Open()
+                    command.ExecuteNonQuery()
+                End Using
+            Next
             Dim start = TELREVAN.My.MyProject.Forms.Первоначальная
             start.PUTBAZASQLite = folder
             start.SQLite_DB = "Data Source=" & work
@@ -74,6 +87,7 @@ Public Class ImportDbMergeTests
                 AddHandler answer.Tick, Sub()
                                             For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
                                                 If dialog.GetType().Name = "MessageBoxForm" Then
+                                                    Shown.Add(dialog.Text)
                                                     dialog.DialogResult = DialogResult.Yes
                                                 Else
                                                     dialog.Controls.OfType(Of ComboBox).First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = old
