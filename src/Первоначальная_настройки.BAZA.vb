@@ -7,8 +7,7 @@ Partial Public Class Первоначальная_настройки
         ' (1, 2, 3, 4, 5), one section per table. A row with the same key is overwritten in place;
         ' otherwise a row is appended with status "2". Each section has its own Try, so an
         ' exception ends only the rest of that section, its error is shown, and the next section
-        ' still runs. This outer Try also swallows a failure in the final saves, and then no
-        ' message is shown.
+        ' still runs. This outer Try shows a failure in the final saves.
         Try
             ' One flag per target table: 1 lines (dsПроект), 2 wires (dsПровод), 3 supports
             ' (dsОпора), 4 catalog (dsКаталог), 5 posts (dsСтойка). A flag is set on any match or
@@ -728,7 +727,7 @@ m10:
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
         End Try
 
     End Sub

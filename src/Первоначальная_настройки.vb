@@ -8,8 +8,8 @@ Partial Class Первоначальная_настройки
     ''' this order: wires, poles, standard supports, catalogue, posts.
     ''' </summary>
     Public Sub BAZACE(ByVal NameP As String)
-        ' An error outside the sections, such as a failed save at the end, ends the method without
-        ' any message.
+        ' An error outside the sections, such as a failed save at the end, ends the method with
+        ' its message.
         Try
             Dim a As Integer = 0 'Если ли изменения проект
             Dim e As Integer = 0 'Если ли изменения провод
@@ -749,6 +749,7 @@ i3:             Next n
             '--------------закончили 
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
         End Try
     End Sub
 End Class

@@ -4,6 +4,8 @@ Imports System.Data.SQLite
 ' the current catalogue's (the shipped Database1.sdf's own layout) among them.
 Public Class ImportSdfMergeTests
     Private Shared ReadOnly Here As String = Path.GetDirectoryName(GetType(ImportSdfMergeTests).Assembly.Location)
+    ' The titles of the message boxes the last merge showed.
+    Private Shared ReadOnly Shown As New List(Of String)
 
     ' A project, a wire and a pole marked new (status "2") in a copy of the shipped Database1.sdf
     ' are added to the current catalogue file.
@@ -34,16 +36,29 @@ Public Class ImportSdfMergeTests
         Assert.Equal("12345^A-7^2", Merge({"Database1.sdf"}, "INSERT INTO Каталог (Номер, Позиция, Имя, Производитель, ДОП2) VALUES (1, 'SOT 29', 'Зажим ответвительный', 'НИЛЕД', '12345^A-7^1')", "SELECT ДОП2 FROM Каталог WHERE Позиция = 'SOT 29'"))
     End Sub
 
+    ' The current catalogue refuses to save a changed project: the user is told so.
+    <Fact>
+    Public Sub FailedSaveIsShown()
+        Merge({"Database1.sdf"}, "INSERT INTO Проект (Номер, Шифр, Тип, Напряжение, Тяжение, Доп1) VALUES (1, 'ВЛИ 0,4кВ СИП', 'СИП', 'ВЛ 0,4кВ', '5', '1')", "SELECT 1",
+              "CREATE TRIGGER locked BEFORE UPDATE ON Проект BEGIN SELECT RAISE(ABORT, 'locked'); END")
+        Assert.Contains("Ошибка", Shown)
+    End Sub
+
     ''' <summary>Loads a copy of the shipped catalogue as the program's start does, then merges
     ''' copies of the shipped files <paramref name="files"/> one after another through the settings
     ''' window's button, the last one changed by <paramref name="change"/>, and returns what
     ''' <paramref name="query"/> reads from the current file.</summary>
-    Private Shared Function Merge(files As String(), change As String, query As String) As String
+    Private Shared Function Merge(files As String(), change As String, query As String, Optional current As String = "SELECT 1") As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "telrevan_j17d_" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim work As String = Path.Combine(folder, "DatabaseLEPPRO.db")
         File.Copy(Path.Combine(Here, "База", "DatabaseLEPPRO.db"), work)
+        Shown.Clear()
         Try
+            Using connection As New SQLiteConnection("Data Source=" & work), command As New SQLiteCommand(current, connection)
+                connection.Open()
+                command.ExecuteNonQuery()
+            End Using
             Dim start = TELREVAN.My.MyProject.Forms.Первоначальная
             start.PUTBAZASQLite = folder
             start.SQLite_DB = "Data Source=" & work
@@ -64,6 +79,7 @@ Public Class ImportSdfMergeTests
                         AddHandler answer.Tick, Sub()
                                                     For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
                                                         If dialog.GetType().Name = "MessageBoxForm" Then
+                                                            Shown.Add(dialog.Text)
                                                             dialog.DialogResult = DialogResult.Yes
                                                         Else
                                                             dialog.Controls.OfType(Of ComboBox).First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = old
