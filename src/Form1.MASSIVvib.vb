@@ -51,10 +51,9 @@ Partial Public Class Form1
                             f = b.GetDynamicBlockProperties
                             c = b.Insertionpoint
                             i = e(1).TextString
-                            ' The label must contain "\P". Without it, IndexOf returns -1, Remove
-                            ' throws, and the outer Catch ends the whole scan. For example,
-                            ' "{\L12}\Pabc" becomes "12".
-                            i = i.Remove(i.IndexOf("\P"), i.Length - i.IndexOf("\P")).Replace("{\L", "").Replace("}", "")
+                            ' A label without "\P" is taken whole. For example, "{\L12}\Pabc"
+                            ' becomes "12".
+                            i = If(i.Contains("\P"), i.Remove(i.IndexOf("\P"), i.Length - i.IndexOf("\P")), i).Replace("{\L", "").Replace("}", "")
                             ' These two programs leave the %%U underline code in the text.
                             If progIDstr = "NanoCAD.Application" Or progIDstr = "BricscadApp.AcadApplication" Then
                                 i = i.Replace("%%U", "")
@@ -86,7 +85,7 @@ Partial Public Class Form1
                                         trassa(CInt(strs(0)), 100, 2) = strs(0)
                                         trassa(CInt(strs(0)), 100, 4) = e(7).TextString
                                         trassa(CInt(strs(0)), 100, 5) = e(8).TextString
-                                        trassa(CInt(strs(0)), 100, 6) = e(1).TextString.ToString.Remove(0, e(1).TextString.ToString.IndexOf("\P") + 2)
+                                        trassa(CInt(strs(0)), 100, 6) = If(e(1).TextString.ToString.Contains("\P"), e(1).TextString.ToString.Remove(0, e(1).TextString.ToString.IndexOf("\P") + 2), "")
                                         trassa(CInt(strs(0)), 100, 7) = e(9).TextString
                                         trassa(CInt(strs(0)), 100, 8) = e
                                         trassa(CInt(strs(0)), 100, 9) = f
@@ -98,7 +97,7 @@ Partial Public Class Form1
                                         trassa(CInt(strs(0)), 100, 2) = strs(0)
                                         trassa(CInt(strs(0)), 100, 4) = e(7).TextString
                                         trassa(CInt(strs(0)), 100, 5) = e(8).TextString
-                                        trassa(CInt(strs(0)), 100, 6) = e(1).TextString.ToString.Remove(0, e(1).TextString.ToString.IndexOf("\P") + 2)
+                                        trassa(CInt(strs(0)), 100, 6) = If(e(1).TextString.ToString.Contains("\P"), e(1).TextString.ToString.Remove(0, e(1).TextString.ToString.IndexOf("\P") + 2), "")
                                         trassa(CInt(strs(0)), 100, 7) = e(9).TextString
                                         trassa(CInt(strs(0)), 100, 8) = e
                                         trassa(CInt(strs(0)), 100, 9) = f
@@ -132,7 +131,7 @@ Partial Public Class Form1
                                             End If
                                             trassa(CInt(strs(0)), CInt(strs(1)), 4) = e(7).TextString
                                             trassa(CInt(strs(0)), CInt(strs(1)), 5) = e(8).TextString
-                                            trassa(CInt(strs(0)), CInt(strs(1)), 6) = e(1).TextString.ToString.Remove(0, e(1).TextString.ToString.IndexOf("\P") + 2)
+                                            trassa(CInt(strs(0)), CInt(strs(1)), 6) = If(e(1).TextString.ToString.Contains("\P"), e(1).TextString.ToString.Remove(0, e(1).TextString.ToString.IndexOf("\P") + 2), "")
                                             trassa(CInt(strs(0)), CInt(strs(1)), 7) = e(9).TextString
                                             trassa(CInt(strs(0)), CInt(strs(1)), 8) = e
                                             trassa(CInt(strs(0)), CInt(strs(1)), 9) = f
@@ -148,7 +147,7 @@ Partial Public Class Form1
                                             End If
                                             trassa(CInt(strs(0)), CInt(strs(1)), 4) = e(7).TextString
                                             trassa(CInt(strs(0)), CInt(strs(1)), 5) = e(8).TextString
-                                            trassa(CInt(strs(0)), CInt(strs(1)), 6) = e(1).TextString.ToString.Remove(0, e(1).TextString.ToString.IndexOf("\P") + 2)
+                                            trassa(CInt(strs(0)), CInt(strs(1)), 6) = If(e(1).TextString.ToString.Contains("\P"), e(1).TextString.ToString.Remove(0, e(1).TextString.ToString.IndexOf("\P") + 2), "")
                                             trassa(CInt(strs(0)), CInt(strs(1)), 7) = e(9).TextString
                                             trassa(CInt(strs(0)), CInt(strs(1)), 8) = e
                                             trassa(CInt(strs(0)), CInt(strs(1)), 9) = f
@@ -192,7 +191,7 @@ Partial Public Class Form1
                                             End If
                                             trassa(CInt(strs(1)), 100, 4) = e(7).TextString
                                             trassa(CInt(strs(1)), 100, 5) = e(8).TextString
-                                            trassa(CInt(strs(1)), 100, 6) = e(1).TextString.ToString.Remove(0, e(1).TextString.ToString.IndexOf("\P") + 2)
+                                            trassa(CInt(strs(1)), 100, 6) = If(e(1).TextString.ToString.Contains("\P"), e(1).TextString.ToString.Remove(0, e(1).TextString.ToString.IndexOf("\P") + 2), "")
                                             trassa(CInt(strs(1)), 100, 7) = e(9).TextString
                                             trassa(CInt(strs(1)), 100, 8) = e
                                             trassa(CInt(strs(1)), 100, 9) = f
@@ -208,7 +207,7 @@ Partial Public Class Form1
                                             End If
                                             trassa(CInt(strs(1)), 100, 4) = e(7).TextString
                                             trassa(CInt(strs(1)), 100, 5) = e(8).TextString
-                                            trassa(CInt(strs(1)), 100, 6) = e(1).TextString.ToString.Remove(0, e(1).TextString.ToString.IndexOf("\P") + 2)
+                                            trassa(CInt(strs(1)), 100, 6) = If(e(1).TextString.ToString.Contains("\P"), e(1).TextString.ToString.Remove(0, e(1).TextString.ToString.IndexOf("\P") + 2), "")
                                             trassa(CInt(strs(1)), 100, 7) = e(9).TextString
                                             trassa(CInt(strs(1)), 100, 8) = e
                                             trassa(CInt(strs(1)), 100, 9) = f
@@ -227,6 +226,7 @@ Partial Public Class Form1
                 End If
             Next
         Catch ex As Exception
+            MsgBox("Не удалось прочитать опоры: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
         End Try
     End Sub
 

@@ -1,5 +1,5 @@
 ' The main window's scans of a drawn line's older poles (Блок_Опора_Нилед) into its pole array:
-' MASSIV0 reads a pole whose label has one line and the poles after it; MASSIV and MASSIVvib0
+' MASSIV0 and MASSIVvib read a pole whose label has one line and the poles after it; MASSIV and MASSIVvib0
 ' tell the user when a pole can't be read.
 Public Class OlderPoleScanTests
     ' The main window on a drawing of the line template with line L7 drawn, poles T-5 to T-8;
@@ -47,6 +47,12 @@ Public Class OlderPoleScanTests
         Dim result = Скан("T-5", Sub(main, trassa) main.MASSIV0(trassa, "L7", 0, New Object(20) {}, 1000))
         Assert.Equal({"5", "6", "7", "8"}, Enumerable.Range(5, 4).Select(Function(n) CStr(result.Item1(n, 100, 2))).ToArray())
         Assert.Equal("", result.Item1(5, 100, 6))
+    End Sub
+
+    <Fact>
+    Public Sub SelectedScanReadsOneLineLabelAndPolesAfterIt()
+        Dim result = Скан("T-5", Sub(main, trassa) main.MASSIVvib(trassa, "L7", 0, New Object(20) {}, 1000))
+        Assert.Equal({"5", "6", "7", "8"}, Enumerable.Range(5, 4).Select(Function(n) CStr(result.Item1(n, 100, 2))).ToArray())
     End Sub
 
     <Fact>
