@@ -431,6 +431,13 @@ Partial Class Экспресс_панель
                                         NEXT_DISTANCE = NEXT_DISTANCE + Form1.PICKETL * Form1.MASHTAB
                                     Loop
 
+                                Else
+                                    ' A span shown as only its pole gets no pickets, but those it
+                                    ' passes are counted, so they are not put on the next span.
+                                    Do While (nnn >= NEXT_DISTANCE - 0.000001)
+                                        nnn1 = nnn1 + 1
+                                        NEXT_DISTANCE = NEXT_DISTANCE + Form1.PICKETL * Form1.MASHTAB
+                                    Loop
                                 End If
 
 
@@ -529,6 +536,13 @@ Partial Class Экспресс_панель
                                         End Try
 
 
+                                        NEXT_DISTANCE = NEXT_DISTANCE + Form1.PICKETL * Form1.MASHTAB
+                                    Loop
+                                Else
+                                    ' A span shown as only its pole gets no pickets, but those it
+                                    ' passes are counted, so they are not put on the next span.
+                                    Do While (nnn >= NEXT_DISTANCE - 0.000001)
+                                        nnn1 = nnn1 + 1
                                         NEXT_DISTANCE = NEXT_DISTANCE + Form1.PICKETL * Form1.MASHTAB
                                     Loop
                                 End If
