@@ -33,7 +33,7 @@ Partial Public Class Экспресс_панель
             Else
                 Try
                     ' Only a drawing whose Subject is one of these two strings is processed; any
-                    ' error after this point ends the command silently.
+                    ' error not handled below ends the command with a message.
                     If doc.SummaryInfo.Subject = "Профиль ВЛ полный" Or doc.SummaryInfo.Subject = "Профиль ВЛ" Then
 
                         doc.PurgeAll()
@@ -426,6 +426,7 @@ Partial Public Class Экспресс_панель
                         Exit Try
                     End If
                 Catch ex As Exception
+                    MsgBox("Не удалось РАЗБИТЬ профиль ВЛ: " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                 End Try
             End If
 

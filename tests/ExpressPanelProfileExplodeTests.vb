@@ -59,4 +59,36 @@ Public Class ExpressPanelProfileExplodeTests
         Assert.Contains("СИП-2 3х70", texts)
         Assert.Contains("L=120 м", texts)
     End Sub
+
+    ' A leader whose block has no attributes stops the command with a message, not silently.
+    <Fact>
+    Public Sub LeaderWithoutAttributesIsReported()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim papka = Path.GetDirectoryName(GetType(ExpressPanelProfileExplodeTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(papka, "База")
+        Dim start As New TELREVAN.Первоначальная()
+        start.Show()
+        Application.DoEvents()
+        TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
+        Dim app As Object = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application")
+        Dim doc As Object = app.Documents.Open(Path.Combine(papka, "Файлы", "Профиль ВЛ.dwg"))
+        app.ActiveDocument = doc
+        Dim blocks = Path.Combine(Path.GetTempPath(), "telrevan_profile_leader_" & Guid.NewGuid().ToString("N") & ".dwg")
+        File.WriteAllText(blocks, "TELREVAN CAD stand-in drawing" & vbLf & "BLOCK" & vbTab & "Выноска" & vbLf)
+        doc.ModelSpace.InsertBlock(New Double() {0, 0, 0}, blocks, 1, 1, 1, 0).Delete()
+        doc.ModelSpace.InsertBlock(New Double() {20, 10, 0}, "Выноска", 1, 1, 1, 0)
+        Dim panel = TELREVAN.My.MyProject.Forms.Экспресс_панель
+        Dim messages As New List(Of String)
+        Using answer As New Timer With {.Interval = 100}
+            AddHandler answer.Tick, Sub()
+                                        For Each dialog In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                                            messages.Add(dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog))
+                                            dialog.DialogResult = DialogResult.Yes
+                                        Next
+                                    End Sub
+            answer.Start()
+            panel.GetType().GetMethod("ToolStripMenuItem75_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(panel, {panel, EventArgs.Empty})
+        End Using
+        Assert.Contains(messages, Function(m) m.StartsWith("Не удалось РАЗБИТЬ профиль ВЛ: "))
+    End Sub
 End Class
