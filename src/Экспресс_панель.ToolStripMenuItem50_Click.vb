@@ -430,7 +430,7 @@ NextLine:
                         MsgBox("Не удалось СОХРАНИТЬ ведомость: " + ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
                     End Try
                 Catch ex As Exception
-
+                    MsgBox("Не удалось СФОРМИРОВАТЬ ведомость: " + ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
                 End Try
 
             End If
