@@ -583,6 +583,13 @@ Partial Public Class Form1
                                                 jj2 += PICKETL * MASHTAB
                                             End While
                                         End If
+                                    Else
+                                        ' A span shown as only its pole gets no pickets, but those it
+                                        ' passes are counted, so they are not put on the next span.
+                                        While rasstoyanie >= jj2 - 0.000001
+                                            jj1 += 1
+                                            jj2 += PICKETL * MASHTAB
+                                        End While
                                     End If
                                     ' Marks that at least one main-line row was processed, which
                                     ' also stops the support picket above from being placed again.
