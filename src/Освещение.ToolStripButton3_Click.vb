@@ -129,12 +129,14 @@ Partial Public Class Освещение
                 End If
 
                 ' When only row 1 is filled, all 28 columns move into row 2 and row 1 is left
-                ' empty. Row 2 then supplies the angle limit that follows row 0.
+                ' empty but for its limit, which takes row 0's as on loading a project. Row 2
+                ' then supplies the angle limit that follows row 0.
                 If Form1.MassivOpor(2, 0) = "" And Form1.MassivOpor(1, 0) <> "" Then
                     For gg = 0 To 27
                         Form1.MassivOpor(2, gg) = Form1.MassivOpor(1, gg)
                         Form1.MassivOpor(1, gg) = ""
                     Next
+                    Form1.MassivOpor(1, 5) = Form1.MassivOpor(0, 5)
                 End If
 
             Catch ex As Exception

@@ -126,4 +126,28 @@ Public Class LightingJobTests
         f.DataGridView1.Rows.Clear()
         Assert.DoesNotContain("Угол поворота трассы больше допустимого для опоры!!!", teksty)
     End Sub
+    ' A project whose turning pole is its only one in design row 1 (row 2 empty): a street of
+    ' points marked outside the project turning 120° is still graded by the project's limits, and the turn too large for УА1 (90°) warns.
+    <Fact>
+    Public Sub TurnIsGradedWhenOnlyRowOneIsFilled()
+        Dim main = Glavnoe()
+        Dim ryad1 = Enumerable.Range(0, 28).Select(Function(k) main.MassivOpor(1, k)).ToArray()
+        For k = 0 To 27
+            main.MassivOpor(1, k) = main.MassivOpor(2, k) : main.MassivOpor(2, k) = ""
+        Next
+        Dim line = main.Activdoc.ModelSpace.AddLightWeightPolyline(New Double() {0, 0, 60, 0, 30, 52})
+        ProfilesTests.Picks(line.Handle & " 1,0")
+        Dim osv = TELREVAN.My.MyProject.Forms.Освещение
+        osv.Show()
+        ProfilesTests.Answering(Sub() osv.ToolStripButton1.PerformClick())
+        For i = 0 To osv.DataGridView1.RowCount - 1
+            osv.DataGridView1.Item(2, i).Value = "Х9"
+        Next
+        Dim teksty = Soobshcheniya(Sub() osv.ToolStripButton3.PerformClick())
+        osv.Hide()
+        For k = 0 To 27
+            main.MassivOpor(1, k) = ryad1(k)
+        Next
+        Assert.Contains("Угол поворота трассы больше допустимого для опоры, продолжить???", teksty)
+    End Sub
 End Class
