@@ -422,7 +422,7 @@ Public Class Охранная_зона
                                         If Math.Abs(Math.Abs(ugol11 - ugol22) - 2 * Math.PI) < 0.01 Then
                                             ugol11 = ugol11 + Math.PI / 2
                                         End If
-                                        If (Math.Abs(ugol11 - ugol22) > Math.PI Or ugol11 < ugol22) And ugol22 <= 3 * Math.PI / 2 Or ugol22 > 3 * Math.PI / 2 And ugol11 >= Math.PI And ugol11 <= 2 * Math.PI Then
+                                        If (Math.Abs(ugol11 - ugol22) > Math.PI Or ugol11 < ugol22) And ugol22 <= 3 * Math.PI / 2 Or ugol22 > 3 * Math.PI / 2 And ugol11 >= Math.PI And ugol11 <= 3 * Math.PI / 2 Then
                                             ugol11 = ugol11 - Math.PI
                                         End If
                                     End If
