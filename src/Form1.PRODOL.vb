@@ -551,12 +551,13 @@ Partial Public Class Form1
                     Exit Sub
                 End If
                 ' When row 1 is filled and row 2 is empty, row 1's 28 columns move into row 2 and
-                ' row 1 is cleared.
+                ' row 1 is cleared but for its limit, which takes row 0's.
                 If MassivOpor(2, 0) = "" And MassivOpor(1, 0) <> "" Then
                     For hu = 0 To 27
                         MassivOpor(2, hu) = MassivOpor(1, hu)
                         MassivOpor(1, hu) = ""
                     Next
+                    MassivOpor(1, 5) = MassivOpor(0, 5)
                 End If
             Catch
 

@@ -742,6 +742,7 @@ UstanovkaVINOSKA:
                         MassivOpor(2, i) = MassivOpor(1, i)
                         MassivOpor(1, i) = ""
                     Next
+                    MassivOpor(1, 5) = MassivOpor(0, 5)
                 End If
 
             Catch ex As Exception

@@ -119,12 +119,14 @@ Partial Public Class Form1
                         GoTo metka1
                     End If
                     ' The classification needs row 2. A lone row 1 is therefore moved into row 2
-                    ' across all 28 columns, and row 1 is left empty.
+                    ' across all 28 columns, and row 1 is left empty but for its limit, which
+                    ' takes row 0's.
                     If MassivOpor(2, 0) = "" And MassivOpor(1, 0) <> "" Then
                         For poz = 0 To 27
                             MassivOpor(2, poz) = MassivOpor(1, poz)
                             MassivOpor(1, poz) = ""
                         Next
+                        MassivOpor(1, 5) = MassivOpor(0, 5)
                     End If
                 Catch ex As Exception
 
