@@ -567,7 +567,7 @@ Partial Public Class Form2
                                 End If
                             End If
                             If PROEKT = 3 Then
-                                If DataGridView8(0, rr).Value.ToString.Contains("TELREVAN-1") Or DataGridView8(0, rr).Value.ToString.Contains("TELREVAN-2") Or DataGridView8(0, rr).Value.ToString.Contains("TELREVAN-4") Then
+                                If DataGridView8(0, z1).Value.ToString.Contains("TELREVAN-1") Or DataGridView8(0, z1).Value.ToString.Contains("TELREVAN-2") Or DataGridView8(0, z1).Value.ToString.Contains("TELREVAN-4") Then
                                     KF = 1.1
                                 Else
                                     If lpr >= 20 Then
@@ -585,7 +585,7 @@ Partial Public Class Form2
                             If PROEKT = 1 Then KF = 1.1
                             If PROEKT = 2 Then KF = 1.2
                             If PROEKT = 3 Then
-                                If DataGridView8(0, rr).Value.ToString.Contains("TELREVAN-1") Or DataGridView8(0, rr).Value.ToString.Contains("TELREVAN-2") Or DataGridView8(0, rr).Value.ToString.Contains("TELREVAN-4") Then
+                                If DataGridView8(0, z1).Value.ToString.Contains("TELREVAN-1") Or DataGridView8(0, z1).Value.ToString.Contains("TELREVAN-2") Or DataGridView8(0, z1).Value.ToString.Contains("TELREVAN-4") Then
                                     KF = 1.1
                                 Else
                                     KF = 1.2
@@ -788,7 +788,7 @@ Partial Public Class Form2
                                 End If
                             End If
                             If PROEKT = 3 Then
-                                If DataGridView8(0, rr).Value.ToString.Contains("TELREVAN-1") Or DataGridView8(0, rr).Value.ToString.Contains("TELREVAN-2") Or DataGridView8(0, rr).Value.ToString.Contains("TELREVAN-4") Then
+                                If DataGridView8(0, z1).Value.ToString.Contains("TELREVAN-1") Or DataGridView8(0, z1).Value.ToString.Contains("TELREVAN-2") Or DataGridView8(0, z1).Value.ToString.Contains("TELREVAN-4") Then
                                     KF = 1.1
                                 Else
                                     If lpr >= 20 Then
