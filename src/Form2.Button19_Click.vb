@@ -676,6 +676,7 @@ fff:
                         Catch ex As Exception
 
                         End Try
+                        Dim perv1 As Boolean = True
                         For v1 = 0 To DataGridView17.Rows.Count - 1
                             For v2 = 0 To DataGridView50.Rows.Count - 1
                                 ' Offset rows are linked to wire rows by a 1-based number stored
@@ -722,12 +723,13 @@ fff:
                                     End Try
 
                                     ' dimOp1(3) and dimOp2(3) track the lowest attachment height.
-                                    ' The rows of wire 0 overwrite the values written at insertion
-                                    ' instead of comparing with them.
+                                    ' The first row of wire 0 overwrites the values written at
+                                    ' insertion instead of comparing with them.
                                     Try
-                                        If v1 = 0 Then
+                                        If v1 = 0 And perv1 Then
                                             dimOp1(3).value = rb / fact1
                                             dimOp2(3).value = (xs) / fact1
+                                            perv1 = False
                                         Else
                                             If dimOp1(3).value > rb / fact1 Then
                                                 dimOp1(3).value = rb / fact1
@@ -835,9 +837,10 @@ fff:
                                     End Try
 
                                     Try
-                                        If v1 = 0 Then
+                                        If v1 = 0 And perv1 Then
                                             dimOp1(3).value = rb / fact1
                                             dimOp2(3).value = (xs) / fact1
+                                            perv1 = False
                                         Else
                                             If dimOp1(3).value > rb / fact1 Then
                                                 dimOp1(3).value = rb / fact1

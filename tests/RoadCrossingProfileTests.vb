@@ -87,6 +87,18 @@ Public Class RoadCrossingProfileTests
         End Using
     End Sub
 
+    ' A wire with two offset rows, 0 and +500 mm: each pole's lower attachment mark is the lower
+    ' one, 7 m (1:100), not the row drawn last (7,5).
+    <Fact>
+    Public Sub LowerAttachmentMarkIsTheLowestOffset()
+        Using f As New TELREVAN.Form2()
+            Dim doc As Object = Профиль(f, Sub() f.DataGridView50.Rows.Add(Nothing, "500", "", "1"))
+            Dim poles = CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.Name = "Опора ВЛ")
+            Assert.Equal({7.0, 7.0}, poles.Select(Function(p) Math.Round(CDbl(p.GetDynamicBlockProperties()(3).Value), 2)).ToArray())
+            doc.Close(False)
+        End Using
+    End Sub
+
     ' The tab's button, as a click on it runs it.
     Private Shared Sub Нажать(f As TELREVAN.Form2, button As String)
         f.GetType().GetMethod(button & "_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
