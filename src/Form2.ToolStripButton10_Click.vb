@@ -183,6 +183,7 @@ Partial Public Class Form2
                             End If
                         End If
                     Catch ex As Exception
+                        MsgBox("Программа не может СОХРАНИТЬ PDF!!!" & vbCrLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                     End Try
                 End If
             Else
@@ -309,6 +310,7 @@ Partial Public Class Form2
                             End If
                         End If
                     Catch ex As Exception
+                        MsgBox("Программа не может СОХРАНИТЬ PDF!!!" & vbCrLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
                     End Try
                 End If
             End If

@@ -56,4 +56,17 @@ Public Class CalculationsFailedSaveTests
             Assert.DoesNotContain("Команда выполнена УСПЕШНО!!!", messages)
         End Using
     End Sub
+
+    ' The specification exported to PDF in a folder that can't be written to: the user is told.
+    <Fact>
+    Public Sub SpecificationPdfTellsFailedSave()
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.put = Path.Combine(Path.GetDirectoryName(GetType(CalculationsFailedSaveTests).Assembly.Location), "Файлы") & Path.DirectorySeparatorChar
+            f.TabControl1.SelectedIndex = 1
+            f.DataGridView5.Rows.Add("1", "Опора", "СВ-95")
+            Dim messages = Сообщения("/proc/telrevan_" & Guid.NewGuid().ToString("N") & ".pdf", Sub() f.ToolStripButton10.PerformClick())
+            Assert.Contains(messages, Function(m) m.StartsWith("Программа не может СОХРАНИТЬ PDF!!!"))
+        End Using
+    End Sub
 End Class
