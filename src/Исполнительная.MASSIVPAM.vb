@@ -100,10 +100,9 @@ Partial Public Class Исполнительная
                             End Try
                             If txt$ <> "" Then
                                 ' Keeps only the first paragraph (text before the first \P) and
-                                ' drops the {\L underline opener and closing braces. With no \P,
-                                ' IndexOf gives -1 and Remove throws, so the block gets no row
-                                ' because Rows.Add has not run yet.
-                                txt$ = txt$.Remove(txt$.IndexOf("\P"), txt$.Length - txt$.IndexOf("\P")).Replace("{\L", "").Replace("}", "")
+                                ' drops the {\L underline opener and closing braces. A label
+                                ' without \P is taken whole.
+                                txt$ = If(txt$.Contains("\P"), txt$.Remove(txt$.IndexOf("\P"), txt$.Length - txt$.IndexOf("\P")), txt$).Replace("{\L", "").Replace("}", "")
 
                                 txt$ = txt$.Replace("%%U", "")
 
@@ -123,7 +122,7 @@ Partial Public Class Исполнительная
                                 If matches.Length = 1 Then
                                     DataGridView10.Item(2, DataGridView10.Rows.Count - 1).Value = txt1.Replace(matches(0), "")
                                     DataGridView10.Item(3, DataGridView10.Rows.Count - 1).Value = matches(0)
-                                    DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = nadpis.Remove(0, nadpis.IndexOf("\P") + 2)
+                                    DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = If(nadpis.Contains("\P"), nadpis.Remove(0, nadpis.IndexOf("\P") + 2), "")
                                     DataGridView10.Item(38, DataGridView10.Rows.Count - 1).Value = CDbl(matches(0)) * 100000
                                 End If
                                 If matches.Length = 2 Then
@@ -133,7 +132,7 @@ Partial Public Class Исполнительная
                                     Else
                                         DataGridView10.Item(3, DataGridView10.Rows.Count - 1).Value = txt1
                                     End If
-                                    DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = nadpis.Remove(0, nadpis.IndexOf("\P") + 2)
+                                    DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = If(nadpis.Contains("\P"), nadpis.Remove(0, nadpis.IndexOf("\P") + 2), "")
                                     ' With two numbers the second is added unscaled, e.g. 12 and 3
                                     ' give 1200003.
                                     DataGridView10.Item(38, DataGridView10.Rows.Count - 1).Value = CDbl(matches(0)) * 100000 + CDbl(matches(1))
@@ -145,7 +144,7 @@ Partial Public Class Исполнительная
                                     Else
                                         DataGridView10.Item(3, DataGridView10.Rows.Count - 1).Value = txt1
                                     End If
-                                    DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = nadpis.Remove(0, nadpis.IndexOf("\P") + 2)
+                                    DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = If(nadpis.Contains("\P"), nadpis.Remove(0, nadpis.IndexOf("\P") + 2), "")
                                     ' The sort key packs up to three numbers into one value, e.g.
                                     ' 12, 3, 5 gives 12*100000 + 3*1000 + 5 = 1203005. Order holds
                                     ' only while the second part stays below 100 and the third
@@ -156,7 +155,7 @@ Partial Public Class Исполнительная
                                     DataGridView10.Item(2, DataGridView10.Rows.Count - 1).Value = "-//-"
                                     DataGridView10.Item(3, DataGridView10.Rows.Count - 1).Value = "-//-"
                                     Try
-                                        DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = nadpis.Remove(0, nadpis.IndexOf("\P") + 2)
+                                        DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = If(nadpis.Contains("\P"), nadpis.Remove(0, nadpis.IndexOf("\P") + 2), "")
                                     Catch ex As Exception
                                         DataGridView10.Item(10, DataGridView10.Rows.Count - 1).Value = " "
                                     End Try
@@ -195,7 +194,7 @@ Partial Public Class Исполнительная
 
                                 DataGridView10.Item(9, DataGridView10.RowCount - 1).Value = razmerl
 
-                                DataGridView10.Item(10, DataGridView10.RowCount - 1).Value = nadpis.Remove(0, nadpis.IndexOf("\P") + 2)
+                                DataGridView10.Item(10, DataGridView10.RowCount - 1).Value = If(nadpis.Contains("\P"), nadpis.Remove(0, nadpis.IndexOf("\P") + 2), "")
 
                                 Dim blok As Double() = New Double(2) {}
                                 Dim rr As Double() = New Double(2) {}

@@ -178,6 +178,20 @@ Public Class AsBuiltTests
     <InlineData("Блок_Опора_Нилед", "|{\LN-7}\PА1")>
     <InlineData("Блок_ЛЭП_ПРО_Опора2023", "|||||А1|N-7")>
     Public Sub FillWritesPolesOfTickedLineIntoOpenedDocument(block As String, attributes As String)
+        Dim rows = Заполнить(block, attributes)
+        Assert.Equal({"1.", "VL1"}, rows(2).Take(2))
+        Assert.Equal({"7", "Концевая", "СВ95-3", "А1"}, rows(3).Take(4))
+        Assert.DoesNotContain("", rows(3).Take(rows(0).Length - 1))
+    End Sub
+
+    ' An older pole whose label has one line, its number alone, is still listed, with no type.
+    <Fact>
+    Public Sub FillListsPoleWhoseLabelHasOneLine()
+        Assert.Equal({"7", ""}, Заполнить("Блок_Опора_Нилед", "|N-7")(3).Take(2))
+    End Sub
+
+    ' Runs ЗАПОЛНИТЬ on a drawing of one pole of line VL1 and returns the saved document's table rows.
+    Private Shared Function Заполнить(block As String, attributes As String) As List(Of String())
         Dim project As String = Папка()
         Dim doc As String = Path.Combine(project, "05 Ведомость опор ВЛ.docx")
         File.Copy(Path.Combine(Path.GetDirectoryName(GetType(AsBuiltTests).Assembly.Location), "Файлы", "Ведомость опор ВЛ.docx"), doc)
@@ -202,10 +216,7 @@ Public Class AsBuiltTests
             f.MSWordPAM.Quit()
         End Using
         Using d = DocumentFormat.OpenXml.Packaging.WordprocessingDocument.Open(doc, False)
-            Dim rows = d.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableRow).Select(Function(r) r.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableCell).Select(Function(c) c.InnerText).ToArray).ToList
-            Assert.Equal({"1.", "VL1"}, rows(2).Take(2))
-            Assert.Equal({"7", "Концевая", "СВ95-3", "А1"}, rows(3).Take(4))
-            Assert.DoesNotContain("", rows(3).Take(rows(0).Length - 1))
+            Return d.MainDocumentPart.Document.Body.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableRow).Select(Function(r) r.Descendants(Of DocumentFormat.OpenXml.Wordprocessing.TableCell).Select(Function(c) c.InnerText).ToArray).ToList
         End Using
-    End Sub
+    End Function
 End Class
