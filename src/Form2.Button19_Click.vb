@@ -161,10 +161,17 @@ Partial Public Class Form2
                     Dim krat2 As Double
                     Dim xs As Double
                     Dim ys As Double
-                    ' These three fields are parsed outside any Try and must hold numbers.
-                    krat1 = CDbl(TextBox44.Text)
-                    rb = CDbl(TextBox20.Text)
-                    xs = CDbl(TextBox28.Text)
+                    ' These three fields must hold numbers. A blank or non-numeric one stops the
+                    ' build, and the template opened for it is closed unsaved.
+                    Try
+                        krat1 = CDbl(TextBox44.Text)
+                        rb = CDbl(TextBox20.Text)
+                        xs = CDbl(TextBox28.Text)
+                    Catch ex As Exception
+                        MsgBox("Не заполнены параметры профиля: " + ex.Message, vbCritical + MsgBoxStyle.SystemModal, "Ошибка")
+                        doc1.Close(False)
+                        GoTo konec
+                    End Try
                     ' fact1 divides heights (1 or 2) and fact2 divides distances (1, 2 or 5). Any
                     ' other combo index keeps the factor at 1.
                     Try

@@ -2,7 +2,7 @@ Public Class RoadCrossingProfileTests
     ' The "Профиль" tab of the older mechanical calculation: span 13-14 of 50 m, marks 152,4 and
     ' 149,7, a wire 7 m up on both poles (γ 0,2, σ 100), scales 1:100 and 1:200, and a road 8 m wide
     ' at 20 m, mark 150,5; "ПОСТРОИТЬ ПРОФИЛЬ ПЕРЕСЕЧЕНИЯ" saves the profile to the file.
-    Private Shared Function Профиль(f As TELREVAN.Form2, Optional before As Action = Nothing) As Object
+    Private Shared Function Профиль(f As TELREVAN.Form2, Optional before As Action = Nothing, Optional messages As List(Of String) = Nothing) As Object
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
         Dim here As String = IO.Path.GetDirectoryName(GetType(RoadCrossingProfileTests).Assembly.Location)
         IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, "Файлы"))
@@ -23,7 +23,7 @@ Public Class RoadCrossingProfileTests
         f.TextBox47.Text = "150,5" : f.TextBox48.Text = "20" : f.TextBox52.Text = "8"
         If before IsNot Nothing Then before()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "i74_" & Guid.NewGuid().ToString("N") & ".dwg")
-        Answering(file, Sub() Нажать(f, "Button19"))
+        Answering(file, Sub() Нажать(f, "Button19"), messages)
         Return CreateObject("AutoCAD.Application").ActiveDocument
     End Function
 
@@ -99,17 +99,35 @@ Public Class RoadCrossingProfileTests
         End Using
     End Sub
 
+    ' A blank margin: the build stops with a message, closing the template unsaved, instead of
+    ' failing midway.
+    <Fact>
+    Public Sub BlankMarginOrMarkStopsTheBuild()
+        Dim documents = Function() CType(CreateObject("AutoCAD.Application").Documents, IEnumerable).Cast(Of Object)().Count()
+        For Each blank As Action(Of TELREVAN.Form2) In {Sub(f As TELREVAN.Form2) f.TextBox44.Text = ""}
+            Using f As New TELREVAN.Form2()
+                Dim messages As New List(Of String)
+                Dim open As Integer = documents()
+                Профиль(f, Sub() blank(f), messages)
+                Assert.Equal(open, documents())
+                Assert.Contains(messages, Function(m) m.StartsWith("Не заполнены "))
+            End Using
+        Next
+    End Sub
+
     ' The tab's button, as a click on it runs it.
     Private Shared Sub Нажать(f As TELREVAN.Form2, button As String)
         f.GetType().GetMethod(button & "_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
     End Sub
 
-    ' Runs the action, answering its message boxes Yes and its save dialog with the file.
-    Private Shared Sub Answering(file As String, action As Action)
+    ' Runs the action, answering its message boxes Yes and its save dialog with the file, and
+    ' keeps the messages shown.
+    Private Shared Sub Answering(file As String, action As Action, Optional messages As List(Of String) = Nothing)
         Using answer As New Timer With {.Interval = 300}
             AddHandler answer.Tick, Sub()
                                         For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal).ToList()
                                             If dialog.GetType().Name = "MessageBoxForm" Then
+                                                If messages IsNot Nothing Then messages.Add(CStr(dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog)))
                                                 dialog.DialogResult = DialogResult.Yes
                                             ElseIf dialog.Controls.OfType(Of Button).Any(Function(b) b.Text = "Save") Then
                                                 dialog.Controls.OfType(Of ComboBox).First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = file
