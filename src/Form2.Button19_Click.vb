@@ -9,7 +9,7 @@ Partial Public Class Form2
     ''' opens the template, and draws the supports, ground, crossing, existing line and wire curves.
     ''' It then resizes the grid and border, fills the paper-space tables and saves under the chosen
     ''' name. Most steps sit in their own Try, so a failing step is skipped and the later ones still
-    ''' run.
+    ''' run. A blank or non-numeric field that the heights rest on stops the build with a message.
     ''' </summary>
     Private Sub Button19_Click(sender As Object, e As EventArgs) Handles Button19.Click
         Dim ot(2) As Double
@@ -218,7 +218,13 @@ Partial Public Class Form2
                         doc1.SummaryInfo.SetCustomByKey("Точка отсчета", Str(ko) + ".00")
 
                     Catch ex As Exception
-
+                        ' Without the datum every height would be drawn from zero, so a blank or
+                        ' non-numeric elevation stops the build.
+                        If ko Is Nothing Then
+                            MsgBox("Не заполнены отметки: " + ex.Message, vbCritical + MsgBoxStyle.SystemModal, "Ошибка")
+                            doc1.Close(False)
+                            GoTo konec
+                        End If
                     End Try
 
                     Dim pp1 As Double

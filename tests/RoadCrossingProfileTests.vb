@@ -99,12 +99,12 @@ Public Class RoadCrossingProfileTests
         End Using
     End Sub
 
-    ' A blank margin: the build stops with a message, closing the template unsaved, instead of
-    ' failing midway.
+    ' A blank margin or a blank pole mark: the build stops with a message, closing the template
+    ' unsaved, instead of failing midway or drawing every height from zero.
     <Fact>
     Public Sub BlankMarginOrMarkStopsTheBuild()
         Dim documents = Function() CType(CreateObject("AutoCAD.Application").Documents, IEnumerable).Cast(Of Object)().Count()
-        For Each blank As Action(Of TELREVAN.Form2) In {Sub(f As TELREVAN.Form2) f.TextBox44.Text = ""}
+        For Each blank As Action(Of TELREVAN.Form2) In {Sub(f As TELREVAN.Form2) f.TextBox44.Text = "", Sub(f As TELREVAN.Form2) f.TextBox27.Text = ""}
             Using f As New TELREVAN.Form2()
                 Dim messages As New List(Of String)
                 Dim open As Integer = documents()
