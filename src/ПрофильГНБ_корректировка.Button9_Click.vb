@@ -168,8 +168,8 @@ Partial Public Class ПрофильГНБ_корректировка
                         End If
                         Dim kkk = 0
                         Try
-                            ' Machine blocks use kv for both X and Y, then are scaled about their
-                            ' new insertion point by 1 / kv.
+                            ' Machine blocks move as the entry point they stand on, X by kh and Y
+                            ' by kv, then are scaled about their new insertion point by 1 / kv.
                             For i1 As Object = 0 To modelSpace.Count - 1 Step 1
                                 If modelSpace.Item(i1).ObjectName = "AcDbBlockReference" Then
                                     If modelSpace.Item(i1).EffectiveName = "Машина ГНБ" Then
@@ -177,10 +177,10 @@ Partial Public Class ПрофильГНБ_корректировка
                                             Dim pt0(2) As Double, pt1(2) As Double
                                             Dim j11 = modelSpace.Item(i1).getdynamicblockproperties : Dim atr = modelSpace.Item(i1).GetAttributes : pt1 = modelSpace.Item(i1).Insertionpoint
                                             If j11(35).value = 0S Then
-                                                pt1(0) = pt1(0) / kv : pt1(1) = pt1(1) / kv + sm_up
+                                                pt1(0) = pt1(0) / kh : pt1(1) = pt1(1) / kv + sm_up
                                                 modelSpace.Item(i1).Insertionpoint = pt1
                                             Else
-                                                pt1(0) = pt1(0) / kv : pt1(1) = pt1(1) / kv + sm_up
+                                                pt1(0) = pt1(0) / kh : pt1(1) = pt1(1) / kv + sm_up
                                                 modelSpace.Item(i1).Insertionpoint = pt1
                                             End If
                                             ' This check runs after the new insertion point has

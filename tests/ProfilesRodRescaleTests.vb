@@ -1,6 +1,6 @@
 ' The closed-crossing profile corrected to a new horizontal scale (1:100 to 1:200): the bore's
-' rods move with the ground, so the entry rod still starts at the entry point (x 15 to 7,5), and its
-' label stays 6 above its start (y 20), at 26.
+' rods and the drilling machine move with the ground, so the entry rod and the machine still start at
+' the entry point (x 15 to 7,5), and the rod's label stays 6 above its start (y 20), at 26.
 Public Class ProfilesRodRescaleTests
     <Fact>
     Public Sub HorizontalRescaleKeepsBoreOnEntryPoint()
@@ -17,6 +17,7 @@ Public Class ProfilesRodRescaleTests
         End Using
         Assert.Equal(7.5, CDbl(doc.HandleToObject("1A").InsertionPoint(0)))
         Assert.Equal(7.5, CDbl(doc.HandleToObject("21").InsertionPoint(0)))
+        Assert.Equal(7.5, CDbl(doc.HandleToObject("20").InsertionPoint(0)))
         Assert.Equal(26.0, CDbl(doc.HandleToObject("21").GetDynamicBlockProperties()(5).Value))
         doc.Close(False)
     End Sub
