@@ -45,10 +45,8 @@ Partial Public Class Кабель_редактор
         End If
         Try
             Dim L4o As Object = Nothing
-            ' Room for 1001 rows (indices 0 to 1000). A further ticked row raises here, and the
-            ' outer Catch then ends the handler after its CAD object is deleted but before any row
-            ' is removed.
-            Dim Linemass(1000) As Object
+            ' Room for every row of the table, and never fewer than 1001.
+            Dim Linemass(Math.Max(1000, DataGridView1.Rows.Count)) As Object
 
             Try
                 For i As Integer = 0 To 1000

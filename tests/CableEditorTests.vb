@@ -303,4 +303,27 @@ Public Class CableEditorTests
         editor.Close()
         doc.Close(False)
     End Sub
+
+    ' Deleting more than a thousand ticked rows removes every one of them from the table, as
+    ' their objects are deleted from the drawing.
+    <Fact>
+    Public Sub ManyTickedRowsAllDeleted()
+        Dim doc As Object = Чертеж(Линия("2A0", "КЛ1", 0, "1) 1 Линия"))
+        Форма("Кабель_основная").progIDstr = "AutoCAD.Application"
+        Dim editor As TELREVAN.Кабель_редактор = Форма("Кабель_редактор")
+        editor.Show()
+        editor.Activdoc = doc
+        Dim g As DataGridView = editor.DataGridView1
+        g.Rows.Clear()
+        For n = 0 To 1001
+            Dim r = g.Rows.Add()
+            g(0, r).Value = If(n = 1001, "2A0", "")
+            g(1, r).Value = True
+        Next
+        Ответить(1)
+        editor.ToolStripButton11.PerformClick()
+        Assert.Equal(0, g.RowCount)
+        editor.Close()
+        doc.Close(False)
+    End Sub
 End Class
