@@ -124,8 +124,8 @@ Partial Public Class Кабель_основная
                 ' The pipe pass must finish before this one, because every cable scans the whole
                 ' of Massiv. The only catch for this loop wraps the whole For. Any exception
                 ' outside the inner Try blocks therefore stops the scan of all remaining selected
-                ' blocks. Examples are an address with no digits, a missing attribute index, or a
-                ' route number outside trassa's bounds.
+                ' blocks, and the user is told. Examples are an address with no digits, a missing
+                ' attribute index, or a route number outside trassa's bounds.
                 For i = 0 To Activdoc.PickfirstSelectionSet.Count - 1
 
                     ent = Activdoc.PickfirstSelectionSet.Item(i)
@@ -522,7 +522,7 @@ Partial Public Class Кабель_основная
                     End If
                 Next
             Catch ex As Exception
-
+                MsgBox("Не удалось прочитать участки трассы: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
             End Try
         Catch ex As Exception
 
