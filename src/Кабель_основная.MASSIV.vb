@@ -155,7 +155,7 @@ Partial Public Class Кабель_основная
             ' This pass must come after the pipe pass, because each cable, coupling or ГНБ is
             ' matched against the pipes already held in masform. Only exceptions caught inside an
             ' object's own block let the loop go on; any other stops the scan of the remaining
-            ' objects.
+            ' objects, and the user is told.
             Try
                 For Each xd In mys
                     If xd.ObjectName = "AcDbBlockReference" Then
@@ -613,7 +613,7 @@ Partial Public Class Кабель_основная
 1:
                 Next
             Catch ex As Exception
-
+                MsgBox("Не удалось прочитать участки трассы: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
             End Try
 
         Catch ex As Exception

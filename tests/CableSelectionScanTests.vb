@@ -1,11 +1,13 @@
-' The cable window's reading of the selected route sections into its route array (MASSIVvib).
+' The cable window's reading of the route sections into its route array: the selected ones
+' (MASSIVvib) and the whole drawing's (MASSIV).
 Public Class CableSelectionScanTests
-    ' A selected section whose address holds no number stops the reading, and the user is told.
-    <Fact>
-    Public Sub SectionNotReadIsTold()
+    ' A section that lacks its attributes after the address stops the reading, and the user is told.
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub SectionNotReadIsTold(wholeDrawing As Boolean)
         Dim dwg As String = Path.Combine(Path.GetTempPath(), "telrevan_cable_selscan_" & Guid.NewGuid().ToString("N") & ".dwg")
-        Dim a As String() = Enumerable.Repeat("", 21).ToArray
-        a(0) = "Участок" : a(5) = "ААБл 3х120"
+        Dim a As String() = {"Участок 1"}
         Dim d As String() = Enumerable.Repeat("0", 60).ToArray
         d(3) = "100" : d(8) = "1) 1 Линия"
         File.WriteAllText(dwg, "TELREVAN CAD stand-in drawing" & vbLf &
@@ -26,7 +28,7 @@ Public Class CableSelectionScanTests
                                             Next
                                         End Sub
                 answer.Start()
-                k.MASSIVvib(trassa, "KL1", 0, New Object(20) {})
+                If wholeDrawing Then k.MASSIV(trassa, "KL1", 0, New Object(20) {}) Else k.MASSIVvib(trassa, "KL1", 0, New Object(20) {})
             End Using
             Assert.Contains(messages, Function(m) m.StartsWith("Не удалось прочитать участки трассы: "))
         Finally
