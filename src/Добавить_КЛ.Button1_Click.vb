@@ -980,9 +980,9 @@ Partial Public Class Добавить_КЛ
                             Кабель_спецификация.DataGridView13.Item(5, idel).Value = TextBox5.Text
                             ' Column 38 of the cable row is divided by 1000 and shown with three
                             ' decimals. For example, 1250 gives "1.250" or "1,250", depending on
-                            ' the culture. An empty field leaves column 6 blank. The zeros are
+                            ' the culture. An empty or null field leaves column 6 blank. The zeros are
                             ' trimmed further down.
-                            If Кабель_основная.Database1DataSet1.Кабель.Rows(i)(38) <> "" And Кабель_основная.Database1DataSet1.Кабель.Rows(i)(38) <> Nothing Then
+                            If Кабель_основная.Database1DataSet1.Кабель.Rows(i)(38).ToString <> "" Then
                                 Кабель_спецификация.DataGridView13.Item(6, idel).Value = Format(CDbl(Кабель_основная.Database1DataSet1.Кабель.Rows(i)(38)) / 1000, "0.000")
                             End If
                             Кабель_спецификация.DataGridView13.Item(9, idel).Value = Кабель_основная.Database1DataSet1.Кабель.Rows(i)(1) + " " + Кабель_основная.Database1DataSet1.Кабель.Rows(i)(4)
@@ -1028,7 +1028,7 @@ Partial Public Class Добавить_КЛ
                             Кабель_спецификация.DataGridView13.Item(5, idel).Value = TextBox5.Text
                             ' Same scaling from catalogue column 5: 750 gives "0.750" or "0,750",
                             ' later trimmed to "0.75".
-                            If Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(i)(5) <> "" And Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(i)(5) <> Nothing Then
+                            If Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(i)(5).ToString <> "" Then
                                 Кабель_спецификация.DataGridView13.Item(6, idel).Value = Format(CDbl(Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(i)(5)) / 1000, "0.000")
                             End If
                             Кабель_спецификация.DataGridView13.Item(9, idel).Value = Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(i)(1) + " " + Кабель_основная.Database1DataSet1.Каталог_для_КЛ.Rows(i)(9)

@@ -53,4 +53,29 @@ Public Class CableSpecificationTests
         spec.Close()
         main.Close()
     End Sub
+
+    ' A cable of the catalogue whose weight was never filled in goes into the layers page whole,
+    ' with no weight, and the picker closes.
+    <Fact>
+    Public Sub CableWithoutWeightGoesIntoLayers()
+        Dim ds = Base()
+        Dim cable = ds.Tables("Кабель").NewRow()
+        cable(0) = 2 : cable(1) = "АВБбШв 4х50" : cable(2) = "Кабель силовой" : cable(4) = "ЗаводКаб" : cable(5) = "1"
+        ds.Tables("Кабель").Rows.Add(cable)
+        Dim spec = TELREVAN.My.MyProject.Forms.Кабель_спецификация
+        spec.Show()
+        spec.TabControl1.SelectedIndex = 2
+        spec.ToolStripButton1.PerformClick()
+        Dim pick = TELREVAN.My.MyProject.Forms.Добавить_КЛ
+        pick.ComboBox1.SelectedItem = "!Кабельная продукция"
+        pick.ComboBox3.Text = "АВБбШв 4х50 ЗаводКаб"
+        pick.ComboBox6.Text = "м"
+        pick.TextBox5.Text = "120"
+        pick.Button1.PerformClick()
+        Assert.Equal(1, spec.DataGridView13.RowCount)
+        Assert.Equal("Кабель", spec.DataGridView13.Item(11, 0).Value)
+        Assert.Equal("1", spec.DataGridView13.Item(12, 0).Value)
+        Assert.False(pick.Visible)
+        spec.Close()
+    End Sub
 End Class
