@@ -13,8 +13,9 @@ Partial Public Class Корректировка_новая
     ''' replaced by the accessory rows found for it, and those rows are merged by name.
     ''' </summary>
     Sub SPECdop(ByRef specif As Object, ByVal prov As String, ByVal otvet As String)
-        ' Errors not handled inside end the method silently. specif then keeps whatever was last
-        ' assigned to it.
+        ' An error not handled inside ends the method with a message, and specif is put back as
+        ' it was given.
+        Dim specif0 As Object = specif
         Try
             Dim pustSTR As String = ""   'Строка для сбора доп. материалов
             Dim rez1() As String
@@ -759,6 +760,8 @@ nahising:
                 specif = specif + "#" + pustSTR
             End If
         Catch ex As Exception
+            specif = specif0
+            MsgBox("Спецификация не обновлена: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
