@@ -8,7 +8,7 @@ Partial Public Class Form2
     ''' <summary>
     ''' Handles a click on three action columns: 12 deletes, 8 shows wire data or the catalogue, and
     ''' 11 splits an assembly. Each action sits in its own Try, and any exception ends that action
-    ''' silently.
+    ''' silently, except that a split tells the user of each part it could not place.
     ''' </summary>
     Private Sub DataGridView13_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView13.CellClick
         Try
@@ -313,6 +313,7 @@ Partial Public Class Form2
                     Dim ljjkljkkj As Integer = Math.Max(e.RowIndex - 1, 0)
                     DataGridView13.Rows.RemoveAt(e.RowIndex)
                     Dim VV As Integer = 0
+                    Dim neudacha As Boolean = False
                     For mm_ = 0 To mlmlm.Length - 1
                         Dim mlmlm2() = mlmlm(mm_).Split(CChar("*"))
                         Dim KolUz As Double = 1
@@ -665,7 +666,10 @@ Partial Public Class Form2
                                 End If
                             Next
                         Catch ex As Exception
-
+                            ' The part is left out; the user is told and the split is not
+                            ' reported as done.
+                            MsgBox("Не удалось добавить в таблицу " + mlmlm2(0) + ": " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                            neudacha = True
                         End Try
                     Next
 
@@ -782,6 +786,7 @@ Partial Public Class Form2
                     ' The split leaves several rows selected, so the selection is dropped.
                     DataGridView13.ClearSelection()
                     Try
+                        If neudacha Then Exit Sub
                         Dim ttoo As New ToastForm(rng.Next(2000, 2000), "Команда выполнена УСПЕШНО!!!") With {.Height = rng.Next(100, 100)}
                         ttoo.Show()
                     Catch ex As Exception

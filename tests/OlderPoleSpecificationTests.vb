@@ -97,6 +97,38 @@ Public Class OlderPoleSpecificationTests
         End Using
     End Sub
 
+    ' An assembly right under its pole's row, with no category between: its part finds no row, and
+    ' the user is told so instead of a success notice; the part was dropped silently.
+    <Fact>
+    Public Sub SplitThatCannotPlaceAPartTellsTheUser()
+        TELREVAN.My.MyProject.Forms.Первоначальная.SQLite_DB = "Data Source=" & Path.Combine(Papka, "База", "DatabaseLEPPRO.db")
+        TELREVAN.My.MyProject.Forms.Первоначальная.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+        Using f As New TELREVAN.Form2()
+            f.Show()
+            f.VidSPEC = 2
+            f.DataGridView13.Rows.Add("", "Опора А1", "", "", "шт.", "2")
+            f.DataGridView13(0, 0).Style.BackColor = Drawing.Color.Green
+            f.DataGridView13.Rows.Add("1.1", "Узел", "У1", "", "шт.", "2")
+            f.DataGridView13(10, 1).Value = "SO 158 НИЛЕД*3*шт."
+            f.DataGridView13.Columns(11).Visible = True
+            f.DataGridView13.CurrentCell = f.DataGridView13(11, 1)
+            Dim toasts = Application.OpenForms.OfType(Of TELREVAN.ToastForm)().Count()
+            Dim messages As New List(Of String)
+            Dim otvet As New Timer With {.Interval = 300}
+            AddHandler otvet.Tick, Sub()
+                                       For Each okno As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.GetType().Name = "MessageBoxForm").ToList()
+                                           messages.Add(okno.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(okno))
+                                           okno.DialogResult = DialogResult.Yes
+                                       Next
+                                   End Sub
+            otvet.Start()
+            f.GetType().GetMethod("DataGridView13_CellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.DataGridView13, New DataGridViewCellEventArgs(11, 1)})
+            otvet.Stop()
+            Assert.Contains(messages, Function(m) m.StartsWith("Не удалось добавить в таблицу SO 158 НИЛЕД"))
+            Assert.Equal(toasts, Application.OpenForms.OfType(Of TELREVAN.ToastForm)().Count())
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SpecificationEditLandsInTheOlderPolesAttribute7()
         Dim main = Линия()
