@@ -210,7 +210,7 @@ Partial Public Class Form2
                                         ' greater value replaces it, so ties keep the first, and
                                         ' nothing is chosen unless a value exceeds 0.
                                         If CDbl(DataGridView1.Rows(i1).Cells(11).Value.ToString.Replace(".", ",")) > doubl_pad Then
-                                            doubl_pad = DataGridView1.Rows(i1).Cells(11).Value
+                                            doubl_pad = CDbl(DataGridView1.Rows(i1).Cells(11).Value.ToString.Replace(".", ","))
                                             str_up = DataGridView1.Rows(i1).Cells(7).Value
                                             str_izol = DataGridView1.Rows(i1).Cells(4).Value
                                             str_sech = DataGridView1.Rows(i1).Cells(15).Value
