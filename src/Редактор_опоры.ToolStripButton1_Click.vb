@@ -74,10 +74,11 @@ Partial Public Class Редактор_опоры
                             Form1.TextBox1.Text = Label11.Text
                         End If
                         Try
-                            ' With the span limit switched on (ComboBox7 not at index 0), a zero
-                            ' limit stops the command. Automatic mode uses this value as the
-                            ' branch length, and a limit of 0 would give a zero-length branch.
-                            If Form1.ComboBox7.SelectedIndex <> 0 Then
+                            ' With the span limit switched on (ComboBox7 not at index 0), or in
+                            ' automatic mode, a zero limit stops the command. Automatic mode uses
+                            ' this value as the branch length even with the limit switched off,
+                            ' and a limit of 0 would give a zero-length branch.
+                            If Form1.ComboBox7.SelectedIndex <> 0 Or ToolStripComboBox5.SelectedIndex = 1 Then
                                 If Form1.DLINAPROLET(11) = 0 Then
                                     MsgBox("Установите длину пролёта до абонента или уберите ограничение !!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Ошибка")
                                     GoTo Zavershenie
@@ -1120,7 +1121,7 @@ Line1:
                     End If
                     Try
                         ' Same check for a zero span limit as on the other pole type.
-                        If Form1.ComboBox7.SelectedIndex <> 0 Then
+                        If Form1.ComboBox7.SelectedIndex <> 0 Or ToolStripComboBox5.SelectedIndex = 1 Then
                             If Form1.DLINAPROLET(11) = 0 Then
                                 MsgBox("Установите длину пролёта до абонента или уберите ограничение !!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Ошибка")
                                 GoTo Zavershenie
