@@ -514,7 +514,9 @@ Partial Public Class Чужая_трасса
                             ugol1 = ugol
                         End If
                     Catch ex As Exception
-
+                        ' A pole whose turn can't be graded would be drawn as the wrong kind, so
+                        ' the error ends the command before anything is drawn.
+                        Throw
                     End Try
                     tt6(0) = tt5(0)
                     tt6(1) = tt5(1)
@@ -531,7 +533,7 @@ Partial Public Class Чужая_трасса
                 End If
 
             Catch ex As Exception
-
+                Throw
             End Try
 
             If kol = 1 Then
