@@ -844,6 +844,12 @@ Line0:
                     ' directly when a matching branch already existed on the pole.
                     If vibor0 = 1 Then
                         koff = 1
+                        ' The first stage's check for a zero span limit, which a pole that already
+                        ' has a branch of this kind skips.
+                        If (Form1.ComboBox7.SelectedIndex <> 0 Or ToolStripComboBox5.SelectedIndex = 1) And Form1.DLINAPROLET(11) = 0 Then
+                            MsgBox("Установите длину пролёта до абонента или уберите ограничение !!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Ошибка")
+                            GoTo Zavershenie
+                        End If
                         ' The occupied-angle list is rebuilt from scratch. The grid now also
                         ' contains the branch built in the first stage, so its direction is
                         ' included.
@@ -1720,6 +1726,12 @@ Line2:
                 ' loop.
                 If vibor0 = 1 Then
                     koff = 1
+                    ' The first stage's check for a zero span limit, which a pole that already
+                    ' has a branch of this kind skips.
+                    If (Form1.ComboBox7.SelectedIndex <> 0 Or ToolStripComboBox5.SelectedIndex = 1) And Form1.DLINAPROLET(11) = 0 Then
+                        MsgBox("Установите длину пролёта до абонента или уберите ограничение !!!", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Ошибка")
+                        GoTo Zavershenie
+                    End If
                     vibor2 = 0
 
                     If ToolStripComboBox5.SelectedIndex = 0 Then

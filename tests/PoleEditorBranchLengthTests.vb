@@ -33,7 +33,8 @@ Public Class PoleEditorBranchLengthTests
     End Sub
 
     ' "Автоматически" with the span limit switched off and a stored branch span of 0: the editor
-    ' asks for the span and adds no branch, in place of a branch of no length.
+    ' asks for the span and adds no branch, in place of a branch of no length, also when the pole
+    ' already has a branch of that kind to copy.
     <Fact>
     Public Sub AutomaticBranchWithZeroSpanIsRefused()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
@@ -52,15 +53,19 @@ Public Class PoleEditorBranchLengthTests
         main.UGOL = 1000 : main.RIS = 0
         main.nastrBLOCK2023 = String.Join("^", Enumerable.Repeat("1", 30))
         MainWindowTests.WithPicks({"70,0", "140,0", ""}, Sub() main.RISOVANIE2023(main.Activdoc, New Double() {0, 0, 0}, main.UGOL, "", main.starBlock))
-        main.DLINAPROLET(11) = 0
         main.ComboBox7.SelectedIndex = 0
         Dim pole = CType(main.Activdoc.ModelSpace, IEnumerable).Cast(Of Object)().First(Function(b) b.ObjectName = "AcDbBlockReference" AndAlso CDbl(b.InsertionPoint(0)) = 70)
         main.Activdoc.PickfirstSelectionSet.AddItems(New Object() {pole})
         Using editor As New TELREVAN.Редактор_опоры()
             editor.Show()
             editor.ToolStripComboBox5.SelectedIndex = 1
-            ProfilesTests.Answering(Sub() editor.ToolStripButton1.PerformClick())
-            Assert.Equal(0, editor.DataGridView5.RowCount)
+            Dim rows As New List(Of Integer)
+            For Each dlina In {0, 20, 0}
+                main.DLINAPROLET(11) = dlina
+                ProfilesTests.Answering(Sub() editor.ToolStripButton1.PerformClick())
+                rows.Add(editor.DataGridView5.RowCount)
+            Next
+            Assert.Equal({0, 1, 1}, rows)
         End Using
         main.DLINAPROLET(11) = 20
         main.Hide()
