@@ -1053,7 +1053,7 @@ Partial Public Class Инфо
 
                                                 ' Column 21 of each renamed row is kept as three "^"
                                                 ' parts with a non-empty third part. Examples: ""
-                                                ' becomes "^^1". "a^b" and "a^b^" become "a^b^1".
+                                                ' or null becomes "^^1". "a^b" and "a^b^" become "a^b^1".
                                                 ' "a^b^2" is left as is. "a" or "a^b^c^d" becomes
                                                 ' "a^^1".
                                                 If Первоначальная_База.DataGridView2.Item(21, i).Value IsNot System.DBNull.Value Then
@@ -1073,7 +1073,7 @@ Partial Public Class Инфо
                                                         End If
                                                     End If
                                                 Else
-                                                    Первоначальная_База.DataGridView2.Item(21, i).Value = DataGridView2.Rows(12).Cells(1).Value + "^" + DataGridView2.Rows(13).Cells(1).Value + "^" + "1"
+                                                    Первоначальная_База.DataGridView2.Item(21, i).Value = "^^1"
 
                                                 End If
                                             Catch ex As Exception
