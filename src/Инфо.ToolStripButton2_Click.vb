@@ -1165,7 +1165,7 @@ Partial Public Class Инфо
                                                         End If
                                                     End If
                                                 Else
-                                                    Первоначальная_База.DataGridView2.Item(21, i).Value = DataGridView2.Rows(12).Cells(1).Value + "^" + DataGridView2.Rows(13).Cells(1).Value + "^" + "1"
+                                                    Первоначальная_База.DataGridView2.Item(21, i).Value = "^^1"
 
                                                 End If
                                             Catch ex As Exception
