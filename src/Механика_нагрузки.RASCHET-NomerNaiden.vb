@@ -78,9 +78,9 @@ Partial Public Class Механика_нагрузки
                 Next
             Next
 
-            ' Each panel is computed in its own Try. A failure, such as non-numeric text in an
-            ' input box, silently abandons the rest of that panel and leaves its boxes with
-            ' whatever they held, while the next panel still runs.
+            ' Each panel is computed in its own Try. A failure, such as a coefficient of the
+            ' mechanics window that is not a number, abandons the rest of that panel, whose
+            ' result line then tells of the failure instead, while the next panel still runs.
             Try
                 Dim q As Double = 0
                 Dim qn As Double = Механика.DataGridView1P(NOMER, 2).Tag
@@ -341,7 +341,7 @@ Format(Fm, "0.000") + " = " : TextBoxR13.Text = Format(Mo1, "0.00")
             Else LabelREZALT1.Text = Format(Mll, "0.00") + ">" + Format(MxodkR * 1000, "0.00") + " - НЕ ВЫПОЛНЯЕТСЯ!!!" : LabelREZALT1.ForeColor = Color.Red
 
             Catch ex As Exception
-
+                LabelREZALT1.Text = "Не удалось рассчитать: " & ex.Message : LabelREZALT1.ForeColor = Color.Red
             End Try
 
             ' This side repeats the first with three differences. Fv is used without the
@@ -556,7 +556,7 @@ Format(Fm, "0.000") + " = " : TextBoxL13.Text = Format(Mo1, "0.00")
             Else LabelREZALT2.Text = Format(Mll, "0.00") + ">" + Format(MxodkL * 1000, "0.00") + " - НЕ ВЫПОЛНЯЕТСЯ!!!" : LabelREZALT2.ForeColor = Color.Red
 
             Catch ex As Exception
-
+                LabelREZALT2.Text = "Не удалось рассчитать: " & ex.Message : LabelREZALT2.ForeColor = Color.Red
             End Try
             ' If no conductor entries were found, the list is empty and nothing is selected.
             If ComboBoxR4.Items.Count > 0 Then ComboBoxR4.SelectedIndex = 0
@@ -722,7 +722,7 @@ Format(Fm, "0.000") + " = " : TextBoxL13.Text = Format(Mo1, "0.00")
                 TextBoxP14.Text = Format(Rezult_P, "0.00")
 
             Catch ex As Exception
-
+                LabelP14.Text = " Не удалось рассчитать: " & ex.Message : TextBoxP14.Text = ""
             End Try
 
         Catch ex As Exception

@@ -31,6 +31,30 @@ Public Class MechanicsLineTests
         End Try
     End Sub
 
+    ' A coefficient of the mechanics window typed with a point: each panel of the loads tells
+    ' the user in its result line that it could not be computed, instead of a result.
+    <Fact>
+    Public Sub LoadsTellCoefficientThatIsNoNumber()
+        Dim m = TELREVAN.My.MyProject.Forms.Механика
+        Try
+            m.Show()
+            m.ToolStripButton1.PerformClick()
+            m.ToolStripButton1.PerformClick()
+            m.DataGridView2P.CurrentCell = m.DataGridView2P.Item(1, 0)
+            m.ToolStripButton3.PerformClick()
+            Using f = Application.OpenForms.OfType(Of TELREVAN.Механика_нагрузки)().Single()
+                For Each box In {f.TextBox1, f.TextBox2, f.TextBox3, f.TextBox4, f.TextBox5, f.TextBox6, f.TextBox7, f.TextBox8, f.TextBox9, f.TextBox10, f.TextBox11, f.TextBox12, f.TextBox13, f.TextBox14}
+                    box.Text = "1"
+                Next
+                m.DataGridView14.Item(1, 3).Value = "1.1"
+                f.RASCHET()
+                Assert.All({f.LabelREZALT1.Text, f.LabelREZALT2.Text, f.LabelP14.Text}, Sub(t) Assert.Contains("Не удалось рассчитать", t))
+            End Using
+        Finally
+            m.Dispose()
+        End Try
+    End Sub
+
     ' "Проверка провода" lists each span's wire with its sag, stress and verdict. The
     ' wire (СИП-2 of the catalogue: 480 kg/km, 26 mm, neutral 54,6 mm², 17,5 kN) is strung at
     ' its allowed stress 0,4·17500/54,6 = 128,21 MPa under the window's wind in the longest
