@@ -450,7 +450,9 @@ Partial Public Class Form1
                                         RISTONq = Uguo
                                     End If
                                 Catch ex As Exception
-
+                                    ' A pole whose turn can't be graded would be drawn as the wrong
+                                    ' kind, so the error ends the command before anything is drawn.
+                                    Throw
                                 End Try
 
                                 Point2Aq(0) = Point1Aq(0)
@@ -545,7 +547,7 @@ Partial Public Class Form1
                                         RISTONq = Uguo
                                     End If
                                 Catch ex As Exception
-
+                                    Throw
                                 End Try
 
                                 Point2Aq(0) = Point1Aq(0)
@@ -555,7 +557,8 @@ Partial Public Class Form1
 
                         End If
                     Catch ex As Exception
-
+                        MsgBox("Не удалось определить угол поворота опоры: " & ex.Message, MsgBoxStyle.SystemModal + MsgBoxStyle.Critical, "Ошибка")
+                        GoTo metka1
                     End Try
 
                     If numberuzel = 1 Then

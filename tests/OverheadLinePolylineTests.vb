@@ -70,4 +70,29 @@ Public Class OverheadLinePolylineTests
             main.Hide()
         End Using
     End Sub
+
+    ' A pole row with no turn limit can't grade the turn at the middle vertex, so nothing is drawn
+    ' rather than poles of the wrong kind.
+    <Fact>
+    Public Sub UngradableTurnDrawsNothing()
+        Dim baza As String = Path.GetDirectoryName(GetType(OverheadLinePolylineTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
+        Using start As New TELREVAN.Первоначальная()
+            start.Show()
+            Application.DoEvents()
+            Dim doc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(baza, "Файлы", "Шаблон файла ВЛ.dwg"))
+            Dim polyline = doc.ModelSpace.AddLightWeightPolyline(New Double() {0, 0, 100, 0, 200, 60})
+            Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+            main.BLOCK2023 = 0
+            main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+            main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+            main.TextBox1.Text = "VL9" : main.ПрефОоры.Text = "P-" : main.НомОпоры.Text = "1"
+            Dim predel = main.MassivOpor(0, 5)
+            main.MassivOpor(0, 5) = ""
+            MainWindowTests.WithPicks({CStr(polyline.Handle)}, Sub() ProfilesTests.Answering(Sub() main.ToolStripButton15.PerformClick()))
+            main.MassivOpor(0, 5) = predel
+            Assert.Empty(CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Where(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.Layer = "VL9"))
+            main.Hide()
+        End Using
+    End Sub
 End Class
