@@ -15,9 +15,10 @@ Partial Public Class Form1
     ''' position. An item whose name matches a DataGridView2 row is replaced by the triples of its
     ''' composition, so "x*A*4*шт." may become "x*B*3*шт.*C*1*шт.". Items with no matching row or no
     ''' composition stay as they were. Errors are swallowed, and one that escapes the inner handlers
-    ''' stops the method with specif holding whatever it had been assigned by then.
+    ''' stops the method with a message, and specif is put back as it was given.
     ''' </summary>
     Public Sub SPECdop(ByRef specif As String, prov As String, otvet As String)
+        Dim specif0 As String = specif
         Try
             Dim specificacia As String = ""
             ' Only the first two parts of the '#' split are used, so text after a second '#' is
@@ -815,7 +816,8 @@ nesechenie:
                 specif = specif + "#" + specificacia
             End If
         Catch ex As Exception
-
+            specif = specif0
+            MsgBox("Спецификация не обновлена: " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 End Class

@@ -175,4 +175,37 @@ Public Class LinePropsSpecificationTests
         Assert.Equal("П1*K 1 M*1.5*шт.#П2", spec)
         Assert.Single(messages)
     End Sub
+
+    ' The main window's own accessory search, given the same unreadable quantity, also keeps the
+    ' specification as given and tells the user.
+    <Fact>
+    Public Sub MainWindowUnreadableQuantityKeepsTheSpecificationAndTells()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Dim work As String = Path.Combine(Path.GetTempPath(), "telrevan_clamp_" & Guid.NewGuid().ToString("N") & ".db")
+        File.Copy(Path.Combine(Papka, "База", "DatabaseLEPPRO.db"), work)
+        Using connection As New System.Data.SQLite.SQLiteConnection("Data Source=" & work), command As New System.Data.SQLite.SQLiteCommand("INSERT INTO Каталог (Номер, Позиция, Производитель, Еденица, Провод, Аналог) VALUES (9101, 'K 1', 'M', 'шт.', 'TELREVAN-2 A', 'C 1 M')", connection)
+            connection.Open()
+            command.ExecuteNonQuery()
+        End Using
+        Dim start As TELREVAN.Первоначальная = TELREVAN.My.MyProject.Forms.Первоначальная
+        start.SQLite_DB = "Data Source=" & work
+        start.Загрузка(TELREVAN.My.MyProject.Forms.Первоначальная_База)
+        TELREVAN.My.MyProject.Forms.Form1.marcaOPOR = ""
+        Dim spec As String = "П1*K 1 M*1.5*шт.#П2"
+        Dim messages As New List(Of String)
+        Using answer As New Timer With {.Interval = 300}
+            AddHandler answer.Tick, Sub()
+                                        For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(d) d.GetType().Name = "MessageBoxForm").ToList()
+                                            messages.Add(dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog))
+                                            dialog.DialogResult = DialogResult.OK
+                                        Next
+                                    End Sub
+            answer.Start()
+            TELREVAN.My.MyProject.Forms.Form1.SPECdop(spec, "TELREVAN-2 A", "")
+        End Using
+        System.Data.SQLite.SQLiteConnection.ClearAllPools()
+        File.Delete(work)
+        Assert.Equal("П1*K 1 M*1.5*шт.#П2", spec)
+        Assert.Single(messages)
+    End Sub
 End Class
