@@ -492,6 +492,9 @@ Partial Public Class Освещение
                         End If
 
                     Catch ex As Exception
+                        ' A pole whose turn can't be graded would be drawn as the wrong kind, so
+                        ' the error ends the command before anything is drawn.
+                        Throw
                     End Try
                     NA2(0) = NA1(0)
                     NA2(1) = NA1(1)
@@ -505,6 +508,8 @@ Partial Public Class Освещение
                     MASIVRASOLTYPE(DataGridView1.RowCount - 1) = 4
                 End If
             Catch ex As Exception
+                MsgBox("Не удалось определить угол поворота опоры: " & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, "Ошибка")
+                GoTo LNET
             End Try
             If IIO1 = 1 Then
                 osn1 = "Угол поворота трассы больше допустимого для опоры, продолжить???"

@@ -150,4 +150,23 @@ Public Class LightingJobTests
         Next
         Assert.Contains("Угол поворота трассы больше допустимого для опоры, продолжить???", teksty)
     End Sub
+
+    ' A project pole row with no turn limit can't grade the turn of the street, so the layout
+    ' says so and draws nothing rather than poles of the wrong kind.
+    <Fact>
+    Public Sub UngradableTurnDrawsNothing()
+        Dim main = Glavnoe()
+        Dim line = main.Activdoc.ModelSpace.AddLightWeightPolyline(New Double() {0, 0, 60, 0, 70, 10})
+        ProfilesTests.Picks(line.Handle & " 1,0")
+        Dim osv = TELREVAN.My.MyProject.Forms.Освещение
+        osv.Show()
+        ProfilesTests.Answering(Sub() osv.ToolStripButton1.PerformClick())
+        Dim predel = main.MassivOpor(0, 5)
+        main.MassivOpor(0, 5) = ""
+        Dim teksty = Soobshcheniya(Sub() osv.ToolStripButton3.PerformClick())
+        main.MassivOpor(0, 5) = predel
+        osv.Hide()
+        Assert.Contains(teksty, Function(t) t.StartsWith("Не удалось определить угол поворота опоры: "))
+        Assert.Empty(Opory(main))
+    End Sub
 End Class
