@@ -380,10 +380,8 @@ Partial Public Class Редактор
 
         Try
             Dim objAcadEntity As Object = Nothing
-            ' Holds up to 1001 rows. With more qualifying rows, ARRAYMM(COUNT) throws and the
-            ' outer Catch ends the method before any table row is removed, while entities already
-            ' deleted from the drawing stay deleted.
-            Dim ARRAYMM(1000) As Object
+            ' Room for every row of the table, and never fewer than 1001.
+            Dim ARRAYMM(System.Math.Max(1000, DataGridView1.Rows.Count)) As Object
             Try
                 For iii As Integer = 0 To 1000 : ARRAYMM(iii) = Nothing : Next
             Catch ex As Exception

@@ -446,4 +446,21 @@ Public Class RouteEditorTests
             Assert.Equal({"К18", "К19"}, {r.Cells(15).Tag, r.Cells(16).Tag})
         End Using
     End Sub
+
+    ' Deleting more than a thousand active poles removes every one of them from the table, as
+    ' their objects are deleted from the drawing.
+    <Fact>
+    Public Sub ManyActivePolesAllDeleted()
+        Dim doc As Object = ProfilesTests.OpenDrawing("ENTITY" & vbTab & "E1" & vbTab & "AcDbBlockReference" & vbTab & "*Model_Space" & vbTab & "Layer=0" & vbTab & "Name=Блок_Опора_Нилед" & vbLf)
+        TELREVAN.My.MyProject.Forms.Form1.progIDstr = "AutoCAD.Application"
+        Dim editor = TELREVAN.My.MyProject.Forms.Редактор
+        editor.Activdoc = doc
+        editor.DataGridView1.Rows.Clear()
+        For n = 0 To 1001
+            Dim r = Опора(editor, CStr(n + 1), "0; 0", "1; 0", "1")
+            editor.DataGridView1.Item(0, r).Value = If(n = 1001, "E1", "")
+        Next
+        ProfilesTests.Answering(Sub() editor.ToolStripButton11.PerformClick())
+        Assert.Equal(0, editor.DataGridView1.RowCount)
+    End Sub
 End Class
