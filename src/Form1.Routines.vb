@@ -518,6 +518,8 @@ Partial Public Class Form1
                 End Try
             Next
         End With
+        ' When no pole takes the ОУП row, it takes the turn limit of the ОП row, as on loading a project.
+        If MassivOpor(1, 0) = "" Then MassivOpor(1, 5) = MassivOpor(0, 5)
     End Sub
 
     ''' <summary>The wire label of a leader: the grid's wires joined by "+" into attribute 0.</summary>

@@ -95,4 +95,31 @@ Public Class OverheadLinePolylineTests
             main.Hide()
         End Using
     End Sub
+
+    ' A project with no ОУП pole takes the ОП pole's turn limit for that row, so its line is drawn
+    ' along the polyline with every pole.
+    <Fact>
+    Public Sub ProjectWithoutTurnPoleDrawsEveryPole()
+        Dim baza As String = Path.GetDirectoryName(GetType(OverheadLinePolylineTests).Assembly.Location)
+        TELREVAN.My.MySettings.Default.ПутьБД = Path.Combine(baza, "База")
+        Using start As New TELREVAN.Первоначальная()
+            start.Show()
+            Application.DoEvents()
+            Dim doc = TELREVAN.Marshal2.GetActiveObject("AutoCAD.Application").Documents.Open(Path.Combine(baza, "Файлы", "Шаблон файла ВЛ.dwg"))
+            Dim polyline = doc.ModelSpace.AddLightWeightPolyline(New Double() {0, 0, 100, 0, 200, 60})
+            Dim main As TELREVAN.Form1 = TELREVAN.My.MyProject.Forms.Form1
+            Dim poles = TELREVAN.My.MyProject.Forms.Первоначальная_База.DataGridView3
+            Dim turnPoles = Enumerable.Range(0, poles.RowCount).Where(Function(r) CStr(poles.Item(14, r).Value) = "ОУП").ToList()
+            turnPoles.ForEach(Sub(r) poles.Item(14, r).Value = "")
+            main.BLOCK2023 = 0
+            main.ComboBox1.Text = "ВЛИ 0,4кВ СИП"
+            main.DataGridView2(0, 0).Value = ""
+            main.DataGridView2(0, 0).Value = "СИП-2 3х35+1х54,6"
+            main.TextBox1.Text = "VL8" : main.ПрефОоры.Text = "P-" : main.НомОпоры.Text = "1"
+            MainWindowTests.WithPicks({CStr(polyline.Handle)}, Sub() ProfilesTests.Answering(Sub() main.ToolStripButton15.PerformClick()))
+            Assert.Equal(3, CType(doc.ModelSpace, IEnumerable).Cast(Of Object)().Count(Function(e) e.ObjectName = "AcDbBlockReference" AndAlso e.Layer = "VL8"))
+            turnPoles.ForEach(Sub(r) poles.Item(14, r).Value = "ОУП")
+            main.Hide()
+        End Using
+    End Sub
 End Class
